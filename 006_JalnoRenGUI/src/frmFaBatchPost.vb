@@ -1,0 +1,12 @@
+Imports JalnoRen.SasControls
+Imports JalnoRen.SasBaseClasses
+Imports JalnoRen.NortaNix.SU
+''' <summary>
+''' Fixed-assets posting screen; all behaviour is inherited from frmSuBatchPost.
+''' </summary>
+Public Class frmFaBatchPost : Inherits JalnoRen.GUI.frmSuBatchPost
+
+#Region " Variables "
+#End Region
+
+End Class

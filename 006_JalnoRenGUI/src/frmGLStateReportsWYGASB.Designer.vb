@@ -1,0 +1,152 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmGlStateReportsWYGASB
+    Inherits frmGlStateReports
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGlStateReportsWYGASB))
+        CType(Me.tcAR, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tcAR.SuspendLayout()
+        Me.tpGenerate.SuspendLayout()
+        Me.tpEdit.SuspendLayout()
+        Me.tpMissing.SuspendLayout()
+        CType(Me.suSpread_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grdMissing, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.sprAR, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tpBudgetBatches.SuspendLayout()
+        Me.splReports.Panel1.SuspendLayout()
+        Me.splReports.Panel2.SuspendLayout()
+        Me.splReports.SuspendLayout()
+        Me.panGenerate.SuspendLayout()
+        CType(Me.grdBudgetBatches, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.splGenerate.Panel1.SuspendLayout()
+        Me.splGenerate.Panel2.SuspendLayout()
+        Me.splGenerate.SuspendLayout()
+        Me.splEdit.Panel1.SuspendLayout()
+        Me.splEdit.Panel2.SuspendLayout()
+        Me.splEdit.SuspendLayout()
+        Me.splEditGrids.Panel1.SuspendLayout()
+        Me.splEditGrids.Panel2.SuspendLayout()
+        Me.splEditGrids.SuspendLayout()
+        CType(Me.grdEdit, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grdReports, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grdFunds, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grdGASBRevenue, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'tcAR
+        '
+        Me.tcAR.TabPageMargins.ForceSerialization = True
+        '
+        'tpGenerate
+        '
+        Me.tpGenerate.Location = New System.Drawing.Point(1, 23)
+        '
+        'suSpread_Sheet1
+        '
+        Me.suSpread_Sheet1.SheetName = "Sheet1"
+        '
+        'grdMissing
+        '
+        Me.grdMissing.DisplayLayout.ForceSerialization = True
+        '
+        'splReports
+        '
+        Me.splReports.Size = New System.Drawing.Size(980, 490)
+        '
+        'grdBudgetBatches
+        '
+        Me.grdBudgetBatches.DisplayLayout.ForceSerialization = True
+        '
+        'splEditGrids
+        '
+        Me.splEditGrids.Size = New System.Drawing.Size(980, 529)
+        '
+        'grdEdit
+        '
+        Me.grdEdit.DisplayLayout.ForceSerialization = True
+        Me.grdEdit.Size = New System.Drawing.Size(482, 525)
+        '
+        'grdReports
+        '
+        Me.grdReports.DisplayLayout.ForceSerialization = True
+        Me.grdReports.Size = New System.Drawing.Size(403, 461)
+        '
+        'grdFunds
+        '
+        Me.grdFunds.DisplayLayout.ForceSerialization = True
+        Me.grdFunds.Size = New System.Drawing.Size(565, 486)
+        '
+        'grdGASBRevenue
+        '
+        Me.grdGASBRevenue.DisplayLayout.ForceSerialization = True
+        '
+        'imgList
+        '
+        Me.imgList.ImageStream = CType(resources.GetObject("imgList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imgList.Images.SetKeyName(0, "Delete")
+        Me.imgList.Images.SetKeyName(1, "MagnifyingGlass")
+        Me.imgList.Images.SetKeyName(2, "CriticalError")
+        Me.imgList.Images.SetKeyName(3, "WarningError")
+        Me.imgList.Images.SetKeyName(4, "AddNew")
+        Me.imgList.Images.SetKeyName(5, "Repeat")
+        Me.imgList.Images.SetKeyName(6, "Calendar")
+        Me.imgList.Images.SetKeyName(7, "Pencil")
+        Me.imgList.Images.SetKeyName(8, "Edit")
+        Me.imgList.Images.SetKeyName(9, "Binoc")
+        Me.imgList.Images.SetKeyName(10, "Go")
+        Me.imgList.Images.SetKeyName(11, "FilterRecords")
+        '
+        'frmGlStateReportsWYGASB
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.ClientSize = New System.Drawing.Size(984, 664)
+        Me.Name = "frmGlStateReportsWYGASB"
+        Me.Text = "Wyoming GASB 34 Reports"
+        CType(Me.tcAR, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tcAR.ResumeLayout(False)
+        Me.tpGenerate.ResumeLayout(False)
+        Me.tpEdit.ResumeLayout(False)
+        Me.tpMissing.ResumeLayout(False)
+        CType(Me.suSpread_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grdMissing, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.sprAR, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tpBudgetBatches.ResumeLayout(False)
+        Me.splReports.Panel1.ResumeLayout(False)
+        Me.splReports.Panel1.PerformLayout()
+        Me.splReports.Panel2.ResumeLayout(False)
+        Me.splReports.ResumeLayout(False)
+        Me.panGenerate.ResumeLayout(False)
+        CType(Me.grdBudgetBatches, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.splGenerate.Panel1.ResumeLayout(False)
+        Me.splGenerate.Panel2.ResumeLayout(False)
+        Me.splGenerate.ResumeLayout(False)
+        Me.splEdit.Panel1.ResumeLayout(False)
+        Me.splEdit.Panel2.ResumeLayout(False)
+        Me.splEdit.ResumeLayout(False)
+        Me.splEditGrids.Panel1.ResumeLayout(False)
+        Me.splEditGrids.Panel2.ResumeLayout(False)
+        Me.splEditGrids.ResumeLayout(False)
+        CType(Me.grdEdit, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grdReports, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grdFunds, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grdGASBRevenue, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,12 @@
+Option Compare Text
+
+<CLSCompliant(False)>
+Public Class frmHrDepartments
+
+    Private Sub frmHrDepartments_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Both department entries sit inside panInner, so the business layer is attached through
+        ' that panel.
+        SetBusinessLayer(Me.panInner)
+    End Sub
+
+End Class

@@ -1,0 +1,16 @@
+Imports NortaNix
+
+'=======================================================================
+'
+' Class for Moving Evaluation Rating Type ID
+'
+'=======================================================================
+Public Class frmHrMoveEvaluationRatingID
+
+    Private Sub FormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' panInner holds the ID, old and new entries, so all three share this setup.
+        SetBusinessLayer(panInner)
+        txtID.RefFieldName = SU.Fields.ERID
+    End Sub
+
+End Class

@@ -1,0 +1,35 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+<Global.System.CLSCompliant(False)> _
+Partial Class frmPrCheckingAccounts
+    Inherits frmGLCheckingAccounts
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrCheckingAccounts))
+        Me.SuspendLayout()
+        '
+        'frmPrCheckingAccounts
+        '
+        Me.ClientSize = New System.Drawing.Size(789, 518)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.PayrollFiles
+        Me.Name = "frmPrCheckingAccounts"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

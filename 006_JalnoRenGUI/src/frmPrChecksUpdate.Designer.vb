@@ -1,0 +1,106 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), System.CLSCompliant(False)> _
+Partial Class frmPrChecksUpdate
+    Inherits JalnoRen.GUI.frmPrMaint
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrChecksUpdate))
+        Me.panInner = New System.Windows.Forms.Panel
+        Me.txtMonth = New JalnoRen.SasControls.SuDateEntry
+        Me.txtDescription = New JalnoRen.SasControls.SUEntry
+        Me.panInner.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'panInner
+        '
+        Me.panInner.AutoScroll = True
+        Me.panInner.Controls.Add(Me.txtMonth)
+        Me.panInner.Controls.Add(Me.txtDescription)
+        Me.panInner.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.panInner.Location = New System.Drawing.Point(0, 22)
+        Me.panInner.Name = "panInner"
+        Me.panInner.Size = New System.Drawing.Size(482, 97)
+        Me.panInner.TabIndex = 18
+        '
+        'txtMonth
+        '
+        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDt
+        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtMonth.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
+        Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.MonthYear
+        Me.txtMonth.Enabled = False
+        Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtMonth.LabelText = "Processing Month"
+        Me.txtMonth.Location = New System.Drawing.Point(20, 45)
+        Me.txtMonth.Name = "txtMonth"
+        Me.txtMonth.Required = True
+        Me.txtMonth.SasForm = Me
+        Me.txtMonth.SearchPerform = False
+        Me.txtMonth.Size = New System.Drawing.Size(232, 23)
+        Me.txtMonth.SuDataControl = Me.dcMainDataControl
+        Me.txtMonth.TabIndex = 1
+        Me.txtMonth.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtMonth.TextBoxReadOnly = True
+        Me.txtMonth.ValidationMessageReference = Nothing
+        '
+        'txtDescription
+        '
+        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Description
+        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtDescription.Enabled = False
+        Me.txtDescription.IDColumn = True
+        Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtDescription.LabelText = "Batch Description"
+        Me.txtDescription.Location = New System.Drawing.Point(20, 23)
+        Me.txtDescription.MaxLength = 50
+        Me.txtDescription.Name = "txtDescription"
+        Me.txtDescription.Required = True
+        Me.txtDescription.SasForm = Me
+        Me.txtDescription.SearchImage = JalnoRen.SasControls.SearchImages.None
+        Me.txtDescription.SearchPerform = False
+        Me.txtDescription.Size = New System.Drawing.Size(424, 22)
+        Me.txtDescription.SuDataControl = Me.dcMainDataControl
+        Me.txtDescription.TabIndex = 0
+        Me.txtDescription.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtDescription.TextBoxReadOnly = True
+        Me.txtDescription.ValidationMessageReference = Nothing
+        '
+        'frmPrChecksUpdate
+        '
+        Me.ClientSize = New System.Drawing.Size(482, 167)
+        Me.Controls.Add(Me.panInner)
+        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.Name = "frmPrChecksUpdate"
+        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Batches
+        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Batches
+        Me.SearchAddIfEmpty = True
+        Me.SearchButtonAdd = False
+        Me.SearchButtonEdit = False
+        Me.SearchCaption = "Payroll Checks Batch Search"
+        Me.ShowRepeatBar = False
+        Me.Text = "Update Checks"
+        Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)
+        Me.Controls.SetChildIndex(Me.panInner, 0)
+        Me.panInner.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents panInner As System.Windows.Forms.Panel
+    Friend WithEvents txtMonth As JalnoRen.SasControls.SuDateEntry
+    Friend WithEvents txtDescription As JalnoRen.SasControls.SUEntry
+End Class

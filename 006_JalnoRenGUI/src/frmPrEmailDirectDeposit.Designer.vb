@@ -1,0 +1,203 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPrEmailDirectDeposit
+    Inherits frmPrCheckPrintBaseFunctions
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrEmailDirectDeposit))
+        Me.panInner = New System.Windows.Forms.Panel()
+        Me.txtEndingEntityKey = New JalnoRen.SasControls.SuComboEntry()
+        Me.txtStartingEntityKey = New JalnoRen.SasControls.SuComboEntry()
+        Me.txtCheckComment = New JalnoRen.SasControls.SUEntry()
+        Me.txtDateSequence = New JalnoRen.SasControls.SuComboEntry()
+        Me.txtBatchDescription = New JalnoRen.SasControls.SuComboEntry()
+        Me.txtCheckingAccountKey = New JalnoRen.SasControls.SuComboEntry()
+        Me.panInner.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'panInner
+        '
+        Me.panInner.AutoScroll = True
+        Me.panInner.Controls.Add(Me.txtEndingEntityKey)
+        Me.panInner.Controls.Add(Me.txtStartingEntityKey)
+        Me.panInner.Controls.Add(Me.txtCheckComment)
+        Me.panInner.Controls.Add(Me.txtDateSequence)
+        Me.panInner.Controls.Add(Me.txtBatchDescription)
+        Me.panInner.Controls.Add(Me.txtCheckingAccountKey)
+        Me.panInner.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.panInner.Location = New System.Drawing.Point(0, 22)
+        Me.panInner.Name = "panInner"
+        Me.panInner.Size = New System.Drawing.Size(784, 494)
+        Me.panInner.TabIndex = 18
+        '
+        'txtEndingEntityKey
+        '
+        Me.txtEndingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckKey
+        Me.txtEndingEntityKey.IgnoreComboLoad = True
+        Me.txtEndingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtEndingEntityKey.LabelText = "Ending Check Sort"
+        Me.txtEndingEntityKey.Location = New System.Drawing.Point(21, 119)
+        Me.txtEndingEntityKey.MaxLength = 10
+        Me.txtEndingEntityKey.Name = "txtEndingEntityKey"
+        Me.txtEndingEntityKey.SasForm = Me
+        Me.txtEndingEntityKey.SearchAddButton = False
+        Me.txtEndingEntityKey.SearchEditButton = False
+        Me.txtEndingEntityKey.Size = New System.Drawing.Size(540, 24)
+        Me.txtEndingEntityKey.TabIndex = 6
+        Me.txtEndingEntityKey.Tag = ""
+        Me.txtEndingEntityKey.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtEndingEntityKey.TextTrim = False
+        Me.txtEndingEntityKey.txtEntryValue = CType(resources.GetObject("txtEndingEntityKey.txtEntryValue"), Object)
+        '
+        'txtStartingEntityKey
+        '
+        Me.txtStartingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckKey
+        Me.txtStartingEntityKey.IgnoreComboLoad = True
+        Me.txtStartingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtStartingEntityKey.LabelText = "Starting Check Sort"
+        Me.txtStartingEntityKey.Location = New System.Drawing.Point(21, 95)
+        Me.txtStartingEntityKey.Name = "txtStartingEntityKey"
+        Me.txtStartingEntityKey.SasForm = Me
+        Me.txtStartingEntityKey.SearchAddButton = False
+        Me.txtStartingEntityKey.SearchEditButton = False
+        Me.txtStartingEntityKey.Size = New System.Drawing.Size(540, 24)
+        Me.txtStartingEntityKey.TabIndex = 5
+        Me.txtStartingEntityKey.Tag = ""
+        Me.txtStartingEntityKey.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtStartingEntityKey.TextTrim = False
+        Me.txtStartingEntityKey.txtEntryValue = CType(resources.GetObject("txtStartingEntityKey.txtEntryValue"), Object)
+        '
+        'txtCheckComment
+        '
+        Me.txtCheckComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtCheckComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckMessage
+        Me.txtCheckComment.DataTableName = JalnoRen.NortaNix.SU.Tables.Checks
+        Me.txtCheckComment.FieldSequence = CType(14, Short)
+        Me.txtCheckComment.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtCheckComment.LabelPosition = JalnoRen.SasControls.LabelPositions.ParentTop
+        Me.txtCheckComment.LabelText = "Message"
+        Me.txtCheckComment.Location = New System.Drawing.Point(21, 143)
+        Me.txtCheckComment.MaxLength = 255
+        Me.txtCheckComment.MultiLine = True
+        Me.txtCheckComment.Name = "txtCheckComment"
+        Me.txtCheckComment.SasForm = Me
+        Me.txtCheckComment.SearchImage = JalnoRen.SasControls.SearchImages.Edit
+        Me.txtCheckComment.Size = New System.Drawing.Size(760, 63)
+        Me.txtCheckComment.SuDataControl = Me.dcMainDataControl
+        Me.txtCheckComment.TabIndex = 7
+        Me.txtCheckComment.TextBoxLocation = New System.Drawing.Point(0, 22)
+        Me.txtCheckComment.TextScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        '
+        'txtDateSequence
+        '
+        Me.txtDateSequence.AllowComma = False
+        Me.txtDateSequence.AllowDecimals = False
+        Me.txtDateSequence.AllowNegatives = False
+        Me.txtDateSequence.AllowZeros = False
+        Me.txtDateSequence.DataFieldName = JalnoRen.NortaNix.SU.Fields.DateSequence
+        Me.txtDateSequence.DataTableName = JalnoRen.NortaNix.SU.Tables.Checks
+        Me.txtDateSequence.DefaultText = "1"
+        Me.txtDateSequence.EditType = JalnoRen.SasControls.EditTypes.Integer
+        Me.txtDateSequence.FieldSequence = CType(6, Short)
+        Me.txtDateSequence.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtDateSequence.LabelText = "Date Sequence"
+        Me.txtDateSequence.Location = New System.Drawing.Point(21, 47)
+        Me.txtDateSequence.MaxLength = 2
+        Me.txtDateSequence.Name = "txtDateSequence"
+        Me.txtDateSequence.Required = True
+        Me.txtDateSequence.SasForm = Me
+        Me.txtDateSequence.Size = New System.Drawing.Size(202, 24)
+        Me.txtDateSequence.SuDataControl = Me.dcMainDataControl
+        Me.txtDateSequence.TabIndex = 1
+        Me.txtDateSequence.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtDateSequence.txtEntryValue = CType(resources.GetObject("txtDateSequence.txtEntryValue"), Object)
+        '
+        'txtBatchDescription
+        '
+        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
+        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtBatchDescription.DefaultText = "Print Checks"
+        Me.txtBatchDescription.IDColumn = True
+        Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtBatchDescription.LabelText = "Batch Description"
+        Me.txtBatchDescription.Location = New System.Drawing.Point(21, 23)
+        Me.txtBatchDescription.MaxLength = 50
+        Me.txtBatchDescription.Name = "txtBatchDescription"
+        Me.txtBatchDescription.Required = True
+        Me.txtBatchDescription.SasForm = Me
+        Me.txtBatchDescription.SearchImage = JalnoRen.SasControls.SearchImages.Search
+        Me.txtBatchDescription.SearchPerform = False
+        Me.txtBatchDescription.Size = New System.Drawing.Size(532, 24)
+        Me.txtBatchDescription.SuDataControl = Me.dcMainDataControl
+        Me.txtBatchDescription.TabIndex = 0
+        Me.txtBatchDescription.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtBatchDescription.txtEntryValue = CType(resources.GetObject("txtBatchDescription.txtEntryValue"), Object)
+        Me.txtBatchDescription.ValidationMessageReference = Nothing
+        '
+        'txtCheckingAccountKey
+        '
+        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckingAccountKey
+        Me.txtCheckingAccountKey.FieldSequence = CType(11, Short)
+        Me.txtCheckingAccountKey.IgnoreComboLoad = True
+        Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
+        Me.txtCheckingAccountKey.LabelText = "Checking Account ID"
+        Me.txtCheckingAccountKey.Location = New System.Drawing.Point(21, 71)
+        Me.txtCheckingAccountKey.MaxLength = 0
+        Me.txtCheckingAccountKey.Name = "txtCheckingAccountKey"
+        Me.txtCheckingAccountKey.Required = True
+        Me.txtCheckingAccountKey.SasForm = Me
+        Me.txtCheckingAccountKey.SearchAddButton = False
+        Me.txtCheckingAccountKey.SearchEditButton = False
+        Me.txtCheckingAccountKey.Size = New System.Drawing.Size(287, 24)
+        Me.txtCheckingAccountKey.SuDataControl = Me.dcMainDataControl
+        Me.txtCheckingAccountKey.TabIndex = 2
+        Me.txtCheckingAccountKey.TextBoxLocation = New System.Drawing.Point(125, 0)
+        Me.txtCheckingAccountKey.txtEntryValue = CType(resources.GetObject("txtCheckingAccountKey.txtEntryValue"), Object)
+        '
+        'frmPrEmailDirectDeposit
+        '
+        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.PaymentsPayroll
+        Me.ClientSize = New System.Drawing.Size(784, 564)
+        Me.Controls.Add(Me.panInner)
+        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
+        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.Name = "frmPrEmailDirectDeposit"
+        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.spAppBatchesBatchTypeLkUpKey
+        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].spAppBatchesBySearch
+        Me.SearchAddIfEmpty = True
+        Me.SearchButtonAdd = False
+        Me.SearchButtonEdit = False
+        Me.SearchCaption = "Batch Description Search"
+        Me.ShowRepeatBar = False
+        Me.Text = "Email Direct Deposit Stubs"
+        Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)
+        Me.Controls.SetChildIndex(Me.panInner, 0)
+        Me.panInner.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Protected WithEvents panInner As System.Windows.Forms.Panel
+    Friend WithEvents txtEndingEntityKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtStartingEntityKey As JalnoRen.SasControls.SuComboEntry
+    Protected WithEvents txtCheckComment As JalnoRen.SasControls.SUEntry
+    Protected WithEvents txtDateSequence As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtBatchDescription As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtCheckingAccountKey As JalnoRen.SasControls.SuComboEntry
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmPrEmployees
+    Inherits JalnoRen.GUI.frmPrMaint
+
+    Friend WithEvents grdExpenseAccounts As SasControls.SuGrid
+    Friend WithEvents dcWages As SasControls.SuDataControl
+    Friend WithEvents txtPayCodeKey As SasControls.SuComboEntry
+    Friend WithEvents chkWageActive As SasControls.SuCheckBox
+    Friend WithEvents txtFiscalYearEnd As SasControls.SUEntry
+    Friend WithEvents txtCheckDescription As SasControls.SUEntry
+    Friend WithEvents txtStartDate As SasControls.SuDateEntry
+    Friend WithEvents txtTotalContract As SasControls.SUEntry
+    Friend WithEvents txtRemainingPayments As SasControls.SUEntry
+    Friend WithEvents txtTotalPayments As SasControls.SUEntry
+    Friend WithEvents txtContractBalance As SasControls.SUEntry
+    Friend WithEvents txtPayRate As SasControls.SUEntry
+    Friend WithEvents chkPayRateSameAsPrimaryPayCode As SasControls.SuCheckBox
+    Friend WithEvents txtTotalHours As SasControls.SUEntry
+    Friend WithEvents txtWagePayGroupKey As SasControls.SuComboEntry
+    Friend WithEvents chkPrimaryPayCode As SasControls.SuCheckBox
+    Friend WithEvents txtWageCheckingAccountKey As SasControls.SuComboEntry
+    Friend WithEvents txtCheckSequence As SasControls.SUEntry
+    Friend WithEvents txtAdditionalDays As SasControls.SUEntry
+    Friend WithEvents txtRegularDays As SasControls.SUEntry
+    Friend WithEvents txtPercentOfDeductions As SasControls.SUEntry
+    Friend WithEvents txtWageComments As SasControls.SUEntry
+    Friend WithEvents txtHoursPerDay As SasControls.SUEntry
+    Friend WithEvents txtAbsencePerDay As SasControls.SUEntry
+    Friend WithEvents grdWages As SasControls.SuGrid
+    Friend WithEvents grdWagesXref As SasControls.SuGrid
+    Friend WithEvents dcLeaves As SasControls.SuDataControl
+    Friend WithEvents splLeaves As SasControls.suSplitter
+    Friend WithEvents splLeaveTop As SasControls.suSplitter
+    Friend WithEvents grdLeaveDetail As SasControls.SuGrid
+    Friend WithEvents grdLeaves As SasControls.SuGrid
+    Friend WithEvents panLeaves As System.Windows.Forms.Panel
+    Friend WithEvents txtLeaveStartDate As SasControls.SuDateEntry
+    Friend WithEvents chkLeaveActive As SasControls.SuCheckBox
+    Friend WithEvents txtLeaveKey As SasControls.SuComboEntry
+    Friend WithEvents txtBeginningBalance As SasControls.SUEntry
+    Friend WithEvents txtLeaveEndDate As SasControls.SuDateEntry
+    Friend WithEvents txtMaximumBalance As SasControls.SUEntry
+    Friend WithEvents txtHideOnCheck As SasControls.SuCheckBox
+    Friend WithEvents txtCarryOverBalance As SasControls.SuCheckBox
+    Friend WithEvents txtCarryOverMaximum As SasControls.SUEntry
+    Friend WithEvents txtUnitsPerPayPeriod As SasControls.SUEntry
+    Friend WithEvents splTaxTop As SasControls.suSplitter
+    Friend WithEvents grdTaxFrequency As SasControls.SuGrid
+    Friend WithEvents grdTaxes As SasControls.SuGrid
+    Friend WithEvents grdTaxesXref As SasControls.SuGrid
+    Friend WithEvents panTaxes As System.Windows.Forms.Panel
+    Friend WithEvents txtAllowances As SasControls.SUEntry
+End Class

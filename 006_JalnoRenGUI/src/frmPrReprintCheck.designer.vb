@@ -1,0 +1,39 @@
+Imports JalnoRen.Interfaces
+
+<System.CLSCompliant(False)> _
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPrReprintCheck
+    Inherits JalnoRen.GUI.frmGlReprintCheck
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrReprintCheck))
+        Me.SuspendLayout()
+        '
+        'frmPrReprintCheck
+        '
+        Me.ClientSize = New System.Drawing.Size(494, 397)
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Module = Global.NortaNix.SU.LookUpValues.Modules.Payroll_Deductions
+        Me.Name = "frmPrReprintCheck"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

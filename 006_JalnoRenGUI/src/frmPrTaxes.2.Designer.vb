@@ -1,0 +1,60 @@
+Partial Class frmPrTaxes
+Inherits JalnoRen.GUI.frmPrMaint
+
+    Friend WithEvents tcTaxes As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents tpShared As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents tpGeneral As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents splGeneral As JalnoRen.SasControls.suSplitter
+    Friend WithEvents panInner As System.Windows.Forms.Panel
+    Friend WithEvents grpPayeeCheckInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents chkHoldCheck As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents txtPayGroupKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtPayeeKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents grpReportOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents chkPrintMemberNumber As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents chkPrintEmployeeSocialSecurityNumber As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents chkPrintGrossWages As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents chkPrintEmployeeID As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents grpGeneral As System.Windows.Forms.GroupBox
+    Friend WithEvents txtSchoolIDNumber As JalnoRen.SasControls.SUEntry
+    Friend WithEvents chkActive As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents chkHideOnChecks As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents txtExpenseAccountMask As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtPayablesAccountMask As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtCheckDescription As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtTaxTypeLkUpKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtTaxID As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtTaxDescription As JalnoRen.SasControls.SUEntry
+    Friend WithEvents grdXref As JalnoRen.SasControls.SuGrid
+    Friend WithEvents tpTaxTable As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents tpPayables As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents splPayables As JalnoRen.SasControls.suSplitter
+    Friend WithEvents payPayables As System.Windows.Forms.Panel
+    Friend WithEvents txtOverridePayment As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtAmountDue As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtFundKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtCheckingAccountKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtTaxKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents grdPayables As JalnoRen.SasControls.SuGrid
+    Friend WithEvents txtStateProvinceKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents dcPayables As JalnoRen.SasControls.SuDataControl
+    Friend WithEvents dcTaxTable As JalnoRen.SasControls.SuDataControl
+    Friend WithEvents splTaxTable As JalnoRen.SasControls.suSplitter
+    Friend WithEvents panTaxTable As System.Windows.Forms.Panel
+    Friend WithEvents txtExemption1 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtTaxTableLkUpKey As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtTaxYear As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents grdTaxTable As JalnoRen.SasControls.SuGrid
+    Friend WithEvents chkCalculateEmployerShare As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents txtLimit1 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtAllowances2 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtAllowances1 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtSupplementalRate As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtTaxRate As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtAllowance3 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents txtExemption2 As JalnoRen.SasControls.SUEntry
+    Friend WithEvents chkPrintEmployeeW4InformationOnCheck As JalnoRen.SasControls.SuCheckBox
+    Friend WithEvents txtCity As JalnoRen.SasControls.SuComboEntry
+    Friend WithEvents txtFiscalYearLimit As JalnoRen.SasControls.SuComboEntry
+
+End Class

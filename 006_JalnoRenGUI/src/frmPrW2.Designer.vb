@@ -1,0 +1,33 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), CLSCompliant(False)> _
+Partial Public Class frmPrW2
+    Inherits frmPrMaint
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrW2))
+        Me.SuspendLayout()
+        '
+        'frmPrW2
+        '
+        Me.ClientSize = New System.Drawing.Size(482, 322)
+        Me.Name = "frmPrW2"
+        Me.Text = "W2s"
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
