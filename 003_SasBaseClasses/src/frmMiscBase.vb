@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinToolbars
 
 

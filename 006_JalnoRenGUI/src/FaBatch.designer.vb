@@ -111,8 +111,8 @@ Partial Class frmFaBatchAddNewAssets
         Me.chkPostToGeneralLedger.Appearance = Appearance1
         Me.chkPostToGeneralLedger.Checked = True
         Me.chkPostToGeneralLedger.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkPostToGeneralLedger.DataFieldName = JalnoRen.NortaNix.SU.Fields.Post
-        Me.chkPostToGeneralLedger.DataTableName = JalnoRen.NortaNix.SU.Tables.FaBatch
+        Me.chkPostToGeneralLedger.DataFieldName = NortaNix.SU.Fields.Post
+        Me.chkPostToGeneralLedger.DataTableName = NortaNix.SU.Tables.FaBatch
         Me.chkPostToGeneralLedger.DefaultChecked = True
         Me.chkPostToGeneralLedger.Location = New System.Drawing.Point(24, 64)
         Me.chkPostToGeneralLedger.Modified = True
@@ -125,8 +125,8 @@ Partial Class frmFaBatchAddNewAssets
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessMonthDate
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.FaBatch
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.ProcessMonthDate
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.FaBatch
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.DateEdit
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -143,8 +143,8 @@ Partial Class frmFaBatchAddNewAssets
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.FaBatch
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.Description
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.FaBatch
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -165,18 +165,18 @@ Partial Class frmFaBatchAddNewAssets
         'frmFaBatchAddNewAssets
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AddNew
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.AddNew
         Me.ClientSize = New System.Drawing.Size(527, 226)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
         Me.HelpPrefix = "SAS"
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.Description
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmFaBatchAddNewAssets"
         Me.OverrideHelpFormText = "Batch_Options"
         Me.OverrideHelpTopic = "Batch_Options.htm"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.fn_Sam_FaMaint_sq_Batch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].fn_Sam_FaMaint_sr_Batch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.fn_Sam_FaMaint_sq_Batch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].fn_Sam_FaMaint_sr_Batch
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Add New Assets Batch Search"
         Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "_none"), New System.Data.SqlClient.SqlParameter("@Posted", False)}
@@ -239,8 +239,8 @@ Partial Class frmFaBatchAdjustAssets
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessMonthDate
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.FaBatch
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.ProcessMonthDate
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.FaBatch
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.DateEdit
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -257,8 +257,8 @@ Partial Class frmFaBatchAdjustAssets
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.FaBatch
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.Description
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.FaBatch
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -279,15 +279,15 @@ Partial Class frmFaBatchAdjustAssets
         'frmFaBatchAdjustAssets
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.Adjust
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.Adjust
         Me.ClientSize = New System.Drawing.Size(527, 196)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.Description
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmFaBatchAdjustAssets"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.fn_Sam_FaMaint_sq_Batch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].fn_Sam_FaMaint_sr_Batch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.fn_Sam_FaMaint_sq_Batch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].fn_Sam_FaMaint_sr_Batch
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Adjust Assets Batch Search"
         Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "_none"), New System.Data.SqlClient.SqlParameter("@Posted", False)}

@@ -1,8 +1,8 @@
 Imports System.Reflection
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 Public Class frmFaBatch
 

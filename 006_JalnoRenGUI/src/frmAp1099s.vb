@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmAp1099s

@@ -7,9 +7,9 @@ Imports System.Data.SqlClient
 Imports System.Linq
 Imports System.Text
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 Imports System.Windows.Forms
 
 #Disable Warning CA1001 ' Types that own disposable fields should be disposable

@@ -3,8 +3,8 @@ Imports JalnoRen.Business
 Imports JalnoRen.SasControls.DocumentNav
 Imports Infragistics.Win.UltraWinEditors
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.IO
 Partial Public Class frmAp1099s2011
     Inherits frmApMaint

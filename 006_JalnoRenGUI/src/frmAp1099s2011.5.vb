@@ -6,8 +6,8 @@ Imports System.Reflection
 Imports System.Text
 Imports JalnoRen.GUI.frmAPBase
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports System.Text.RegularExpressions
 
 Partial Public Class frmAp1099s2011

@@ -220,10 +220,10 @@ Partial Class frmAp1099s2011
         '
         'txtBox17Text
         '
-        Me.txtBox17Text.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox17Text.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox17Text.BackColor = System.Drawing.Color.White
-        Me.txtBox17Text.DataFieldName = JalnoRen.NortaNix.SU.Fields.OverrideAddress
-        Me.txtBox17Text.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox17Text.DataFieldName = NortaNix.SU.Fields.OverrideAddress
+        Me.txtBox17Text.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox17Text.Editable = False
         Me.txtBox17Text.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox17Text.Location = New System.Drawing.Point(607, 428)
@@ -240,11 +240,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox18Amount
         '
-        Me.txtBox18Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox18Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox18Amount.AllowNegatives = False
         Me.txtBox18Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox18Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.AdjustmentFlag
-        Me.txtBox18Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox18Amount.DataFieldName = NortaNix.SU.Fields.AdjustmentFlag
+        Me.txtBox18Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox18Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox18Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox18Amount.Location = New System.Drawing.Point(804, 428)
@@ -259,11 +259,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox16Amount
         '
-        Me.txtBox16Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox16Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox16Amount.AllowNegatives = False
         Me.txtBox16Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox16Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateIncomeTaxAmount
-        Me.txtBox16Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox16Amount.DataFieldName = NortaNix.SU.Fields.StateIncomeTaxAmount
+        Me.txtBox16Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox16Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox16Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox16Amount.Location = New System.Drawing.Point(457, 428)
@@ -278,11 +278,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox15bAmount
         '
-        Me.txtBox15bAmount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox15bAmount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox15bAmount.AllowNegatives = False
         Me.txtBox15bAmount.BackColor = System.Drawing.Color.White
-        Me.txtBox15bAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.StatePayersStateNumber
-        Me.txtBox15bAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox15bAmount.DataFieldName = NortaNix.SU.Fields.StatePayersStateNumber
+        Me.txtBox15bAmount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox15bAmount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox15bAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox15bAmount.Location = New System.Drawing.Point(246, 440)
@@ -297,11 +297,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox15aAmount
         '
-        Me.txtBox15aAmount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox15aAmount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox15aAmount.AllowNegatives = False
         Me.txtBox15aAmount.BackColor = System.Drawing.Color.White
-        Me.txtBox15aAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.StatePayerNumber
-        Me.txtBox15aAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox15aAmount.DataFieldName = NortaNix.SU.Fields.StatePayerNumber
+        Me.txtBox15aAmount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox15aAmount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox15aAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox15aAmount.Location = New System.Drawing.Point(32, 440)
@@ -316,11 +316,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox14Amount
         '
-        Me.txtBox14Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox14Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox14Amount.AllowNegatives = False
         Me.txtBox14Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox14Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.SpecialDataEntries
-        Me.txtBox14Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox14Amount.DataFieldName = NortaNix.SU.Fields.SpecialDataEntries
+        Me.txtBox14Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox14Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox14Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox14Amount.Location = New System.Drawing.Point(638, 390)
@@ -335,11 +335,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox13Amount
         '
-        Me.txtBox13Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox13Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox13Amount.AllowNegatives = False
         Me.txtBox13Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox13Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateIncomeTaxWithheld
-        Me.txtBox13Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox13Amount.DataFieldName = NortaNix.SU.Fields.StateIncomeTaxWithheld
+        Me.txtBox13Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox13Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox13Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox13Amount.Location = New System.Drawing.Point(457, 390)
@@ -430,9 +430,9 @@ Partial Class frmAp1099s2011
         '
         'txtControlNumber
         '
-        Me.txtControlNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
-        Me.txtControlNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.ControlNumber1099
-        Me.txtControlNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtControlNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtControlNumber.DataFieldName = NortaNix.SU.Fields.ControlNumber1099
+        Me.txtControlNumber.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtControlNumber.EditType = JalnoRen.SasControls.EditTypes.AlphaNumber
         Me.txtControlNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtControlNumber.Location = New System.Drawing.Point(11, 380)
@@ -447,10 +447,10 @@ Partial Class frmAp1099s2011
         '
         'chkBox9
         '
-        Me.chkBox9.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.chkBox9.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.chkBox9.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkBox9.DataFieldName = JalnoRen.NortaNix.SU.Fields.AllocatedTipsNumber
-        Me.chkBox9.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.chkBox9.DataFieldName = NortaNix.SU.Fields.AllocatedTipsNumber
+        Me.chkBox9.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.chkBox9.InSystemDataChangeFunctions = False
         Me.chkBox9.Location = New System.Drawing.Point(582, 305)
         Me.chkBox9.Name = "chkBox9"
@@ -460,10 +460,10 @@ Partial Class frmAp1099s2011
         '
         'chkSecondTIN
         '
-        Me.chkSecondTIN.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.chkSecondTIN.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.chkSecondTIN.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkSecondTIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.SecondTINNotice
-        Me.chkSecondTIN.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.chkSecondTIN.DataFieldName = NortaNix.SU.Fields.SecondTINNotice
+        Me.chkSecondTIN.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.chkSecondTIN.InSystemDataChangeFunctions = False
         Me.chkSecondTIN.Location = New System.Drawing.Point(386, 387)
         Me.chkSecondTIN.Name = "chkSecondTIN"
@@ -473,11 +473,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox10Amount
         '
-        Me.txtBox10Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox10Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox10Amount.AllowNegatives = False
         Me.txtBox10Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox10Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProceedsHealthInsuranceAmount
-        Me.txtBox10Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox10Amount.DataFieldName = NortaNix.SU.Fields.ProceedsHealthInsuranceAmount
+        Me.txtBox10Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox10Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox10Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox10Amount.Location = New System.Drawing.Point(638, 304)
@@ -492,11 +492,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox8Amount
         '
-        Me.txtBox8Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox8Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox8Amount.AllowNegatives = False
         Me.txtBox8Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox8Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.SalesLessThanConsumerAmount
-        Me.txtBox8Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox8Amount.DataFieldName = NortaNix.SU.Fields.SalesLessThanConsumerAmount
+        Me.txtBox8Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox8Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox8Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox8Amount.Location = New System.Drawing.Point(638, 252)
@@ -511,11 +511,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox7Amount
         '
-        Me.txtBox7Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox7Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox7Amount.AllowNegatives = False
         Me.txtBox7Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox7Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.NonEmployeeCompensationAmount
-        Me.txtBox7Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox7Amount.DataFieldName = NortaNix.SU.Fields.NonEmployeeCompensationAmount
+        Me.txtBox7Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox7Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox7Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox7Amount.Location = New System.Drawing.Point(457, 252)
@@ -530,11 +530,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox6Amount
         '
-        Me.txtBox6Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox6Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox6Amount.AllowNegatives = False
         Me.txtBox6Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox6Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProceedsBoardOfDirectorsAmount
-        Me.txtBox6Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox6Amount.DataFieldName = NortaNix.SU.Fields.ProceedsBoardOfDirectorsAmount
+        Me.txtBox6Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox6Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox6Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox6Amount.Location = New System.Drawing.Point(638, 182)
@@ -549,11 +549,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox5Amount
         '
-        Me.txtBox5Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox5Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox5Amount.AllowNegatives = False
         Me.txtBox5Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox5Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.FishPurchasesAmount
-        Me.txtBox5Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox5Amount.DataFieldName = NortaNix.SU.Fields.FishPurchasesAmount
+        Me.txtBox5Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox5Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox5Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox5Amount.Location = New System.Drawing.Point(457, 182)
@@ -568,11 +568,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox4Amount
         '
-        Me.txtBox4Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox4Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox4Amount.AllowNegatives = False
         Me.txtBox4Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox4Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.BackupWithheldAmount
-        Me.txtBox4Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox4Amount.DataFieldName = NortaNix.SU.Fields.BackupWithheldAmount
+        Me.txtBox4Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox4Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox4Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox4Amount.Location = New System.Drawing.Point(638, 126)
@@ -587,11 +587,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox3Amount
         '
-        Me.txtBox3Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox3Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox3Amount.AllowNegatives = False
         Me.txtBox3Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox3Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.OtherIncomeAmount
-        Me.txtBox3Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox3Amount.DataFieldName = NortaNix.SU.Fields.OtherIncomeAmount
+        Me.txtBox3Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox3Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox3Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox3Amount.Location = New System.Drawing.Point(457, 126)
@@ -606,11 +606,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox2Amount
         '
-        Me.txtBox2Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox2Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox2Amount.AllowNegatives = False
         Me.txtBox2Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox2Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.RoyaltiesAmount
-        Me.txtBox2Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox2Amount.DataFieldName = NortaNix.SU.Fields.RoyaltiesAmount
+        Me.txtBox2Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox2Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox2Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox2Amount.Location = New System.Drawing.Point(457, 83)
@@ -625,11 +625,11 @@ Partial Class frmAp1099s2011
         '
         'txtBox1Amount
         '
-        Me.txtBox1Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtBox1Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtBox1Amount.AllowNegatives = False
         Me.txtBox1Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox1Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.RentAmount
-        Me.txtBox1Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.Data1099s
+        Me.txtBox1Amount.DataFieldName = NortaNix.SU.Fields.RentAmount
+        Me.txtBox1Amount.DataTableName = NortaNix.SU.Tables.Data1099s
         Me.txtBox1Amount.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtBox1Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox1Amount.Location = New System.Drawing.Point(457, 33)
@@ -644,10 +644,10 @@ Partial Class frmAp1099s2011
         '
         'txtFederalID
         '
-        Me.txtFederalID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.txtFederalID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.txtFederalID.BackColor = System.Drawing.Color.White
-        Me.txtFederalID.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerIDNumber
-        Me.txtFederalID.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtFederalID.DataFieldName = NortaNix.SU.Fields.EmployerIDNumber
+        Me.txtFederalID.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtFederalID.Editable = False
         Me.txtFederalID.EditType = JalnoRen.SasControls.EditTypes.TaxIDNumber
         Me.txtFederalID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -731,7 +731,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileStateEmployerID
         '
-        Me.txtFileStateEmployerID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileStateEmployerID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileStateEmployerID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileStateEmployerID.Editable = False
         Me.txtFileStateEmployerID.IgnoreAddNew = True
@@ -801,7 +801,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileNameControl
         '
-        Me.txtFileNameControl.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileNameControl.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileNameControl.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileNameControl.IgnoreAddNew = True
         Me.txtFileNameControl.IgnoreEdit = True
@@ -821,7 +821,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileMinimum
         '
-        Me.txtFileMinimum.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileMinimum.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileMinimum.AllowNegatives = False
         Me.txtFileMinimum.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileMinimum.EditType = JalnoRen.SasControls.EditTypes.Amount
@@ -844,7 +844,7 @@ Partial Class frmAp1099s2011
         'txtFileStateProvinceCode
         '
         Me.txtFileStateProvinceCode.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileStateProvinceCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateProvinceCode
+        Me.txtFileStateProvinceCode.DataFieldName = NortaNix.SU.Fields.StateProvinceCode
         Me.txtFileStateProvinceCode.Editable = False
         Me.txtFileStateProvinceCode.IgnoreAddNew = True
         Me.txtFileStateProvinceCode.IgnoreEdit = True
@@ -868,9 +868,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileState
         '
-        Me.txtFileState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileState.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileState.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateCode
+        Me.txtFileState.DataFieldName = NortaNix.SU.Fields.StateCode
         Me.txtFileState.Editable = False
         Me.txtFileState.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileState.LabelText = "State"
@@ -901,9 +901,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileContactName
         '
-        Me.txtFileContactName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileContactName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileContactName.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileContactName.DataFieldName = JalnoRen.NortaNix.SU.Fields.MasterTransmitterEmployeeName
+        Me.txtFileContactName.DataFieldName = NortaNix.SU.Fields.MasterTransmitterEmployeeName
         Me.txtFileContactName.IgnoreAddNew = True
         Me.txtFileContactName.IgnoreEdit = True
         Me.txtFileContactName.IgnoreSave = True
@@ -922,7 +922,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileControlCode
         '
-        Me.txtFileControlCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileControlCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileControlCode.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileControlCode.IgnoreAddNew = True
         Me.txtFileControlCode.IgnoreEdit = True
@@ -943,9 +943,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileEIN
         '
-        Me.txtFileEIN.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileEIN.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileEIN.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileEIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerIDNumber
+        Me.txtFileEIN.DataFieldName = NortaNix.SU.Fields.EmployerIDNumber
         Me.txtFileEIN.Editable = False
         Me.txtFileEIN.EditType = JalnoRen.SasControls.EditTypes.FedIDNumber
         Me.txtFileEIN.LabelLocation = New System.Drawing.Point(0, 0)
@@ -965,8 +965,8 @@ Partial Class frmAp1099s2011
         '
         'txtFileEmailAddress
         '
-        Me.txtFileEmailAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
-        Me.txtFileEmailAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.ContactEmailAddress
+        Me.txtFileEmailAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileEmailAddress.DataFieldName = NortaNix.SU.Fields.ContactEmailAddress
         Me.txtFileEmailAddress.IgnoreAddNew = True
         Me.txtFileEmailAddress.IgnoreEdit = True
         Me.txtFileEmailAddress.IgnoreSave = True
@@ -985,9 +985,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileContactPhone
         '
-        Me.txtFileContactPhone.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileContactPhone.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileContactPhone.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileContactPhone.DataFieldName = JalnoRen.NortaNix.SU.Fields.MasterTransmitterPhone1099
+        Me.txtFileContactPhone.DataFieldName = NortaNix.SU.Fields.MasterTransmitterPhone1099
         Me.txtFileContactPhone.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtFileContactPhone.IgnoreAddNew = True
         Me.txtFileContactPhone.IgnoreEdit = True
@@ -1007,9 +1007,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileZipCode
         '
-        Me.txtFileZipCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileZipCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileZipCode.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileZipCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.NewZipCode
+        Me.txtFileZipCode.DataFieldName = NortaNix.SU.Fields.NewZipCode
         Me.txtFileZipCode.Editable = False
         Me.txtFileZipCode.EditType = JalnoRen.SasControls.EditTypes.ZipCode
         Me.txtFileZipCode.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1028,9 +1028,9 @@ Partial Class frmAp1099s2011
         '
         'txtFileCity
         '
-        Me.txtFileCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileCity.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFileCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransmitterCity
+        Me.txtFileCity.DataFieldName = NortaNix.SU.Fields.TransmitterCity
         Me.txtFileCity.Editable = False
         Me.txtFileCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileCity.LabelText = "City"
@@ -1048,7 +1048,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileMailingAddress
         '
-        Me.txtFileMailingAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileMailingAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileMailingAddress.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileMailingAddress.IgnoreAddNew = True
         Me.txtFileMailingAddress.IgnoreEdit = True
@@ -1068,7 +1068,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileCompanyNameContinuation
         '
-        Me.txtFileCompanyNameContinuation.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileCompanyNameContinuation.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileCompanyNameContinuation.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileCompanyNameContinuation.IgnoreAddNew = True
         Me.txtFileCompanyNameContinuation.IgnoreEdit = True
@@ -1087,7 +1087,7 @@ Partial Class frmAp1099s2011
         '
         'txtFileCompanyName
         '
-        Me.txtFileCompanyName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
+        Me.txtFileCompanyName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeFiles1099s
         Me.txtFileCompanyName.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtFileCompanyName.IgnoreAddNew = True
         Me.txtFileCompanyName.IgnoreEdit = True
@@ -1170,12 +1170,12 @@ Partial Class frmAp1099s2011
         '
         'grdFileVendors
         '
-        Me.grdFileVendors.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.grdFileVendors.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.grdFileVendors.AllowFiltering = True
         Me.grdFileVendors.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdFileVendors.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.grdFileVendors.DataTableName = NortaNix.SU.Tables.Vendor
         Me.grdFileVendors.DataView = Nothing
         Me.grdFileVendors.DoValidate = False
         Me.grdFileVendors.Editable = JalnoRen.SasControls.GridEditOptions.CheckOnly
@@ -1183,7 +1183,7 @@ Partial Class frmAp1099s2011
         Me.grdFileVendors.ImageList = Me.imgList
         Me.grdFileVendors.Location = New System.Drawing.Point(3, 27)
         Me.grdFileVendors.Name = "grdFileVendors"
-        Me.grdFileVendors.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PayeeID
+        Me.grdFileVendors.PrimaryKeyFieldName = NortaNix.SU.Fields.PayeeID
         Me.grdFileVendors.SelectAllButton = Me.tsbFileSelectAll
         Me.grdFileVendors.SelectedCheckBox = True
         Me.grdFileVendors.Size = New System.Drawing.Size(1006, 224)
@@ -1264,7 +1264,7 @@ Partial Class frmAp1099s2011
         'txtMinimum
         '
         Me.txtMinimum.AllowNegatives = False
-        Me.txtMinimum.DataFieldName = JalnoRen.NortaNix.SU.Fields.Minimum1099
+        Me.txtMinimum.DataFieldName = NortaNix.SU.Fields.Minimum1099
         Me.txtMinimum.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtMinimum.IgnoreAddNew = True
         Me.txtMinimum.IgnoreEdit = True
@@ -1286,7 +1286,7 @@ Partial Class frmAp1099s2011
         '
         Me.txtMarginTop.AllowComma = False
         Me.txtMarginTop.AllowNegatives = False
-        Me.txtMarginTop.DataFieldName = JalnoRen.NortaNix.SU.Fields.MarginTop1099
+        Me.txtMarginTop.DataFieldName = NortaNix.SU.Fields.MarginTop1099
         Me.txtMarginTop.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtMarginTop.IgnoreAddNew = True
         Me.txtMarginTop.IgnoreEdit = True
@@ -1310,7 +1310,7 @@ Partial Class frmAp1099s2011
         '
         Me.txtMarginLeft.AllowComma = False
         Me.txtMarginLeft.AllowNegatives = False
-        Me.txtMarginLeft.DataFieldName = JalnoRen.NortaNix.SU.Fields.MarginLeft1099
+        Me.txtMarginLeft.DataFieldName = NortaNix.SU.Fields.MarginLeft1099
         Me.txtMarginLeft.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtMarginLeft.IgnoreAddNew = True
         Me.txtMarginLeft.IgnoreEdit = True
@@ -1436,7 +1436,7 @@ Partial Class frmAp1099s2011
         '
         Me.txtReport.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReport.DataFieldName = JalnoRen.NortaNix.SU.Fields.Report1099
+        Me.txtReport.DataFieldName = NortaNix.SU.Fields.Report1099
         Me.txtReport.IgnoreAddNew = True
         Me.txtReport.IgnoreEdit = True
         Me.txtReport.IgnoreSave = True
@@ -1518,19 +1518,19 @@ Partial Class frmAp1099s2011
         '
         'grdVendors
         '
-        Me.grdVendors.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
+        Me.grdVendors.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeData1099s
         Me.grdVendors.AllowFiltering = True
         Me.grdVendors.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdVendors.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.grdVendors.DataTableName = NortaNix.SU.Tables.Vendor
         Me.grdVendors.DataView = Nothing
         Me.grdVendors.DoValidate = False
         Me.grdVendors.Editable = JalnoRen.SasControls.GridEditOptions.CheckOnly
         Me.grdVendors.ImageList = Me.imgList
         Me.grdVendors.Location = New System.Drawing.Point(3, 27)
         Me.grdVendors.Name = "grdVendors"
-        Me.grdVendors.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PayeeID
+        Me.grdVendors.PrimaryKeyFieldName = NortaNix.SU.Fields.PayeeID
         Me.grdVendors.SelectAllButton = Me.btnSelectAll
         Me.grdVendors.SelectedCheckBox = True
         Me.grdVendors.Size = New System.Drawing.Size(1006, 317)
@@ -1574,14 +1574,14 @@ Partial Class frmAp1099s2011
         '
         'frmAp1099s2011
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.Select1099s
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.Select1099s
         Me.ClientSize = New System.Drawing.Size(1017, 608)
         Me.Controls.Add(Me.tcMain)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.TransactionID1099
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Number
+        Me.IdFieldName = NortaNix.SU.Fields.TransactionID1099
+        Me.KeyFieldName = NortaNix.SU.Fields.Number
         Me.Name = "frmAp1099s2011"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Search1099Vendors
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Select1099Vendors
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Search1099Vendors
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Select1099Vendors
         Me.SearchCaption = "Vendor 1099 Search"
         Me.ShowRepeatBar = False
         Me.Sort = "VendorID"

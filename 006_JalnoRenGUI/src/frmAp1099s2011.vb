@@ -16,15 +16,15 @@ Imports Infragistics.Win.UltraWinStatusBar
 
 Imports System.ComponentModel
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL
 Imports JalnoRen.Interfaces.BCL.CPAS
 
 
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Interfaces.BCL.SAS
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 #End Region
 
 <CLSCompliant(False)> _

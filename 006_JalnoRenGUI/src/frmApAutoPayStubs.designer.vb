@@ -59,7 +59,7 @@ Partial Class frmApAutoPayStubs
 		'
 		Me.ClientSize = New System.Drawing.Size(713, 304)
 		Me.Name = "frmApAutoPayStubs"
-		Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "AccntsPyblChck"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", CType(565,JalnoRen.NortaNix.SU.LookUpValues.BatchTypes)), New System.Data.SqlClient.SqlParameter("@Posted", CType(0,Boolean))}
+		Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "AccntsPyblChck"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", CType(565,NortaNix.SU.LookUpValues.BatchTypes)), New System.Data.SqlClient.SqlParameter("@Posted", CType(0,Boolean))}
 		Me.Text = "Automatic Payment Stubs"
 		CType(Me.tcChecks, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.panCheckPrint.ResumeLayout(False)

@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class frmApAutoPayStubs
     Inherits JalnoRen.GUI.frmApCheckPrint

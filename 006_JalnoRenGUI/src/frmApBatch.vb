@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL.Controls
+Imports SasBaseClasses
+Imports EVDEREL.Controls
 
 ''' <summary>
 ''' BatchType must be set before the form loads, because it is read when the search parameters are

@@ -41,7 +41,7 @@ Partial Class frmApBatchPost
         '
         Me.ClientSize = New System.Drawing.Size(450, 233)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = CType(593, JalnoRen.NortaNix.SU.LookUpValues.Modules)
+        Me.Module = CType(593, NortaNix.SU.LookUpValues.Modules)
         Me.Name = "frmApBatchPost"
         Me.ResumeLayout(False)
 

@@ -5,10 +5,10 @@ Imports JalnoRen.SasControls
 Imports DataDynamics.ActiveReports
 Imports DataDynamics.ActiveReports.Document
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
 Imports Infragistics.Win.UltraWinGrid
 Imports System.ComponentModel
 

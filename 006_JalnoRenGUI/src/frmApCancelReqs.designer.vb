@@ -53,8 +53,8 @@ Partial Class frmApCancelReqs
         '
         Me.txtComments.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtComments.DataFieldName = JalnoRen.NortaNix.SU.Fields.GL_JournalComments1
-        Me.txtComments.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches_1
+        Me.txtComments.DataFieldName = NortaNix.SU.Fields.GL_JournalComments1
+        Me.txtComments.DataTableName = NortaNix.SU.Tables.Batches_1
         Me.txtComments.DefaultText = "Cancel Outstanding/Rejected Requisitions"
         Me.txtComments.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComments.LabelPosition = JalnoRen.SasControls.LabelPositions.Left_Top
@@ -75,7 +75,7 @@ Partial Class frmApCancelReqs
         '
         'txtToDate
         '
-        Me.txtToDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.App_RequisitionPurcha2
+        Me.txtToDate.DataFieldName = NortaNix.SU.Fields.App_RequisitionPurcha2
         Me.txtToDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtToDate.LabelText = "To"
         Me.txtToDate.Location = New System.Drawing.Point(232, 15)
@@ -89,7 +89,7 @@ Partial Class frmApCancelReqs
         '
         'txtFromDate
         '
-        Me.txtFromDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.App_RequisitionPurcha1
+        Me.txtFromDate.DataFieldName = NortaNix.SU.Fields.App_RequisitionPurcha1
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From"
         Me.txtFromDate.Location = New System.Drawing.Point(18, 15)
@@ -103,13 +103,13 @@ Partial Class frmApCancelReqs
         '
         'grdOutstanding
         '
-        Me.grdOutstanding.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.GroupBy
+        Me.grdOutstanding.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.GroupBy
         Me.grdOutstanding.AllowFiltering = True
         Me.grdOutstanding.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdOutstanding.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdOutstanding.DataTableName = JalnoRen.NortaNix.SU.Tables.Requisitions_1
+        Me.grdOutstanding.DataTableName = NortaNix.SU.Tables.Requisitions_1
         Me.grdOutstanding.DoValidate = False
         Me.grdOutstanding.Editable = CType((JalnoRen.SasControls.GridEditOptions.OnEdit Or JalnoRen.SasControls.GridEditOptions.None), JalnoRen.SasControls.GridEditOptions)
         Me.grdOutstanding.ImageList = Me.imgList
@@ -131,7 +131,7 @@ Partial Class frmApCancelReqs
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmApCancelReqs"
         Me.PrintableGrid = Me.grdOutstanding
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.App_Requisitions_Selection
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.App_Requisitions_Selection
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Cancel Outstanding/Rejected Requisitions"

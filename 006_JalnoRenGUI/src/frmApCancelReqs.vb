@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Lists requisitions for cancelling; staff tick rows, or a whole group through its header check

@@ -29,7 +29,7 @@ Imports JalnoRen.SasControls
         '
         Me.ClientSize = New System.Drawing.Size(506, 196)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.Accounts_Payable
+        Me.Module = NortaNix.SU.LookUpValues.Modules.Accounts_Payable
         Me.Name = "frmApChangeCheckDate"
         Me.TopControl = Me.txtBatchDescription
         Me.ResumeLayout(False)

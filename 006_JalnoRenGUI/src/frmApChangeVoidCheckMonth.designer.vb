@@ -47,7 +47,7 @@ Partial Class frmApChangeVoidCheckMonth
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         Me.HelpPrefix = "AP"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.Accounts_Payable
+        Me.Module = NortaNix.SU.LookUpValues.Modules.Accounts_Payable
         Me.Name = "frmApChangeVoidCheckMonth"
         Me.ResumeLayout(False)
 

@@ -1,6 +1,6 @@
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> Public Class frmApChangeVoidCheckMonth
     Inherits JalnoRen.GUI.frmGlChangeVoidCheckMonth

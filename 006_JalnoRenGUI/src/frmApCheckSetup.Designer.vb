@@ -123,8 +123,8 @@ Partial Class frmApCheckSetup
         Me.txtReportName.AllowLookUpNotFound = True
         Me.txtReportName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReportName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportName
-        Me.txtReportName.DataTableName = JalnoRen.NortaNix.SU.Tables.vglReports
+        Me.txtReportName.DataFieldName = NortaNix.SU.Fields.ReportName
+        Me.txtReportName.DataTableName = NortaNix.SU.Tables.vglReports
         Me.txtReportName.IDColumn = True
         Me.txtReportName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportName.LabelText = "Report Name"
@@ -145,11 +145,11 @@ Partial Class frmApCheckSetup
         '
         'txtCheckHeight
         '
-        Me.txtCheckHeight.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.txtCheckHeight.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Me.txtCheckHeight.AllowComma = False
         Me.txtCheckHeight.AllowNegatives = False
-        Me.txtCheckHeight.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckHeight
-        Me.txtCheckHeight.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.txtCheckHeight.DataFieldName = NortaNix.SU.Fields.CheckHeight
+        Me.txtCheckHeight.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.txtCheckHeight.EditType = JalnoRen.SasControls.EditTypes.Ustring
         Me.txtCheckHeight.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.txtCheckHeight.Incrementable = True
@@ -170,12 +170,12 @@ Partial Class frmApCheckSetup
         '
         'txtStubHeight
         '
-        Me.txtStubHeight.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.txtStubHeight.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Me.txtStubHeight.AllowComma = False
         Me.txtStubHeight.AllowNegatives = False
         Me.txtStubHeight.AllowZeros = False
-        Me.txtStubHeight.DataFieldName = JalnoRen.NortaNix.SU.Fields.StubHeight
-        Me.txtStubHeight.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.txtStubHeight.DataFieldName = NortaNix.SU.Fields.StubHeight
+        Me.txtStubHeight.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.txtStubHeight.EditType = JalnoRen.SasControls.EditTypes.Ustring
         Me.txtStubHeight.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.txtStubHeight.Incrementable = True
@@ -197,11 +197,11 @@ Partial Class frmApCheckSetup
         '
         'txtStubTopMargin
         '
-        Me.txtStubTopMargin.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.txtStubTopMargin.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Me.txtStubTopMargin.AllowComma = False
         Me.txtStubTopMargin.AllowNegatives = False
-        Me.txtStubTopMargin.DataFieldName = JalnoRen.NortaNix.SU.Fields.StubTopMargin
-        Me.txtStubTopMargin.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.txtStubTopMargin.DataFieldName = NortaNix.SU.Fields.StubTopMargin
+        Me.txtStubTopMargin.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.txtStubTopMargin.EditType = JalnoRen.SasControls.EditTypes.Ustring
         Me.txtStubTopMargin.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
         Me.txtStubTopMargin.Incrementable = True
@@ -224,7 +224,7 @@ Partial Class frmApCheckSetup
         Me.grdFields.AllowFiltering = True
         Me.grdFields.AlwaysSelectOnDoubleClick = True
         Me.grdFields.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdFields.DataTableName = JalnoRen.NortaNix.SU.Tables.vglViewDefinitionsByModule
+        Me.grdFields.DataTableName = NortaNix.SU.Tables.vglViewDefinitionsByModule
         Me.grdFields.DataView = Nothing
         Me.grdFields.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdFields.Editable = JalnoRen.SasControls.GridEditOptions.DoubleClick
@@ -238,9 +238,9 @@ Partial Class frmApCheckSetup
         '
         'txtCheckLayoutLkUpKey
         '
-        Me.txtCheckLayoutLkUpKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
-        Me.txtCheckLayoutLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckLayoutLkUpKey
-        Me.txtCheckLayoutLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.txtCheckLayoutLkUpKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
+        Me.txtCheckLayoutLkUpKey.DataFieldName = NortaNix.SU.Fields.CheckLayoutLkUpKey
+        Me.txtCheckLayoutLkUpKey.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.txtCheckLayoutLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckLayoutLkUpKey.LabelText = "Check Layout"
         Me.txtCheckLayoutLkUpKey.Location = New System.Drawing.Point(6, 0)
@@ -274,11 +274,11 @@ Partial Class frmApCheckSetup
         '
         'chkSuppressDetail
         '
-        Me.chkSuppressDetail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.chkSuppressDetail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Appearance5.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSuppressDetail.Appearance = Appearance5
-        Me.chkSuppressDetail.DataFieldName = JalnoRen.NortaNix.SU.Fields.SuppressDetailIfMultiple
-        Me.chkSuppressDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.chkSuppressDetail.DataFieldName = NortaNix.SU.Fields.SuppressDetailIfMultiple
+        Me.chkSuppressDetail.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.chkSuppressDetail.InSystemDataChangeFunctions = False
         Me.chkSuppressDetail.Location = New System.Drawing.Point(6, 152)
         Me.chkSuppressDetail.Name = "chkSuppressDetail"
@@ -289,11 +289,11 @@ Partial Class frmApCheckSetup
         '
         'chkPrintZeroBalanceChecks
         '
-        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Appearance6.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkPrintZeroBalanceChecks.Appearance = Appearance6
-        Me.chkPrintZeroBalanceChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintZeroBalanceChecks
-        Me.chkPrintZeroBalanceChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.chkPrintZeroBalanceChecks.DataFieldName = NortaNix.SU.Fields.PrintZeroBalanceChecks
+        Me.chkPrintZeroBalanceChecks.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.chkPrintZeroBalanceChecks.InSystemDataChangeFunctions = False
         Me.chkPrintZeroBalanceChecks.Location = New System.Drawing.Point(6, 132)
         Me.chkPrintZeroBalanceChecks.Name = "chkPrintZeroBalanceChecks"
@@ -304,9 +304,9 @@ Partial Class frmApCheckSetup
         '
         'txtBankAccountNumberOnDirDepStubs
         '
-        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
-        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = JalnoRen.NortaNix.SU.Fields.BankAccountNumberOnDirectDepositStubs
-        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
+        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = NortaNix.SU.Fields.BankAccountNumberOnDirectDepositStubs
+        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.txtBankAccountNumberOnDirDepStubs.DefaultText = "Do Not Print Bank Account Information"
         Me.txtBankAccountNumberOnDirDepStubs.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBankAccountNumberOnDirDepStubs.LabelPosition = JalnoRen.SasControls.LabelPositions.ComboTopLeft
@@ -324,11 +324,11 @@ Partial Class frmApCheckSetup
         '
         'chkSortByVendorID
         '
-        Me.chkSortByVendorID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.chkSortByVendorID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Appearance7.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSortByVendorID.Appearance = Appearance7
-        Me.chkSortByVendorID.DataFieldName = JalnoRen.NortaNix.SU.Fields.SortByVendorID
-        Me.chkSortByVendorID.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayouts
+        Me.chkSortByVendorID.DataFieldName = NortaNix.SU.Fields.SortByVendorID
+        Me.chkSortByVendorID.DataTableName = NortaNix.SU.Tables.vglLayouts
         Me.chkSortByVendorID.InSystemDataChangeFunctions = False
         Me.chkSortByVendorID.Location = New System.Drawing.Point(6, 112)
         Me.chkSortByVendorID.Name = "chkSortByVendorID"
@@ -341,8 +341,8 @@ Partial Class frmApCheckSetup
         '
         Me.txtNumberOfColumns.AllowComma = False
         Me.txtNumberOfColumns.AllowDecimals = False
-        Me.txtNumberOfColumns.DataFieldName = JalnoRen.NortaNix.SU.Fields.Columns
-        Me.txtNumberOfColumns.DataTableName = JalnoRen.NortaNix.SU.Tables.vglLayoutPageSetup
+        Me.txtNumberOfColumns.DataFieldName = NortaNix.SU.Fields.Columns
+        Me.txtNumberOfColumns.DataTableName = NortaNix.SU.Tables.vglLayoutPageSetup
         Me.txtNumberOfColumns.EditType = JalnoRen.SasControls.EditTypes.Ustring
         Me.txtNumberOfColumns.Incrementable = True
         Me.txtNumberOfColumns.LabelLocation = New System.Drawing.Point(0, 0)
@@ -362,12 +362,12 @@ Partial Class frmApCheckSetup
         '
         'grdCheckingAccounts
         '
-        Me.grdCheckingAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Field
+        Me.grdCheckingAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Field
         Me.grdCheckingAccounts.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdCheckingAccounts.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.grdCheckingAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.tglCheckingAccounts
+        Me.grdCheckingAccounts.DataTableName = NortaNix.SU.Tables.tglCheckingAccounts
         Me.grdCheckingAccounts.DataView = Nothing
         Me.grdCheckingAccounts.ImageList = Me.imgList
         Me.grdCheckingAccounts.Location = New System.Drawing.Point(359, 142)
@@ -381,14 +381,14 @@ Partial Class frmApCheckSetup
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.AccountsPayable
+        Me.Module = NortaNix.SU.LookUpValues.Modules.AccountsPayable
         Me.Name = "frmApCheckSetup"
         Me.OverrideHelpTopic = "Check_Setup_-_Vendors.htm"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.NextLevel
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SelectNextLevel
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.NextLevel
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SelectNextLevel
         Me.ShowSearchBar = True
         Me.Text = "Check Setup - Vendors"
-        Me.WizardType = JalnoRen.NortaNix.SU.LookUpValues.WizardTypes.AccountsPayableCheckSetup
+        Me.WizardType = NortaNix.SU.LookUpValues.WizardTypes.AccountsPayableCheckSetup
         Me.panMainReporFields.ResumeLayout(False)
         Me.panGeneral.ResumeLayout(False)
         CType(Me.chkGrandTotal, System.ComponentModel.ISupportInitialize).EndInit()

@@ -6,9 +6,9 @@ Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports EVDEREL = JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.LookUpValues
+Imports EVDEREL = EVDEREL
+Imports NortaNix
+Imports NortaNix.SU.LookUpValues
 Imports DataDynamics.ActiveReports
 
 Public Class frmApCheckSetup
@@ -57,7 +57,7 @@ Public Class frmApCheckSetup
             ' The view group is found by its description text, so renaming that group breaks this
             ' lookup.
             drGLParameters = BusLayer.GetDataRow(SU.Procedures.LookUp.ViewGroupByDescription.ToString, "@Description", "AP Vendor Checks")
-            ViewGroupKey = EVDEREL.IntegerValue(drGLParameters, SU.Fields.ViewGroupKey.ToString)
+            ViewGroupKey = EVDEREL.EVDERELNumbers.IntegerValue(drGLParameters, SU.Fields.ViewGroupKey.ToString)
             grdFields.DataView = BusLayer.GetDataView(SU.Procedures.Select.SelectVendorChecksFields.ToString, "@WizardType", WizardType.ToString)
             grdCheckingAccounts.FixPosition()
             If drSearchDataRow Is Nothing Then
@@ -173,7 +173,7 @@ Public Class frmApCheckSetup
             dsEditReportFields = dcMainFields.EditDataSet.Copy
             dsEditReportFields.AcceptChanges()
 
-            strWizardSectionOptions = EVDEREL.StringValue(txtCheckLayoutLkUpKey.SearchDataRow, SU.Fields.VisibleSections.ToString)
+            strWizardSectionOptions = EVDEREL.EVDERELStrings.StringValue(txtCheckLayoutLkUpKey.SearchDataRow, SU.Fields.VisibleSections.ToString)
             ' The same VisibleSections text is parsed into three flag enums. An empty or
             ' unrecognised value throws, and the Catch turns that into Cancel.
             eVisibleSections = CType([Enum].Parse(GetType(VisibleSections), strWizardSectionOptions), VisibleSections)
@@ -181,23 +181,23 @@ Public Class frmApCheckSetup
             eLastSections = CType([Enum].Parse(GetType(LastSections), strWizardSectionOptions), LastSections)
 
             CheckStubSection(dsDefinition, "vglChecks.CheckNumber", "Group_01", 1, dsEditReportFields, _
-                             EVDEREL.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Header)), EVDEREL.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Footer)), _
-                             EVDEREL.ToBoolean(CInt(ePrintSection And FirstSections.Group01Header)), EVDEREL.ToBoolean(CInt(eLastSections And LastSections.Group01Footer)), True, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Header)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Footer)), _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.Group01Header)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.Group01Footer)), True, _
                              txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             CheckStubSection(dsDefinition, "vglChecks.CheckKey", "Group_02", 2, dsEditReportFields, _
-                             EVDEREL.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailHeader)), EVDEREL.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailFooter)), _
-                             EVDEREL.ToBoolean(CInt(ePrintSection And FirstSections.DetailHeader)), EVDEREL.ToBoolean(CInt(eLastSections And LastSections.DetailFooter)), False, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailHeader)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailFooter)), _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.DetailHeader)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.DetailFooter)), False, _
                              txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             ' The first-section PageHeader bit decides whether check field tops are measured from
             ' the top margin.
-            bolAlwaysPrintSectionHeader = EVDEREL.ToBoolean(CInt(ePrintSection And FirstSections.PageHeader))
+            bolAlwaysPrintSectionHeader = EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.PageHeader))
 
             ' Key 255 and the check height define the check section. The key it returns places the
             ' six check fields below.
             intCheckWritingSectionKey = CheckStubSection(dsDefinition, "", SectionType.PageFooter.ToString, 255, dsEditReportFields, _
-                             EVDEREL.ToBoolean(CInt(eVisibleSections And VisibleSections.PageHeader)), False, bolAlwaysPrintSectionHeader, EVDEREL.ToBoolean(CInt(eLastSections And LastSections.PageFooter)), False, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.PageHeader)), False, bolAlwaysPrintSectionHeader, EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.PageFooter)), False, _
                              txtCheckHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             ' Positions are stored relative to the margins. For example, a date top of 3.5 with a
@@ -242,7 +242,7 @@ Public Class frmApCheckSetup
             oGroupViewDataView.Sort = SU.Fields.SequenceOrder.ToString & " Desc "
 
             For datanum = 0 To oGroupViewDataView.Count - 1
-                oGroupViewDataView.Item(datanum).Item(SU.Fields.SequenceOrder.ToString) = EVDEREL.IntegerValue(oGroupViewDataView.Item(datanum).Item(SU.Fields.SequenceOrder.ToString)) + 1
+                oGroupViewDataView.Item(datanum).Item(SU.Fields.SequenceOrder.ToString) = EVDEREL.EVDERELNumbers.IntegerValue(oGroupViewDataView.Item(datanum).Item(SU.Fields.SequenceOrder.ToString)) + 1
             Next
 
             ' The new group takes a key one below the last key handed out.
@@ -265,7 +265,7 @@ Public Class frmApCheckSetup
             ' fields. With no footer fields, or a footer already kept from printing, the footer is
             ' hidden and emptied. The report is then no longer a statement, and every non-footer
             ' section after the invoice group is dropped.
-            If oAvailableGroupDataView.Count = 0 Or EVDEREL.IntegerValue(oGroupViewDataView(0).Item(SU.Fields.SectionPrint.ToString)) = SectionPropertys.KeepSectionFromPrinting Then
+            If oAvailableGroupDataView.Count = 0 Or EVDEREL.EVDERELNumbers.IntegerValue(oGroupViewDataView(0).Item(SU.Fields.SectionPrint.ToString)) = SectionPropertys.KeepSectionFromPrinting Then
                 oGroupViewDataView(0).Item(SU.Fields.SectionPrint.ToString) = SectionPropertys.KeepSectionFromPrinting
                 While oAvailableGroupDataView.Count > 0
                     oAvailableGroupDataView(0).Delete()
@@ -317,7 +317,7 @@ Public Class frmApCheckSetup
             drResult = DirectCast(BusLayer, Business.AccountsPayable).CheckWizardSave(dcMainDataControl, dcMainFields, dsEditReportFields, _
                 dsDefinition, mintViewGroupKey, mintReportKey, _
                 txtHeaderFont, bolIsStatementReport, bolStubHasTopMargin, _
-                EVDEREL.IntegerValue(txtNumberOfColumns.TextBoxValue), chkPrintZeroBalanceChecks.Checked, dblDeductionFromStubTopMargin)
+                EVDEREL.EVDERELNumbers.IntegerValue(txtNumberOfColumns.TextBoxValue), chkPrintZeroBalanceChecks.Checked, dblDeductionFromStubTopMargin)
 
             If drResult.ErrorNumber = 0 Then
                 eDia = DialogResult.Yes
@@ -435,7 +435,7 @@ Public Class frmApCheckSetup
                                                                         dcMainFields, WizardType)
             dcMainDataControl.DataEdit(dcMainDataControl.MainDataGroup)
             If drResult.ErrorNumber = 0 Then
-                mintReportKey = EVDEREL.IntegerValue(dcMainDataControl.EditDataRow, SU.Fields.ReportKey.ToString)
+                mintReportKey = EVDEREL.EVDERELNumbers.IntegerValue(dcMainDataControl.EditDataRow, SU.Fields.ReportKey.ToString)
                 ' A successful import runs the full save so the sections are rebuilt from the
                 ' imported layout.
                 ChecksDataSaveExecute()

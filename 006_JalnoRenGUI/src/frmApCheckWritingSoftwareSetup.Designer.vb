@@ -93,12 +93,12 @@ Partial Class frmApCheckWritingSoftwareSetup
         '
         'grdCheckingAccounts
         '
-        Me.grdCheckingAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
+        Me.grdCheckingAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
         Me.grdCheckingAccounts.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdCheckingAccounts.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.grdCheckingAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckWritingSoftwareAccounts
+        Me.grdCheckingAccounts.DataTableName = NortaNix.SU.Tables.CheckWritingSoftwareAccounts
         Me.grdCheckingAccounts.DataView = Nothing
         Me.grdCheckingAccounts.ImageList = Me.imgList
         Me.grdCheckingAccounts.Location = New System.Drawing.Point(3, 150)
@@ -113,8 +113,8 @@ Partial Class frmApCheckWritingSoftwareSetup
         Me.txtReportName.AllowLookUpNotFound = True
         Me.txtReportName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReportName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportsName
-        Me.txtReportName.DataTableName = JalnoRen.NortaNix.SU.Tables.Report
+        Me.txtReportName.DataFieldName = NortaNix.SU.Fields.ReportsName
+        Me.txtReportName.DataTableName = NortaNix.SU.Tables.Report
         Me.txtReportName.IDColumn = True
         Me.txtReportName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportName.LabelText = "Report Name"
@@ -135,9 +135,9 @@ Partial Class frmApCheckWritingSoftwareSetup
         '
         'txtBankAccountNumberOnDirDepStubs
         '
-        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
-        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintBankAccountInformationOnDirectDeposit
-        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckWritingSoftwareSetup
+        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
+        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = NortaNix.SU.Fields.PrintBankAccountInformationOnDirectDeposit
+        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = NortaNix.SU.Tables.CheckWritingSoftwareSetup
         Me.txtBankAccountNumberOnDirDepStubs.DefaultText = "Do Not Print Bank Account Information"
         Me.txtBankAccountNumberOnDirDepStubs.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBankAccountNumberOnDirDepStubs.LabelPosition = JalnoRen.SasControls.LabelPositions.Vertical
@@ -155,11 +155,11 @@ Partial Class frmApCheckWritingSoftwareSetup
         '
         'chkSortByVendorID
         '
-        Me.chkSortByVendorID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
+        Me.chkSortByVendorID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
         Appearance8.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSortByVendorID.Appearance = Appearance8
-        Me.chkSortByVendorID.DataFieldName = JalnoRen.NortaNix.SU.Fields.SortByVendorID
-        Me.chkSortByVendorID.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckWritingSoftwareSetup
+        Me.chkSortByVendorID.DataFieldName = NortaNix.SU.Fields.SortByVendorID
+        Me.chkSortByVendorID.DataTableName = NortaNix.SU.Tables.CheckWritingSoftwareSetup
         Me.chkSortByVendorID.InSystemDataChangeFunctions = False
         Me.chkSortByVendorID.Location = New System.Drawing.Point(18, 49)
         Me.chkSortByVendorID.Name = "chkSortByVendorID"
@@ -235,10 +235,10 @@ Partial Class frmApCheckWritingSoftwareSetup
         '
         'grdWizardReport
         '
-        Me.grdWizardReport.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
+        Me.grdWizardReport.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
         Me.grdWizardReport.AllowColMoving = Infragistics.Win.UltraWinGrid.AllowColMoving.NotAllowed
         Me.grdWizardReport.AllowUserSort = False
-        Me.grdWizardReport.DataTableName = JalnoRen.NortaNix.SU.Tables.ReportLayout
+        Me.grdWizardReport.DataTableName = NortaNix.SU.Tables.ReportLayout
         Me.grdWizardReport.DataView = Nothing
         Me.grdWizardReport.DeleteButton = True
         Me.grdWizardReport.DeleteExecute = False
@@ -286,11 +286,11 @@ Partial Class frmApCheckWritingSoftwareSetup
         '
         'chkPrintZeroBalanceChecks
         '
-        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
+        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AdditionalSelectInfoNoApplication
         Appearance4.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkPrintZeroBalanceChecks.Appearance = Appearance4
-        Me.chkPrintZeroBalanceChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintZeroBalanceChecks
-        Me.chkPrintZeroBalanceChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckWritingSoftwareSetup
+        Me.chkPrintZeroBalanceChecks.DataFieldName = NortaNix.SU.Fields.PrintZeroBalanceChecks
+        Me.chkPrintZeroBalanceChecks.DataTableName = NortaNix.SU.Tables.CheckWritingSoftwareSetup
         Me.chkPrintZeroBalanceChecks.InSystemDataChangeFunctions = False
         Me.chkPrintZeroBalanceChecks.Location = New System.Drawing.Point(18, 69)
         Me.chkPrintZeroBalanceChecks.Name = "chkPrintZeroBalanceChecks"
@@ -304,13 +304,13 @@ Partial Class frmApCheckWritingSoftwareSetup
         Me.ClientSize = New System.Drawing.Size(848, 625)
         Me.Controls.Add(Me.tcMain)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.APAccountsPayable
+        Me.Module = NortaNix.SU.LookUpValues.Modules.APAccountsPayable
         Me.Name = "frmApCheckWritingSoftwareSetup"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.ApCheckWritingSoftwareSetupSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.ApCheckWritingSoftwareSetupSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.ApCheckWritingSoftwareSetupSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.ApCheckWritingSoftwareSetupSelect
         Me.ShowSearchBar = True
         Me.Text = "Check Writing Software"
-        Me.WizardType = JalnoRen.NortaNix.SU.LookUpValues.WizardTypes.APCheckWriting
+        Me.WizardType = NortaNix.SU.LookUpValues.WizardTypes.APCheckWriting
         Me.Controls.SetChildIndex(Me.tcMain, 0)
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)
         Me.tpGeneral.ResumeLayout(False)

@@ -1,14 +1,14 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinTabControl
 Imports JalnoRen.Business
 Imports DataDynamics.ActiveReports
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
 

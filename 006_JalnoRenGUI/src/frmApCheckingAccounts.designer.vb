@@ -26,7 +26,7 @@ Partial Class frmApCheckingAccounts
         '
         Me.ClientSize = New System.Drawing.Size(789, 518)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.Accounts_Payable
+        Me.Module = NortaNix.SU.LookUpValues.Modules.Accounts_Payable
         Me.Name = "frmApCheckingAccounts"
         Me.ResumeLayout(False)
 

@@ -4,7 +4,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports System.Windows.Forms
 Imports NortaNix
-Imports JalnoRen.GUI.EVDEREL
+Imports EVDEREL
 Imports System.Data.SqlClient
 
 <CLSCompliant(False)> _

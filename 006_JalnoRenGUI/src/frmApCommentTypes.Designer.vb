@@ -47,8 +47,8 @@ Partial Class frmApCommentTypes
 		'
 		'txtCustomFieldDescription
 		'
-		Me.txtCustomFieldDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.CustomFieldDescription
-		Me.txtCustomFieldDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.CommentTypes
+		Me.txtCustomFieldDescription.DataFieldName = NortaNix.SU.Fields.CustomFieldDescription
+		Me.txtCustomFieldDescription.DataTableName = NortaNix.SU.Tables.CommentTypes
 		Me.txtCustomFieldDescription.IDColumn = True
 		Me.txtCustomFieldDescription.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCustomFieldDescription.LabelText = "Custom Field Description"
@@ -71,11 +71,11 @@ Partial Class frmApCommentTypes
 		Me.BusLayer = objBusLayer
 		Me.ClientSize = New System.Drawing.Size(547, 133)
 		Me.Controls.Add(Me.panInner)
-		Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.CustomFieldDescription
-		Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.CustomFieldID
+		Me.IdFieldName = NortaNix.SU.Fields.CustomFieldDescription
+		Me.KeyFieldName = NortaNix.SU.Fields.CustomFieldID
 		Me.Name = "frmApCommentTypes"
-		Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.spSuSEARCHCustomFields
-		Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.spSuSELECTCustomFields
+		Me.ProcedureSearch = NortaNix.SU.Procedures.Search.spSuSEARCHCustomFields
+		Me.ProcedureSelect = NortaNix.SU.Procedures.Select.spSuSELECTCustomFields
 		Me.SearchCaption = "Custom Fields Search"
 		Me.ShowRepeatBar = False
 		Me.Text = "Custom Fields"

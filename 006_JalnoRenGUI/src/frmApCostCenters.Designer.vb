@@ -61,8 +61,8 @@ Partial Class frmApCostCenters
         '
         'txtCostCenterDescription
         '
-        Me.txtCostCenterDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.CostCenterDescription
-        Me.txtCostCenterDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.CostCenters
+        Me.txtCostCenterDescription.DataFieldName = NortaNix.SU.Fields.CostCenterDescription
+        Me.txtCostCenterDescription.DataTableName = NortaNix.SU.Tables.CostCenters
         Me.txtCostCenterDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCostCenterDescription.LabelText = "Cost Center Description"
         Me.txtCostCenterDescription.Location = New System.Drawing.Point(13, 42)
@@ -79,8 +79,8 @@ Partial Class frmApCostCenters
         'txtCostCenterID
         '
         Me.txtCostCenterID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtCostCenterID.DataFieldName = JalnoRen.NortaNix.SU.Fields.CostCenterID
-        Me.txtCostCenterID.DataTableName = JalnoRen.NortaNix.SU.Tables.CostCenters
+        Me.txtCostCenterID.DataFieldName = NortaNix.SU.Fields.CostCenterID
+        Me.txtCostCenterID.DataTableName = NortaNix.SU.Tables.CostCenters
         Me.txtCostCenterID.EditType = JalnoRen.SasControls.EditTypes.Uppercase
         Me.txtCostCenterID.IDColumn = True
         Me.txtCostCenterID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -102,11 +102,11 @@ Partial Class frmApCostCenters
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(481, 165)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.CostCenterID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.CostCenterNumber
+        Me.IdFieldName = NortaNix.SU.Fields.CostCenterID
+        Me.KeyFieldName = NortaNix.SU.Fields.CostCenterNumber
         Me.Name = "frmApCostCenters"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.spSuSEARCHCostCenters
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.spSuSELECTCostCenters
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.spSuSEARCHCostCenters
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.spSuSELECTCostCenters
         Me.SearchCaption = "Cost Centers Search"
         Me.Text = "Cost Centers"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

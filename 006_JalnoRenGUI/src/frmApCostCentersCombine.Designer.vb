@@ -3,8 +3,8 @@ Option Explicit On
 
 Imports System.ComponentModel
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
@@ -61,7 +61,7 @@ Partial Class frmApCostCentersCombine
         '
         Me.ClientSize = New System.Drawing.Size(648, 517)
 		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-		Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.APCostCenters
+		Me.Module = NortaNix.SU.LookUpValues.Modules.APCostCenters
 		Me.Name = "frmApCostCentersCombine"
 		Me.Text = "Combine Cost Centers"
 		CType(Me.grdCombine, System.ComponentModel.ISupportInitialize).EndInit()

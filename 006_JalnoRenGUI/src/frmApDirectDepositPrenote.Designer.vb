@@ -50,7 +50,7 @@ Partial Class frmApDirectDepositPrenote
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.PayablesManagement
+        Me.Module = NortaNix.SU.LookUpValues.Modules.PayablesManagement
         Me.Name = "frmApDirectDepositPrenote"
         Me.Text = "Direct Deposit Prenotification"
         Me.ResumeLayout(False)

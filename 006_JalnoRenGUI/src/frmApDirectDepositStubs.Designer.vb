@@ -49,7 +49,7 @@ Partial Class frmApDirectDepositStubs
         '
         Me.ClientSize = New System.Drawing.Size(713, 304)
         Me.Name = "frmApDirectDepositStubs"
-        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "AccntsPyblChck"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AccountsPayableChecks), New System.Data.SqlClient.SqlParameter("@Posted", False)}
+        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "AccntsPyblChck"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", NortaNix.SU.LookUpValues.BatchTypes.AccountsPayableChecks), New System.Data.SqlClient.SqlParameter("@Posted", False)}
         Me.Text = "Direct Deposit Stubs"
         CType(Me.tcChecks, System.ComponentModel.ISupportInitialize).EndInit()
         Me.panCheckPrint.ResumeLayout(False)

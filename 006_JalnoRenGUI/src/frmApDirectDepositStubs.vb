@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmApDirectDepositStubs

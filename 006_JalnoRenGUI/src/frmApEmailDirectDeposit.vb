@@ -4,8 +4,8 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Business.AccountsPayable
 Imports System.Data.SqlClient
 Imports System.IO
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.SasBaseClasses.DuplicateOrMissingCheck
+Imports SasBaseClasses
+Imports SasBaseClasses.DuplicateOrMissingCheck
 Imports JalnoRen.Interfaces
 Imports NortaNix
 
@@ -78,7 +78,7 @@ Public Class frmApEmailDirectDeposit
     ''' </summary>
     Private Function ChecksDataTable() As Boolean
         Try
-            dtChecks = CType(BusLayer, Business.AccountsPayable).ChecksToPrint(EVDEREL.SUInumbers.IntegerValue(Me.dcMainDataControl.PrimaryKey), SU.LookUpValues.CheckTypes.Check, Nothing)
+            dtChecks = CType(BusLayer, Business.AccountsPayable).ChecksToPrint(EVDEREL.EVDERELNumbers.IntegerValue(Me.dcMainDataControl.PrimaryKey), SU.LookUpValues.CheckTypes.Check, Nothing)
             If dtChecks.Rows.Count = 0 Then
                 MessageBox.Show("There are no email direct deposit stubs in this batch.", _
                     SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -230,7 +230,7 @@ Public Class frmApEmailDirectDeposit
                     ' stub.
                     CType(BusLayer, Business.AccountsPayable).CreateCheckFile( _
                         strFile, CInt(Me.dcMainDataControl.PrimaryKey), _
-                        EVDEREL.SUInumbers.IntegerValue(txtCheckingAccountKey.PrimaryKeyValue), EVDEREL.EVDERELNumbers.IntegerValue(drcvCheck.Row, SU.Fields.CheckNumber.ToString), _
+                        EVDEREL.EVDERELNumbers.IntegerValue(txtCheckingAccountKey.PrimaryKeyValue), EVDEREL.EVDERELNumbers.IntegerValue(drcvCheck.Row, SU.Fields.CheckNumber.ToString), _
                         EVDEREL.EVDERELNumbers.IntegerValue(drcvCheck.Row, SU.Fields.CheckNumber.ToString), 782, CheckingAccounts)
                 Else
                     strFile &= ".pdf"

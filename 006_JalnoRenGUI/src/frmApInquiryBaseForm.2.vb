@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Windows.Forms
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class frmApInquiryBaseForm
     Inherits frmApMaint

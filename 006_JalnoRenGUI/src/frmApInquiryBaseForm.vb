@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports JalnoRen.SuReports
 Imports Infragistics.Win.Misc
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
 Imports JalnoRen.Business

@@ -78,8 +78,8 @@ Partial Class frmApInvExpBatch
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkReversingGAAP.Appearance = Appearance1
-        Me.chkReversingGAAP.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.GaapReversalIn
-        Me.chkReversingGAAP.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.APBatch_Sel
+        Me.chkReversingGAAP.DataFieldName = Global.NortaNix.SU.Fields.GaapReversalIn
+        Me.chkReversingGAAP.DataTableName = Global.NortaNix.SU.Tables.APBatch_Sel
         Me.chkReversingGAAP.Location = New System.Drawing.Point(27, 168)
         Me.chkReversingGAAP.Name = "chkReversingGAAP"
         Me.chkReversingGAAP.Size = New System.Drawing.Size(120, 20)
@@ -90,8 +90,8 @@ Partial Class frmApInvExpBatch
         '
         'txtEntryDate
         '
-        Me.txtEntryDate.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.EntryDt
-        Me.txtEntryDate.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Batch
+        Me.txtEntryDate.DataFieldName = Global.NortaNix.SU.Fields.EntryDt
+        Me.txtEntryDate.DataTableName = Global.NortaNix.SU.Tables.Batch
         Me.txtEntryDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEntryDate.LabelText = "Entry Date"
         Me.txtEntryDate.Location = New System.Drawing.Point(27, 86)
@@ -106,8 +106,8 @@ Partial Class frmApInvExpBatch
         '
         'txtToDate
         '
-        Me.txtToDate.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PostToDate
-        Me.txtToDate.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.APBatch_Sel
+        Me.txtToDate.DataFieldName = Global.NortaNix.SU.Fields.PostToDate
+        Me.txtToDate.DataTableName = Global.NortaNix.SU.Tables.APBatch_Sel
         Me.txtToDate.DoDefault = False
         Me.txtToDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtToDate.LabelText = "To Date"
@@ -123,8 +123,8 @@ Partial Class frmApInvExpBatch
         '
         'txtFromDate
         '
-        Me.txtFromDate.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DtFrom
-        Me.txtFromDate.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Batch
+        Me.txtFromDate.DataFieldName = Global.NortaNix.SU.Fields.DtFrom
+        Me.txtFromDate.DataTableName = Global.NortaNix.SU.Tables.Batch
         Me.txtFromDate.DoDefault = False
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From Date"
@@ -144,8 +144,8 @@ Partial Class frmApInvExpBatch
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkIncludePurchaseOrders.Appearance = Appearance2
-        Me.chkIncludePurchaseOrders.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PoFlag
-        Me.chkIncludePurchaseOrders.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Batch
+        Me.chkIncludePurchaseOrders.DataFieldName = Global.NortaNix.SU.Fields.PoFlag
+        Me.chkIncludePurchaseOrders.DataTableName = Global.NortaNix.SU.Tables.Batch
         Me.chkIncludePurchaseOrders.Location = New System.Drawing.Point(27, 135)
         Me.chkIncludePurchaseOrders.Name = "chkIncludePurchaseOrders"
         Me.chkIncludePurchaseOrders.Size = New System.Drawing.Size(120, 27)
@@ -156,8 +156,8 @@ Partial Class frmApInvExpBatch
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DescriptionTx
-        Me.txtMonth.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.APBatch_Sel
+        Me.txtMonth.DataFieldName = Global.NortaNix.SU.Fields.DescriptionTx
+        Me.txtMonth.DataTableName = Global.NortaNix.SU.Tables.APBatch_Sel
         Me.txtMonth.EditType = Global.JalnoRen.SasControls.EditTypes.Date
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -173,8 +173,8 @@ Partial Class frmApInvExpBatch
         '
         'txtBatchDescription
         '
-        Me.txtBatchDescription.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.BatchTx
-        Me.txtBatchDescription.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.APBatch_Sel
+        Me.txtBatchDescription.DataFieldName = Global.NortaNix.SU.Fields.BatchTx
+        Me.txtBatchDescription.DataTableName = Global.NortaNix.SU.Tables.APBatch_Sel
         Me.txtBatchDescription.DefaultText = "Expense Outstanding Payables"
         Me.txtBatchDescription.IDColumn = True
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -193,18 +193,18 @@ Partial Class frmApInvExpBatch
         '
         'frmApInvExpBatch
         '
-        Me.BatchType = Global.JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.ApExpBatch
+        Me.BatchType = Global.NortaNix.SU.LookUpValues.BatchTypes.ApExpBatch
         Me.ClientSize = New System.Drawing.Size(539, 285)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
         Me.HelpPrefix = "SAS"
-        Me.IdFieldName = Global.JalnoRen.NortaNix.SU.Fields.BatchTx
-        Me.KeyFieldName = Global.JalnoRen.NortaNix.SU.Fields.BatchKy
+        Me.IdFieldName = Global.NortaNix.SU.Fields.BatchTx
+        Me.KeyFieldName = Global.NortaNix.SU.Fields.BatchKy
         Me.Name = "frmApInvExpBatch"
         Me.OverrideHelpFormText = "Batch_Options"
         Me.OverrideHelpTopic = "Batch_Options.htm"
-        Me.ProcedureSearch = Global.JalnoRen.NortaNix.SU.Procedures.Search.APExpBatch_Search
-        Me.ProcedureSelect = Global.JalnoRen.NortaNix.SU.Procedures.[Select].APExpBatch_Select
+        Me.ProcedureSearch = Global.NortaNix.SU.Procedures.Search.APExpBatch_Search
+        Me.ProcedureSelect = Global.NortaNix.SU.Procedures.[Select].APExpBatch_Select
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchCaption = "Expense Outstanding Payables Batch Search"

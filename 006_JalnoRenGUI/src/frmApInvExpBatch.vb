@@ -1,5 +1,5 @@
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 
@@ -16,7 +16,7 @@ Public Class frmApInvExpBatch
 
             Dim frm As New frmApExpenseOutstandingPayables
 
-            DirectCast(frm, frmApExpenseOutstandingPayables).BatchKey = EVDEREL.IntegerValue(dcMainDataControl.PrimaryKey)
+            DirectCast(frm, frmApExpenseOutstandingPayables).BatchKey = EVDEREL.EVDERELNumbers.IntegerValue(dcMainDataControl.PrimaryKey)
             CType(frm, frmApExpenseOutstandingPayables).Show()
 
         End If

@@ -54,8 +54,8 @@ Partial Class frmApInvoiceCopy
         '
         'txtNewInvoiceNumber
         '
-        Me.txtNewInvoiceNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.NEW_INVOICE_NUM
-        Me.txtNewInvoiceNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.AP_OPEN
+        Me.txtNewInvoiceNumber.DataFieldName = NortaNix.SU.Fields.NEW_INVOICE_NUM
+        Me.txtNewInvoiceNumber.DataTableName = NortaNix.SU.Tables.AP_OPEN
         Me.txtNewInvoiceNumber.FieldSequence = 3
         Me.txtNewInvoiceNumber.IgnoreEdit = True
         Me.txtNewInvoiceNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -75,8 +75,8 @@ Partial Class frmApInvoiceCopy
         'txtOldInvoiceNumber
         '
         Me.txtOldInvoiceNumber.CompositeKey = True
-        Me.txtOldInvoiceNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.INVOICE_NUM
-        Me.txtOldInvoiceNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.AP_OPEN
+        Me.txtOldInvoiceNumber.DataFieldName = NortaNix.SU.Fields.INVOICE_NUM
+        Me.txtOldInvoiceNumber.DataTableName = NortaNix.SU.Tables.AP_OPEN
         Me.txtOldInvoiceNumber.FieldSequence = 3
         Me.txtOldInvoiceNumber.IDColumn = True
         Me.txtOldInvoiceNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -98,8 +98,8 @@ Partial Class frmApInvoiceCopy
         '
         Me.txtVendorKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtVendorKey.CompositeKey = True
-        Me.txtVendorKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.VENDOR_KEY
-        Me.txtVendorKey.DataTableName = JalnoRen.NortaNix.SU.Tables.AP_OPEN
+        Me.txtVendorKey.DataFieldName = NortaNix.SU.Fields.VENDOR_KEY
+        Me.txtVendorKey.DataTableName = NortaNix.SU.Tables.AP_OPEN
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtVendorKey.FieldSequence = 2
         Me.txtVendorKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -118,12 +118,12 @@ Partial Class frmApInvoiceCopy
         '
         Me.ClientSize = New System.Drawing.Size(498, 203)
         Me.Controls.Add(Me.panInner)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Maintenance
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.INVOICE_NUM
+        Me.FormType = NortaNix.SU.FormTypes.Maintenance
+        Me.KeyFieldName = NortaNix.SU.Fields.INVOICE_NUM
         Me.Name = "frmApInvoiceCopy"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.GetVendorShortList
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GetOldInvoice
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.GetOldInvoice
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.GetVendorShortList
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.GetOldInvoice
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.GetOldInvoice
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Old Invoice Number Search"

@@ -4,10 +4,10 @@ Option Explicit On
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
 Imports JalnoRen.MDI
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmApInvoiceCopy

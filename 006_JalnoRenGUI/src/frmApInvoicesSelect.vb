@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business
 Imports JalnoRen.Data
 Imports NortaNix

@@ -79,8 +79,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtVoidDate
         '
-        Me.txtVoidDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.VoidDate
-        Me.txtVoidDate.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoicesVoid
+        Me.txtVoidDate.DataFieldName = NortaNix.SU.Fields.VoidDate
+        Me.txtVoidDate.DataTableName = NortaNix.SU.Tables.APInvoicesVoid
         Me.txtVoidDate.FieldSequence = CType(6, Short)
         Me.txtVoidDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtVoidDate.LabelText = "Void Date"
@@ -97,8 +97,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtVoidMonth
         '
-        Me.txtVoidMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.VoidProcessingMonth
-        Me.txtVoidMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoicesVoid
+        Me.txtVoidMonth.DataFieldName = NortaNix.SU.Fields.VoidProcessingMonth
+        Me.txtVoidMonth.DataTableName = NortaNix.SU.Tables.APInvoicesVoid
         Me.txtVoidMonth.EditType = JalnoRen.SasControls.EditTypes.FiscalMonth
         Me.txtVoidMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtVoidMonth.LabelText = "Void Month"
@@ -117,8 +117,8 @@ Partial Class frmApInvoicesVoid
         '
         Me.txtInvoiceNumber.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtInvoiceNumber.CompositeKey = True
-        Me.txtInvoiceNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.VendorInvoiceKey
-        Me.txtInvoiceNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtInvoiceNumber.DataFieldName = NortaNix.SU.Fields.VendorInvoiceKey
+        Me.txtInvoiceNumber.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtInvoiceNumber.FieldSequence = CType(3, Short)
         Me.txtInvoiceNumber.IDColumn = True
         Me.txtInvoiceNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -140,8 +140,8 @@ Partial Class frmApInvoicesVoid
         '
         Me.txtVendorKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtVendorKey.CompositeKey = True
-        Me.txtVendorKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.VendorKey
-        Me.txtVendorKey.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtVendorKey.DataFieldName = NortaNix.SU.Fields.VendorKey
+        Me.txtVendorKey.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.TextBox
         Me.txtVendorKey.FieldSequence = CType(2, Short)
         Me.txtVendorKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -171,8 +171,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtRemaining
         '
-        Me.txtRemaining.DataFieldName = JalnoRen.NortaNix.SU.Fields.RemainingAmount
-        Me.txtRemaining.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtRemaining.DataFieldName = NortaNix.SU.Fields.RemainingAmount
+        Me.txtRemaining.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtRemaining.Editable = False
         Me.txtRemaining.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtRemaining.Enabled = False
@@ -195,8 +195,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtExpensed
         '
-        Me.txtExpensed.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExpensedAmount
-        Me.txtExpensed.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtExpensed.DataFieldName = NortaNix.SU.Fields.ExpensedAmount
+        Me.txtExpensed.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtExpensed.Editable = False
         Me.txtExpensed.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtExpensed.Enabled = False
@@ -219,8 +219,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtPaidAmount
         '
-        Me.txtPaidAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PaidAmount
-        Me.txtPaidAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtPaidAmount.DataFieldName = NortaNix.SU.Fields.PaidAmount
+        Me.txtPaidAmount.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtPaidAmount.Editable = False
         Me.txtPaidAmount.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtPaidAmount.Enabled = False
@@ -257,8 +257,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtVendor1099Amount
         '
-        Me.txtVendor1099Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceVendor1099Amount
-        Me.txtVendor1099Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtVendor1099Amount.DataFieldName = NortaNix.SU.Fields.InvoiceVendor1099Amount
+        Me.txtVendor1099Amount.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtVendor1099Amount.Editable = False
         Me.txtVendor1099Amount.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtVendor1099Amount.Enabled = False
@@ -282,8 +282,8 @@ Partial Class frmApInvoicesVoid
         'txtPurchaseOrderKey
         '
         Me.txtPurchaseOrderKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPurchaseOrderKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderKey
-        Me.txtPurchaseOrderKey.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtPurchaseOrderKey.DataFieldName = NortaNix.SU.Fields.PurchaseOrderKey
+        Me.txtPurchaseOrderKey.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtPurchaseOrderKey.Editable = False
         Me.txtPurchaseOrderKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseOrderKey.LabelText = "Purchase Order Number"
@@ -303,8 +303,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtInvoiceDescription
         '
-        Me.txtInvoiceDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceDescription
-        Me.txtInvoiceDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtInvoiceDescription.DataFieldName = NortaNix.SU.Fields.InvoiceDescription
+        Me.txtInvoiceDescription.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtInvoiceDescription.Editable = False
         Me.txtInvoiceDescription.Enabled = False
         Me.txtInvoiceDescription.FieldSequence = CType(7, Short)
@@ -327,8 +327,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtInvoiceAmount
         '
-        Me.txtInvoiceAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceTotalAmount
-        Me.txtInvoiceAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtInvoiceAmount.DataFieldName = NortaNix.SU.Fields.InvoiceTotalAmount
+        Me.txtInvoiceAmount.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtInvoiceAmount.Editable = False
         Me.txtInvoiceAmount.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtInvoiceAmount.Enabled = False
@@ -351,8 +351,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtDueDate
         '
-        Me.txtDueDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayByDate
-        Me.txtDueDate.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtDueDate.DataFieldName = NortaNix.SU.Fields.PayByDate
+        Me.txtDueDate.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtDueDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDueDate.Editable = False
         Me.txtDueDate.Enabled = False
@@ -373,8 +373,8 @@ Partial Class frmApInvoicesVoid
         '
         'txtInvoiceDate
         '
-        Me.txtInvoiceDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceDate
-        Me.txtInvoiceDate.DataTableName = JalnoRen.NortaNix.SU.Tables.APInvoices
+        Me.txtInvoiceDate.DataFieldName = NortaNix.SU.Fields.InvoiceDate
+        Me.txtInvoiceDate.DataTableName = NortaNix.SU.Tables.APInvoices
         Me.txtInvoiceDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtInvoiceDate.Editable = False
         Me.txtInvoiceDate.Enabled = False
@@ -412,11 +412,11 @@ Partial Class frmApInvoicesVoid
         Me.BusLayer = busApInvoices
         Me.ClientSize = New System.Drawing.Size(746, 403)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceDescription
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.VendorInvoiceID
+        Me.DescriptionFieldName = NortaNix.SU.Fields.InvoiceDescription
+        Me.KeyFieldName = NortaNix.SU.Fields.VendorInvoiceID
         Me.Name = "frmApInvoicesVoid"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.APInvoicesVoid
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.APInvoicesVoid
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.APInvoicesVoid
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.APInvoicesVoid
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Invoice Search"

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmApInvoicesVoid

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELNumbers
 Imports NortaNix
 
 <CLSCompliant(False)> _

@@ -1,7 +1,7 @@
 Option Compare Text
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 <CLSCompliant(False)> _
 Partial Public Class frmApMaint
 

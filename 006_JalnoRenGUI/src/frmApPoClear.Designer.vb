@@ -60,7 +60,7 @@ Partial Class frmApPoClear
         '
         'txtToDate
         '
-        Me.txtToDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ITEM_OUT_ITEM_RETURN_DATE
+        Me.txtToDate.DataFieldName = NortaNix.SU.Fields.ITEM_OUT_ITEM_RETURN_DATE
         Me.txtToDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtToDate.LabelText = "To"
         Me.txtToDate.Location = New System.Drawing.Point(232, 15)
@@ -74,7 +74,7 @@ Partial Class frmApPoClear
         '
         'txtFromDate
         '
-        Me.txtFromDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ITEM_OUT_END_DATE
+        Me.txtFromDate.DataFieldName = NortaNix.SU.Fields.ITEM_OUT_END_DATE
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From"
         Me.txtFromDate.Location = New System.Drawing.Point(18, 15)
@@ -88,13 +88,13 @@ Partial Class frmApPoClear
         '
         'grdOutstanding
         '
-        Me.grdOutstanding.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ApPurchaseOrderHistoryItemOutstanding
+        Me.grdOutstanding.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ApPurchaseOrderHistoryItemOutstanding
         Me.grdOutstanding.AllowFiltering = True
         Me.grdOutstanding.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdOutstanding.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdOutstanding.DataTableName = JalnoRen.NortaNix.SU.Tables.ITEM_OUT
+        Me.grdOutstanding.DataTableName = NortaNix.SU.Tables.ITEM_OUT
         Me.grdOutstanding.DoValidate = False
         Me.grdOutstanding.Editable = JalnoRen.SasControls.GridEditOptions.UpdateOnly
         Me.grdOutstanding.ImageList = Me.imgList
@@ -116,7 +116,7 @@ Partial Class frmApPoClear
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmApPoClear"
         Me.PrintableGrid = Me.grdOutstanding
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].ApPoClearUpdate
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].ApPoClearUpdate
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Cancel Outstanding Purchase Orders"

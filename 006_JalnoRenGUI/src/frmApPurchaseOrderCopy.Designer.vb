@@ -62,8 +62,8 @@ Partial Class frmApPurchaseOrderCopy
         'txtNewPurchaseOrderNumber
         '
         Me.txtNewPurchaseOrderNumber.AllowLookUpNotFound = True
-        Me.txtNewPurchaseOrderNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderNumberNew
-        Me.txtNewPurchaseOrderNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.ApPurchaseOrder
+        Me.txtNewPurchaseOrderNumber.DataFieldName = NortaNix.SU.Fields.PurchaseOrderNumberNew
+        Me.txtNewPurchaseOrderNumber.DataTableName = NortaNix.SU.Tables.ApPurchaseOrder
         Me.txtNewPurchaseOrderNumber.FieldSequence = CType(3, Short)
         Me.txtNewPurchaseOrderNumber.IgnoreEdit = True
         Me.txtNewPurchaseOrderNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -83,8 +83,8 @@ Partial Class frmApPurchaseOrderCopy
         '
         'txtOldPurchaseOrderNumber
         '
-        Me.txtOldPurchaseOrderNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderNumber
-        Me.txtOldPurchaseOrderNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.ApPurchaseOrder
+        Me.txtOldPurchaseOrderNumber.DataFieldName = NortaNix.SU.Fields.PurchaseOrderNumber
+        Me.txtOldPurchaseOrderNumber.DataTableName = NortaNix.SU.Tables.ApPurchaseOrder
         Me.txtOldPurchaseOrderNumber.FieldSequence = CType(3, Short)
         Me.txtOldPurchaseOrderNumber.IDColumn = True
         Me.txtOldPurchaseOrderNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -108,12 +108,12 @@ Partial Class frmApPurchaseOrderCopy
         Me.BusLayer = BusinessLayer
         Me.ClientSize = New System.Drawing.Size(453, 162)
         Me.Controls.Add(Me.panInner)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Maintenance
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderNumber
+        Me.FormType = NortaNix.SU.FormTypes.Maintenance
+        Me.KeyFieldName = NortaNix.SU.Fields.PurchaseOrderNumber
         Me.Name = "frmApPurchaseOrderCopy"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.CopyPurchaseOrderCombo
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.CopyPurchaseOrder
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.POCopy
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.CopyPurchaseOrderCombo
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.CopyPurchaseOrder
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.POCopy
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Old Purchase Order Number Search"

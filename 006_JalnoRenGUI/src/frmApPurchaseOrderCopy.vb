@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports EVDEREL = JalnoRen
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls

@@ -112,8 +112,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtPurchaseOrderNumber
         '
-        Me.txtPurchaseOrderNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderNumber
-        Me.txtPurchaseOrderNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtPurchaseOrderNumber.DataFieldName = NortaNix.SU.Fields.PurchaseOrderNumber
+        Me.txtPurchaseOrderNumber.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtPurchaseOrderNumber.IDColumn = True
         Me.txtPurchaseOrderNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseOrderNumber.LabelText = "Purchase Order Number"
@@ -131,8 +131,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtEmployeeKey
         '
-        Me.txtEmployeeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
-        Me.txtEmployeeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtEmployeeKey.DataFieldName = NortaNix.SU.Fields.EmployeeKey
+        Me.txtEmployeeKey.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtEmployeeKey.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtEmployeeKey.FieldSequence = CType(7, Short)
         Me.txtEmployeeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -151,8 +151,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtPurchaseOrderDescription
         '
-        Me.txtPurchaseOrderDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderDescription
-        Me.txtPurchaseOrderDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtPurchaseOrderDescription.DataFieldName = NortaNix.SU.Fields.PurchaseOrderDescription
+        Me.txtPurchaseOrderDescription.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtPurchaseOrderDescription.FieldSequence = CType(8, Short)
         Me.txtPurchaseOrderDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseOrderDescription.LabelPosition = JalnoRen.SasControls.LabelPositions.Top
@@ -181,8 +181,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtShipToKey
         '
-        Me.txtShipToKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ShipToKey
-        Me.txtShipToKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtShipToKey.DataFieldName = NortaNix.SU.Fields.ShipToKey
+        Me.txtShipToKey.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtShipToKey.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtShipToKey.FieldSequence = CType(6, Short)
         Me.txtShipToKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -200,8 +200,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtExpectedDate
         '
-        Me.txtExpectedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExpectedDate
-        Me.txtExpectedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtExpectedDate.DataFieldName = NortaNix.SU.Fields.ExpectedDate
+        Me.txtExpectedDate.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtExpectedDate.FieldSequence = CType(4, Short)
         Me.txtExpectedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExpectedDate.LabelText = "Expected Date"
@@ -216,8 +216,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtPurchaseOrderDate
         '
-        Me.txtPurchaseOrderDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderDate
-        Me.txtPurchaseOrderDate.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtPurchaseOrderDate.DataFieldName = NortaNix.SU.Fields.PurchaseOrderDate
+        Me.txtPurchaseOrderDate.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtPurchaseOrderDate.FieldSequence = CType(3, Short)
         Me.txtPurchaseOrderDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseOrderDate.LabelText = "Purchase Order Date"
@@ -231,8 +231,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtPurchaseOrderAmount
         '
-        Me.txtPurchaseOrderAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderAmount
-        Me.txtPurchaseOrderAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtPurchaseOrderAmount.DataFieldName = NortaNix.SU.Fields.PurchaseOrderAmount
+        Me.txtPurchaseOrderAmount.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtPurchaseOrderAmount.EditType = JalnoRen.SasControls.EditTypes.CurrencyPositive
         Me.txtPurchaseOrderAmount.FieldSequence = CType(2, Short)
         Me.txtPurchaseOrderAmount.LabelLocation = New System.Drawing.Point(0, 0)
@@ -251,8 +251,8 @@ Partial Class frmApPurchaseOrders
         '
         'txtVendorKey
         '
-        Me.txtVendorKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.VendorKey
-        Me.txtVendorKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrders
+        Me.txtVendorKey.DataFieldName = NortaNix.SU.Fields.VendorKey
+        Me.txtVendorKey.DataTableName = NortaNix.SU.Tables.PurchaseOrders
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtVendorKey.FieldSequence = CType(1, Short)
         Me.txtVendorKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -335,11 +335,11 @@ Partial Class frmApPurchaseOrders
         'grdDetail
         '
         Me.grdDetail.AddBlankLine = True
-        Me.grdDetail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.PurchaseOrder
+        Me.grdDetail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.PurchaseOrder
         Me.grdDetail.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.PurchaseOrderDetail
+        Me.grdDetail.DataTableName = NortaNix.SU.Tables.PurchaseOrderDetail
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.DeleteButton = True
         Me.grdDetail.ImageList = Me.imgList
@@ -354,16 +354,16 @@ Partial Class frmApPurchaseOrders
         '
         'frmApPurchaseOrders
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AccountsPayableType
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.AccountsPayableType
         Me.ClientSize = New System.Drawing.Size(1008, 732)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.PurchaseOrderDescription
+        Me.IdFieldName = NortaNix.SU.Fields.PurchaseOrderNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.PurchaseOrderKey
         Me.Name = "frmApPurchaseOrders"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.PurchaseOrderSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PurchaseOrderSearch2
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].PurchaseOrderSelect
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.PurchaseOrderSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.PurchaseOrderSearch2
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].PurchaseOrderSelect
         Me.SearchCaption = "Purchase Order Number Search"
         Me.Text = "Purchase Orders"
         Me.Controls.SetChildIndex(Me.panInner, 0)

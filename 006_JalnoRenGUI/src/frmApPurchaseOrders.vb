@@ -5,9 +5,9 @@ Imports JalnoRen.SasControls
 Imports Infragistics.Win
 Imports System.Reflection
 Imports SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinStatusBar
 Imports System.Math
@@ -957,7 +957,7 @@ Public Class frmApPurchaseOrders
             FormBusy(False, "")
         End Try
     End Sub
-    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As JalnoRen.NortaNix.ReportDefaults)
+    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As NortaNix.ReportDefaults)
         MyBase.ReportParametersSet(ReportDefaults)
         ' Reports from this screen use the purchase order address type.
         ReportDefaults.SetValues(NortaNix.SU.RwParameterTypes.Address, "Purchase Order Address")

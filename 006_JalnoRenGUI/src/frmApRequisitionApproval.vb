@@ -9,7 +9,7 @@ Imports JalnoRen.SasControls
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.Printing
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Data
 Imports EVDEREL
 Imports NortaNix

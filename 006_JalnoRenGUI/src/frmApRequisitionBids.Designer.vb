@@ -49,15 +49,15 @@ Partial Class frmApRequisitionBids
         'grdRequisitionBids
         '
         Me.grdRequisitionBids.AddBlankLine = True
-        Me.grdRequisitionBids.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.RequisitionBids
-        Me.grdRequisitionBids.DataTableName = JalnoRen.NortaNix.SU.Tables.RequisitionBids
+        Me.grdRequisitionBids.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.RequisitionBids
+        Me.grdRequisitionBids.DataTableName = NortaNix.SU.Tables.RequisitionBids
         Me.grdRequisitionBids.DataView = Nothing
         Me.grdRequisitionBids.DeleteButton = True
         Me.grdRequisitionBids.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdRequisitionBids.ImageList = Me.imgList
         Me.grdRequisitionBids.Location = New System.Drawing.Point(0, 22)
         Me.grdRequisitionBids.Name = "grdRequisitionBids"
-        Me.grdRequisitionBids.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.VendorName
+        Me.grdRequisitionBids.NonDuplicableFieldName = NortaNix.SU.Fields.VendorName
         Me.grdRequisitionBids.Size = New System.Drawing.Size(608, 310)
         Me.grdRequisitionBids.SuDataControl = Me.dcMainDataControl
         Me.grdRequisitionBids.TabIndex = 0

@@ -1,5 +1,5 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports Infragistics.Win.UltraWinGrid

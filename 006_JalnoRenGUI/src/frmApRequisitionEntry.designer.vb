@@ -152,11 +152,11 @@ Partial Class frmApRequisitionEntry
         'grdDetail
         '
         Me.grdDetail.AddBlankLine = True
-        Me.grdDetail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SortOrder
+        Me.grdDetail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SortOrder
         Me.grdDetail.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionDetail
+        Me.grdDetail.DataTableName = NortaNix.SU.Tables.ApApRequisitionDetail
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.DeleteButton = True
         Me.grdDetail.ImageList = Me.imgList
@@ -204,11 +204,11 @@ Partial Class frmApRequisitionEntry
         '
         'grdComments
         '
-        Me.grdComments.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SortOrder
+        Me.grdComments.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SortOrder
         Me.grdComments.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdComments.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionComment
+        Me.grdComments.DataTableName = NortaNix.SU.Tables.ApApRequisitionComment
         Me.grdComments.DataView = Nothing
         Me.grdComments.DeleteButton = True
         Me.grdComments.DeleteExecute = False
@@ -226,8 +226,8 @@ Partial Class frmApRequisitionEntry
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkCancelled.Appearance = Appearance1
-        Me.chkCancelled.DataFieldName = JalnoRen.NortaNix.SU.Fields.CancelledFlag
-        Me.chkCancelled.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.chkCancelled.DataFieldName = NortaNix.SU.Fields.CancelledFlag
+        Me.chkCancelled.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.chkCancelled.FieldSequence = CType(3, Short)
         Me.chkCancelled.Location = New System.Drawing.Point(6, 234)
         Me.chkCancelled.Name = "chkCancelled"
@@ -240,8 +240,8 @@ Partial Class frmApRequisitionEntry
         'txtEmployeeKey
         '
         Me.txtEmployeeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEmployeeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
-        Me.txtEmployeeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtEmployeeKey.DataFieldName = NortaNix.SU.Fields.EmployeeKey
+        Me.txtEmployeeKey.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtEmployeeKey.EditType = JalnoRen.SasControls.EditTypes.AlphaNumericLeftJustify
         Me.txtEmployeeKey.FieldSequence = CType(9, Short)
         Me.txtEmployeeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -262,8 +262,8 @@ Partial Class frmApRequisitionEntry
         'txtShipToKey
         '
         Me.txtShipToKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtShipToKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ShipToKey
-        Me.txtShipToKey.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtShipToKey.DataFieldName = NortaNix.SU.Fields.ShipToKey
+        Me.txtShipToKey.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtShipToKey.EditType = JalnoRen.SasControls.EditTypes.AlphaNumericLeftJustify
         Me.txtShipToKey.FieldSequence = CType(8, Short)
         Me.txtShipToKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -290,8 +290,8 @@ Partial Class frmApRequisitionEntry
         '
         'txtRequisitionDescription
         '
-        Me.txtRequisitionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionDescription
-        Me.txtRequisitionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtRequisitionDescription.DataFieldName = NortaNix.SU.Fields.RequisitionDescription
+        Me.txtRequisitionDescription.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtRequisitionDescription.FieldSequence = CType(7, Short)
         Me.txtRequisitionDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRequisitionDescription.LabelPosition = JalnoRen.SasControls.LabelPositions.Top
@@ -309,8 +309,8 @@ Partial Class frmApRequisitionEntry
         '
         'txtExpectedDate
         '
-        Me.txtExpectedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExpectedDate
-        Me.txtExpectedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtExpectedDate.DataFieldName = NortaNix.SU.Fields.ExpectedDate
+        Me.txtExpectedDate.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtExpectedDate.FieldSequence = CType(6, Short)
         Me.txtExpectedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExpectedDate.LabelText = "Expected Date"
@@ -326,8 +326,8 @@ Partial Class frmApRequisitionEntry
         '
         'txtRequisitionDate
         '
-        Me.txtRequisitionDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionDate
-        Me.txtRequisitionDate.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtRequisitionDate.DataFieldName = NortaNix.SU.Fields.RequisitionDate
+        Me.txtRequisitionDate.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtRequisitionDate.FieldSequence = CType(5, Short)
         Me.txtRequisitionDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRequisitionDate.LabelText = "Requisition Date"
@@ -343,8 +343,8 @@ Partial Class frmApRequisitionEntry
         '
         'txtRequisitionAmount
         '
-        Me.txtRequisitionAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionAmount
-        Me.txtRequisitionAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtRequisitionAmount.DataFieldName = NortaNix.SU.Fields.RequisitionAmount
+        Me.txtRequisitionAmount.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtRequisitionAmount.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtRequisitionAmount.FieldSequence = CType(4, Short)
         Me.txtRequisitionAmount.LabelLocation = New System.Drawing.Point(0, 0)
@@ -364,8 +364,8 @@ Partial Class frmApRequisitionEntry
         '
         'txtRequisitionNumber
         '
-        Me.txtRequisitionNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionNumber
-        Me.txtRequisitionNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtRequisitionNumber.DataFieldName = NortaNix.SU.Fields.RequisitionNumber
+        Me.txtRequisitionNumber.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtRequisitionNumber.IDColumn = True
         Me.txtRequisitionNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRequisitionNumber.LabelText = "Requisition Number"
@@ -385,8 +385,8 @@ Partial Class frmApRequisitionEntry
         'txtApprovalTreeKey
         '
         Me.txtApprovalTreeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtApprovalTreeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ApprovalTree
-        Me.txtApprovalTreeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtApprovalTreeKey.DataFieldName = NortaNix.SU.Fields.ApprovalTree
+        Me.txtApprovalTreeKey.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtApprovalTreeKey.EditType = JalnoRen.SasControls.EditTypes.AlphaNumericLeftJustify
         Me.txtApprovalTreeKey.FieldSequence = CType(2, Short)
         Me.txtApprovalTreeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -408,8 +408,8 @@ Partial Class frmApRequisitionEntry
         'txtVendorKey
         '
         Me.txtVendorKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtVendorKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.VendorNumber
-        Me.txtVendorKey.DataTableName = JalnoRen.NortaNix.SU.Tables.ApApRequisitionHeader
+        Me.txtVendorKey.DataFieldName = NortaNix.SU.Fields.VendorNumber
+        Me.txtVendorKey.DataTableName = NortaNix.SU.Tables.ApApRequisitionHeader
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.AlphaNumericLeftJustify
         Me.txtVendorKey.FieldSequence = CType(1, Short)
         Me.txtVendorKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -430,13 +430,13 @@ Partial Class frmApRequisitionEntry
         '
         Me.ClientSize = New System.Drawing.Size(1008, 732)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.RequisitionDescription
+        Me.IdFieldName = NortaNix.SU.Fields.RequisitionNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.RequisitionKey
         Me.Name = "frmApRequisitionEntry"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.ApRequisitionHeaderCombo
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.ApRequisitionHeader
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.ApRequisition
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.ApRequisitionHeaderCombo
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.ApRequisitionHeader
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.ApRequisition
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Requisition Search"
         Me.Text = "Requisition Entry"

@@ -6,7 +6,7 @@ Imports System.ComponentModel
 Imports System.Data.SqlClient
 Imports System.Text
 Imports Infragistics.Win
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 #End Region
 

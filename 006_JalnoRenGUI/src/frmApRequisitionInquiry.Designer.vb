@@ -77,12 +77,12 @@ Partial Public Class frmApRequisitionInquiry
     'frmApRequisitionInquiry
     '
     Me.ClientSize = New System.Drawing.Size(792, 566)
-    Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionNumber
-    Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.RequisitionKey
+    Me.IdFieldName = NortaNix.SU.Fields.RequisitionNumber
+    Me.KeyFieldName = NortaNix.SU.Fields.RequisitionKey
     Me.Name = "frmApRequisitionInquiry"
-    Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.RequisitionComboSearch
-    Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.RequisitionSearch
-    Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.RequisitionsSelect
+    Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.RequisitionComboSearch
+    Me.ProcedureSearch = NortaNix.SU.Procedures.Search.RequisitionSearch
+    Me.ProcedureSelect = NortaNix.SU.Procedures.Select.RequisitionsSelect
     Me.Sort = "RequisitionNumber"
     Me.Text = "Requisition Inquiry"
     Me.panInner.ResumeLayout(False)

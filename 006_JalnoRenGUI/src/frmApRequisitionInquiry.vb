@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports NortaNix
+Imports EVDEREL.EVDERELMisc
 Imports System.Reflection
 
 <CLSCompliant(False)> Partial Public Class frmApRequisitionInquiry

@@ -392,7 +392,7 @@ Partial Class frmApRequisitionOptions
         Me.txtFromEmail.AmFrom = "07:00"
         Me.txtFromEmail.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFromEmail.DataFieldName = Global.JalnoRen.SU.Fields.NotifyEmailAddress
+        Me.txtFromEmail.DataFieldName = Global.NortaNix.SU.Fields.NotifyEmailAddress
         Me.txtFromEmail.IgnoreEdit = True
         Me.txtFromEmail.IgnoreSave = True
         Me.txtFromEmail.LabelLocation = New System.Drawing.Point(0, 0)
@@ -524,7 +524,7 @@ Partial Class frmApRequisitionOptions
         '
         Me.txtVendorKey.AmFrom = "07:00"
         Me.txtVendorKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtVendorKey.DataFieldName = Global.JalnoRen.SU.Fields.VendorKey
+        Me.txtVendorKey.DataFieldName = Global.NortaNix.SU.Fields.VendorKey
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.Uppercase_Alpha
         Me.txtVendorKey.IgnoreAddNew = True
         Me.txtVendorKey.IgnoreEdit = True
@@ -577,8 +577,8 @@ Partial Class frmApRequisitionOptions
         '
         Me.txtPoEmail.AmFrom = "07:00"
         Me.txtPoEmail.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPoEmail.DataFieldName = Global.JalnoRen.SU.Fields.DoorKey
-        Me.txtPoEmail.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.txtPoEmail.DataFieldName = Global.NortaNix.SU.Fields.DoorKey
+        Me.txtPoEmail.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.txtPoEmail.EditType = JalnoRen.SasControls.EditTypes.Uppercase_Alpha
         Me.txtPoEmail.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoEmail.LabelText = "User ID for Email Purchase Order"
@@ -599,17 +599,17 @@ Partial Class frmApRequisitionOptions
         Me.dcApprovalTree.DataGroup = "ApprovalTree"
         Me.dcApprovalTree.DataOption = JalnoRen.SasControls.DataOptions.NoEditInsertOnly
         Me.dcApprovalTree.MainDataGroup = "ApprovalTree"
-        Me.dcApprovalTree.PrimaryKeyName = Global.JalnoRen.SU.Fields.ApprovalTreeKey
-        Me.dcApprovalTree.ProcedureSearch = Global.JalnoRen.SU.Procedures.Search.ApprovalTree
-        Me.dcApprovalTree.ProcedureSelect = Global.JalnoRen.SU.Procedures.Select.ApprovalTree
+        Me.dcApprovalTree.PrimaryKeyName = Global.NortaNix.SU.Fields.ApprovalTreeKey
+        Me.dcApprovalTree.ProcedureSearch = Global.NortaNix.SU.Procedures.Search.ApprovalTree
+        Me.dcApprovalTree.ProcedureSelect = Global.NortaNix.SU.Procedures.Select.ApprovalTree
         Me.dcApprovalTree.SuDataControl = Me.dcMainDataControl
         '
         'txtApprovalEmail
         '
         Me.txtApprovalEmail.AmFrom = "07:00"
         Me.txtApprovalEmail.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtApprovalEmail.DataFieldName = Global.JalnoRen.SU.Fields.ApprovalEmail
-        Me.txtApprovalEmail.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.txtApprovalEmail.DataFieldName = Global.NortaNix.SU.Fields.ApprovalEmail
+        Me.txtApprovalEmail.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.txtApprovalEmail.EditType = JalnoRen.SasControls.EditTypes.Uppercase_Alpha
         Me.txtApprovalEmail.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtApprovalEmail.LabelText = "User ID for Fully Approved Email Notification"
@@ -631,8 +631,8 @@ Partial Class frmApRequisitionOptions
         Appearance27.TextHAlignAsString = "Left"
         Appearance27.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance27
-        Me.chkActive.DataFieldName = Global.JalnoRen.SU.Fields.ActiveFlag
-        Me.chkActive.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.chkActive.DataFieldName = Global.NortaNix.SU.Fields.ActiveFlag
+        Me.chkActive.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.chkActive.InSystemDataChangeFunctions = False
         Me.chkActive.Location = New System.Drawing.Point(359, 15)
         Me.chkActive.Name = "chkActive"
@@ -646,8 +646,8 @@ Partial Class frmApRequisitionOptions
         '
         Me.txtApprovalTreeOwnerKey.AmFrom = "07:00"
         Me.txtApprovalTreeOwnerKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtApprovalTreeOwnerKey.DataFieldName = Global.JalnoRen.SU.Fields.ApprovalTreeOwnerKey
-        Me.txtApprovalTreeOwnerKey.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.txtApprovalTreeOwnerKey.DataFieldName = Global.NortaNix.SU.Fields.ApprovalTreeOwnerKey
+        Me.txtApprovalTreeOwnerKey.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.txtApprovalTreeOwnerKey.EditType = JalnoRen.SasControls.EditTypes.Uppercase_Alpha
         Me.txtApprovalTreeOwnerKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtApprovalTreeOwnerKey.LabelText = "Approval Tree Owner ID"
@@ -667,8 +667,8 @@ Partial Class frmApRequisitionOptions
         'txtApprovalTreeDescription
         '
         Me.txtApprovalTreeDescription.AmFrom = "07:00"
-        Me.txtApprovalTreeDescription.DataFieldName = Global.JalnoRen.SU.Fields.ApprovalTreeDesc
-        Me.txtApprovalTreeDescription.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.txtApprovalTreeDescription.DataFieldName = Global.NortaNix.SU.Fields.ApprovalTreeDesc
+        Me.txtApprovalTreeDescription.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.txtApprovalTreeDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtApprovalTreeDescription.LabelText = "Approval Tree Description"
         Me.txtApprovalTreeDescription.Location = New System.Drawing.Point(17, 37)
@@ -685,8 +685,8 @@ Partial Class frmApRequisitionOptions
         '
         Me.txtApprovalTreeID.AmFrom = "07:00"
         Me.txtApprovalTreeID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtApprovalTreeID.DataFieldName = Global.JalnoRen.SU.Fields.ApprovalTreeID
-        Me.txtApprovalTreeID.DataTableName = Global.JalnoRen.SU.Tables.SasPrefix
+        Me.txtApprovalTreeID.DataFieldName = Global.NortaNix.SU.Fields.ApprovalTreeID
+        Me.txtApprovalTreeID.DataTableName = Global.NortaNix.SU.Tables.SasPrefix
         Me.txtApprovalTreeID.EditType = JalnoRen.SasControls.EditTypes.Uppercase_Alpha
         Me.txtApprovalTreeID.IDColumn = True
         Me.txtApprovalTreeID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -706,17 +706,17 @@ Partial Class frmApRequisitionOptions
         'grdApprovalTreeUsers
         '
         Me.grdApprovalTreeUsers.AddBlankLine = True
-        Me.grdApprovalTreeUsers.AdditionalSelectInfo = Global.JalnoRen.SU.AdditionalSelectInfo.Users
+        Me.grdApprovalTreeUsers.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.Users
         Me.grdApprovalTreeUsers.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdApprovalTreeUsers.DataTableName = Global.JalnoRen.SU.Tables.SasPrefixUsers
+        Me.grdApprovalTreeUsers.DataTableName = Global.NortaNix.SU.Tables.SasPrefixUsers
         Me.grdApprovalTreeUsers.DataView = Nothing
         Me.grdApprovalTreeUsers.DeleteButton = True
         Me.grdApprovalTreeUsers.ImageList = Me.imgList
         Me.grdApprovalTreeUsers.Location = New System.Drawing.Point(2, 148)
         Me.grdApprovalTreeUsers.Name = "grdApprovalTreeUsers"
-        Me.grdApprovalTreeUsers.NonDuplicableFieldName = Global.JalnoRen.SU.Fields.UserKey
+        Me.grdApprovalTreeUsers.NonDuplicableFieldName = Global.NortaNix.SU.Fields.UserKey
         Me.grdApprovalTreeUsers.Size = New System.Drawing.Size(717, 411)
         Me.grdApprovalTreeUsers.SuDataControl = Me.dcApprovalTreeUsers
         Me.grdApprovalTreeUsers.TabIndex = 1
@@ -724,11 +724,11 @@ Partial Class frmApRequisitionOptions
         '
         'dcApprovalTreeUsers
         '
-        Me.dcApprovalTreeUsers.BatchKeyName = Global.JalnoRen.SU.Fields.ApprovalTreeKey
+        Me.dcApprovalTreeUsers.BatchKeyName = Global.NortaNix.SU.Fields.ApprovalTreeKey
         Me.dcApprovalTreeUsers.DataGroup = "ApprovalTree"
         Me.dcApprovalTreeUsers.DataOption = JalnoRen.SasControls.DataOptions.EditWhereDataGroupEqualsMainDataGroup
         Me.dcApprovalTreeUsers.MainDataGroup = "ApprovalTree"
-        Me.dcApprovalTreeUsers.ProcedureSelect = Global.JalnoRen.SU.Procedures.Select.ApprovalTreeUsers
+        Me.dcApprovalTreeUsers.ProcedureSelect = Global.NortaNix.SU.Procedures.Select.ApprovalTreeUsers
         Me.dcApprovalTreeUsers.SuDataControl = Me.dcApprovalTree
         '
         'tpUsers
@@ -749,8 +749,8 @@ Partial Class frmApRequisitionOptions
         '
         'grdUsers
         '
-        Me.grdUsers.AdditionalSelectInfo = Global.JalnoRen.SU.AdditionalSelectInfo.Users
-        Me.grdUsers.DataTableName = Global.JalnoRen.SU.Tables.SasUsers
+        Me.grdUsers.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.Users
+        Me.grdUsers.DataTableName = Global.NortaNix.SU.Tables.SasUsers
         Me.grdUsers.DataView = Nothing
         Me.grdUsers.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdUsers.ImageList = Me.imgList
@@ -796,7 +796,7 @@ Partial Class frmApRequisitionOptions
         Me.ClientSize = New System.Drawing.Size(726, 655)
         Me.Controls.Add(Me.tcReq)
         Me.Name = "frmApRequisitionOptions"
-        Me.ProcedureSelect = JalnoRen.SU.Procedures.Select.RequisitionOptions
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.RequisitionOptions
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcReq
         Me.Text = "Requisition Options"

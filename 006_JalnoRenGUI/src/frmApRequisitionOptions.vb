@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports System.Windows.Forms
-Imports JalnoRen.SU
-Imports JalnoRen.SU.SystemFields
+Imports NortaNix.SU
+Imports NortaNix.SU.SystemFields
 Imports JalnoRen.SystemSettings
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid

@@ -110,7 +110,7 @@ Partial Class frmApSystem
         Me.txtEmailMessage.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtEmailMessage.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtEmailMessage.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtEmailMessage.IgnoreAddNew = True
         Me.txtEmailMessage.IgnoreEdit = True
         Me.txtEmailMessage.IgnoreSave = True
@@ -136,7 +136,7 @@ Partial Class frmApSystem
         Me.txtEmailSubject.AllowDecimals = False
         Me.txtEmailSubject.AllowNegatives = False
         Me.txtEmailSubject.AllowZeros = False
-        Me.txtEmailSubject.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtEmailSubject.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtEmailSubject.IgnoreAddNew = True
         Me.txtEmailSubject.IgnoreEdit = True
         Me.txtEmailSubject.IgnoreSave = True
@@ -159,7 +159,7 @@ Partial Class frmApSystem
         Appearance197.TextHAlignAsString = "Left"
         Appearance197.TextVAlignAsString = "Middle"
         Me.chkEmailDirectDepositStubs.Appearance = Appearance197
-        Me.chkEmailDirectDepositStubs.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.chkEmailDirectDepositStubs.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.chkEmailDirectDepositStubs.IgnoreAddNew = True
         Me.chkEmailDirectDepositStubs.IgnoreEdit = True
         Me.chkEmailDirectDepositStubs.IgnoreSave = True
@@ -177,7 +177,7 @@ Partial Class frmApSystem
         Me.txtFromDisplayName.AllowDecimals = False
         Me.txtFromDisplayName.AllowNegatives = False
         Me.txtFromDisplayName.AllowZeros = False
-        Me.txtFromDisplayName.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtFromDisplayName.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtFromDisplayName.IgnoreAddNew = True
         Me.txtFromDisplayName.IgnoreEdit = True
         Me.txtFromDisplayName.IgnoreSave = True
@@ -200,7 +200,7 @@ Partial Class frmApSystem
         Me.txtFromEmailAddress.AllowDecimals = False
         Me.txtFromEmailAddress.AllowNegatives = False
         Me.txtFromEmailAddress.AllowZeros = False
-        Me.txtFromEmailAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtFromEmailAddress.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtFromEmailAddress.EditType = JalnoRen.SasControls.EditTypes.Email
         Me.txtFromEmailAddress.IgnoreAddNew = True
         Me.txtFromEmailAddress.IgnoreEdit = True
@@ -232,8 +232,8 @@ Partial Class frmApSystem
         '
         'txtRequisitionPrefix
         '
-        Me.txtRequisitionPrefix.DataFieldName = JalnoRen.NortaNix.SU.Fields.tblApSystemFiles_RequisitionPrefix
-        Me.txtRequisitionPrefix.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtRequisitionPrefix.DataFieldName = NortaNix.SU.Fields.tblApSystemFiles_RequisitionPrefix
+        Me.txtRequisitionPrefix.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtRequisitionPrefix.IgnoreAddNew = True
         Me.txtRequisitionPrefix.IgnoreEdit = True
         Me.txtRequisitionPrefix.IgnoreSave = True
@@ -257,8 +257,8 @@ Partial Class frmApSystem
         Me.txtRequisitionLength.AllowDecimals = False
         Me.txtRequisitionLength.AllowNegatives = False
         Me.txtRequisitionLength.AllowZeros = False
-        Me.txtRequisitionLength.DataFieldName = JalnoRen.NortaNix.SU.Fields.tblApSystemFiles_RequisitionLength
-        Me.txtRequisitionLength.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtRequisitionLength.DataFieldName = NortaNix.SU.Fields.tblApSystemFiles_RequisitionLength
+        Me.txtRequisitionLength.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtRequisitionLength.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtRequisitionLength.IgnoreAddNew = True
         Me.txtRequisitionLength.IgnoreEdit = True
@@ -292,8 +292,8 @@ Partial Class frmApSystem
         '
         'txtPurchaseOrderPrefix
         '
-        Me.txtPurchaseOrderPrefix.DataFieldName = JalnoRen.NortaNix.SU.Fields.tblApSystemFiles_PurchaseOrderPrefix
-        Me.txtPurchaseOrderPrefix.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtPurchaseOrderPrefix.DataFieldName = NortaNix.SU.Fields.tblApSystemFiles_PurchaseOrderPrefix
+        Me.txtPurchaseOrderPrefix.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtPurchaseOrderPrefix.IgnoreAddNew = True
         Me.txtPurchaseOrderPrefix.IgnoreEdit = True
         Me.txtPurchaseOrderPrefix.IgnoreSave = True
@@ -317,8 +317,8 @@ Partial Class frmApSystem
         Me.txtPurchaseOrderLength.AllowDecimals = False
         Me.txtPurchaseOrderLength.AllowNegatives = False
         Me.txtPurchaseOrderLength.AllowZeros = False
-        Me.txtPurchaseOrderLength.DataFieldName = JalnoRen.NortaNix.SU.Fields.tblApSystemFiles_PurchaseOrderLength
-        Me.txtPurchaseOrderLength.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtPurchaseOrderLength.DataFieldName = NortaNix.SU.Fields.tblApSystemFiles_PurchaseOrderLength
+        Me.txtPurchaseOrderLength.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtPurchaseOrderLength.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtPurchaseOrderLength.IgnoreAddNew = True
         Me.txtPurchaseOrderLength.IgnoreEdit = True
@@ -342,7 +342,7 @@ Partial Class frmApSystem
         'txtInventoryAmount
         '
         Me.txtInventoryAmount.AllowNegatives = False
-        Me.txtInventoryAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.txtInventoryAmount.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.txtInventoryAmount.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtInventoryAmount.IgnoreAddNew = True
         Me.txtInventoryAmount.IgnoreEdit = True
@@ -366,7 +366,7 @@ Partial Class frmApSystem
         Appearance198.TextHAlignAsString = "Left"
         Appearance198.TextVAlignAsString = "Middle"
         Me.chkPoSameAsReq.Appearance = Appearance198
-        Me.chkPoSameAsReq.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.chkPoSameAsReq.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.chkPoSameAsReq.IgnoreAddNew = True
         Me.chkPoSameAsReq.IgnoreEdit = True
         Me.chkPoSameAsReq.IgnoreSave = True
@@ -384,7 +384,7 @@ Partial Class frmApSystem
         Appearance199.TextHAlignAsString = "Left"
         Appearance199.TextVAlignAsString = "Middle"
         Me.chkAutocalculateTotal.Appearance = Appearance199
-        Me.chkAutocalculateTotal.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.chkAutocalculateTotal.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.chkAutocalculateTotal.IgnoreAddNew = True
         Me.chkAutocalculateTotal.IgnoreEdit = True
         Me.chkAutocalculateTotal.IgnoreSave = True
@@ -402,7 +402,7 @@ Partial Class frmApSystem
         Appearance200.TextHAlignAsString = "Left"
         Appearance200.TextVAlignAsString = "Middle"
         Me.chkAutoCreatePo.Appearance = Appearance200
-        Me.chkAutoCreatePo.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.chkAutoCreatePo.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.chkAutoCreatePo.IgnoreAddNew = True
         Me.chkAutoCreatePo.IgnoreEdit = True
         Me.chkAutoCreatePo.IgnoreSave = True
@@ -420,7 +420,7 @@ Partial Class frmApSystem
         Appearance201.TextHAlignAsString = "Left"
         Appearance201.TextVAlignAsString = "Middle"
         Me.chkPosOverBudget.Appearance = Appearance201
-        Me.chkPosOverBudget.DataTableName = JalnoRen.NortaNix.SU.Tables.tblApSystemFiles
+        Me.chkPosOverBudget.DataTableName = NortaNix.SU.Tables.tblApSystemFiles
         Me.chkPosOverBudget.IgnoreAddNew = True
         Me.chkPosOverBudget.IgnoreEdit = True
         Me.chkPosOverBudget.IgnoreSave = True
@@ -438,7 +438,7 @@ Partial Class frmApSystem
         Me.ClientSize = New System.Drawing.Size(784, 497)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmApSystem"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.spSelectApSystemFiles
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.spSelectApSystemFiles
         Me.ShowRepeatBar = False
         Me.Text = "Accounts Payable System File"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

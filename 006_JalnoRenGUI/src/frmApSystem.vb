@@ -4,8 +4,8 @@ Imports System
 Imports JalnoRen.Data
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 Imports System.Data.SqlClient
 
 ''' <summary>

@@ -1,5 +1,5 @@
 Imports JalnoRen.Business
-Imports JalnoRen.GUI.NortaNix
+Imports NortaNix
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmApVendorGroups
@@ -126,12 +126,12 @@ Partial Class frmApVendorGroups
         '
         'grdVendorsVendorGroups
         '
-        Me.grdVendorsVendorGroups.AdditionalSelectInfo = JalnoRen.GUI.NortaNix.SU.AdditionalSelectInfo.RecordsWithGroup
+        Me.grdVendorsVendorGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.RecordsWithGroup
         Me.grdVendorsVendorGroups.AllowFiltering = True
         Me.grdVendorsVendorGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdVendorsVendorGroups.DataTableName = JalnoRen.GUI.NortaNix.SU.Tables.Vendors
+        Me.grdVendorsVendorGroups.DataTableName = NortaNix.SU.Tables.Vendors
         Me.grdVendorsVendorGroups.Editable = JalnoRen.SasControls.GridEditOptions.ValueFields
         Me.grdVendorsVendorGroups.ImageList = Me.imgList
         Me.grdVendorsVendorGroups.Location = New System.Drawing.Point(0, 27)
@@ -148,8 +148,8 @@ Partial Class frmApVendorGroups
         '
         'txtVendorGroupDescription
         '
-        Me.txtVendorGroupDescription.DataFieldName = JalnoRen.GUI.NortaNix.SU.Fields.VendorGroupDescription
-        Me.txtVendorGroupDescription.DataTableName = JalnoRen.GUI.NortaNix.SU.Tables.VendorGroups
+        Me.txtVendorGroupDescription.DataFieldName = NortaNix.SU.Fields.VendorGroupDescription
+        Me.txtVendorGroupDescription.DataTableName = NortaNix.SU.Tables.VendorGroups
         Me.txtVendorGroupDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtVendorGroupDescription.LabelText = "Vendor Group Description"
         Me.txtVendorGroupDescription.Location = New System.Drawing.Point(8, 38)
@@ -167,8 +167,8 @@ Partial Class frmApVendorGroups
         'txtVendorGroupID
         '
         Me.txtVendorGroupID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtVendorGroupID.DataFieldName = JalnoRen.GUI.NortaNix.SU.Fields.VendorGroupId
-        Me.txtVendorGroupID.DataTableName = JalnoRen.GUI.NortaNix.SU.Tables.VendorGroups
+        Me.txtVendorGroupID.DataFieldName = NortaNix.SU.Fields.VendorGroupId
+        Me.txtVendorGroupID.DataTableName = NortaNix.SU.Tables.VendorGroups
         Me.txtVendorGroupID.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtVendorGroupID.IDColumn = True
         Me.txtVendorGroupID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -191,12 +191,12 @@ Partial Class frmApVendorGroups
         Me.BusLayer = AccountsPayable2
         Me.ClientSize = New System.Drawing.Size(680, 455)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.GUI.NortaNix.SU.Fields.VendorGroupDescription
-        Me.IdFieldName = JalnoRen.GUI.NortaNix.SU.Fields.VendorGroupId
-        Me.KeyFieldName = JalnoRen.GUI.NortaNix.SU.Fields.VendorGroupNumber
+        Me.DescriptionFieldName = NortaNix.SU.Fields.VendorGroupDescription
+        Me.IdFieldName = NortaNix.SU.Fields.VendorGroupId
+        Me.KeyFieldName = NortaNix.SU.Fields.VendorGroupNumber
         Me.Name = "frmApVendorGroups"
-        Me.ProcedureSearch = JalnoRen.GUI.NortaNix.SU.Procedures.Search.AcctPayableSearchVendorGroups
-        Me.ProcedureSelect = JalnoRen.GUI.NortaNix.SU.Procedures.Select.AcctPayableSelectVendorGroup
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.AcctPayableSearchVendorGroups
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.AcctPayableSelectVendorGroup
         Me.SearchCaption = "Vendor Group Search"
         Me.Text = "Vendor Groups"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,6 +1,6 @@
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.GUI.NortaNix
+Imports NortaNix
 
 ' The CLSCompliant attribute here is a little misleading.  It actually 
 ' allows the Windows.Form heritance to compile since it contains a 

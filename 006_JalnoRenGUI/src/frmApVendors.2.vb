@@ -6,10 +6,10 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinEditors
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasDatabase
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class frmApVendors
     Inherits frmApMaint

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class frmApVendors
     Inherits JalnoRen.GUI.frmApMaint

@@ -230,9 +230,9 @@ Partial Class frmApVendors
         '
         'txtContactPerson
         '
-        Me.txtContactPerson.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtContactPerson.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
-        Me.txtContactPerson.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtContactPerson.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtContactPerson.DataFieldName = NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
+        Me.txtContactPerson.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtContactPerson.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtContactPerson.LabelText = "Contact Person"
         Me.txtContactPerson.Location = New System.Drawing.Point(10, 282)
@@ -247,9 +247,9 @@ Partial Class frmApVendors
         '
         'txtAttention
         '
-        Me.txtAttention.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtAttention.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_Attention
-        Me.txtAttention.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtAttention.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtAttention.DataFieldName = NortaNix.SU.Fields.ent_Attention
+        Me.txtAttention.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtAttention.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAttention.LabelText = "Attention"
         Me.txtAttention.Location = New System.Drawing.Point(10, 36)
@@ -264,9 +264,9 @@ Partial Class frmApVendors
         '
         'txtInternetAddress
         '
-        Me.txtInternetAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtInternetAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_InternetAddress
-        Me.txtInternetAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtInternetAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtInternetAddress.DataFieldName = NortaNix.SU.Fields.vnd_InternetAddress
+        Me.txtInternetAddress.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtInternetAddress.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtInternetAddress.LabelText = "Internet Address"
         Me.txtInternetAddress.Location = New System.Drawing.Point(10, 260)
@@ -282,9 +282,9 @@ Partial Class frmApVendors
         '
         'txtPostalCode
         '
-        Me.txtPostalCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtPostalCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_PostalCode
-        Me.txtPostalCode.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPostalCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtPostalCode.DataFieldName = NortaNix.SU.Fields.adr_PostalCode
+        Me.txtPostalCode.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPostalCode.EditType = JalnoRen.SasControls.EditTypes.Postal
         Me.txtPostalCode.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPostalCode.LabelText = "Zip Code"
@@ -300,9 +300,9 @@ Partial Class frmApVendors
         '
         'txtFaxNumber
         '
-        Me.txtFaxNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtFaxNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_FaxNumber
-        Me.txtFaxNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtFaxNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtFaxNumber.DataFieldName = NortaNix.SU.Fields.ent_FaxNumber
+        Me.txtFaxNumber.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtFaxNumber.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtFaxNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFaxNumber.LabelText = "Fax Number"
@@ -318,9 +318,9 @@ Partial Class frmApVendors
         '
         'txtPhoneNumber2
         '
-        Me.txtPhoneNumber2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtPhoneNumber2.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber2
-        Me.txtPhoneNumber2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPhoneNumber2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtPhoneNumber2.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber2
+        Me.txtPhoneNumber2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPhoneNumber2.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPhoneNumber2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPhoneNumber2.LabelText = "Phone Number 2"
@@ -336,9 +336,9 @@ Partial Class frmApVendors
         '
         'txtCountry
         '
-        Me.txtCountry.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtCountry.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_CountryLkUp_Key
-        Me.txtCountry.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtCountry.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtCountry.DataFieldName = NortaNix.SU.Fields.adr_CountryLkUp_Key
+        Me.txtCountry.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtCountry.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCountry.LabelText = "Country"
         Me.txtCountry.Location = New System.Drawing.Point(10, 170)
@@ -354,9 +354,9 @@ Partial Class frmApVendors
         '
         'txtPhoneNumber1
         '
-        Me.txtPhoneNumber1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtPhoneNumber1.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber1
-        Me.txtPhoneNumber1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPhoneNumber1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtPhoneNumber1.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber1
+        Me.txtPhoneNumber1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPhoneNumber1.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPhoneNumber1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPhoneNumber1.LabelText = "Phone Number 1"
@@ -372,9 +372,9 @@ Partial Class frmApVendors
         '
         'txtAddress1
         '
-        Me.txtAddress1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtAddress1.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address1
-        Me.txtAddress1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtAddress1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtAddress1.DataFieldName = NortaNix.SU.Fields.adr_Address1
+        Me.txtAddress1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtAddress1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAddress1.LabelText = "Address 1"
         Me.txtAddress1.Location = New System.Drawing.Point(10, 58)
@@ -389,9 +389,9 @@ Partial Class frmApVendors
         '
         'txtState
         '
-        Me.txtState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtState.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_State
-        Me.txtState.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtState.DataFieldName = NortaNix.SU.Fields.adr_State
+        Me.txtState.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtState.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtState.LabelText = "State/Province"
         Me.txtState.Location = New System.Drawing.Point(10, 124)
@@ -407,9 +407,9 @@ Partial Class frmApVendors
         '
         'txtAddress2
         '
-        Me.txtAddress2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtAddress2.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address2
-        Me.txtAddress2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtAddress2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtAddress2.DataFieldName = NortaNix.SU.Fields.adr_Address2
+        Me.txtAddress2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtAddress2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAddress2.LabelText = "Address 2"
         Me.txtAddress2.Location = New System.Drawing.Point(10, 80)
@@ -424,9 +424,9 @@ Partial Class frmApVendors
         '
         'txtCity
         '
-        Me.txtCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_City
-        Me.txtCity.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtCity.DataFieldName = NortaNix.SU.Fields.adr_City
+        Me.txtCity.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCity.LabelText = "City"
         Me.txtCity.Location = New System.Drawing.Point(10, 102)
@@ -492,9 +492,9 @@ Partial Class frmApVendors
         '
         'txtPoInternetAddress
         '
-        Me.txtPoInternetAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoInternetAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_InternetAddress
-        Me.txtPoInternetAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoInternetAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoInternetAddress.DataFieldName = NortaNix.SU.Fields.vnd_InternetAddress
+        Me.txtPoInternetAddress.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoInternetAddress.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoInternetAddress.LabelText = "Internet Address"
         Me.txtPoInternetAddress.Location = New System.Drawing.Point(10, 229)
@@ -510,9 +510,9 @@ Partial Class frmApVendors
         '
         'txtPoContactPerson
         '
-        Me.txtPoContactPerson.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoContactPerson.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
-        Me.txtPoContactPerson.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoContactPerson.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoContactPerson.DataFieldName = NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
+        Me.txtPoContactPerson.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoContactPerson.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoContactPerson.LabelText = "Contact Person"
         Me.txtPoContactPerson.Location = New System.Drawing.Point(10, 251)
@@ -527,9 +527,9 @@ Partial Class frmApVendors
         '
         'txtPoAttention
         '
-        Me.txtPoAttention.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoAttention.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_Attention
-        Me.txtPoAttention.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoAttention.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoAttention.DataFieldName = NortaNix.SU.Fields.ent_Attention
+        Me.txtPoAttention.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoAttention.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoAttention.LabelText = "Attention"
         Me.txtPoAttention.Location = New System.Drawing.Point(10, 5)
@@ -544,9 +544,9 @@ Partial Class frmApVendors
         '
         'txtPoCountry
         '
-        Me.txtPoCountry.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoCountry.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_CountryLkUp_Key
-        Me.txtPoCountry.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoCountry.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoCountry.DataFieldName = NortaNix.SU.Fields.adr_CountryLkUp_Key
+        Me.txtPoCountry.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoCountry.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoCountry.LabelText = "Country"
         Me.txtPoCountry.Location = New System.Drawing.Point(10, 139)
@@ -562,9 +562,9 @@ Partial Class frmApVendors
         '
         'txtPoAddress1
         '
-        Me.txtPoAddress1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoAddress1.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address1
-        Me.txtPoAddress1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoAddress1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoAddress1.DataFieldName = NortaNix.SU.Fields.adr_Address1
+        Me.txtPoAddress1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoAddress1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoAddress1.LabelText = "Address 1"
         Me.txtPoAddress1.Location = New System.Drawing.Point(10, 27)
@@ -579,9 +579,9 @@ Partial Class frmApVendors
         '
         'txtPoAddress2
         '
-        Me.txtPoAddress2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoAddress2.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address2
-        Me.txtPoAddress2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoAddress2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoAddress2.DataFieldName = NortaNix.SU.Fields.adr_Address2
+        Me.txtPoAddress2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoAddress2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoAddress2.LabelText = "Address 2"
         Me.txtPoAddress2.Location = New System.Drawing.Point(10, 49)
@@ -596,9 +596,9 @@ Partial Class frmApVendors
         '
         'txtPoCity
         '
-        Me.txtPoCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_City
-        Me.txtPoCity.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoCity.DataFieldName = NortaNix.SU.Fields.adr_City
+        Me.txtPoCity.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoCity.LabelText = "City"
         Me.txtPoCity.Location = New System.Drawing.Point(10, 71)
@@ -613,9 +613,9 @@ Partial Class frmApVendors
         '
         'txtPoState
         '
-        Me.txtPoState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoState.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_State
-        Me.txtPoState.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoState.DataFieldName = NortaNix.SU.Fields.adr_State
+        Me.txtPoState.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoState.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoState.LabelText = "State/Province"
         Me.txtPoState.Location = New System.Drawing.Point(10, 93)
@@ -631,9 +631,9 @@ Partial Class frmApVendors
         '
         'txtPoPhoneNumber1
         '
-        Me.txtPoPhoneNumber1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoPhoneNumber1.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber1
-        Me.txtPoPhoneNumber1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoPhoneNumber1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoPhoneNumber1.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber1
+        Me.txtPoPhoneNumber1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoPhoneNumber1.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPoPhoneNumber1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoPhoneNumber1.LabelText = "Phone Number 1"
@@ -649,9 +649,9 @@ Partial Class frmApVendors
         '
         'txtPoPhoneNumber2
         '
-        Me.txtPoPhoneNumber2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoPhoneNumber2.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber2
-        Me.txtPoPhoneNumber2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoPhoneNumber2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoPhoneNumber2.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber2
+        Me.txtPoPhoneNumber2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoPhoneNumber2.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPoPhoneNumber2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoPhoneNumber2.LabelText = "Phone Number 2"
@@ -667,9 +667,9 @@ Partial Class frmApVendors
         '
         'txtPoFaxNumber
         '
-        Me.txtPoFaxNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoFaxNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_FaxNumber
-        Me.txtPoFaxNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoFaxNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoFaxNumber.DataFieldName = NortaNix.SU.Fields.ent_FaxNumber
+        Me.txtPoFaxNumber.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoFaxNumber.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPoFaxNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoFaxNumber.LabelText = "Fax Number"
@@ -685,9 +685,9 @@ Partial Class frmApVendors
         '
         'txtPoZip
         '
-        Me.txtPoZip.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.POOriginalData
-        Me.txtPoZip.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_PostalCode
-        Me.txtPoZip.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtPoZip.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.POOriginalData
+        Me.txtPoZip.DataFieldName = NortaNix.SU.Fields.adr_PostalCode
+        Me.txtPoZip.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtPoZip.EditType = JalnoRen.SasControls.EditTypes.Postal
         Me.txtPoZip.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPoZip.LabelText = "Zip Code"
@@ -754,9 +754,9 @@ Partial Class frmApVendors
         '
         'txtTaxInternet
         '
-        Me.txtTaxInternet.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxInternet.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_InternetAddress
-        Me.txtTaxInternet.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxInternet.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxInternet.DataFieldName = NortaNix.SU.Fields.vnd_InternetAddress
+        Me.txtTaxInternet.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxInternet.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxInternet.LabelText = "Internet Address"
         Me.txtTaxInternet.Location = New System.Drawing.Point(10, 229)
@@ -772,9 +772,9 @@ Partial Class frmApVendors
         '
         'txtTaxContact
         '
-        Me.txtTaxContact.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxContact.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
-        Me.txtTaxContact.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxContact.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxContact.DataFieldName = NortaNix.SU.Fields.vnd_ContactPersonLegalBusinessName
+        Me.txtTaxContact.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxContact.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxContact.LabelText = "Contact Person"
         Me.txtTaxContact.Location = New System.Drawing.Point(10, 251)
@@ -789,9 +789,9 @@ Partial Class frmApVendors
         '
         'txtTaxAttention
         '
-        Me.txtTaxAttention.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxAttention.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_Attention
-        Me.txtTaxAttention.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxAttention.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxAttention.DataFieldName = NortaNix.SU.Fields.ent_Attention
+        Me.txtTaxAttention.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxAttention.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxAttention.LabelText = "Attention"
         Me.txtTaxAttention.Location = New System.Drawing.Point(10, 5)
@@ -806,9 +806,9 @@ Partial Class frmApVendors
         '
         'txtTaxCountry
         '
-        Me.txtTaxCountry.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxCountry.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_CountryLkUp_Key
-        Me.txtTaxCountry.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxCountry.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxCountry.DataFieldName = NortaNix.SU.Fields.adr_CountryLkUp_Key
+        Me.txtTaxCountry.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxCountry.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxCountry.LabelText = "Country"
         Me.txtTaxCountry.Location = New System.Drawing.Point(10, 139)
@@ -824,9 +824,9 @@ Partial Class frmApVendors
         '
         'txtTaxAddress1
         '
-        Me.txtTaxAddress1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxAddress1.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address1
-        Me.txtTaxAddress1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxAddress1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxAddress1.DataFieldName = NortaNix.SU.Fields.adr_Address1
+        Me.txtTaxAddress1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxAddress1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxAddress1.LabelText = "Address 1"
         Me.txtTaxAddress1.Location = New System.Drawing.Point(10, 27)
@@ -841,9 +841,9 @@ Partial Class frmApVendors
         '
         'txtTaxAddress2
         '
-        Me.txtTaxAddress2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxAddress2.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_Address2
-        Me.txtTaxAddress2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxAddress2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxAddress2.DataFieldName = NortaNix.SU.Fields.adr_Address2
+        Me.txtTaxAddress2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxAddress2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxAddress2.LabelText = "Address 2"
         Me.txtTaxAddress2.Location = New System.Drawing.Point(10, 49)
@@ -858,9 +858,9 @@ Partial Class frmApVendors
         '
         'txtTaxCity
         '
-        Me.txtTaxCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_City
-        Me.txtTaxCity.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxCity.DataFieldName = NortaNix.SU.Fields.adr_City
+        Me.txtTaxCity.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxCity.LabelText = "City"
         Me.txtTaxCity.Location = New System.Drawing.Point(10, 71)
@@ -875,9 +875,9 @@ Partial Class frmApVendors
         '
         'txtTaxState
         '
-        Me.txtTaxState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxState.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_State
-        Me.txtTaxState.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxState.DataFieldName = NortaNix.SU.Fields.adr_State
+        Me.txtTaxState.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxState.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxState.LabelText = "State/Province"
         Me.txtTaxState.Location = New System.Drawing.Point(10, 93)
@@ -893,9 +893,9 @@ Partial Class frmApVendors
         '
         'txtTaxPhone1
         '
-        Me.txtTaxPhone1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxPhone1.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber1
-        Me.txtTaxPhone1.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxPhone1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxPhone1.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber1
+        Me.txtTaxPhone1.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxPhone1.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtTaxPhone1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxPhone1.LabelText = "Phone Number 1"
@@ -911,9 +911,9 @@ Partial Class frmApVendors
         '
         'txtTaxPhone2
         '
-        Me.txtTaxPhone2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxPhone2.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_MainPhoneNumber2
-        Me.txtTaxPhone2.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxPhone2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxPhone2.DataFieldName = NortaNix.SU.Fields.ent_MainPhoneNumber2
+        Me.txtTaxPhone2.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxPhone2.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtTaxPhone2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxPhone2.LabelText = "Phone Number 2"
@@ -929,9 +929,9 @@ Partial Class frmApVendors
         '
         'txtTaxFax
         '
-        Me.txtTaxFax.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxFax.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_FaxNumber
-        Me.txtTaxFax.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxFax.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxFax.DataFieldName = NortaNix.SU.Fields.ent_FaxNumber
+        Me.txtTaxFax.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxFax.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtTaxFax.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxFax.LabelText = "Fax Number"
@@ -947,9 +947,9 @@ Partial Class frmApVendors
         '
         'txtTaxZip
         '
-        Me.txtTaxZip.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Tax
-        Me.txtTaxZip.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_PostalCode
-        Me.txtTaxZip.DataTableName = JalnoRen.NortaNix.SU.Tables.Vendor
+        Me.txtTaxZip.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Tax
+        Me.txtTaxZip.DataFieldName = NortaNix.SU.Fields.adr_PostalCode
+        Me.txtTaxZip.DataTableName = NortaNix.SU.Tables.Vendor
         Me.txtTaxZip.EditType = JalnoRen.SasControls.EditTypes.Postal
         Me.txtTaxZip.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxZip.LabelText = "Zip Code"
@@ -1073,8 +1073,8 @@ Partial Class frmApVendors
         'txtVendorID
         '
         Me.txtVendorID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtVendorID.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_ID
-        Me.txtVendorID.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtVendorID.DataFieldName = NortaNix.SU.Fields.vnd_ID
+        Me.txtVendorID.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtVendorID.EditType = JalnoRen.SasControls.EditTypes.ID
         Me.txtVendorID.IDColumn = True
         Me.txtVendorID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1093,8 +1093,8 @@ Partial Class frmApVendors
         '
         'txtSuffixLkUpKey
         '
-        Me.txtSuffixLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_SuffixLkUp_Key
-        Me.txtSuffixLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtSuffixLkUpKey.DataFieldName = NortaNix.SU.Fields.vnd_SuffixLkUp_Key
+        Me.txtSuffixLkUpKey.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtSuffixLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSuffixLkUpKey.LabelText = "Suffix"
         Me.txtSuffixLkUpKey.Location = New System.Drawing.Point(597, 67)
@@ -1109,13 +1109,13 @@ Partial Class frmApVendors
         '
         'chkActive
         '
-        Me.chkActive.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.chkActive.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
         Appearance69.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance69.TextHAlignAsString = "Left"
         Appearance69.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance69
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_ActiveInactive
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.ent_ActiveInactive
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.chkActive.Location = New System.Drawing.Point(326, 22)
         Me.chkActive.Name = "chkActive"
         Me.chkActive.SasForm = Me
@@ -1127,8 +1127,8 @@ Partial Class frmApVendors
         '
         'txtFirstName
         '
-        Me.txtFirstName.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_FirstName
-        Me.txtFirstName.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtFirstName.DataFieldName = NortaNix.SU.Fields.vnd_FirstName
+        Me.txtFirstName.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtFirstName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFirstName.LabelText = "First Name"
         Me.txtFirstName.Location = New System.Drawing.Point(12, 90)
@@ -1143,8 +1143,8 @@ Partial Class frmApVendors
         '
         'txtPrefix
         '
-        Me.txtPrefix.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_PrefixLkUp_Key
-        Me.txtPrefix.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtPrefix.DataFieldName = NortaNix.SU.Fields.vnd_PrefixLkUp_Key
+        Me.txtPrefix.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtPrefix.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPrefix.LabelText = "Prefix"
         Me.txtPrefix.Location = New System.Drawing.Point(395, 68)
@@ -1159,8 +1159,8 @@ Partial Class frmApVendors
         '
         'txtLastName
         '
-        Me.txtLastName.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_LastName
-        Me.txtLastName.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtLastName.DataFieldName = NortaNix.SU.Fields.vnd_LastName
+        Me.txtLastName.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtLastName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLastName.LabelText = "Last Name"
         Me.txtLastName.Location = New System.Drawing.Point(12, 68)
@@ -1176,8 +1176,8 @@ Partial Class frmApVendors
         '
         'txtMiddleName
         '
-        Me.txtMiddleName.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_MiddleName
-        Me.txtMiddleName.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtMiddleName.DataFieldName = NortaNix.SU.Fields.vnd_MiddleName
+        Me.txtMiddleName.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtMiddleName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMiddleName.LabelText = "Middle Name"
         Me.txtMiddleName.Location = New System.Drawing.Point(395, 91)
@@ -1192,8 +1192,8 @@ Partial Class frmApVendors
         '
         'txtLegalBusinessName
         '
-        Me.txtLegalBusinessName.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_LegalBusinessName
-        Me.txtLegalBusinessName.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtLegalBusinessName.DataFieldName = NortaNix.SU.Fields.vnd_LegalBusinessName
+        Me.txtLegalBusinessName.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtLegalBusinessName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLegalBusinessName.LabelText = "Legal Business Name"
         Me.txtLegalBusinessName.Location = New System.Drawing.Point(12, 46)
@@ -1209,8 +1209,8 @@ Partial Class frmApVendors
         '
         'grdEmail
         '
-        Me.grdEmail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.grdEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorEmailAddressView
+        Me.grdEmail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.grdEmail.DataTableName = NortaNix.SU.Tables.VendorEmailAddressView
         Me.grdEmail.DataView = Nothing
         Me.grdEmail.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmail.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.Child
@@ -1294,8 +1294,8 @@ Partial Class frmApVendors
         '
         'txtPrintLocation
         '
-        Me.txtPrintLocation.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_PrintLocationLkUp_Key
-        Me.txtPrintLocation.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtPrintLocation.DataFieldName = NortaNix.SU.Fields.vnd_PrintLocationLkUp_Key
+        Me.txtPrintLocation.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtPrintLocation.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPrintLocation.LabelText = "Print Location"
         Me.txtPrintLocation.Location = New System.Drawing.Point(11, 110)
@@ -1313,8 +1313,8 @@ Partial Class frmApVendors
         Appearance55.TextHAlignAsString = "Left"
         Appearance55.TextVAlignAsString = "Middle"
         Me.chkTaxExempt.Appearance = Appearance55
-        Me.chkTaxExempt.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_TaxExempt
-        Me.chkTaxExempt.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.chkTaxExempt.DataFieldName = NortaNix.SU.Fields.vnd_TaxExempt
+        Me.chkTaxExempt.DataTableName = NortaNix.SU.Tables.VendorView
         Me.chkTaxExempt.Location = New System.Drawing.Point(445, 36)
         Me.chkTaxExempt.Name = "chkTaxExempt"
         Me.chkTaxExempt.SasForm = Me
@@ -1326,8 +1326,8 @@ Partial Class frmApVendors
         '
         'txtW9ReceivedDate
         '
-        Me.txtW9ReceivedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_W9ReceivedDate
-        Me.txtW9ReceivedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtW9ReceivedDate.DataFieldName = NortaNix.SU.Fields.vnd_W9ReceivedDate
+        Me.txtW9ReceivedDate.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtW9ReceivedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtW9ReceivedDate.LabelText = "W9 Received Date"
         Me.txtW9ReceivedDate.Location = New System.Drawing.Point(445, 81)
@@ -1341,8 +1341,8 @@ Partial Class frmApVendors
         '
         'txtW9SentDate
         '
-        Me.txtW9SentDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_W9SentDate
-        Me.txtW9SentDate.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtW9SentDate.DataFieldName = NortaNix.SU.Fields.vnd_W9SentDate
+        Me.txtW9SentDate.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtW9SentDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtW9SentDate.LabelText = "W9 Sent Date"
         Me.txtW9SentDate.Location = New System.Drawing.Point(445, 58)
@@ -1356,9 +1356,9 @@ Partial Class frmApVendors
         '
         'txtSalesTaxID
         '
-        Me.txtSalesTaxID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtSalesTaxID.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_SalesTaxID
-        Me.txtSalesTaxID.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.txtSalesTaxID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtSalesTaxID.DataFieldName = NortaNix.SU.Fields.ent_SalesTaxID
+        Me.txtSalesTaxID.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.txtSalesTaxID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSalesTaxID.LabelText = "Sales Tax ID"
         Me.txtSalesTaxID.Location = New System.Drawing.Point(445, 104)
@@ -1373,8 +1373,8 @@ Partial Class frmApVendors
         '
         'txt1099Box
         '
-        Me.txt1099Box.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_1099Box
-        Me.txt1099Box.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txt1099Box.DataFieldName = NortaNix.SU.Fields.vnd_1099Box
+        Me.txt1099Box.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txt1099Box.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txt1099Box.LabelText = "Federal Form Box ID"
         Me.txt1099Box.Location = New System.Drawing.Point(11, 60)
@@ -1394,8 +1394,8 @@ Partial Class frmApVendors
         Appearance59.TextHAlignAsString = "Left"
         Appearance59.TextVAlignAsString = "Middle"
         Me.chk1099.Appearance = Appearance59
-        Me.chk1099.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_1099
-        Me.chk1099.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.chk1099.DataFieldName = NortaNix.SU.Fields.vnd_1099
+        Me.chk1099.DataTableName = NortaNix.SU.Tables.VendorView
         Me.chk1099.Location = New System.Drawing.Point(445, 14)
         Me.chk1099.Name = "chk1099"
         Me.chk1099.SasForm = Me
@@ -1407,8 +1407,8 @@ Partial Class frmApVendors
         '
         'txtFederalIDType
         '
-        Me.txtFederalIDType.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_FederalIDTypeLkUp_Key
-        Me.txtFederalIDType.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtFederalIDType.DataFieldName = NortaNix.SU.Fields.vnd_FederalIDTypeLkUp_Key
+        Me.txtFederalIDType.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtFederalIDType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFederalIDType.LabelText = "Federal ID Type"
         Me.txtFederalIDType.Location = New System.Drawing.Point(11, 14)
@@ -1423,8 +1423,8 @@ Partial Class frmApVendors
         '
         'txtFederalID
         '
-        Me.txtFederalID.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_FederalID
-        Me.txtFederalID.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtFederalID.DataFieldName = NortaNix.SU.Fields.vnd_FederalID
+        Me.txtFederalID.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtFederalID.EditType = JalnoRen.SasControls.EditTypes.ID
         Me.txtFederalID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFederalID.LabelText = "Federal ID"
@@ -1440,8 +1440,8 @@ Partial Class frmApVendors
         '
         'txtAdditionalRecipientName
         '
-        Me.txtAdditionalRecipientName.DataFieldName = JalnoRen.NortaNix.SU.Fields.adr_ContactPerson
-        Me.txtAdditionalRecipientName.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtAdditionalRecipientName.DataFieldName = NortaNix.SU.Fields.adr_ContactPerson
+        Me.txtAdditionalRecipientName.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtAdditionalRecipientName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAdditionalRecipientName.LabelText = "Additional Recipient Name"
         Me.txtAdditionalRecipientName.Location = New System.Drawing.Point(11, 84)
@@ -1501,11 +1501,11 @@ Partial Class frmApVendors
         '
         'grdComments
         '
-        Me.grdComments.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.grdComments.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
         Me.grdComments.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdComments.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorCustomFields
+        Me.grdComments.DataTableName = NortaNix.SU.Tables.VendorCustomFields
         Me.grdComments.DataView = Nothing
         Me.grdComments.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.Child
         Me.grdComments.HeadersVisible = False
@@ -1518,9 +1518,9 @@ Partial Class frmApVendors
         '
         'txtCustomerID
         '
-        Me.txtCustomerID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtCustomerID.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_CustomerId
-        Me.txtCustomerID.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.txtCustomerID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtCustomerID.DataFieldName = NortaNix.SU.Fields.ent_CustomerId
+        Me.txtCustomerID.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.txtCustomerID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCustomerID.LabelText = "Customer ID"
         Me.txtCustomerID.Location = New System.Drawing.Point(11, 59)
@@ -1537,8 +1537,8 @@ Partial Class frmApVendors
         '
         Me.txtComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.txtComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.vnd_Comment
-        Me.txtComment.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorView
+        Me.txtComment.DataFieldName = NortaNix.SU.Fields.vnd_Comment
+        Me.txtComment.DataTableName = NortaNix.SU.Tables.VendorView
         Me.txtComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComment.LabelPosition = JalnoRen.SasControls.LabelPositions.Top
         Me.txtComment.LabelText = "Comments"
@@ -1556,9 +1556,9 @@ Partial Class frmApVendors
         '
         'txtLastCheckDate
         '
-        Me.txtLastCheckDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtLastCheckDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_LastCheckOutDate
-        Me.txtLastCheckDate.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.txtLastCheckDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtLastCheckDate.DataFieldName = NortaNix.SU.Fields.ent_LastCheckOutDate
+        Me.txtLastCheckDate.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.txtLastCheckDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLastCheckDate.LabelText = "Last Check Date"
         Me.txtLastCheckDate.Location = New System.Drawing.Point(11, 36)
@@ -1571,9 +1571,9 @@ Partial Class frmApVendors
         '
         'txtVendorDescription
         '
-        Me.txtVendorDescription.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtVendorDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_Description
-        Me.txtVendorDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.txtVendorDescription.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtVendorDescription.DataFieldName = NortaNix.SU.Fields.ent_Description
+        Me.txtVendorDescription.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.txtVendorDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtVendorDescription.LabelText = "Vendor Description"
         Me.txtVendorDescription.Location = New System.Drawing.Point(11, 14)
@@ -1608,8 +1608,8 @@ Partial Class frmApVendors
         'grdExpenseAccounts
         '
         Me.grdExpenseAccounts.AddBlankLine = True
-        Me.grdExpenseAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.grdExpenseAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.Accounts
+        Me.grdExpenseAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.grdExpenseAccounts.DataTableName = NortaNix.SU.Tables.Accounts
         Me.grdExpenseAccounts.DataView = Nothing
         Me.grdExpenseAccounts.DeleteButton = True
         Me.grdExpenseAccounts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -1623,8 +1623,8 @@ Partial Class frmApVendors
         '
         'grdVendorsVendorGroups
         '
-        Me.grdVendorsVendorGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.grdVendorsVendorGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.VendorXVendorGroups
+        Me.grdVendorsVendorGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.grdVendorsVendorGroups.DataTableName = NortaNix.SU.Tables.VendorXVendorGroups
         Me.grdVendorsVendorGroups.DataView = Nothing
         Me.grdVendorsVendorGroups.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdVendorsVendorGroups.Editable = JalnoRen.SasControls.GridEditOptions.AllowAllEdits
@@ -1660,11 +1660,11 @@ Partial Class frmApVendors
         '
         'chkAutomaticPayment
         '
-        Me.chkAutomaticPayment.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.chkAutomaticPayment.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
         Appearance49.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkAutomaticPayment.Appearance = Appearance49
-        Me.chkAutomaticPayment.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_AutomaticPayment
-        Me.chkAutomaticPayment.DataTableName = JalnoRen.NortaNix.SU.Tables.ENT_Entity
+        Me.chkAutomaticPayment.DataFieldName = NortaNix.SU.Fields.ent_AutomaticPayment
+        Me.chkAutomaticPayment.DataTableName = NortaNix.SU.Tables.ENT_Entity
         Me.chkAutomaticPayment.Location = New System.Drawing.Point(25, 26)
         Me.chkAutomaticPayment.Name = "chkAutomaticPayment"
         Me.chkAutomaticPayment.Size = New System.Drawing.Size(188, 20)
@@ -1674,11 +1674,11 @@ Partial Class frmApVendors
         '
         'chkDirectDeposit
         '
-        Me.chkDirectDeposit.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.chkDirectDeposit.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
         Appearance68.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkDirectDeposit.Appearance = Appearance68
-        Me.chkDirectDeposit.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_ActiveInactive
-        Me.chkDirectDeposit.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.chkDirectDeposit.DataFieldName = NortaNix.SU.Fields.ent_ActiveInactive
+        Me.chkDirectDeposit.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.chkDirectDeposit.Location = New System.Drawing.Point(25, 46)
         Me.chkDirectDeposit.Name = "chkDirectDeposit"
         Me.chkDirectDeposit.Size = New System.Drawing.Size(188, 20)
@@ -1701,9 +1701,9 @@ Partial Class frmApVendors
         '
         'txtAddenda
         '
-        Me.txtAddenda.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtAddenda.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_Addenda
-        Me.txtAddenda.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.txtAddenda.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtAddenda.DataFieldName = NortaNix.SU.Fields.ent_Addenda
+        Me.txtAddenda.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.txtAddenda.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAddenda.LabelText = "Addenda"
         Me.txtAddenda.Location = New System.Drawing.Point(5, 98)
@@ -1718,9 +1718,9 @@ Partial Class frmApVendors
         '
         'txtDirectDepositTransactionCodeLkUpKey
         '
-        Me.txtDirectDepositTransactionCodeLkUpKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtDirectDepositTransactionCodeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_DirectDepositTransCodeLkUp_Key
-        Me.txtDirectDepositTransactionCodeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.txtDirectDepositTransactionCodeLkUpKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtDirectDepositTransactionCodeLkUpKey.DataFieldName = NortaNix.SU.Fields.ent_DirectDepositTransCodeLkUp_Key
+        Me.txtDirectDepositTransactionCodeLkUpKey.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.txtDirectDepositTransactionCodeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDirectDepositTransactionCodeLkUpKey.LabelText = "Direct Deposit Transaction Code"
         Me.txtDirectDepositTransactionCodeLkUpKey.Location = New System.Drawing.Point(5, 26)
@@ -1735,9 +1735,9 @@ Partial Class frmApVendors
         '
         'txtStandardEntryClassCodeLkUpKey
         '
-        Me.txtStandardEntryClassCodeLkUpKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtStandardEntryClassCodeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ent_StandardEntryClassLkUp_Key
-        Me.txtStandardEntryClassCodeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.txtStandardEntryClassCodeLkUpKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtStandardEntryClassCodeLkUpKey.DataFieldName = NortaNix.SU.Fields.ent_StandardEntryClassLkUp_Key
+        Me.txtStandardEntryClassCodeLkUpKey.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.txtStandardEntryClassCodeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStandardEntryClassCodeLkUpKey.LabelText = "Standard Entry Class Code"
         Me.txtStandardEntryClassCodeLkUpKey.Location = New System.Drawing.Point(5, 74)
@@ -1752,9 +1752,9 @@ Partial Class frmApVendors
         '
         'txtDirectDepositBankKey
         '
-        Me.txtDirectDepositBankKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtDirectDepositBankKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DirectDeposit_Key
-        Me.txtDirectDepositBankKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.txtDirectDepositBankKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtDirectDepositBankKey.DataFieldName = NortaNix.SU.Fields.DirectDeposit_Key
+        Me.txtDirectDepositBankKey.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.txtDirectDepositBankKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDirectDepositBankKey.LabelText = "Direct Deposit Bank ID"
         Me.txtDirectDepositBankKey.Location = New System.Drawing.Point(5, 50)
@@ -1770,9 +1770,9 @@ Partial Class frmApVendors
         '
         'txtAccountNumber
         '
-        Me.txtAccountNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Contains
-        Me.txtAccountNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.dde_AccountNumber
-        Me.txtAccountNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.DirectDeposit
+        Me.txtAccountNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Contains
+        Me.txtAccountNumber.DataFieldName = NortaNix.SU.Fields.dde_AccountNumber
+        Me.txtAccountNumber.DataTableName = NortaNix.SU.Tables.DirectDeposit
         Me.txtAccountNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAccountNumber.LabelText = "Account Number"
         Me.txtAccountNumber.Location = New System.Drawing.Point(5, 4)
@@ -1914,13 +1914,13 @@ Partial Class frmApVendors
         '
         Me.ClientSize = New System.Drawing.Size(912, 695)
         Me.Controls.Add(Me.tcMain)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.vnd_LegalBusinessName
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.vnd_ID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.vnd_Key
+        Me.DescriptionFieldName = NortaNix.SU.Fields.vnd_LegalBusinessName
+        Me.IdFieldName = NortaNix.SU.Fields.vnd_ID
+        Me.KeyFieldName = NortaNix.SU.Fields.vnd_Key
         Me.Name = "frmApVendors"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.sprVendor_SearchCombo
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.sprVendor_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.sprVendor_Select
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.sprVendor_SearchCombo
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.sprVendor_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.sprVendor_Select
         Me.SearchCaption = "Vendor Search"
         Me.ShowSearchBar = True
         Me.Sort = "VendorID"

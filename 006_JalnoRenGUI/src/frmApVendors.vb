@@ -1,8 +1,8 @@
 Imports JalnoRen.Business
 Imports JalnoRen.GUI.General
 Imports JalnoRen.SuInterfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 <CLSCompliant(False)>

@@ -27,7 +27,7 @@ Partial Class frmApVoidChecks
         '
         Me.ClientSize = New System.Drawing.Size(602, 412)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.ACCOUNTSPAYABLE
+        Me.Module = NortaNix.SU.LookUpValues.Modules.ACCOUNTSPAYABLE
         Me.Name = "frmApVoidChecks"
         Me.SearchParameters = New System.Data.IDbDataParameter() {New System.Data.SqlClient.SqlParameter("@Posted", 1), New System.Data.SqlClient.SqlParameter("@Voided", 0), New System.Data.SqlClient.SqlParameter("@Cashed", 0)}
         Me.TopControl = Me.txtCheckTypeLkUpKey

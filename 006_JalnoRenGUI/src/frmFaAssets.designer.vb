@@ -202,8 +202,8 @@ Partial Class frmFaAssets
         'txtConditionKey
         '
         Me.txtConditionKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtConditionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ConditionKey
-        Me.txtConditionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtConditionKey.DataFieldName = NortaNix.SU.Fields.ConditionKey
+        Me.txtConditionKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtConditionKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtConditionKey.FieldSequence = CType(15, Short)
         Me.txtConditionKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -222,8 +222,8 @@ Partial Class frmFaAssets
         'txtOwnerKey
         '
         Me.txtOwnerKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtOwnerKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.OwnerKey
-        Me.txtOwnerKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtOwnerKey.DataFieldName = NortaNix.SU.Fields.OwnerKey
+        Me.txtOwnerKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtOwnerKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtOwnerKey.FieldSequence = CType(14, Short)
         Me.txtOwnerKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -242,8 +242,8 @@ Partial Class frmFaAssets
         'txtVendorKey
         '
         Me.txtVendorKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtVendorKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.VendorKey
-        Me.txtVendorKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtVendorKey.DataFieldName = NortaNix.SU.Fields.VendorKey
+        Me.txtVendorKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtVendorKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtVendorKey.FieldSequence = CType(13, Short)
         Me.txtVendorKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -264,8 +264,8 @@ Partial Class frmFaAssets
         'txtDepartmentKey
         '
         Me.txtDepartmentKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDepartmentKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DepartmentKey
-        Me.txtDepartmentKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtDepartmentKey.DataFieldName = NortaNix.SU.Fields.DepartmentKey
+        Me.txtDepartmentKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtDepartmentKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtDepartmentKey.FieldSequence = CType(12, Short)
         Me.txtDepartmentKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -284,8 +284,8 @@ Partial Class frmFaAssets
         'txtDisposalTypeKey
         '
         Me.txtDisposalTypeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDisposalTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisposalTypeKey
-        Me.txtDisposalTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DisposalTypes
+        Me.txtDisposalTypeKey.DataFieldName = NortaNix.SU.Fields.DisposalTypeKey
+        Me.txtDisposalTypeKey.DataTableName = NortaNix.SU.Tables.DisposalTypes
         Me.txtDisposalTypeKey.Editable = False
         Me.txtDisposalTypeKey.FieldSequence = CType(8, Short)
         Me.txtDisposalTypeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -306,8 +306,8 @@ Partial Class frmFaAssets
         'txtRoomKey
         '
         Me.txtRoomKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtRoomKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.RoomKey
-        Me.txtRoomKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtRoomKey.DataFieldName = NortaNix.SU.Fields.RoomKey
+        Me.txtRoomKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtRoomKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtRoomKey.FieldSequence = CType(11, Short)
         Me.txtRoomKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -328,8 +328,8 @@ Partial Class frmFaAssets
         'txtBuildingKey
         '
         Me.txtBuildingKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBuildingKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.BuildingKey
-        Me.txtBuildingKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Buildings
+        Me.txtBuildingKey.DataFieldName = NortaNix.SU.Fields.BuildingKey
+        Me.txtBuildingKey.DataTableName = NortaNix.SU.Tables.Buildings
         Me.txtBuildingKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtBuildingKey.FieldSequence = CType(10, Short)
         Me.txtBuildingKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -350,8 +350,8 @@ Partial Class frmFaAssets
         'txtSiteKey
         '
         Me.txtSiteKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSiteKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SiteKey
-        Me.txtSiteKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Buildings
+        Me.txtSiteKey.DataFieldName = NortaNix.SU.Fields.SiteKey
+        Me.txtSiteKey.DataTableName = NortaNix.SU.Tables.Buildings
         Me.txtSiteKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtSiteKey.FieldSequence = CType(9, Short)
         Me.txtSiteKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -369,8 +369,8 @@ Partial Class frmFaAssets
         '
         'txtEnteredDate
         '
-        Me.txtEnteredDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EnteredDate
-        Me.txtEnteredDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtEnteredDate.DataFieldName = NortaNix.SU.Fields.EnteredDate
+        Me.txtEnteredDate.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtEnteredDate.FieldSequence = CType(1, Short)
         Me.txtEnteredDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEnteredDate.LabelText = "Entered Date"
@@ -411,8 +411,8 @@ Partial Class frmFaAssets
         'grdExpenseAccounts
         '
         Me.grdExpenseAccounts.AddBlankLine = True
-        Me.grdExpenseAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ExpenseAccount
-        Me.grdExpenseAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountBalances
+        Me.grdExpenseAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ExpenseAccount
+        Me.grdExpenseAccounts.DataTableName = NortaNix.SU.Tables.AccountBalances
         Me.grdExpenseAccounts.DataView = Nothing
         Me.grdExpenseAccounts.DeleteButton = True
         Me.grdExpenseAccounts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -428,7 +428,7 @@ Partial Class frmFaAssets
         'grdAssets
         '
         Me.grdAssets.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdAssets.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets_ScanIn
+        Me.grdAssets.DataTableName = NortaNix.SU.Tables.Assets_ScanIn
         Me.grdAssets.DataView = Nothing
         Me.grdAssets.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdAssets.Editable = JalnoRen.SasControls.GridEditOptions.AllowDeleteRows
@@ -442,8 +442,8 @@ Partial Class frmFaAssets
         'txtAssetID
         '
         Me.txtAssetID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtAssetID.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetID
-        Me.txtAssetID.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtAssetID.DataFieldName = NortaNix.SU.Fields.AssetID
+        Me.txtAssetID.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtAssetID.IDColumn = True
         Me.txtAssetID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAssetID.LabelText = "Asset Tag"
@@ -465,8 +465,8 @@ Partial Class frmFaAssets
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkDisposed.Appearance = Appearance2
-        Me.chkDisposed.DataFieldName = JalnoRen.NortaNix.SU.Fields.isDisposed
-        Me.chkDisposed.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.chkDisposed.DataFieldName = NortaNix.SU.Fields.isDisposed
+        Me.chkDisposed.DataTableName = NortaNix.SU.Tables.Assets
         Me.chkDisposed.Enabled = False
         Me.chkDisposed.FieldSequence = CType(6, Short)
         Me.chkDisposed.InSystemDataChangeFunctions = False
@@ -481,8 +481,8 @@ Partial Class frmFaAssets
         '
         'txtAssetDescription
         '
-        Me.txtAssetDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetDescription
-        Me.txtAssetDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtAssetDescription.DataFieldName = NortaNix.SU.Fields.AssetDescription
+        Me.txtAssetDescription.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtAssetDescription.FieldSequence = CType(2, Short)
         Me.txtAssetDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAssetDescription.LabelText = "Asset Description"
@@ -499,8 +499,8 @@ Partial Class frmFaAssets
         '
         'txtSerialNumber
         '
-        Me.txtSerialNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.SerialNumber
-        Me.txtSerialNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtSerialNumber.DataFieldName = NortaNix.SU.Fields.SerialNumber
+        Me.txtSerialNumber.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtSerialNumber.FieldSequence = CType(3, Short)
         Me.txtSerialNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSerialNumber.LabelText = "Serial Number"
@@ -516,8 +516,8 @@ Partial Class frmFaAssets
         '
         'txtManufacturer
         '
-        Me.txtManufacturer.DataFieldName = JalnoRen.NortaNix.SU.Fields.Manufacturer
-        Me.txtManufacturer.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtManufacturer.DataFieldName = NortaNix.SU.Fields.Manufacturer
+        Me.txtManufacturer.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtManufacturer.FieldSequence = CType(4, Short)
         Me.txtManufacturer.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtManufacturer.LabelText = "Manufacturer"
@@ -534,8 +534,8 @@ Partial Class frmFaAssets
         '
         'txtModelNumber
         '
-        Me.txtModelNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.ModelNumber
-        Me.txtModelNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtModelNumber.DataFieldName = NortaNix.SU.Fields.ModelNumber
+        Me.txtModelNumber.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtModelNumber.FieldSequence = CType(5, Short)
         Me.txtModelNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtModelNumber.LabelText = "Model Number"
@@ -552,8 +552,8 @@ Partial Class frmFaAssets
         '
         'txtDisposalDate
         '
-        Me.txtDisposalDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisposalDate
-        Me.txtDisposalDate.DataTableName = JalnoRen.NortaNix.SU.Tables.DisposalTypes
+        Me.txtDisposalDate.DataFieldName = NortaNix.SU.Fields.DisposalDate
+        Me.txtDisposalDate.DataTableName = NortaNix.SU.Tables.DisposalTypes
         Me.txtDisposalDate.DoDefault = False
         Me.txtDisposalDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDisposalDate.Enabled = False
@@ -608,8 +608,8 @@ Partial Class frmFaAssets
         '
         'txtFirstYearDepreciationTypeLkUpKey
         '
-        Me.txtFirstYearDepreciationTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.FirstYearDepTypeKey
-        Me.txtFirstYearDepreciationTypeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DepreciationTypes
+        Me.txtFirstYearDepreciationTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.FirstYearDepTypeKey
+        Me.txtFirstYearDepreciationTypeLkUpKey.DataTableName = NortaNix.SU.Tables.DepreciationTypes
         Me.txtFirstYearDepreciationTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFirstYearDepreciationTypeLkUpKey.LabelText = "First Year Depreciation Type"
         Me.txtFirstYearDepreciationTypeLkUpKey.Location = New System.Drawing.Point(353, 234)
@@ -623,8 +623,8 @@ Partial Class frmFaAssets
         '
         'txtDepreciationTypeLkupKey
         '
-        Me.txtDepreciationTypeLkupKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DepreciationTypeLkupKey
-        Me.txtDepreciationTypeLkupKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DepreciationTypes
+        Me.txtDepreciationTypeLkupKey.DataFieldName = NortaNix.SU.Fields.DepreciationTypeLkupKey
+        Me.txtDepreciationTypeLkupKey.DataTableName = NortaNix.SU.Tables.DepreciationTypes
         Me.txtDepreciationTypeLkupKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDepreciationTypeLkupKey.LabelText = "Depreciation Type"
         Me.txtDepreciationTypeLkupKey.Location = New System.Drawing.Point(353, 210)
@@ -640,8 +640,8 @@ Partial Class frmFaAssets
         'txtClassKey
         '
         Me.txtClassKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtClassKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ClassKey
-        Me.txtClassKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtClassKey.DataFieldName = NortaNix.SU.Fields.ClassKey
+        Me.txtClassKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtClassKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtClassKey.FieldSequence = CType(21, Short)
         Me.txtClassKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -665,8 +665,8 @@ Partial Class frmFaAssets
         Me.chkPurchasedNew.Appearance = Appearance1
         Me.chkPurchasedNew.Checked = True
         Me.chkPurchasedNew.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkPurchasedNew.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchasedNew
-        Me.chkPurchasedNew.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.chkPurchasedNew.DataFieldName = NortaNix.SU.Fields.PurchasedNew
+        Me.chkPurchasedNew.DataTableName = NortaNix.SU.Tables.Assets
         Me.chkPurchasedNew.DefaultChecked = True
         Me.chkPurchasedNew.FieldSequence = CType(20, Short)
         Me.chkPurchasedNew.InSystemDataChangeFunctions = False
@@ -718,8 +718,8 @@ Partial Class frmFaAssets
         'grdDebits
         '
         Me.grdDebits.AddBlankLine = True
-        Me.grdDebits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AssetDebit
-        Me.grdDebits.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountBalances
+        Me.grdDebits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AssetDebit
+        Me.grdDebits.DataTableName = NortaNix.SU.Tables.AccountBalances
         Me.grdDebits.DataView = Nothing
         Me.grdDebits.DeleteButton = True
         Me.grdDebits.Dock = System.Windows.Forms.DockStyle.Fill
@@ -735,8 +735,8 @@ Partial Class frmFaAssets
         'grdCredits
         '
         Me.grdCredits.AddBlankLine = True
-        Me.grdCredits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.AssetCredit
-        Me.grdCredits.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountBalances
+        Me.grdCredits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.AssetCredit
+        Me.grdCredits.DataTableName = NortaNix.SU.Tables.AccountBalances
         Me.grdCredits.DataView = Nothing
         Me.grdCredits.DeleteButton = True
         Me.grdCredits.Dock = System.Windows.Forms.DockStyle.Fill
@@ -751,8 +751,8 @@ Partial Class frmFaAssets
         '
         'txtPurchaseDate
         '
-        Me.txtPurchaseDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseDate
-        Me.txtPurchaseDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtPurchaseDate.DataFieldName = NortaNix.SU.Fields.PurchaseDate
+        Me.txtPurchaseDate.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtPurchaseDate.FieldSequence = CType(19, Short)
         Me.txtPurchaseDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseDate.LabelText = "Purchase Date"
@@ -787,8 +787,8 @@ Partial Class frmFaAssets
         'txtPurchaseCost
         '
         Me.txtPurchaseCost.AllowNegatives = False
-        Me.txtPurchaseCost.DataFieldName = JalnoRen.NortaNix.SU.Fields.replacementCost
-        Me.txtPurchaseCost.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtPurchaseCost.DataFieldName = NortaNix.SU.Fields.replacementCost
+        Me.txtPurchaseCost.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtPurchaseCost.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtPurchaseCost.FieldSequence = CType(17, Short)
         Me.txtPurchaseCost.LabelLocation = New System.Drawing.Point(0, 0)
@@ -807,8 +807,8 @@ Partial Class frmFaAssets
         'txtQuantity
         '
         Me.txtQuantity.AllowNegatives = False
-        Me.txtQuantity.DataFieldName = JalnoRen.NortaNix.SU.Fields.Quantity
-        Me.txtQuantity.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtQuantity.DataFieldName = NortaNix.SU.Fields.Quantity
+        Me.txtQuantity.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtQuantity.DefaultText = "1.00"
         Me.txtQuantity.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtQuantity.FieldSequence = CType(16, Short)
@@ -828,9 +828,9 @@ Partial Class frmFaAssets
         '
         'txtChartOfAccountKeyCredits
         '
-        Me.txtChartOfAccountKeyCredits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.FaAccumulated
-        Me.txtChartOfAccountKeyCredits.DataFieldName = JalnoRen.NortaNix.SU.Fields.chartOfAccountKey
-        Me.txtChartOfAccountKeyCredits.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountBalances
+        Me.txtChartOfAccountKeyCredits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.FaAccumulated
+        Me.txtChartOfAccountKeyCredits.DataFieldName = NortaNix.SU.Fields.chartOfAccountKey
+        Me.txtChartOfAccountKeyCredits.DataTableName = NortaNix.SU.Tables.AccountBalances
         Me.txtChartOfAccountKeyCredits.FieldSequence = CType(31, Short)
         Me.txtChartOfAccountKeyCredits.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountKeyCredits.LabelText = "Reserved for Inventories Account"
@@ -848,9 +848,9 @@ Partial Class frmFaAssets
         '
         'txtChartOfAccountKeyDebits
         '
-        Me.txtChartOfAccountKeyDebits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.FaExpense
-        Me.txtChartOfAccountKeyDebits.DataFieldName = JalnoRen.NortaNix.SU.Fields.chartOfAccountKey
-        Me.txtChartOfAccountKeyDebits.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountBalances
+        Me.txtChartOfAccountKeyDebits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.FaExpense
+        Me.txtChartOfAccountKeyDebits.DataFieldName = NortaNix.SU.Fields.chartOfAccountKey
+        Me.txtChartOfAccountKeyDebits.DataTableName = NortaNix.SU.Tables.AccountBalances
         Me.txtChartOfAccountKeyDebits.FieldSequence = CType(30, Short)
         Me.txtChartOfAccountKeyDebits.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountKeyDebits.LabelText = "Inventories Account"
@@ -913,8 +913,8 @@ Partial Class frmFaAssets
         'txtSalvageValue
         '
         Me.txtSalvageValue.AllowNegatives = False
-        Me.txtSalvageValue.DataFieldName = JalnoRen.NortaNix.SU.Fields.residualValue
-        Me.txtSalvageValue.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtSalvageValue.DataFieldName = NortaNix.SU.Fields.residualValue
+        Me.txtSalvageValue.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtSalvageValue.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtSalvageValue.FieldSequence = CType(27, Short)
         Me.txtSalvageValue.LabelLocation = New System.Drawing.Point(0, 0)
@@ -974,8 +974,8 @@ Partial Class frmFaAssets
         'txtUsefulLife
         '
         Me.txtUsefulLife.AllowNegatives = False
-        Me.txtUsefulLife.DataFieldName = JalnoRen.NortaNix.SU.Fields.usefulLife
-        Me.txtUsefulLife.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtUsefulLife.DataFieldName = NortaNix.SU.Fields.usefulLife
+        Me.txtUsefulLife.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtUsefulLife.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtUsefulLife.FieldSequence = CType(25, Short)
         Me.txtUsefulLife.LabelLocation = New System.Drawing.Point(0, 0)
@@ -993,8 +993,8 @@ Partial Class frmFaAssets
         'txtReplacementCostChangeFactor
         '
         Me.txtReplacementCostChangeFactor.AllowNegatives = False
-        Me.txtReplacementCostChangeFactor.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReplacementCostFactor
-        Me.txtReplacementCostChangeFactor.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtReplacementCostChangeFactor.DataFieldName = NortaNix.SU.Fields.ReplacementCostFactor
+        Me.txtReplacementCostChangeFactor.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtReplacementCostChangeFactor.Decimals = CType(4, Byte)
         Me.txtReplacementCostChangeFactor.EditType = JalnoRen.SasControls.EditTypes.Currency
         Me.txtReplacementCostChangeFactor.FieldSequence = CType(23, Short)
@@ -1014,8 +1014,8 @@ Partial Class frmFaAssets
         'txtSubClassKey
         '
         Me.txtSubClassKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSubClassKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SubClassKey
-        Me.txtSubClassKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Assets
+        Me.txtSubClassKey.DataFieldName = NortaNix.SU.Fields.SubClassKey
+        Me.txtSubClassKey.DataTableName = NortaNix.SU.Tables.Assets
         Me.txtSubClassKey.EditType = JalnoRen.SasControls.EditTypes.Varchar
         Me.txtSubClassKey.FieldSequence = CType(22, Short)
         Me.txtSubClassKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1062,8 +1062,8 @@ Partial Class frmFaAssets
         '
         'grdAssetsCustomText
         '
-        Me.grdAssetsCustomText.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-        Me.grdAssetsCustomText.DataTableName = JalnoRen.NortaNix.SU.Tables.AssetsCustomText
+        Me.grdAssetsCustomText.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+        Me.grdAssetsCustomText.DataTableName = NortaNix.SU.Tables.AssetsCustomText
         Me.grdAssetsCustomText.DataView = Nothing
         Me.grdAssetsCustomText.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdAssetsCustomText.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.CustomFields
@@ -1078,8 +1078,8 @@ Partial Class frmFaAssets
         '
         'grdAssetsCustomReference
         '
-        Me.grdAssetsCustomReference.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-        Me.grdAssetsCustomReference.DataTableName = JalnoRen.NortaNix.SU.Tables.AssetsCustomReference
+        Me.grdAssetsCustomReference.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+        Me.grdAssetsCustomReference.DataTableName = NortaNix.SU.Tables.AssetsCustomReference
         Me.grdAssetsCustomReference.DataView = Nothing
         Me.grdAssetsCustomReference.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdAssetsCustomReference.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.CustomFields
@@ -1129,13 +1129,13 @@ Partial Class frmFaAssets
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(811, 564)
         Me.Controls.Add(Me.tcAssets)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.AssetDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetsKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.AssetDescription
+        Me.IdFieldName = NortaNix.SU.Fields.AssetID
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetsKey
         Me.Name = "frmFaAssets"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.MaintenanceComboLookupView
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.MaintenanceLookupView
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Asset
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.MaintenanceComboLookupView
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.MaintenanceLookupView
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Asset
         Me.ShowPrintGrid = True
         Me.ShowSearchBar = True
         Me.TabControl = Me.tcAssets

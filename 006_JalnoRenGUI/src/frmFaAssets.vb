@@ -1,12 +1,12 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
-Imports EVDERELStrings = JalnoRen.EVDEREL.EVDERELStrings
-Imports EVDERELNumbers = JalnoRen.EVDEREL.EVDERELNumbers
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL
+Imports EVDERELStrings = EVDEREL.EVDERELStrings
+Imports EVDERELNumbers = EVDEREL.EVDERELNumbers
 Imports Infragistics.Win.UltraWinGrid
 Imports SC = JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Windows.Forms
 Public Class frmFaAssets
     ''' <summary>

@@ -136,8 +136,8 @@ Private Sub InitializeComponent()
         'txtAssetKey
         '
         Me.txtAssetKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtAssetKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetKey
-        Me.txtAssetKey.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssets
+        Me.txtAssetKey.DataFieldName = NortaNix.SU.Fields.AssetKey
+        Me.txtAssetKey.DataTableName = NortaNix.SU.Tables.FaAssets
         Me.txtAssetKey.IDColumn = True
         Me.txtAssetKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAssetKey.LabelText = "Asset Tag"
@@ -155,14 +155,14 @@ Private Sub InitializeComponent()
         'frmFaAssetsAdjust
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.FixedAssets
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.FixedAssets
         Me.ClientSize = New System.Drawing.Size(490, 252)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetAdjustKey
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetKey
+        Me.IdFieldName = NortaNix.SU.Fields.AssetAdjustKey
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetKey
         Me.Name = "frmFaAssetsAdjust"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.FaAssetsAdjustSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].FaAssetsAdjustSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.FaAssetsAdjustSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].FaAssetsAdjustSelect
         Me.SearchButtonAdd = False
         Me.SearchCaption = "Adjust Assets Search"
         Me.Text = "Adjust Assets"

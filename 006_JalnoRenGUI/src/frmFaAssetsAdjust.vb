@@ -1,7 +1,7 @@
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.SasBaseClasses
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 Public Class frmFaAssetsAdjust

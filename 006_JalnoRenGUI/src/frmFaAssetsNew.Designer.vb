@@ -45,7 +45,7 @@ Partial Class frmFaAssetsNew
         'frmFaAssetsNew
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AddNewAssets
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.AddNewAssets
         Me.ClientSize = New System.Drawing.Size(792, 573)
         Me.Name = "frmFaAssetsNew"
         Me.Text = "Add New Assets"

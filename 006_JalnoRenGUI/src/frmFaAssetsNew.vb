@@ -7,8 +7,8 @@ Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.SasControls
 Imports JalnoRen
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinEditors

@@ -47,8 +47,8 @@ Partial Class frmFaBatchDepreciation
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BAT_Descrip
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.BatchAll
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.BAT_Descrip
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.BatchAll
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -67,8 +67,8 @@ Partial Class frmFaBatchDepreciation
         '
         'txtBatchDate
         '
-        Me.txtBatchDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.BAT_Date
-        Me.txtBatchDate.DataTableName = JalnoRen.NortaNix.SU.Tables.BatchAll
+        Me.txtBatchDate.DataFieldName = NortaNix.SU.Fields.BAT_Date
+        Me.txtBatchDate.DataTableName = NortaNix.SU.Tables.BatchAll
         Me.txtBatchDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBatchDate.LabelText = "Batch Date"
         Me.txtBatchDate.Location = New System.Drawing.Point(24, 63)
@@ -85,8 +85,8 @@ Partial Class frmFaBatchDepreciation
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.DEP_TranMonth
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.BatchAll
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.DEP_TranMonth
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.BatchAll
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.YearMonth
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -104,15 +104,15 @@ Partial Class frmFaBatchDepreciation
         'frmFaBatchDepreciation
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.Depreciation
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.Depreciation
         Me.ClientSize = New System.Drawing.Size(528, 224)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BAT_Descrip
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BAT_BatchID
+        Me.IdFieldName = NortaNix.SU.Fields.BAT_Descrip
+        Me.KeyFieldName = NortaNix.SU.Fields.BAT_BatchID
         Me.Name = "frmFaBatchDepreciation"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Batch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Batch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Batch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Batch
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchCaption = "Process Depreciation Batch Search"

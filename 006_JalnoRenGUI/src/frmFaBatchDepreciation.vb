@@ -1,8 +1,8 @@
 #Region "Imports"
 Imports JalnoRen.SasControls
 Imports JalnoRen.BusinessObjects
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 #End Region
 
 Partial Public Class frmFaBatchDepreciation

@@ -62,8 +62,8 @@ Partial Class frmFaBatchDepreciationGASB
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchDesc
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.AssetBatchDesc
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -82,8 +82,8 @@ Partial Class frmFaBatchDepreciationGASB
         '
         'txtBatchDate
         '
-        Me.txtBatchDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchDate
-        Me.txtBatchDate.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.txtBatchDate.DataFieldName = NortaNix.SU.Fields.AssetBatchDate
+        Me.txtBatchDate.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.txtBatchDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBatchDate.LabelText = "Batch Date"
         Me.txtBatchDate.Location = New System.Drawing.Point(24, 63)
@@ -106,8 +106,8 @@ Partial Class frmFaBatchDepreciationGASB
         Me.chkPostToGeneralLedger.Appearance = appearance23
         Me.chkPostToGeneralLedger.Checked = True
         Me.chkPostToGeneralLedger.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkPostToGeneralLedger.DataFieldName = JalnoRen.NortaNix.SU.Fields.PostedToGeneralLedger
-        Me.chkPostToGeneralLedger.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.chkPostToGeneralLedger.DataFieldName = NortaNix.SU.Fields.PostedToGeneralLedger
+        Me.chkPostToGeneralLedger.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.chkPostToGeneralLedger.DefaultChecked = True
         Me.chkPostToGeneralLedger.Location = New System.Drawing.Point(24, 86)
         Me.chkPostToGeneralLedger.Modified = True
@@ -120,8 +120,8 @@ Partial Class frmFaBatchDepreciationGASB
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchMonth
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.AssetBatchMonth
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.MaskMonthYear
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -139,15 +139,15 @@ Partial Class frmFaBatchDepreciationGASB
         'frmFaBatchDepreciationGASB
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AssetDepreciation
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.AssetDepreciation
         Me.ClientSize = New System.Drawing.Size(527, 226)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchDesc
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.AssetBatchDesc
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetBatchKey
         Me.Name = "frmFaBatchDepreciationGASB"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.faBatchSelectSearchList
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.faBatchSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.faBatchSelectSearchList
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.faBatchSelect
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchCaption = "Process Catch-Up Depreciation Batch Search"

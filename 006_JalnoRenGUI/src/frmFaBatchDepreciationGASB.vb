@@ -1,6 +1,6 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU.Columns
-Imports JalnoRen.NortaNix.SU.LookUpValues
+Imports NortaNix.SU.Columns
+Imports NortaNix.SU.LookUpValues
 Public Class frmFaBatchDepreciationGASB : Inherits JalnoRen.GUI.frmFaBatch
 
 #Region " Variables "

@@ -56,8 +56,8 @@ Partial Class frmFaBatchDisposal
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchMonth
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.AssetBatchMonth
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.MaskMonthYear
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -74,8 +74,8 @@ Partial Class frmFaBatchDisposal
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchDesc
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.as_AssetBatch
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.AssetBatchDesc
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.as_AssetBatch
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -96,15 +96,15 @@ Partial Class frmFaBatchDisposal
         'frmFaBatchDisposal
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.AssetDisposal
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.AssetDisposal
         Me.ClientSize = New System.Drawing.Size(526, 219)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchDesc
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetBatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.AssetBatchDesc
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetBatchKey
         Me.Name = "frmFaBatchDisposal"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.faBatchSelectSearchList
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.faBatchSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.faBatchSelectSearchList
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.faBatchSelect
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Process Asset Disposal Batch Search"
         Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "_none"), New System.Data.SqlClient.SqlParameter("@Posted", System.Data.SqlDbType.Bit, 0, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, False)}

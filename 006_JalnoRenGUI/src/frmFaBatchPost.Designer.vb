@@ -29,9 +29,9 @@ Partial Class frmFaBatchPost
         'frmFaBatchPost
         '
         Me.ClientSize = New System.Drawing.Size(450, 233)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Processing
+        Me.FormType = NortaNix.SU.FormTypes.Processing
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.a005_FixedAssets
+        Me.Module = NortaNix.SU.LookUpValues.Modules.a005_FixedAssets
         Me.Name = "frmFaBatchPost"
         Me.ResumeLayout(False)
 

@@ -1,6 +1,6 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix.SU
+Imports SasBaseClasses
+Imports NortaNix.SU
 ''' <summary>
 ''' Fixed-assets posting screen; all behaviour is inherited from frmSuBatchPost.
 ''' </summary>

@@ -57,8 +57,8 @@ Partial Class frmFaBatchReplacementCost
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessMonth
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.ProcessMonth
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.Batch
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.monthyear
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -75,8 +75,8 @@ Partial Class frmFaBatchReplacementCost
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.Batch
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDescription.LabelText = "Batch Description"
@@ -96,15 +96,15 @@ Partial Class frmFaBatchReplacementCost
         'frmFaBatchReplacementCost
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.liReplacementCostBatchType
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.liReplacementCostBatchType
         Me.ClientSize = New System.Drawing.Size(526, 219)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmFaBatchReplacementCost"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.faBatchSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.faBatchSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.faBatchSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.faBatchSelect
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchCaption = "Process Replacement Cost Batch Search"

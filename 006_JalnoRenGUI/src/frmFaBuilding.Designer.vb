@@ -66,8 +66,8 @@ Partial Class frmFaBuilding
         'txtSiteKey
         '
         Me.txtSiteKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSiteKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SiteKey
-        Me.txtSiteKey.DataTableName = JalnoRen.NortaNix.SU.Tables.faBuilding
+        Me.txtSiteKey.DataFieldName = NortaNix.SU.Fields.SiteKey
+        Me.txtSiteKey.DataTableName = NortaNix.SU.Tables.faBuilding
         Me.txtSiteKey.EditType = JalnoRen.SasControls.EditTypes.dropdown
         Me.txtSiteKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSiteKey.LabelText = "Site ID"
@@ -85,8 +85,8 @@ Partial Class frmFaBuilding
         '
         'txtBuildingDescription
         '
-        Me.txtBuildingDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BuildingDescription
-        Me.txtBuildingDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.faBuilding
+        Me.txtBuildingDescription.DataFieldName = NortaNix.SU.Fields.BuildingDescription
+        Me.txtBuildingDescription.DataTableName = NortaNix.SU.Tables.faBuilding
         Me.txtBuildingDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBuildingDescription.LabelText = "Building Description"
         Me.txtBuildingDescription.Location = New System.Drawing.Point(15, 69)
@@ -104,8 +104,8 @@ Partial Class frmFaBuilding
         'txtBuildingID
         '
         Me.txtBuildingID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBuildingID.DataFieldName = JalnoRen.NortaNix.SU.Fields.BuildingID
-        Me.txtBuildingID.DataTableName = JalnoRen.NortaNix.SU.Tables.faBuilding
+        Me.txtBuildingID.DataFieldName = NortaNix.SU.Fields.BuildingID
+        Me.txtBuildingID.DataTableName = NortaNix.SU.Tables.faBuilding
         Me.txtBuildingID.EditType = JalnoRen.SasControls.EditTypes.dropdown
         Me.txtBuildingID.IDColumn = True
         Me.txtBuildingID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -129,12 +129,12 @@ Partial Class frmFaBuilding
         Me.BusLayer = FixedAssets1
         Me.ClientSize = New System.Drawing.Size(498, 213)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BuildingID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BuildingsKey
+        Me.IdFieldName = NortaNix.SU.Fields.BuildingID
+        Me.KeyFieldName = NortaNix.SU.Fields.BuildingsKey
         Me.Name = "frmFaBuilding"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.faSitesSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.faBuildingsSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.faBuildingSelect
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.faSitesSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.faBuildingsSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.faBuildingSelect
         Me.SearchCaption = "Building Search"
         Me.Text = "Buildings"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

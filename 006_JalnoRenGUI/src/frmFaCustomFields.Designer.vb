@@ -88,11 +88,11 @@ Partial Class frmFaCustomFields
         'grdCustomFieldsReference
         '
         Me.grdCustomFieldsReference.AddBlankLine = True
-        Me.grdCustomFieldsReference.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.All
+        Me.grdCustomFieldsReference.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.All
         Me.grdCustomFieldsReference.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdCustomFieldsReference.DataTableName = JalnoRen.NortaNix.SU.Tables.SasCustomFieldsReferencedFields
+        Me.grdCustomFieldsReference.DataTableName = NortaNix.SU.Tables.SasCustomFieldsReferencedFields
         Me.grdCustomFieldsReference.DeleteButton = True
         Me.grdCustomFieldsReference.DeleteExecute = False
         Me.grdCustomFieldsReference.ImageList = Me.imgList
@@ -107,15 +107,15 @@ Partial Class frmFaCustomFields
         '
         Me.dcReferencedFields.AllowSaveAs = False
         Me.dcReferencedFields.DataOption = JalnoRen.SasControls.DataOptions.AllPlusEqualsReverseLikeStartsReverse
-        Me.dcReferencedFields.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldId
-        Me.dcReferencedFields.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
-        Me.dcReferencedFields.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SasCustomFieldsReferencedFieldsSelect
+        Me.dcReferencedFields.PrimaryKeyName = NortaNix.SU.Fields.AssetCustomFieldId
+        Me.dcReferencedFields.ProcedureSearch = NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
+        Me.dcReferencedFields.ProcedureSelect = NortaNix.SU.Procedures.Select.SasCustomFieldsReferencedFieldsSelect
         Me.dcReferencedFields.ReloadOnSave = True
         '
         'txtCustomFieldDescription2
         '
-        Me.txtCustomFieldDescription2.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
-        Me.txtCustomFieldDescription2.DataTableName = JalnoRen.NortaNix.SU.Tables.SasCustomFields
+        Me.txtCustomFieldDescription2.DataFieldName = NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
+        Me.txtCustomFieldDescription2.DataTableName = NortaNix.SU.Tables.SasCustomFields
         Me.txtCustomFieldDescription2.IDColumn = True
         Me.txtCustomFieldDescription2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCustomFieldDescription2.LabelText = "Custom Field Description"
@@ -152,8 +152,8 @@ Partial Class frmFaCustomFields
         '
         'txtCustomFieldDescription
         '
-        Me.txtCustomFieldDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
-        Me.txtCustomFieldDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.SasCustomFields
+        Me.txtCustomFieldDescription.DataFieldName = NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
+        Me.txtCustomFieldDescription.DataTableName = NortaNix.SU.Tables.SasCustomFields
         Me.txtCustomFieldDescription.IDColumn = True
         Me.txtCustomFieldDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCustomFieldDescription.LabelText = "Custom Field Description"
@@ -175,9 +175,9 @@ Partial Class frmFaCustomFields
         '
         Me.dcTextFields.AllowSaveAs = False
         Me.dcTextFields.DataOption = JalnoRen.SasControls.DataOptions.AllPlusEqualsReverseLikeStartsReverse
-        Me.dcTextFields.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldId
-        Me.dcTextFields.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
-        Me.dcTextFields.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SasCustomFieldsTextFieldsSelect
+        Me.dcTextFields.PrimaryKeyName = NortaNix.SU.Fields.AssetCustomFieldId
+        Me.dcTextFields.ProcedureSearch = NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
+        Me.dcTextFields.ProcedureSelect = NortaNix.SU.Procedures.Select.SasCustomFieldsTextFieldsSelect
         '
         'tcCustomFields
         '
@@ -211,12 +211,12 @@ Partial Class frmFaCustomFields
         Me.ChildGrid = Me.grdCustomFieldsReference
         Me.ClientSize = New System.Drawing.Size(573, 323)
         Me.Controls.Add(Me.tcCustomFields)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetCustomFieldId
+        Me.IdFieldName = NortaNix.SU.Fields.AssetCustomFieldReferencedFieldName
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetCustomFieldId
         Me.Name = "frmFaCustomFields"
         Me.PrintableGrid = Me.grdCustomFieldsReference
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SasCustomFieldsTextFieldsSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SasCustomFieldsReferencedFieldsSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SasCustomFieldsTextFieldsSelect
         Me.SearchCaption = "Custom Field Search"
         Me.ShowPrintGrid = True
         Me.TabControl = Me.tcCustomFields

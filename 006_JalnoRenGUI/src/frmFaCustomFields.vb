@@ -2,8 +2,8 @@ Option Compare Text
 Option Explicit On
 
 Imports Infragistics.Win.UltraWinTabControl
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 ''' <summary>
 ''' One maintenance form with a data control per tab; switching tabs swaps which one acts as the

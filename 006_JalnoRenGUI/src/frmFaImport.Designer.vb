@@ -200,7 +200,7 @@ Imports System.Globalization
         Me.ClientSize = New System.Drawing.Size(537, 353)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmFaImport"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.ImportFixedAssets
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.ImportFixedAssets
         Me.ShowRepeatBar = False
         Me.Text = "Import FAI Files"
         Me.Controls.SetChildIndex(Me.panInner, 0)

@@ -440,7 +440,7 @@ Partial Class frmFaMaint
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.HelpPrefix = "FAI"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.FixedAssets
+        Me.Module = NortaNix.SU.LookUpValues.Modules.FixedAssets
         Me.Name = "frmFaMaint"
         Me.Controls.SetChildIndex(Me._frmGLMaint_Toolbars_Dock_Area_Top, 0)
         Me.Controls.SetChildIndex(Me._frmGLMaint_Toolbars_Dock_Area_Bottom, 0)

@@ -5,8 +5,8 @@ Option Explicit On
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 ''' <summary>
 ''' This is a specialization of the frmMaint class.  All code specific to fixed assets maintenance

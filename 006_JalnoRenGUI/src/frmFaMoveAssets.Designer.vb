@@ -81,7 +81,7 @@ Partial Class frmFaMoveAssets
     '
     'txtRoomKey
     '
-    Me.txtRoomKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.intRoomKey
+    Me.txtRoomKey.DataFieldName = NortaNix.SU.Fields.intRoomKey
     Me.txtRoomKey.LabelLocation = New System.Drawing.Point(0, 0)
     Me.txtRoomKey.LabelText = "New Room ID"
     Me.txtRoomKey.Location = New System.Drawing.Point(11, 10)
@@ -96,12 +96,12 @@ Partial Class frmFaMoveAssets
     '
     'grdAssets
     '
-    Me.grdAssets.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Name_Or_Person_Or_Assignment_Or_Room_Or_Tag
+    Me.grdAssets.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Name_Or_Person_Or_Assignment_Or_Room_Or_Tag
     Me.grdAssets.AllowFiltering = True
     Me.grdAssets.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                 Or System.Windows.Forms.AnchorStyles.Left) _
                 Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-    Me.grdAssets.DataTableName = JalnoRen.NortaNix.SU.Tables.tblFaAsset
+    Me.grdAssets.DataTableName = NortaNix.SU.Tables.tblFaAsset
     Me.grdAssets.DataView = Nothing
     Me.grdAssets.Editable = JalnoRen.SasControls.GridEditOptions.CanAddDeleteUpdate
     Me.grdAssets.ImageList = Me.imgList

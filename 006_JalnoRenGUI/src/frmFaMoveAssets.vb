@@ -4,7 +4,7 @@ Imports JalnoRen.Business
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 #End Region
 
 Public Class frmFaMoveAssets

@@ -106,7 +106,7 @@ Partial Class frmFaProcessAssetDisposal
         'grdAssetsScanned
         '
         Me.grdAssetsScanned.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdAssetsScanned.DataTableName = JalnoRen.NortaNix.SU.Tables.AssetsScanned
+        Me.grdAssetsScanned.DataTableName = NortaNix.SU.Tables.AssetsScanned
         Me.grdAssetsScanned.DataView = Nothing
         Me.grdAssetsScanned.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdAssetsScanned.Editable = JalnoRen.SasControls.GridEditOptions.Edit
@@ -135,8 +135,8 @@ Partial Class frmFaProcessAssetDisposal
         'grdCredits
         '
         Me.grdCredits.AddBlankLine = True
-        Me.grdCredits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DisposalEntries2
-        Me.grdCredits.DataTableName = JalnoRen.NortaNix.SU.Tables.DisposalEntries
+        Me.grdCredits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DisposalEntries2
+        Me.grdCredits.DataTableName = NortaNix.SU.Tables.DisposalEntries
         Me.grdCredits.DataView = Nothing
         Me.grdCredits.DeleteButton = True
         Me.grdCredits.Dock = System.Windows.Forms.DockStyle.Fill
@@ -152,8 +152,8 @@ Partial Class frmFaProcessAssetDisposal
         'grdDebits
         '
         Me.grdDebits.AddBlankLine = True
-        Me.grdDebits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DisposalEntries
-        Me.grdDebits.DataTableName = JalnoRen.NortaNix.SU.Tables.DisposalEntries
+        Me.grdDebits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DisposalEntries
+        Me.grdDebits.DataTableName = NortaNix.SU.Tables.DisposalEntries
         Me.grdDebits.DataView = Nothing
         Me.grdDebits.DeleteButton = True
         Me.grdDebits.Dock = System.Windows.Forms.DockStyle.Fill
@@ -188,8 +188,8 @@ Partial Class frmFaProcessAssetDisposal
         '
         Me.txtAssetKey.AllowInvalidID = False
         Me.txtAssetKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtAssetKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetKey
-        Me.txtAssetKey.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssetDisposal
+        Me.txtAssetKey.DataFieldName = NortaNix.SU.Fields.AssetKey
+        Me.txtAssetKey.DataTableName = NortaNix.SU.Tables.FaAssetDisposal
         Me.txtAssetKey.IDColumn = True
         Me.txtAssetKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAssetKey.LabelText = "Asset Tag"
@@ -215,11 +215,11 @@ Partial Class frmFaProcessAssetDisposal
         '
         'grdDepreciation
         '
-        Me.grdDepreciation.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DisposalEntries3
+        Me.grdDepreciation.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DisposalEntries3
         Me.grdDepreciation.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdDepreciation.DataTableName = JalnoRen.NortaNix.SU.Tables.DisposalEntries
+        Me.grdDepreciation.DataTableName = NortaNix.SU.Tables.DisposalEntries
         Me.grdDepreciation.DataView = Nothing
         Me.grdDepreciation.Editable = JalnoRen.SasControls.GridEditOptions.Edit
         Me.grdDepreciation.EditableGrid = False
@@ -233,8 +233,8 @@ Partial Class frmFaProcessAssetDisposal
         '
         'txtTotalCost
         '
-        Me.txtTotalCost.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisposalTotalCost
-        Me.txtTotalCost.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssetDisposalTotals
+        Me.txtTotalCost.DataFieldName = NortaNix.SU.Fields.DisposalTotalCost
+        Me.txtTotalCost.DataTableName = NortaNix.SU.Tables.FaAssetDisposalTotals
         Me.txtTotalCost.EditType = JalnoRen.SasControls.EditTypes.Decimal
         Me.txtTotalCost.Enabled = False
         Me.txtTotalCost.LabelLocation = New System.Drawing.Point(0, 0)
@@ -327,10 +327,10 @@ Partial Class frmFaProcessAssetDisposal
         '
         'txtDisposalTypeKey
         '
-        Me.txtDisposalTypeKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Alphabetically
+        Me.txtDisposalTypeKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Alphabetically
         Me.txtDisposalTypeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDisposalTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisposalTypeKey
-        Me.txtDisposalTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssetDisposal
+        Me.txtDisposalTypeKey.DataFieldName = NortaNix.SU.Fields.DisposalTypeKey
+        Me.txtDisposalTypeKey.DataTableName = NortaNix.SU.Tables.FaAssetDisposal
         Me.txtDisposalTypeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDisposalTypeKey.LabelText = "Disposal Type ID"
         Me.txtDisposalTypeKey.Location = New System.Drawing.Point(9, 65)
@@ -346,9 +346,9 @@ Partial Class frmFaProcessAssetDisposal
         '
         'txtDisposalDate
         '
-        Me.txtDisposalDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Alphabetically
-        Me.txtDisposalDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisposalDate
-        Me.txtDisposalDate.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssetDisposal
+        Me.txtDisposalDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Alphabetically
+        Me.txtDisposalDate.DataFieldName = NortaNix.SU.Fields.DisposalDate
+        Me.txtDisposalDate.DataTableName = NortaNix.SU.Tables.FaAssetDisposal
         Me.txtDisposalDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDisposalDate.LabelText = "Disposal Date"
         Me.txtDisposalDate.Location = New System.Drawing.Point(9, 42)
@@ -362,9 +362,9 @@ Partial Class frmFaProcessAssetDisposal
         '
         'txtSaleAmount
         '
-        Me.txtSaleAmount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Alphabetically
-        Me.txtSaleAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.SaleAmount
-        Me.txtSaleAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.FaAssetDisposal
+        Me.txtSaleAmount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Alphabetically
+        Me.txtSaleAmount.DataFieldName = NortaNix.SU.Fields.SaleAmount
+        Me.txtSaleAmount.DataTableName = NortaNix.SU.Tables.FaAssetDisposal
         Me.txtSaleAmount.DefaultText = "0.00"
         Me.txtSaleAmount.EditType = JalnoRen.SasControls.EditTypes.Decimal
         Me.txtSaleAmount.LabelLocation = New System.Drawing.Point(0, 0)
@@ -481,14 +481,14 @@ Partial Class frmFaProcessAssetDisposal
         'frmFaProcessAssetDisposal
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.FixedAssets
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.FixedAssets
         Me.ClientSize = New System.Drawing.Size(888, 564)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetTag
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetKey
+        Me.IdFieldName = NortaNix.SU.Fields.AssetTag
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetKey
         Me.Name = "frmFaProcessAssetDisposal"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.FixedAssetDisposalTag
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.FaAssetDisposal
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.FixedAssetDisposalTag
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.FaAssetDisposal
         Me.SearchCaption = "Asset Disposal Search"
         Me.Text = "Process Asset Disposal"
         Me.Controls.SetChildIndex(Me.panInner, 0)

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class frmFaProcessAssetDisposal
 

@@ -66,9 +66,9 @@ Partial Class frmFaProcessReplacementCost
         'grdReplacementCost
         '
         Me.grdReplacementCost.AllowFiltering = True
-        Me.grdReplacementCost.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.Kj
+        Me.grdReplacementCost.BatchKeyFieldName = NortaNix.SU.Fields.Kj
         Me.grdReplacementCost.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdReplacementCost.DataTableName = JalnoRen.NortaNix.SU.Tables.tmpFaProcessDepr
+        Me.grdReplacementCost.DataTableName = NortaNix.SU.Tables.tmpFaProcessDepr
         Me.grdReplacementCost.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdReplacementCost.Editable = JalnoRen.SasControls.GridEditOptions.NotEditable
         Me.grdReplacementCost.EditableGrid = False
@@ -82,13 +82,13 @@ Partial Class frmFaProcessReplacementCost
         'frmFaProcessReplacementCost
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.FaProcessReplacementCost
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.FaProcessReplacementCost
         Me.BusLayer = FixedAssets1
         Me.ClientSize = New System.Drawing.Size(727, 436)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmFaProcessReplacementCost"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.FA_ProcessReplacementCost
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.FA_ProcessReplacementCostGET
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.FA_ProcessReplacementCost
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.FA_ProcessReplacementCostGET
         Me.ShowRepeatBar = False
         Me.Text = "Process Replacement Cost"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

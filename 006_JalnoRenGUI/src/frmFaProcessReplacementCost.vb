@@ -1,6 +1,6 @@
 Option Explicit On 
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 
 Public Class frmFaProcessReplacementCost

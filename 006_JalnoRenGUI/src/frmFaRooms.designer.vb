@@ -89,8 +89,8 @@ Partial Class frmFaRooms
         '
         Me.txtRoomID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtRoomID.CompositeKey = True
-        Me.txtRoomID.DataFieldName = JalnoRen.NortaNix.SU.Fields.ROOM_ID
-        Me.txtRoomID.DataTableName = JalnoRen.NortaNix.SU.Tables.FA_ROOMS
+        Me.txtRoomID.DataFieldName = NortaNix.SU.Fields.ROOM_ID
+        Me.txtRoomID.DataTableName = NortaNix.SU.Tables.FA_ROOMS
         Me.txtRoomID.EditType = JalnoRen.SasControls.EditTypes.EditIgnore
         Me.txtRoomID.IDColumn = True
         Me.txtRoomID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -109,7 +109,7 @@ Partial Class frmFaRooms
         'txtSiteID
         '
         Me.txtSiteID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSiteID.DataFieldName = JalnoRen.NortaNix.SU.Fields.SITE_ID
+        Me.txtSiteID.DataFieldName = NortaNix.SU.Fields.SITE_ID
         Me.txtSiteID.EditType = JalnoRen.SasControls.EditTypes.Key
         Me.txtSiteID.LabelEnabled = False
         Me.txtSiteID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -127,8 +127,8 @@ Partial Class frmFaRooms
         '
         'txtRoomDescription
         '
-        Me.txtRoomDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.ROOM_DESCRIPTION
-        Me.txtRoomDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.FA_ROOMS
+        Me.txtRoomDescription.DataFieldName = NortaNix.SU.Fields.ROOM_DESCRIPTION
+        Me.txtRoomDescription.DataTableName = NortaNix.SU.Tables.FA_ROOMS
         Me.txtRoomDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRoomDescription.LabelText = "Room Description"
         Me.txtRoomDescription.Location = New System.Drawing.Point(10, 81)
@@ -147,8 +147,8 @@ Partial Class frmFaRooms
         Me.txtBuildingKey.AllowInvalidID = False
         Me.txtBuildingKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtBuildingKey.CompositeKey = True
-        Me.txtBuildingKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.BUILDING_KEY
-        Me.txtBuildingKey.DataTableName = JalnoRen.NortaNix.SU.Tables.FA_ROOMS
+        Me.txtBuildingKey.DataFieldName = NortaNix.SU.Fields.BUILDING_KEY
+        Me.txtBuildingKey.DataTableName = NortaNix.SU.Tables.FA_ROOMS
         Me.txtBuildingKey.EditType = JalnoRen.SasControls.EditTypes.EditIgnore
         Me.txtBuildingKey.IDColumn = True
         Me.txtBuildingKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -167,8 +167,8 @@ Partial Class frmFaRooms
         '
         'grdUsers
         '
-        Me.grdUsers.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.No_user_info
-        Me.grdUsers.DataTableName = JalnoRen.NortaNix.SU.Tables.SY_USERS
+        Me.grdUsers.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.No_user_info
+        Me.grdUsers.DataTableName = NortaNix.SU.Tables.SY_USERS
         Me.grdUsers.DataView = Nothing
         Me.grdUsers.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdUsers.Editable = JalnoRen.SasControls.GridEditOptions.Add_Delete
@@ -186,11 +186,11 @@ Partial Class frmFaRooms
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(521, 316)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.ROOM_ID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.RECORD_KEY
+        Me.IdFieldName = NortaNix.SU.Fields.ROOM_ID
+        Me.KeyFieldName = NortaNix.SU.Fields.RECORD_KEY
         Me.Name = "frmFaRooms"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.FA_ROOMS
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.FA_ROOMS
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.FA_ROOMS
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.FA_ROOMS
         Me.SearchCaption = "Room Search"
         Me.Text = "Rooms"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

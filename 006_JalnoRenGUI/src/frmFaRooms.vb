@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmFaRooms

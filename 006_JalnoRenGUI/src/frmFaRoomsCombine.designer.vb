@@ -27,7 +27,7 @@ Partial Class frmFaRoomsCombine
         Me.ClientSize = New System.Drawing.Size(648, 517)
         Me.HelpPrefix = "FAI"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.Facilities
+        Me.Module = NortaNix.SU.LookUpValues.Modules.Facilities
         Me.Name = "frmFaRoomsCombine"
         Me.Text = "Combine Rooms"
         Me.ResumeLayout(False)

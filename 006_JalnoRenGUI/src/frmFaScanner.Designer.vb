@@ -119,7 +119,7 @@
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdAssetsScanned.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdAssetsScanned.DataTableName = JalnoRen.NortaNix.SU.Tables.AssetTrack_Scanner
+        Me.grdAssetsScanned.DataTableName = NortaNix.SU.Tables.AssetTrack_Scanner
         Me.grdAssetsScanned.Editable = JalnoRen.SasControls.GridEditOptions.ReadOnlyEXCEPTSearchFields
         Me.grdAssetsScanned.Location = New System.Drawing.Point(0, 0)
         Me.grdAssetsScanned.Name = "grdAssetsScanned"
@@ -142,12 +142,12 @@
         Me.BusLayer = bizFixedAssets1
         Me.ClientSize = New System.Drawing.Size(629, 382)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.AssetsScanned_AssetTagNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.AssetsScanned_AssetScanId
+        Me.IdFieldName = NortaNix.SU.Fields.AssetsScanned_AssetTagNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.AssetsScanned_AssetScanId
         Me.Name = "frmFaScanner"
         Me.PrintableGrid = Me.grdAssetsScanned
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.AssetsScanned
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].AssetsScanned
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.AssetsScanned
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].AssetsScanned
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Process Scanner Data"

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>

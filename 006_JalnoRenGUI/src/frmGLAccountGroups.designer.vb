@@ -59,8 +59,8 @@ Partial Class frmGLAccountGroups
         Me.panInner.Size = New System.Drawing.Size(725, 386)
         Me.panInner.TabIndex = 0
         'txtProjectNumber
-        Me.txtProjectNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PROJECT_NUMBER
-        Me.txtProjectNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.GL_ACCOUNT_GROUP
+        Me.txtProjectNumber.DataFieldName = NortaNix.SU.Fields.PROJECT_NUMBER
+        Me.txtProjectNumber.DataTableName = NortaNix.SU.Tables.GL_ACCOUNT_GROUP
         Me.txtProjectNumber.Editable = False
         Me.txtProjectNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtProjectNumber.LabelText = "Project Number"
@@ -86,12 +86,12 @@ Partial Class frmGLAccountGroups
         Me.panCOA.Size = New System.Drawing.Size(725, 307)
         Me.panCOA.TabIndex = 7
         'grdAccountGroupAccounts
-        Me.grdAccountGroupAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NONE
+        Me.grdAccountGroupAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NONE
         Me.grdAccountGroupAccounts.AllowFiltering = True
         Me.grdAccountGroupAccounts.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdAccountGroupAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.GL_ACCOUNT
+        Me.grdAccountGroupAccounts.DataTableName = NortaNix.SU.Tables.GL_ACCOUNT
         Me.grdAccountGroupAccounts.DataView = Nothing
         Me.grdAccountGroupAccounts.Editable = JalnoRen.SasControls.GridEditOptions.ceUpdate
         Me.grdAccountGroupAccounts.ImageList = Me.imgList
@@ -100,7 +100,7 @@ Partial Class frmGLAccountGroups
         Me.grdAccountGroupAccounts.SelectAllButton = Me.tsbSelectAll
         Me.grdAccountGroupAccounts.SelectedCheckBox = True
         Me.grdAccountGroupAccounts.Size = New System.Drawing.Size(723, 281)
-        Me.grdAccountGroupAccounts.SortColumns = JalnoRen.NortaNix.SU.SortSpecification.SORT_SELECTED
+        Me.grdAccountGroupAccounts.SortColumns = NortaNix.SU.SortSpecification.SORT_SELECTED
         Me.grdAccountGroupAccounts.SortSelected = True
         Me.grdAccountGroupAccounts.SuDataControl = Me.dcMainDataControl
         Me.grdAccountGroupAccounts.TabIndex = 1
@@ -136,8 +136,8 @@ Partial Class frmGLAccountGroups
         Me.tsSep2.Name = "tsSep2"
         Me.tsSep2.Size = New System.Drawing.Size(6, 24)
         'txtAccountGroupDescription
-        Me.txtAccountGroupDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.ACCT_GROUP_DESC
-        Me.txtAccountGroupDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.GL_ACCOUNT_GROUP
+        Me.txtAccountGroupDescription.DataFieldName = NortaNix.SU.Fields.ACCT_GROUP_DESC
+        Me.txtAccountGroupDescription.DataTableName = NortaNix.SU.Tables.GL_ACCOUNT_GROUP
         Me.txtAccountGroupDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAccountGroupDescription.LabelText = "Account Group Description"
         Me.txtAccountGroupDescription.Location = New System.Drawing.Point(8, 38)
@@ -152,8 +152,8 @@ Partial Class frmGLAccountGroups
         Me.txtAccountGroupDescription.TextBoxLocation = New System.Drawing.Point(145, 0)
         'txtAccountGroupID
         Me.txtAccountGroupID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtAccountGroupID.DataFieldName = JalnoRen.NortaNix.SU.Fields.ACCT_GROUP
-        Me.txtAccountGroupID.DataTableName = JalnoRen.NortaNix.SU.Tables.GL_ACCOUNT_GROUP
+        Me.txtAccountGroupID.DataFieldName = NortaNix.SU.Fields.ACCT_GROUP
+        Me.txtAccountGroupID.DataTableName = NortaNix.SU.Tables.GL_ACCOUNT_GROUP
         Me.txtAccountGroupID.EditType = JalnoRen.SasControls.EditTypes.suEditAny
         Me.txtAccountGroupID.IDColumn = True
         Me.txtAccountGroupID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -173,13 +173,13 @@ Partial Class frmGLAccountGroups
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(725, 478)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.ACCT_GROUP_DESC
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.ACCT_GROUP
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.ACCT_GROUP_ID
+        Me.DescriptionFieldName = NortaNix.SU.Fields.ACCT_GROUP_DESC
+        Me.IdFieldName = NortaNix.SU.Fields.ACCT_GROUP
+        Me.KeyFieldName = NortaNix.SU.Fields.ACCT_GROUP_ID
         Me.Name = "frmGLAccountGroups"
         Me.PrintableGrid = Me.grdAccountGroupAccounts
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SEARCH_ACCT_GROUP
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].SELECT_ACCT_GROUP
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SEARCH_ACCT_GROUP
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].SELECT_ACCT_GROUP
         Me.SearchCaption = "Account Groups Search"
         Me.ShowPrintGrid = True
         Me.Text = "Account Groups"

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 
 ''' <summary>
 ''' Batch maintenance form class.

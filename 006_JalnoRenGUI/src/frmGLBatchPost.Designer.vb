@@ -30,9 +30,9 @@ Partial Class frmGlBatchPost
       'frmGlBatchPost
       '
       Me.ClientSize = New System.Drawing.Size(450, 233)
-      Me.FormType = JalnoRen.NortaNix.SU.FormTypes.AR
+      Me.FormType = NortaNix.SU.FormTypes.AR
       Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-      Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.GeneralLedger
+      Me.Module = NortaNix.SU.LookUpValues.Modules.GeneralLedger
       Me.Name = "frmGlBatchPost"
       Me.ResumeLayout(False)
 

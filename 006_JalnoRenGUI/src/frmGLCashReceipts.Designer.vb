@@ -80,7 +80,7 @@ Partial Class frmGLCashReceipts
         Me.dcMainDataControl.DataGroup = "MainEntry"
         Me.dcMainDataControl.DataOption = JalnoRen.SasControls.DataOptions.InclusionList
         Me.dcMainDataControl.MainDataGroup = "MainEntry"
-        Me.dcMainDataControl.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.TransactionKey
+        Me.dcMainDataControl.PrimaryKeyName = NortaNix.SU.Fields.TransactionKey
         '
         'imgList
         '
@@ -117,9 +117,9 @@ Partial Class frmGLCashReceipts
         'grdDetail
         '
         Me.grdDetail.AddBlankLine = True
-        Me.grdDetail.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.grdDetail.BatchKeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.grdDetail.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.grdDetail.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.DeleteButton = True
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
@@ -153,8 +153,8 @@ Partial Class frmGLCashReceipts
         '
         'txtComment
         '
-        Me.txtComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.Comment
-        Me.txtComment.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtComment.DataFieldName = NortaNix.SU.Fields.Comment
+        Me.txtComment.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtComment.FieldSequence = CType(7, Short)
         Me.txtComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComment.LabelText = "Comments"
@@ -173,8 +173,8 @@ Partial Class frmGLCashReceipts
         '
         'txtTransactionDescription
         '
-        Me.txtTransactionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.GLTransactionDescription
-        Me.txtTransactionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtTransactionDescription.DataFieldName = NortaNix.SU.Fields.GLTransactionDescription
+        Me.txtTransactionDescription.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtTransactionDescription.FieldSequence = CType(4, Short)
         Me.txtTransactionDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTransactionDescription.LabelText = "Transaction Description"
@@ -193,8 +193,8 @@ Partial Class frmGLCashReceipts
         '
         'txtCashAccountKey
         '
-        Me.txtCashAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CashAccountKey
-        Me.txtCashAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtCashAccountKey.DataFieldName = NortaNix.SU.Fields.CashAccountKey
+        Me.txtCashAccountKey.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtCashAccountKey.FieldSequence = CType(6, Short)
         Me.txtCashAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCashAccountKey.LabelText = "Cash Account Number"
@@ -216,8 +216,8 @@ Partial Class frmGLCashReceipts
         'txtEntityKey
         '
         Me.txtEntityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EntityKey
-        Me.txtEntityKey.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtEntityKey.DataFieldName = NortaNix.SU.Fields.EntityKey
+        Me.txtEntityKey.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtEntityKey.EditType = JalnoRen.SasControls.EditTypes.Alphabet
         Me.txtEntityKey.FieldSequence = CType(2, Short)
         Me.txtEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -237,8 +237,8 @@ Partial Class frmGLCashReceipts
         '
         'txtGeneralLedgerTransactionKey
         '
-        Me.txtGeneralLedgerTransactionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransactionKey
-        Me.txtGeneralLedgerTransactionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtGeneralLedgerTransactionKey.DataFieldName = NortaNix.SU.Fields.TransactionKey
+        Me.txtGeneralLedgerTransactionKey.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtGeneralLedgerTransactionKey.EditType = JalnoRen.SasControls.EditTypes.Numeric_Integer
         Me.txtGeneralLedgerTransactionKey.Enabled = False
         Me.txtGeneralLedgerTransactionKey.FieldSequence = CType(8, Short)
@@ -258,8 +258,8 @@ Partial Class frmGLCashReceipts
         '
         'txtChartOfAccountKey
         '
-        Me.txtChartOfAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ChartOfAccountKey
-        Me.txtChartOfAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtChartOfAccountKey.DataFieldName = NortaNix.SU.Fields.ChartOfAccountKey
+        Me.txtChartOfAccountKey.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtChartOfAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountKey.LabelText = "Chart of Account Number"
         Me.txtChartOfAccountKey.Location = New System.Drawing.Point(16, 16)
@@ -279,8 +279,8 @@ Partial Class frmGLCashReceipts
         '
         'txtNetEntry
         '
-        Me.txtNetEntry.DataFieldName = JalnoRen.NortaNix.SU.Fields.NetEntry
-        Me.txtNetEntry.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtNetEntry.DataFieldName = NortaNix.SU.Fields.NetEntry
+        Me.txtNetEntry.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtNetEntry.EditType = JalnoRen.SasControls.EditTypes.Currency2Decimals
         Me.txtNetEntry.FieldSequence = CType(5, Short)
         Me.txtNetEntry.LabelLocation = New System.Drawing.Point(0, 0)
@@ -299,8 +299,8 @@ Partial Class frmGLCashReceipts
         '
         'txtReceiptNumber
         '
-        Me.txtReceiptNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransactionReferenceNumber
-        Me.txtReceiptNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtReceiptNumber.DataFieldName = NortaNix.SU.Fields.TransactionReferenceNumber
+        Me.txtReceiptNumber.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtReceiptNumber.FieldSequence = CType(1, Short)
         Me.txtReceiptNumber.Incrementable = True
         Me.txtReceiptNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -318,8 +318,8 @@ Partial Class frmGLCashReceipts
         '
         'txtEntryDate
         '
-        Me.txtEntryDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EntryDate
-        Me.txtEntryDate.DataTableName = JalnoRen.NortaNix.SU.Tables.GLTransaction
+        Me.txtEntryDate.DataFieldName = NortaNix.SU.Fields.EntryDate
+        Me.txtEntryDate.DataTableName = NortaNix.SU.Tables.GLTransaction
         Me.txtEntryDate.FieldSequence = CType(3, Short)
         Me.txtEntryDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEntryDate.LabelText = "Entry Date"
@@ -446,15 +446,15 @@ Partial Class frmGLCashReceipts
         'frmGLCashReceipts
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.CashReceipts
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.CashReceipts
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.tscCashReceipts)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Maintenance
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.TransactionKey
+        Me.FormType = NortaNix.SU.FormTypes.Maintenance
+        Me.KeyFieldName = NortaNix.SU.Fields.TransactionKey
         Me.Name = "frmGLCashReceipts"
         Me.NavigationGrid = Me.grdDetail
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GeneralLedgerTransactionSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.CashReceiptsDetail
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.GeneralLedgerTransactionSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.CashReceiptsDetail
         Me.SearchCaption = "Cash Receipts Search"
         Me.ShowPrintGrid = True
         Me.Text = "Cash Receipts"

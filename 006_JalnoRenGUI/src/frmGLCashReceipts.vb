@@ -10,9 +10,9 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinStatusBar
@@ -953,7 +953,7 @@ Partial Public Class frmGLCashReceipts
 
 #End Region
 
-    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As JalnoRen.NortaNix.ReportDefaults)
+    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As NortaNix.ReportDefaults)
 
         Dim strValue As String
 

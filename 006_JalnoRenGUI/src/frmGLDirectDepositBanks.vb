@@ -1,6 +1,6 @@
 Imports JalnoRen.SasControls.SETDATA
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses.SU
+Imports NortaNix.SU
 
 ''' <summary>
 ''' Form for GL Direct Deposit Banks File

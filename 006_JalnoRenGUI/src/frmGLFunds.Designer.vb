@@ -78,9 +78,9 @@ Partial Class frmGLFunds
         '
         'grdRequiredAccounts
         '
-        Me.grdRequiredAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ForeignKey
+        Me.grdRequiredAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ForeignKey
         Me.grdRequiredAccounts.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdRequiredAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.RequiredFiscalYears
+        Me.grdRequiredAccounts.DataTableName = NortaNix.SU.Tables.RequiredFiscalYears
         Me.grdRequiredAccounts.DataView = Nothing
         Me.grdRequiredAccounts.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdRequiredAccounts.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.ChildTable
@@ -95,12 +95,12 @@ Partial Class frmGLFunds
         '
         'grdCheckingAccounts
         '
-        Me.grdCheckingAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ForeignKey
+        Me.grdCheckingAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ForeignKey
         Me.grdCheckingAccounts.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdCheckingAccounts.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdCheckingAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckingAccounts
+        Me.grdCheckingAccounts.DataTableName = NortaNix.SU.Tables.CheckingAccounts
         Me.grdCheckingAccounts.DataView = Nothing
         Me.grdCheckingAccounts.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.ChildTable
         Me.grdCheckingAccounts.HeadersVisible = False
@@ -131,8 +131,8 @@ Partial Class frmGLFunds
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkActivity.Appearance = Appearance1
-        Me.chkActivity.DataFieldName = JalnoRen.NortaNix.SU.Fields.Activity
-        Me.chkActivity.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.chkActivity.DataFieldName = NortaNix.SU.Fields.Activity
+        Me.chkActivity.DataTableName = NortaNix.SU.Tables.Fund
         Me.chkActivity.Location = New System.Drawing.Point(415, 37)
         Me.chkActivity.Name = "chkActivity"
         Me.chkActivity.Size = New System.Drawing.Size(104, 18)
@@ -147,8 +147,8 @@ Partial Class frmGLFunds
         Appearance3.TextHAlignAsString = "Left"
         Appearance3.TextVAlignAsString = "Middle"
         Me.chkGASB34Fund.Appearance = Appearance3
-        Me.chkGASB34Fund.DataFieldName = JalnoRen.NortaNix.SU.Fields.GASB34Fund
-        Me.chkGASB34Fund.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.chkGASB34Fund.DataFieldName = NortaNix.SU.Fields.GASB34Fund
+        Me.chkGASB34Fund.DataTableName = NortaNix.SU.Tables.Fund
         Me.chkGASB34Fund.Location = New System.Drawing.Point(415, 55)
         Me.chkGASB34Fund.Name = "chkGASB34Fund"
         Me.chkGASB34Fund.Size = New System.Drawing.Size(104, 18)
@@ -163,8 +163,8 @@ Partial Class frmGLFunds
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance2
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.Active
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.Active
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.Fund
         Me.chkActive.DefaultChecked = True
         Me.chkActive.Location = New System.Drawing.Point(415, 19)
         Me.chkActive.Name = "chkActive"
@@ -176,8 +176,8 @@ Partial Class frmGLFunds
         '
         'txtFundNumber
         '
-        Me.txtFundNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundNumber
-        Me.txtFundNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.txtFundNumber.DataFieldName = NortaNix.SU.Fields.FundNumber
+        Me.txtFundNumber.DataTableName = NortaNix.SU.Tables.Fund
         Me.txtFundNumber.IDColumn = True
         Me.txtFundNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFundNumber.LabelText = "Fund Number"
@@ -197,8 +197,8 @@ Partial Class frmGLFunds
         '
         'txtFundDescription
         '
-        Me.txtFundDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundDescription
-        Me.txtFundDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.txtFundDescription.DataFieldName = NortaNix.SU.Fields.FundDescription
+        Me.txtFundDescription.DataTableName = NortaNix.SU.Tables.Fund
         Me.txtFundDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFundDescription.LabelText = "Fund Description"
         Me.txtFundDescription.Location = New System.Drawing.Point(6, 41)
@@ -227,8 +227,8 @@ Partial Class frmGLFunds
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.FiscalYearEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.Fund
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(6, 42)
@@ -244,8 +244,8 @@ Partial Class frmGLFunds
         '
         'txtFiscalYearBegin
         '
-        Me.txtFiscalYearBegin.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearBegin
-        Me.txtFiscalYearBegin.DataTableName = JalnoRen.NortaNix.SU.Tables.Fund
+        Me.txtFiscalYearBegin.DataFieldName = NortaNix.SU.Fields.FiscalYearBegin
+        Me.txtFiscalYearBegin.DataTableName = NortaNix.SU.Tables.Fund
         Me.txtFiscalYearBegin.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearBegin.LabelText = "Fiscal Year Begin"
         Me.txtFiscalYearBegin.Location = New System.Drawing.Point(6, 19)
@@ -261,9 +261,9 @@ Partial Class frmGLFunds
         '
         'grdFundYears
         '
-        Me.grdFundYears.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ForeignKey
+        Me.grdFundYears.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ForeignKey
         Me.grdFundYears.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdFundYears.DataTableName = JalnoRen.NortaNix.SU.Tables.FundYears
+        Me.grdFundYears.DataTableName = NortaNix.SU.Tables.FundYears
         Me.grdFundYears.DataView = Nothing
         Me.grdFundYears.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdFundYears.Editable = JalnoRen.SasControls.GridEditOptions.EnableModification
@@ -354,12 +354,12 @@ Partial Class frmGLFunds
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.FundDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.FundNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.FundID
+        Me.DescriptionFieldName = NortaNix.SU.Fields.FundDescription
+        Me.IdFieldName = NortaNix.SU.Fields.FundNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.FundID
         Me.Name = "frmGLFunds"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Funds
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Funds
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Funds
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Funds
         Me.SearchCaption = "Funds Search"
         Me.Text = "Funds"
         Me.Controls.SetChildIndex(Me.panInner, 0)

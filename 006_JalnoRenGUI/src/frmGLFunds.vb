@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL
 
 <System.CLSCompliant(False)> _
 Partial Public Class frmGLFunds
@@ -89,7 +89,7 @@ Partial Public Class frmGLFunds
 
         Try
             ' Ties the required-account grid to the loaded fund's ID. It is 0 while adding.
-            grdRequiredAccounts.ValidationInformation = EVDEREL.IntegerValue(e.SelectedDataRow(SU.Fields.FundID.ToString))
+            grdRequiredAccounts.ValidationInformation = EVDEREL.EVDERELNumbers.IntegerValue(e.SelectedDataRow(SU.Fields.FundID.ToString))
             grdRequiredAccounts.ColumnHide(SU.Fields.AccountMask.ToString, True)   'hide AccountMask Column
             grdRequiredAccounts.ColumnHide(SU.Fields.AccountID.ToString, False)  'show AccountID Column
             splFundsRight.Panel2Collapsed = False
@@ -169,7 +169,7 @@ Partial Public Class frmGLFunds
                 ' Original against Default row versions shows whether an existing fund's number
                 ' was edited. That change is blocked under the same modal or Chart of Accounts
                 ' condition.
-                If EVDEREL.StringValue(e.SelectedDataRow, SU.Fields.FundNumber.ToString, DataRowVersion.Original) <> EVDEREL.StringValue(e.SelectedDataRow, SU.Fields.FundNumber.ToString, DataRowVersion.Default) Then
+                If EVDEREL.EVDERELStrings.StringValue(e.SelectedDataRow, SU.Fields.FundNumber.ToString, DataRowVersion.Original) <> EVDEREL.EVDERELStrings.StringValue(e.SelectedDataRow, SU.Fields.FundNumber.ToString, DataRowVersion.Default) Then
                     If Me.Modal OrElse Not GetLoadedForm(SU.Forms.ChartOfAccounts.ToString) Is Nothing Then
                         MessageBox.Show("You MUST First close the Chart of Accounts if you want to convert this fund number.", NortaNix.SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         e.Cancel = True
@@ -217,14 +217,14 @@ Partial Public Class frmGLFunds
         If mbolAddCoaNumbers Then
             Try
                 grdRequiredAccounts.DoValidate = True
-                Dim intFundID As Integer = EVDEREL.IntegerValue(dcMainDataControl.EditDataRow, SU.Fields.FundID.ToString)
+                Dim intFundID As Integer = EVDEREL.EVDERELNumbers.IntegerValue(dcMainDataControl.EditDataRow, SU.Fields.FundID.ToString)
                 ' The grid held 0 while the fund was new. It now takes the fund ID from the edit
                 ' row before its rows are validated and saved.
                 grdRequiredAccounts.ValidationInformation = intFundID
                 Dim dt As DataTable = grdRequiredAccounts.DataView.Table
                 For Each row As DataRow In dt.Rows
 
-                    Dim strCoaID As String = EVDEREL.StringValue(row(SU.Fields.AccountID.ToString))
+                    Dim strCoaID As String = EVDEREL.EVDERELStrings.StringValue(row(SU.Fields.AccountID.ToString))
 
                     ' Rows with no account ID are left untouched.
                     If strCoaID = "" Then
@@ -336,7 +336,7 @@ Partial Public Class frmGLFunds
 
         ' Checks the mask cell as soon as it is left, but only while the fund is new and has no
         ' fund ID yet.
-        If dcMainDataControl.DataIsNew And Not grdFundYears.DoValidate And EVDEREL.IntegerValue(grdRequiredAccounts.ValidationInformation) = 0 AndAlso grdRequiredAccounts.ActiveCell.Column.Key = SU.Fields.AccountMask.ToString Then
+        If dcMainDataControl.DataIsNew And Not grdFundYears.DoValidate And EVDEREL.EVDERELNumbers.IntegerValue(grdRequiredAccounts.ValidationInformation) = 0 AndAlso grdRequiredAccounts.ActiveCell.Column.Key = SU.Fields.AccountMask.ToString Then
             Call GridValidateCell(grdRequiredAccounts.ActiveCell)
         End If
 

@@ -880,7 +880,7 @@ Partial Class frmGLMaint
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.HelpPrefix = "GL"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.GLMaint
+        Me.Module = NortaNix.SU.LookUpValues.Modules.GLMaint
         Me.Name = "frmGLMaint"
         Me.Text = "GL Maintenance Form"
         Me.Controls.SetChildIndex(Me._frmGLMaint_Toolbars_Dock_Area_Top, 0)

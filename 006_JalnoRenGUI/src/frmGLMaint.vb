@@ -2,10 +2,10 @@ Option Compare Text
 
 #Region "Imports"
 
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SystemSettings
+Imports NortaNix
+Imports NortaNix.SystemSettings
 Imports JalnoRen.Business
 
 #End Region

@@ -92,7 +92,7 @@ Partial Class frmGLManualJournalEntries
         Me.dcMainDataControl.DataGroup = "MainEntry"
         Me.dcMainDataControl.DataOption = 2
         Me.dcMainDataControl.MainDataGroup = "MainEntry"
-        Me.dcMainDataControl.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.TransactionKey
+        Me.dcMainDataControl.PrimaryKeyName = NortaNix.SU.Fields.TransactionKey
         '
         'imgList
         '
@@ -211,8 +211,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtComment
         '
-        Me.txtComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.Comment
-        Me.txtComment.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtComment.DataFieldName = NortaNix.SU.Fields.Comment
+        Me.txtComment.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtComment.FieldSequence = CType(10, Short)
         Me.txtComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComment.LabelText = "Comments"
@@ -232,8 +232,8 @@ Partial Class frmGLManualJournalEntries
         'txtAssetKey
         '
         Me.txtAssetKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtAssetKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssetTag
-        Me.txtAssetKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtAssetKey.DataFieldName = NortaNix.SU.Fields.AssetTag
+        Me.txtAssetKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtAssetKey.FieldSequence = CType(9, Short)
         Me.txtAssetKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAssetKey.LabelText = "Asset Tag"
@@ -249,8 +249,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtTransactionKey
         '
-        Me.txtTransactionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransactionKey
-        Me.txtTransactionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtTransactionKey.DataFieldName = NortaNix.SU.Fields.TransactionKey
+        Me.txtTransactionKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtTransactionKey.EditType = JalnoRen.SasControls.EditTypes.Key
         Me.txtTransactionKey.Enabled = False
         Me.txtTransactionKey.FieldSequence = CType(11, Short)
@@ -271,8 +271,8 @@ Partial Class frmGLManualJournalEntries
         'txtEntityKey
         '
         Me.txtEntityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EntityID
-        Me.txtEntityKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtEntityKey.DataFieldName = NortaNix.SU.Fields.EntityID
+        Me.txtEntityKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtEntityKey.EditType = JalnoRen.SasControls.EditTypes.Alpha
         Me.txtEntityKey.FieldSequence = CType(5, Short)
         Me.txtEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -293,8 +293,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtChartOfAccountKey
         '
-        Me.txtChartOfAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ChartOfAccountKey
-        Me.txtChartOfAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtChartOfAccountKey.DataFieldName = NortaNix.SU.Fields.ChartOfAccountKey
+        Me.txtChartOfAccountKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtChartOfAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountKey.LabelText = "Chart of Account Number"
         Me.txtChartOfAccountKey.Location = New System.Drawing.Point(12, 6)
@@ -312,8 +312,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtTransactionDescription
         '
-        Me.txtTransactionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransactionDescription
-        Me.txtTransactionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtTransactionDescription.DataFieldName = NortaNix.SU.Fields.TransactionDescription
+        Me.txtTransactionDescription.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtTransactionDescription.FieldSequence = CType(4, Short)
         Me.txtTransactionDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTransactionDescription.LabelText = "Transaction Description"
@@ -331,8 +331,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtNetEntry
         '
-        Me.txtNetEntry.DataFieldName = JalnoRen.NortaNix.SU.Fields.NetEntry
-        Me.txtNetEntry.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtNetEntry.DataFieldName = NortaNix.SU.Fields.NetEntry
+        Me.txtNetEntry.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtNetEntry.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtNetEntry.FieldSequence = CType(3, Short)
         Me.txtNetEntry.LabelLocation = New System.Drawing.Point(0, 0)
@@ -351,8 +351,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtReferenceNumber
         '
-        Me.txtReferenceNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.TransactionReferenceNumber
-        Me.txtReferenceNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtReferenceNumber.DataFieldName = NortaNix.SU.Fields.TransactionReferenceNumber
+        Me.txtReferenceNumber.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtReferenceNumber.FieldSequence = CType(2, Short)
         Me.txtReferenceNumber.Incrementable = True
         Me.txtReferenceNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -370,8 +370,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtEntryDate
         '
-        Me.txtEntryDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EntryDate
-        Me.txtEntryDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtEntryDate.DataFieldName = NortaNix.SU.Fields.EntryDate
+        Me.txtEntryDate.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtEntryDate.FieldSequence = CType(1, Short)
         Me.txtEntryDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEntryDate.LabelText = "Entry Date"
@@ -387,8 +387,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtPurchaseOrderKey
         '
-        Me.txtPurchaseOrderKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PurchaseOrderKey
-        Me.txtPurchaseOrderKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtPurchaseOrderKey.DataFieldName = NortaNix.SU.Fields.PurchaseOrderKey
+        Me.txtPurchaseOrderKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtPurchaseOrderKey.FieldSequence = CType(7, Short)
         Me.txtPurchaseOrderKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPurchaseOrderKey.LabelText = "Purchase Order Number"
@@ -405,8 +405,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtInvoiceKey
         '
-        Me.txtInvoiceKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.InvoiceKey
-        Me.txtInvoiceKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtInvoiceKey.DataFieldName = NortaNix.SU.Fields.InvoiceKey
+        Me.txtInvoiceKey.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtInvoiceKey.FieldSequence = CType(6, Short)
         Me.txtInvoiceKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtInvoiceKey.LabelText = "Invoice Number"
@@ -424,8 +424,8 @@ Partial Class frmGLManualJournalEntries
         'txtCostCenter
         '
         Me.txtCostCenter.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtCostCenter.DataFieldName = JalnoRen.NortaNix.SU.Fields.CostCenterID
-        Me.txtCostCenter.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtCostCenter.DataFieldName = NortaNix.SU.Fields.CostCenterID
+        Me.txtCostCenter.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtCostCenter.EditType = JalnoRen.SasControls.EditTypes.Alpha
         Me.txtCostCenter.FieldSequence = CType(8, Short)
         Me.txtCostCenter.LabelLocation = New System.Drawing.Point(0, 0)
@@ -443,8 +443,8 @@ Partial Class frmGLManualJournalEntries
         '
         'txtDebitCredit
         '
-        Me.txtDebitCredit.DataFieldName = JalnoRen.NortaNix.SU.Fields.DebitDefault
-        Me.txtDebitCredit.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.txtDebitCredit.DataFieldName = NortaNix.SU.Fields.DebitDefault
+        Me.txtDebitCredit.DataTableName = NortaNix.SU.Tables.Transactions
         Me.txtDebitCredit.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDebitCredit.Location = New System.Drawing.Point(262, 75)
         Me.txtDebitCredit.Name = "txtDebitCredit"
@@ -479,10 +479,10 @@ Partial Class frmGLManualJournalEntries
         'grdDetail
         '
         Me.grdDetail.AddBlankLine = True
-        Me.grdDetail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.TransactionsGL
-        Me.grdDetail.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.grdDetail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.TransactionsGL
+        Me.grdDetail.BatchKeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.grdDetail.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.Transactions
+        Me.grdDetail.DataTableName = NortaNix.SU.Tables.Transactions
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.DeleteButton = True
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
@@ -523,15 +523,15 @@ Partial Class frmGLManualJournalEntries
         'frmGLManualJournalEntries
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.GL
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.GL
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.MainMaintenanceDetail
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.TransactionKey
+        Me.FormType = NortaNix.SU.FormTypes.MainMaintenanceDetail
+        Me.KeyFieldName = NortaNix.SU.Fields.TransactionKey
         Me.Name = "frmGLManualJournalEntries"
         Me.NavigationGrid = Me.grdDetail
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GLMJSearchEntries
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].TransactionMJSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.GLMJSearchEntries
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].TransactionMJSelect
         Me.SearchCaption = "Manual Journal Entries Search"
         Me.ShowPrintGrid = True
         Me.Text = "Manual Journal Entries"

@@ -11,12 +11,12 @@ Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinStatusBar
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business.Base.BaseSql
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business.SqlConnections
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.GUI.CommonGlobal
 
 <System.CLSCompliant(False)> _
@@ -519,8 +519,8 @@ Public Class frmGLManualJournalEntries
             Select Case dcMainDataControl.DataGroup
                 Case DataGroups.MainEntry.ToString
                     Select Case e.Selection
-                        Case JalnoRen.NortaNix.SearchSelection.None, _
-                             JalnoRen.NortaNix.SearchSelection.Valid
+                        Case NortaNix.SearchSelection.None, _
+                             NortaNix.SearchSelection.Valid
                             Dim drTransaction As DataRow = e.SelectedDataRow
                             drTransaction(SU.Fields.BatchKey.ToString) = BatchKey
                             Dim bolDebit As Boolean = EVDEREL.EVDERELMisc.BooleanValue(drTransaction, SU.Fields.DebitDefault.ToString)

@@ -3,7 +3,7 @@ Option Explicit On
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports EVDEREL
 Imports NortaNix
 Imports System.Drawing.Printing

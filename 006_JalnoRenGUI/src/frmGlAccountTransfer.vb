@@ -2,8 +2,8 @@ Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Business.SuStoredProcedures
-Imports JalnoRen.SasBaseClasses
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL = EVDEREL
 
 <CLSCompliant(False)> Public Class frmGlAccountTransfer
     Inherits JalnoRen.GUI.frmGLMaint

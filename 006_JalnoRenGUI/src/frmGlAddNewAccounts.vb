@@ -1,8 +1,8 @@
 Option Compare Text
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 ''' <summary>
 ''' Copies the accounts of the Old segment value to the New one, previews them in the grid, and

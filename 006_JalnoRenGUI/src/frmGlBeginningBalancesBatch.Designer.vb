@@ -62,8 +62,8 @@ Partial Class frmGlBeginningBalancesBatch
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.BeginningBalanceMonth
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.BeginningBalanceMonth
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.Batches
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.DateText
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -79,8 +79,8 @@ Partial Class frmGlBeginningBalancesBatch
         '
         'txtBatchDescription
         '
-        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.vwBatches
+        Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.vwBatches
         Me.txtBatchDescription.DefaultText = "Beginning Balance Entries"
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBatchDescription.LabelText = "Batch Description"
@@ -99,15 +99,15 @@ Partial Class frmGlBeginningBalancesBatch
         'frmGlBeginningBalancesBatch
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.GlBeginningBalances
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.GlBeginningBalances
         Me.ClientSize = New System.Drawing.Size(523, 196)
         Me.CloseOnSave = True
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmGlBeginningBalancesBatch"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GlBeginningBalancesBatch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.GlBeginningBalancesBatch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.GlBeginningBalancesBatch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.GlBeginningBalancesBatch
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Beginning Balances Batch Search"
         Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "_none"), New System.Data.SqlClient.SqlParameter("@Posted", False)}

@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL
 
 <CLSCompliant(False)> _
 Public Class frmGlBeginningBalancesBatch

@@ -59,8 +59,8 @@ Partial Class frmGlCashReceiptsBatches
 		'
 		'txtBatchDate
 		'
-		Me.txtBatchDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtDate
-		Me.txtBatchDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+		Me.txtBatchDate.DataFieldName = NortaNix.SU.Fields.Batch_BtDate
+		Me.txtBatchDate.DataTableName = NortaNix.SU.Tables.Batch
 		Me.txtBatchDate.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtBatchDate.LabelText = "Batch Date"
 		Me.txtBatchDate.Location = New System.Drawing.Point(24, 38)
@@ -95,8 +95,8 @@ Partial Class frmGlCashReceiptsBatches
 		Appearance2.TextHAlignAsString = "Left"
 		Appearance2.TextVAlignAsString = "Middle"
 		Me.chkReversingGaap.Appearance = Appearance2
-		Me.chkReversingGaap.DataFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtRevGAAP
-		Me.chkReversingGaap.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+		Me.chkReversingGaap.DataFieldName = NortaNix.SU.Fields.Batch_BtRevGAAP
+		Me.chkReversingGaap.DataTableName = NortaNix.SU.Tables.Batch
 		Me.chkReversingGaap.Location = New System.Drawing.Point(24, 134)
 		Me.chkReversingGaap.Name = "chkReversingGaap"
 		Me.chkReversingGaap.Size = New System.Drawing.Size(120, 20)
@@ -107,8 +107,8 @@ Partial Class frmGlCashReceiptsBatches
 		'
 		'txtPostingTypeLkUpKey
 		'
-		Me.txtPostingTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.LookUp_LuValue
-		Me.txtPostingTypeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.LookUp
+		Me.txtPostingTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.LookUp_LuValue
+		Me.txtPostingTypeLkUpKey.DataTableName = NortaNix.SU.Tables.LookUp
 		Me.txtPostingTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtPostingTypeLkUpKey.LabelText = "Cash Account Posting Type"
 		Me.txtPostingTypeLkUpKey.Location = New System.Drawing.Point(24, 84)
@@ -129,8 +129,8 @@ Partial Class frmGlCashReceiptsBatches
 		Appearance1.TextHAlignAsString = "Left"
 		Appearance1.TextVAlignAsString = "Middle"
 		Me.chkRecurring.Appearance = Appearance1
-		Me.chkRecurring.DataFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BTRecur
-		Me.chkRecurring.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+		Me.chkRecurring.DataFieldName = NortaNix.SU.Fields.Batch_BTRecur
+		Me.chkRecurring.DataTableName = NortaNix.SU.Tables.Batch
 		Me.chkRecurring.Location = New System.Drawing.Point(24, 114)
 		Me.chkRecurring.Name = "chkRecurring"
 		Me.chkRecurring.Size = New System.Drawing.Size(120, 20)
@@ -141,8 +141,8 @@ Partial Class frmGlCashReceiptsBatches
 		'
 		'txtMonth
 		'
-		Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtMonth
-		Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+		Me.txtMonth.DataFieldName = NortaNix.SU.Fields.Batch_BtMonth
+		Me.txtMonth.DataTableName = NortaNix.SU.Tables.Batch
 		Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.MonthYear
 		Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtMonth.LabelText = "Processing Month"
@@ -159,8 +159,8 @@ Partial Class frmGlCashReceiptsBatches
 		'
 		'txtBatchDescription
 		'
-		Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtDesc
-		Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batch
+		Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.Batch_BtDesc
+		Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.Batch
 		Me.txtBatchDescription.DefaultText = "Cash Receipts Entries"
 		Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtBatchDescription.LabelText = "Batch Description"
@@ -180,17 +180,17 @@ Partial Class frmGlCashReceiptsBatches
 		'frmGlCashReceiptsBatches
 		'
 		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-		Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.GL_CRBatch
+		Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.GL_CRBatch
 		Me.BusLayer = GeneralLedger1
 		Me.ClientSize = New System.Drawing.Size(516, 266)
 		Me.CloseOnSave = True
 		Me.Controls.Add(Me.panInner)
-		Me.FormType = JalnoRen.NortaNix.SU.FormTypes.SasAttach
-		Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtDesc
-		Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Batch_BtKey
+		Me.FormType = NortaNix.SU.FormTypes.SasAttach
+		Me.IdFieldName = NortaNix.SU.Fields.Batch_BtDesc
+		Me.KeyFieldName = NortaNix.SU.Fields.Batch_BtKey
 		Me.Name = "frmGlCashReceiptsBatches"
-		Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.p_Batch_S_GL_CR
-		Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.p_Batch_SL_GL_CR
+		Me.ProcedureSearch = NortaNix.SU.Procedures.Search.p_Batch_S_GL_CR
+		Me.ProcedureSelect = NortaNix.SU.Procedures.Select.p_Batch_SL_GL_CR
 		Me.SearchAddIfEmpty = True
 		Me.SearchCaption = "Cash Receipts Batch Search"
 		Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", CType("_none", Object)), New System.Data.SqlClient.SqlParameter("@Posted", CType(False, Object))}

@@ -1,7 +1,7 @@
 #Region " Imports "
 
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 #End Region
 

@@ -339,7 +339,7 @@ Partial Class frmGlChangeAccountStructure
         Me.ExportableGrid = Me.grdPreview
         Me.Name = "frmGlChangeAccountStructure"
         Me.PrintableGrid = Me.grdPreview
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.GlAccountView
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.GlAccountView
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tbsStructureType

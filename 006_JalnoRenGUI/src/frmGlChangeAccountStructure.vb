@@ -1,12 +1,12 @@
 Option Compare Text
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl
-Imports JalnoRen.NortaNix
+Imports NortaNix
 ''' <summary>
 ''' Change the account structure for G/L types.
 ''' </summary>

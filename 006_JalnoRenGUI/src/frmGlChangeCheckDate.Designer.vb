@@ -40,7 +40,7 @@ Partial Class frmGlChangeCheckDate
         Me.dcMainDataControl.AllowAddNew = False
         Me.dcMainDataControl.AllowChangeID = False
         Me.dcMainDataControl.AllowRecordChange = False
-        Me.dcMainDataControl.BatchKeyName = JalnoRen.NortaNix.SU.Fields.GLX_NAM
+        Me.dcMainDataControl.BatchKeyName = NortaNix.SU.Fields.GLX_NAM
         '
         'imgList
         '
@@ -60,8 +60,8 @@ Partial Class frmGlChangeCheckDate
         '
         'txtCheckDate
         '
-        Me.txtCheckDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.CHK_DAT
-        Me.txtCheckDate.DataTableName = JalnoRen.NortaNix.SU.Tables.GLM_TRN
+        Me.txtCheckDate.DataFieldName = NortaNix.SU.Fields.CHK_DAT
+        Me.txtCheckDate.DataTableName = NortaNix.SU.Tables.GLM_TRN
         Me.txtCheckDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtCheckDate.Enabled = False
         Me.txtCheckDate.IgnoreValidate = True
@@ -81,7 +81,7 @@ Partial Class frmGlChangeCheckDate
         '
         'txtNewCheckDate
         '
-        Me.txtNewCheckDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.CHK_DAT
+        Me.txtNewCheckDate.DataFieldName = NortaNix.SU.Fields.CHK_DAT
         Me.txtNewCheckDate.IgnoreEdit = True
         Me.txtNewCheckDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtNewCheckDate.LabelText = "New Check Date"
@@ -112,8 +112,8 @@ Partial Class frmGlChangeCheckDate
         'txtBatchDescription
         '
         Me.txtBatchDescription.AllowInvalidID = False
-        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.GLX_NAM
-        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.GLX_HDR
+        Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.GLX_NAM
+        Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.GLX_HDR
         Me.txtBatchDescription.IDColumn = True
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBatchDescription.LabelText = "Batch Description"
@@ -135,11 +135,11 @@ Partial Class frmGlChangeCheckDate
         '
         Me.ClientSize = New System.Drawing.Size(506, 196)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.GLM_NO
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.GLX_NAM
+        Me.IdFieldName = NortaNix.SU.Fields.GLM_NO
+        Me.KeyFieldName = NortaNix.SU.Fields.GLX_NAM
         Me.Name = "frmGlChangeCheckDate"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.pGx_HDRS_S
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.pGlmtrnSglm_Chk_Bat
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.pGx_HDRS_S
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.pGlmtrnSglm_Chk_Bat
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Check Batches Search"

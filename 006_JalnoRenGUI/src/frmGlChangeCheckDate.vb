@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
 Imports System.Reflection

@@ -1,7 +1,7 @@
 Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Public Class frmGlChangePostAccount
 
     Private Sub frmGlChangePostAccount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

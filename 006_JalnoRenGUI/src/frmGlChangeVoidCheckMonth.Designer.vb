@@ -70,8 +70,8 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         'txtNewMonth
         '
-        Me.txtNewMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSPROCESSINGMONTH
-        Me.txtNewMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtNewMonth.DataFieldName = NortaNix.SU.Fields.fldTRNSPROCESSINGMONTH
+        Me.txtNewMonth.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtNewMonth.EditType = JalnoRen.SasControls.EditTypes.Date
         Me.txtNewMonth.IgnoreEdit = True
         Me.txtNewMonth.LabelLocation = New System.Drawing.Point(0, 0)
@@ -89,8 +89,8 @@ Partial Class frmGlChangeVoidCheckMonth
         'txtCheckingAccountKey
         '
         Me.txtCheckingAccountKey.CompositeKey = True
-        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSBANKACCOUNTCODE
-        Me.txtCheckingAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.fldTRNSBANKACCOUNTCODE
+        Me.txtCheckingAccountKey.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckingAccountKey.IDColumn = True
         Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckingAccountKey.LabelText = "Checking Account ID"
@@ -110,8 +110,8 @@ Partial Class frmGlChangeVoidCheckMonth
         'txtCheckTypeLkUpKey
         '
         Me.txtCheckTypeLkUpKey.CompositeKey = True
-        Me.txtCheckTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSCODE
-        Me.txtCheckTypeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.fldTRNSCODE
+        Me.txtCheckTypeLkUpKey.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckTypeLkUpKey.IDColumn = True
         Me.txtCheckTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckTypeLkUpKey.LabelText = "Check Type"
@@ -152,8 +152,8 @@ Partial Class frmGlChangeVoidCheckMonth
         Me.txtCheckNumber.AllowDecimals = False
         Me.txtCheckNumber.AllowNegatives = False
         Me.txtCheckNumber.CompositeKey = True
-        Me.txtCheckNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSCHECKNUMBER
-        Me.txtCheckNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckNumber.DataFieldName = NortaNix.SU.Fields.fldTRNSCHECKNUMBER
+        Me.txtCheckNumber.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckNumber.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtCheckNumber.IDColumn = True
         Me.txtCheckNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -186,8 +186,8 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         'txtCheckMonth
         '
-        Me.txtCheckMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSPROCESSINGMONTH
-        Me.txtCheckMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckMonth.DataFieldName = NortaNix.SU.Fields.fldTRNSPROCESSINGMONTH
+        Me.txtCheckMonth.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckMonth.Editable = False
         Me.txtCheckMonth.EditType = JalnoRen.SasControls.EditTypes.Date
         Me.txtCheckMonth.LabelLocation = New System.Drawing.Point(0, 0)
@@ -207,8 +207,8 @@ Partial Class frmGlChangeVoidCheckMonth
         'txtEntityKey
         '
         Me.txtEntityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSENTITYCODE
-        Me.txtEntityKey.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtEntityKey.DataFieldName = NortaNix.SU.Fields.fldTRNSENTITYCODE
+        Me.txtEntityKey.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtEntityKey.Editable = False
         Me.txtEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEntityKey.LabelText = "Entity ID"
@@ -226,8 +226,8 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         'txtCheckDate
         '
-        Me.txtCheckDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSCHECKDATE
-        Me.txtCheckDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckDate.DataFieldName = NortaNix.SU.Fields.fldTRNSCHECKDATE
+        Me.txtCheckDate.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckDate.Editable = False
         Me.txtCheckDate.EditType = JalnoRen.SasControls.EditTypes.DateTime
         Me.txtCheckDate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -246,8 +246,8 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         'txtJournalCode
         '
-        Me.txtJournalCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSJOURNALCODE
-        Me.txtJournalCode.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtJournalCode.DataFieldName = NortaNix.SU.Fields.fldTRNSJOURNALCODE
+        Me.txtJournalCode.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtJournalCode.Editable = False
         Me.txtJournalCode.EditType = JalnoRen.SasControls.EditTypes.String
         Me.txtJournalCode.ForeColor = System.Drawing.SystemColors.ControlText
@@ -267,8 +267,8 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         'txtCheckAmount
         '
-        Me.txtCheckAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSAMOUNTOFTRANSACTION
-        Me.txtCheckAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.tblTRNS
+        Me.txtCheckAmount.DataFieldName = NortaNix.SU.Fields.fldTRNSAMOUNTOFTRANSACTION
+        Me.txtCheckAmount.DataTableName = NortaNix.SU.Tables.tblTRNS
         Me.txtCheckAmount.Editable = False
         Me.txtCheckAmount.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtCheckAmount.LabelLocation = New System.Drawing.Point(0, 0)
@@ -289,10 +289,10 @@ Partial Class frmGlChangeVoidCheckMonth
         '
         Me.ClientSize = New System.Drawing.Size(594, 258)
         Me.Controls.Add(Me.panInner)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.fldTRNSTRANSACTIONKEY
+        Me.KeyFieldName = NortaNix.SU.Fields.fldTRNSTRANSACTIONKEY
         Me.Name = "frmGlChangeVoidCheckMonth"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.spGLSELVOIDCHECKSP
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.spGLVOIDCHECKSELECTP
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.spGLSELVOIDCHECKSP
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.spGLVOIDCHECKSELECTP
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Void Checks Search"

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmGlChangeVoidCheckMonth

@@ -128,8 +128,8 @@ Partial Class frmGlChartOfAccounts
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance1
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.coa_ActiveInd
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_Coa
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.coa_ActiveInd
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.coa_Coa
         Me.chkActive.DefaultChecked = True
         Me.chkActive.InSystemDataChangeFunctions = False
         Me.chkActive.Location = New System.Drawing.Point(502, 13)
@@ -142,14 +142,14 @@ Partial Class frmGlChartOfAccounts
         '
         'grdChartOfAccountsReferences
         '
-        Me.grdChartOfAccountsReferences.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.range
+        Me.grdChartOfAccountsReferences.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.range
         Me.grdChartOfAccountsReferences.AllowUserSort = False
         Me.grdChartOfAccountsReferences.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdChartOfAccountsReferences.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountKey
+        Me.grdChartOfAccountsReferences.BatchKeyFieldName = NortaNix.SU.Fields.coa_ChartOfAccountKey
         Me.grdChartOfAccountsReferences.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdChartOfAccountsReferences.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_ChartOfAccountReference
+        Me.grdChartOfAccountsReferences.DataTableName = NortaNix.SU.Tables.coa_ChartOfAccountReference
         Me.grdChartOfAccountsReferences.DataView = Nothing
         Me.grdChartOfAccountsReferences.ImageList = Me.imgList
         Me.grdChartOfAccountsReferences.Location = New System.Drawing.Point(3, 110)
@@ -164,8 +164,8 @@ Partial Class frmGlChartOfAccounts
         '
         'txtYearlyPostChartOfAccountKey
         '
-        Me.txtYearlyPostChartOfAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.coa_YearlyPostChartOfAccountKey
-        Me.txtYearlyPostChartOfAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_Coa
+        Me.txtYearlyPostChartOfAccountKey.DataFieldName = NortaNix.SU.Fields.coa_YearlyPostChartOfAccountKey
+        Me.txtYearlyPostChartOfAccountKey.DataTableName = NortaNix.SU.Tables.coa_Coa
         Me.txtYearlyPostChartOfAccountKey.Editable = False
         Me.txtYearlyPostChartOfAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtYearlyPostChartOfAccountKey.LabelText = "Yearly Post Account"
@@ -186,8 +186,8 @@ Partial Class frmGlChartOfAccounts
         '
         'txtChartOfAccountName
         '
-        Me.txtChartOfAccountName.DataFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountName
-        Me.txtChartOfAccountName.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_Coa
+        Me.txtChartOfAccountName.DataFieldName = NortaNix.SU.Fields.coa_ChartOfAccountName
+        Me.txtChartOfAccountName.DataTableName = NortaNix.SU.Tables.coa_Coa
         Me.txtChartOfAccountName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountName.LabelText = "Chart of Account Description"
         Me.txtChartOfAccountName.Location = New System.Drawing.Point(16, 59)
@@ -207,8 +207,8 @@ Partial Class frmGlChartOfAccounts
         Me.txtAccountType.AllowComma = False
         Me.txtAccountType.AllowDecimals = False
         Me.txtAccountType.AllowNegatives = False
-        Me.txtAccountType.DataFieldName = JalnoRen.NortaNix.SU.Fields.coa_AccountTypeID
-        Me.txtAccountType.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_Coa
+        Me.txtAccountType.DataFieldName = NortaNix.SU.Fields.coa_AccountTypeID
+        Me.txtAccountType.DataTableName = NortaNix.SU.Tables.coa_Coa
         Me.txtAccountType.EditType = JalnoRen.SasControls.EditTypes.SearchCombo
         Me.txtAccountType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAccountType.LabelText = "Account Type ID"
@@ -226,8 +226,8 @@ Partial Class frmGlChartOfAccounts
         '
         'txtChartOfAccountNumber
         '
-        Me.txtChartOfAccountNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountNumber
-        Me.txtChartOfAccountNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_Coa
+        Me.txtChartOfAccountNumber.DataFieldName = NortaNix.SU.Fields.coa_ChartOfAccountNumber
+        Me.txtChartOfAccountNumber.DataTableName = NortaNix.SU.Tables.coa_Coa
         Me.txtChartOfAccountNumber.IDColumn = True
         Me.txtChartOfAccountNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChartOfAccountNumber.LabelText = "Chart of Account Number"
@@ -254,9 +254,9 @@ Partial Class frmGlChartOfAccounts
         '
         'grdAccountGroups
         '
-        Me.grdAccountGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.range
+        Me.grdAccountGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.range
         Me.grdAccountGroups.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdAccountGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.coa_ChartOfAccountGroupDetail
+        Me.grdAccountGroups.DataTableName = NortaNix.SU.Tables.coa_ChartOfAccountGroupDetail
         Me.grdAccountGroups.DataView = Nothing
         Me.grdAccountGroups.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdAccountGroups.Editable = JalnoRen.SasControls.GridEditOptions.AllowAddNew
@@ -293,7 +293,7 @@ Partial Class frmGlChartOfAccounts
         Me.grdInquiry.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdInquiry.DataTableName = JalnoRen.NortaNix.SU.Tables.gl_TransactionDetailDisplay
+        Me.grdInquiry.DataTableName = NortaNix.SU.Tables.gl_TransactionDetailDisplay
         Me.grdInquiry.DataView = Nothing
         Me.grdInquiry.Editable = JalnoRen.SasControls.GridEditOptions.DoNotAllowAddNew
         Me.grdInquiry.EditableGrid = False
@@ -312,7 +312,7 @@ Partial Class frmGlChartOfAccounts
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkReversingGAAP.Appearance = Appearance2
-        Me.chkReversingGAAP.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReversingGAAP
+        Me.chkReversingGAAP.DataFieldName = NortaNix.SU.Fields.ReversingGAAP
         Me.chkReversingGAAP.InSystemDataChangeFunctions = False
         Me.chkReversingGAAP.Location = New System.Drawing.Point(251, 13)
         Me.chkReversingGAAP.Name = "chkReversingGAAP"
@@ -323,8 +323,8 @@ Partial Class frmGlChartOfAccounts
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.glYP_AccountPeriods
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.FiscalYearEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.glYP_AccountPeriods
         Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.DateNumOnly
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
@@ -383,14 +383,14 @@ Partial Class frmGlChartOfAccounts
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.tcCoa)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountName
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.coa_ChartOfAccountKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.coa_ChartOfAccountName
+        Me.IdFieldName = NortaNix.SU.Fields.coa_ChartOfAccountNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.coa_ChartOfAccountKey
         Me.Name = "frmGlChartOfAccounts"
         Me.PrintableGrid = Me.grdChartOfAccountsReferences
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.SelectGlChartOfAccountsTypeComboSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SelectGlChartOfAccountsNumberDescriptionSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SelectGlChartOfAccounts
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.SelectGlChartOfAccountsTypeComboSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SelectGlChartOfAccountsNumberDescriptionSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SelectGlChartOfAccounts
         Me.SearchCaption = "Chart of Accounts Search"
         Me.ShowExportGrid = True
         Me.ShowPrintGrid = True

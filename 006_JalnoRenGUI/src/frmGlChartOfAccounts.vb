@@ -1,14 +1,14 @@
 Option Compare Text
 Option Strict Off
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports System.ComponentModel
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 <CLSCompliant(False)> Partial Public Class frmGlChartOfAccounts
     Private dsBaseFormSelect As DataSet 'Holds the data set returned from the base form search retrieval to determine values for reference grid
@@ -166,7 +166,7 @@ Imports JalnoRen.NortaNix
                             If mintTranCount > 0 Then
                                 ' A non-trust account with transactions may only switch to another
                                 ' type below 8, never to a trust type.
-                                txtAccountType.SearchDataView.RowFilter = JalnoRen.NortaNix.SU.Fields.coa_AccountType.ToString & "<8"
+                                txtAccountType.SearchDataView.RowFilter = NortaNix.SU.Fields.coa_AccountType.ToString & "<8"
                             Else
                                 txtAccountType.SearchDataView.RowFilter = ""
                             End If
@@ -332,7 +332,7 @@ Imports JalnoRen.NortaNix
                 Case frmMaint.Tools.ChangePostAccount.ToString
 
                     Dim frmPostAccount As New frmGlChangePostAccount()
-                    Dim AcctKey As Integer = IntegerValue(Data, JalnoRen.NortaNix.SU.Fields.coa_YearlyPostChartOfAccountKey.ToString)
+                    Dim AcctKey As Integer = IntegerValue(Data, NortaNix.SU.Fields.coa_YearlyPostChartOfAccountKey.ToString)
                     ' An account with no yearly post account passes its own key.
                     If AcctKey = 0 Then AcctKey = IntegerValue(Data, SU.Fields.coa_ChartOfAccountKey.ToString)
                     frmPostAccount.YearlyPostChartOfAccountKey = AcctKey

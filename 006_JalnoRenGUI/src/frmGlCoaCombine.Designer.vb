@@ -27,7 +27,7 @@ Partial Class frmGlCoaCombine
         Me.ClientSize = New System.Drawing.Size(648, 517)
         Me.HelpPrefix = "GL"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.GL_Combine_Coa
+        Me.Module = NortaNix.SU.LookUpValues.Modules.GL_Combine_Coa
         Me.Name = "frmGlCoaCombine"
         Me.Text = "Combine Chart of Account Numbers"
         Me.ResumeLayout(False)

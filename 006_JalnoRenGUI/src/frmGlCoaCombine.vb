@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 <CLSCompliant(False)> _
 Public Class frmGlCoaCombine

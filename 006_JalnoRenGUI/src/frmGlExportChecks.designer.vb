@@ -61,8 +61,8 @@ Partial Class frmGlExportChecks
         '
         Me.txtCheckingAccountKey.AllowInvalidID = False
         Me.txtCheckingAccountKey.CompositeKey = True
-        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckingAccountKey
-        Me.txtCheckingAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckingAccounts
+        Me.txtCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.CheckingAccountKey
+        Me.txtCheckingAccountKey.DataTableName = NortaNix.SU.Tables.CheckingAccounts
         Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckingAccountKey.LabelText = "Checking Account ID"
         Me.txtCheckingAccountKey.Location = New System.Drawing.Point(16, 170)
@@ -82,8 +82,8 @@ Partial Class frmGlExportChecks
         Me.txtStartingCheckNumber.AllowDecimals = False
         Me.txtStartingCheckNumber.AllowNegatives = False
         Me.txtStartingCheckNumber.CompositeKey = True
-        Me.txtStartingCheckNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.FirstCheckNumber
-        Me.txtStartingCheckNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckingAccounts
+        Me.txtStartingCheckNumber.DataFieldName = NortaNix.SU.Fields.FirstCheckNumber
+        Me.txtStartingCheckNumber.DataTableName = NortaNix.SU.Tables.CheckingAccounts
         Me.txtStartingCheckNumber.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtStartingCheckNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingCheckNumber.LabelText = "Starting Check Number"
@@ -106,8 +106,8 @@ Partial Class frmGlExportChecks
         Me.txtEndingCheckNumber.AllowDecimals = False
         Me.txtEndingCheckNumber.AllowNegatives = False
         Me.txtEndingCheckNumber.CompositeKey = True
-        Me.txtEndingCheckNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.LastCheckNumber
-        Me.txtEndingCheckNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.CheckingAccounts
+        Me.txtEndingCheckNumber.DataFieldName = NortaNix.SU.Fields.LastCheckNumber
+        Me.txtEndingCheckNumber.DataTableName = NortaNix.SU.Tables.CheckingAccounts
         Me.txtEndingCheckNumber.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtEndingCheckNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingCheckNumber.LabelText = "Ending Check Number"
@@ -130,7 +130,7 @@ Partial Class frmGlExportChecks
         appearance1.TextHAlignAsString = "Left"
         appearance1.TextVAlignAsString = "Middle"
         Me.chkExportHeader.Appearance = appearance1
-        Me.chkExportHeader.DataTableName = JalnoRen.NortaNix.SU.Tables.ExportSpecifications
+        Me.chkExportHeader.DataTableName = NortaNix.SU.Tables.ExportSpecifications
         Me.chkExportHeader.Location = New System.Drawing.Point(16, 63)
         Me.chkExportHeader.Name = "chkExportHeader"
         Me.chkExportHeader.Size = New System.Drawing.Size(129, 20)

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasBase
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
@@ -9,7 +9,7 @@ Imports System.IO
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinGrid.ExcelExport
 Imports Infragistics.Win
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' -----------------------------------------------------------------------------
 Partial Public Class frmGlExportChecks

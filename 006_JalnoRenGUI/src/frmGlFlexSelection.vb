@@ -5,7 +5,7 @@ Option Explicit On
 Imports JalnoRen.Base
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces.Globals
 
 <System.CLSCompliant(False)> Partial Public Class frmGlFlexSelection

@@ -52,8 +52,8 @@
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.FiscalYearEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.Funds
         Me.txtFiscalYearEnd.IgnoreEdit = True
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
@@ -71,8 +71,8 @@
         '
         'txtFiscalYearBegin
         '
-        Me.txtFiscalYearBegin.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearBegin
-        Me.txtFiscalYearBegin.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.txtFiscalYearBegin.DataFieldName = NortaNix.SU.Fields.FiscalYearBegin
+        Me.txtFiscalYearBegin.DataTableName = NortaNix.SU.Tables.Funds
         Me.txtFiscalYearBegin.IgnoreEdit = True
         Me.txtFiscalYearBegin.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearBegin.LabelText = "Fiscal Year Begin"
@@ -90,7 +90,7 @@
         '
         'txtNewFundNumber
         '
-        Me.txtNewFundNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundNumber
+        Me.txtNewFundNumber.DataFieldName = NortaNix.SU.Fields.FundNumber
         Me.txtNewFundNumber.IgnoreEdit = True
         Me.txtNewFundNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtNewFundNumber.LabelText = "New Fund Number"
@@ -111,8 +111,8 @@
         'txtFundKey
         '
         Me.txtFundKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtFundKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundKey
-        Me.txtFundKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.txtFundKey.DataFieldName = NortaNix.SU.Fields.FundKey
+        Me.txtFundKey.DataTableName = NortaNix.SU.Tables.Funds
         Me.txtFundKey.IDColumn = True
         Me.txtFundKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFundKey.LabelText = "Old Fund Number"
@@ -132,8 +132,8 @@
         '
         'txtFundDescription
         '
-        Me.txtFundDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundDescription
-        Me.txtFundDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.txtFundDescription.DataFieldName = NortaNix.SU.Fields.FundDescription
+        Me.txtFundDescription.DataTableName = NortaNix.SU.Tables.Funds
         Me.txtFundDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFundDescription.LabelText = "Fund Description"
         Me.txtFundDescription.Location = New System.Drawing.Point(21, 61)
@@ -153,12 +153,12 @@
         Me.BusLayer = businessLayer1
         Me.ClientSize = New System.Drawing.Size(442, 240)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.FundDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.FundNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.FundKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.FundDescription
+        Me.IdFieldName = NortaNix.SU.Fields.FundNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.FundKey
         Me.Name = "frmGlFundsCopy"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GLAccountsSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].GLAccountsDetail
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.GLAccountsSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].GLAccountsDetail
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Funds Search"

@@ -8,12 +8,12 @@ Imports System.Windows.Forms
 Imports JalnoRen.GUI.AppInstance
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.GlobalDataTypes
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SystemSettings
+Imports NortaNix.GlobalDataTypes
+Imports NortaNix.SU
+Imports NortaNix.SystemSettings
 Imports System.Runtime.InteropServices
 Imports FarPoint.Win.Spread
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmGlFundsCopy

@@ -39,7 +39,7 @@
         '
         'frmGlGaapBeginningBalances
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.ReverseGAAP
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.ReverseGAAP
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Name = "frmGlGaapBeginningBalances"
         Me.Text = "Reversing GAAP Beginning Balances"

@@ -5,15 +5,15 @@ Imports System.Data.SqlClient
 Imports System.Reflection.MethodBase
 Imports JalnoRen.GUI.AppInstance
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix.GlobalDataTypes
-Imports JalnoRen.NortaNix.GlobalProcedures
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SystemSettings
+Imports NortaNix.GlobalDataTypes
+Imports NortaNix.GlobalProcedures
+Imports NortaNix.SU
+Imports NortaNix.SystemSettings
 Imports System.Windows.Forms
 Imports FarPoint.Win.Spread
 Imports JalnoRen.SasControls
 Imports System.Runtime.InteropServices
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmGlGaapBeginningBalances

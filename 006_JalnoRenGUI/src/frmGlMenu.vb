@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 
 ''' <summary>
 ''' General ledger menu. It shows only the entries granted through ChildFormVisible, opens the

@@ -103,12 +103,12 @@ Partial Class frmGlStartNewFiscalYear
         '
         'grdFiscalYears
         '
-        Me.grdFiscalYears.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SelectedCheckBox
+        Me.grdFiscalYears.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SelectedCheckBox
         Me.grdFiscalYears.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdFiscalYears.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdFiscalYears.DataTableName = JalnoRen.NortaNix.SU.Tables.FiscalYearStart
+        Me.grdFiscalYears.DataTableName = NortaNix.SU.Tables.FiscalYearStart
         Me.grdFiscalYears.DataView = Nothing
         Me.grdFiscalYears.ImageList = Me.imgList
         Me.grdFiscalYears.Location = New System.Drawing.Point(0, 27)
@@ -127,7 +127,7 @@ Partial Class frmGlStartNewFiscalYear
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmGlStartNewFiscalYear"
         Me.PrintableGrid = Me.grdFiscalYears
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.gl_FiscalYearStartList_s
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.gl_FiscalYearStartList_s
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Start New Fiscal Year"

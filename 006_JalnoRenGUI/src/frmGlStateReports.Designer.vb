@@ -150,8 +150,8 @@ Partial Class frmGlStateReports
         '
         'txtFiscalYearEndDate
         '
-        Me.txtFiscalYearEndDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptFiscalYearEnd
-        Me.txtFiscalYearEndDate.DataTableName = JalnoRen.NortaNix.SU.Tables.StateReportYears
+        Me.txtFiscalYearEndDate.DataFieldName = NortaNix.SU.Fields.RptFiscalYearEnd
+        Me.txtFiscalYearEndDate.DataTableName = NortaNix.SU.Tables.StateReportYears
         Me.txtFiscalYearEndDate.EditType = JalnoRen.SasControls.EditTypes.EditDate
         Me.txtFiscalYearEndDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEndDate.LabelText = "Fiscal Year End"
@@ -173,8 +173,8 @@ Partial Class frmGlStateReports
         Me.txtFiscalYear.AllowNegatives = False
         Me.txtFiscalYear.AllowNulls = False
         Me.txtFiscalYear.AllowZeros = False
-        Me.txtFiscalYear.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptYear
-        Me.txtFiscalYear.DataTableName = JalnoRen.NortaNix.SU.Tables.StateReportYears
+        Me.txtFiscalYear.DataFieldName = NortaNix.SU.Fields.RptYear
+        Me.txtFiscalYear.DataTableName = NortaNix.SU.Tables.StateReportYears
         Me.txtFiscalYear.EditType = JalnoRen.SasControls.EditTypes.EditInteger
         Me.txtFiscalYear.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYear.LabelText = "Year"
@@ -210,8 +210,8 @@ Partial Class frmGlStateReports
         '
         'grdReports
         '
-        Me.grdReports.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ProcedureSelect
-        Me.grdReports.DataTableName = JalnoRen.NortaNix.SU.Tables.StateReports
+        Me.grdReports.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ProcedureSelect
+        Me.grdReports.DataTableName = NortaNix.SU.Tables.StateReports
         Me.grdReports.DataView = Nothing
         Me.grdReports.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdReports.DoValidate = False
@@ -266,10 +266,10 @@ Partial Class frmGlStateReports
         '
         'grdFunds
         '
-        Me.grdFunds.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ProcedureSelect
+        Me.grdFunds.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ProcedureSelect
         Me.grdFunds.AllowUserSort = False
         Me.grdFunds.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdFunds.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.grdFunds.DataTableName = NortaNix.SU.Tables.Funds
         Me.grdFunds.DataView = Nothing
         Me.grdFunds.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdFunds.ImageList = Me.imgList
@@ -314,7 +314,7 @@ Partial Class frmGlStateReports
         '
         'txtReportFund
         '
-        Me.txtReportFund.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateReportFundKey
+        Me.txtReportFund.DataFieldName = NortaNix.SU.Fields.StateReportFundKey
         Me.txtReportFund.IgnoreEdit = True
         Me.txtReportFund.IgnoreSave = True
         Me.txtReportFund.LabelLocation = New System.Drawing.Point(0, 0)
@@ -330,7 +330,7 @@ Partial Class frmGlStateReports
         '
         'txtStateReportNameKey
         '
-        Me.txtStateReportNameKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateReportNameKey
+        Me.txtStateReportNameKey.DataFieldName = NortaNix.SU.Fields.StateReportNameKey
         Me.txtStateReportNameKey.IgnoreEdit = True
         Me.txtStateReportNameKey.IgnoreSave = True
         Me.txtStateReportNameKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -443,7 +443,7 @@ Partial Class frmGlStateReports
         Me.dcBudgetBatches.DataGroup = "BudgetBatches"
         Me.dcBudgetBatches.DataOption = JalnoRen.SasControls.DataOptions.Properties
         Me.dcBudgetBatches.MainDataGroup = "BudgetBatches"
-        Me.dcBudgetBatches.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.BudgetsBatches
+        Me.dcBudgetBatches.ProcedureSearch = NortaNix.SU.Procedures.Search.BudgetsBatches
         Me.dcBudgetBatches.SuDataControl = Me.dcMainDataControl
         '
         'tpGASBRevenue
@@ -456,7 +456,7 @@ Partial Class frmGlStateReports
         'grdGASBRevenue
         '
         Me.grdGASBRevenue.AllowFiltering = True
-        Me.grdGASBRevenue.DataTableName = JalnoRen.NortaNix.SU.Tables.GASBRevenue
+        Me.grdGASBRevenue.DataTableName = NortaNix.SU.Tables.GASBRevenue
         Me.grdGASBRevenue.DataView = Nothing
         Me.grdGASBRevenue.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdGASBRevenue.Location = New System.Drawing.Point(0, 0)
@@ -472,8 +472,8 @@ Partial Class frmGlStateReports
         Me.dcGASBRevenue.DataOption = JalnoRen.SasControls.DataOptions.Properties
         Me.dcGASBRevenue.IgnoreEdit = True
         Me.dcGASBRevenue.MainDataGroup = "GASBRevenue"
-        Me.dcGASBRevenue.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.GASBRevenuereport
-        Me.dcGASBRevenue.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.GASBRevenue
+        Me.dcGASBRevenue.ProcedureSearch = NortaNix.SU.Procedures.Search.GASBRevenuereport
+        Me.dcGASBRevenue.ProcedureSelect = NortaNix.SU.Procedures.Select.GASBRevenue
         Me.dcGASBRevenue.SuDataControl = Me.dcMainDataControl
         '
         'tcAR
@@ -523,9 +523,9 @@ Partial Class frmGlStateReports
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(984, 664)
         Me.Controls.Add(Me.tcAR)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.StateReportKey
+        Me.KeyFieldName = NortaNix.SU.Fields.StateReportKey
         Me.Name = "frmGlStateReports"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.StateReports
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.StateReports
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcAR

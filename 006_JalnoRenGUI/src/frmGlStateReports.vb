@@ -5,12 +5,12 @@ Imports FarPoint.Win.Spread
 Imports System.Windows.Forms.MessageBoxButtons
 Imports System.Windows.Forms.MessageBoxIcon
 Imports System.Windows.Forms.DialogResult
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELMisc
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Business
 Imports Infragistics.Win
 

@@ -185,8 +185,8 @@ Partial Class frmGlStateReportsIABSR
         '
         'chkGaap
         '
-        Me.chkGaap.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportGAAP
-        Me.chkGaap.DataTableName = JalnoRen.NortaNix.SU.Tables.Funds
+        Me.chkGaap.DataFieldName = NortaNix.SU.Fields.ReportGAAP
+        Me.chkGaap.DataTableName = NortaNix.SU.Tables.Funds
         Me.chkGaap.Location = New System.Drawing.Point(11, 61)
         Me.chkGaap.Name = "chkGaap"
         Me.chkGaap.Size = New System.Drawing.Size(119, 28)

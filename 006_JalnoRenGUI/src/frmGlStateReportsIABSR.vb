@@ -1,5 +1,5 @@
 Option Compare Text
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 <System.CLSCompliant(False)> _
 Public Class frmGlStateReportsIABSR
     Inherits frmGlStateReports

@@ -9,10 +9,10 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.GUI.EVDEREL
+Imports EVDEREL
 Imports NortaNix.SU
 
 Partial Public Class frmGlStateReportsMOSDAC

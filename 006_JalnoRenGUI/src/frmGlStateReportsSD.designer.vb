@@ -158,8 +158,8 @@ Partial Class frmGlStateReportsSD
         '
         'chkExpFac
         '
-        Me.chkExpFac.DataFieldName = JalnoRen.NortaNix.SU.Fields.ffund_del_person
-        Me.chkExpFac.DataTableName = JalnoRen.NortaNix.SU.Tables.AR_State_Report_Year_Detail
+        Me.chkExpFac.DataFieldName = NortaNix.SU.Fields.ffund_del_person
+        Me.chkExpFac.DataTableName = NortaNix.SU.Tables.AR_State_Report_Year_Detail
         Me.chkExpFac.Location = New System.Drawing.Point(17, 59)
         Me.chkExpFac.Name = "chkExpFac"
         Me.chkExpFac.Size = New System.Drawing.Size(167, 20)
@@ -169,8 +169,8 @@ Partial Class frmGlStateReportsSD
         '
         'chkExpSubObj
         '
-        Me.chkExpSubObj.DataFieldName = JalnoRen.NortaNix.SU.Fields.flabor
-        Me.chkExpSubObj.DataTableName = JalnoRen.NortaNix.SU.Tables.AR_State_Report_Year_Detail
+        Me.chkExpSubObj.DataFieldName = NortaNix.SU.Fields.flabor
+        Me.chkExpSubObj.DataTableName = NortaNix.SU.Tables.AR_State_Report_Year_Detail
         Me.chkExpSubObj.Location = New System.Drawing.Point(17, 99)
         Me.chkExpSubObj.Name = "chkExpSubObj"
         Me.chkExpSubObj.Size = New System.Drawing.Size(167, 20)
@@ -180,8 +180,8 @@ Partial Class frmGlStateReportsSD
         '
         'chkBalSubAcct
         '
-        Me.chkBalSubAcct.DataFieldName = JalnoRen.NortaNix.SU.Fields.fequipment
-        Me.chkBalSubAcct.DataTableName = JalnoRen.NortaNix.SU.Tables.AR_State_Report_Year_Detail
+        Me.chkBalSubAcct.DataFieldName = NortaNix.SU.Fields.fequipment
+        Me.chkBalSubAcct.DataTableName = NortaNix.SU.Tables.AR_State_Report_Year_Detail
         Me.chkBalSubAcct.Location = New System.Drawing.Point(17, 19)
         Me.chkBalSubAcct.Name = "chkBalSubAcct"
         Me.chkBalSubAcct.Size = New System.Drawing.Size(167, 20)
@@ -191,8 +191,8 @@ Partial Class frmGlStateReportsSD
         '
         'chkExpOpUnit
         '
-        Me.chkExpOpUnit.DataFieldName = JalnoRen.NortaNix.SU.Fields.fsupplies
-        Me.chkExpOpUnit.DataTableName = JalnoRen.NortaNix.SU.Tables.AR_State_Report_Year_Detail
+        Me.chkExpOpUnit.DataFieldName = NortaNix.SU.Fields.fsupplies
+        Me.chkExpOpUnit.DataTableName = NortaNix.SU.Tables.AR_State_Report_Year_Detail
         Me.chkExpOpUnit.Location = New System.Drawing.Point(17, 79)
         Me.chkExpOpUnit.Name = "chkExpOpUnit"
         Me.chkExpOpUnit.Size = New System.Drawing.Size(167, 20)
@@ -202,8 +202,8 @@ Partial Class frmGlStateReportsSD
         '
         'chkRevOpUnit
         '
-        Me.chkRevOpUnit.DataFieldName = JalnoRen.NortaNix.SU.Fields.ffed_summer
-        Me.chkRevOpUnit.DataTableName = JalnoRen.NortaNix.SU.Tables.AR_State_Report_Year_Detail
+        Me.chkRevOpUnit.DataFieldName = NortaNix.SU.Fields.ffed_summer
+        Me.chkRevOpUnit.DataTableName = NortaNix.SU.Tables.AR_State_Report_Year_Detail
         Me.chkRevOpUnit.Location = New System.Drawing.Point(17, 39)
         Me.chkRevOpUnit.Name = "chkRevOpUnit"
         Me.chkRevOpUnit.Size = New System.Drawing.Size(167, 20)
@@ -213,8 +213,8 @@ Partial Class frmGlStateReportsSD
         '
         'txtDistrictNumber
         '
-        Me.txtDistrictNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.ffund_del_all_la_ext
-        Me.txtDistrictNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Companies
+        Me.txtDistrictNumber.DataFieldName = NortaNix.SU.Fields.ffund_del_all_la_ext
+        Me.txtDistrictNumber.DataTableName = NortaNix.SU.Tables.Companies
         Me.txtDistrictNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDistrictNumber.LabelText = "District Number"
         Me.txtDistrictNumber.Location = New System.Drawing.Point(11, 61)

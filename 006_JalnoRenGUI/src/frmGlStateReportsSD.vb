@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <Global.System.CLSCompliant(False)> Public Class frmGlStateReportsSD
     Private Sub frmGlStateReportsSD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -44,12 +44,12 @@ Partial Class frmGlSystem
         '
         'grdRequiredAccounts
         '
-        Me.grdRequiredAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SystemSetup
+        Me.grdRequiredAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SystemSetup
         Me.grdRequiredAccounts.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdRequiredAccounts.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdRequiredAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.AccountMaskTable
+        Me.grdRequiredAccounts.DataTableName = NortaNix.SU.Tables.AccountMaskTable
         Me.grdRequiredAccounts.ImageList = Me.imgList
         Me.grdRequiredAccounts.Location = New System.Drawing.Point(2, 66)
         Me.grdRequiredAccounts.Name = "grdRequiredAccounts"
@@ -60,7 +60,7 @@ Partial Class frmGlSystem
         '
         'txtPostingTypeLkUpKey
         '
-        Me.txtPostingTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SystemDefaultsLkUpKey
+        Me.txtPostingTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.SystemDefaultsLkUpKey
         Me.txtPostingTypeLkUpKey.IgnoreAddNew = True
         Me.txtPostingTypeLkUpKey.IgnoreEdit = True
         Me.txtPostingTypeLkUpKey.IgnoreSave = True
@@ -87,7 +87,7 @@ Partial Class frmGlSystem
         Me.ClientSize = New System.Drawing.Size(532, 323)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmGlSystem"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].pedSystem_get
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].pedSystem_get
         Me.ShowRepeatBar = False
         Me.Text = "General Ledger System File"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -6,15 +6,15 @@ Imports EVDEREL.EVDERELStrings
 Imports EVDEREL.EVDERELData
 Imports EVDEREL.EVDERELControl
 Imports EVDEREL.EVDERELDataTables
-Imports JalnoRen.SasBaseClasses.SasClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.SU.SystemDefaults
-Imports JalnoRen.NortaNix.SU.SystemFields
-Imports JalnoRen.NortaNix.SU.Procedures
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.Messages
-Imports JalnoRen.NortaNix.SU.Tables
+Imports SasBaseClasses.SasClasses
+Imports NortaNix
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.SU.SystemDefaults
+Imports NortaNix.SU.SystemFields
+Imports NortaNix.SU.Procedures
+Imports NortaNix.SU
+Imports NortaNix.SU.Messages
+Imports NortaNix.SU.Tables
 
 
 <System.CLSCompliant(False)> _

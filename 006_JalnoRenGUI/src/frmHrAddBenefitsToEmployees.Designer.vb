@@ -157,16 +157,16 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'grdDependents
         '
-        Me.grdDependents.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DataFromControlParent
+        Me.grdDependents.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DataFromControlParent
         Me.grdDependents.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.grdDependents.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefitsDependents
+        Me.grdDependents.DataTableName = NortaNix.SU.Tables.tblBenefitsDependents
         Me.grdDependents.DataView = Nothing
         Me.grdDependents.ImageList = Me.imgList
         Me.grdDependents.Location = New System.Drawing.Point(410, 94)
         Me.grdDependents.MinimumSize = New System.Drawing.Size(317, 175)
         Me.grdDependents.Name = "grdDependents"
-        Me.grdDependents.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.DependentSequence
+        Me.grdDependents.PrimaryKeyFieldName = NortaNix.SU.Fields.DependentSequence
         Me.grdDependents.SelectAllButton = Me.tsbDepSelectAll
         Me.grdDependents.SelectedCheckBox = True
         Me.grdDependents.Size = New System.Drawing.Size(350, 175)
@@ -178,8 +178,8 @@ Partial Class frmHrAddBenefitsToEmployees
         'txtBenefitToCopy
         '
         Me.txtBenefitToCopy.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBenefitToCopy.DataFieldName = JalnoRen.NortaNix.SU.Fields.BenefitKey
-        Me.txtBenefitToCopy.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtBenefitToCopy.DataFieldName = NortaNix.SU.Fields.BenefitKey
+        Me.txtBenefitToCopy.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtBenefitToCopy.Editable = False
         Me.txtBenefitToCopy.EditType = JalnoRen.SasControls.EditTypes.tInt
         Me.txtBenefitToCopy.IgnoreEdit = True
@@ -202,7 +202,7 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtUpdateOption
         '
-        Me.txtUpdateOption.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtUpdateOption.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtUpdateOption.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtUpdateOption.LabelText = "Update Option"
         Me.txtUpdateOption.Location = New System.Drawing.Point(410, 19)
@@ -219,8 +219,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtWithdrawalDate
         '
-        Me.txtWithdrawalDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.TerminationDate
-        Me.txtWithdrawalDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtWithdrawalDate.DataFieldName = NortaNix.SU.Fields.TerminationDate
+        Me.txtWithdrawalDate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtWithdrawalDate.FieldSequence = CType(3, Short)
         Me.txtWithdrawalDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWithdrawalDate.LabelText = "Withdrawal Date"
@@ -234,8 +234,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtWaivedDate
         '
-        Me.txtWaivedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.WaivedDate
-        Me.txtWaivedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtWaivedDate.DataFieldName = NortaNix.SU.Fields.WaivedDate
+        Me.txtWaivedDate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtWaivedDate.FieldSequence = CType(3, Short)
         Me.txtWaivedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWaivedDate.LabelText = "Waived Date"
@@ -249,8 +249,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtEnrollmentDate
         '
-        Me.txtEnrollmentDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EnrollmentDate
-        Me.txtEnrollmentDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtEnrollmentDate.DataFieldName = NortaNix.SU.Fields.EnrollmentDate
+        Me.txtEnrollmentDate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtEnrollmentDate.FieldSequence = CType(3, Short)
         Me.txtEnrollmentDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEnrollmentDate.LabelText = "Enrollment Date"
@@ -264,8 +264,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtCreditableCoverageDate
         '
-        Me.txtCreditableCoverageDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.CreditableCoverageDate
-        Me.txtCreditableCoverageDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtCreditableCoverageDate.DataFieldName = NortaNix.SU.Fields.CreditableCoverageDate
+        Me.txtCreditableCoverageDate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtCreditableCoverageDate.FieldSequence = CType(3, Short)
         Me.txtCreditableCoverageDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCreditableCoverageDate.LabelText = "Creditable Coverage Date"
@@ -279,8 +279,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtComments
         '
-        Me.txtComments.DataFieldName = JalnoRen.NortaNix.SU.Fields.Comments
-        Me.txtComments.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtComments.DataFieldName = NortaNix.SU.Fields.Comments
+        Me.txtComments.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtComments.FieldSequence = CType(6, Short)
         Me.txtComments.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComments.LabelPosition = JalnoRen.SasControls.LabelPositions.TopOfControl
@@ -299,8 +299,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtEmployerOverrideRate
         '
-        Me.txtEmployerOverrideRate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerOverrideRate
-        Me.txtEmployerOverrideRate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtEmployerOverrideRate.DataFieldName = NortaNix.SU.Fields.EmployerOverrideRate
+        Me.txtEmployerOverrideRate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtEmployerOverrideRate.EditType = JalnoRen.SasControls.EditTypes.toDouble
         Me.txtEmployerOverrideRate.FieldSequence = CType(5, Short)
         Me.txtEmployerOverrideRate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -317,8 +317,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtEmployeeOverrideRate
         '
-        Me.txtEmployeeOverrideRate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeOverrideRate
-        Me.txtEmployeeOverrideRate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtEmployeeOverrideRate.DataFieldName = NortaNix.SU.Fields.EmployeeOverrideRate
+        Me.txtEmployeeOverrideRate.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtEmployeeOverrideRate.EditType = JalnoRen.SasControls.EditTypes.toDouble
         Me.txtEmployeeOverrideRate.FieldSequence = CType(4, Short)
         Me.txtEmployeeOverrideRate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -335,8 +335,8 @@ Partial Class frmHrAddBenefitsToEmployees
         '
         'txtBenefitLevelKey
         '
-        Me.txtBenefitLevelKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.BenefitDescriptionKey
-        Me.txtBenefitLevelKey.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtBenefitLevelKey.DataFieldName = NortaNix.SU.Fields.BenefitDescriptionKey
+        Me.txtBenefitLevelKey.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtBenefitLevelKey.FieldSequence = CType(3, Short)
         Me.txtBenefitLevelKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBenefitLevelKey.LabelText = "Benefit Level Description"
@@ -353,8 +353,8 @@ Partial Class frmHrAddBenefitsToEmployees
         'txtBenefitKey
         '
         Me.txtBenefitKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBenefitKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.BenefitKey
-        Me.txtBenefitKey.DataTableName = JalnoRen.NortaNix.SU.Tables.tblBenefits
+        Me.txtBenefitKey.DataFieldName = NortaNix.SU.Fields.BenefitKey
+        Me.txtBenefitKey.DataTableName = NortaNix.SU.Tables.tblBenefits
         Me.txtBenefitKey.EditType = JalnoRen.SasControls.EditTypes.tInt
         Me.txtBenefitKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBenefitKey.LabelText = "Benefit ID"
@@ -375,14 +375,14 @@ Partial Class frmHrAddBenefitsToEmployees
         Me.grdEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeesHr
+        Me.grdEmployees.DataTableName = NortaNix.SU.Tables.tblEmployeesHr
         Me.grdEmployees.DataView = Nothing
         Me.grdEmployees.DoValidate = False
         Me.grdEmployees.Editable = JalnoRen.SasControls.GridEditOptions.geModify
         Me.grdEmployees.ImageList = Me.imgList
         Me.grdEmployees.Location = New System.Drawing.Point(0, 27)
         Me.grdEmployees.Name = "grdEmployees"
-        Me.grdEmployees.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdEmployees.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdEmployees.SelectAllButton = Me.btnSelectAll
         Me.grdEmployees.SelectedCheckBox = True
         Me.grdEmployees.Size = New System.Drawing.Size(767, 180)
@@ -440,7 +440,7 @@ Partial Class frmHrAddBenefitsToEmployees
         Me.Controls.Add(Me.splAddBenefits)
         Me.Name = "frmHrAddBenefitsToEmployees"
         Me.PrintableGrid = Me.grdEmployees
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].spSELECT_AddBenefitsToEmployees
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].spSELECT_AddBenefitsToEmployees
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Add Benefits to Employees"

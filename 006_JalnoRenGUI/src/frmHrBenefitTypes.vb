@@ -1,4 +1,4 @@
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Data

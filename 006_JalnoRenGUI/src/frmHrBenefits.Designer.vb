@@ -75,8 +75,8 @@ Partial Class frmHrBenefits
         '
         Me.txtComments.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtComments.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_BTY_Comments
-        Me.txtComments.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtComments.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_BTY_Comments
+        Me.txtComments.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtComments.FieldSequence = CType(6, Short)
         Me.txtComments.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComments.LabelText = "Comments"
@@ -98,8 +98,8 @@ Partial Class frmHrBenefits
         Me.txtStudentAgeLimit.AllowComma = False
         Me.txtStudentAgeLimit.AllowDecimals = False
         Me.txtStudentAgeLimit.AllowNegatives = False
-        Me.txtStudentAgeLimit.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_BTY_StudentAgeLimit
-        Me.txtStudentAgeLimit.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtStudentAgeLimit.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_BTY_StudentAgeLimit
+        Me.txtStudentAgeLimit.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtStudentAgeLimit.EditType = JalnoRen.SasControls.EditTypes.Numeric_Only
         Me.txtStudentAgeLimit.FieldSequence = CType(5, Short)
         Me.txtStudentAgeLimit.Incrementable = True
@@ -121,8 +121,8 @@ Partial Class frmHrBenefits
         Me.txtDependentAgeLimit.AllowComma = False
         Me.txtDependentAgeLimit.AllowDecimals = False
         Me.txtDependentAgeLimit.AllowNegatives = False
-        Me.txtDependentAgeLimit.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_BTY_DependentAgeLimit
-        Me.txtDependentAgeLimit.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtDependentAgeLimit.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_BTY_DependentAgeLimit
+        Me.txtDependentAgeLimit.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtDependentAgeLimit.EditType = JalnoRen.SasControls.EditTypes.Numeric_Only
         Me.txtDependentAgeLimit.FieldSequence = CType(4, Short)
         Me.txtDependentAgeLimit.Incrementable = True
@@ -142,8 +142,8 @@ Partial Class frmHrBenefits
         'txtBenefitTypeKey
         '
         Me.txtBenefitTypeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBenefitTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTY_BTY_Key
-        Me.txtBenefitTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtBenefitTypeKey.DataFieldName = NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTY_BTY_Key
+        Me.txtBenefitTypeKey.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtBenefitTypeKey.EditType = JalnoRen.SasControls.EditTypes.Alpha_Only_Caps_Allowed
         Me.txtBenefitTypeKey.FieldSequence = CType(3, Short)
         Me.txtBenefitTypeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -163,19 +163,19 @@ Partial Class frmHrBenefits
         'grdBenefitLevels
         '
         Me.grdBenefitLevels.AddBlankLine = True
-        Me.grdBenefitLevels.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ByForeignKey
+        Me.grdBenefitLevels.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ByForeignKey
         Me.grdBenefitLevels.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdBenefitLevels.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitTypeSeq
+        Me.grdBenefitLevels.DataTableName = NortaNix.SU.Tables.HRP_BenefitTypeSeq
         Me.grdBenefitLevels.DataView = Nothing
         Me.grdBenefitLevels.DeleteButton = True
         Me.grdBenefitLevels.DeleteExecute = False
         Me.grdBenefitLevels.ImageList = Me.imgList
         Me.grdBenefitLevels.Location = New System.Drawing.Point(3, 196)
         Me.grdBenefitLevels.Name = "grdBenefitLevels"
-        Me.grdBenefitLevels.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTS_EffectiveDate
-        Me.grdBenefitLevels.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTS_BTS_Key
+        Me.grdBenefitLevels.NonDuplicableFieldName = NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTS_EffectiveDate
+        Me.grdBenefitLevels.PrimaryKeyFieldName = NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTS_BTS_Key
         Me.grdBenefitLevels.Size = New System.Drawing.Size(786, 275)
         Me.grdBenefitLevels.SuDataControl = Me.dcMainDataControl
         Me.grdBenefitLevels.TabIndex = 7
@@ -185,8 +185,8 @@ Partial Class frmHrBenefits
         '
         Appearance4.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkActive.Appearance = Appearance4
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_Active
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_Active
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.chkActive.FieldSequence = CType(1, Short)
         Me.chkActive.Location = New System.Drawing.Point(386, 27)
         Me.chkActive.Name = "chkActive"
@@ -197,8 +197,8 @@ Partial Class frmHrBenefits
         '
         'txtBenefitDescription
         '
-        Me.txtBenefitDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_Description
-        Me.txtBenefitDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtBenefitDescription.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_Description
+        Me.txtBenefitDescription.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtBenefitDescription.FieldSequence = CType(2, Short)
         Me.txtBenefitDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBenefitDescription.LabelText = "Benefit Description"
@@ -217,8 +217,8 @@ Partial Class frmHrBenefits
         'txtBenefitID
         '
         Me.txtBenefitID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBenefitID.DataFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_BTY_Key
-        Me.txtBenefitID.DataTableName = JalnoRen.NortaNix.SU.Tables.HRP_BenefitType
+        Me.txtBenefitID.DataFieldName = NortaNix.SU.Fields.HRP_BenefitType_BTY_Key
+        Me.txtBenefitID.DataTableName = NortaNix.SU.Tables.HRP_BenefitType
         Me.txtBenefitID.EditType = JalnoRen.SasControls.EditTypes.Alpha_Only_Caps_Allowed
         Me.txtBenefitID.IDColumn = True
         Me.txtBenefitID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -242,14 +242,14 @@ Partial Class frmHrBenefits
         Me.ChildGrid = Me.grdBenefitLevels
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_Description
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitType_BTY_Key
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTY_Key
+        Me.DescriptionFieldName = NortaNix.SU.Fields.HRP_BenefitType_Description
+        Me.IdFieldName = NortaNix.SU.Fields.HRP_BenefitType_BTY_Key
+        Me.KeyFieldName = NortaNix.SU.Fields.HRP_BenefitTypeSeq_BTY_Key
         Me.Name = "frmHrBenefits"
         Me.PrintableGrid = Me.grdBenefitLevels
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.HRP_BenefitType
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.HRP_BenefitTypes
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].HRP_BenefitTypes
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.HRP_BenefitType
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.HRP_BenefitTypes
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].HRP_BenefitTypes
         Me.SearchCaption = "Benefits Search"
         Me.ShowPrintGrid = True
         Me.Text = "Benefits"

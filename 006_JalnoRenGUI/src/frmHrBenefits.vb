@@ -7,8 +7,8 @@ Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Public Class frmHrBenefits
     Inherits GUI.frmHrMaint

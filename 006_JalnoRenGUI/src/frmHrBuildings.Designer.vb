@@ -304,14 +304,14 @@ Partial Class frmHrBuildings
         Me.ChildGrid = Me.grdRooms
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BuildingID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BuildingKey
+        Me.IdFieldName = NortaNix.SU.Fields.BuildingID
+        Me.KeyFieldName = NortaNix.SU.Fields.BuildingKey
         Me.Name = "frmHrBuildings"
         Me.OverrideHelpTopic = "Buildings_Rooms_HR.htm"
         Me.PrintableGrid = Me.grdRooms
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.HumanResources_BuildingsComboSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.HumanResources_BuildingsSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.HumanResources_Buildings
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.HumanResources_BuildingsComboSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.HumanResources_BuildingsSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.HumanResources_Buildings
         Me.SearchCaption = "Building Search"
         Me.ShowPrintGrid = True
         Me.Text = "Buildings/Rooms"

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports Infragistics.Win

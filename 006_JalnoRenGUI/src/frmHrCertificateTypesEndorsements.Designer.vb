@@ -40,8 +40,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         'dcMainDataControl
         '
-        Me.dcMainDataControl.BatchKeyName = JalnoRen.NortaNix.SU.Fields.CertificateTypesEndorsementKey
-        Me.dcMainDataControl.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.CertificateKey
+        Me.dcMainDataControl.BatchKeyName = NortaNix.SU.Fields.CertificateTypesEndorsementKey
+        Me.dcMainDataControl.PrimaryKeyName = NortaNix.SU.Fields.CertificateKey
         '
         'imgList
         '
@@ -85,8 +85,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkLifetime.Appearance = Appearance1
-        Me.chkLifetime.DataFieldName = JalnoRen.NortaNix.SU.Fields.Lifetime
-        Me.chkLifetime.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.chkLifetime.DataFieldName = NortaNix.SU.Fields.Lifetime
+        Me.chkLifetime.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.chkLifetime.FieldSequence = CType(5, Short)
         Me.chkLifetime.Location = New System.Drawing.Point(9, 131)
         Me.chkLifetime.Name = "chkLifetime"
@@ -99,8 +99,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         Appearance2.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkRenewable.Appearance = Appearance2
-        Me.chkRenewable.DataFieldName = JalnoRen.NortaNix.SU.Fields.Renewable
-        Me.chkRenewable.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.chkRenewable.DataFieldName = NortaNix.SU.Fields.Renewable
+        Me.chkRenewable.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.chkRenewable.FieldSequence = CType(5, Short)
         Me.chkRenewable.Location = New System.Drawing.Point(9, 111)
         Me.chkRenewable.Name = "chkRenewable"
@@ -111,8 +111,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         'txtEffectiveDate
         '
-        Me.txtEffectiveDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EffectiveDate
-        Me.txtEffectiveDate.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.txtEffectiveDate.DataFieldName = NortaNix.SU.Fields.EffectiveDate
+        Me.txtEffectiveDate.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.txtEffectiveDate.FieldSequence = CType(3, Short)
         Me.txtEffectiveDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEffectiveDate.LabelText = "Effective Date"
@@ -126,8 +126,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         'txtExpirationDate
         '
-        Me.txtExpirationDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExpirationDate
-        Me.txtExpirationDate.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.txtExpirationDate.DataFieldName = NortaNix.SU.Fields.ExpirationDate
+        Me.txtExpirationDate.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.txtExpirationDate.FieldSequence = CType(4, Short)
         Me.txtExpirationDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExpirationDate.LabelText = "Expiration Date"
@@ -144,8 +144,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         Me.txtCertificateTypeKey.AllowInvalidID = False
         Me.txtCertificateTypeKey.AllowNulls = False
-        Me.txtCertificateTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CertificateTypeKey
-        Me.txtCertificateTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.txtCertificateTypeKey.DataFieldName = NortaNix.SU.Fields.CertificateTypeKey
+        Me.txtCertificateTypeKey.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.txtCertificateTypeKey.EditType = JalnoRen.SasControls.EditTypes.ExternalIDExisting
         Me.txtCertificateTypeKey.FieldSequence = CType(1, Short)
         Me.txtCertificateTypeKey.IDColumn = True
@@ -165,8 +165,8 @@ Partial Class frmHrCertificateTypesEndorsements
         '
         'txtGradeLevelKey
         '
-        Me.txtGradeLevelKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.GradeLevelKey
-        Me.txtGradeLevelKey.DataTableName = JalnoRen.NortaNix.SU.Tables.CertificateTypesEndorsements
+        Me.txtGradeLevelKey.DataFieldName = NortaNix.SU.Fields.GradeLevelKey
+        Me.txtGradeLevelKey.DataTableName = NortaNix.SU.Tables.CertificateTypesEndorsements
         Me.txtGradeLevelKey.EditType = JalnoRen.SasControls.EditTypes.ExternalIDExisting
         Me.txtGradeLevelKey.FieldSequence = CType(2, Short)
         Me.txtGradeLevelKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -184,19 +184,19 @@ Partial Class frmHrCertificateTypesEndorsements
         'grdCertificateTypesEndorsements
         '
         Me.grdCertificateTypesEndorsements.AddBlankLine = True
-        Me.grdCertificateTypesEndorsements.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EndorsementsForSpecificCertificateType
+        Me.grdCertificateTypesEndorsements.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EndorsementsForSpecificCertificateType
         Me.grdCertificateTypesEndorsements.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdCertificateTypesEndorsements.DataTableName = JalnoRen.NortaNix.SU.Tables.Endorsements
+        Me.grdCertificateTypesEndorsements.DataTableName = NortaNix.SU.Tables.Endorsements
         Me.grdCertificateTypesEndorsements.DataView = Nothing
         Me.grdCertificateTypesEndorsements.DeleteButton = True
         Me.grdCertificateTypesEndorsements.ImageList = Me.imgList
         Me.grdCertificateTypesEndorsements.Location = New System.Drawing.Point(3, 166)
         Me.grdCertificateTypesEndorsements.Name = "grdCertificateTypesEndorsements"
-        Me.grdCertificateTypesEndorsements.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.EndorsementKey
+        Me.grdCertificateTypesEndorsements.NonDuplicableFieldName = NortaNix.SU.Fields.EndorsementKey
         Me.grdCertificateTypesEndorsements.OverrideHelpTopic = "CSH-HR_Employee_Certificate_Endorsements_Endorsements_List.htm"
-        Me.grdCertificateTypesEndorsements.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.CertificateTypesEndorsementKey
+        Me.grdCertificateTypesEndorsements.PrimaryKeyFieldName = NortaNix.SU.Fields.CertificateTypesEndorsementKey
         Me.grdCertificateTypesEndorsements.Size = New System.Drawing.Size(742, 279)
         Me.grdCertificateTypesEndorsements.SuDataControl = Me.dcMainDataControl
         Me.grdCertificateTypesEndorsements.TabIndex = 5
@@ -206,12 +206,12 @@ Partial Class frmHrCertificateTypesEndorsements
         Me.ClientSize = New System.Drawing.Size(748, 543)
         Me.CloseIfModal = False
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.CertificateTypeID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.CertificateKey
+        Me.IdFieldName = NortaNix.SU.Fields.CertificateTypeID
+        Me.KeyFieldName = NortaNix.SU.Fields.CertificateKey
         Me.Name = "frmHrCertificateTypesEndorsements"
         Me.OverrideHelpTopic = "Employees_HR.htm"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.EmployeeCertifications
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.EmployeeCertificationsLine
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.EmployeeCertifications
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.EmployeeCertificationsLine
         Me.SearchCaption = "Employee Certificate Endorsements Search"
         Me.Text = "Employee Certificate Endorsements"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,6 +1,6 @@
 Option Strict On
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Public Class frmHrCertificateTypesEndorsements
 #Region "Class Level Variables"

@@ -63,14 +63,14 @@ Partial Class frmHrCheckLists
         '
         'chkActive
         '
-        Me.chkActive.AdditionalSelectInfo = CType(0, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
+        Me.chkActive.AdditionalSelectInfo = CType(0, NortaNix.SU.AdditionalSelectInfo)
         appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkActive.Appearance = appearance1
         Me.chkActive.BusLayer = Nothing
         Me.chkActive.CheckAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.chkActive.DataFieldName = CType(54, JalnoRen.NortaNix.SU.Fields)
+        Me.chkActive.DataFieldName = CType(54, NortaNix.SU.Fields)
         Me.chkActive.DataGroup = ""
-        Me.chkActive.DataTableName = CType(128, JalnoRen.NortaNix.SU.Tables)
+        Me.chkActive.DataTableName = CType(128, NortaNix.SU.Tables)
         Me.chkActive.DefaultChecked = True
         Me.chkActive.FieldSequence = CType(8, Short)
         Me.chkActive.Location = New System.Drawing.Point(21, 61)
@@ -85,7 +85,7 @@ Partial Class frmHrCheckLists
         Me.chkActive.SuDataControl = Me.dcMainDataControl
         Me.chkActive.TabIndex = 2
         Me.chkActive.Text = "Active"
-        Me.chkActive.TextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.chkActive.TextFieldName = CType(0, NortaNix.SU.Fields)
         Me.chkActive.ValidationInformation = Nothing
         Me.chkActive.ValidationMessageError = ""
         Me.chkActive.ValidationMessageWarning = ""
@@ -94,16 +94,16 @@ Partial Class frmHrCheckLists
         'grdCheckListTasks
         '
         Me.grdCheckListTasks.AddBlankLine = True
-        Me.grdCheckListTasks.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
+        Me.grdCheckListTasks.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
         Me.grdCheckListTasks.AllowColMoving = CType(0, Infragistics.Win.UltraWinGrid.AllowColMoving)
         Me.grdCheckListTasks.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdCheckListTasks.BatchKey = 0
-        Me.grdCheckListTasks.BatchKeyFieldName = CType(447, JalnoRen.NortaNix.SU.Fields)
+        Me.grdCheckListTasks.BatchKeyFieldName = CType(447, NortaNix.SU.Fields)
         Me.grdCheckListTasks.BusLayer = Nothing
         Me.grdCheckListTasks.DataGroup = ""
-        Me.grdCheckListTasks.DataTableName = CType(130, JalnoRen.NortaNix.SU.Tables)
+        Me.grdCheckListTasks.DataTableName = CType(130, NortaNix.SU.Tables)
         Me.grdCheckListTasks.DataView = Nothing
         Me.grdCheckListTasks.DeleteButton = True
         Me.grdCheckListTasks.DeleteExecute = False
@@ -112,12 +112,12 @@ Partial Class frmHrCheckLists
         Me.grdCheckListTasks.FieldSequence = CType(0, Short)
         Me.grdCheckListTasks.GridStyle = CType(0, JalnoRen.SasControls.SuGrid.GridStyles)
         Me.grdCheckListTasks.HeaderClickAction = CType(3, Infragistics.Win.UltraWinGrid.HeaderClickAction)
-        Me.grdCheckListTasks.IDColumnKeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.grdCheckListTasks.IDColumnKeyFieldName = CType(0, NortaNix.SU.Fields)
         Me.grdCheckListTasks.ImageList = Me.imgList
         Me.grdCheckListTasks.Location = New System.Drawing.Point(3, 89)
         Me.grdCheckListTasks.Name = "grdCheckListTasks"
-        Me.grdCheckListTasks.NonDuplicableFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
-        Me.grdCheckListTasks.PrimaryKeyFieldName = CType(450, JalnoRen.NortaNix.SU.Fields)
+        Me.grdCheckListTasks.NonDuplicableFieldName = CType(0, NortaNix.SU.Fields)
+        Me.grdCheckListTasks.PrimaryKeyFieldName = CType(450, NortaNix.SU.Fields)
         Me.grdCheckListTasks.RepeatBar = Nothing
         Me.grdCheckListTasks.SasForm = Nothing
         Me.grdCheckListTasks.Scrollbars = CType(4, Infragistics.Win.UltraWinGrid.Scrollbars)
@@ -128,28 +128,28 @@ Partial Class frmHrCheckLists
         Me.grdCheckListTasks.TabIndex = 3
         Me.grdCheckListTasks.TabNavigation = CType(2, Infragistics.Win.UltraWinGrid.TabNavigation)
         Me.grdCheckListTasks.Text = "Checklist Tasks"
-        Me.grdCheckListTasks.TextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.grdCheckListTasks.TextFieldName = CType(0, NortaNix.SU.Fields)
         Me.grdCheckListTasks.ToolTipManager = Nothing
-        Me.grdCheckListTasks.TotalAmountColumnKeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
-        Me.grdCheckListTasks.TotalByColumnKeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.grdCheckListTasks.TotalAmountColumnKeyFieldName = CType(0, NortaNix.SU.Fields)
+        Me.grdCheckListTasks.TotalByColumnKeyFieldName = CType(0, NortaNix.SU.Fields)
         Me.grdCheckListTasks.UnSelectAllButton = Nothing
         Me.grdCheckListTasks.ValidationInformation = Nothing
         '
         'txtCheckListDescription
         '
-        Me.txtCheckListDescription.AdditionalSelectInfo = CType(0, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
+        Me.txtCheckListDescription.AdditionalSelectInfo = CType(0, NortaNix.SU.AdditionalSelectInfo)
         Me.txtCheckListDescription.BeforeEdit = ""
         Me.txtCheckListDescription.BeforeEdit2 = ""
         Me.txtCheckListDescription.BusLayer = Nothing
         Me.txtCheckListDescription.CommandParameters = Nothing
-        Me.txtCheckListDescription.DataFieldName = CType(443, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.DataFieldName = CType(443, NortaNix.SU.Fields)
         Me.txtCheckListDescription.DataGroup = ""
-        Me.txtCheckListDescription.DataTableName = CType(128, JalnoRen.NortaNix.SU.Tables)
+        Me.txtCheckListDescription.DataTableName = CType(128, NortaNix.SU.Tables)
         Me.txtCheckListDescription.DefaultText = ""
         Me.txtCheckListDescription.DisplayMember = ""
         Me.txtCheckListDescription.FieldSequence = CType(1, Short)
         Me.txtCheckListDescription.Increment = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.txtCheckListDescription.KeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.KeyFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckListDescription.LabelText = "Checklist Description"
         Me.txtCheckListDescription.Location = New System.Drawing.Point(21, 39)
@@ -161,10 +161,10 @@ Partial Class frmHrCheckLists
         Me.txtCheckListDescription.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtCheckListDescription.PreviousText = ""
         Me.txtCheckListDescription.PrimaryKeyValue = resources.GetObject("txtCheckListDescription.PrimaryKeyValue")
-        Me.txtCheckListDescription.ProcedureLookup = CType(0, JalnoRen.NortaNix.SU.Procedures.LookUp)
-        Me.txtCheckListDescription.ProcedureSearch = CType(0, JalnoRen.NortaNix.SU.Procedures.Search)
-        Me.txtCheckListDescription.ProcedureSelect = CType(0, JalnoRen.NortaNix.SU.Procedures.Select)
-        Me.txtCheckListDescription.RefFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.ProcedureLookup = CType(0, NortaNix.SU.Procedures.LookUp)
+        Me.txtCheckListDescription.ProcedureSearch = CType(0, NortaNix.SU.Procedures.Search)
+        Me.txtCheckListDescription.ProcedureSelect = CType(0, NortaNix.SU.Procedures.Select)
+        Me.txtCheckListDescription.RefFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListDescription.RepeatBar = Nothing
         Me.txtCheckListDescription.Required = True
         Me.txtCheckListDescription.SasForm = Me
@@ -172,17 +172,17 @@ Partial Class frmHrCheckLists
         Me.txtCheckListDescription.SearchColumnSorts = Nothing
         Me.txtCheckListDescription.SearchDataRow = Nothing
         Me.txtCheckListDescription.SearchImage = CType(10, JalnoRen.SasControls.SearchImages)
-        Me.txtCheckListDescription.SearchKeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
-        Me.txtCheckListDescription.SearchRefFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.SearchKeyFieldName = CType(0, NortaNix.SU.Fields)
+        Me.txtCheckListDescription.SearchRefFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListDescription.SearchSettingsSaved = False
-        Me.txtCheckListDescription.SearchTextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.SearchTextFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListDescription.Size = New System.Drawing.Size(409, 22)
         Me.txtCheckListDescription.SuDataControl = Me.dcMainDataControl
         Me.txtCheckListDescription.TabIndex = 1
         Me.txtCheckListDescription.TextBoxLocation = New System.Drawing.Point(115, 0)
         Me.txtCheckListDescription.TextBoxModified = False
         Me.txtCheckListDescription.TextBoxText = ""
-        Me.txtCheckListDescription.TextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListDescription.TextFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListDescription.TextSelectionLength = 0
         Me.txtCheckListDescription.TextSelectionStart = 0
         Me.txtCheckListDescription.ToolTipManager = Nothing
@@ -196,7 +196,7 @@ Partial Class frmHrCheckLists
         '
         'txtCheckListID
         '
-        Me.txtCheckListID.AdditionalSelectInfo = CType(0, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
+        Me.txtCheckListID.AdditionalSelectInfo = CType(0, NortaNix.SU.AdditionalSelectInfo)
         Me.txtCheckListID.AllowColMoving = CType(0, Infragistics.Win.UltraWinGrid.AllowColMoving)
         Me.txtCheckListID.AllowRowFiltering = CType(1, Infragistics.Win.DefaultableBoolean)
         Me.txtCheckListID.BeforeEdit = ""
@@ -204,9 +204,9 @@ Partial Class frmHrCheckLists
         Me.txtCheckListID.BusLayer = Nothing
         Me.txtCheckListID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtCheckListID.CommandParameters = Nothing
-        Me.txtCheckListID.DataFieldName = CType(444, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.DataFieldName = CType(444, NortaNix.SU.Fields)
         Me.txtCheckListID.DataGroup = ""
-        Me.txtCheckListID.DataTableName = CType(128, JalnoRen.NortaNix.SU.Tables)
+        Me.txtCheckListID.DataTableName = CType(128, NortaNix.SU.Tables)
         Me.txtCheckListID.DefaultText = ""
         Me.txtCheckListID.DisplayMember = ""
         Me.txtCheckListID.EditType = CType(8, JalnoRen.SasControls.EditTypes)
@@ -214,7 +214,7 @@ Partial Class frmHrCheckLists
         Me.txtCheckListID.HideSelection = False
         Me.txtCheckListID.IDColumn = True
         Me.txtCheckListID.Increment = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.txtCheckListID.KeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.KeyFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckListID.LabelText = "Checklist ID"
         Me.txtCheckListID.Location = New System.Drawing.Point(21, 15)
@@ -226,21 +226,21 @@ Partial Class frmHrCheckLists
         Me.txtCheckListID.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtCheckListID.PreviousText = ""
         Me.txtCheckListID.PrimaryKeyValue = resources.GetObject("txtCheckListID.PrimaryKeyValue")
-        Me.txtCheckListID.ProcedureLookup = CType(0, JalnoRen.NortaNix.SU.Procedures.LookUp)
-        Me.txtCheckListID.ProcedureSearch = CType(0, JalnoRen.NortaNix.SU.Procedures.Search)
-        Me.txtCheckListID.ProcedureSelect = CType(0, JalnoRen.NortaNix.SU.Procedures.Select)
-        Me.txtCheckListID.RefFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.ProcedureLookup = CType(0, NortaNix.SU.Procedures.LookUp)
+        Me.txtCheckListID.ProcedureSearch = CType(0, NortaNix.SU.Procedures.Search)
+        Me.txtCheckListID.ProcedureSelect = CType(0, NortaNix.SU.Procedures.Select)
+        Me.txtCheckListID.RefFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.RepeatBar = Nothing
         Me.txtCheckListID.SasForm = Me
         Me.txtCheckListID.SearchColumnFilters = Nothing
         Me.txtCheckListID.SearchColumnSorts = Nothing
         Me.txtCheckListID.SearchDataRow = Nothing
         Me.txtCheckListID.SearchImage = CType(1, JalnoRen.SasControls.SearchImages)
-        Me.txtCheckListID.SearchKeyFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.SearchKeyFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.SearchPerform = False
-        Me.txtCheckListID.SearchRefFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.SearchRefFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.SearchSettingsSaved = False
-        Me.txtCheckListID.SearchTextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.SearchTextFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.Size = New System.Drawing.Size(297, 24)
         Me.txtCheckListID.SuDataControl = Me.dcMainDataControl
         Me.txtCheckListID.TabIndex = 0
@@ -248,7 +248,7 @@ Partial Class frmHrCheckLists
         Me.txtCheckListID.TextBoxLocation = New System.Drawing.Point(115, 0)
         Me.txtCheckListID.TextBoxModified = False
         Me.txtCheckListID.TextBoxText = ""
-        Me.txtCheckListID.TextFieldName = CType(0, JalnoRen.NortaNix.SU.Fields)
+        Me.txtCheckListID.TextFieldName = CType(0, NortaNix.SU.Fields)
         Me.txtCheckListID.TextSelectionLength = 0
         Me.txtCheckListID.TextSelectionStart = 0
         Me.txtCheckListID.ToolTipManager = Nothing
@@ -265,13 +265,13 @@ Partial Class frmHrCheckLists
         Me.BusLayer = dcHR
         Me.ClientSize = New System.Drawing.Size(536, 349)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = CType(443, JalnoRen.NortaNix.SU.Fields)
-        Me.IdFieldName = CType(444, JalnoRen.NortaNix.SU.Fields)
-        Me.KeyFieldName = CType(447, JalnoRen.NortaNix.SU.Fields)
+        Me.DescriptionFieldName = CType(443, NortaNix.SU.Fields)
+        Me.IdFieldName = CType(444, NortaNix.SU.Fields)
+        Me.KeyFieldName = CType(447, NortaNix.SU.Fields)
         Me.Name = "frmHrCheckLists"
         Me.PrintableGrid = Me.grdCheckListTasks
-        Me.ProcedureSearch = CType(210, JalnoRen.NortaNix.SU.Procedures.Search)
-        Me.ProcedureSelect = CType(265, JalnoRen.NortaNix.SU.Procedures.Select)
+        Me.ProcedureSearch = CType(210, NortaNix.SU.Procedures.Search)
+        Me.ProcedureSelect = CType(265, NortaNix.SU.Procedures.Select)
         Me.SearchCaption = "Checklists Search"
         Me.ShowPrintGrid = True
         Me.Text = "Checklists"

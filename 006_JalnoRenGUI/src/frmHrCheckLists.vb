@@ -3,7 +3,7 @@ Option Compare Text
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> Public Class frmHrCheckLists
 #Region "Methods"

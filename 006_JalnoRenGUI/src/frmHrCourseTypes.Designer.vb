@@ -67,10 +67,10 @@
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdCourses.BatchKey = 0
-        Me.grdCourses.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeKey
+        Me.grdCourses.BatchKeyFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeKey
         Me.grdCourses.BusLayer = Nothing
         Me.grdCourses.DataGroup = ""
-        Me.grdCourses.DataTableName = JalnoRen.NortaNix.SU.Tables.HrCourses
+        Me.grdCourses.DataTableName = NortaNix.SU.Tables.HrCourses
         Me.grdCourses.DataView = Nothing
         Me.grdCourses.DeleteButton = True
         Me.grdCourses.DeleteExecute = False
@@ -79,12 +79,12 @@
         Me.grdCourses.FieldSequence = 0
         Me.grdCourses.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.UnBoundGrid
         Me.grdCourses.HeaderClickAction = Infragistics.Win.UltraWinGrid.HeaderClickAction.SortMulti
-        Me.grdCourses.IDColumnKeyFieldName = JalnoRen.NortaNix.SU.Fields.HrCourses_CourseKey
+        Me.grdCourses.IDColumnKeyFieldName = NortaNix.SU.Fields.HrCourses_CourseKey
         Me.grdCourses.ImageList = Me.imgList
         Me.grdCourses.Location = New System.Drawing.Point(3, 89)
         Me.grdCourses.Name = "grdCourses"
-        Me.grdCourses.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.None
-        Me.grdCourses.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.HrCourses_CourseID
+        Me.grdCourses.NonDuplicableFieldName = NortaNix.SU.Fields.None
+        Me.grdCourses.PrimaryKeyFieldName = NortaNix.SU.Fields.HrCourses_CourseID
         Me.grdCourses.RepeatBar = Nothing
         Me.grdCourses.SasForm = Nothing
         Me.grdCourses.Scrollbars = Infragistics.Win.UltraWinGrid.Scrollbars.Both
@@ -95,28 +95,28 @@
         Me.grdCourses.TabIndex = 3
         Me.grdCourses.TabNavigation = Infragistics.Win.UltraWinGrid.TabNavigation.NextControlOnLastCell
         Me.grdCourses.Text = "Courses"
-        Me.grdCourses.TextFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.grdCourses.TextFieldName = NortaNix.SU.Fields.None
         Me.grdCourses.ToolTipManager = Nothing
-        Me.grdCourses.TotalAmountColumnKeyFieldName = JalnoRen.NortaNix.SU.Fields.None
-        Me.grdCourses.TotalByColumnKeyFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.grdCourses.TotalAmountColumnKeyFieldName = NortaNix.SU.Fields.None
+        Me.grdCourses.TotalByColumnKeyFieldName = NortaNix.SU.Fields.None
         Me.grdCourses.UnSelectAllButton = Nothing
         Me.grdCourses.ValidationInformation = Nothing
         '
         'txtCourseTypeDescription
         '
-        Me.txtCourseTypeDescription.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.None
+        Me.txtCourseTypeDescription.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.None
         Me.txtCourseTypeDescription.BeforeEdit = ""
         Me.txtCourseTypeDescription.BeforeEdit2 = ""
         Me.txtCourseTypeDescription.BusLayer = Nothing
         Me.txtCourseTypeDescription.CommandParameters = Nothing
-        Me.txtCourseTypeDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeDescription
+        Me.txtCourseTypeDescription.DataFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeDescription
         Me.txtCourseTypeDescription.DataGroup = ""
-        Me.txtCourseTypeDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.HrCourseTypes
+        Me.txtCourseTypeDescription.DataTableName = NortaNix.SU.Tables.HrCourseTypes
         Me.txtCourseTypeDescription.DefaultText = ""
         Me.txtCourseTypeDescription.DisplayMember = ""
         Me.txtCourseTypeDescription.FieldSequence = CType(1, Short)
         Me.txtCourseTypeDescription.Increment = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.txtCourseTypeDescription.KeyFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.KeyFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCourseTypeDescription.LabelText = "Course Type Description"
         Me.txtCourseTypeDescription.Location = New System.Drawing.Point(21, 49)
@@ -128,10 +128,10 @@
         Me.txtCourseTypeDescription.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtCourseTypeDescription.PreviousText = ""
         Me.txtCourseTypeDescription.PrimaryKeyValue = CType(resources.GetObject("txtCourseTypeDescription.PrimaryKeyValue"), Object)
-        Me.txtCourseTypeDescription.ProcedureLookup = JalnoRen.NortaNix.SU.Procedures.LookUp.None
-        Me.txtCourseTypeDescription.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.None
-        Me.txtCourseTypeDescription.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.None
-        Me.txtCourseTypeDescription.RefFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.ProcedureLookup = NortaNix.SU.Procedures.LookUp.None
+        Me.txtCourseTypeDescription.ProcedureSearch = NortaNix.SU.Procedures.Search.None
+        Me.txtCourseTypeDescription.ProcedureSelect = NortaNix.SU.Procedures.Select.None
+        Me.txtCourseTypeDescription.RefFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeDescription.RepeatBar = Nothing
         Me.txtCourseTypeDescription.Required = True
         Me.txtCourseTypeDescription.SasForm = Me
@@ -139,17 +139,17 @@
         Me.txtCourseTypeDescription.SearchColumnSorts = Nothing
         Me.txtCourseTypeDescription.SearchDataRow = Nothing
         Me.txtCourseTypeDescription.SearchImage = JalnoRen.SasControls.SearchImages.ReadOnly
-        Me.txtCourseTypeDescription.SearchKeyFieldName = JalnoRen.NortaNix.SU.Fields.None
-        Me.txtCourseTypeDescription.SearchRefFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.SearchKeyFieldName = NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.SearchRefFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeDescription.SearchSettingsSaved = False
-        Me.txtCourseTypeDescription.SearchTextFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.SearchTextFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeDescription.Size = New System.Drawing.Size(439, 22)
         Me.txtCourseTypeDescription.SuDataControl = Me.dcMainDataControl
         Me.txtCourseTypeDescription.TabIndex = 1
         Me.txtCourseTypeDescription.TextBoxLocation = New System.Drawing.Point(145, 0)
         Me.txtCourseTypeDescription.TextBoxModified = False
         Me.txtCourseTypeDescription.TextBoxText = ""
-        Me.txtCourseTypeDescription.TextFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeDescription.TextFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeDescription.TextSelectionLength = 0
         Me.txtCourseTypeDescription.TextSelectionStart = 0
         Me.txtCourseTypeDescription.ToolTipManager = Nothing
@@ -163,7 +163,7 @@
         '
         'txtCourseTypeID
         '
-        Me.txtCourseTypeID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.None
+        Me.txtCourseTypeID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.None
         Me.txtCourseTypeID.AllowColMoving = Infragistics.Win.UltraWinGrid.AllowColMoving.[Default]
         Me.txtCourseTypeID.AllowRowFiltering = Infragistics.Win.DefaultableBoolean.[True]
         Me.txtCourseTypeID.BeforeEdit = ""
@@ -171,9 +171,9 @@
         Me.txtCourseTypeID.BusLayer = Nothing
         Me.txtCourseTypeID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtCourseTypeID.CommandParameters = Nothing
-        Me.txtCourseTypeID.DataFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeID
+        Me.txtCourseTypeID.DataFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeID
         Me.txtCourseTypeID.DataGroup = ""
-        Me.txtCourseTypeID.DataTableName = JalnoRen.NortaNix.SU.Tables.HrCourseTypes
+        Me.txtCourseTypeID.DataTableName = NortaNix.SU.Tables.HrCourseTypes
         Me.txtCourseTypeID.DefaultText = ""
         Me.txtCourseTypeID.DisplayMember = ""
         Me.txtCourseTypeID.EditType = JalnoRen.SasControls.EditTypes.[String]
@@ -181,7 +181,7 @@
         Me.txtCourseTypeID.HideSelection = False
         Me.txtCourseTypeID.IDColumn = True
         Me.txtCourseTypeID.Increment = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.txtCourseTypeID.KeyFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.KeyFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCourseTypeID.LabelText = "Course Type ID"
         Me.txtCourseTypeID.Location = New System.Drawing.Point(21, 25)
@@ -193,21 +193,21 @@
         Me.txtCourseTypeID.PasswordChar = Global.Microsoft.VisualBasic.ChrW(0)
         Me.txtCourseTypeID.PreviousText = ""
         Me.txtCourseTypeID.PrimaryKeyValue = CType(resources.GetObject("txtCourseTypeID.PrimaryKeyValue"), Object)
-        Me.txtCourseTypeID.ProcedureLookup = JalnoRen.NortaNix.SU.Procedures.LookUp.None
-        Me.txtCourseTypeID.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.None
-        Me.txtCourseTypeID.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.None
-        Me.txtCourseTypeID.RefFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.ProcedureLookup = NortaNix.SU.Procedures.LookUp.None
+        Me.txtCourseTypeID.ProcedureSearch = NortaNix.SU.Procedures.Search.None
+        Me.txtCourseTypeID.ProcedureSelect = NortaNix.SU.Procedures.Select.None
+        Me.txtCourseTypeID.RefFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.RepeatBar = Nothing
         Me.txtCourseTypeID.SasForm = Me
         Me.txtCourseTypeID.SearchColumnFilters = Nothing
         Me.txtCourseTypeID.SearchColumnSorts = Nothing
         Me.txtCourseTypeID.SearchDataRow = Nothing
         Me.txtCourseTypeID.SearchImage = JalnoRen.SasControls.SearchImages.MagnifyingGlass
-        Me.txtCourseTypeID.SearchKeyFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.SearchKeyFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.SearchPerform = False
-        Me.txtCourseTypeID.SearchRefFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.SearchRefFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.SearchSettingsSaved = False
-        Me.txtCourseTypeID.SearchTextFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.SearchTextFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.Size = New System.Drawing.Size(327, 24)
         Me.txtCourseTypeID.SuDataControl = Me.dcMainDataControl
         Me.txtCourseTypeID.TabIndex = 0
@@ -215,7 +215,7 @@
         Me.txtCourseTypeID.TextBoxLocation = New System.Drawing.Point(145, 0)
         Me.txtCourseTypeID.TextBoxModified = False
         Me.txtCourseTypeID.TextBoxText = ""
-        Me.txtCourseTypeID.TextFieldName = JalnoRen.NortaNix.SU.Fields.None
+        Me.txtCourseTypeID.TextFieldName = NortaNix.SU.Fields.None
         Me.txtCourseTypeID.TextSelectionLength = 0
         Me.txtCourseTypeID.TextSelectionStart = 0
         Me.txtCourseTypeID.ToolTipManager = Nothing
@@ -233,13 +233,13 @@
         Me.ChildGrid = Me.grdCourses
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.HrCourseTypes_CourseTypeKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeDescription
+        Me.IdFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeID
+        Me.KeyFieldName = NortaNix.SU.Fields.HrCourseTypes_CourseTypeKey
         Me.Name = "frmHrCourseTypes"
         Me.PrintableGrid = Me.grdCourses
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.CourseTypes
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.CourseTypes
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.CourseTypes
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.CourseTypes
         Me.SearchCaption = "Course Types Search"
         Me.ShowPrintGrid = True
         Me.Text = "Courses"

@@ -54,19 +54,19 @@ Partial Class frmHrEmployeeSelection
         '
         'grdEmployees
         '
-        Me.grdEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActivityBase
+        Me.grdEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ActivityBase
         Me.grdEmployees.AllowFiltering = True
         Me.grdEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.Employees
+        Me.grdEmployees.DataTableName = NortaNix.SU.Tables.Employees
         Me.grdEmployees.DataView = Nothing
         Me.grdEmployees.DoValidate = False
         Me.grdEmployees.Editable = JalnoRen.SasControls.GridEditOptions.MultiSelectOnly
         Me.grdEmployees.ImageList = Me.imgList
         Me.grdEmployees.Location = New System.Drawing.Point(3, 27)
         Me.grdEmployees.Name = "grdEmployees"
-        Me.grdEmployees.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeId
+        Me.grdEmployees.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeId
         Me.grdEmployees.SelectAllButton = Me.btnSelectAll
         Me.grdEmployees.SelectedCheckBox = True
         Me.grdEmployees.Size = New System.Drawing.Size(533, 230)
@@ -132,7 +132,7 @@ Partial Class frmHrEmployeeSelection
         Me.Name = "frmHrEmployeeSelection"
         Me.OverrideHelpTopic = "Training_Events.htm"
         Me.PrintableGrid = Me.grdEmployees
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.EmployeeSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.EmployeeSearch
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Employee Selection"

@@ -1,8 +1,8 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> Public Class frmHrEmployeeSelection
     Inherits frmHrMaint

@@ -124,8 +124,8 @@ Partial Class frmHrEmployerHistory
         '
         Me.txtComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.CompanyAbbreviation_ID
-        Me.txtComment.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtComment.DataFieldName = NortaNix.SU.Fields.CompanyAbbreviation_ID
+        Me.txtComment.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComment.LabelPosition = JalnoRen.SasControls.LabelPositions.Top
         Me.txtComment.LabelText = "Comments"
@@ -160,8 +160,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtSuffixLkUpKey
         '
-        Me.txtSuffixLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SuffixLkupKey_ID
-        Me.txtSuffixLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtSuffixLkUpKey.DataFieldName = NortaNix.SU.Fields.SuffixLkupKey_ID
+        Me.txtSuffixLkUpKey.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtSuffixLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSuffixLkUpKey.LabelText = "Suffix"
         Me.txtSuffixLkUpKey.Location = New System.Drawing.Point(603, 67)
@@ -176,8 +176,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtPrefix
         '
-        Me.txtPrefix.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrefixLkupKey_ID
-        Me.txtPrefix.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtPrefix.DataFieldName = NortaNix.SU.Fields.PrefixLkupKey_ID
+        Me.txtPrefix.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtPrefix.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPrefix.LabelText = "Prefix"
         Me.txtPrefix.Location = New System.Drawing.Point(402, 67)
@@ -192,9 +192,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtContactPerson
         '
-        Me.txtContactPerson.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtContactPerson.DataFieldName = JalnoRen.NortaNix.SU.Fields.ContactPerson_ID
-        Me.txtContactPerson.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtContactPerson.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtContactPerson.DataFieldName = NortaNix.SU.Fields.ContactPerson_ID
+        Me.txtContactPerson.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtContactPerson.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtContactPerson.LabelText = "Contact Person"
         Me.txtContactPerson.Location = New System.Drawing.Point(12, 364)
@@ -209,9 +209,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtInternetAddress
         '
-        Me.txtInternetAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtInternetAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.InternetAddress_ID
-        Me.txtInternetAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtInternetAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtInternetAddress.DataFieldName = NortaNix.SU.Fields.InternetAddress_ID
+        Me.txtInternetAddress.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtInternetAddress.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtInternetAddress.LabelText = "Internet Address"
         Me.txtInternetAddress.Location = New System.Drawing.Point(12, 342)
@@ -226,9 +226,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtCountry
         '
-        Me.txtCountry.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtCountry.DataFieldName = JalnoRen.NortaNix.SU.Fields.CountryKey_ID
-        Me.txtCountry.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtCountry.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtCountry.DataFieldName = NortaNix.SU.Fields.CountryKey_ID
+        Me.txtCountry.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtCountry.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCountry.LabelText = "Country"
         Me.txtCountry.Location = New System.Drawing.Point(12, 252)
@@ -244,13 +244,13 @@ Partial Class frmHrEmployerHistory
         '
         'chkActive
         '
-        Me.chkActive.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.chkActive.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance1
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.Active_IND
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_HLD
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.Active_IND
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.Company_HLD
         Me.chkActive.Location = New System.Drawing.Point(320, 21)
         Me.chkActive.Name = "chkActive"
         Me.chkActive.Size = New System.Drawing.Size(66, 20)
@@ -261,9 +261,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtAttention
         '
-        Me.txtAttention.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtAttention.DataFieldName = JalnoRen.NortaNix.SU.Fields.AttentionCode_ID
-        Me.txtAttention.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtAttention.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtAttention.DataFieldName = NortaNix.SU.Fields.AttentionCode_ID
+        Me.txtAttention.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtAttention.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAttention.LabelText = "Attention"
         Me.txtAttention.Location = New System.Drawing.Point(12, 118)
@@ -278,9 +278,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtPhoneNumber1
         '
-        Me.txtPhoneNumber1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtPhoneNumber1.DataFieldName = JalnoRen.NortaNix.SU.Fields.PhoneNumber1_ID
-        Me.txtPhoneNumber1.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtPhoneNumber1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtPhoneNumber1.DataFieldName = NortaNix.SU.Fields.PhoneNumber1_ID
+        Me.txtPhoneNumber1.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtPhoneNumber1.EditType = JalnoRen.SasControls.EditTypes.PhoneNumber
         Me.txtPhoneNumber1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPhoneNumber1.LabelText = "Phone Number 1"
@@ -296,9 +296,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtFaxNumber
         '
-        Me.txtFaxNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtFaxNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.FaxNumber_ID
-        Me.txtFaxNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtFaxNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtFaxNumber.DataFieldName = NortaNix.SU.Fields.FaxNumber_ID
+        Me.txtFaxNumber.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtFaxNumber.EditType = JalnoRen.SasControls.EditTypes.PhoneNumber
         Me.txtFaxNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFaxNumber.LabelText = "Fax Number"
@@ -314,9 +314,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtPostalCode
         '
-        Me.txtPostalCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtPostalCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.PostalCode_ID
-        Me.txtPostalCode.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtPostalCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtPostalCode.DataFieldName = NortaNix.SU.Fields.PostalCode_ID
+        Me.txtPostalCode.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtPostalCode.EditType = JalnoRen.SasControls.EditTypes.ZipCode
         Me.txtPostalCode.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPostalCode.LabelText = "Zip Code"
@@ -332,9 +332,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtPhoneNumber2
         '
-        Me.txtPhoneNumber2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtPhoneNumber2.DataFieldName = JalnoRen.NortaNix.SU.Fields.PhoneNumber2_ID
-        Me.txtPhoneNumber2.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtPhoneNumber2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtPhoneNumber2.DataFieldName = NortaNix.SU.Fields.PhoneNumber2_ID
+        Me.txtPhoneNumber2.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtPhoneNumber2.EditType = JalnoRen.SasControls.EditTypes.PhoneNumber
         Me.txtPhoneNumber2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPhoneNumber2.LabelText = "Phone Number 2"
@@ -350,9 +350,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtState
         '
-        Me.txtState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtState.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateKey_ID
-        Me.txtState.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtState.DataFieldName = NortaNix.SU.Fields.StateKey_ID
+        Me.txtState.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtState.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtState.LabelText = "State/Province"
         Me.txtState.Location = New System.Drawing.Point(12, 206)
@@ -368,8 +368,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtLegalBusinessName
         '
-        Me.txtLegalBusinessName.DataFieldName = JalnoRen.NortaNix.SU.Fields.LegalBusinessName_ID
-        Me.txtLegalBusinessName.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtLegalBusinessName.DataFieldName = NortaNix.SU.Fields.LegalBusinessName_ID
+        Me.txtLegalBusinessName.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtLegalBusinessName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLegalBusinessName.LabelText = "Legal Business Name"
         Me.txtLegalBusinessName.Location = New System.Drawing.Point(13, 45)
@@ -385,9 +385,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtCity
         '
-        Me.txtCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.City_ID
-        Me.txtCity.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtCity.DataFieldName = NortaNix.SU.Fields.City_ID
+        Me.txtCity.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCity.LabelText = "City"
         Me.txtCity.Location = New System.Drawing.Point(12, 184)
@@ -402,9 +402,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtAddress2
         '
-        Me.txtAddress2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtAddress2.DataFieldName = JalnoRen.NortaNix.SU.Fields.Address2_ID
-        Me.txtAddress2.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtAddress2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtAddress2.DataFieldName = NortaNix.SU.Fields.Address2_ID
+        Me.txtAddress2.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtAddress2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAddress2.LabelText = "Address 2"
         Me.txtAddress2.Location = New System.Drawing.Point(12, 162)
@@ -419,9 +419,9 @@ Partial Class frmHrEmployerHistory
         '
         'txtAddress1
         '
-        Me.txtAddress1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.txtAddress1.DataFieldName = JalnoRen.NortaNix.SU.Fields.Address1_ID
-        Me.txtAddress1.DataTableName = JalnoRen.NortaNix.SU.Tables.CorrespondenceContent_SCR
+        Me.txtAddress1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.txtAddress1.DataFieldName = NortaNix.SU.Fields.Address1_ID
+        Me.txtAddress1.DataTableName = NortaNix.SU.Tables.CorrespondenceContent_SCR
         Me.txtAddress1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAddress1.LabelText = "Address 1"
         Me.txtAddress1.Location = New System.Drawing.Point(12, 140)
@@ -436,8 +436,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtMiddleName
         '
-        Me.txtMiddleName.DataFieldName = JalnoRen.NortaNix.SU.Fields.MiddleName_ID
-        Me.txtMiddleName.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtMiddleName.DataFieldName = NortaNix.SU.Fields.MiddleName_ID
+        Me.txtMiddleName.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtMiddleName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMiddleName.LabelText = "Middle Name"
         Me.txtMiddleName.Location = New System.Drawing.Point(402, 91)
@@ -452,8 +452,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtFirstName
         '
-        Me.txtFirstName.DataFieldName = JalnoRen.NortaNix.SU.Fields.FirstName_ID
-        Me.txtFirstName.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtFirstName.DataFieldName = NortaNix.SU.Fields.FirstName_ID
+        Me.txtFirstName.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtFirstName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFirstName.LabelText = "First Name"
         Me.txtFirstName.Location = New System.Drawing.Point(13, 89)
@@ -468,8 +468,8 @@ Partial Class frmHrEmployerHistory
         '
         'txtLastName
         '
-        Me.txtLastName.DataFieldName = JalnoRen.NortaNix.SU.Fields.LastName_ID
-        Me.txtLastName.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtLastName.DataFieldName = NortaNix.SU.Fields.LastName_ID
+        Me.txtLastName.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtLastName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLastName.LabelText = "Last Name"
         Me.txtLastName.Location = New System.Drawing.Point(13, 67)
@@ -486,8 +486,8 @@ Partial Class frmHrEmployerHistory
         'txtEntityID
         '
         Me.txtEntityID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEntityID.DataFieldName = JalnoRen.NortaNix.SU.Fields.EntityID
-        Me.txtEntityID.DataTableName = JalnoRen.NortaNix.SU.Tables.Company_SCR
+        Me.txtEntityID.DataFieldName = NortaNix.SU.Fields.EntityID
+        Me.txtEntityID.DataTableName = NortaNix.SU.Tables.Company_SCR
         Me.txtEntityID.EditType = JalnoRen.SasControls.EditTypes.MultipurposeKey
         Me.txtEntityID.IDColumn = True
         Me.txtEntityID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -506,8 +506,8 @@ Partial Class frmHrEmployerHistory
         '
         'grdEmail
         '
-        Me.grdEmail.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ModuleHistory
-        Me.grdEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.EmailAddress
+        Me.grdEmail.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ModuleHistory
+        Me.grdEmail.DataTableName = NortaNix.SU.Tables.EmailAddress
         Me.grdEmail.DataView = Nothing
         Me.grdEmail.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmail.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.Normal
@@ -525,13 +525,13 @@ Partial Class frmHrEmployerHistory
         '
         Me.ClientSize = New System.Drawing.Size(787, 582)
         Me.Controls.Add(Me.splShipTo)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.LegalBusinessName_ID
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.EntityID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.CompanyKey_ID
+        Me.DescriptionFieldName = NortaNix.SU.Fields.LegalBusinessName_ID
+        Me.IdFieldName = NortaNix.SU.Fields.EntityID
+        Me.KeyFieldName = NortaNix.SU.Fields.CompanyKey_ID
         Me.Name = "frmHrEmployerHistory"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.usp_Company_ComboSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.usp_Company_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].usp_Company_Select
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.usp_Company_ComboSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.usp_Company_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].usp_Company_Select
         Me.SearchCaption = "Employer History Search"
         Me.Sort = "EmployerHistoryID"
         Me.Text = "Employer History"

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.Business.BusinessLayer
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinToolbars
 
 Public Class frmHrEmployerHistory

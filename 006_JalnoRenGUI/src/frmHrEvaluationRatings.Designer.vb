@@ -65,20 +65,20 @@ Partial Class frmHrEvaluationRatings
         'grdEvaluationRatings
         '
         Me.grdEvaluationRatings.AddBlankLine = True
-        Me.grdEvaluationRatings.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.UseBatchKey
+        Me.grdEvaluationRatings.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.UseBatchKey
         Me.grdEvaluationRatings.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEvaluationRatings.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_pkey
-        Me.grdEvaluationRatings.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_evaluation_ratings
+        Me.grdEvaluationRatings.BatchKeyFieldName = NortaNix.SU.Fields.evaluation_rating_type_pkey
+        Me.grdEvaluationRatings.DataTableName = NortaNix.SU.Tables.hr_evaluation_ratings
         Me.grdEvaluationRatings.DataView = Nothing
         Me.grdEvaluationRatings.DeleteButton = True
         Me.grdEvaluationRatings.DeleteExecute = False
-        Me.grdEvaluationRatings.IDColumnKeyFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_id
+        Me.grdEvaluationRatings.IDColumnKeyFieldName = NortaNix.SU.Fields.evaluation_rating_id
         Me.grdEvaluationRatings.ImageList = Me.imgList
         Me.grdEvaluationRatings.Location = New System.Drawing.Point(3, 83)
         Me.grdEvaluationRatings.Name = "grdEvaluationRatings"
-        Me.grdEvaluationRatings.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_pkey
+        Me.grdEvaluationRatings.PrimaryKeyFieldName = NortaNix.SU.Fields.evaluation_rating_pkey
         Me.grdEvaluationRatings.Size = New System.Drawing.Size(786, 388)
         Me.grdEvaluationRatings.SuDataControl = Me.dcMainDataControl
         Me.grdEvaluationRatings.TabIndex = 3
@@ -86,8 +86,8 @@ Partial Class frmHrEvaluationRatings
         '
         'txtEvaluationRatingTypeDescription
         '
-        Me.txtEvaluationRatingTypeDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_description
-        Me.txtEvaluationRatingTypeDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_evaluation_rating_types
+        Me.txtEvaluationRatingTypeDescription.DataFieldName = NortaNix.SU.Fields.evaluation_rating_type_description
+        Me.txtEvaluationRatingTypeDescription.DataTableName = NortaNix.SU.Tables.hr_evaluation_rating_types
         Me.txtEvaluationRatingTypeDescription.FieldSequence = CType(1, Short)
         Me.txtEvaluationRatingTypeDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEvaluationRatingTypeDescription.LabelText = "Evaluation Rating Type Description"
@@ -106,8 +106,8 @@ Partial Class frmHrEvaluationRatings
         'txtEvaluationRatingTypeID
         '
         Me.txtEvaluationRatingTypeID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEvaluationRatingTypeID.DataFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_id
-        Me.txtEvaluationRatingTypeID.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_evaluation_rating_types
+        Me.txtEvaluationRatingTypeID.DataFieldName = NortaNix.SU.Fields.evaluation_rating_type_id
+        Me.txtEvaluationRatingTypeID.DataTableName = NortaNix.SU.Tables.hr_evaluation_rating_types
         Me.txtEvaluationRatingTypeID.EditType = JalnoRen.SasControls.EditTypes.OnDemandLookUp
         Me.txtEvaluationRatingTypeID.IDColumn = True
         Me.txtEvaluationRatingTypeID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -131,13 +131,13 @@ Partial Class frmHrEvaluationRatings
         Me.ChildGrid = Me.grdEvaluationRatings
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_description
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_id
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_rating_type_pkey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.evaluation_rating_type_description
+        Me.IdFieldName = NortaNix.SU.Fields.evaluation_rating_type_id
+        Me.KeyFieldName = NortaNix.SU.Fields.evaluation_rating_type_pkey
         Me.Name = "frmHrEvaluationRatings"
         Me.PrintableGrid = Me.grdEvaluationRatings
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Search_HumanResources_EvaluationRatingTypes
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Select_HumanResources_EvaluationRatingTypes
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Search_HumanResources_EvaluationRatingTypes
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Select_HumanResources_EvaluationRatingTypes
         Me.SearchCaption = "Evaluation Rating Types Search"
         Me.ShowPrintGrid = True
         Me.Text = "Evaluation Ratings"

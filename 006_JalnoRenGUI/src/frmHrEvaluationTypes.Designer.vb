@@ -61,8 +61,8 @@ Partial Class frmHrEvaluationTypes
         '
         'txtEvaluationTypeDescription
         '
-        Me.txtEvaluationTypeDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_type_Description
-        Me.txtEvaluationTypeDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_evaluation_types
+        Me.txtEvaluationTypeDescription.DataFieldName = NortaNix.SU.Fields.evaluation_type_Description
+        Me.txtEvaluationTypeDescription.DataTableName = NortaNix.SU.Tables.hr_evaluation_types
         Me.txtEvaluationTypeDescription.FieldSequence = CType(1, Short)
         Me.txtEvaluationTypeDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEvaluationTypeDescription.LabelText = "Evaluation Type Description"
@@ -81,8 +81,8 @@ Partial Class frmHrEvaluationTypes
         'txtEvaluationTypeID
         '
         Me.txtEvaluationTypeID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEvaluationTypeID.DataFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_type_id
-        Me.txtEvaluationTypeID.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_evaluation_types
+        Me.txtEvaluationTypeID.DataFieldName = NortaNix.SU.Fields.evaluation_type_id
+        Me.txtEvaluationTypeID.DataTableName = NortaNix.SU.Tables.hr_evaluation_types
         Me.txtEvaluationTypeID.EditType = JalnoRen.SasControls.EditTypes.OnDemandLookUp
         Me.txtEvaluationTypeID.IDColumn = True
         Me.txtEvaluationTypeID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -105,12 +105,12 @@ Partial Class frmHrEvaluationTypes
         Me.BusLayer = HumanResources2
         Me.ClientSize = New System.Drawing.Size(503, 204)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_type_Description
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_type_id
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.evaluation_type_pkey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.evaluation_type_Description
+        Me.IdFieldName = NortaNix.SU.Fields.evaluation_type_id
+        Me.KeyFieldName = NortaNix.SU.Fields.evaluation_type_pkey
         Me.Name = "frmHrEvaluationTypes"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Search_HumanResources_EvaluationTypes
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Select_HumanResources_EvaluationTypes
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Search_HumanResources_EvaluationTypes
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Select_HumanResources_EvaluationTypes
         Me.SearchCaption = "Evaluation Types Search"
         Me.Text = "Evaluation Types"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

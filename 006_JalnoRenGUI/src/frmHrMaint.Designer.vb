@@ -587,7 +587,7 @@ Partial Class frmHrMaint
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.HelpPrefix = "HR"
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.HumanResources
+        Me.Module = NortaNix.SU.LookUpValues.Modules.HumanResources
         Me.Name = "frmHrMaint"
         Me.Controls.SetChildIndex(Me._frmGLMaint_Toolbars_Dock_Area_Top, 0)
         Me.Controls.SetChildIndex(Me._frmGLMaint_Toolbars_Dock_Area_Bottom, 0)

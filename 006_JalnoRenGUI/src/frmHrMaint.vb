@@ -4,7 +4,7 @@ Option Explicit On
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmHrMaint
@@ -380,7 +380,7 @@ Public Class frmHrMaint
             For Each row In SelectionGrid.Rows()
                 ' Attended only: rows whose field is True. Did Not Attend only, or neither: rows
                 ' whose field is False. Both: every row.
-                If (bAttended = EVDEREL.ToBoolean(row.Cells(SelectedField.ToString).Value)) _
+                If (bAttended = EVDEREL.EVDERELMisc.ToBoolean(row.Cells(SelectedField.ToString).Value)) _
                     Or (bAttended And bNotAttended) Then
                     Email = ""
                     ' This runs one query per qualifying grid row.
@@ -426,9 +426,9 @@ Public Class frmHrMaint
             ' An empty first value leaves strEmail empty, so the next value does not get a leading
             ' ";". An empty value after a non-empty one still adds a trailing ";".
             If strEmail = "" Then
-                strEmail = EVDEREL.StringValue(drv.Row, SU.Fields.ContactIdentifierValue.ToString)
+                strEmail = EVDEREL.EVDERELStrings.StringValue(drv.Row, SU.Fields.ContactIdentifierValue.ToString)
             Else
-                strEmail = strEmail & ";" & EVDEREL.StringValue(drv.Row, SU.Fields.ContactIdentifierValue.ToString)
+                strEmail = strEmail & ";" & EVDEREL.EVDERELStrings.StringValue(drv.Row, SU.Fields.ContactIdentifierValue.ToString)
             End If
         Next
 

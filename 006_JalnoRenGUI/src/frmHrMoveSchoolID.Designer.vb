@@ -24,31 +24,31 @@
         '
         'txtOldDescription
         '
-        Me.txtOldDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.SchoolType
-        Me.txtOldDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolType
+        Me.txtOldDescription.DataFieldName = NortaNix.SU.Fields.SchoolType
+        Me.txtOldDescription.DataTableName = NortaNix.SU.Tables.SchoolType
         Me.txtOldDescription.LabelText = "Old School Type ID"
         '
         'txtNewKey
         '
-        Me.txtNewKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SchoolType
-        Me.txtNewKey.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolType
+        Me.txtNewKey.DataFieldName = NortaNix.SU.Fields.SchoolType
+        Me.txtNewKey.DataTableName = NortaNix.SU.Tables.SchoolType
         Me.txtNewKey.LabelText = "New School Type ID"
         '
         'txtID
         '
-        Me.txtID.DataFieldName = JalnoRen.NortaNix.SU.Fields.School
-        Me.txtID.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolType
+        Me.txtID.DataFieldName = NortaNix.SU.Fields.School
+        Me.txtID.DataTableName = NortaNix.SU.Tables.SchoolType
         Me.txtID.LabelText = "School ID to Move"
         '
         'frmHrMoveSchoolID
         '
         Me.ClientSize = New System.Drawing.Size(515, 231)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.School
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.School_school_type
+        Me.IdFieldName = NortaNix.SU.Fields.School
+        Me.KeyFieldName = NortaNix.SU.Fields.School_school_type
         Me.Name = "frmHrMoveSchoolID"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.School_Select_ComboSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.School_Select_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.School_Selects
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.School_Select_ComboSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.School_Select_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.School_Selects
         Me.SearchCaption = "School ID Search"
         Me.Text = "Move School ID"
         Me.panInner.ResumeLayout(False)

@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> Public Class frmHrMoveSchoolID
 

@@ -25,32 +25,32 @@ Partial Class frmHrMoveTrainingID
         '
         'txtOldDescription
         '
-        Me.txtOldDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.TrainingType
-        Me.txtOldDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.TrainingType
+        Me.txtOldDescription.DataFieldName = NortaNix.SU.Fields.TrainingType
+        Me.txtOldDescription.DataTableName = NortaNix.SU.Tables.TrainingType
         Me.txtOldDescription.LabelText = "Old Training Type ID"
         '
         'txtNewKey
         '
-        Me.txtNewKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.TrainingType
-        Me.txtNewKey.DataTableName = JalnoRen.NortaNix.SU.Tables.TrainingType
+        Me.txtNewKey.DataFieldName = NortaNix.SU.Fields.TrainingType
+        Me.txtNewKey.DataTableName = NortaNix.SU.Tables.TrainingType
         Me.txtNewKey.LabelText = "New Training Type ID"
         '
         'txtID
         '
-        Me.txtID.DataFieldName = JalnoRen.NortaNix.SU.Fields.Training
-        Me.txtID.DataTableName = JalnoRen.NortaNix.SU.Tables.TrainingType
+        Me.txtID.DataFieldName = NortaNix.SU.Fields.Training
+        Me.txtID.DataTableName = NortaNix.SU.Tables.TrainingType
         Me.txtID.LabelText = "Training ID to Move"
         '
         'frmHrMoveTrainingID
         '
         Me.ClientSize = New System.Drawing.Size(515, 231)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Training
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Training_train_type
+        Me.IdFieldName = NortaNix.SU.Fields.Training
+        Me.KeyFieldName = NortaNix.SU.Fields.Training_train_type
         Me.Name = "frmHrMoveTrainingID"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.Training_Select_ComboSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Training_Select_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Trainings
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.Training_Select_ComboSearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Training_Select_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Trainings
         Me.SearchCaption = "Training ID Search"
         Me.Text = "Move Training ID"
         Me.panInner.ResumeLayout(False)

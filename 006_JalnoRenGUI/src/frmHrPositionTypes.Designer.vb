@@ -67,8 +67,8 @@ Partial Class frmHrPositionTypes
         '
         'txtPositionTypeUsage
         '
-        Me.txtPositionTypeUsage.DataFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type_usage
-        Me.txtPositionTypeUsage.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_position_types
+        Me.txtPositionTypeUsage.DataFieldName = NortaNix.SU.Fields.hr_position_type_usage
+        Me.txtPositionTypeUsage.DataTableName = NortaNix.SU.Tables.hr_position_types
         Me.txtPositionTypeUsage.EditType = JalnoRen.SasControls.EditTypes.ActiveList
         Me.txtPositionTypeUsage.FieldSequence = CType(3, Short)
         Me.txtPositionTypeUsage.LabelLocation = New System.Drawing.Point(0, 0)
@@ -89,19 +89,19 @@ Partial Class frmHrPositionTypes
         'grdPositionTitles
         '
         Me.grdPositionTitles.AddBlankLine = True
-        Me.grdPositionTitles.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Valid
+        Me.grdPositionTitles.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Valid
         Me.grdPositionTitles.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPositionTitles.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_position_titles
+        Me.grdPositionTitles.DataTableName = NortaNix.SU.Tables.hr_position_titles
         Me.grdPositionTitles.DataView = Nothing
         Me.grdPositionTitles.DeleteButton = True
         Me.grdPositionTitles.DeleteExecute = False
-        Me.grdPositionTitles.IDColumnKeyFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_title_key
+        Me.grdPositionTitles.IDColumnKeyFieldName = NortaNix.SU.Fields.hr_position_title_key
         Me.grdPositionTitles.ImageList = Me.imgList
         Me.grdPositionTitles.Location = New System.Drawing.Point(3, 111)
         Me.grdPositionTitles.Name = "grdPositionTitles"
-        Me.grdPositionTitles.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_title
+        Me.grdPositionTitles.PrimaryKeyFieldName = NortaNix.SU.Fields.hr_position_title
         Me.grdPositionTitles.Size = New System.Drawing.Size(786, 357)
         Me.grdPositionTitles.SuDataControl = Me.dcMainDataControl
         Me.grdPositionTitles.TabIndex = 3
@@ -109,8 +109,8 @@ Partial Class frmHrPositionTypes
         '
         'txtPositionTypeDescription
         '
-        Me.txtPositionTypeDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type_description
-        Me.txtPositionTypeDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_position_types
+        Me.txtPositionTypeDescription.DataFieldName = NortaNix.SU.Fields.hr_position_type_description
+        Me.txtPositionTypeDescription.DataTableName = NortaNix.SU.Tables.hr_position_types
         Me.txtPositionTypeDescription.FieldSequence = CType(1, Short)
         Me.txtPositionTypeDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPositionTypeDescription.LabelText = "Position Type Description"
@@ -129,8 +129,8 @@ Partial Class frmHrPositionTypes
         'txtPositionTypeID
         '
         Me.txtPositionTypeID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPositionTypeID.DataFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type
-        Me.txtPositionTypeID.DataTableName = JalnoRen.NortaNix.SU.Tables.hr_position_types
+        Me.txtPositionTypeID.DataFieldName = NortaNix.SU.Fields.hr_position_type
+        Me.txtPositionTypeID.DataTableName = NortaNix.SU.Tables.hr_position_types
         Me.txtPositionTypeID.EditType = JalnoRen.SasControls.EditTypes.ActiveList
         Me.txtPositionTypeID.IDColumn = True
         Me.txtPositionTypeID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -154,13 +154,13 @@ Partial Class frmHrPositionTypes
         Me.ChildGrid = Me.grdPositionTitles
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type_description
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.hr_position_type_key
+        Me.DescriptionFieldName = NortaNix.SU.Fields.hr_position_type_description
+        Me.IdFieldName = NortaNix.SU.Fields.hr_position_type
+        Me.KeyFieldName = NortaNix.SU.Fields.hr_position_type_key
         Me.Name = "frmHrPositionTypes"
         Me.PrintableGrid = Me.grdPositionTitles
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.hr_position_types_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.hr_position_types_Select
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.hr_position_types_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.hr_position_types_Select
         Me.SearchCaption = "Position Types Search"
         Me.ShowPrintGrid = True
         Me.Text = "Position Titles"

@@ -36,9 +36,9 @@ Public Class frmHrPositionTypes
     Protected Overrides Function FileImportEmptyDataset(ByVal ToolKey As String) As DataSet
         Select Case ToolKey
             Case frmMaint.Tools.Import.ToString
-                Return BusLayer.GetDataSet(JalnoRen.NortaNix.SU.Procedures.Select.hr_position_titles_EmptySelect.ToString)
+                Return BusLayer.GetDataSet(NortaNix.SU.Procedures.Select.hr_position_titles_EmptySelect.ToString)
             Case frmMaint.Tools.Import2.ToString
-                Return BusLayer.GetDataSet(JalnoRen.NortaNix.SU.Procedures.Select.hr_position_types_EmptySelect.ToString)
+                Return BusLayer.GetDataSet(NortaNix.SU.Procedures.Select.hr_position_types_EmptySelect.ToString)
         End Select
     End Function
 
@@ -47,7 +47,7 @@ Public Class frmHrPositionTypes
         ' hr_position_type_key.
         If ToolKey = frmMaint.Tools.Import2.ToString Then
             dsImportSpecs.ImportSpecificationFieldsAddRow(True, txtPositionTypeID, _
-                JalnoRen.NortaNix.SU.Fields.hr_position_type_key.ToString)
+                NortaNix.SU.Fields.hr_position_type_key.ToString)
         End If
     End Sub
 

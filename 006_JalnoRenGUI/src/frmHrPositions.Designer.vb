@@ -88,8 +88,8 @@ Partial Class frmHrPositions
         '
         'txtPositionDescription
         '
-        Me.txtPositionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.PositionDescription
-        Me.txtPositionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtPositionDescription.DataFieldName = NortaNix.SU.Fields.PositionDescription
+        Me.txtPositionDescription.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtPositionDescription.Decimals = CType(4, Byte)
         Me.txtPositionDescription.FieldSequence = CType(5, Short)
         Me.txtPositionDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -107,8 +107,8 @@ Partial Class frmHrPositions
         'txtBuildingKey
         '
         Me.txtBuildingKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtBuildingKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.BuildingName
-        Me.txtBuildingKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtBuildingKey.DataFieldName = NortaNix.SU.Fields.BuildingName
+        Me.txtBuildingKey.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtBuildingKey.EditType = JalnoRen.SasControls.EditTypes.CodeValue
         Me.txtBuildingKey.FieldSequence = CType(2, Short)
         Me.txtBuildingKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -128,8 +128,8 @@ Partial Class frmHrPositions
         '
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkActive.Appearance = Appearance1
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.Active
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.Active
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.Positions
         Me.chkActive.FieldSequence = CType(8, Short)
         Me.chkActive.Location = New System.Drawing.Point(21, 221)
         Me.chkActive.Name = "chkActive"
@@ -143,8 +143,8 @@ Partial Class frmHrPositions
         Me.txtExtension.AllowComma = False
         Me.txtExtension.AllowDecimals = False
         Me.txtExtension.AllowNegatives = False
-        Me.txtExtension.DataFieldName = JalnoRen.NortaNix.SU.Fields.Extension
-        Me.txtExtension.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtExtension.DataFieldName = NortaNix.SU.Fields.Extension
+        Me.txtExtension.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtExtension.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtExtension.FieldSequence = CType(6, Short)
         Me.txtExtension.LabelLocation = New System.Drawing.Point(0, 0)
@@ -161,8 +161,8 @@ Partial Class frmHrPositions
         '
         'txtCellPhoneNumber
         '
-        Me.txtCellPhoneNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.CellPhoneNumber
-        Me.txtCellPhoneNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtCellPhoneNumber.DataFieldName = NortaNix.SU.Fields.CellPhoneNumber
+        Me.txtCellPhoneNumber.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtCellPhoneNumber.Decimals = CType(4, Byte)
         Me.txtCellPhoneNumber.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtCellPhoneNumber.FieldSequence = CType(7, Short)
@@ -180,8 +180,8 @@ Partial Class frmHrPositions
         '
         'txtPhoneType
         '
-        Me.txtPhoneType.DataFieldName = JalnoRen.NortaNix.SU.Fields.OfficePhoneNumber
-        Me.txtPhoneType.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtPhoneType.DataFieldName = NortaNix.SU.Fields.OfficePhoneNumber
+        Me.txtPhoneType.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtPhoneType.Decimals = CType(4, Byte)
         Me.txtPhoneType.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPhoneType.FieldSequence = CType(5, Short)
@@ -201,8 +201,8 @@ Partial Class frmHrPositions
         '
         Me.txtFteValue.AllowComma = False
         Me.txtFteValue.AllowNegatives = False
-        Me.txtFteValue.DataFieldName = JalnoRen.NortaNix.SU.Fields.PositionFte
-        Me.txtFteValue.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtFteValue.DataFieldName = NortaNix.SU.Fields.PositionFte
+        Me.txtFteValue.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtFteValue.Decimals = CType(4, Byte)
         Me.txtFteValue.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtFteValue.FieldSequence = CType(4, Short)
@@ -221,8 +221,8 @@ Partial Class frmHrPositions
         'txtDepartmentKey
         '
         Me.txtDepartmentKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDepartmentKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DepartmentName
-        Me.txtDepartmentKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtDepartmentKey.DataFieldName = NortaNix.SU.Fields.DepartmentName
+        Me.txtDepartmentKey.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtDepartmentKey.EditType = JalnoRen.SasControls.EditTypes.CodeValue
         Me.txtDepartmentKey.FieldSequence = CType(3, Short)
         Me.txtDepartmentKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -240,8 +240,8 @@ Partial Class frmHrPositions
         'txtSiteKey
         '
         Me.txtSiteKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSiteKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SiteName
-        Me.txtSiteKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtSiteKey.DataFieldName = NortaNix.SU.Fields.SiteName
+        Me.txtSiteKey.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtSiteKey.EditType = JalnoRen.SasControls.EditTypes.CodeValue
         Me.txtSiteKey.FieldSequence = CType(1, Short)
         Me.txtSiteKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -259,8 +259,8 @@ Partial Class frmHrPositions
         'txtPositionTitleKey
         '
         Me.txtPositionTitleKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPositionTitleKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PositionTitleKey
-        Me.txtPositionTitleKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.txtPositionTitleKey.DataFieldName = NortaNix.SU.Fields.PositionTitleKey
+        Me.txtPositionTitleKey.DataTableName = NortaNix.SU.Tables.Positions
         Me.txtPositionTitleKey.EditType = JalnoRen.SasControls.EditTypes.CodeValue
         Me.txtPositionTitleKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPositionTitleKey.LabelText = "Position Title ID"
@@ -278,8 +278,8 @@ Partial Class frmHrPositions
         'grdPositionsEmployees
         '
         Me.grdPositionsEmployees.AddBlankLine = True
-        Me.grdPositionsEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployeeNames
-        Me.grdPositionsEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.PositionsEmployees
+        Me.grdPositionsEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployeeNames
+        Me.grdPositionsEmployees.DataTableName = NortaNix.SU.Tables.PositionsEmployees
         Me.grdPositionsEmployees.DataView = Nothing
         Me.grdPositionsEmployees.DeleteButton = True
         Me.grdPositionsEmployees.Dock = System.Windows.Forms.DockStyle.Fill
@@ -294,7 +294,7 @@ Partial Class frmHrPositions
         'grdPositionSearch
         '
         Me.grdPositionSearch.AllowFiltering = True
-        Me.grdPositionSearch.DataTableName = JalnoRen.NortaNix.SU.Tables.Positions
+        Me.grdPositionSearch.DataTableName = NortaNix.SU.Tables.Positions
         Me.grdPositionSearch.DataView = Nothing
         Me.grdPositionSearch.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPositionSearch.Editable = JalnoRen.SasControls.GridEditOptions.Selected
@@ -303,7 +303,7 @@ Partial Class frmHrPositions
         Me.grdPositionSearch.ImageList = Me.imgList
         Me.grdPositionSearch.Location = New System.Drawing.Point(0, 0)
         Me.grdPositionSearch.Name = "grdPositionSearch"
-        Me.grdPositionSearch.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PositionKey
+        Me.grdPositionSearch.PrimaryKeyFieldName = NortaNix.SU.Fields.PositionKey
         Me.grdPositionSearch.Size = New System.Drawing.Size(780, 212)
         Me.grdPositionSearch.SuDataControl = Me.dcMainDataControl
         Me.grdPositionSearch.TabIndex = 11
@@ -354,12 +354,12 @@ Partial Class frmHrPositions
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.splMain)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PositionKey
+        Me.KeyFieldName = NortaNix.SU.Fields.PositionKey
         Me.Name = "frmHrPositions"
         Me.NavigationGrid = Me.grdPositionSearch
         Me.PrintableGrid = Me.grdPositionSearch
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Positions
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Positions
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Positions
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Positions
         Me.SearchCaption = "Positions Search"
         Me.ShowPrintGrid = True
         Me.Text = "Positions"

@@ -10,8 +10,8 @@ Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.Evderel.GUI
+Imports SasBaseClasses
+Imports EVDEREL.GUI
 Imports NortaNix.SU
 
 <CLSCompliant(False)> _

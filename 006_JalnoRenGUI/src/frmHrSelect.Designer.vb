@@ -94,8 +94,8 @@
         '
         'txtPersonnelDate
         '
-        Me.txtPersonnelDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.CustomFieldCode
-        Me.txtPersonnelDate.DataTableName = JalnoRen.NortaNix.SU.Tables.PersCustomFieldXref
+        Me.txtPersonnelDate.DataFieldName = NortaNix.SU.Fields.CustomFieldCode
+        Me.txtPersonnelDate.DataTableName = NortaNix.SU.Tables.PersCustomFieldXref
         Me.txtPersonnelDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPersonnelDate.LabelText = "Custom Field"
         Me.txtPersonnelDate.Location = New System.Drawing.Point(12, 94)
@@ -123,7 +123,7 @@
         '
         'txtFromDate
         '
-        Me.txtFromDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmploymentHrlyBeginDate
+        Me.txtFromDate.DataFieldName = NortaNix.SU.Fields.EmploymentHrlyBeginDate
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From Date"
         Me.txtFromDate.Location = New System.Drawing.Point(0, 0)
@@ -136,7 +136,7 @@
         '
         'txtToDate
         '
-        Me.txtToDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmploymentSalBeginDate
+        Me.txtToDate.DataFieldName = NortaNix.SU.Fields.EmploymentSalBeginDate
         Me.txtToDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtToDate.LabelText = "To Date"
         Me.txtToDate.Location = New System.Drawing.Point(0, 23)
@@ -220,7 +220,7 @@
         Me.grdEmployees.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee
+        Me.grdEmployees.DataTableName = NortaNix.SU.Tables.Employee
         Me.grdEmployees.DataView = Nothing
         Me.grdEmployees.DoValidate = False
         Me.grdEmployees.Editable = JalnoRen.SasControls.GridEditOptions.oneClickNoAddNoDelete

@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 

@@ -83,7 +83,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtPayCodeKey
         '
-        Me.txtPayCodeKey.DataFieldName = CType(1526, JalnoRen.NortaNix.SU.Fields)
+        Me.txtPayCodeKey.DataFieldName = CType(1526, NortaNix.SU.Fields)
         Me.txtPayCodeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayCodeKey.LabelText = "Pay Code ID"
         Me.txtPayCodeKey.Location = New System.Drawing.Point(12, 88)
@@ -157,7 +157,7 @@ Partial Class frmHrSickBankDeposits
         Me.grdSickBankDeposits.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdSickBankDeposits.DataTableName = CType(241, JalnoRen.NortaNix.SU.Tables)
+        Me.grdSickBankDeposits.DataTableName = CType(241, NortaNix.SU.Tables)
         Me.grdSickBankDeposits.DataView = Nothing
         Me.grdSickBankDeposits.DoValidate = False
         Me.grdSickBankDeposits.Editable = JalnoRen.SasControls.GridEditOptions.Editable
@@ -190,7 +190,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtDepositDate
         '
-        Me.txtDepositDate.DataFieldName = CType(2042, JalnoRen.NortaNix.SU.Fields)
+        Me.txtDepositDate.DataFieldName = CType(2042, NortaNix.SU.Fields)
         Me.txtDepositDate.FieldSequence = CType(3, Short)
         Me.txtDepositDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDepositDate.LabelText = "Deposit Date"
@@ -229,7 +229,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtFiscalYearBegin
         '
-        Me.txtFiscalYearBegin.DataFieldName = CType(1001, JalnoRen.NortaNix.SU.Fields)
+        Me.txtFiscalYearBegin.DataFieldName = CType(1001, NortaNix.SU.Fields)
         Me.txtFiscalYearBegin.FieldSequence = CType(3, Short)
         Me.txtFiscalYearBegin.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearBegin.LabelText = "Fiscal Year Begin Date"
@@ -245,7 +245,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = CType(1005, JalnoRen.NortaNix.SU.Fields)
+        Me.txtFiscalYearEnd.DataFieldName = CType(1005, NortaNix.SU.Fields)
         Me.txtFiscalYearEnd.FieldSequence = CType(4, Short)
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End Date"
@@ -262,7 +262,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtNewBalance
         '
-        Me.txtNewBalance.DataFieldName = CType(1966, JalnoRen.NortaNix.SU.Fields)
+        Me.txtNewBalance.DataFieldName = CType(1966, NortaNix.SU.Fields)
         Me.txtNewBalance.EditType = JalnoRen.SasControls.EditTypes.EditNumeric
         Me.txtNewBalance.Enabled = False
         Me.txtNewBalance.FieldSequence = CType(8, Short)
@@ -303,7 +303,7 @@ Partial Class frmHrSickBankDeposits
         '
         'txtUnits
         '
-        Me.txtUnits.DataFieldName = CType(2269, JalnoRen.NortaNix.SU.Fields)
+        Me.txtUnits.DataFieldName = CType(2269, NortaNix.SU.Fields)
         Me.txtUnits.EditType = JalnoRen.SasControls.EditTypes.EditNumeric
         Me.txtUnits.FieldSequence = CType(5, Short)
         Me.txtUnits.LabelLocation = New System.Drawing.Point(0, 0)
@@ -323,7 +323,7 @@ Partial Class frmHrSickBankDeposits
         'txtSickBankKey
         '
         Me.txtSickBankKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSickBankKey.DataFieldName = CType(1254, JalnoRen.NortaNix.SU.Fields)
+        Me.txtSickBankKey.DataFieldName = CType(1254, NortaNix.SU.Fields)
         Me.txtSickBankKey.EditType = JalnoRen.SasControls.EditTypes.EditComboOnly
         Me.txtSickBankKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSickBankKey.LabelText = "Sick Bank ID"

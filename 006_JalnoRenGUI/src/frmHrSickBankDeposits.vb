@@ -1,12 +1,12 @@
 Option Compare Text
 Option Strict On
 Option Explicit On
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Windows.Forms
 Imports JalnoRen.Data
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class frmHrSickBankDeposits
     Inherits GUI.frmHrMaint

@@ -1,6 +1,6 @@
 #Region " Imports "
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 Imports NortaNix.SU
 Imports EVDEREL

@@ -39,8 +39,8 @@ Partial Class frmHrSites
         '
         'txtSiteDescription
         '
-        Me.txtSiteDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.SitesSiteDescription
-        Me.txtSiteDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Sites
+        Me.txtSiteDescription.DataFieldName = NortaNix.SU.Fields.SitesSiteDescription
+        Me.txtSiteDescription.DataTableName = NortaNix.SU.Tables.Sites
         Me.txtSiteDescription.FieldSequence = CType(2, Short)
         Me.txtSiteDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSiteDescription.LabelText = "Site Description"
@@ -59,8 +59,8 @@ Partial Class frmHrSites
         'txtSiteID
         '
         Me.txtSiteID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtSiteID.DataFieldName = JalnoRen.NortaNix.SU.Fields.SitesSiteID
-        Me.txtSiteID.DataTableName = JalnoRen.NortaNix.SU.Tables.Sites
+        Me.txtSiteID.DataFieldName = NortaNix.SU.Fields.SitesSiteID
+        Me.txtSiteID.DataTableName = NortaNix.SU.Tables.Sites
         Me.txtSiteID.EditType = JalnoRen.SasControls.EditTypes.DirectSearchUpperCase
         Me.txtSiteID.FieldSequence = CType(1, Short)
         Me.txtSiteID.IDColumn = True
@@ -82,12 +82,12 @@ Partial Class frmHrSites
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(474, 189)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.SitesSiteID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.SitesRowID
+        Me.IdFieldName = NortaNix.SU.Fields.SitesSiteID
+        Me.KeyFieldName = NortaNix.SU.Fields.SitesRowID
         Me.Name = "frmHrSites"
         Me.OverrideHelpTopic = "Sites_HR.htm"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SiteBrowse
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Sites
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SiteBrowse
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Sites
         Me.SearchCaption = "Site Search"
         Me.Text = "Sites"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -3,7 +3,7 @@
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 #End Region
 

@@ -1,4 +1,4 @@
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 Imports NortaNix.SU
 

@@ -176,14 +176,14 @@ Partial Class frmHrTransferPersonnelField
         '
         'grdReference
         '
-        Me.grdReference.DataTableName = JalnoRen.NortaNix.SU.Tables.ReferenceValues
+        Me.grdReference.DataTableName = NortaNix.SU.Tables.ReferenceValues
         Me.grdReference.DataView = Nothing
         Me.grdReference.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdReference.DoValidate = False
         Me.grdReference.ImageList = Me.imgList
         Me.grdReference.Location = New System.Drawing.Point(0, 0)
         Me.grdReference.Name = "grdReference"
-        Me.grdReference.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.ReferenceValue
+        Me.grdReference.PrimaryKeyFieldName = NortaNix.SU.Fields.ReferenceValue
         Me.grdReference.Size = New System.Drawing.Size(92, 96)
         Me.grdReference.SortColumns = 1
         Me.grdReference.SuDataControl = Me.dcMainDataControl
@@ -235,14 +235,14 @@ Partial Class frmHrTransferPersonnelField
         Me.grdEmployeeSelection.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.Personnel
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.Personnel
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.DoValidate = False
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.Multiple
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 22)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeNumber
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeNumber
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(780, 288)

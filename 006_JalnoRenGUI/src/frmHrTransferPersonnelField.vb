@@ -3,8 +3,8 @@ Option Compare Text
 Option Strict On
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>

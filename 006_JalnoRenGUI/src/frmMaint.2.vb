@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.ComponentModel
 Imports System.IO
 Imports JalnoRen.Business
-Imports JalnoRen.Global.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 
 Partial Public Class frmMaint
@@ -777,7 +777,7 @@ Partial Public Class frmMaint
             ' The time is stamped again in the Finally, after the data has loaded.
             If Not (Me.Modal) Then
                 Me.BringToFront()
-                Global.JalnoRen.Global.NortaNix.SystemSettings.LoadingForm = Me
+                Global.NortaNix.SystemSettings.LoadingForm = Me
                 SystemSettings.LoadingFormTime = Date.Now()
             End If
             FormLoadedDataView()

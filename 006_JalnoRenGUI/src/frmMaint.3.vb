@@ -4,10 +4,10 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports System.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports System.IO

@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 
 Partial Public Class frmMaint

@@ -11,16 +11,16 @@ Imports Infragistics.Win.UltraWinStatusBar
 Imports Infragistics.Win.Misc
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Shared
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDEREL.EVDERELFind
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELScreens
-Imports JalnoRen.EVDEREL
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDEREL.EVDERELFind
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELScreens
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasDatabase
-Imports JalnoRen.SU.Log
+Imports NortaNix.SU.Log
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 
 Partial Public Class frmMaint

@@ -2,10 +2,10 @@ Option Compare Text
 Imports Infragistics.Win
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Partial Class frmMaint
 	Inherits SasBaseForm
 

@@ -1,12 +1,12 @@
 Imports SasBaseClasses
 Imports Infragistics.Win.UltraWinStatusBar
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports System.Data.OleDb
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.NortaNix.booleans
+Imports NortaNix.booleans
 Imports Infragistics.Win.UltraWinEditors
 Imports JalnoRen.Business.MaintenanceBusinessLayer
 Imports JalnoRen.Business

@@ -160,7 +160,7 @@ Partial Public Class frmMenuParent
         Me.ClientSize = New System.Drawing.Size(744, 565)
         Me.Controls.Add(Me.sbStatus)
         Me.Controls.Add(Me.panLinks)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Menu
+        Me.FormType = NortaNix.SU.FormTypes.Menu
         Me.KeyPreview = True
         Me.Name = "frmMenuParent"
         Me.Text = "frmMenuParent"

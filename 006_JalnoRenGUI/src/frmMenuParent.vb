@@ -1,7 +1,7 @@
 Option Compare Text
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.DrawingSpace
 Imports FarPoint.Win.Spread.Model

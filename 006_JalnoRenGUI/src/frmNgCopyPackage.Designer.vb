@@ -76,8 +76,8 @@
         Me.txtNegotiationYearEnd.AllowNegatives = False
         Me.txtNegotiationYearEnd.AllowZeros = False
         Me.txtNegotiationYearEnd.CompositeKey = True
-        Me.txtNegotiationYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.NG_PackageTemplate_NegotiationYearEnd
-        Me.txtNegotiationYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.NG_PackageTemplate
+        Me.txtNegotiationYearEnd.DataFieldName = NortaNix.SU.Fields.NG_PackageTemplate_NegotiationYearEnd
+        Me.txtNegotiationYearEnd.DataTableName = NortaNix.SU.Tables.NG_PackageTemplate
         Me.txtNegotiationYearEnd.EditType = JalnoRen.SasControls.EditTypes.AnyValue
         Me.txtNegotiationYearEnd.IDColumn = True
         Me.txtNegotiationYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
@@ -98,8 +98,8 @@
         'txtPackageID
         '
         Me.txtPackageID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPackageID.DataFieldName = JalnoRen.NortaNix.SU.Fields.PackageID
-        Me.txtPackageID.DataTableName = JalnoRen.NortaNix.SU.Tables.NG_PackageTemplate
+        Me.txtPackageID.DataFieldName = NortaNix.SU.Fields.PackageID
+        Me.txtPackageID.DataTableName = NortaNix.SU.Tables.NG_PackageTemplate
         Me.txtPackageID.EditType = JalnoRen.SasControls.EditTypes.DataFromList
         Me.txtPackageID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageID.LabelText = "Package ID"
@@ -116,8 +116,8 @@
         '
         'txtPackageDescription
         '
-        Me.txtPackageDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.PackageDescription
-        Me.txtPackageDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.NG_PackageTemplate
+        Me.txtPackageDescription.DataFieldName = NortaNix.SU.Fields.PackageDescription
+        Me.txtPackageDescription.DataTableName = NortaNix.SU.Tables.NG_PackageTemplate
         Me.txtPackageDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageDescription.LabelText = "Package Description"
         Me.txtPackageDescription.Location = New System.Drawing.Point(6, 41)
@@ -134,8 +134,8 @@
         'txtPackageToCopy
         '
         Me.txtPackageToCopy.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPackageToCopy.DataFieldName = JalnoRen.NortaNix.SU.Fields.PackageID_ToBeCopied
-        Me.txtPackageToCopy.DataTableName = JalnoRen.NortaNix.SU.Tables.NG_PackageTemplate
+        Me.txtPackageToCopy.DataFieldName = NortaNix.SU.Fields.PackageID_ToBeCopied
+        Me.txtPackageToCopy.DataTableName = NortaNix.SU.Tables.NG_PackageTemplate
         Me.txtPackageToCopy.EditType = JalnoRen.SasControls.EditTypes.DataFromList
         Me.txtPackageToCopy.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageToCopy.LabelText = "Package ID to Copy"

@@ -1,9 +1,9 @@
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports SasBaseClasses
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 
 Public Class frmNgCopyPackage
     Inherits frmNgMaint

@@ -121,8 +121,8 @@ Partial Class frmNgEmployeeRates
         '
         Me.txtPackageKey.AllowInvalidID = False
         Me.txtPackageKey.CompositeKey = True
-        Me.txtPackageKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PackageKey
-        Me.txtPackageKey.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtPackageKey.DataFieldName = NortaNix.SU.Fields.PackageKey
+        Me.txtPackageKey.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtPackageKey.IDColumn = True
         Me.txtPackageKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageKey.LabelText = "Package ID"
@@ -140,8 +140,8 @@ Partial Class frmNgEmployeeRates
         'txtStep
         '
         Me.txtStep.AllowLookUpNotFound = True
-        Me.txtStep.DataFieldName = JalnoRen.NortaNix.SU.Fields.StepLevel
-        Me.txtStep.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtStep.DataFieldName = NortaNix.SU.Fields.StepLevel
+        Me.txtStep.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtStep.Decimals = CType(4, Byte)
         Me.txtStep.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtStep.LabelLocation = New System.Drawing.Point(0, 0)
@@ -159,8 +159,8 @@ Partial Class frmNgEmployeeRates
         '
         Me.txtEmployeeKey.AllowInvalidID = False
         Me.txtEmployeeKey.CompositeKey = True
-        Me.txtEmployeeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
-        Me.txtEmployeeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtEmployeeKey.DataFieldName = NortaNix.SU.Fields.EmployeeKey
+        Me.txtEmployeeKey.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtEmployeeKey.IDColumn = True
         Me.txtEmployeeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployeeKey.LabelText = "Employee ID"
@@ -178,8 +178,8 @@ Partial Class frmNgEmployeeRates
         'txtLane
         '
         Me.txtLane.AllowDecimals = False
-        Me.txtLane.DataFieldName = JalnoRen.NortaNix.SU.Fields.Lane
-        Me.txtLane.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtLane.DataFieldName = NortaNix.SU.Fields.Lane
+        Me.txtLane.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtLane.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtLane.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLane.LabelText = "Lane"
@@ -197,8 +197,8 @@ Partial Class frmNgEmployeeRates
         '
         Me.txtPayCodeKey.AllowInvalidID = False
         Me.txtPayCodeKey.CompositeKey = True
-        Me.txtPayCodeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayCodeKey
-        Me.txtPayCodeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtPayCodeKey.DataFieldName = NortaNix.SU.Fields.PayCodeKey
+        Me.txtPayCodeKey.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtPayCodeKey.IDColumn = True
         Me.txtPayCodeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayCodeKey.LabelText = "Pay Code ID"
@@ -215,8 +215,8 @@ Partial Class frmNgEmployeeRates
         '
         'txtPayRate
         '
-        Me.txtPayRate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayRate
-        Me.txtPayRate.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtPayRate.DataFieldName = NortaNix.SU.Fields.PayRate
+        Me.txtPayRate.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtPayRate.Editable = False
         Me.txtPayRate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayRate.LabelText = "Pay Rate"
@@ -233,8 +233,8 @@ Partial Class frmNgEmployeeRates
         '
         'txtTotalAmount
         '
-        Me.txtTotalAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.TotalAmount
-        Me.txtTotalAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.txtTotalAmount.DataFieldName = NortaNix.SU.Fields.TotalAmount
+        Me.txtTotalAmount.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.txtTotalAmount.Editable = False
         Me.txtTotalAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTotalAmount.LabelText = "Total Amount"
@@ -274,7 +274,7 @@ Partial Class frmNgEmployeeRates
         '
         'grdNegotiationRates
         '
-        Me.grdNegotiationRates.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeRates
+        Me.grdNegotiationRates.DataTableName = NortaNix.SU.Tables.EmployeeRates
         Me.grdNegotiationRates.DataView = Nothing
         Me.grdNegotiationRates.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdNegotiationRates.Editable = JalnoRen.SasControls.GridEditOptions.Allow
@@ -282,7 +282,7 @@ Partial Class frmNgEmployeeRates
         Me.grdNegotiationRates.ImageList = Me.imgList
         Me.grdNegotiationRates.Location = New System.Drawing.Point(0, 0)
         Me.grdNegotiationRates.Name = "grdNegotiationRates"
-        Me.grdNegotiationRates.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeNegotiationRateKey
+        Me.grdNegotiationRates.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeNegotiationRateKey
         Me.grdNegotiationRates.Size = New System.Drawing.Size(384, 263)
         Me.grdNegotiationRates.SortColumns = 0
         Me.grdNegotiationRates.SuDataControl = Me.dcMainDataControl
@@ -291,8 +291,8 @@ Partial Class frmNgEmployeeRates
         '
         'grdDeduction
         '
-        Me.grdDeduction.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.RetirementCodeLink
-        Me.grdDeduction.DataTableName = JalnoRen.NortaNix.SU.Tables.CPEmployeeDeductions
+        Me.grdDeduction.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.RetirementCodeLink
+        Me.grdDeduction.DataTableName = NortaNix.SU.Tables.CPEmployeeDeductions
         Me.grdDeduction.DataView = Nothing
         Me.grdDeduction.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDeduction.Editable = JalnoRen.SasControls.GridEditOptions.Allow
@@ -312,11 +312,11 @@ Partial Class frmNgEmployeeRates
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.splMain)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeNegotiationRateKey
+        Me.KeyFieldName = NortaNix.SU.Fields.EmployeeNegotiationRateKey
         Me.Name = "frmNgEmployeeRates"
         Me.NavigationGrid = Me.grdNegotiationRates
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.ngEmployeeNegotiationRatesSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.ngEmployeeNegotiationRatesSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.ngEmployeeNegotiationRatesSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.ngEmployeeNegotiationRatesSelect
         Me.SearchCaption = "Employee Negotiation Rates Search"
         Me.ShowPrintGrid = True
         Me.Text = "Employee Negotiation Rates"

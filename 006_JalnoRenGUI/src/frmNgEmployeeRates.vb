@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class frmNgEmployeeRates
 #Region " Private/Public Variables "

@@ -4,7 +4,7 @@ Imports System
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.CalleRix
 Imports NortaNix

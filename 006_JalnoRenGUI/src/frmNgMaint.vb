@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 <CLSCompliant(False)> Public Class frmNgMaint
     Inherits frmMaint

@@ -1,10 +1,10 @@
 Option Compare Text
 
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.SasBaseClasses
+Imports EVDEREL
+Imports SasBaseClasses
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinToolbars
 
 <CLSCompliant(False)> _

@@ -5,7 +5,7 @@ Option Strict On
 Imports NortaNix
 Imports NortaNix.SU
 Imports EVDEREL
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars

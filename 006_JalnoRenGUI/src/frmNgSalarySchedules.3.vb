@@ -5,9 +5,9 @@ Option Strict On
 Imports FarPoint.Win.Spread
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports EVDEREL
 
 

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class frmNgSalarySchedules
     Inherits frmNgMaint
@@ -22,7 +22,7 @@ Partial Public Class frmNgSalarySchedules
             ' Nothing opens when the module is None, when the row is missing, or when the row's
             ' employee key is 0.
             If _EmployeeModule = SU.LookUpValues.Modules.None Or dr Is Nothing Then Exit Sub
-            Dim EmployeeKey As Integer = EVDEREL.IntegerValue(dr, SU.Fields.Employee_Key.ToString)
+            Dim EmployeeKey As Integer = EVDEREL.EVDERELNumbers.IntegerValue(dr, SU.Fields.Employee_Key.ToString)
             If EmployeeKey = 0 Then Exit Sub
             ' An open payroll form is reused first, then an open HR form. A new form is created
             ' only when neither is open, and its type follows _EmployeeModule.
@@ -162,7 +162,7 @@ Partial Public Class frmNgSalarySchedules
         Try
             ' The column read is the member name followed by "Total", taken from the Total table
             ' of the data set, so renaming a Totals member also changes which column is read.
-            DisplayTotals(TotalItem, EVDEREL.DecimalValue(ds, SU.AdditionalSelectInfo.Total.ToString, TotalItem.ToString & "Total"))
+            DisplayTotals(TotalItem, EVDEREL.EVDERELNumbers.DecimalValue(ds, SU.AdditionalSelectInfo.Total.ToString, TotalItem.ToString & "Total"))
         Catch ex As System.Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try

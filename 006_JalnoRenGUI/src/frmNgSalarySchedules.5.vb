@@ -17,7 +17,7 @@ Imports Infragistics.Win.UltraWinStatusBar
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinTree
 Imports Infragistics.Win.UltraWinTabControl
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 Imports System.Drawing.Printing
 Imports System.Security

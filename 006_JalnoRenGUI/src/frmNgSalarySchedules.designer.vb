@@ -181,7 +181,7 @@ Partial Class frmNgSalarySchedules
         'grdRecalcAmts
         '
         Me.grdRecalcAmts.AddBlankLine = True
-        Me.grdRecalcAmts.DataTableName = JalnoRen.NortaNix.SU.Tables.RecalculateAmounts
+        Me.grdRecalcAmts.DataTableName = NortaNix.SU.Tables.RecalculateAmounts
         Me.grdRecalcAmts.DataView = Nothing
         Me.grdRecalcAmts.DeleteButton = True
         Me.grdRecalcAmts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -195,11 +195,11 @@ Partial Class frmNgSalarySchedules
         '
         'dcRecalcAmounts
         '
-        Me.dcRecalcAmounts.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcRecalcAmounts.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcRecalcAmounts.DataGroup = "Amounts"
         Me.dcRecalcAmounts.DataOption = JalnoRen.SasControls.DataOptions.Grid
         Me.dcRecalcAmounts.MainDataGroup = "Amounts"
-        Me.dcRecalcAmounts.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Amounts_Get
+        Me.dcRecalcAmounts.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Amounts_Get
         Me.dcRecalcAmounts.SuDataControl = Me.dcMainDataControl
         '
         'tpPercents
@@ -213,7 +213,7 @@ Partial Class frmNgSalarySchedules
         'grdRecalatePercents
         '
         Me.grdRecalatePercents.AddBlankLine = True
-        Me.grdRecalatePercents.DataTableName = JalnoRen.NortaNix.SU.Tables.RecalculatePercents
+        Me.grdRecalatePercents.DataTableName = NortaNix.SU.Tables.RecalculatePercents
         Me.grdRecalatePercents.DataView = Nothing
         Me.grdRecalatePercents.DeleteButton = True
         Me.grdRecalatePercents.Dock = System.Windows.Forms.DockStyle.Fill
@@ -227,11 +227,11 @@ Partial Class frmNgSalarySchedules
         '
         'dcRecalcPcts
         '
-        Me.dcRecalcPcts.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcRecalcPcts.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcRecalcPcts.DataGroup = "Percents"
         Me.dcRecalcPcts.DataOption = JalnoRen.SasControls.DataOptions.Grid
         Me.dcRecalcPcts.MainDataGroup = "Percents"
-        Me.dcRecalcPcts.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Percents_Get
+        Me.dcRecalcPcts.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Percents_Get
         Me.dcRecalcPcts.SuDataControl = Me.dcMainDataControl
         '
         'tpFTEHours
@@ -260,8 +260,8 @@ Partial Class frmNgSalarySchedules
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkPostLaneChangesToPR.Appearance = Appearance1
-        Me.chkPostLaneChangesToPR.DataFieldName = JalnoRen.NortaNix.SU.Fields.Post_Lane_Changes_To_Pr_FFlag
-        Me.chkPostLaneChangesToPR.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.chkPostLaneChangesToPR.DataFieldName = NortaNix.SU.Fields.Post_Lane_Changes_To_Pr_FFlag
+        Me.chkPostLaneChangesToPR.DataTableName = NortaNix.SU.Tables.package
         Me.chkPostLaneChangesToPR.Location = New System.Drawing.Point(20, 64)
         Me.chkPostLaneChangesToPR.Name = "chkPostLaneChangesToPR"
         Me.chkPostLaneChangesToPR.Size = New System.Drawing.Size(218, 20)
@@ -272,10 +272,10 @@ Partial Class frmNgSalarySchedules
         '
         'dcRecalcFTE
         '
-        Me.dcRecalcFTE.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcRecalcFTE.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcRecalcFTE.DataGroup = "FteHours"
         Me.dcRecalcFTE.MainDataGroup = "FteHours"
-        Me.dcRecalcFTE.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_FTE_Hours_Get
+        Me.dcRecalcFTE.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_FTE_Hours_Get
         Me.dcRecalcFTE.SuDataControl = Me.dcMainDataControl
         '
         'chkUpdateLanesFromHR
@@ -284,8 +284,8 @@ Partial Class frmNgSalarySchedules
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkUpdateLanesFromHR.Appearance = Appearance2
-        Me.chkUpdateLanesFromHR.DataFieldName = JalnoRen.NortaNix.SU.Fields.Update_Lanes_From_Hr_FFlag
-        Me.chkUpdateLanesFromHR.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.chkUpdateLanesFromHR.DataFieldName = NortaNix.SU.Fields.Update_Lanes_From_Hr_FFlag
+        Me.chkUpdateLanesFromHR.DataTableName = NortaNix.SU.Tables.package
         Me.chkUpdateLanesFromHR.Location = New System.Drawing.Point(20, 44)
         Me.chkUpdateLanesFromHR.Name = "chkUpdateLanesFromHR"
         Me.chkUpdateLanesFromHR.Size = New System.Drawing.Size(218, 20)
@@ -300,8 +300,8 @@ Partial Class frmNgSalarySchedules
         Appearance3.TextHAlignAsString = "Left"
         Appearance3.TextVAlignAsString = "Middle"
         Me.chkResetEmployeeStepsAndLanes.Appearance = Appearance3
-        Me.chkResetEmployeeStepsAndLanes.DataFieldName = JalnoRen.NortaNix.SU.Fields.Reset_Employee_Steps_Lanes_Flag
-        Me.chkResetEmployeeStepsAndLanes.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.chkResetEmployeeStepsAndLanes.DataFieldName = NortaNix.SU.Fields.Reset_Employee_Steps_Lanes_Flag
+        Me.chkResetEmployeeStepsAndLanes.DataTableName = NortaNix.SU.Tables.package
         Me.chkResetEmployeeStepsAndLanes.Location = New System.Drawing.Point(20, 24)
         Me.chkResetEmployeeStepsAndLanes.Name = "chkResetEmployeeStepsAndLanes"
         Me.chkResetEmployeeStepsAndLanes.Size = New System.Drawing.Size(218, 20)
@@ -321,7 +321,7 @@ Partial Class frmNgSalarySchedules
         'grdRecalcSalaryTots
         '
         Me.grdRecalcSalaryTots.AddBlankLine = True
-        Me.grdRecalcSalaryTots.DataTableName = JalnoRen.NortaNix.SU.Tables.RecalculateSalaryTotals
+        Me.grdRecalcSalaryTots.DataTableName = NortaNix.SU.Tables.RecalculateSalaryTotals
         Me.grdRecalcSalaryTots.DataView = Nothing
         Me.grdRecalcSalaryTots.DeleteButton = True
         Me.grdRecalcSalaryTots.Dock = System.Windows.Forms.DockStyle.Fill
@@ -335,11 +335,11 @@ Partial Class frmNgSalarySchedules
         '
         'dcRecalcSalaryTotals
         '
-        Me.dcRecalcSalaryTotals.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcRecalcSalaryTotals.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcRecalcSalaryTotals.DataGroup = "SalaryTotals"
         Me.dcRecalcSalaryTotals.DataOption = JalnoRen.SasControls.DataOptions.Grid
         Me.dcRecalcSalaryTotals.MainDataGroup = "SalaryTotals"
-        Me.dcRecalcSalaryTotals.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Salary_Totals_Get
+        Me.dcRecalcSalaryTotals.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Salary_Totals_Get
         Me.dcRecalcSalaryTotals.SuDataControl = Me.dcMainDataControl
         '
         'tpBenefitTotals
@@ -363,8 +363,8 @@ Partial Class frmNgSalarySchedules
         '
         Me.txtPayPeriodsPerYear.AllowComma = False
         Me.txtPayPeriodsPerYear.AllowNegatives = False
-        Me.txtPayPeriodsPerYear.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pay_Periods_Per_Year
-        Me.txtPayPeriodsPerYear.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtPayPeriodsPerYear.DataFieldName = NortaNix.SU.Fields.Pay_Periods_Per_Year
+        Me.txtPayPeriodsPerYear.DataTableName = NortaNix.SU.Tables.package
         Me.txtPayPeriodsPerYear.Decimals = CType(0, Byte)
         Me.txtPayPeriodsPerYear.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtPayPeriodsPerYear.LabelLocation = New System.Drawing.Point(0, 0)
@@ -381,11 +381,11 @@ Partial Class frmNgSalarySchedules
         '
         'dcRecalcBenefitTotals
         '
-        Me.dcRecalcBenefitTotals.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcRecalcBenefitTotals.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcRecalcBenefitTotals.DataGroup = "BenefitTotals"
         Me.dcRecalcBenefitTotals.DataOption = JalnoRen.SasControls.DataOptions.Details
         Me.dcRecalcBenefitTotals.MainDataGroup = "BenefitTotals"
-        Me.dcRecalcBenefitTotals.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Benefit_Totals_Get
+        Me.dcRecalcBenefitTotals.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Benefit_Totals_Get
         Me.dcRecalcBenefitTotals.SuDataControl = Me.dcMainDataControl
         '
         'tpSalarySchedules
@@ -479,8 +479,8 @@ Partial Class frmNgSalarySchedules
         'txtPackageKey
         '
         Me.txtPackageKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPackageKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Package_Key
-        Me.txtPackageKey.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtPackageKey.DataFieldName = NortaNix.SU.Fields.Package_Key
+        Me.txtPackageKey.DataTableName = NortaNix.SU.Tables.package
         Me.txtPackageKey.EditType = JalnoRen.SasControls.EditTypes.LkUp
         Me.txtPackageKey.IDColumn = True
         Me.txtPackageKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -531,11 +531,11 @@ Partial Class frmNgSalarySchedules
         '
         'grdEmployees
         '
-        Me.grdEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.grdEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
         Me.grdEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_employee
+        Me.grdEmployees.DataTableName = NortaNix.SU.Tables.salary_schedule_employee
         Me.grdEmployees.DataView = Nothing
         Me.grdEmployees.Editable = JalnoRen.SasControls.GridEditOptions.AllowEditNoNew
         Me.grdEmployees.EditableGrid = False
@@ -549,20 +549,20 @@ Partial Class frmNgSalarySchedules
         '
         'dcEdit
         '
-        Me.dcEdit.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.dcEdit.BatchKeyName = NortaNix.SU.Fields.Package_Key
         Me.dcEdit.DataGroup = "Edit"
         Me.dcEdit.DataOption = JalnoRen.SasControls.DataOptions.All
         Me.dcEdit.MainDataGroup = "Edit"
-        Me.dcEdit.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.Salary_Schedule_Lane_Key
-        Me.dcEdit.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.spG_R_Salary_Schedule_Lane_Lkup
-        Me.dcEdit.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_R_Salary_Schedule_Lane
+        Me.dcEdit.PrimaryKeyName = NortaNix.SU.Fields.Salary_Schedule_Lane_Key
+        Me.dcEdit.ProcedureSearch = NortaNix.SU.Procedures.spG_R_Salary_Schedule_Lane_Lkup
+        Me.dcEdit.ProcedureSelect = NortaNix.SU.Procedures.spG_R_Salary_Schedule_Lane
         Me.dcEdit.SuDataControl = Me.dcMainDataControl
         '
         'txtStepDescription
         '
-        Me.txtStepDescription.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtStepDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Step_Description
-        Me.txtStepDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_description
+        Me.txtStepDescription.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtStepDescription.DataFieldName = NortaNix.SU.Fields.Step_Description
+        Me.txtStepDescription.DataTableName = NortaNix.SU.Tables.salary_schedule_description
         Me.txtStepDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStepDescription.LabelText = "Step Description"
         Me.txtStepDescription.Location = New System.Drawing.Point(253, 15)
@@ -577,9 +577,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtLaneDescription
         '
-        Me.txtLaneDescription.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtLaneDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Lane_Description
-        Me.txtLaneDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule
+        Me.txtLaneDescription.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtLaneDescription.DataFieldName = NortaNix.SU.Fields.Lane_Description
+        Me.txtLaneDescription.DataTableName = NortaNix.SU.Tables.salary_schedule
         Me.txtLaneDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLaneDescription.LabelText = "Lane Description"
         Me.txtLaneDescription.Location = New System.Drawing.Point(253, 39)
@@ -594,9 +594,9 @@ Partial Class frmNgSalarySchedules
         '
         'chkClosed
         '
-        Me.chkClosed.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.chkClosed.DataFieldName = JalnoRen.NortaNix.SU.Fields.closed_FFlag
-        Me.chkClosed.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.chkClosed.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.chkClosed.DataFieldName = NortaNix.SU.Fields.closed_FFlag
+        Me.chkClosed.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.chkClosed.Location = New System.Drawing.Point(17, 287)
         Me.chkClosed.Name = "chkClosed"
         Me.chkClosed.Size = New System.Drawing.Size(129, 20)
@@ -606,9 +606,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtDollarIncrease
         '
-        Me.txtDollarIncrease.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtDollarIncrease.DataFieldName = JalnoRen.NortaNix.SU.Fields.Dollar_Increase
-        Me.txtDollarIncrease.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtDollarIncrease.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtDollarIncrease.DataFieldName = NortaNix.SU.Fields.Dollar_Increase
+        Me.txtDollarIncrease.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtDollarIncrease.Decimals = CType(4, Byte)
         Me.txtDollarIncrease.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtDollarIncrease.LabelLocation = New System.Drawing.Point(0, 0)
@@ -625,9 +625,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtPercentIncrease
         '
-        Me.txtPercentIncrease.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtPercentIncrease.DataFieldName = JalnoRen.NortaNix.SU.Fields.Percent_Increase
-        Me.txtPercentIncrease.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtPercentIncrease.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtPercentIncrease.DataFieldName = NortaNix.SU.Fields.Percent_Increase
+        Me.txtPercentIncrease.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtPercentIncrease.Decimals = CType(6, Byte)
         Me.txtPercentIncrease.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtPercentIncrease.LabelLocation = New System.Drawing.Point(0, 0)
@@ -644,9 +644,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtDollarsperAdditionalDegreeHour
         '
-        Me.txtDollarsperAdditionalDegreeHour.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtDollarsperAdditionalDegreeHour.DataFieldName = JalnoRen.NortaNix.SU.Fields.Dollars_Per_Additional_Degree_Hr
-        Me.txtDollarsperAdditionalDegreeHour.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtDollarsperAdditionalDegreeHour.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtDollarsperAdditionalDegreeHour.DataFieldName = NortaNix.SU.Fields.Dollars_Per_Additional_Degree_Hr
+        Me.txtDollarsperAdditionalDegreeHour.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtDollarsperAdditionalDegreeHour.Decimals = CType(4, Byte)
         Me.txtDollarsperAdditionalDegreeHour.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtDollarsperAdditionalDegreeHour.LabelLocation = New System.Drawing.Point(0, 0)
@@ -663,9 +663,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtAdditionalDollars
         '
-        Me.txtAdditionalDollars.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtAdditionalDollars.DataFieldName = JalnoRen.NortaNix.SU.Fields.Additional_Dollars_Flag
-        Me.txtAdditionalDollars.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtAdditionalDollars.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtAdditionalDollars.DataFieldName = NortaNix.SU.Fields.Additional_Dollars_Flag
+        Me.txtAdditionalDollars.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtAdditionalDollars.Decimals = CType(4, Byte)
         Me.txtAdditionalDollars.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtAdditionalDollars.LabelLocation = New System.Drawing.Point(0, 0)
@@ -682,9 +682,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtPercentOfBase
         '
-        Me.txtPercentOfBase.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtPercentOfBase.DataFieldName = JalnoRen.NortaNix.SU.Fields.Percent_Of_Base
-        Me.txtPercentOfBase.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtPercentOfBase.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtPercentOfBase.DataFieldName = NortaNix.SU.Fields.Percent_Of_Base
+        Me.txtPercentOfBase.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtPercentOfBase.Decimals = CType(6, Byte)
         Me.txtPercentOfBase.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtPercentOfBase.LabelLocation = New System.Drawing.Point(0, 0)
@@ -701,9 +701,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtTotalBenefits
         '
-        Me.txtTotalBenefits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtTotalBenefits.DataFieldName = JalnoRen.NortaNix.SU.Fields.Total_Benefits
-        Me.txtTotalBenefits.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtTotalBenefits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtTotalBenefits.DataFieldName = NortaNix.SU.Fields.Total_Benefits
+        Me.txtTotalBenefits.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtTotalBenefits.Decimals = CType(4, Byte)
         Me.txtTotalBenefits.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtTotalBenefits.LabelLocation = New System.Drawing.Point(0, 0)
@@ -720,9 +720,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtTotalSalaries
         '
-        Me.txtTotalSalaries.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtTotalSalaries.DataFieldName = JalnoRen.NortaNix.SU.Fields.Total_Salaries
-        Me.txtTotalSalaries.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtTotalSalaries.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtTotalSalaries.DataFieldName = NortaNix.SU.Fields.Total_Salaries
+        Me.txtTotalSalaries.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtTotalSalaries.Decimals = CType(4, Byte)
         Me.txtTotalSalaries.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtTotalSalaries.LabelLocation = New System.Drawing.Point(0, 0)
@@ -739,9 +739,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtHours
         '
-        Me.txtHours.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtHours.DataFieldName = JalnoRen.NortaNix.SU.Fields.Hours
-        Me.txtHours.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtHours.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtHours.DataFieldName = NortaNix.SU.Fields.Hours
+        Me.txtHours.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtHours.Decimals = CType(4, Byte)
         Me.txtHours.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtHours.LabelLocation = New System.Drawing.Point(0, 0)
@@ -758,9 +758,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtFTE
         '
-        Me.txtFTE.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtFTE.DataFieldName = JalnoRen.NortaNix.SU.Fields.FTE
-        Me.txtFTE.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtFTE.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtFTE.DataFieldName = NortaNix.SU.Fields.FTE
+        Me.txtFTE.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtFTE.Decimals = CType(4, Byte)
         Me.txtFTE.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtFTE.LabelLocation = New System.Drawing.Point(0, 0)
@@ -777,9 +777,9 @@ Partial Class frmNgSalarySchedules
         '
         'txtSalary
         '
-        Me.txtSalary.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
-        Me.txtSalary.DataFieldName = JalnoRen.NortaNix.SU.Fields.Salary
-        Me.txtSalary.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtSalary.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtSalary.DataFieldName = NortaNix.SU.Fields.Salary
+        Me.txtSalary.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtSalary.Decimals = CType(4, Byte)
         Me.txtSalary.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtSalary.LabelLocation = New System.Drawing.Point(0, 0)
@@ -796,11 +796,11 @@ Partial Class frmNgSalarySchedules
         '
         'txtStep
         '
-        Me.txtStep.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtStep.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
         Me.txtStep.AllowLookUpNotFound = True
         Me.txtStep.CompositeKey = True
-        Me.txtStep.DataFieldName = JalnoRen.NortaNix.SU.Fields.Step_Key
-        Me.txtStep.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtStep.DataFieldName = NortaNix.SU.Fields.Step_Key
+        Me.txtStep.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtStep.Decimals = CType(4, Byte)
         Me.txtStep.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtStep.IDColumn = True
@@ -818,11 +818,11 @@ Partial Class frmNgSalarySchedules
         '
         'txtLane
         '
-        Me.txtLane.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.txtLane.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
         Me.txtLane.AllowDecimals = False
         Me.txtLane.CompositeKey = True
-        Me.txtLane.DataFieldName = JalnoRen.NortaNix.SU.Fields.Lane_Key
-        Me.txtLane.DataTableName = JalnoRen.NortaNix.SU.Tables.salary_schedule_lane
+        Me.txtLane.DataFieldName = NortaNix.SU.Fields.Lane_Key
+        Me.txtLane.DataTableName = NortaNix.SU.Tables.salary_schedule_lane
         Me.txtLane.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtLane.IDColumn = True
         Me.txtLane.LabelLocation = New System.Drawing.Point(0, 0)
@@ -911,17 +911,17 @@ Partial Class frmNgSalarySchedules
         'grdImportDetails
         '
         Me.grdImportDetails.AddBlankLine = True
-        Me.grdImportDetails.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
+        Me.grdImportDetails.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ControlsDefaultValue
         Me.grdImportDetails.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdImportDetails.DataTableName = JalnoRen.NortaNix.SU.Tables.borang_text
+        Me.grdImportDetails.DataTableName = NortaNix.SU.Tables.borang_text
         Me.grdImportDetails.DataView = Nothing
         Me.grdImportDetails.DeleteButton = True
         Me.grdImportDetails.ImageList = Me.imgList
         Me.grdImportDetails.Location = New System.Drawing.Point(2, 181)
         Me.grdImportDetails.Name = "grdImportDetails"
-        Me.grdImportDetails.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.grdImportDetails.PrimaryKeyFieldName = NortaNix.SU.Fields.Package_Key
         Me.grdImportDetails.Size = New System.Drawing.Size(668, 233)
         Me.grdImportDetails.SuDataControl = Me.dcImport
         Me.grdImportDetails.TabIndex = 16
@@ -931,14 +931,14 @@ Partial Class frmNgSalarySchedules
         '
         Me.dcImport.DataGroup = "Import"
         Me.dcImport.MainDataGroup = "Import"
-        Me.dcImport.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
-        Me.dcImport.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_R_Package_Import_Get
+        Me.dcImport.PrimaryKeyName = NortaNix.SU.Fields.Package_Key
+        Me.dcImport.ProcedureSelect = NortaNix.SU.Procedures.spG_R_Package_Import_Get
         Me.dcImport.SuDataControl = Me.dcMainDataControl
         '
         'txtStartingLaneDescriptionCell
         '
-        Me.txtStartingLaneDescriptionCell.DataFieldName = JalnoRen.NortaNix.SU.Fields.Starting_Lane_Description_Cell
-        Me.txtStartingLaneDescriptionCell.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtStartingLaneDescriptionCell.DataFieldName = NortaNix.SU.Fields.Starting_Lane_Description_Cell
+        Me.txtStartingLaneDescriptionCell.DataTableName = NortaNix.SU.Tables.package
         Me.txtStartingLaneDescriptionCell.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingLaneDescriptionCell.LabelText = "Starting Lane Description Cell"
         Me.txtStartingLaneDescriptionCell.Location = New System.Drawing.Point(12, 153)
@@ -953,8 +953,8 @@ Partial Class frmNgSalarySchedules
         '
         'txtStartingStepDescriptionCell
         '
-        Me.txtStartingStepDescriptionCell.DataFieldName = JalnoRen.NortaNix.SU.Fields.Starting_Step_Description_Cell
-        Me.txtStartingStepDescriptionCell.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtStartingStepDescriptionCell.DataFieldName = NortaNix.SU.Fields.Starting_Step_Description_Cell
+        Me.txtStartingStepDescriptionCell.DataTableName = NortaNix.SU.Tables.package
         Me.txtStartingStepDescriptionCell.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingStepDescriptionCell.LabelText = "Starting Step Description Cell"
         Me.txtStartingStepDescriptionCell.Location = New System.Drawing.Point(12, 131)
@@ -972,8 +972,8 @@ Partial Class frmNgSalarySchedules
         Me.txtRowsToSkip.AllowComma = False
         Me.txtRowsToSkip.AllowDecimals = False
         Me.txtRowsToSkip.AllowNegatives = False
-        Me.txtRowsToSkip.DataFieldName = JalnoRen.NortaNix.SU.Fields.Rows_To_Skip
-        Me.txtRowsToSkip.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtRowsToSkip.DataFieldName = NortaNix.SU.Fields.Rows_To_Skip
+        Me.txtRowsToSkip.DataTableName = NortaNix.SU.Tables.package
         Me.txtRowsToSkip.DefaultText = "0"
         Me.txtRowsToSkip.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtRowsToSkip.LabelLocation = New System.Drawing.Point(0, 0)
@@ -995,8 +995,8 @@ Partial Class frmNgSalarySchedules
         Me.txtColumnsToSkip.AllowComma = False
         Me.txtColumnsToSkip.AllowDecimals = False
         Me.txtColumnsToSkip.AllowNegatives = False
-        Me.txtColumnsToSkip.DataFieldName = JalnoRen.NortaNix.SU.Fields.Columns_To_Skip
-        Me.txtColumnsToSkip.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtColumnsToSkip.DataFieldName = NortaNix.SU.Fields.Columns_To_Skip
+        Me.txtColumnsToSkip.DataTableName = NortaNix.SU.Tables.package
         Me.txtColumnsToSkip.DefaultText = "0"
         Me.txtColumnsToSkip.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtColumnsToSkip.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1015,8 +1015,8 @@ Partial Class frmNgSalarySchedules
         '
         'txtImportStepOrientationLkupKey
         '
-        Me.txtImportStepOrientationLkupKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Import_Step_orientation_Lookup_Key
-        Me.txtImportStepOrientationLkupKey.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtImportStepOrientationLkupKey.DataFieldName = NortaNix.SU.Fields.Import_Step_orientation_Lookup_Key
+        Me.txtImportStepOrientationLkupKey.DataTableName = NortaNix.SU.Tables.package
         Me.txtImportStepOrientationLkupKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtImportStepOrientationLkupKey.LabelText = "Import Step Orientation"
         Me.txtImportStepOrientationLkupKey.Location = New System.Drawing.Point(12, 63)
@@ -1035,8 +1035,8 @@ Partial Class frmNgSalarySchedules
         Me.txtWorksheetNumber.AllowComma = False
         Me.txtWorksheetNumber.AllowDecimals = False
         Me.txtWorksheetNumber.AllowNegatives = False
-        Me.txtWorksheetNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.Worksheet_Number
-        Me.txtWorksheetNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtWorksheetNumber.DataFieldName = NortaNix.SU.Fields.Worksheet_Number
+        Me.txtWorksheetNumber.DataTableName = NortaNix.SU.Tables.package
         Me.txtWorksheetNumber.DefaultText = "0"
         Me.txtWorksheetNumber.EditType = JalnoRen.SasControls.EditTypes.Dec2
         Me.txtWorksheetNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1057,8 +1057,8 @@ Partial Class frmNgSalarySchedules
         '
         Me.txtFileName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFileName.DataFieldName = JalnoRen.NortaNix.SU.Fields.Filename
-        Me.txtFileName.DataTableName = JalnoRen.NortaNix.SU.Tables.package
+        Me.txtFileName.DataFieldName = NortaNix.SU.Fields.Filename
+        Me.txtFileName.DataTableName = NortaNix.SU.Tables.package
         Me.txtFileName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileName.LabelText = "File Name"
         Me.txtFileName.Location = New System.Drawing.Point(12, 19)
@@ -1113,8 +1113,8 @@ Partial Class frmNgSalarySchedules
         '
         Me.dcCopy.DataGroup = "CopyTable"
         Me.dcCopy.MainDataGroup = "CopyTable"
-        Me.dcCopy.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.Package_Key
-        Me.dcCopy.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Benefit_Totals_Get
+        Me.dcCopy.PrimaryKeyName = NortaNix.SU.Fields.Package_Key
+        Me.dcCopy.ProcedureSelect = NortaNix.SU.Procedures.spG_Rc_Salary_Schedule_Benefit_Totals_Get
         Me.dcCopy.SuDataControl = Me.dcMainDataControl
         '
         'chkSalaryTotals
@@ -1190,7 +1190,7 @@ Partial Class frmNgSalarySchedules
         'txtPackageToCopy
         '
         Me.txtPackageToCopy.AllowInvalidID = False
-        Me.txtPackageToCopy.DataFieldName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.txtPackageToCopy.DataFieldName = NortaNix.SU.Fields.Package_Key
         Me.txtPackageToCopy.EditType = JalnoRen.SasControls.EditTypes.LkUp
         Me.txtPackageToCopy.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageToCopy.LabelText = "Package ID to Copy"
@@ -1280,13 +1280,13 @@ Partial Class frmNgSalarySchedules
         Me.ClientSize = New System.Drawing.Size(677, 536)
         Me.Controls.Add(Me.tcMain)
         Me.Controls.Add(Me.sbTotals)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.Package_Name
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Package_Id
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Package_Key
+        Me.DescriptionFieldName = NortaNix.SU.Fields.Package_Name
+        Me.IdFieldName = NortaNix.SU.Fields.Package_Id
+        Me.KeyFieldName = NortaNix.SU.Fields.Package_Key
         Me.Name = "frmNgSalarySchedules"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.spG_R_Package_Lookup
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.spG_R_Package_Lookup
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.spG_R_Salary_Schedules
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.spG_R_Package_Lookup
+        Me.ProcedureSearch = NortaNix.SU.Procedures.spG_R_Package_Lookup
+        Me.ProcedureSelect = NortaNix.SU.Procedures.spG_R_Salary_Schedules
         Me.SearchCaption = "Package Search"
         Me.ShowExportGrid = True
         Me.ShowPrintGrid = True

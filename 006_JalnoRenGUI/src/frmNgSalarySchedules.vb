@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.SU
-Imports JalnoRen.SU.Validations
-Imports JalnoRen.SU.Employees
-Imports JalnoRen.SU.Enums
+Imports NortaNix.SU
+Imports NortaNix.SU.Validations
+Imports NortaNix.SU.Employees
+Imports NortaNix.SU.Enums
 Imports NortaNix.SU
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win

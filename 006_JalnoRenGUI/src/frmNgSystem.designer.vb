@@ -53,7 +53,7 @@ Partial Class frmNgSystem
         Me.txtNegotiationYear.AllowDecimals = False
         Me.txtNegotiationYear.AllowNegatives = False
         Me.txtNegotiationYear.AllowZeros = False
-        Me.txtNegotiationYear.DataTableName = JalnoRen.NortaNix.SU.Tables.NegotiationsSystem
+        Me.txtNegotiationYear.DataTableName = NortaNix.SU.Tables.NegotiationsSystem
         Me.txtNegotiationYear.EditType = JalnoRen.SasControls.EditTypes.TwoDigits_Text
         Me.txtNegotiationYear.IgnoreAddNew = True
         Me.txtNegotiationYear.IgnoreEdit = True
@@ -76,7 +76,7 @@ Partial Class frmNgSystem
         Me.ClientSize = New System.Drawing.Size(401, 197)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmNgSystem"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].NgSystemSelect
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].NgSystemSelect
         Me.ShowRepeatBar = False
         Me.Text = "Negotiations System File"
         Me.Controls.SetChildIndex(Me.panInner, 0)

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Windows.Forms
 
 <CLSCompliant(False)> Public Class frmNgSystem

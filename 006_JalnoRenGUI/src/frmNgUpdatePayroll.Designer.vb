@@ -102,7 +102,7 @@ Partial Class frmNgUpdatePayroll
         'txtPackageKey
         '
         Me.txtPackageKey.AllowInvalidID = False
-        Me.txtPackageKey.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PackageKey
+        Me.txtPackageKey.DataFieldName = Global.NortaNix.SU.Fields.PackageKey
         Me.txtPackageKey.EditType = JalnoRen.SasControls.EditTypes.ComboList
         Me.txtPackageKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPackageKey.LabelText = "Package ID"
@@ -131,7 +131,7 @@ Partial Class frmNgUpdatePayroll
         '
         'txtDeductionStartDate
         '
-        Me.txtDeductionStartDate.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DeductionStartDate
+        Me.txtDeductionStartDate.DataFieldName = Global.NortaNix.SU.Fields.DeductionStartDate
         Me.txtDeductionStartDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDeductionStartDate.Editable = False
         Me.txtDeductionStartDate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -202,10 +202,10 @@ Partial Class frmNgUpdatePayroll
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.ShowPossibleCodes
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.ShowPossibleCodes
         Me.grdPayCodes.AllowFiltering = True
         Me.grdPayCodes.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdPayCodes.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PackagePayCode
+        Me.grdPayCodes.DataTableName = Global.NortaNix.SU.Tables.PackagePayCode
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.DeleteButton = True
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
@@ -213,7 +213,7 @@ Partial Class frmNgUpdatePayroll
         Me.grdPayCodes.ImageList = Me.imgList
         Me.grdPayCodes.Location = New System.Drawing.Point(0, 0)
         Me.grdPayCodes.Name = "grdPayCodes"
-        Me.grdPayCodes.NonDuplicableFieldName = Global.JalnoRen.NortaNix.SU.Fields.PayCodeKey
+        Me.grdPayCodes.NonDuplicableFieldName = Global.NortaNix.SU.Fields.PayCodeKey
         Me.grdPayCodes.Size = New System.Drawing.Size(780, 292)
         Me.grdPayCodes.SuDataControl = Me.dcMainDataControl
         Me.grdPayCodes.TabIndex = 0

@@ -4,9 +4,9 @@ Option Explicit On
 
 Imports JalnoRen
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 Imports System.Reflection
 Imports System.Windows.Forms
 

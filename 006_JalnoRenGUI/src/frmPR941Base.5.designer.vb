@@ -1,4 +1,4 @@
-Imports JalnoRen.SU
+Imports NortaNix.SU
 
 Partial Class frmPr941Base
     Inherits JalnoRen.GUI.frmPrMaint

@@ -191,7 +191,7 @@ Partial Class frmPr403b
         Me.grdPrBatches.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPrBatches.DataTableName = JalnoRen.NortaNix.SU.Tables.tblprBatch
+        Me.grdPrBatches.DataTableName = NortaNix.SU.Tables.tblprBatch
         Me.grdPrBatches.DataView = Nothing
         Me.grdPrBatches.DoValidate = False
         Me.grdPrBatches.Editable = JalnoRen.SasControls.GridEditOptions.Edit
@@ -220,7 +220,7 @@ Partial Class frmPr403b
         '
         'txtFromDate
         '
-        Me.txtFromDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.stPayrollId
+        Me.txtFromDate.DataFieldName = NortaNix.SU.Fields.stPayrollId
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From Date"
         Me.txtFromDate.Location = New System.Drawing.Point(0, 0)
@@ -234,7 +234,7 @@ Partial Class frmPr403b
         '
         'txtToDate
         '
-        Me.txtToDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EffectiveEndDate
+        Me.txtToDate.DataFieldName = NortaNix.SU.Fields.EffectiveEndDate
         Me.txtToDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtToDate.LabelText = "To Date"
         Me.txtToDate.Location = New System.Drawing.Point(0, 23)
@@ -295,12 +295,12 @@ Partial Class frmPr403b
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Name
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Name
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.tblPayGroup
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.tblPayGroup
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.Edit
@@ -326,9 +326,9 @@ Partial Class frmPr403b
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Name
+        Me.grdDeducts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Name
         Me.grdDeducts.AllowFiltering = True
-        Me.grdDeducts.DataTableName = JalnoRen.NortaNix.SU.Tables.tblprDeduction
+        Me.grdDeducts.DataTableName = NortaNix.SU.Tables.tblprDeduction
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.AllowUserPinning = True
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -390,12 +390,12 @@ Partial Class frmPr403b
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Name
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Name
         Me.grdPayCodes.AllowFiltering = True
         Me.grdPayCodes.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.tblprPayCode
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.tblprPayCode
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Editable = JalnoRen.SasControls.GridEditOptions.Edit
         Me.grdPayCodes.ImageList = Me.imgList
@@ -534,11 +534,11 @@ Partial Class frmPr403b
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.tc403b)
         Me.ExportableGrid = Me.grdContributions
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.prCodeId
+        Me.KeyFieldName = NortaNix.SU.Fields.prCodeId
         Me.Name = "frmPr403b"
         Me.OverrideHelpTopic = "403b_Report.htm"
         Me.PrintableGrid = Me.grdContributions
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.sppr403bSelect
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.sppr403bSelect
         Me.ShowExportGrid = True
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False

@@ -1,12 +1,12 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Text
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' <summary>
 ''' Base screen for the 403(b) plan reports. Each administrator variant is picked by the form's Name

@@ -66,8 +66,8 @@ Partial Class frmPr403bASP
         '
         'txtSortGroup
         '
-        Me.txtSortGroup.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_DIVISNCODE_VC25
-        Me.txtSortGroup.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.txtSortGroup.DataFieldName = NortaNix.SU.Fields.TPERN_DIVISNCODE_VC25
+        Me.txtSortGroup.DataTableName = NortaNix.SU.Tables.TPERN
         Me.txtSortGroup.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSortGroup.LabelText = "Division Code"
         Me.txtSortGroup.Location = New System.Drawing.Point(21, 18)
@@ -84,8 +84,8 @@ Partial Class frmPr403bASP
         '
         'txtPartTime
         '
-        Me.txtPartTime.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_PARTTIME_I2
-        Me.txtPartTime.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.txtPartTime.DataFieldName = NortaNix.SU.Fields.TPERN_PARTTIME_I2
+        Me.txtPartTime.DataTableName = NortaNix.SU.Tables.TPERN
         Me.txtPartTime.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPartTime.LabelText = "Part Time"
         Me.txtPartTime.Location = New System.Drawing.Point(21, 42)
@@ -102,8 +102,8 @@ Partial Class frmPr403bASP
         '
         'txtUnionMember
         '
-        Me.txtUnionMember.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_UNIONMMBR_I2
-        Me.txtUnionMember.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.txtUnionMember.DataFieldName = NortaNix.SU.Fields.TPERN_UNIONMMBR_I2
+        Me.txtUnionMember.DataTableName = NortaNix.SU.Tables.TPERN
         Me.txtUnionMember.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtUnionMember.LabelText = "Union Member"
         Me.txtUnionMember.Location = New System.Drawing.Point(21, 66)
@@ -120,8 +120,8 @@ Partial Class frmPr403bASP
         '
         'txtEmail
         '
-        Me.txtEmail.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_TEXT2_VC100
-        Me.txtEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.txtEmail.DataFieldName = NortaNix.SU.Fields.TPERN_TEXT2_VC100
+        Me.txtEmail.DataTableName = NortaNix.SU.Tables.TPERN
         Me.txtEmail.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmail.LabelText = "Email Address"
         Me.txtEmail.Location = New System.Drawing.Point(21, 114)
@@ -140,8 +140,8 @@ Partial Class frmPr403bASP
         '
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHours.Appearance = Appearance1
-        Me.chkHours.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_HOURSWORKD_I2
-        Me.chkHours.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.chkHours.DataFieldName = NortaNix.SU.Fields.TPERN_HOURSWORKD_I2
+        Me.chkHours.DataTableName = NortaNix.SU.Tables.TPERN
         Me.chkHours.Location = New System.Drawing.Point(21, 138)
         Me.chkHours.Name = "chkHours"
         Me.chkHours.Size = New System.Drawing.Size(118, 26)
@@ -151,8 +151,8 @@ Partial Class frmPr403bASP
         '
         'txtEnrolled
         '
-        Me.txtEnrolled.DataFieldName = JalnoRen.NortaNix.SU.Fields.TPERN_POS_IV4
-        Me.txtEnrolled.DataTableName = JalnoRen.NortaNix.SU.Tables.TPERN
+        Me.txtEnrolled.DataFieldName = NortaNix.SU.Fields.TPERN_POS_IV4
+        Me.txtEnrolled.DataTableName = NortaNix.SU.Tables.TPERN
         Me.txtEnrolled.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEnrolled.LabelText = "Enrolled"
         Me.txtEnrolled.Location = New System.Drawing.Point(21, 90)

@@ -1,14 +1,14 @@
 Option Compare Text
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL.EVDERELConvert
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELDates
+Imports NortaNix.SU
+Imports EVDEREL.EVDERELConvert
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELDates
 <CLSCompliant(False)> _
 Public Class frmPr403bASP
     '====================================================================================================

@@ -3,7 +3,7 @@
 Option Strict On
 Option Explicit On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 
 #End Region

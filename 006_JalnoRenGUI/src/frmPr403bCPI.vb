@@ -5,7 +5,7 @@ Option Compare Text
 Option Strict On
 Option Explicit On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports EVDEREL.EVDERELDates
 Imports EVDEREL.EVDERELStrings

@@ -58,8 +58,8 @@ Partial Class frmPr403bDrabeTra
         '
         'txtGroupNum
         '
-        Me.txtGroupNum.DataFieldName = JalnoRen.NortaNix.SU.Fields.Deduc_GroupNum
-        Me.txtGroupNum.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTypeCodes
+        Me.txtGroupNum.DataFieldName = NortaNix.SU.Fields.Deduc_GroupNum
+        Me.txtGroupNum.DataTableName = NortaNix.SU.Tables.DeductionTypeCodes
         Me.txtGroupNum.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtGroupNum.LabelText = "Group Number"
         Me.txtGroupNum.Location = New System.Drawing.Point(29, 20)
@@ -104,8 +104,8 @@ Partial Class frmPr403bDrabeTra
         '
         'txtDefaultModeType
         '
-        Me.txtDefaultModeType.DataFieldName = JalnoRen.NortaNix.SU.Fields.Deduc_DefaultModeType
-        Me.txtDefaultModeType.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTypeCodes
+        Me.txtDefaultModeType.DataFieldName = NortaNix.SU.Fields.Deduc_DefaultModeType
+        Me.txtDefaultModeType.DataTableName = NortaNix.SU.Tables.DeductionTypeCodes
         Me.txtDefaultModeType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDefaultModeType.LabelText = "Default Mode Type"
         Me.txtDefaultModeType.Location = New System.Drawing.Point(29, 110)
@@ -123,8 +123,8 @@ Partial Class frmPr403bDrabeTra
         '
         'txtModeType
         '
-        Me.txtModeType.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmckypaIM_ModeType
-        Me.txtModeType.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTypeCodes
+        Me.txtModeType.DataFieldName = NortaNix.SU.Fields.EmckypaIM_ModeType
+        Me.txtModeType.DataTableName = NortaNix.SU.Tables.DeductionTypeCodes
         Me.txtModeType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtModeType.LabelText = "Mode Type"
         Me.txtModeType.Location = New System.Drawing.Point(29, 134)
@@ -141,8 +141,8 @@ Partial Class frmPr403bDrabeTra
         '
         'txtPlanType
         '
-        Me.txtPlanType.DataFieldName = JalnoRen.NortaNix.SU.Fields.Deduc_PlanType
-        Me.txtPlanType.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTypeCodes
+        Me.txtPlanType.DataFieldName = NortaNix.SU.Fields.Deduc_PlanType
+        Me.txtPlanType.DataTableName = NortaNix.SU.Tables.DeductionTypeCodes
         Me.txtPlanType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPlanType.LabelText = "Plan Type"
         Me.txtPlanType.Location = New System.Drawing.Point(29, 42)

@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.Business
 Imports JalnoRen
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Data
 

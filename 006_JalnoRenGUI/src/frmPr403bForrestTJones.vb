@@ -1,7 +1,7 @@
 Option Compare Text
 Imports System.IO
 Imports Infragistics.Win
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Fills the base 403(b) screen with three record types, 1 employee, 2 salary and 3 deduction or

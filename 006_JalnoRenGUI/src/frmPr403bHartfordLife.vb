@@ -5,7 +5,7 @@ Option Strict On
 Imports JalnoRen.SasControls
 Imports JalnoRen
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business
 
 <CLSCompliant(False)> _

@@ -75,8 +75,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtEmail
         '
-        Me.txtEmail.DataFieldName = JalnoRen.NortaNix.SU.Fields.UserDefined18Text
-        Me.txtEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtEmail.DataFieldName = NortaNix.SU.Fields.UserDefined18Text
+        Me.txtEmail.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtEmail.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmail.LabelText = "Email Address"
         Me.txtEmail.Location = New System.Drawing.Point(10, 41)
@@ -93,8 +93,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtStatusDate
         '
-        Me.txtStatusDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_TypeDate
-        Me.txtStatusDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtStatusDate.DataFieldName = NortaNix.SU.Fields.AlternateType_TypeDate
+        Me.txtStatusDate.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtStatusDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStatusDate.LabelText = "Employment Status Date"
         Me.txtStatusDate.Location = New System.Drawing.Point(10, 89)
@@ -111,8 +111,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtSubType
         '
-        Me.txtSubType.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_Type
-        Me.txtSubType.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtSubType.DataFieldName = NortaNix.SU.Fields.AlternateType_Type
+        Me.txtSubType.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtSubType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSubType.LabelText = "Employment Sub Type"
         Me.txtSubType.Location = New System.Drawing.Point(10, 65)
@@ -129,8 +129,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtPlanEligibility
         '
-        Me.txtPlanEligibility.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_TypeEligibilityDate
-        Me.txtPlanEligibility.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtPlanEligibility.DataFieldName = NortaNix.SU.Fields.AlternateType_TypeEligibilityDate
+        Me.txtPlanEligibility.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtPlanEligibility.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPlanEligibility.LabelText = "Plan Eligibility"
         Me.txtPlanEligibility.Location = New System.Drawing.Point(10, 161)
@@ -147,8 +147,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtVestedDate
         '
-        Me.txtVestedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_TypeExpirationDate
-        Me.txtVestedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtVestedDate.DataFieldName = NortaNix.SU.Fields.AlternateType_TypeExpirationDate
+        Me.txtVestedDate.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtVestedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtVestedDate.LabelText = "Vesting Date"
         Me.txtVestedDate.Location = New System.Drawing.Point(10, 185)
@@ -165,8 +165,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtHRArea
         '
-        Me.txtHRArea.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_TypeStatus
-        Me.txtHRArea.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtHRArea.DataFieldName = NortaNix.SU.Fields.AlternateType_TypeStatus
+        Me.txtHRArea.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtHRArea.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtHRArea.LabelText = "HR Area/Location Code"
         Me.txtHRArea.Location = New System.Drawing.Point(10, 113)
@@ -183,8 +183,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtHRSubArea
         '
-        Me.txtHRSubArea.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_SicCode
-        Me.txtHRSubArea.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtHRSubArea.DataFieldName = NortaNix.SU.Fields.AlternateType_SicCode
+        Me.txtHRSubArea.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtHRSubArea.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtHRSubArea.LabelText = "HR SubArea"
         Me.txtHRSubArea.Location = New System.Drawing.Point(10, 137)
@@ -201,8 +201,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtPlanID
         '
-        Me.txtPlanID.DataFieldName = JalnoRen.NortaNix.SU.Fields.UserDefined20Text
-        Me.txtPlanID.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtPlanID.DataFieldName = NortaNix.SU.Fields.UserDefined20Text
+        Me.txtPlanID.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtPlanID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPlanID.LabelText = "Employer Plan ID"
         Me.txtPlanID.Location = New System.Drawing.Point(10, 257)
@@ -218,8 +218,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtDMCNumber
         '
-        Me.txtDMCNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.UserDefined19Text
-        Me.txtDMCNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtDMCNumber.DataFieldName = NortaNix.SU.Fields.UserDefined19Text
+        Me.txtDMCNumber.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtDMCNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDMCNumber.LabelText = "DMC Number"
         Me.txtDMCNumber.Location = New System.Drawing.Point(10, 19)
@@ -235,8 +235,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtContractedHours
         '
-        Me.txtContractedHours.DataFieldName = JalnoRen.NortaNix.SU.Fields.AlternateType_TypeEmployment
-        Me.txtContractedHours.DataTableName = JalnoRen.NortaNix.SU.Tables.tblEmployeeMaster
+        Me.txtContractedHours.DataFieldName = NortaNix.SU.Fields.AlternateType_TypeEmployment
+        Me.txtContractedHours.DataTableName = NortaNix.SU.Tables.tblEmployeeMaster
         Me.txtContractedHours.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtContractedHours.LabelText = "Hours Worked"
         Me.txtContractedHours.Location = New System.Drawing.Point(10, 209)
@@ -253,8 +253,8 @@ Partial Class frmPr403bHoraceMann
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.Ledgers_CalendarApplyChangesDate
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.tblPayrollMaster
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.Ledgers_CalendarApplyChangesDate
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.tblPayrollMaster
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(10, 233)

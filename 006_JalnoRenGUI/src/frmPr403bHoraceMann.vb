@@ -1,6 +1,6 @@
 Option Compare Text
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Horace Mann variant of the 403b report. It supplies the fixed reference codes and report

@@ -54,8 +54,8 @@ Partial Class frmPr403bTSA
         '
         'txtSortGroup
         '
-        Me.txtSortGroup.DataFieldName = JalnoRen.NortaNix.SU.Fields.Worksite
-        Me.txtSortGroup.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr403bSetup
+        Me.txtSortGroup.DataFieldName = NortaNix.SU.Fields.Worksite
+        Me.txtSortGroup.DataTableName = NortaNix.SU.Tables.Pr403bSetup
         Me.txtSortGroup.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSortGroup.LabelText = "Worksite"
         Me.txtSortGroup.Location = New System.Drawing.Point(19, 19)
@@ -72,8 +72,8 @@ Partial Class frmPr403bTSA
         '
         'txtStatus
         '
-        Me.txtStatus.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplStatusCode
-        Me.txtStatus.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr403bSetup
+        Me.txtStatus.DataFieldName = NortaNix.SU.Fields.EmplStatusCode
+        Me.txtStatus.DataTableName = NortaNix.SU.Tables.Pr403bSetup
         Me.txtStatus.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStatus.LabelText = "Employment Status"
         Me.txtStatus.Location = New System.Drawing.Point(19, 43)
@@ -90,8 +90,8 @@ Partial Class frmPr403bTSA
         '
         'txtSick
         '
-        Me.txtSick.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplDec
-        Me.txtSick.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr403bSetup
+        Me.txtSick.DataFieldName = NortaNix.SU.Fields.EmplDec
+        Me.txtSick.DataTableName = NortaNix.SU.Tables.Pr403bSetup
         Me.txtSick.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSick.LabelText = "Deferred Sick Leave Severance Pay"
         Me.txtSick.Location = New System.Drawing.Point(19, 67)
@@ -108,8 +108,8 @@ Partial Class frmPr403bTSA
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.LastPeriodMonth
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.CompanySetup
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.LastPeriodMonth
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.CompanySetup
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(19, 93)

@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix.SU
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 

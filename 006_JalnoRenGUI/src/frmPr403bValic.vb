@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Reflection
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win

@@ -4,13 +4,13 @@ Option Infer Off
 
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELFiles
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SystemSettings
+Imports EVDEREL
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELFiles
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SystemSettings
 
 ''' <summary>
 ''' Launcher form. It picks a 941 quarter, regenerates the return if needed, opens the form for that

@@ -26,8 +26,8 @@ Partial Class frmPr9412011
         Me.components = New System.ComponentModel.Container
         Me.txtDepositState2.BackColor = System.Drawing.Color.White
         Me.txtDepositState2.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDepositState2.DataFieldName = JalnoRen.NortaNix.SU.Fields.DepositState
-        Me.txtDepositState2.DataTableName = JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtDepositState2.DataFieldName = NortaNix.SU.Fields.DepositState
+        Me.txtDepositState2.DataTableName = NortaNix.SU.Tables.Payroll
         Me.txtDepositState2.IgnoreEdit = True
         Me.txtDepositState2.IgnoreSave = True
         Me.txtDepositState2.LabelLocation = New System.Drawing.Point(0, 0)
@@ -47,8 +47,8 @@ Partial Class frmPr9412011
         '
         Me.txtDepositState1.BackColor = System.Drawing.Color.White
         Me.txtDepositState1.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDepositState1.DataFieldName = JalnoRen.NortaNix.SU.Fields.DepositState
-        Me.txtDepositState1.DataTableName = JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtDepositState1.DataFieldName = NortaNix.SU.Fields.DepositState
+        Me.txtDepositState1.DataTableName = NortaNix.SU.Tables.Payroll
         Me.txtDepositState1.IgnoreEdit = True
         Me.txtDepositState1.IgnoreSave = True
         Me.txtDepositState1.LabelLocation = New System.Drawing.Point(0, 0)

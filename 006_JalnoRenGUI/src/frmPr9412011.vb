@@ -3,10 +3,10 @@ Option Explicit On
 Option Infer Off
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix.SU
 
 ''' <summary>
 ''' 941 layout used for quarters ending before 2012. The two-letter deposit state is edited in two

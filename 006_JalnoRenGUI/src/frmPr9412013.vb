@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 
 <CLSCompliant(False)> Partial Public Class frmPr9412013

@@ -26,8 +26,8 @@ Partial Class frmPr941Base
         '
         Me.txtBox5aCalc.AllowNegatives = False
         Me.txtBox5aCalc.BackColor = System.Drawing.Color.White
-        Me.txtBox5aCalc.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D5ACalculated
-        Me.txtBox5aCalc.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox5aCalc.DataFieldName = NortaNix.SU.Fields.PR941D5ACalculated
+        Me.txtBox5aCalc.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox5aCalc.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox5aCalc.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox5aCalc.Location = New System.Drawing.Point(518, 476)
@@ -46,8 +46,8 @@ Partial Class frmPr941Base
         '
         Me.txtBox5cAmount.AllowNegatives = False
         Me.txtBox5cAmount.BackColor = System.Drawing.Color.White
-        Me.txtBox5cAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D5CAmount
-        Me.txtBox5cAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox5cAmount.DataFieldName = NortaNix.SU.Fields.PR941D5CAmount
+        Me.txtBox5cAmount.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox5cAmount.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox5cAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox5cAmount.Location = New System.Drawing.Point(291, 536)
@@ -64,8 +64,8 @@ Partial Class frmPr941Base
         '
         Me.txtBox5bAmount.AllowNegatives = False
         Me.txtBox5bAmount.BackColor = System.Drawing.Color.White
-        Me.txtBox5bAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D5BAmount
-        Me.txtBox5bAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox5bAmount.DataFieldName = NortaNix.SU.Fields.PR941D5BAmount
+        Me.txtBox5bAmount.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox5bAmount.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox5bAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox5bAmount.Location = New System.Drawing.Point(291, 505)
@@ -82,8 +82,8 @@ Partial Class frmPr941Base
         '
         Me.txtBox5aAmount.AllowNegatives = False
         Me.txtBox5aAmount.BackColor = System.Drawing.Color.White
-        Me.txtBox5aAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D5AAmount
-        Me.txtBox5aAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox5aAmount.DataFieldName = NortaNix.SU.Fields.PR941D5AAmount
+        Me.txtBox5aAmount.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox5aAmount.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox5aAmount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox5aAmount.Location = New System.Drawing.Point(291, 476)
@@ -101,8 +101,8 @@ Partial Class frmPr941Base
         Me.txtBox3Amount.AllowNegatives = False
         Me.txtBox3Amount.AllowZeros = False
         Me.txtBox3Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox3Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D3Amount
-        Me.txtBox3Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox3Amount.DataFieldName = NortaNix.SU.Fields.PR941D3Amount
+        Me.txtBox3Amount.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox3Amount.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox3Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox3Amount.Location = New System.Drawing.Point(700, 395)
@@ -121,8 +121,8 @@ Partial Class frmPr941Base
         Me.txtBox2Amount.AllowNegatives = False
         Me.txtBox2Amount.AllowZeros = False
         Me.txtBox2Amount.BackColor = System.Drawing.Color.White
-        Me.txtBox2Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D2Amount
-        Me.txtBox2Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox2Amount.DataFieldName = NortaNix.SU.Fields.PR941D2Amount
+        Me.txtBox2Amount.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox2Amount.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox2Amount.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox2Amount.Location = New System.Drawing.Point(700, 366)
@@ -142,8 +142,8 @@ Partial Class frmPr941Base
         Me.txtBox1Count.AllowNegatives = False
         Me.txtBox1Count.AllowZeros = False
         Me.txtBox1Count.BackColor = System.Drawing.Color.White
-        Me.txtBox1Count.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D1EmployeeCount
-        Me.txtBox1Count.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtBox1Count.DataFieldName = NortaNix.SU.Fields.PR941D1EmployeeCount
+        Me.txtBox1Count.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtBox1Count.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtBox1Count.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBox1Count.Location = New System.Drawing.Point(700, 335)
@@ -385,8 +385,8 @@ Partial Class frmPr941Base
         'chkCheckAndGo
         '
         Me.chkCheckAndGo.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkCheckAndGo.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR941D5Box
-        Me.chkCheckAndGo.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.chkCheckAndGo.DataFieldName = NortaNix.SU.Fields.PR941D5Box
+        Me.chkCheckAndGo.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.chkCheckAndGo.InSystemDataChangeFunctions = False
         Me.chkCheckAndGo.Location = New System.Drawing.Point(695, 425)
         Me.chkCheckAndGo.Name = "chkCheckAndGo"
@@ -411,8 +411,8 @@ Partial Class frmPr941Base
         'txtName
         '
         Me.txtName.BackColor = System.Drawing.Color.White
-        Me.txtName.DataFieldName = JalnoRen.NortaNix.SU.Fields.Name
-        Me.txtName.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtName.DataFieldName = NortaNix.SU.Fields.Name
+        Me.txtName.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtName.Location = New System.Drawing.Point(180, 106)
         Me.txtName.Name = "txtName"
@@ -489,8 +489,8 @@ Partial Class frmPr941Base
         '
         'txtPreparerStateKey
         '
-        Me.txtPreparerStateKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerStateKey
-        Me.txtPreparerStateKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerStateKey.DataFieldName = NortaNix.SU.Fields.PreparerStateKey
+        Me.txtPreparerStateKey.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerStateKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerStateKey.Location = New System.Drawing.Point(532, 1176)
         Me.txtPreparerStateKey.Name = "txtPreparerStateKey"
@@ -504,8 +504,8 @@ Partial Class frmPr941Base
         'txtPreparerZip
         '
         Me.txtPreparerZip.BackColor = System.Drawing.Color.White
-        Me.txtPreparerZip.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerZIP
-        Me.txtPreparerZip.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerZip.DataFieldName = NortaNix.SU.Fields.PreparerZIP
+        Me.txtPreparerZip.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerZip.EditType = JalnoRen.SasControls.EditTypes.Zip
         Me.txtPreparerZip.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerZip.Location = New System.Drawing.Point(701, 1176)
@@ -521,8 +521,8 @@ Partial Class frmPr941Base
         'txtPreparerPhone
         '
         Me.txtPreparerPhone.BackColor = System.Drawing.Color.White
-        Me.txtPreparerPhone.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerPhone
-        Me.txtPreparerPhone.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerPhone.DataFieldName = NortaNix.SU.Fields.PreparerPhone
+        Me.txtPreparerPhone.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerPhone.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPreparerPhone.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerPhone.Location = New System.Drawing.Point(701, 1137)
@@ -538,8 +538,8 @@ Partial Class frmPr941Base
         'txtPreparerEIN
         '
         Me.txtPreparerEIN.BackColor = System.Drawing.Color.White
-        Me.txtPreparerEIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerEIN
-        Me.txtPreparerEIN.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerEIN.DataFieldName = NortaNix.SU.Fields.PreparerEIN
+        Me.txtPreparerEIN.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerEIN.EditType = JalnoRen.SasControls.EditTypes.EIN
         Me.txtPreparerEIN.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerEIN.Location = New System.Drawing.Point(701, 1096)
@@ -555,8 +555,8 @@ Partial Class frmPr941Base
         'txtPreparedDate
         '
         Me.txtPreparedDate.BackColor = System.Drawing.SystemColors.Window
-        Me.txtPreparedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparedDate
-        Me.txtPreparedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparedDate.DataFieldName = NortaNix.SU.Fields.PreparedDate
+        Me.txtPreparedDate.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparedDate.Location = New System.Drawing.Point(701, 1058)
         Me.txtPreparedDate.Name = "txtPreparedDate"
@@ -569,8 +569,8 @@ Partial Class frmPr941Base
         'txtPreparerPTIN
         '
         Me.txtPreparerPTIN.BackColor = System.Drawing.Color.White
-        Me.txtPreparerPTIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerPTIN
-        Me.txtPreparerPTIN.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerPTIN.DataFieldName = NortaNix.SU.Fields.PreparerPTIN
+        Me.txtPreparerPTIN.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerPTIN.EditType = JalnoRen.SasControls.EditTypes.SSN
         Me.txtPreparerPTIN.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerPTIN.Location = New System.Drawing.Point(701, 1016)
@@ -586,8 +586,8 @@ Partial Class frmPr941Base
         'txtPreparerCity
         '
         Me.txtPreparerCity.BackColor = System.Drawing.Color.White
-        Me.txtPreparerCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerCity
-        Me.txtPreparerCity.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerCity.DataFieldName = NortaNix.SU.Fields.PreparerCity
+        Me.txtPreparerCity.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerCity.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerCity.Location = New System.Drawing.Point(160, 1176)
         Me.txtPreparerCity.MaxLength = 25
@@ -602,8 +602,8 @@ Partial Class frmPr941Base
         'txtPreparerAddress
         '
         Me.txtPreparerAddress.BackColor = System.Drawing.Color.White
-        Me.txtPreparerAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerAddress
-        Me.txtPreparerAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerAddress.DataFieldName = NortaNix.SU.Fields.PreparerAddress
+        Me.txtPreparerAddress.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerAddress.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerAddress.Location = New System.Drawing.Point(160, 1137)
         Me.txtPreparerAddress.MaxLength = 30
@@ -618,8 +618,8 @@ Partial Class frmPr941Base
         'txtPreparerFirm
         '
         Me.txtPreparerFirm.BackColor = System.Drawing.Color.White
-        Me.txtPreparerFirm.DataFieldName = JalnoRen.NortaNix.SU.Fields.PreparerFirm
-        Me.txtPreparerFirm.DataTableName = JalnoRen.NortaNix.SU.Tables.PR941D_sas
+        Me.txtPreparerFirm.DataFieldName = NortaNix.SU.Fields.PreparerFirm
+        Me.txtPreparerFirm.DataTableName = NortaNix.SU.Tables.PR941D_sas
         Me.txtPreparerFirm.LabelLocation = New System.Drawing.Point(0, 0)
     End Sub
 

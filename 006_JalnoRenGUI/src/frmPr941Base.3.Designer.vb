@@ -28,8 +28,8 @@ Partial Class frmPr941Base
         'txtPreparerName
         '
         Me.txtPreparerName.BackColor = System.Drawing.Color.White
-        Me.txtPreparerName.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1660_PrepName
-        Me.txtPreparerName.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtPreparerName.DataFieldName = NortaNix.SU.Fields.f1660_PrepName
+        Me.txtPreparerName.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtPreparerName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPreparerName.Location = New System.Drawing.Point(160, 1016)
         Me.txtPreparerName.MaxLength = 30
@@ -46,8 +46,8 @@ Partial Class frmPr941Base
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkPreparerSelfEmployed.Appearance = Appearance1
         Me.chkPreparerSelfEmployed.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkPreparerSelfEmployed.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1663_PrepSelfEmp
-        Me.chkPreparerSelfEmployed.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkPreparerSelfEmployed.DataFieldName = NortaNix.SU.Fields.f1663_PrepSelfEmp
+        Me.chkPreparerSelfEmployed.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkPreparerSelfEmployed.InSystemDataChangeFunctions = False
         Me.chkPreparerSelfEmployed.Location = New System.Drawing.Point(868, 985)
         Me.chkPreparerSelfEmployed.Name = "chkPreparerSelfEmployed"
@@ -58,8 +58,8 @@ Partial Class frmPr941Base
         'txtSignatureDate
         '
         Me.txtSignatureDate.BackColor = System.Drawing.SystemColors.Window
-        Me.txtSignatureDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1980_SigDate
-        Me.txtSignatureDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtSignatureDate.DataFieldName = NortaNix.SU.Fields.f1980_SigDate
+        Me.txtSignatureDate.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtSignatureDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSignatureDate.Location = New System.Drawing.Point(208, 947)
         Me.txtSignatureDate.Name = "txtSignatureDate"
@@ -72,8 +72,8 @@ Partial Class frmPr941Base
         'txtSignaturePhone
         '
         Me.txtSignaturePhone.BackColor = System.Drawing.Color.White
-        Me.txtSignaturePhone.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1992_SignPhone
-        Me.txtSignaturePhone.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtSignaturePhone.DataFieldName = NortaNix.SU.Fields.f1992_SignPhone
+        Me.txtSignaturePhone.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtSignaturePhone.EditType = JalnoRen.SasControls.EditTypes.PhoneNumber
         Me.txtSignaturePhone.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSignaturePhone.Location = New System.Drawing.Point(724, 947)
@@ -89,8 +89,8 @@ Partial Class frmPr941Base
         'txtSignatureTitle
         '
         Me.txtSignatureTitle.BackColor = System.Drawing.Color.White
-        Me.txtSignatureTitle.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1993_SignTitle
-        Me.txtSignatureTitle.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtSignatureTitle.DataFieldName = NortaNix.SU.Fields.f1993_SignTitle
+        Me.txtSignatureTitle.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtSignatureTitle.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSignatureTitle.Location = New System.Drawing.Point(676, 896)
         Me.txtSignatureTitle.MaxLength = 20
@@ -105,8 +105,8 @@ Partial Class frmPr941Base
         'txtSignatureName
         '
         Me.txtSignatureName.BackColor = System.Drawing.Color.White
-        Me.txtSignatureName.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1991_SignName
-        Me.txtSignatureName.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtSignatureName.DataFieldName = NortaNix.SU.Fields.f1991_SignName
+        Me.txtSignatureName.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtSignatureName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSignatureName.Location = New System.Drawing.Point(676, 855)
         Me.txtSignatureName.MaxLength = 20
@@ -231,8 +231,8 @@ Partial Class frmPr941Base
         'txtDesigneePhone
         '
         Me.txtDesigneePhone.BackColor = System.Drawing.Color.White
-        Me.txtDesigneePhone.DataFieldName = JalnoRen.NortaNix.SU.Fields.f710_DesPhone
-        Me.txtDesigneePhone.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtDesigneePhone.DataFieldName = NortaNix.SU.Fields.f710_DesPhone
+        Me.txtDesigneePhone.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtDesigneePhone.EditType = JalnoRen.SasControls.EditTypes.PhoneNumber
         Me.txtDesigneePhone.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDesigneePhone.Location = New System.Drawing.Point(724, 678)
@@ -248,8 +248,8 @@ Partial Class frmPr941Base
         'txtDesigneeName
         '
         Me.txtDesigneeName.BackColor = System.Drawing.Color.White
-        Me.txtDesigneeName.DataFieldName = JalnoRen.NortaNix.SU.Fields.f709_DesName
-        Me.txtDesigneeName.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtDesigneeName.DataFieldName = NortaNix.SU.Fields.f709_DesName
+        Me.txtDesigneeName.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtDesigneeName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDesigneeName.Location = New System.Drawing.Point(388, 678)
         Me.txtDesigneeName.MaxLength = 30
@@ -266,8 +266,8 @@ Partial Class frmPr941Base
         Appearance3.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkNoDesignee.Appearance = Appearance3
         Me.chkNoDesignee.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkNoDesignee.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1401_NoDesignee
-        Me.chkNoDesignee.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkNoDesignee.DataFieldName = NortaNix.SU.Fields.f1401_NoDesignee
+        Me.chkNoDesignee.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkNoDesignee.InSystemDataChangeFunctions = False
         Me.chkNoDesignee.Location = New System.Drawing.Point(62, 745)
         Me.chkNoDesignee.Name = "chkNoDesignee"
@@ -281,8 +281,8 @@ Partial Class frmPr941Base
         Appearance4.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkAllowDesignee.Appearance = Appearance4
         Me.chkAllowDesignee.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkAllowDesignee.DataFieldName = JalnoRen.NortaNix.SU.Fields.f107_Allow
-        Me.chkAllowDesignee.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkAllowDesignee.DataFieldName = NortaNix.SU.Fields.f107_Allow
+        Me.chkAllowDesignee.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkAllowDesignee.InSystemDataChangeFunctions = False
         Me.chkAllowDesignee.Location = New System.Drawing.Point(62, 678)
         Me.chkAllowDesignee.Name = "chkAllowDesignee"
@@ -294,8 +294,8 @@ Partial Class frmPr941Base
         'txtFinalWageDate
         '
         Me.txtFinalWageDate.BackColor = System.Drawing.SystemColors.Window
-        Me.txtFinalWageDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.f991_FinalWagesPaidDate
-        Me.txtFinalWageDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtFinalWageDate.DataFieldName = NortaNix.SU.Fields.f991_FinalWagesPaidDate
+        Me.txtFinalWageDate.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtFinalWageDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFinalWageDate.Location = New System.Drawing.Point(304, 546)
         Me.txtFinalWageDate.Name = "txtFinalWageDate"
@@ -310,8 +310,8 @@ Partial Class frmPr941Base
         Appearance5.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSeasonalEmployer.Appearance = Appearance5
         Me.chkSeasonalEmployer.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkSeasonalEmployer.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1930_IsSeaso
-        Me.chkSeasonalEmployer.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkSeasonalEmployer.DataFieldName = NortaNix.SU.Fields.f1930_IsSeaso
+        Me.chkSeasonalEmployer.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkSeasonalEmployer.InSystemDataChangeFunctions = False
         Me.chkSeasonalEmployer.Location = New System.Drawing.Point(760, 582)
         Me.chkSeasonalEmployer.Name = "chkSeasonalEmployer"
@@ -324,8 +324,8 @@ Partial Class frmPr941Base
         Appearance28.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkBusinessClosed.Appearance = Appearance28
         Me.chkBusinessClosed.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkBusinessClosed.DataFieldName = JalnoRen.NortaNix.SU.Fields.f330_Closed
-        Me.chkBusinessClosed.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkBusinessClosed.DataFieldName = NortaNix.SU.Fields.f330_Closed
+        Me.chkBusinessClosed.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkBusinessClosed.InSystemDataChangeFunctions = False
         Me.chkBusinessClosed.Location = New System.Drawing.Point(760, 511)
         Me.chkBusinessClosed.Name = "chkBusinessClosed"
@@ -336,8 +336,8 @@ Partial Class frmPr941Base
         'txtNamePage2
         '
         Me.txtNamePage2.BackColor = System.Drawing.Color.White
-        Me.txtNamePage2.DataFieldName = JalnoRen.NortaNix.SU.Fields.FIELD861
-        Me.txtNamePage2.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtNamePage2.DataFieldName = NortaNix.SU.Fields.FIELD861
+        Me.txtNamePage2.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtNamePage2.IgnoreSave = True
         Me.txtNamePage2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtNamePage2.Location = New System.Drawing.Point(21, 38)
@@ -354,8 +354,8 @@ Partial Class frmPr941Base
         'txtEIN
         '
         Me.txtEIN.BackColor = System.Drawing.Color.White
-        Me.txtEIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.FIELD860
-        Me.txtEIN.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtEIN.DataFieldName = NortaNix.SU.Fields.FIELD860
+        Me.txtEIN.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtEIN.IgnoreSave = True
         Me.txtEIN.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEIN.Location = New System.Drawing.Point(617, 38)
@@ -373,8 +373,8 @@ Partial Class frmPr941Base
         '
         Me.txtTotalLiability.AllowNegatives = False
         Me.txtTotalLiability.BackColor = System.Drawing.Color.White
-        Me.txtTotalLiability.DataFieldName = JalnoRen.NortaNix.SU.Fields.f2230_TFTaxesLiab
-        Me.txtTotalLiability.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtTotalLiability.DataFieldName = NortaNix.SU.Fields.f2230_TFTaxesLiab
+        Me.txtTotalLiability.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtTotalLiability.EditType = JalnoRen.SasControls.EditTypes.NonNegativeDouble
         Me.txtTotalLiability.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTotalLiability.Location = New System.Drawing.Point(353, 405)
@@ -393,8 +393,8 @@ Partial Class frmPr941Base
         '
         Me.txtMonth3.AllowNegatives = False
         Me.txtMonth3.BackColor = System.Drawing.Color.White
-        Me.txtMonth3.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1354_Month3
-        Me.txtMonth3.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtMonth3.DataFieldName = NortaNix.SU.Fields.f1354_Month3
+        Me.txtMonth3.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtMonth3.EditType = JalnoRen.SasControls.EditTypes.NonNegativeDouble
         Me.txtMonth3.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth3.Location = New System.Drawing.Point(353, 368)
@@ -411,8 +411,8 @@ Partial Class frmPr941Base
         '
         Me.txtMonth2.AllowNegatives = False
         Me.txtMonth2.BackColor = System.Drawing.Color.White
-        Me.txtMonth2.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1353_Month2
-        Me.txtMonth2.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtMonth2.DataFieldName = NortaNix.SU.Fields.f1353_Month2
+        Me.txtMonth2.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtMonth2.EditType = JalnoRen.SasControls.EditTypes.NonNegativeDouble
         Me.txtMonth2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth2.Location = New System.Drawing.Point(353, 331)
@@ -429,8 +429,8 @@ Partial Class frmPr941Base
         '
         Me.txtMonth1.AllowNegatives = False
         Me.txtMonth1.BackColor = System.Drawing.Color.White
-        Me.txtMonth1.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1352_Month1
-        Me.txtMonth1.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtMonth1.DataFieldName = NortaNix.SU.Fields.f1352_Month1
+        Me.txtMonth1.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtMonth1.EditType = JalnoRen.SasControls.EditTypes.NonNegativeDouble
         Me.txtMonth1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth1.Location = New System.Drawing.Point(353, 294)
@@ -448,8 +448,8 @@ Partial Class frmPr941Base
         Appearance29.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSemiWeekly.Appearance = Appearance29
         Me.chkSemiWeekly.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkSemiWeekly.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1950_DepSchedMon
-        Me.chkSemiWeekly.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkSemiWeekly.DataFieldName = NortaNix.SU.Fields.f1950_DepSchedMon
+        Me.chkSemiWeekly.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkSemiWeekly.InSystemDataChangeFunctions = False
         Me.chkSemiWeekly.Location = New System.Drawing.Point(146, 428)
         Me.chkSemiWeekly.Name = "chkSemiWeekly"
@@ -462,8 +462,8 @@ Partial Class frmPr941Base
         Appearance2.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkMonthly.Appearance = Appearance2
         Me.chkMonthly.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkMonthly.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1358_Monthly
-        Me.chkMonthly.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkMonthly.DataFieldName = NortaNix.SU.Fields.f1358_Monthly
+        Me.chkMonthly.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkMonthly.InSystemDataChangeFunctions = False
         Me.chkMonthly.Location = New System.Drawing.Point(146, 243)
         Me.chkMonthly.Name = "chkMonthly"
@@ -476,8 +476,8 @@ Partial Class frmPr941Base
         Appearance27.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkLessThan2500.Appearance = Appearance27
         Me.chkLessThan2500.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.chkLessThan2500.DataFieldName = JalnoRen.NortaNix.SU.Fields.f1262_NotExceed2500
-        Me.chkLessThan2500.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.chkLessThan2500.DataFieldName = NortaNix.SU.Fields.f1262_NotExceed2500
+        Me.chkLessThan2500.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.chkLessThan2500.InSystemDataChangeFunctions = False
         Me.chkLessThan2500.Location = New System.Drawing.Point(146, 178)
         Me.chkLessThan2500.Name = "chkLessThan2500"
@@ -630,8 +630,8 @@ Partial Class frmPr941Base
         'txtTotal
         '
         Me.txtTotal.BackColor = System.Drawing.Color.White
-        Me.txtTotal.DataFieldName = JalnoRen.NortaNix.SU.Fields.f2219_FT2Total
-        Me.txtTotal.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrepare
+        Me.txtTotal.DataFieldName = NortaNix.SU.Fields.f2219_FT2Total
+        Me.txtTotal.DataTableName = NortaNix.SU.Tables.tPrepare
         Me.txtTotal.EditType = JalnoRen.SasControls.EditTypes.NonNegativeDouble
         Me.txtTotal.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTotal.Location = New System.Drawing.Point(699, 1321)

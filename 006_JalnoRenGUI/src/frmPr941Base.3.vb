@@ -1,6 +1,6 @@
 #Region "Imports"
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasData
 

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Partial Public Class frmPr941Base
     Inherits frmPrMaint
 
@@ -30,7 +30,7 @@ Partial Public Class frmPr941Base
             SetBusinessLayer(tpPage1, tpPage1.Tab.Key)
             SetBusinessLayer(tpPage2, tpPage2.Tab.Key)
             SetBusinessLayer(tpScheduleB, tpScheduleB.Tab.Key)
-            tpScheduleB.Tab.Visible = EVDEREL.ToBoolean(BusLayer.SystemDataRead(SU.SystemFields.PR.UnderpaymentWithScheduleB.ToString, SU.LookUpValues.Modules.PR))
+            tpScheduleB.Tab.Visible = EVDEREL.EVDERELMisc.ToBoolean(BusLayer.SystemDataRead(SU.SystemFields.PR.UnderpaymentWithScheduleB.ToString, SU.LookUpValues.Modules.PR))
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
@@ -44,23 +44,23 @@ Partial Public Class frmPr941Base
             If Not TestedNegatives Then
                 TestNegatives()
             End If
-            _ReportDate = EVDEREL.DateValue(e.SelectedDataRow, SU.Fields.ReportDate.ToString(), False, False)
-            _EIN = EVDEREL.StringValue(e.SelectedDataRow, SU.Fields.EmployerIDNo.ToString)
+            _ReportDate = EVDEREL.EVDERELDates.DateValue(e.SelectedDataRow, SU.Fields.ReportDate.ToString(), False, False)
+            _EIN = EVDEREL.EVDERELStrings.StringValue(e.SelectedDataRow, SU.Fields.EmployerIDNo.ToString)
             Dim drLookUp As DataRow = BusLayer.GetDataRow(SU.Procedures.LookUp.LookUpSelect.ToString,
                                                       New System.Data.SqlClient.SqlParameter("@" & SU.Fields.LookUp_Type.ToString, SU.LookUpValues.TaxTypes.MedicareEmployee),
                                                       New System.Data.SqlClient.SqlParameter("@" & SU.Fields.LUConfig2.ToString, _ReportDate.Year))
             ' Rates are reloaded on every edit event, whichever tab is active, and are looked
             ' up by the report year. A stored 1.45 gives 1.45 * 0.02 = 0.029.
-            _MedicareRate1 = EVDEREL.DecimalValue(drLookUp, SU.Fields.LUShortDesc.ToString) * 0.02
+            _MedicareRate1 = EVDEREL.EVDERELNumbers.DecimalValue(drLookUp, SU.Fields.LUShortDesc.ToString) * 0.02
             ' A stored 0.9 gives 0.9 * 0.01 = 0.009.
-            _MedicareRate2 = EVDEREL.DecimalValue(drLookUp, SU.Fields.LUNumberField.ToString) * 0.01
+            _MedicareRate2 = EVDEREL.EVDERELNumbers.DecimalValue(drLookUp, SU.Fields.LUNumberField.ToString) * 0.01
 
             drLookUp = BusLayer.GetDataRow(SU.Procedures.LookUp.LookUpSelect.ToString,
                                                       New System.Data.SqlClient.SqlParameter("@" & SU.Fields.LookUp_Type.ToString, SU.LookUpValues.TaxTypes.SocialSecurityEmployee),
                                                       New System.Data.SqlClient.SqlParameter("@" & SU.Fields.LUConfig2.ToString, _ReportDate.Year))
             ' The two stored percentages are added before conversion, so 6.2 and 6.2 give 12.4
             ' * 0.01 = 0.124.
-            _SocialSecurityRate = (EVDEREL.DecimalValue(drLookUp, SU.Fields.LUShortDesc.ToString) + EVDEREL.DecimalValue(drLookUp, SU.Fields.LUNumberField.ToString)) * 0.01
+            _SocialSecurityRate = (EVDEREL.EVDERELNumbers.DecimalValue(drLookUp, SU.Fields.LUShortDesc.ToString) + EVDEREL.EVDERELNumbers.DecimalValue(drLookUp, SU.Fields.LUNumberField.ToString)) * 0.01
 
 
             Select Case e.DataGroup
@@ -73,15 +73,15 @@ Partial Public Class frmPr941Base
                         blnPage1Opened = True
                         ' The EIN is spread one character per box, so position 0 goes to
                         ' txtEIN1 and position 8 to txtEIN9.
-                        txtEIN1.NewData(EVDEREL.Substring(_EIN, 0, 1), ValidationCodes.NoValidation)
-                        txtEIN2.NewData(EVDEREL.Substring(_EIN, 1, 1), ValidationCodes.NoValidation)
-                        txtEIN3.NewData(EVDEREL.Substring(_EIN, 2, 1), ValidationCodes.NoValidation)
-                        txtEIN4.NewData(EVDEREL.Substring(_EIN, 3, 1), ValidationCodes.NoValidation)
-                        txtEIN5.NewData(EVDEREL.Substring(_EIN, 4, 1), ValidationCodes.NoValidation)
-                        txtEIN6.NewData(EVDEREL.Substring(_EIN, 5, 1), ValidationCodes.NoValidation)
-                        txtEIN7.NewData(EVDEREL.Substring(_EIN, 6, 1), ValidationCodes.NoValidation)
-                        txtEIN8.NewData(EVDEREL.Substring(_EIN, 7, 1), ValidationCodes.NoValidation)
-                        txtEIN9.NewData(EVDEREL.Substring(_EIN, 8, 1), ValidationCodes.NoValidation)
+                        txtEIN1.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 0, 1), ValidationCodes.NoValidation)
+                        txtEIN2.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 1, 1), ValidationCodes.NoValidation)
+                        txtEIN3.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 2, 1), ValidationCodes.NoValidation)
+                        txtEIN4.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 3, 1), ValidationCodes.NoValidation)
+                        txtEIN5.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 4, 1), ValidationCodes.NoValidation)
+                        txtEIN6.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 5, 1), ValidationCodes.NoValidation)
+                        txtEIN7.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 6, 1), ValidationCodes.NoValidation)
+                        txtEIN8.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 7, 1), ValidationCodes.NoValidation)
+                        txtEIN9.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 8, 1), ValidationCodes.NoValidation)
                         txtAddress.NewData(BusLayer.SystemDataRead(SU.SystemFields.SU.Address1.ToString, SU.LookUpValues.Modules.SU), ValidationCodes.NoValidation)
                         txtCity.NewData(BusLayer.SystemDataRead(SU.SystemFields.SU.City.ToString, SU.LookUpValues.Modules.SU), ValidationCodes.NoValidation)
                         txtState.NewData(BusLayer.SystemDataRead(SU.SystemFields.SU.State.ToString, SU.LookUpValues.Modules.SU), ValidationCodes.NoValidation)
@@ -113,12 +113,12 @@ Partial Public Class frmPr941Base
                 Case tpPage2.Tab.Key
                     ' Unlike pages 1 and Schedule B, the PIN boxes are refilled from the row
                     ' on every visit to page 2.
-                    Dim strTemp As String = EVDEREL.StringValue(e.SelectedDataRow, SU.Fields.PR_941_Pin.ToString)
-                    txtDesigneePin1.NewData(EVDEREL.Substring(strTemp, 0, 1), ValidationCodes.NoValidation)
-                    txtDesigneePin2.NewData(EVDEREL.Substring(strTemp, 1, 1), ValidationCodes.NoValidation)
-                    txtDesigneePin3.NewData(EVDEREL.Substring(strTemp, 2, 1), ValidationCodes.NoValidation)
-                    txtDesigneePin4.NewData(EVDEREL.Substring(strTemp, 3, 1), ValidationCodes.NoValidation)
-                    txtDesigneePin5.NewData(EVDEREL.Substring(strTemp, 4, 1), ValidationCodes.NoValidation)
+                    Dim strTemp As String = EVDEREL.EVDERELStrings.StringValue(e.SelectedDataRow, SU.Fields.PR_941_Pin.ToString)
+                    txtDesigneePin1.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 0, 1), ValidationCodes.NoValidation)
+                    txtDesigneePin2.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 1, 1), ValidationCodes.NoValidation)
+                    txtDesigneePin3.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 2, 1), ValidationCodes.NoValidation)
+                    txtDesigneePin4.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 3, 1), ValidationCodes.NoValidation)
+                    txtDesigneePin5.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 4, 1), ValidationCodes.NoValidation)
 
                     MonthsEditable()
                     BusinessClosedEditable()
@@ -127,15 +127,15 @@ Partial Public Class frmPr941Base
                     Static blnScheduleBOpened As Boolean = False
                     If Not blnScheduleBOpened Then
                         blnScheduleBOpened = True
-                        txtSBEIN1.NewData(EVDEREL.Substring(_EIN, 0, 1), ValidationCodes.NoValidation)
-                        txtSBEIN2.NewData(EVDEREL.Substring(_EIN, 1, 1), ValidationCodes.NoValidation)
-                        txtSBEIN3.NewData(EVDEREL.Substring(_EIN, 2, 1), ValidationCodes.NoValidation)
-                        txtSBEIN4.NewData(EVDEREL.Substring(_EIN, 3, 1), ValidationCodes.NoValidation)
-                        txtSBEIN5.NewData(EVDEREL.Substring(_EIN, 4, 1), ValidationCodes.NoValidation)
-                        txtSBEIN6.NewData(EVDEREL.Substring(_EIN, 5, 1), ValidationCodes.NoValidation)
-                        txtSBEIN7.NewData(EVDEREL.Substring(_EIN, 6, 1), ValidationCodes.NoValidation)
-                        txtSBEIN8.NewData(EVDEREL.Substring(_EIN, 7, 1), ValidationCodes.NoValidation)
-                        txtSBEIN9.NewData(EVDEREL.Substring(_EIN, 8, 1), ValidationCodes.NoValidation)
+                        txtSBEIN1.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 0, 1), ValidationCodes.NoValidation)
+                        txtSBEIN2.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 1, 1), ValidationCodes.NoValidation)
+                        txtSBEIN3.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 2, 1), ValidationCodes.NoValidation)
+                        txtSBEIN4.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 3, 1), ValidationCodes.NoValidation)
+                        txtSBEIN5.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 4, 1), ValidationCodes.NoValidation)
+                        txtSBEIN6.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 5, 1), ValidationCodes.NoValidation)
+                        txtSBEIN7.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 6, 1), ValidationCodes.NoValidation)
+                        txtSBEIN8.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 7, 1), ValidationCodes.NoValidation)
+                        txtSBEIN9.NewData(EVDEREL.EVDERELStrings.Substring(_EIN, 8, 1), ValidationCodes.NoValidation)
                         Select Case _ReportDate.Month
                             Case 1, 2, 3
                                 chkSB1.NewData(True, ValidationCodes.NoValidation)
@@ -148,10 +148,10 @@ Partial Public Class frmPr941Base
                         End Select
                         ' Each digit of the four-digit year goes into its own box, in order.
                         Dim strTemp As String = _ReportDate.Year.ToString
-                        txtYear1.NewData(EVDEREL.Substring(strTemp, 0, 1), ValidationCodes.NoValidation)
-                        txtYear2.NewData(EVDEREL.Substring(strTemp, 1, 1), ValidationCodes.NoValidation)
-                        txtYear3.NewData(EVDEREL.Substring(strTemp, 2, 1), ValidationCodes.NoValidation)
-                        txtYear4.NewData(EVDEREL.Substring(strTemp, 3, 1), ValidationCodes.NoValidation)
+                        txtYear1.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 0, 1), ValidationCodes.NoValidation)
+                        txtYear2.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 1, 1), ValidationCodes.NoValidation)
+                        txtYear3.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 2, 1), ValidationCodes.NoValidation)
+                        txtYear4.NewData(EVDEREL.EVDERELStrings.Substring(strTemp, 3, 1), ValidationCodes.NoValidation)
                     End If
             End Select
         Catch ex As Exception
@@ -191,7 +191,7 @@ Partial Public Class frmPr941Base
                     FormBusy(True, "Generating...")
                     ' The report date is read again from the row being edited, not taken from
                     ' the value cached when the record loaded.
-                    _ReportDate = EVDEREL.DateValue(dcMainDataControl.EditDataRow, SU.Fields.ReportDate.ToString, False, False)
+                    _ReportDate = EVDEREL.EVDERELDates.DateValue(dcMainDataControl.EditDataRow, SU.Fields.ReportDate.ToString, False, False)
                     Dim Params() As System.Data.SqlClient.SqlParameter = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@QuarterEndingDate", _ReportDate),
                                                                                  New System.Data.SqlClient.SqlParameter("@SystemLogin", DBNull.Value),
                                                                                  New System.Data.SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
@@ -221,7 +221,7 @@ Partial Public Class frmPr941Base
                 For intColumn = 1 To 31
                     ' Checks the fields A1 to A31, B1 to B31 and C1 to C31 in that order, and
                     ' stops at the first negative.
-                    If EVDEREL.IntegerValue(dcMainDataControl.EditDataRow, arySheets(intRow) + intColumn.ToString) < 0 Then
+                    If EVDEREL.EVDERELNumbers.IntegerValue(dcMainDataControl.EditDataRow, arySheets(intRow) + intColumn.ToString) < 0 Then
                         MessageBox.Show("A negative number has been generated in a box for the Schedule B.", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If

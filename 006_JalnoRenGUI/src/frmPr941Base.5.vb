@@ -1,12 +1,12 @@
 Imports JalnoRen
-Imports JalnoRen.SU
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix.SU
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 Imports JalnoRen.GUI.Reports
 
-Imports JalnoRen.SasBaseClasses.FormHelpers
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses.FormHelpers
+Imports EVDEREL
 
 Partial Public Class frmPr941Base
     Inherits frmPrMaint

@@ -220,8 +220,8 @@ Partial Class frmPrAddDeductToEmployee
         'txtOldDeductionKey
         '
         Me.txtOldDeductionKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtOldDeductionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionKey
-        Me.txtOldDeductionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deduction
+        Me.txtOldDeductionKey.DataFieldName = NortaNix.SU.Fields.DeductionKey
+        Me.txtOldDeductionKey.DataTableName = NortaNix.SU.Tables.Deduction
         Me.txtOldDeductionKey.Editable = False
         Me.txtOldDeductionKey.EditType = JalnoRen.SasControls.EditTypes.InvisibleKey
         Me.txtOldDeductionKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -259,8 +259,8 @@ Partial Class frmPrAddDeductToEmployee
         'txtNewDeductionKey
         '
         Me.txtNewDeductionKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtNewDeductionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionKey
-        Me.txtNewDeductionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deduction
+        Me.txtNewDeductionKey.DataFieldName = NortaNix.SU.Fields.DeductionKey
+        Me.txtNewDeductionKey.DataTableName = NortaNix.SU.Tables.Deduction
         Me.txtNewDeductionKey.Editable = False
         Me.txtNewDeductionKey.EditType = JalnoRen.SasControls.EditTypes.InvisibleKey
         Me.txtNewDeductionKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -297,8 +297,8 @@ Partial Class frmPrAddDeductToEmployee
         '
         Me.txtDeductionComments.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtDeductionComments.DataFieldName = JalnoRen.NortaNix.SU.Fields.Comments
-        Me.txtDeductionComments.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTaxExemptLimit
+        Me.txtDeductionComments.DataFieldName = NortaNix.SU.Fields.Comments
+        Me.txtDeductionComments.DataTableName = NortaNix.SU.Tables.DeductionTaxExemptLimit
         Me.txtDeductionComments.Editable = False
         Me.txtDeductionComments.FieldSequence = CType(1, Short)
         Me.txtDeductionComments.LabelLocation = New System.Drawing.Point(0, 0)
@@ -318,8 +318,8 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDeductMemberNumber
         '
-        Me.txtDeductMemberNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductMemberNumber
-        Me.txtDeductMemberNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionTaxExemptLimit
+        Me.txtDeductMemberNumber.DataFieldName = NortaNix.SU.Fields.DeductMemberNumber
+        Me.txtDeductMemberNumber.DataTableName = NortaNix.SU.Tables.DeductionTaxExemptLimit
         Me.txtDeductMemberNumber.Editable = False
         Me.txtDeductMemberNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductMemberNumber.LabelText = "Member Number"
@@ -389,13 +389,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmpleeProcessIfNoPay
         '
-        Me.chkDedEmpleeProcessIfNoPay.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.chkDedEmpleeProcessIfNoPay.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
         Appearance5.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance5.TextHAlignAsString = "Left"
         Appearance5.TextVAlignAsString = "Middle"
         Me.chkDedEmpleeProcessIfNoPay.Appearance = Appearance5
-        Me.chkDedEmpleeProcessIfNoPay.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessIfNoPayDedEmplee
-        Me.chkDedEmpleeProcessIfNoPay.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmpleeProcessIfNoPay.DataFieldName = NortaNix.SU.Fields.ProcessIfNoPayDedEmplee
+        Me.chkDedEmpleeProcessIfNoPay.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmpleeProcessIfNoPay.Editable = False
         Me.chkDedEmpleeProcessIfNoPay.FieldSequence = CType(10, Short)
         Me.chkDedEmpleeProcessIfNoPay.Location = New System.Drawing.Point(225, 87)
@@ -408,13 +408,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'grdDedEmpleeFreq
         '
-        Me.grdDedEmpleeFreq.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.grdDedEmpleeFreq.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
         Me.grdDedEmpleeFreq.AllowColMoving = Infragistics.Win.UltraWinGrid.AllowColMoving.NotAllowed
         Me.grdDedEmpleeFreq.AllowUserSort = False
         Me.grdDedEmpleeFreq.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDedEmpleeFreq.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployeeFrequency
+        Me.grdDedEmpleeFreq.DataTableName = NortaNix.SU.Tables.DeductionEmployeeFrequency
         Me.grdDedEmpleeFreq.DataView = Nothing
         Me.grdDedEmpleeFreq.Enabled = False
         Me.grdDedEmpleeFreq.FieldSequence = CType(10, Short)
@@ -430,9 +430,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmpleeAnnualTotal
         '
-        Me.txtDedEmpleeAnnualTotal.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
-        Me.txtDedEmpleeAnnualTotal.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionAnnualTotal
-        Me.txtDedEmpleeAnnualTotal.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmpleeAnnualTotal.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.txtDedEmpleeAnnualTotal.DataFieldName = NortaNix.SU.Fields.DeductionAnnualTotal
+        Me.txtDedEmpleeAnnualTotal.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmpleeAnnualTotal.Editable = False
         Me.txtDedEmpleeAnnualTotal.EditType = JalnoRen.SasControls.EditTypes.NewValue
         Me.txtDedEmpleeAnnualTotal.FieldSequence = CType(8, Short)
@@ -452,9 +452,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmpleeEndDate
         '
-        Me.txtDedEmpleeEndDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
-        Me.txtDedEmpleeEndDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EndDeducDate
-        Me.txtDedEmpleeEndDate.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmpleeEndDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.txtDedEmpleeEndDate.DataFieldName = NortaNix.SU.Fields.EndDeducDate
+        Me.txtDedEmpleeEndDate.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmpleeEndDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDedEmpleeEndDate.Editable = False
         Me.txtDedEmpleeEndDate.FieldSequence = CType(5, Short)
@@ -473,9 +473,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmpleeStartDate
         '
-        Me.txtDedEmpleeStartDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
-        Me.txtDedEmpleeStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.StartDeducDate
-        Me.txtDedEmpleeStartDate.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmpleeStartDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.txtDedEmpleeStartDate.DataFieldName = NortaNix.SU.Fields.StartDeducDate
+        Me.txtDedEmpleeStartDate.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmpleeStartDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDedEmpleeStartDate.Editable = False
         Me.txtDedEmpleeStartDate.FieldSequence = CType(4, Short)
@@ -494,9 +494,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmpleeBalance
         '
-        Me.txtDedEmpleeBalance.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
-        Me.txtDedEmpleeBalance.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionBalance
-        Me.txtDedEmpleeBalance.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmpleeBalance.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.txtDedEmpleeBalance.DataFieldName = NortaNix.SU.Fields.DeductionBalance
+        Me.txtDedEmpleeBalance.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmpleeBalance.Editable = False
         Me.txtDedEmpleeBalance.EditType = JalnoRen.SasControls.EditTypes.NewValue
         Me.txtDedEmpleeBalance.FieldSequence = CType(7, Short)
@@ -516,13 +516,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmpleeDeclining
         '
-        Me.chkDedEmpleeDeclining.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.chkDedEmpleeDeclining.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
         Appearance8.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance8.TextHAlignAsString = "Left"
         Appearance8.TextVAlignAsString = "Middle"
         Me.chkDedEmpleeDeclining.Appearance = Appearance8
-        Me.chkDedEmpleeDeclining.DataFieldName = JalnoRen.NortaNix.SU.Fields.DecliningBalance
-        Me.chkDedEmpleeDeclining.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmpleeDeclining.DataFieldName = NortaNix.SU.Fields.DecliningBalance
+        Me.chkDedEmpleeDeclining.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmpleeDeclining.Editable = False
         Me.chkDedEmpleeDeclining.FieldSequence = CType(6, Short)
         Me.chkDedEmpleeDeclining.Location = New System.Drawing.Point(225, 3)
@@ -535,13 +535,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmpleeRegPPonly
         '
-        Me.chkDedEmpleeRegPPonly.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.chkDedEmpleeRegPPonly.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkDedEmpleeRegPPonly.Appearance = Appearance1
-        Me.chkDedEmpleeRegPPonly.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessWithRegularPayPeriodOnly
-        Me.chkDedEmpleeRegPPonly.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmpleeRegPPonly.DataFieldName = NortaNix.SU.Fields.ProcessWithRegularPayPeriodOnly
+        Me.chkDedEmpleeRegPPonly.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmpleeRegPPonly.Editable = False
         Me.chkDedEmpleeRegPPonly.FieldSequence = CType(9, Short)
         Me.chkDedEmpleeRegPPonly.Location = New System.Drawing.Point(225, 67)
@@ -554,9 +554,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmpleeRateType
         '
-        Me.txtDedEmpleeRateType.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
-        Me.txtDedEmpleeRateType.DataFieldName = JalnoRen.NortaNix.SU.Fields.RateTypeLkUpKey
-        Me.txtDedEmpleeRateType.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmpleeRateType.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.txtDedEmpleeRateType.DataFieldName = NortaNix.SU.Fields.RateTypeLkUpKey
+        Me.txtDedEmpleeRateType.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmpleeRateType.Editable = False
         Me.txtDedEmpleeRateType.FieldSequence = CType(3, Short)
         Me.txtDedEmpleeRateType.LabelLocation = New System.Drawing.Point(0, 0)
@@ -576,13 +576,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmpleeActive
         '
-        Me.chkDedEmpleeActive.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._BlankLine
+        Me.chkDedEmpleeActive.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._BlankLine
         Appearance4.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance4.TextHAlignAsString = "Left"
         Appearance4.TextVAlignAsString = "Middle"
         Me.chkDedEmpleeActive.Appearance = Appearance4
-        Me.chkDedEmpleeActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.Active
-        Me.chkDedEmpleeActive.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmpleeActive.DataFieldName = NortaNix.SU.Fields.Active
+        Me.chkDedEmpleeActive.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmpleeActive.Editable = False
         Me.chkDedEmpleeActive.FieldSequence = CType(2, Short)
         Me.chkDedEmpleeActive.Location = New System.Drawing.Point(10, 3)
@@ -627,13 +627,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'grdDedEmplrFreq
         '
-        Me.grdDedEmplrFreq.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.grdDedEmplrFreq.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
         Me.grdDedEmplrFreq.AllowColMoving = Infragistics.Win.UltraWinGrid.AllowColMoving.NotAllowed
         Me.grdDedEmplrFreq.AllowUserSort = False
         Me.grdDedEmplrFreq.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDedEmplrFreq.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployeeFrequency
+        Me.grdDedEmplrFreq.DataTableName = NortaNix.SU.Tables.DeductionEmployeeFrequency
         Me.grdDedEmplrFreq.DataView = Nothing
         Me.grdDedEmplrFreq.Enabled = False
         Me.grdDedEmplrFreq.FieldSequence = CType(20, Short)
@@ -649,9 +649,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmplrAnnualTotal
         '
-        Me.txtDedEmplrAnnualTotal.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
-        Me.txtDedEmplrAnnualTotal.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionAnnualTotal
-        Me.txtDedEmplrAnnualTotal.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmplrAnnualTotal.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.txtDedEmplrAnnualTotal.DataFieldName = NortaNix.SU.Fields.DeductionAnnualTotal
+        Me.txtDedEmplrAnnualTotal.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmplrAnnualTotal.Editable = False
         Me.txtDedEmplrAnnualTotal.EditType = JalnoRen.SasControls.EditTypes.NewValue
         Me.txtDedEmplrAnnualTotal.FieldSequence = CType(17, Short)
@@ -671,9 +671,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmplrEndDate
         '
-        Me.txtDedEmplrEndDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
-        Me.txtDedEmplrEndDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EndDeducDate
-        Me.txtDedEmplrEndDate.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmplrEndDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.txtDedEmplrEndDate.DataFieldName = NortaNix.SU.Fields.EndDeducDate
+        Me.txtDedEmplrEndDate.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmplrEndDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDedEmplrEndDate.Editable = False
         Me.txtDedEmplrEndDate.FieldSequence = CType(14, Short)
@@ -692,9 +692,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmplrBalance
         '
-        Me.txtDedEmplrBalance.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
-        Me.txtDedEmplrBalance.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionBalance
-        Me.txtDedEmplrBalance.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmplrBalance.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.txtDedEmplrBalance.DataFieldName = NortaNix.SU.Fields.DeductionBalance
+        Me.txtDedEmplrBalance.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmplrBalance.Editable = False
         Me.txtDedEmplrBalance.EditType = JalnoRen.SasControls.EditTypes.NewValue
         Me.txtDedEmplrBalance.FieldSequence = CType(16, Short)
@@ -714,9 +714,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmplrStartDate
         '
-        Me.txtDedEmplrStartDate.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
-        Me.txtDedEmplrStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.StartDeducDate
-        Me.txtDedEmplrStartDate.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmplrStartDate.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.txtDedEmplrStartDate.DataFieldName = NortaNix.SU.Fields.StartDeducDate
+        Me.txtDedEmplrStartDate.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmplrStartDate.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDedEmplrStartDate.Editable = False
         Me.txtDedEmplrStartDate.FieldSequence = CType(13, Short)
@@ -735,13 +735,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmplrDeclining
         '
-        Me.chkDedEmplrDeclining.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.chkDedEmplrDeclining.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
         Appearance3.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance3.TextHAlignAsString = "Left"
         Appearance3.TextVAlignAsString = "Middle"
         Me.chkDedEmplrDeclining.Appearance = Appearance3
-        Me.chkDedEmplrDeclining.DataFieldName = JalnoRen.NortaNix.SU.Fields.DecliningBalance
-        Me.chkDedEmplrDeclining.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmplrDeclining.DataFieldName = NortaNix.SU.Fields.DecliningBalance
+        Me.chkDedEmplrDeclining.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmplrDeclining.Editable = False
         Me.chkDedEmplrDeclining.FieldSequence = CType(15, Short)
         Me.chkDedEmplrDeclining.Location = New System.Drawing.Point(225, 3)
@@ -754,13 +754,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmplrProcessIfNoPay
         '
-        Me.chkDedEmplrProcessIfNoPay.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.chkDedEmplrProcessIfNoPay.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
         Appearance7.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance7.TextHAlignAsString = "Left"
         Appearance7.TextVAlignAsString = "Middle"
         Me.chkDedEmplrProcessIfNoPay.Appearance = Appearance7
-        Me.chkDedEmplrProcessIfNoPay.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessIfNoPayDedEmplee
-        Me.chkDedEmplrProcessIfNoPay.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmplrProcessIfNoPay.DataFieldName = NortaNix.SU.Fields.ProcessIfNoPayDedEmplee
+        Me.chkDedEmplrProcessIfNoPay.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmplrProcessIfNoPay.Editable = False
         Me.chkDedEmplrProcessIfNoPay.FieldSequence = CType(19, Short)
         Me.chkDedEmplrProcessIfNoPay.Location = New System.Drawing.Point(225, 87)
@@ -773,13 +773,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmplrRegPPonly
         '
-        Me.chkDedEmplrRegPPonly.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.chkDedEmplrRegPPonly.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
         Appearance6.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance6.TextHAlignAsString = "Left"
         Appearance6.TextVAlignAsString = "Middle"
         Me.chkDedEmplrRegPPonly.Appearance = Appearance6
-        Me.chkDedEmplrRegPPonly.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProcessWithRegularPayPeriodOnly
-        Me.chkDedEmplrRegPPonly.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmplrRegPPonly.DataFieldName = NortaNix.SU.Fields.ProcessWithRegularPayPeriodOnly
+        Me.chkDedEmplrRegPPonly.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmplrRegPPonly.Editable = False
         Me.chkDedEmplrRegPPonly.FieldSequence = CType(18, Short)
         Me.chkDedEmplrRegPPonly.Location = New System.Drawing.Point(225, 67)
@@ -792,9 +792,9 @@ Partial Class frmPrAddDeductToEmployee
         '
         'txtDedEmplrRateType
         '
-        Me.txtDedEmplrRateType.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
-        Me.txtDedEmplrRateType.DataFieldName = JalnoRen.NortaNix.SU.Fields.RateTypeLkUpKey
-        Me.txtDedEmplrRateType.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.txtDedEmplrRateType.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.txtDedEmplrRateType.DataFieldName = NortaNix.SU.Fields.RateTypeLkUpKey
+        Me.txtDedEmplrRateType.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.txtDedEmplrRateType.Editable = False
         Me.txtDedEmplrRateType.FieldSequence = CType(12, Short)
         Me.txtDedEmplrRateType.LabelLocation = New System.Drawing.Point(0, 0)
@@ -814,13 +814,13 @@ Partial Class frmPrAddDeductToEmployee
         '
         'chkDedEmplrActive
         '
-        Me.chkDedEmplrActive.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo._Expense
+        Me.chkDedEmplrActive.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo._Expense
         Appearance9.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance9.TextHAlignAsString = "Left"
         Appearance9.TextVAlignAsString = "Middle"
         Me.chkDedEmplrActive.Appearance = Appearance9
-        Me.chkDedEmplrActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.Active
-        Me.chkDedEmplrActive.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionEmployee
+        Me.chkDedEmplrActive.DataFieldName = NortaNix.SU.Fields.Active
+        Me.chkDedEmplrActive.DataTableName = NortaNix.SU.Tables.DeductionEmployee
         Me.chkDedEmplrActive.Enabled = False
         Me.chkDedEmplrActive.FieldSequence = CType(11, Short)
         Me.chkDedEmplrActive.Location = New System.Drawing.Point(10, 3)
@@ -876,7 +876,7 @@ Partial Class frmPrAddDeductToEmployee
         Me.grdEmployeeSelection.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.Employee
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.DoValidate = False
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.CellSelectAndEdit
@@ -884,7 +884,7 @@ Partial Class frmPrAddDeductToEmployee
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 26)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(1004, 132)
@@ -899,9 +899,9 @@ Partial Class frmPrAddDeductToEmployee
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1008, 732)
         Me.Controls.Add(Me.splMain)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeDeductionKey
+        Me.KeyFieldName = NortaNix.SU.Fields.EmployeeDeductionKey
         Me.Name = "frmPrAddDeductToEmployee"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Employee_Deduction
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Employee_Deduction
         Me.ShowRepeatBar = False
         Me.Text = "Add Deductions to Employees"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -258,7 +258,7 @@ Public Class frmPrAddDeductToEmployee
     Private Sub DeductionRatesActivate(ByVal FreqGrid As SasControls.SuGrid, ByVal RateTextBox As SasControls.SuControlParent)
         Try
             Select Case EVDEREL.EVDERELNumbers.IntegerValue(RateTextBox.PrimaryKeyValue)
-                Case JalnoRen.NortaNix.SU.LookupKeys.DeductionRateK.Flat_Amount, JalnoRen.NortaNix.SU.LookupKeys.DeductionRateK.Hourly_Amount, JalnoRen.NortaNix.SU.LookupKeys.DeductionRateK.Limit
+                Case NortaNix.SU.LookupKeys.DeductionRateK.Flat_Amount, NortaNix.SU.LookupKeys.DeductionRateK.Hourly_Amount, NortaNix.SU.LookupKeys.DeductionRateK.Limit
                     Me.DeductionRatesActivate(FreqGrid, NortaNix.SU.Fields.DeductionGoalOrAmount, Infragistics.Win.UltraWinGrid.Activation.Disabled)
                     Me.DeductionRatesActivate(FreqGrid, NortaNix.SU.Fields.Frequency, Infragistics.Win.UltraWinGrid.Activation.AllowEdit)
                 Case 0

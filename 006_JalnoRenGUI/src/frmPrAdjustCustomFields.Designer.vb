@@ -98,8 +98,8 @@ Partial Class frmPrAdjustCustomFields
         '
         'txtDateFieldValue
         '
-        Me.txtDateFieldValue.DataFieldName = JalnoRen.NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
-        Me.txtDateFieldValue.DataTableName = JalnoRen.NortaNix.SU.Tables.PRX_CustomFieldDate
+        Me.txtDateFieldValue.DataFieldName = NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
+        Me.txtDateFieldValue.DataTableName = NortaNix.SU.Tables.PRX_CustomFieldDate
         Me.txtDateFieldValue.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtDateFieldValue.Editable = False
         Me.txtDateFieldValue.LabelLocation = New System.Drawing.Point(0, 0)
@@ -116,8 +116,8 @@ Partial Class frmPrAdjustCustomFields
         '
         'txtCustomFieldReferenceKey
         '
-        Me.txtCustomFieldReferenceKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.F_596_CustomFieldLstKey
-        Me.txtCustomFieldReferenceKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PRX_CustomFieldDetail
+        Me.txtCustomFieldReferenceKey.DataFieldName = NortaNix.SU.Fields.F_596_CustomFieldLstKey
+        Me.txtCustomFieldReferenceKey.DataTableName = NortaNix.SU.Tables.PRX_CustomFieldDetail
         Me.txtCustomFieldReferenceKey.Editable = False
         Me.txtCustomFieldReferenceKey.EditType = JalnoRen.SasControls.EditTypes.ComboListRequired
         Me.txtCustomFieldReferenceKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -137,8 +137,8 @@ Partial Class frmPrAdjustCustomFields
         '
         Me.txtNumericFieldValue.AllowNulls = False
         Me.txtNumericFieldValue.AllowZeros = False
-        Me.txtNumericFieldValue.DataFieldName = JalnoRen.NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
-        Me.txtNumericFieldValue.DataTableName = JalnoRen.NortaNix.SU.Tables.PRX_CustomFieldDecimal
+        Me.txtNumericFieldValue.DataFieldName = NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
+        Me.txtNumericFieldValue.DataTableName = NortaNix.SU.Tables.PRX_CustomFieldDecimal
         Me.txtNumericFieldValue.Decimals = CType(4, Byte)
         Me.txtNumericFieldValue.Editable = False
         Me.txtNumericFieldValue.EditType = JalnoRen.SasControls.EditTypes.Decimal
@@ -158,8 +158,8 @@ Partial Class frmPrAdjustCustomFields
         '
         'txtTextFieldValue
         '
-        Me.txtTextFieldValue.DataFieldName = JalnoRen.NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
-        Me.txtTextFieldValue.DataTableName = JalnoRen.NortaNix.SU.Tables.PRX_CustomFieldText
+        Me.txtTextFieldValue.DataFieldName = NortaNix.SU.Fields.F_983_PRX_CustomFieldDate
+        Me.txtTextFieldValue.DataTableName = NortaNix.SU.Tables.PRX_CustomFieldText
         Me.txtTextFieldValue.Editable = False
         Me.txtTextFieldValue.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTextFieldValue.LabelText = "Text Value"
@@ -177,8 +177,8 @@ Partial Class frmPrAdjustCustomFields
         '
         'txtCustomFieldKey
         '
-        Me.txtCustomFieldKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.F_594_CustomFieldKey
-        Me.txtCustomFieldKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PRX_CustomField
+        Me.txtCustomFieldKey.DataFieldName = NortaNix.SU.Fields.F_594_CustomFieldKey
+        Me.txtCustomFieldKey.DataTableName = NortaNix.SU.Tables.PRX_CustomField
         Me.txtCustomFieldKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCustomFieldKey.LabelText = "Custom Field Description"
         Me.txtCustomFieldKey.Location = New System.Drawing.Point(10, 14)
@@ -238,13 +238,13 @@ Partial Class frmPrAdjustCustomFields
         Me.grdEmployeeSelection.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_SelectAvailable
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.pr_SelectAvailable
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.AddUpdateDelete
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 21)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.F_834_PRX_FieldKey
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.F_834_PRX_FieldKey
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(1414, 581)

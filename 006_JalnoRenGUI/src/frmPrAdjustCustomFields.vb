@@ -2,7 +2,7 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SUBL
 Imports System.Windows.Forms
 Imports System.Diagnostics

@@ -79,8 +79,8 @@ Partial Class frmPrAdjustDeductionBalance
         '
         'txtRateDescription
         '
-        Me.txtRateDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionRateDescription
-        Me.txtRateDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionRates
+        Me.txtRateDescription.DataFieldName = NortaNix.SU.Fields.DeductionRateDescription
+        Me.txtRateDescription.DataTableName = NortaNix.SU.Tables.DeductionRates
         Me.txtRateDescription.Editable = False
         Me.txtRateDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRateDescription.LabelText = "Rate Description"
@@ -99,8 +99,8 @@ Partial Class frmPrAdjustDeductionBalance
         '
         'txtShare
         '
-        Me.txtShare.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionShareLkUpKey
-        Me.txtShare.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeDeductions
+        Me.txtShare.DataFieldName = NortaNix.SU.Fields.DeductionShareLkUpKey
+        Me.txtShare.DataTableName = NortaNix.SU.Tables.EmployeeDeductions
         Me.txtShare.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtShare.LabelText = "Share to Adjust"
         Me.txtShare.Location = New System.Drawing.Point(17, 36)
@@ -134,8 +134,8 @@ Partial Class frmPrAdjustDeductionBalance
         'txtDeductionKey
         '
         Me.txtDeductionKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDeductionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionsKey
-        Me.txtDeductionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtDeductionKey.DataFieldName = NortaNix.SU.Fields.DeductionsKey
+        Me.txtDeductionKey.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtDeductionKey.EditType = JalnoRen.SasControls.EditTypes.Key
         Me.txtDeductionKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductionKey.LabelText = "Deduction ID"
@@ -154,8 +154,8 @@ Partial Class frmPrAdjustDeductionBalance
         '
         'txtBalance
         '
-        Me.txtBalance.DataFieldName = JalnoRen.NortaNix.SU.Fields.Balance
-        Me.txtBalance.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeDeductions
+        Me.txtBalance.DataFieldName = NortaNix.SU.Fields.Balance
+        Me.txtBalance.DataTableName = NortaNix.SU.Tables.EmployeeDeductions
         Me.txtBalance.Decimals = CType(4, Byte)
         Me.txtBalance.Editable = False
         Me.txtBalance.EditType = JalnoRen.SasControls.EditTypes.Money
@@ -220,14 +220,14 @@ Partial Class frmPrAdjustDeductionBalance
         Me.grdEmployeeSelection.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeesSelectableByKey
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.EmployeesSelectableByKey
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.DoValidate = False
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.CheckBoxes
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 26)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(780, 309)

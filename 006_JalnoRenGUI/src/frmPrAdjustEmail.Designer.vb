@@ -125,7 +125,7 @@ Partial Class frmPrAdjustEmail
         '
         'txtEmailAddressTypeLkUpKey
         '
-        Me.txtEmailAddressTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmailAddressTypeLkUpKey
+        Me.txtEmailAddressTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.EmailAddressTypeLkUpKey
         Me.txtEmailAddressTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmailAddressTypeLkUpKey.LabelText = "Email Address Type to Adjust"
         Me.txtEmailAddressTypeLkUpKey.Location = New System.Drawing.Point(10, 14)
@@ -161,14 +161,14 @@ Partial Class frmPrAdjustEmail
         'grdEmployeeSelection
         '
         Me.grdEmployeeSelection.AllowFiltering = True
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.spPrMaintAdjustableEmployees
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.spPrMaintAdjustableEmployees
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.All
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 0)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(780, 360)

@@ -1,5 +1,5 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 
 <System.CLSCompliant(False)> _

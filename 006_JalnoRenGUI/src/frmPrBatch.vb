@@ -1,4 +1,4 @@
-Imports JalnoRen.SasBaseClasses.GlobalMethods
+Imports SasBaseClasses.GlobalMethods
 
 Public Class frmPrBatch
 

@@ -1,10 +1,10 @@
-Imports JalnoRen.SasBaseClasses.Common
-Imports JalnoRen.SasBaseClasses.GuiCommon
+Imports SasBaseClasses.Common
+Imports SasBaseClasses.GuiCommon
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.guiMaint
+Imports EVDEREL.guiMaint
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 
 Public Class frmPrChangeVoidCheckMonth

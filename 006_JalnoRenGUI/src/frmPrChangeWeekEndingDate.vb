@@ -1,11 +1,11 @@
 Option Compare Text
 
-Imports JalnoRen.SasBaseClasses.Common
-Imports JalnoRen.SasBaseClasses.GuiCommon
+Imports SasBaseClasses.Common
+Imports SasBaseClasses.GuiCommon
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.guiMaint
+Imports EVDEREL.guiMaint
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business
 Imports NortaNix
 

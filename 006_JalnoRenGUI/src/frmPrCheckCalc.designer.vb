@@ -68,10 +68,10 @@
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
+        Me.grdTaxes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
         Me.grdTaxes.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdTaxes.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployeeTax
+        Me.grdTaxes.DataTableName = NortaNix.SU.Tables.PrEmployeeTax
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Location = New System.Drawing.Point(0, 218)
         Me.grdTaxes.Name = "grdTaxes"
@@ -82,10 +82,10 @@
         '
         'grdDeductions
         '
-        Me.grdDeductions.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
+        Me.grdDeductions.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
         Me.grdDeductions.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDeductions.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployeeDeduction
+        Me.grdDeductions.DataTableName = NortaNix.SU.Tables.PrEmployeeDeduction
         Me.grdDeductions.DataView = Nothing
         Me.grdDeductions.Location = New System.Drawing.Point(0, 138)
         Me.grdDeductions.Name = "grdDeductions"
@@ -96,10 +96,10 @@
         '
         'grdWages
         '
-        Me.grdWages.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
+        Me.grdWages.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.PrimaryKeyParents
         Me.grdWages.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdWages.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployeeWage
+        Me.grdWages.DataTableName = NortaNix.SU.Tables.PrEmployeeWage
         Me.grdWages.DataView = Nothing
         Me.grdWages.Location = New System.Drawing.Point(0, 58)
         Me.grdWages.Name = "grdWages"
@@ -145,8 +145,8 @@
         '
         Me.txtTaxPayPeriodsPerYear.AllowComma = False
         Me.txtTaxPayPeriodsPerYear.AllowNegatives = False
-        Me.txtTaxPayPeriodsPerYear.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrEmployeeTaxPayPeriodsPerYear
-        Me.txtTaxPayPeriodsPerYear.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployeeTaxSetting
+        Me.txtTaxPayPeriodsPerYear.DataFieldName = NortaNix.SU.Fields.PrEmployeeTaxPayPeriodsPerYear
+        Me.txtTaxPayPeriodsPerYear.DataTableName = NortaNix.SU.Tables.PrEmployeeTaxSetting
         Me.txtTaxPayPeriodsPerYear.Decimals = CType(0, Byte)
         Me.txtTaxPayPeriodsPerYear.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtTaxPayPeriodsPerYear.FieldSequence = CType(11, Short)
@@ -165,7 +165,7 @@
         'txtDeductionFrequencyLkUpKey
         '
         Me.txtDeductionFrequencyLkUpKey.CompositeKey = True
-        Me.txtDeductionFrequencyLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrEmployeeDeductionDeductionFrequencyLkUpKey
+        Me.txtDeductionFrequencyLkUpKey.DataFieldName = NortaNix.SU.Fields.PrEmployeeDeductionDeductionFrequencyLkUpKey
         Me.txtDeductionFrequencyLkUpKey.DefaultText = "0"
         Me.txtDeductionFrequencyLkUpKey.FieldSequence = CType(2, Short)
         Me.txtDeductionFrequencyLkUpKey.IDColumn = True
@@ -191,7 +191,7 @@
         Me.txtTaxYear.AllowDecimals = False
         Me.txtTaxYear.AllowNegatives = False
         Me.txtTaxYear.AllowZeros = False
-        Me.txtTaxYear.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrFiscalTaxYear
+        Me.txtTaxYear.DataFieldName = NortaNix.SU.Fields.PrFiscalTaxYear
         Me.txtTaxYear.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtTaxYear.IgnoreAddNew = True
         Me.txtTaxYear.IgnoreEdit = True
@@ -217,7 +217,7 @@
         Me.txtFiscalYearEnd.AllowNegatives = False
         Me.txtFiscalYearEnd.AllowZeros = False
         Me.txtFiscalYearEnd.CompositeKey = True
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.GlFiscalYearEnd
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.GlFiscalYearEnd
         Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.Numeric
         Me.txtFiscalYearEnd.IDColumn = True
         Me.txtFiscalYearEnd.IgnoreAddNew = True
@@ -241,7 +241,7 @@
         '
         Me.txtEntityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtEntityKey.CompositeKey = True
-        Me.txtEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.GlComboEntryValue
+        Me.txtEntityKey.DataFieldName = NortaNix.SU.Fields.GlComboEntryValue
         Me.txtEntityKey.EditType = JalnoRen.SasControls.EditTypes.FormSecured
         Me.txtEntityKey.IDColumn = True
         Me.txtEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -263,11 +263,11 @@
         '
         Me.ClientSize = New System.Drawing.Size(1008, 732)
         Me.Controls.Add(Me.panInner)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.GlComboEntryValue
+        Me.KeyFieldName = NortaNix.SU.Fields.GlComboEntryValue
         Me.Name = "frmPrCheckCalc"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.prPrEmployee_siComboCheckCalc
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.prPrEmployee_siCheckCalc
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.prPrPayrollBatch_sp_PRCheckCalc
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.prPrEmployee_siComboCheckCalc
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.prPrEmployee_siCheckCalc
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.prPrPayrollBatch_sp_PRCheckCalc
         Me.ShowRepeatBar = False
         Me.Text = "Employee Check Calculation"
         Me.Controls.SetChildIndex(Me.panInner, 0)

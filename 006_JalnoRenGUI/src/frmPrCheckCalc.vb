@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Trial check calculation for one employee. Deductions, taxes and net pay are recalculated in
@@ -206,7 +206,7 @@ Public Class frmPrCheckCalc
             Dim dvAllDeductions As DataView
             Dim dvRemoveDeductions As DataView
 
-            If EVDEREL.IntegerValue(Me.txtDeductionFrequencyLkUpKey.PrimaryKeyValue) <> SU.LookUpValues.DeductionFrequencys.Weekly Then
+            If EVDEREL.EVDERELNumbers.IntegerValue(Me.txtDeductionFrequencyLkUpKey.PrimaryKeyValue) <> SU.LookUpValues.DeductionFrequencys.Weekly Then
                 ' When the chosen week is not weekly, each non-weekly deduction replaces one
                 ' weekly row of the same deduction type. Only the first matching weekly row is
                 ' deleted per non-weekly row.
@@ -269,7 +269,7 @@ Public Class frmPrCheckCalc
 
         Try
             Dim strDeduceType As String
-            strDeduceType = EVDEREL.StringValue(DedRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
+            strDeduceType = EVDEREL.EVDERELStrings.StringValue(DedRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
             ' A Percent of Net row is left unchanged here and only flagged. Its amount is set
             ' later by CalculatePercentOfNet once taxes are known.
             If strDeduceType = "Percent of Net" And Not DoPercentOfNet Then
@@ -281,28 +281,28 @@ Public Class frmPrCheckCalc
             Dim strCheckColumn As String
             Dim decGross As Decimal
             Dim intTaxSequence As Integer
-            bolShareTaxType = EVDEREL.BooleanValue(DedRow, SU.Fields.PrDeductionTypeShareTaxType.ToString)
-            strCheckColumn = EVDEREL.StringValue(DedRow, SU.Fields.PrDeductionTypeKey.ToString)
-            decGross = EVDEREL.DataTableTotal(Me.grdWages.DataView.Table, "D_" & strCheckColumn & "=True", "GrossPay")
-            intTaxSequence = EVDEREL.IntegerValue(DedRow, SU.Fields.PrDeductionTypeTaxSequence.ToString)
+            bolShareTaxType = EVDEREL.EVDERELMisc.BooleanValue(DedRow, SU.Fields.PrDeductionTypeShareTaxType.ToString)
+            strCheckColumn = EVDEREL.EVDERELStrings.StringValue(DedRow, SU.Fields.PrDeductionTypeKey.ToString)
+            decGross = EVDEREL.EVDERELData.DataTableTotal(Me.grdWages.DataView.Table, "D_" & strCheckColumn & "=True", "GrossPay")
+            intTaxSequence = EVDEREL.EVDERELNumbers.IntegerValue(DedRow, SU.Fields.PrDeductionTypeTaxSequence.ToString)
             ' Shared-tax-type gross only counts deductions with a lower tax sequence, so rows must
             ' be processed in sequence order for the totals to use amounts already calculated in
             ' this pass.
             If bolShareTaxType Then
-                decGross = decGross + (EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=False And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
-                                    + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employer'", "Amount") _
-                                    + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount"))
+                decGross = decGross + (EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=False And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
+                                    + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employer'", "Amount") _
+                                    + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeTaxSequence.ToString & "<" & intTaxSequence.ToString & " And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount"))
             Else
                 ' Percent of Net gross also adds every nonzero tax whose T_ column on this
                 ' deduction row is False. Tax rows with a zero amount are skipped.
                 If strDeduceType = "Percent of Net" Then
-                    decGross = decGross + (EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=False And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
-                                + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount"))
+                    decGross = decGross + (EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=False And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' AND " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
+                                + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "D_" & strCheckColumn & "=True And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount"))
                     Dim drvTaxes As DataView
                     drvTaxes = New DataView(Me.grdTaxes.DataView.Table, SU.Fields.PrEmployeeTaxAmount.ToString & "<>0", "", DataViewRowState.CurrentRows)
                     For Each drv As DataRowView In drvTaxes
-                        If Not EVDEREL.BooleanValue(DedRow, "T_" & drv(SU.Fields.PrEmployeeTaxPrTaxTypeKey.ToString).ToString) Then
-                            decGross = decGross + EVDEREL.DecimalValue(drv.Row, SU.Fields.PrEmployeeTaxAmount.ToString)
+                        If Not EVDEREL.EVDERELMisc.BooleanValue(DedRow, "T_" & drv(SU.Fields.PrEmployeeTaxPrTaxTypeKey.ToString).ToString) Then
+                            decGross = decGross + EVDEREL.EVDERELNumbers.DecimalValue(drv.Row, SU.Fields.PrEmployeeTaxAmount.ToString)
                         End If
                     Next
                 End If
@@ -329,11 +329,11 @@ Public Class frmPrCheckCalc
 
         Try
             Dim decRate As Decimal
-            decRate = EVDEREL.DecimalValue(DedRow, "Rate")
+            decRate = EVDEREL.EVDERELNumbers.DecimalValue(DedRow, "Rate")
             ' A gross of zero or less always gives a zero amount. Gross and Amount are still
             ' written back.
             If Gross > 0 Then
-                Select Case EVDEREL.StringValue(DedRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
+                Select Case EVDEREL.EVDERELStrings.StringValue(DedRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
                     Case "Percent", "Percent Table"
                         ' Converts the percent rate to an amount, e.g. 1234.56 × 5 / 100 = 61728
                         ' cents, stored as 61.73. Fixed types keep the rate as the amount.
@@ -347,11 +347,11 @@ Public Class frmPrCheckCalc
                             Me._PercentOfNet = True
                         End If
                 End Select
-                Select Case EVDEREL.StringValue(DedRow, SU.Fields.PrDeductionTypeCalculationType.ToString)
+                Select Case EVDEREL.EVDERELStrings.StringValue(DedRow, SU.Fields.PrDeductionTypeCalculationType.ToString)
                     Case "Deduction", "Individual Bank Account Deduction", "Percent of Net"
                         ' The employer share is stored with the opposite sign to the employee
                         ' share.
-                        If EVDEREL.StringValue(DedRow, SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString) = SU.LookUpValues.DeductionShares.Employer.ToString Then decRate = -decRate
+                        If EVDEREL.EVDERELStrings.StringValue(DedRow, SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString) = SU.LookUpValues.DeductionShares.Employer.ToString Then decRate = -decRate
                 End Select
             Else
                 decRate = 0
@@ -417,10 +417,10 @@ Public Class frmPrCheckCalc
         Try
             Dim decGross As Decimal
             Dim strTaxType As String
-            strTaxType = EVDEREL.StringValue(TaxRow, SU.Fields.PrEmployeeTaxPrTaxTypeKey.ToString)
-            decGross = EVDEREL.DataTableTotal(Me.grdWages.DataView.Table, "T_" & strTaxType & "=True ", "GrossPay") _
-                        + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "T_" & strTaxType & "=False And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' And " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
-                        + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, "T_" & strTaxType & "=True And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount")
+            strTaxType = EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrEmployeeTaxPrTaxTypeKey.ToString)
+            decGross = EVDEREL.EVDERELData.DataTableTotal(Me.grdWages.DataView.Table, "T_" & strTaxType & "=True ", "GrossPay") _
+                        + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "T_" & strTaxType & "=False And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Like '*Deduction' And " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & "='Employee'", "Amount") _
+                        + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, "T_" & strTaxType & "=True And " & SU.Fields.PrDeductionTypeCalculationType.ToString & " Not Like '*Deduction'", "Amount")
             Me.CalculateTaxes(TaxRow, decGross)
 
         Catch ex As Exception
@@ -449,23 +449,23 @@ Public Class frmPrCheckCalc
                 Gross = 0
             Else
                 Dim intTaxCalculationType As Integer
-                intTaxCalculationType = EVDEREL.IntegerValue(TaxRow, SU.Fields.PrTaxTypeTaxCalculationTypeLkUpKey.ToString)
-                If EVDEREL.BooleanValue(TaxRow, SU.Fields.PrTaxTypeEmployerPayState.ToString) _
-                    AndAlso EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString) = "NE" _
-                    AndAlso EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = "SIT" Then
+                intTaxCalculationType = EVDEREL.EVDERELNumbers.IntegerValue(TaxRow, SU.Fields.PrTaxTypeTaxCalculationTypeLkUpKey.ToString)
+                If EVDEREL.EVDERELMisc.BooleanValue(TaxRow, SU.Fields.PrTaxTypeEmployerPayState.ToString) _
+                    AndAlso EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString) = "NE" _
+                    AndAlso EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = "SIT" Then
                     intTaxCalculationType = 128
                 End If
                 ' Children, other dependents and YTD gross are always sent as 0.
                 Dim prParams(14) As SqlClient.SqlParameter
                 prParams(0) = New SqlClient.SqlParameter("@" & SU.Fields.GlEntityKey.ToString, Me.txtEntityKey.PrimaryKeyValue)
                 prParams(1) = New SqlClient.SqlParameter("@" & SU.Fields.PrTaxTypeKey.ToString, TaxRow(SU.Fields.PrTaxTypeKey.ToString))
-                prParams(2) = New SqlClient.SqlParameter("@" & SU.Fields.PrFiscalTaxYear.ToString, EVDEREL.IntegerValue(Me.txtTaxYear.TextBoxValue))
+                prParams(2) = New SqlClient.SqlParameter("@" & SU.Fields.PrFiscalTaxYear.ToString, EVDEREL.EVDERELNumbers.IntegerValue(Me.txtTaxYear.TextBoxValue))
                 prParams(3) = New SqlClient.SqlParameter("@" & SU.Fields.PrEmployeeTaxExemptBase.ToString, TaxRow(SU.Fields.PrEmployeeTaxExemptBase.ToString))
                 prParams(4) = New SqlClient.SqlParameter("@" & SU.Fields.PrTaxTypeTaxCalculationTypeLkUpKey.ToString, intTaxCalculationType)
                 prParams(5) = New SqlClient.SqlParameter("@" & SU.Fields.PrTaxFilingStatusLkUpKey.ToString, TaxRow(SU.Fields.PrTaxFilingStatusLkUpKey.ToString))
                 prParams(6) = New SqlClient.SqlParameter("@" & SU.Fields.PrEmployeeChildren.ToString, 0)
                 prParams(7) = New SqlClient.SqlParameter("@" & SU.Fields.PrEmployeeOtherDependents.ToString, 0)
-                prParams(8) = New SqlClient.SqlParameter("@" & SU.Fields.PrFiscalPayPeriodsPerYear.ToString, EVDEREL.IntegerValue(Me.txtTaxPayPeriodsPerYear.TextBoxValue))
+                prParams(8) = New SqlClient.SqlParameter("@" & SU.Fields.PrFiscalPayPeriodsPerYear.ToString, EVDEREL.EVDERELNumbers.IntegerValue(Me.txtTaxPayPeriodsPerYear.TextBoxValue))
                 prParams(9) = New SqlClient.SqlParameter("@SubtractFirstState", TaxRow(SU.Fields.PrTaxTypeFirstStateTaxLocationYN.ToString))
                 prParams(10) = New SqlClient.SqlParameter("@" & SU.Fields.PrTaxTypeMedicalReimbursement.ToString, TaxRow(SU.Fields.PrTaxTypeMedicalReimbursement.ToString))
                 prParams(11) = New SqlClient.SqlParameter("@" & SU.Fields.PrEmployeeTaxRate.ToString, TaxRow(SU.Fields.PrEmployeeTaxRate.ToString))
@@ -478,31 +478,31 @@ Public Class frmPrCheckCalc
                 ' The tax procedure runs only for taxes that are not employer-paid, or for an NE
                 ' SIT row without MedicalReimbursement. Otherwise decValue stays 0 before any
                 ' additional amount is taken off.
-                If Not EVDEREL.BooleanValue(TaxRow, SU.Fields.PrTaxTypeEmployerPayState.ToString) _
-                    OrElse (EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString) = "NE" _
-                    AndAlso EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = "SIT" _
-                    AndAlso Not EVDEREL.BooleanValue(TaxRow, SU.Fields.PrTaxTypeMedicalReimbursement.ToString)) Then
+                If Not EVDEREL.EVDERELMisc.BooleanValue(TaxRow, SU.Fields.PrTaxTypeEmployerPayState.ToString) _
+                    OrElse (EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString) = "NE" _
+                    AndAlso EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = "SIT" _
+                    AndAlso Not EVDEREL.EVDERELMisc.BooleanValue(TaxRow, SU.Fields.PrTaxTypeMedicalReimbursement.ToString)) Then
                     Dim datNewRow As DataRow
                     datNewRow = Me.BusLayer.GetDataRow(SU.Procedures.Select.prPrEmployeeTax_spPRCheckCalc.ToString(), prParams)
-                    decValue = EVDEREL.DecimalValue(datNewRow, SU.Fields.PrEmployeeTaxAmount.ToString)
-                    strError = EVDEREL.StringValue(datNewRow, "Error")
+                    decValue = EVDEREL.EVDERELNumbers.DecimalValue(datNewRow, SU.Fields.PrEmployeeTaxAmount.ToString)
+                    strError = EVDEREL.EVDERELStrings.StringValue(datNewRow, "Error")
                 End If
 
                 ' For 1044 the AdditionalTaxAmount is taken off as is. For 1048 it is a percent of
                 ' Gross, e.g. 2 × 500.00 × 0.01 = 10.00, rounded to cents away from zero.
-                Select Case EVDEREL.IntegerValue(TaxRow, SU.Fields.PrTaxTypeAdditionalTaxCalculationLkUpKey.ToString)
+                Select Case EVDEREL.EVDERELNumbers.IntegerValue(TaxRow, SU.Fields.PrTaxTypeAdditionalTaxCalculationLkUpKey.ToString)
                     Case 1044
-                        decValue = decValue - EVDEREL.DecimalValue(TaxRow, "AdditionalTaxAmount")
+                        decValue = decValue - EVDEREL.EVDERELNumbers.DecimalValue(TaxRow, "AdditionalTaxAmount")
                     Case 1048
-                        decValue = decValue - Math.Round(CDec(CDbl(EVDEREL.DecimalValue(TaxRow, "AdditionalTaxAmount") * Gross) * 0.01), 2, MidpointRounding.AwayFromZero)
+                        decValue = decValue - Math.Round(CDec(CDbl(EVDEREL.EVDERELNumbers.DecimalValue(TaxRow, "AdditionalTaxAmount") * Gross) * 0.01), 2, MidpointRounding.AwayFromZero)
                 End Select
 
-                If EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = SU.LookUpValues.TaxTypes.FIT.ToString Then
+                If EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = SU.LookUpValues.TaxTypes.FIT.ToString Then
                     ' Calculate the Federal Tax
-                    Me._FITAmount = -decValue * EVDEREL.IntegerValue(Me.txtTaxPayPeriodsPerYear.TextBoxValue)
-                ElseIf EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = SU.LookUpValues.TaxTypes.SIT.ToString Then
+                    Me._FITAmount = -decValue * EVDEREL.EVDERELNumbers.IntegerValue(Me.txtTaxPayPeriodsPerYear.TextBoxValue)
+                ElseIf EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeTaxSequence.ToString) = SU.LookUpValues.TaxTypes.SIT.ToString Then
                     ' Round certain state amounts
-                    Select Case EVDEREL.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString)
+                    Select Case EVDEREL.EVDERELStrings.StringValue(TaxRow, SU.Fields.PrTaxTypeJurisdictionLkUpKey.ToString)
                         Case "MO", "ND", "IA", "MT", "ID"
                             ' Rounds to whole dollars away from zero, e.g. -12.50 becomes -13 and
                             ' 12.49 becomes 12.
@@ -539,9 +539,9 @@ Public Class frmPrCheckCalc
 
             ' Net is all wage gross, plus deductions that are Add or paid by the employee, plus
             ' the Withheld column of every tax row. An empty filter sums all rows.
-            decNet = EVDEREL.DataTableTotal(Me.grdWages.DataView.Table, "", "GrossPay") _
-                    + EVDEREL.DataTableTotal(Me.grdDeductions.DataView.Table, SU.Fields.PrDeductionTypeCalculationType.ToString & " = 'Add' or " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & " = 'Employee'", SU.Fields.PrEmployeeDeductionAmount.ToString) _
-                    + EVDEREL.DataTableTotal(Me.grdTaxes.DataView.Table, "", "Withheld")
+            decNet = EVDEREL.EVDERELData.DataTableTotal(Me.grdWages.DataView.Table, "", "GrossPay") _
+                    + EVDEREL.EVDERELData.DataTableTotal(Me.grdDeductions.DataView.Table, SU.Fields.PrDeductionTypeCalculationType.ToString & " = 'Add' or " & SU.Fields.PrEmployeeDeductionDeductionPayerType.ToString & " = 'Employee'", SU.Fields.PrEmployeeDeductionAmount.ToString) _
+                    + EVDEREL.EVDERELData.DataTableTotal(Me.grdTaxes.DataView.Table, "", "Withheld")
             Me.txtNetCheck.NewData(decNet, SasControls.ValidationCodes.NoValidation)
 
         Catch ex As Exception
@@ -565,10 +565,10 @@ Public Class frmPrCheckCalc
             Dim strTaxType As String
             Select Case e.Cell.Column.Key
                 Case SU.Fields.PrEmployeeWageHours.ToString, SU.Fields.PrEmployeeWageRate.ToString
-                    decAmount = EVDEREL.DecimalValue(e.DataRow, SU.Fields.PrEmployeeWageHours.ToString) * EVDEREL.DecimalValue(e.DataRow, SU.Fields.PrEmployeeWageRate.ToString)
+                    decAmount = EVDEREL.EVDERELNumbers.DecimalValue(e.DataRow, SU.Fields.PrEmployeeWageHours.ToString) * EVDEREL.EVDERELNumbers.DecimalValue(e.DataRow, SU.Fields.PrEmployeeWageRate.ToString)
                     ' Hours × Rate, e.g. 40 × 15.25 = 610.00, negated when the tax category is
                     ' Deduction.
-                    If EVDEREL.ToString(e.Row.Cells(SU.Fields.PrTaxTypeTaxCategoryLkUpKey.ToString).Value) = "Deduction" Then decAmount = -decAmount
+                    If EVDEREL.EVDERELStrings.ToString(e.Row.Cells(SU.Fields.PrTaxTypeTaxCategoryLkUpKey.ToString).Value) = "Deduction" Then decAmount = -decAmount
                     Me.grdWages.CellSetValue(e.Row.Cells("GrossPay"), decAmount)
                     Me.CalculateCheck()
                 Case "GrossPay"
@@ -607,8 +607,8 @@ Public Class frmPrCheckCalc
             e.Row.Update()
             Dim intDeductionSequence As Integer
             Dim strDeduceType As String
-            intDeductionSequence = EVDEREL.IntegerValue(e.DataRow, SU.Fields.PrDeductionTypeTaxSequence.ToString)
-            strDeduceType = EVDEREL.StringValue(e.DataRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
+            intDeductionSequence = EVDEREL.EVDERELNumbers.IntegerValue(e.DataRow, SU.Fields.PrDeductionTypeTaxSequence.ToString)
+            strDeduceType = EVDEREL.EVDERELStrings.StringValue(e.DataRow, SU.Fields.PrDeductionTypeLkUpKey.ToString)
 
             Select Case e.Cell.Column.Key
                 Case SU.Fields.PrEmployeeDeductionPrDeductionTypeKey.ToString
@@ -632,7 +632,7 @@ Public Class frmPrCheckCalc
                     Me.CalculateDeductions(CType(e.Row.ListObject, DataRowView).Row, True)
                 Case "Gross"
                     ' An edited Gross is used as given instead of being totalled again from wages.
-                    Me.CalculateDeductions(CType(e.Row.ListObject, DataRowView).Row, EVDEREL.DecimalValue(e.Row.Cells(SU.Fields.PrEmployeeWageGrossPay.ToString).Value), True)
+                    Me.CalculateDeductions(CType(e.Row.ListObject, DataRowView).Row, EVDEREL.EVDERELNumbers.DecimalValue(e.Row.Cells(SU.Fields.PrEmployeeWageGrossPay.ToString).Value), True)
                 Case Else
                     Me.CalculateDeductions(CType(e.Row.ListObject, DataRowView).Row, True)
             End Select
@@ -667,7 +667,7 @@ Public Class frmPrCheckCalc
             ' An edited tax Amount is kept as entered and not recalculated.
             Case SU.Fields.PrEmployeeTaxAmount.ToString
             Case SU.Fields.PrEmployeeWageGrossPay.ToString
-                Me.CalculateTaxes(CType(e.Row.ListObject, DataRowView).Row, EVDEREL.DecimalValue(e.Row.Cells(SU.Fields.PrEmployeeWageGrossPay.ToString).Value))
+                Me.CalculateTaxes(CType(e.Row.ListObject, DataRowView).Row, EVDEREL.EVDERELNumbers.DecimalValue(e.Row.Cells(SU.Fields.PrEmployeeWageGrossPay.ToString).Value))
             Case Else
                 Me.CalculateTaxes(CType(e.Row.ListObject, DataRowView).Row)
         End Select
@@ -678,7 +678,7 @@ Public Class frmPrCheckCalc
         ' _FITAmount. "1=2" matches no row.
         Select Case strTaxType
             Case "SIT"
-                If EVDEREL.ToBoolean(e.Row.Cells(SU.Fields.PrTaxTypeFirstStateTaxLocationYN.ToString)) Then
+                If EVDEREL.EVDERELMisc.ToBoolean(e.Row.Cells(SU.Fields.PrTaxTypeFirstStateTaxLocationYN.ToString)) Then
                     dvTaxes.RowFilter = "1=2"
                 Else
                     dvTaxes.RowFilter = SU.Fields.PrTaxTypeTaxSequence.ToString & "='SIT' And " & SU.Fields.PrTaxTypeFirstStateTaxLocationYN.ToString & "=True"
@@ -752,10 +752,10 @@ Public Class frmPrCheckCalc
             ' Only for app key 396 is the unsaved in-memory dataset handed straight to the report,
             ' with the displayed net written into the first RepCheckEntity row. That table must
             ' hold at least one row.
-            If EVDEREL.IntegerValue(datRow, SU.Fields.GlReportAppKey.ToString) = 396 Then
+            If EVDEREL.EVDERELNumbers.IntegerValue(datRow, SU.Fields.GlReportAppKey.ToString) = 396 Then
 
                 ' An empty employee key reads as 0 and gives the message instead of a report.
-                If EVDEREL.IntegerValue(Me.txtEntityKey.PrimaryKeyValue) = 0 Then
+                If EVDEREL.EVDERELNumbers.IntegerValue(Me.txtEntityKey.PrimaryKeyValue) = 0 Then
                     MessageBox.Show("Nothing to report.", SystemSettings.ApplicationTitle)
                     Exit Sub
                 End If

@@ -53,7 +53,7 @@ Partial Class frmPrCheckPrint
         '
         'txtEndingEntityKey
         '
-        Me.txtEndingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Deduction_Plan_Entity_Lkup_Key
+        Me.txtEndingEntityKey.DataFieldName = NortaNix.SU.Fields.Deduction_Plan_Entity_Lkup_Key
         Me.txtEndingEntityKey.IgnoreComboLoad = True
         Me.txtEndingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingEntityKey.LabelText = "Ending Check Sort"
@@ -72,7 +72,7 @@ Partial Class frmPrCheckPrint
         '
         'txtStartingEntityKey
         '
-        Me.txtStartingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Deduction_Plan_Entity_Lkup_Key
+        Me.txtStartingEntityKey.DataFieldName = NortaNix.SU.Fields.Deduction_Plan_Entity_Lkup_Key
         Me.txtStartingEntityKey.IgnoreComboLoad = True
         Me.txtStartingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingEntityKey.LabelText = "Starting Check Sort"
@@ -92,8 +92,8 @@ Partial Class frmPrCheckPrint
         '
         Me.txtCheckComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtCheckComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.Check_Comment
-        Me.txtCheckComment.DataTableName = JalnoRen.NortaNix.SU.Tables.Check
+        Me.txtCheckComment.DataFieldName = NortaNix.SU.Fields.Check_Comment
+        Me.txtCheckComment.DataTableName = NortaNix.SU.Tables.Check
         Me.txtCheckComment.FieldSequence = CType(14, Short)
         Me.txtCheckComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckComment.LabelPosition = JalnoRen.SasControls.LabelPositions.Top
@@ -116,8 +116,8 @@ Partial Class frmPrCheckPrint
         Me.txtDateSequence.AllowDecimals = False
         Me.txtDateSequence.AllowNegatives = False
         Me.txtDateSequence.AllowZeros = False
-        Me.txtDateSequence.DataFieldName = JalnoRen.NortaNix.SU.Fields.Date_Sequence
-        Me.txtDateSequence.DataTableName = JalnoRen.NortaNix.SU.Tables.Check
+        Me.txtDateSequence.DataFieldName = NortaNix.SU.Fields.Date_Sequence
+        Me.txtDateSequence.DataTableName = NortaNix.SU.Tables.Check
         Me.txtDateSequence.DefaultText = "1"
         Me.txtDateSequence.EditType = JalnoRen.SasControls.EditTypes.IntegerNumber
         Me.txtDateSequence.FieldSequence = CType(6, Short)
@@ -136,8 +136,8 @@ Partial Class frmPrCheckPrint
         '
         'txtBatchDescription
         '
-        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Deduction_Plan
+        Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.Description
+        Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.Deduction_Plan
         Me.txtBatchDescription.DefaultText = "Print Checks"
         Me.txtBatchDescription.IDColumn = True
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -185,7 +185,7 @@ Partial Class frmPrCheckPrint
         Me.txtStartingCheckNumber.AllowNegatives = False
         Me.txtStartingCheckNumber.AllowNulls = False
         Me.txtStartingCheckNumber.AllowZeros = False
-        Me.txtStartingCheckNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.Check_Number
+        Me.txtStartingCheckNumber.DataFieldName = NortaNix.SU.Fields.Check_Number
         Me.txtStartingCheckNumber.EditType = JalnoRen.SasControls.EditTypes.IntegerNumber
         Me.txtStartingCheckNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingCheckNumber.LabelText = "Starting Check Number"
@@ -205,7 +205,7 @@ Partial Class frmPrCheckPrint
         '
         'txtCheckingAccountKey
         '
-        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Company_Plan_Key
+        Me.txtCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.Company_Plan_Key
         Me.txtCheckingAccountKey.FieldSequence = CType(11, Short)
         Me.txtCheckingAccountKey.IgnoreComboLoad = True
         Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -230,14 +230,14 @@ Partial Class frmPrCheckPrint
         '
         'frmPrCheckPrint
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.Checks
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.Checks
         Me.ClientSize = New System.Drawing.Size(578, 342)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Deduction_Plan_Key
+        Me.IdFieldName = NortaNix.SU.Fields.Description
+        Me.KeyFieldName = NortaNix.SU.Fields.Deduction_Plan_Key
         Me.Name = "frmPrCheckPrint"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.DeductionPlans
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.DeductionPlan
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.DeductionPlans
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.DeductionPlan
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False

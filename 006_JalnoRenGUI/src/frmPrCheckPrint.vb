@@ -1,9 +1,9 @@
 Option Compare Text
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.Text
 <System.CLSCompliant(False)> _
 Public Class frmPrCheckPrint

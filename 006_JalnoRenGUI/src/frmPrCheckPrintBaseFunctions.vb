@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 
@@ -43,13 +43,13 @@ Imports JalnoRen.Interfaces
                     If Not dtrSelectedRow Is Nothing Then
                         ' The row's key is compared as text with the box, but the box is set
                         ' from the lookup key field.
-                        If EVDEREL.StringValue(dtrSelectedRow, SU.Fields.CheckingAccountKey.ToString) <> txtCheckingAccountKey.TextBoxText Then
+                        If EVDEREL.EVDERELStrings.StringValue(dtrSelectedRow, SU.Fields.CheckingAccountKey.ToString) <> txtCheckingAccountKey.TextBoxText Then
                             'set the value for the control on the screen
-                            txtCheckingAccountKey.ChangeData(EVDEREL.IntegerValue(dtrSelectedRow, SU.Fields.CheckingAccountLkUpKey.ToString), "", "", "", ValidationCodes.All)
+                            txtCheckingAccountKey.ChangeData(EVDEREL.EVDERELNumbers.IntegerValue(dtrSelectedRow, SU.Fields.CheckingAccountLkUpKey.ToString), "", "", "", ValidationCodes.All)
                         End If
-                        If EVDEREL.IntegerValue(dtrSelectedRow, SU.Fields.DateSequence.ToString) <> txtDateSequence.TextBoxValue Then
+                        If EVDEREL.EVDERELNumbers.IntegerValue(dtrSelectedRow, SU.Fields.DateSequence.ToString) <> txtDateSequence.TextBoxValue Then
                             'set the date sequence for the control on the screen
-                            txtDateSequence.ChangeData(EVDEREL.IntegerValue(dtrSelectedRow, SU.Fields.DateSequence.ToString), ValidationCodes.All)
+                            txtDateSequence.ChangeData(EVDEREL.EVDERELNumbers.IntegerValue(dtrSelectedRow, SU.Fields.DateSequence.ToString), ValidationCodes.All)
                         End If
                     End If
                 End If
@@ -92,25 +92,25 @@ Imports JalnoRen.Interfaces
             'add the checking account key to the filter
             If txtCheckingAccountKey.TextBoxText > "" Then
                 ' Single quotes are doubled to keep the row filter literal valid.
-                EVDEREL.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.CheckingAccountKey.ToString & "='" & txtCheckingAccountKey.TextBoxText.Replace("'", "''") & "' ")
+                EVDEREL.EVDERELStrings.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.CheckingAccountKey.ToString & "='" & txtCheckingAccountKey.TextBoxText.Replace("'", "''") & "' ")
             End If
 
             'add the date sequence to the filter
             If txtDateSequence.TextBoxText > "" Then
-                EVDEREL.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.DateSequence.ToString & "=" & txtDateSequence.TextBoxText & " ")
+                EVDEREL.EVDERELStrings.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.DateSequence.ToString & "=" & txtDateSequence.TextBoxText & " ")
             End If
 
             'add the entity row key from and to fields to the filter
             If txtStartingEntityKey.TextBoxText > "" Then
-                EVDEREL.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.EntityKey.ToString & " >= " & EVDEREL.SQLExpression(txtStartingEntityKey.SearchDataRowField(SU.Fields.EntityKey, False)))
+                EVDEREL.EVDERELStrings.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.EntityKey.ToString & " >= " & EVDEREL.EVDERELData.SQLExpression(txtStartingEntityKey.SearchDataRowField(SU.Fields.EntityKey, False)))
             End If
             If txtEndingEntityKey.TextBoxText > "" Then
-                EVDEREL.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.EntityKey.ToString & " <= " & EVDEREL.SQLExpression(txtEndingEntityKey.SearchDataRowField(SU.Fields.EntityKey, False)))
+                EVDEREL.EVDERELStrings.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.EntityKey.ToString & " <= " & EVDEREL.EVDERELData.SQLExpression(txtEndingEntityKey.SearchDataRowField(SU.Fields.EntityKey, False)))
             End If
 
             'filter on deleted void/negative
             Dim blnIsAll As Boolean = stmfilter.Length = 0
-            EVDEREL.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.Deleted.ToString & " is not null")
+            EVDEREL.EVDERELStrings.StringBuilderAppend(stmfilter, "", " And ", SU.Fields.Deleted.ToString & " is not null")
 
             ' With no filters the status counts only unprinted checks (no check date), but the
             ' view is then left showing every non-deleted check.
@@ -136,17 +136,17 @@ Imports JalnoRen.Interfaces
                 End If
             End If
 
-            Me._CheckingAccountKey = EVDEREL.IntegerValue(txtCheckingAccountKey.PrimaryKeyValue)
+            Me._CheckingAccountKey = EVDEREL.EVDERELNumbers.IntegerValue(txtCheckingAccountKey.PrimaryKeyValue)
             Dim dtr As DataRow = BusLayer.GetDataRow(SU.Procedures.Select.AccountsSelect.ToString, "@Key", Me._CheckingAccountKey)
             ' The report row is fetched only when the account's report key changes. Because
             ' the key starts at 0, an account with no report keeps the defaults: width 55 and
             ' no check writer.
-            If Me._ReportKey <> EVDEREL.IntegerValue(dtr, Me.mintEmplWizardField.ToString) Then
-                Me._ReportKey = EVDEREL.IntegerValue(dtr, Me.mintEmplWizardField.ToString)
+            If Me._ReportKey <> EVDEREL.EVDERELNumbers.IntegerValue(dtr, Me.mintEmplWizardField.ToString) Then
+                Me._ReportKey = EVDEREL.EVDERELNumbers.IntegerValue(dtr, Me.mintEmplWizardField.ToString)
                 dtr = BusLayer.GetDataRow(SU.Procedures.Select.SysReportsSelect.ToString, "@Key", Me._ReportKey)
-                Me._MaximumTextWidth = EVDEREL.IntegerValue(dtr, SU.Fields.MaximumTextWidth.ToString)
+                Me._MaximumTextWidth = EVDEREL.EVDERELNumbers.IntegerValue(dtr, SU.Fields.MaximumTextWidth.ToString)
                 If Me.Name IsNot JalnoRen.GUI.frmPrEmailDirectDeposit.Name Then
-                    Me._CheckWritingSoftware = EVDEREL.BooleanValue(dtr, SU.Fields.CheckUsesCheckWriter.ToString)
+                    Me._CheckWritingSoftware = EVDEREL.EVDERELMisc.BooleanValue(dtr, SU.Fields.CheckUsesCheckWriter.ToString)
                     ' Printer and screen output are offered only when the check writer is not
                     ' used, and the two choices never show together.
                     Me.mainMenuBar.Tools(frmMaint.Tools.ToPrinter.ToString).SharedProps.Visible = Not Me._CheckWritingSoftware

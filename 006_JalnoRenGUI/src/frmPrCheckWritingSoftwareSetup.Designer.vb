@@ -75,11 +75,11 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'SuCheckBox1
         '
-        Me.SuCheckBox1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.SuCheckBox1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
         Appearance9.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.SuCheckBox1.Appearance = Appearance9
-        Me.SuCheckBox1.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintMiddleInitial
-        Me.SuCheckBox1.DataTableName = JalnoRen.NortaNix.SU.Tables.PrCheckWritingSoftware
+        Me.SuCheckBox1.DataFieldName = NortaNix.SU.Fields.PrintMiddleInitial
+        Me.SuCheckBox1.DataTableName = NortaNix.SU.Tables.PrCheckWritingSoftware
         Me.SuCheckBox1.Location = New System.Drawing.Point(12, 107)
         Me.SuCheckBox1.Name = "SuCheckBox1"
         Me.SuCheckBox1.Size = New System.Drawing.Size(162, 20)
@@ -89,9 +89,9 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'txtStubCustomFieldKey
         '
-        Me.txtStubCustomFieldKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
-        Me.txtStubCustomFieldKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.StubCustomFieldKey
-        Me.txtStubCustomFieldKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PrCheckWritingSoftware
+        Me.txtStubCustomFieldKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.txtStubCustomFieldKey.DataFieldName = NortaNix.SU.Fields.StubCustomFieldKey
+        Me.txtStubCustomFieldKey.DataTableName = NortaNix.SU.Tables.PrCheckWritingSoftware
         Me.txtStubCustomFieldKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStubCustomFieldKey.LabelText = "Sort Group to Print on Stub"
         Me.txtStubCustomFieldKey.Location = New System.Drawing.Point(12, 63)
@@ -107,9 +107,9 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'txtSortCustomFieldKey
         '
-        Me.txtSortCustomFieldKey.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
-        Me.txtSortCustomFieldKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.SortCustomFieldKey
-        Me.txtSortCustomFieldKey.DataTableName = JalnoRen.NortaNix.SU.Tables.PrCheckWritingSoftware
+        Me.txtSortCustomFieldKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.txtSortCustomFieldKey.DataFieldName = NortaNix.SU.Fields.SortCustomFieldKey
+        Me.txtSortCustomFieldKey.DataTableName = NortaNix.SU.Tables.PrCheckWritingSoftware
         Me.txtSortCustomFieldKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSortCustomFieldKey.LabelText = "Sort Checks by Sort Group "
         Me.txtSortCustomFieldKey.Location = New System.Drawing.Point(12, 39)
@@ -125,9 +125,9 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'txtBankAccountNumberOnDirDepStubs
         '
-        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
-        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = JalnoRen.NortaNix.SU.Fields.BankAccountNumberOnDirectDepStub
-        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = JalnoRen.NortaNix.SU.Tables.PrCheckWritingSoftware
+        Me.txtBankAccountNumberOnDirDepStubs.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.txtBankAccountNumberOnDirDepStubs.DataFieldName = NortaNix.SU.Fields.BankAccountNumberOnDirectDepStub
+        Me.txtBankAccountNumberOnDirDepStubs.DataTableName = NortaNix.SU.Tables.PrCheckWritingSoftware
         Me.txtBankAccountNumberOnDirDepStubs.DefaultText = "Do Not Print Bank Account Information"
         Me.txtBankAccountNumberOnDirDepStubs.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBankAccountNumberOnDirDepStubs.LabelPosition = JalnoRen.SasControls.LabelPositions.Above
@@ -144,11 +144,11 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'chkPrintZeroBalanceChecks
         '
-        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.chkPrintZeroBalanceChecks.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
         Appearance10.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkPrintZeroBalanceChecks.Appearance = Appearance10
-        Me.chkPrintZeroBalanceChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintEmployeeId
-        Me.chkPrintZeroBalanceChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.PrCheckWritingSoftware
+        Me.chkPrintZeroBalanceChecks.DataFieldName = NortaNix.SU.Fields.PrintEmployeeId
+        Me.chkPrintZeroBalanceChecks.DataTableName = NortaNix.SU.Tables.PrCheckWritingSoftware
         Me.chkPrintZeroBalanceChecks.Location = New System.Drawing.Point(12, 87)
         Me.chkPrintZeroBalanceChecks.Name = "chkPrintZeroBalanceChecks"
         Me.chkPrintZeroBalanceChecks.Size = New System.Drawing.Size(162, 20)
@@ -158,12 +158,12 @@ Partial Class frmPrCheckWritingSoftwareSetup
         '
         'grdCheckingAccounts
         '
-        Me.grdCheckingAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.HasActive
+        Me.grdCheckingAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.HasActive
         Me.grdCheckingAccounts.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdCheckingAccounts.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.grdCheckingAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.PrBankAccounts
+        Me.grdCheckingAccounts.DataTableName = NortaNix.SU.Tables.PrBankAccounts
         Me.grdCheckingAccounts.DataView = Nothing
         Me.grdCheckingAccounts.ImageList = Me.imgList
         Me.grdCheckingAccounts.Location = New System.Drawing.Point(3, 189)
@@ -178,8 +178,8 @@ Partial Class frmPrCheckWritingSoftwareSetup
         Me.txtReportName.AllowLookUpNotFound = True
         Me.txtReportName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReportName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportName
-        Me.txtReportName.DataTableName = JalnoRen.NortaNix.SU.Tables.Custom
+        Me.txtReportName.DataFieldName = NortaNix.SU.Fields.ReportName
+        Me.txtReportName.DataTableName = NortaNix.SU.Tables.Custom
         Me.txtReportName.IDColumn = True
         Me.txtReportName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportName.LabelText = "Report Name"
@@ -207,13 +207,13 @@ Partial Class frmPrCheckWritingSoftwareSetup
         Me.ClientSize = New System.Drawing.Size(648, 517)
         Me.Controls.Add(Me.panInner)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.Payroll
+        Me.Module = NortaNix.SU.LookUpValues.Modules.Payroll
         Me.Name = "frmPrCheckWritingSoftwareSetup"
         Me.PrintableGrid = Me.grdCheckingAccounts
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PrCheckWritingSoftware
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.PrCheckWritingSoftware
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.PrCheckWritingSoftware
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.PrCheckWritingSoftware
         Me.Text = "Check Writing Software"
-        Me.WizardType = JalnoRen.NortaNix.SU.LookUpValues.WizardTypes.CheckWritingSoftware
+        Me.WizardType = NortaNix.SU.LookUpValues.WizardTypes.CheckWritingSoftware
         Me.Controls.SetChildIndex(Me.panInner, 0)
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)
         Me.panInner.ResumeLayout(False)

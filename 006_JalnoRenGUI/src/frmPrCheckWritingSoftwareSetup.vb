@@ -1,5 +1,5 @@
 Imports System.data.sqlclient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 <System.CLSCompliant(False)> Public Class frmPrCheckWritingSoftwareSetup
 
     Private Sub FormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

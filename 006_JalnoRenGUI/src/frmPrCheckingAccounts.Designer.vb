@@ -27,7 +27,7 @@ Partial Class frmPrCheckingAccounts
         '
         Me.ClientSize = New System.Drawing.Size(789, 518)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.PayrollFiles
+        Me.Module = NortaNix.SU.LookUpValues.Modules.PayrollFiles
         Me.Name = "frmPrCheckingAccounts"
         Me.ResumeLayout(False)
 

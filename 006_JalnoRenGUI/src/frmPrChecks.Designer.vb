@@ -1,4 +1,4 @@
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class frmPrChecks

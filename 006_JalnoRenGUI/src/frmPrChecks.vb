@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 

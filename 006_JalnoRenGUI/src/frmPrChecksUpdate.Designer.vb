@@ -39,8 +39,8 @@ Partial Class frmPrChecksUpdate
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDt
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.BatchDt
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.Batches
         Me.txtMonth.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Always
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.MonthYear
         Me.txtMonth.Enabled = False
@@ -60,8 +60,8 @@ Partial Class frmPrChecksUpdate
         '
         'txtDescription
         '
-        Me.txtDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Description
-        Me.txtDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtDescription.DataFieldName = NortaNix.SU.Fields.Description
+        Me.txtDescription.DataTableName = NortaNix.SU.Tables.Batches
         Me.txtDescription.Enabled = False
         Me.txtDescription.IDColumn = True
         Me.txtDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -84,10 +84,10 @@ Partial Class frmPrChecksUpdate
         '
         Me.ClientSize = New System.Drawing.Size(482, 167)
         Me.Controls.Add(Me.panInner)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmPrChecksUpdate"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Batches
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Batches
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Batches
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Batches
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False

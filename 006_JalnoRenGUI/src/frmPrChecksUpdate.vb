@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class frmPrChecksUpdate
     Inherits frmPrMaint

@@ -131,7 +131,7 @@ Partial Class frmPrCreateNewWages
         '
         'txtStartDate
         '
-        Me.txtStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayrollWagesStart
+        Me.txtStartDate.DataFieldName = NortaNix.SU.Fields.PayrollWagesStart
         Me.txtStartDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartDate.LabelText = "Start Date"
         Me.txtStartDate.Location = New System.Drawing.Point(11, 80)
@@ -149,7 +149,7 @@ Partial Class frmPrCreateNewWages
         Me.txtFiscalYearEnd.AllowNegatives = False
         Me.txtFiscalYearEnd.AllowNulls = False
         Me.txtFiscalYearEnd.AllowZeros = False
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeWage
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.EmployeeWage
         Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.IntegerEntry
         Me.txtFiscalYearEnd.Incrementable = True
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
@@ -190,19 +190,19 @@ Partial Class frmPrCreateNewWages
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBlank
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBlank
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.PayGroup
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.PayGroup
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.Read
         Me.grdPayGroups.ImageList = Me.imgList
         Me.grdPayGroups.Location = New System.Drawing.Point(0, 24)
         Me.grdPayGroups.Name = "grdPayGroups"
-        Me.grdPayGroups.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PayGroupKey
+        Me.grdPayGroups.PrimaryKeyFieldName = NortaNix.SU.Fields.PayGroupKey
         Me.grdPayGroups.SelectAllButton = Me.tsbPayGroupsSelectAll
         Me.grdPayGroups.SelectedCheckBox = True
         Me.grdPayGroups.Size = New System.Drawing.Size(380, 310)
@@ -253,19 +253,19 @@ Partial Class frmPrCreateNewWages
         '
         'grdPayCodeSelection
         '
-        Me.grdPayCodeSelection.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBlank
+        Me.grdPayCodeSelection.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBlank
         Me.grdPayCodeSelection.AllowFiltering = True
         Me.grdPayCodeSelection.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayCodeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.PayCode
+        Me.grdPayCodeSelection.DataTableName = NortaNix.SU.Tables.PayCode
         Me.grdPayCodeSelection.DataView = Nothing
         Me.grdPayCodeSelection.DoValidate = False
         Me.grdPayCodeSelection.Editable = JalnoRen.SasControls.GridEditOptions.Read
         Me.grdPayCodeSelection.ImageList = Me.imgList
         Me.grdPayCodeSelection.Location = New System.Drawing.Point(0, 24)
         Me.grdPayCodeSelection.Name = "grdPayCodeSelection"
-        Me.grdPayCodeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PayCodeKey
+        Me.grdPayCodeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.PayCodeKey
         Me.grdPayCodeSelection.SelectAllButton = Me.tsbPayCodesSelectAll
         Me.grdPayCodeSelection.SelectedCheckBox = True
         Me.grdPayCodeSelection.Size = New System.Drawing.Size(376, 310)
@@ -319,7 +319,7 @@ Partial Class frmPrCreateNewWages
         Me.ClientSize = New System.Drawing.Size(768, 549)
         Me.Controls.Add(Me.splMain)
         Me.Name = "frmPrCreateNewWages"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].PayrollWagesCriteria
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].PayrollWagesCriteria
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "Create Payroll Wages for New Year"

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 Imports EVDEREL

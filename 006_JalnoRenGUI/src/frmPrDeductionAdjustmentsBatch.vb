@@ -2,7 +2,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports SU = NortaNix.SU
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 <System.CLSCompliant(False)> Public Class frmPrDeductionAdjustmentsBatch
     Inherits frmPrBatch

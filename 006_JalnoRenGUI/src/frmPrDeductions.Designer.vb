@@ -209,8 +209,8 @@ Partial Class frmPrDeductions
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkHoldCheck.Appearance = Appearance1
-        Me.chkHoldCheck.DataFieldName = JalnoRen.NortaNix.SU.Fields.HoldCheck
-        Me.chkHoldCheck.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkHoldCheck.DataFieldName = NortaNix.SU.Fields.HoldCheck
+        Me.chkHoldCheck.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkHoldCheck.Location = New System.Drawing.Point(320, 19)
         Me.chkHoldCheck.Name = "chkHoldCheck"
         Me.chkHoldCheck.Size = New System.Drawing.Size(110, 20)
@@ -222,8 +222,8 @@ Partial Class frmPrDeductions
         'txtPayGroupKey
         '
         Me.txtPayGroupKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPayGroupKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayGroupKey
-        Me.txtPayGroupKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtPayGroupKey.DataFieldName = NortaNix.SU.Fields.PayGroupKey
+        Me.txtPayGroupKey.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtPayGroupKey.EditType = JalnoRen.SasControls.EditTypes.Search
         Me.txtPayGroupKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayGroupKey.LabelText = "Pay Group ID"
@@ -240,8 +240,8 @@ Partial Class frmPrDeductions
         'txtPayeeKey
         '
         Me.txtPayeeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPayeeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayeeKey
-        Me.txtPayeeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtPayeeKey.DataFieldName = NortaNix.SU.Fields.PayeeKey
+        Me.txtPayeeKey.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtPayeeKey.EditType = JalnoRen.SasControls.EditTypes.Search
         Me.txtPayeeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayeeKey.LabelText = "Payee ID"
@@ -276,8 +276,8 @@ Partial Class frmPrDeductions
         Appearance17.TextHAlignAsString = "Left"
         Appearance17.TextVAlignAsString = "Middle"
         Me.chkPrintRateTableDescriptionOnCheck.Appearance = Appearance17
-        Me.chkPrintRateTableDescriptionOnCheck.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintRateTableDescriptionOnCheck
-        Me.chkPrintRateTableDescriptionOnCheck.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkPrintRateTableDescriptionOnCheck.DataFieldName = NortaNix.SU.Fields.PrintRateTableDescriptionOnCheck
+        Me.chkPrintRateTableDescriptionOnCheck.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkPrintRateTableDescriptionOnCheck.Location = New System.Drawing.Point(199, 61)
         Me.chkPrintRateTableDescriptionOnCheck.Name = "chkPrintRateTableDescriptionOnCheck"
         Me.chkPrintRateTableDescriptionOnCheck.Size = New System.Drawing.Size(236, 21)
@@ -292,8 +292,8 @@ Partial Class frmPrDeductions
         Appearance24.TextHAlignAsString = "Left"
         Appearance24.TextVAlignAsString = "Middle"
         Me.chkPrintMemberNumber.Appearance = Appearance24
-        Me.chkPrintMemberNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintMemberNumber
-        Me.chkPrintMemberNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkPrintMemberNumber.DataFieldName = NortaNix.SU.Fields.PrintMemberNumber
+        Me.chkPrintMemberNumber.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkPrintMemberNumber.Location = New System.Drawing.Point(199, 40)
         Me.chkPrintMemberNumber.Name = "chkPrintMemberNumber"
         Me.chkPrintMemberNumber.Size = New System.Drawing.Size(236, 21)
@@ -308,8 +308,8 @@ Partial Class frmPrDeductions
         Appearance25.TextHAlignAsString = "Left"
         Appearance25.TextVAlignAsString = "Middle"
         Me.chkPrintEmployeeSocialSecurityNumber.Appearance = Appearance25
-        Me.chkPrintEmployeeSocialSecurityNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintEmployeeSocialSecurityNumber
-        Me.chkPrintEmployeeSocialSecurityNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkPrintEmployeeSocialSecurityNumber.DataFieldName = NortaNix.SU.Fields.PrintEmployeeSocialSecurityNumber
+        Me.chkPrintEmployeeSocialSecurityNumber.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkPrintEmployeeSocialSecurityNumber.Location = New System.Drawing.Point(199, 19)
         Me.chkPrintEmployeeSocialSecurityNumber.Name = "chkPrintEmployeeSocialSecurityNumber"
         Me.chkPrintEmployeeSocialSecurityNumber.Size = New System.Drawing.Size(236, 21)
@@ -324,8 +324,8 @@ Partial Class frmPrDeductions
         Appearance26.TextHAlignAsString = "Left"
         Appearance26.TextVAlignAsString = "Middle"
         Me.chkPrintGrossWages.Appearance = Appearance26
-        Me.chkPrintGrossWages.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintGrossWages
-        Me.chkPrintGrossWages.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkPrintGrossWages.DataFieldName = NortaNix.SU.Fields.PrintGrossWages
+        Me.chkPrintGrossWages.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkPrintGrossWages.Location = New System.Drawing.Point(13, 19)
         Me.chkPrintGrossWages.Name = "chkPrintGrossWages"
         Me.chkPrintGrossWages.Size = New System.Drawing.Size(156, 21)
@@ -340,8 +340,8 @@ Partial Class frmPrDeductions
         Appearance27.TextHAlignAsString = "Left"
         Appearance27.TextVAlignAsString = "Middle"
         Me.chkPrintEmployeeID.Appearance = Appearance27
-        Me.chkPrintEmployeeID.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrintEmployeeID
-        Me.chkPrintEmployeeID.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkPrintEmployeeID.DataFieldName = NortaNix.SU.Fields.PrintEmployeeID
+        Me.chkPrintEmployeeID.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkPrintEmployeeID.Location = New System.Drawing.Point(13, 40)
         Me.chkPrintEmployeeID.Name = "chkPrintEmployeeID"
         Me.chkPrintEmployeeID.Size = New System.Drawing.Size(156, 21)
@@ -356,8 +356,8 @@ Partial Class frmPrDeductions
         Appearance28.TextHAlignAsString = "Left"
         Appearance28.TextVAlignAsString = "Middle"
         Me.chkHideOnChecks.Appearance = Appearance28
-        Me.chkHideOnChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.HideOnChecks
-        Me.chkHideOnChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkHideOnChecks.DataFieldName = NortaNix.SU.Fields.HideOnChecks
+        Me.chkHideOnChecks.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkHideOnChecks.Location = New System.Drawing.Point(13, 61)
         Me.chkHideOnChecks.Name = "chkHideOnChecks"
         Me.chkHideOnChecks.Size = New System.Drawing.Size(156, 20)
@@ -381,8 +381,8 @@ Partial Class frmPrDeductions
         '
         'txtShareToPrint
         '
-        Me.txtShareToPrint.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2ShareToPrint
-        Me.txtShareToPrint.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtShareToPrint.DataFieldName = NortaNix.SU.Fields.W2ShareToPrint
+        Me.txtShareToPrint.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtShareToPrint.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtShareToPrint.LabelText = "Share to Print"
         Me.txtShareToPrint.Location = New System.Drawing.Point(6, 65)
@@ -397,8 +397,8 @@ Partial Class frmPrDeductions
         '
         'txtW2Box14Description
         '
-        Me.txtW2Box14Description.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2Box14Description
-        Me.txtW2Box14Description.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtW2Box14Description.DataFieldName = NortaNix.SU.Fields.W2Box14Description
+        Me.txtW2Box14Description.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtW2Box14Description.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtW2Box14Description.LabelText = "Box 14 Description"
         Me.txtW2Box14Description.Location = New System.Drawing.Point(6, 43)
@@ -417,8 +417,8 @@ Partial Class frmPrDeductions
         Appearance29.TextHAlignAsString = "Left"
         Appearance29.TextVAlignAsString = "Middle"
         Me.chkW2RetirementPlan.Appearance = Appearance29
-        Me.chkW2RetirementPlan.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2RetirementPlan
-        Me.chkW2RetirementPlan.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkW2RetirementPlan.DataFieldName = NortaNix.SU.Fields.W2RetirementPlan
+        Me.chkW2RetirementPlan.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkW2RetirementPlan.Location = New System.Drawing.Point(320, 19)
         Me.chkW2RetirementPlan.Name = "chkW2RetirementPlan"
         Me.chkW2RetirementPlan.Size = New System.Drawing.Size(115, 24)
@@ -429,8 +429,8 @@ Partial Class frmPrDeductions
         '
         'txtW2Box
         '
-        Me.txtW2Box.DataFieldName = JalnoRen.NortaNix.SU.Fields.FederalFormBoxKey
-        Me.txtW2Box.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtW2Box.DataFieldName = NortaNix.SU.Fields.FederalFormBoxKey
+        Me.txtW2Box.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtW2Box.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtW2Box.LabelText = "Federal Form Box ID"
         Me.txtW2Box.Location = New System.Drawing.Point(6, 19)
@@ -472,8 +472,8 @@ Partial Class frmPrDeductions
         '
         'txtExcludeAfterDate
         '
-        Me.txtExcludeAfterDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExcludeAfterDate
-        Me.txtExcludeAfterDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtExcludeAfterDate.DataFieldName = NortaNix.SU.Fields.ExcludeAfterDate
+        Me.txtExcludeAfterDate.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtExcludeAfterDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExcludeAfterDate.LabelText = "Exclude After Date"
         Me.txtExcludeAfterDate.Location = New System.Drawing.Point(240, 275)
@@ -490,8 +490,8 @@ Partial Class frmPrDeductions
         Appearance2.TextHAlignAsString = "Left"
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkDeclining.Appearance = Appearance2
-        Me.chkDeclining.DataFieldName = JalnoRen.NortaNix.SU.Fields.Declining
-        Me.chkDeclining.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkDeclining.DataFieldName = NortaNix.SU.Fields.Declining
+        Me.chkDeclining.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkDeclining.Location = New System.Drawing.Point(320, 199)
         Me.chkDeclining.Name = "chkDeclining"
         Me.chkDeclining.Size = New System.Drawing.Size(110, 20)
@@ -502,8 +502,8 @@ Partial Class frmPrDeductions
         '
         'txtSchoolIDNumber
         '
-        Me.txtSchoolIDNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.SchoolIDNumber
-        Me.txtSchoolIDNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtSchoolIDNumber.DataFieldName = NortaNix.SU.Fields.SchoolIDNumber
+        Me.txtSchoolIDNumber.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtSchoolIDNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSchoolIDNumber.LabelText = "School ID Number"
         Me.txtSchoolIDNumber.Location = New System.Drawing.Point(6, 111)
@@ -518,8 +518,8 @@ Partial Class frmPrDeductions
         '
         'txtEndDate
         '
-        Me.txtEndDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EndDate
-        Me.txtEndDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtEndDate.DataFieldName = NortaNix.SU.Fields.EndDate
+        Me.txtEndDate.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtEndDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndDate.LabelText = "End Date"
         Me.txtEndDate.Location = New System.Drawing.Point(240, 252)
@@ -533,8 +533,8 @@ Partial Class frmPrDeductions
         '
         'txtStartDate
         '
-        Me.txtStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.StartDate
-        Me.txtStartDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtStartDate.DataFieldName = NortaNix.SU.Fields.StartDate
+        Me.txtStartDate.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtStartDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartDate.LabelText = "Start Date"
         Me.txtStartDate.Location = New System.Drawing.Point(6, 252)
@@ -552,8 +552,8 @@ Partial Class frmPrDeductions
         Appearance3.TextHAlignAsString = "Left"
         Appearance3.TextVAlignAsString = "Middle"
         Me.chkActive.Appearance = Appearance3
-        Me.chkActive.DataFieldName = JalnoRen.NortaNix.SU.Fields.ActiveYN
-        Me.chkActive.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkActive.DataFieldName = NortaNix.SU.Fields.ActiveYN
+        Me.chkActive.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkActive.Location = New System.Drawing.Point(364, 19)
         Me.chkActive.Name = "chkActive"
         Me.chkActive.Size = New System.Drawing.Size(68, 24)
@@ -564,8 +564,8 @@ Partial Class frmPrDeductions
         '
         'txtRateTypeLkupKey
         '
-        Me.txtRateTypeLkupKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.RateTypeLkupKey
-        Me.txtRateTypeLkupKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtRateTypeLkupKey.DataFieldName = NortaNix.SU.Fields.RateTypeLkupKey
+        Me.txtRateTypeLkupKey.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtRateTypeLkupKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRateTypeLkupKey.LabelText = "Rate Type"
         Me.txtRateTypeLkupKey.Location = New System.Drawing.Point(6, 199)
@@ -584,8 +584,8 @@ Partial Class frmPrDeductions
         Appearance4.TextHAlignAsString = "Left"
         Appearance4.TextVAlignAsString = "Middle"
         Me.chkRetirementOnBoardShare.Appearance = Appearance4
-        Me.chkRetirementOnBoardShare.DataFieldName = JalnoRen.NortaNix.SU.Fields.RetirementOnBoardShare
-        Me.chkRetirementOnBoardShare.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkRetirementOnBoardShare.DataFieldName = NortaNix.SU.Fields.RetirementOnBoardShare
+        Me.chkRetirementOnBoardShare.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkRetirementOnBoardShare.Location = New System.Drawing.Point(240, 225)
         Me.chkRetirementOnBoardShare.Name = "chkRetirementOnBoardShare"
         Me.chkRetirementOnBoardShare.Size = New System.Drawing.Size(190, 29)
@@ -600,8 +600,8 @@ Partial Class frmPrDeductions
         Appearance5.TextHAlignAsString = "Left"
         Appearance5.TextVAlignAsString = "Middle"
         Me.chkRetirement.Appearance = Appearance5
-        Me.chkRetirement.DataFieldName = JalnoRen.NortaNix.SU.Fields.StateRetirement
-        Me.chkRetirement.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkRetirement.DataFieldName = NortaNix.SU.Fields.StateRetirement
+        Me.chkRetirement.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkRetirement.Location = New System.Drawing.Point(6, 223)
         Me.chkRetirement.Name = "chkRetirement"
         Me.chkRetirement.Size = New System.Drawing.Size(207, 29)
@@ -616,8 +616,8 @@ Partial Class frmPrDeductions
         Appearance6.TextHAlignAsString = "Left"
         Appearance6.TextVAlignAsString = "Middle"
         Me.chkExcludeFromExpensePR.Appearance = Appearance6
-        Me.chkExcludeFromExpensePR.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExcludeFromExpensePR
-        Me.chkExcludeFromExpensePR.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.chkExcludeFromExpensePR.DataFieldName = NortaNix.SU.Fields.ExcludeFromExpensePR
+        Me.chkExcludeFromExpensePR.DataTableName = NortaNix.SU.Tables.Deductions
         Me.chkExcludeFromExpensePR.Location = New System.Drawing.Point(6, 276)
         Me.chkExcludeFromExpensePR.Name = "chkExcludeFromExpensePR"
         Me.chkExcludeFromExpensePR.Size = New System.Drawing.Size(207, 20)
@@ -632,8 +632,8 @@ Partial Class frmPrDeductions
         Me.txtDeductionSequence.AllowDecimals = False
         Me.txtDeductionSequence.AllowNegatives = False
         Me.txtDeductionSequence.AllowZeros = False
-        Me.txtDeductionSequence.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionSequence
-        Me.txtDeductionSequence.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtDeductionSequence.DataFieldName = NortaNix.SU.Fields.DeductionSequence
+        Me.txtDeductionSequence.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtDeductionSequence.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtDeductionSequence.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductionSequence.LabelText = "Deduction Sequence"
@@ -651,8 +651,8 @@ Partial Class frmPrDeductions
         'txtExpenseAccountMask
         '
         Me.txtExpenseAccountMask.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtExpenseAccountMask.DataFieldName = JalnoRen.NortaNix.SU.Fields.ExpenseAccountMask
-        Me.txtExpenseAccountMask.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtExpenseAccountMask.DataFieldName = NortaNix.SU.Fields.ExpenseAccountMask
+        Me.txtExpenseAccountMask.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtExpenseAccountMask.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExpenseAccountMask.LabelText = "Expense Mask"
         Me.txtExpenseAccountMask.Location = New System.Drawing.Point(6, 155)
@@ -669,8 +669,8 @@ Partial Class frmPrDeductions
         'txtPayablesAccountMask
         '
         Me.txtPayablesAccountMask.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPayablesAccountMask.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayablesAccountMask
-        Me.txtPayablesAccountMask.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtPayablesAccountMask.DataFieldName = NortaNix.SU.Fields.PayablesAccountMask
+        Me.txtPayablesAccountMask.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtPayablesAccountMask.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPayablesAccountMask.LabelText = "Payables Mask"
         Me.txtPayablesAccountMask.Location = New System.Drawing.Point(6, 133)
@@ -687,8 +687,8 @@ Partial Class frmPrDeductions
         '
         'txtCheckDescription
         '
-        Me.txtCheckDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionCheckDescription
-        Me.txtCheckDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtCheckDescription.DataFieldName = NortaNix.SU.Fields.DeductionCheckDescription
+        Me.txtCheckDescription.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtCheckDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckDescription.LabelText = "Deduction Check Description"
         Me.txtCheckDescription.Location = New System.Drawing.Point(6, 89)
@@ -704,8 +704,8 @@ Partial Class frmPrDeductions
         '
         'txtDeductionTypeLkUpKey
         '
-        Me.txtDeductionTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionTypeLkUpKey
-        Me.txtDeductionTypeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtDeductionTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.DeductionTypeLkUpKey
+        Me.txtDeductionTypeLkUpKey.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtDeductionTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductionTypeLkUpKey.LabelText = "Deduction Type"
         Me.txtDeductionTypeLkUpKey.Location = New System.Drawing.Point(6, 65)
@@ -721,8 +721,8 @@ Partial Class frmPrDeductions
         'txtDeductionID
         '
         Me.txtDeductionID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDeductionID.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionID
-        Me.txtDeductionID.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtDeductionID.DataFieldName = NortaNix.SU.Fields.DeductionID
+        Me.txtDeductionID.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtDeductionID.EditType = JalnoRen.SasControls.EditTypes.Search
         Me.txtDeductionID.IDColumn = True
         Me.txtDeductionID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -741,8 +741,8 @@ Partial Class frmPrDeductions
         '
         'txtDeductionDescription
         '
-        Me.txtDeductionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionDescription
-        Me.txtDeductionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.txtDeductionDescription.DataFieldName = NortaNix.SU.Fields.DeductionDescription
+        Me.txtDeductionDescription.DataTableName = NortaNix.SU.Tables.Deductions
         Me.txtDeductionDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductionDescription.LabelText = "Deduction Description"
         Me.txtDeductionDescription.Location = New System.Drawing.Point(6, 43)
@@ -758,10 +758,10 @@ Partial Class frmPrDeductions
         '
         'grdXref
         '
-        Me.grdXref.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.All
+        Me.grdXref.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.All
         Me.grdXref.AllowFiltering = True
         Me.grdXref.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdXref.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionXreference
+        Me.grdXref.DataTableName = NortaNix.SU.Tables.DeductionXreference
         Me.grdXref.DataView = Nothing
         Me.grdXref.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdXref.DoValidate = False
@@ -807,10 +807,10 @@ Partial Class frmPrDeductions
         '
         'grdLimits
         '
-        Me.grdLimits.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.All
+        Me.grdLimits.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.All
         Me.grdLimits.AllowColMoving = Infragistics.Win.UltraWinGrid.AllowColMoving.NotAllowed
         Me.grdLimits.AllowUserSort = False
-        Me.grdLimits.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionLimits
+        Me.grdLimits.DataTableName = NortaNix.SU.Tables.DeductionLimits
         Me.grdLimits.DataView = Nothing
         Me.grdLimits.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdLimits.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.Maintenance
@@ -826,16 +826,16 @@ Partial Class frmPrDeductions
         'grdDeductionRates
         '
         Me.grdDeductionRates.AddBlankLine = True
-        Me.grdDeductionRates.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.All
-        Me.grdDeductionRates.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionRates
+        Me.grdDeductionRates.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.All
+        Me.grdDeductionRates.DataTableName = NortaNix.SU.Tables.DeductionRates
         Me.grdDeductionRates.DataView = Nothing
         Me.grdDeductionRates.DeleteButton = True
         Me.grdDeductionRates.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDeductionRates.ImageList = Me.imgList
         Me.grdDeductionRates.Location = New System.Drawing.Point(0, 0)
         Me.grdDeductionRates.Name = "grdDeductionRates"
-        Me.grdDeductionRates.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.RateChangeDate
-        Me.grdDeductionRates.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.DeductionRateKey
+        Me.grdDeductionRates.NonDuplicableFieldName = NortaNix.SU.Fields.RateChangeDate
+        Me.grdDeductionRates.PrimaryKeyFieldName = NortaNix.SU.Fields.DeductionRateKey
         Me.grdDeductionRates.Size = New System.Drawing.Size(1000, 445)
         Me.grdDeductionRates.SortColumns = 0
         Me.grdDeductionRates.SuDataControl = Me.dcMainDataControl
@@ -885,8 +885,8 @@ Partial Class frmPrDeductions
         '
         'txtOverridePayment
         '
-        Me.txtOverridePayment.DataFieldName = JalnoRen.NortaNix.SU.Fields.OverridePayment
-        Me.txtOverridePayment.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.txtOverridePayment.DataFieldName = NortaNix.SU.Fields.OverridePayment
+        Me.txtOverridePayment.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.txtOverridePayment.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtOverridePayment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtOverridePayment.LabelText = "Override Payment"
@@ -905,15 +905,15 @@ Partial Class frmPrDeductions
         Me.dcPayables.DataGroup = "Payables"
         Me.dcPayables.DataOption = JalnoRen.SasControls.DataOptions.AddDelete
         Me.dcPayables.MainDataGroup = "Payables"
-        Me.dcPayables.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.DeductionPayableKey
-        Me.dcPayables.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.DeductionAccountsPayable
-        Me.dcPayables.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.DeductionAccountsPayable
+        Me.dcPayables.PrimaryKeyName = NortaNix.SU.Fields.DeductionPayableKey
+        Me.dcPayables.ProcedureSearch = NortaNix.SU.Procedures.Search.DeductionAccountsPayable
+        Me.dcPayables.ProcedureSelect = NortaNix.SU.Procedures.Select.DeductionAccountsPayable
         Me.dcPayables.SuDataControl = Me.dcMainDataControl
         '
         'txtAmountDue
         '
-        Me.txtAmountDue.DataFieldName = JalnoRen.NortaNix.SU.Fields.AmountDue
-        Me.txtAmountDue.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.txtAmountDue.DataFieldName = NortaNix.SU.Fields.AmountDue
+        Me.txtAmountDue.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.txtAmountDue.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtAmountDue.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAmountDue.LabelText = "Amount Due"
@@ -931,8 +931,8 @@ Partial Class frmPrDeductions
         '
         Me.txtFundKey.AllowInvalidID = False
         Me.txtFundKey.CompositeKey = True
-        Me.txtFundKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.FundKey
-        Me.txtFundKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.txtFundKey.DataFieldName = NortaNix.SU.Fields.FundKey
+        Me.txtFundKey.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.txtFundKey.IDColumn = True
         Me.txtFundKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFundKey.LabelText = "Fund Number"
@@ -951,8 +951,8 @@ Partial Class frmPrDeductions
         '
         Me.txtCheckingAccountKey.AllowInvalidID = False
         Me.txtCheckingAccountKey.CompositeKey = True
-        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckingAccountKey
-        Me.txtCheckingAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.txtCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.CheckingAccountKey
+        Me.txtCheckingAccountKey.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.txtCheckingAccountKey.IDColumn = True
         Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckingAccountKey.LabelText = "Checking Account ID"
@@ -971,8 +971,8 @@ Partial Class frmPrDeductions
         '
         Me.txtDeductionKey.AllowInvalidID = False
         Me.txtDeductionKey.CompositeKey = True
-        Me.txtDeductionKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeductionKey
-        Me.txtDeductionKey.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.txtDeductionKey.DataFieldName = NortaNix.SU.Fields.DeductionKey
+        Me.txtDeductionKey.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.txtDeductionKey.IDColumn = True
         Me.txtDeductionKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDeductionKey.LabelText = "Deduction ID"
@@ -992,7 +992,7 @@ Partial Class frmPrDeductions
         'grdPayables
         '
         Me.grdPayables.AllowFiltering = True
-        Me.grdPayables.DataTableName = JalnoRen.NortaNix.SU.Tables.DeductionPayables
+        Me.grdPayables.DataTableName = NortaNix.SU.Tables.DeductionPayables
         Me.grdPayables.DataView = Nothing
         Me.grdPayables.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayables.Editable = JalnoRen.SasControls.GridEditOptions.Update
@@ -1001,7 +1001,7 @@ Partial Class frmPrDeductions
         Me.grdPayables.ImageList = Me.imgList
         Me.grdPayables.Location = New System.Drawing.Point(0, 0)
         Me.grdPayables.Name = "grdPayables"
-        Me.grdPayables.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.DeductionPayableKey
+        Me.grdPayables.PrimaryKeyFieldName = NortaNix.SU.Fields.DeductionPayableKey
         Me.grdPayables.Size = New System.Drawing.Size(1000, 468)
         Me.grdPayables.SuDataControl = Me.dcPayables
         Me.grdPayables.TabIndex = 0
@@ -1041,13 +1041,13 @@ Partial Class frmPrDeductions
         '
         Me.ClientSize = New System.Drawing.Size(1008, 732)
         Me.Controls.Add(Me.tcDeductions)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.DeductionDescription
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.DeductionID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.DeductionKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.DeductionDescription
+        Me.IdFieldName = NortaNix.SU.Fields.DeductionID
+        Me.KeyFieldName = NortaNix.SU.Fields.DeductionKey
         Me.Name = "frmPrDeductions"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.DeductionIdList
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Deductions
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Deductions
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.DeductionIdList
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Deductions
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Deductions
         Me.SearchCaption = "Deductions Search"
         Me.ShowPrintGrid = True
         Me.ShowSearchBar = True

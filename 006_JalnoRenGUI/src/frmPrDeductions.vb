@@ -1,8 +1,8 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinGrid
 
 <CLSCompliant(False)> Public Class frmPrDeductions

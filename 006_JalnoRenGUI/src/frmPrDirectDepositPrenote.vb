@@ -1,9 +1,9 @@
 Option Compare Text
 Option Explicit On
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports EVDEREL.EVDERELNumbers
+Imports NortaNix
 Imports System.IO
 
 ''' <summary>

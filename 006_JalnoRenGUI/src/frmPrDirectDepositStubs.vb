@@ -1,6 +1,6 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports NortaNix
+Imports EVDEREL.EVDERELNumbers
 
 ''' <summary>
 ''' Reuses the check-printing form for direct deposit stubs. Its check-number fields act as stub

@@ -47,7 +47,7 @@ Partial Class frmPrEmailDirectDeposit
         '
         'txtEndingEntityKey
         '
-        Me.txtEndingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckKey
+        Me.txtEndingEntityKey.DataFieldName = NortaNix.SU.Fields.CheckKey
         Me.txtEndingEntityKey.IgnoreComboLoad = True
         Me.txtEndingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingEntityKey.LabelText = "Ending Check Sort"
@@ -66,7 +66,7 @@ Partial Class frmPrEmailDirectDeposit
         '
         'txtStartingEntityKey
         '
-        Me.txtStartingEntityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckKey
+        Me.txtStartingEntityKey.DataFieldName = NortaNix.SU.Fields.CheckKey
         Me.txtStartingEntityKey.IgnoreComboLoad = True
         Me.txtStartingEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartingEntityKey.LabelText = "Starting Check Sort"
@@ -86,8 +86,8 @@ Partial Class frmPrEmailDirectDeposit
         '
         Me.txtCheckComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtCheckComment.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckMessage
-        Me.txtCheckComment.DataTableName = JalnoRen.NortaNix.SU.Tables.Checks
+        Me.txtCheckComment.DataFieldName = NortaNix.SU.Fields.CheckMessage
+        Me.txtCheckComment.DataTableName = NortaNix.SU.Tables.Checks
         Me.txtCheckComment.FieldSequence = CType(14, Short)
         Me.txtCheckComment.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCheckComment.LabelPosition = JalnoRen.SasControls.LabelPositions.ParentTop
@@ -110,8 +110,8 @@ Partial Class frmPrEmailDirectDeposit
         Me.txtDateSequence.AllowDecimals = False
         Me.txtDateSequence.AllowNegatives = False
         Me.txtDateSequence.AllowZeros = False
-        Me.txtDateSequence.DataFieldName = JalnoRen.NortaNix.SU.Fields.DateSequence
-        Me.txtDateSequence.DataTableName = JalnoRen.NortaNix.SU.Tables.Checks
+        Me.txtDateSequence.DataFieldName = NortaNix.SU.Fields.DateSequence
+        Me.txtDateSequence.DataTableName = NortaNix.SU.Tables.Checks
         Me.txtDateSequence.DefaultText = "1"
         Me.txtDateSequence.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtDateSequence.FieldSequence = CType(6, Short)
@@ -130,8 +130,8 @@ Partial Class frmPrEmailDirectDeposit
         '
         'txtBatchDescription
         '
-        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Batches
+        Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.Batches
         Me.txtBatchDescription.DefaultText = "Print Checks"
         Me.txtBatchDescription.IDColumn = True
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -152,7 +152,7 @@ Partial Class frmPrEmailDirectDeposit
         '
         'txtCheckingAccountKey
         '
-        Me.txtCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.CheckingAccountKey
+        Me.txtCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.CheckingAccountKey
         Me.txtCheckingAccountKey.FieldSequence = CType(11, Short)
         Me.txtCheckingAccountKey.IgnoreComboLoad = True
         Me.txtCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -172,14 +172,14 @@ Partial Class frmPrEmailDirectDeposit
         '
         'frmPrEmailDirectDeposit
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.PaymentsPayroll
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.PaymentsPayroll
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.BatchDescription
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.BatchKey
+        Me.IdFieldName = NortaNix.SU.Fields.BatchDescription
+        Me.KeyFieldName = NortaNix.SU.Fields.BatchKey
         Me.Name = "frmPrEmailDirectDeposit"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.spAppBatchesBatchTypeLkUpKey
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].spAppBatchesBySearch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.spAppBatchesBatchTypeLkUpKey
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].spAppBatchesBySearch
         Me.SearchAddIfEmpty = True
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False

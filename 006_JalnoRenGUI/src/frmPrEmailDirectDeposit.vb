@@ -5,8 +5,8 @@ Imports System.Data
 Imports JalnoRen
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinToolbars
 Imports System.Reflection.MethodBase

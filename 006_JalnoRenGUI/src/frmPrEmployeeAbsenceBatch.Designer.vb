@@ -39,11 +39,11 @@ Partial Class frmPrEmployeeAbsenceBatch
         '
         'frmPrEmployeeAbsenceBatch
         '
-        Me.BatchType = JalnoRen.SasBusinessClasses.NortaNix.SU.LookUpValues.BatchTypes.PyPrdEntryAbs
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.PyPrdEntryAbs
         Me.ClientSize = New System.Drawing.Size(579, 238)
         Me.Name = "frmPrEmployeeAbsenceBatch"
         Me.SearchCaption = "Employee Absence Batch Search"
-        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "PyPrdEntry"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", JalnoRen.SasBusinessClasses.NortaNix.SU.LookUpValues.BatchTypes.PyPrdEntry), New System.Data.SqlClient.SqlParameter("@Posted", False)}
+        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", "PyPrdEntry"), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", NortaNix.SU.LookUpValues.BatchTypes.PyPrdEntry), New System.Data.SqlClient.SqlParameter("@Posted", False)}
         Me.Text = "Employee Absence Batch"
         Me.panInner.ResumeLayout(False)
         CType(Me.chkRecurringEntries, System.ComponentModel.ISupportInitialize).EndInit()

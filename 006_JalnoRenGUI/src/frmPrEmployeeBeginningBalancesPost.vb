@@ -1,9 +1,9 @@
 #Region "Imports statements"
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 
 #End Region
 

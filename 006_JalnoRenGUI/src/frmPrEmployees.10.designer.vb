@@ -1,6 +1,6 @@
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinToolbars
 Imports FarPoint.Win.Spread
 
@@ -10,10 +10,10 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinStatusBar
 
-Imports JalnoRen.NortaNix.SU.Tables
-Imports JalnoRen.NortaNix.SU.Fields
-Imports JalnoRen.NortaNix.SU.Procedures
-Imports JalnoRen.NortaNix.SU.AdditionalSelectInfo
+Imports NortaNix.SU.Tables
+Imports NortaNix.SU.Fields
+Imports NortaNix.SU.Procedures
+Imports NortaNix.SU.AdditionalSelectInfo
 Imports System.Runtime.CompilerServices
 Imports System.ComponentModel
 

@@ -2,8 +2,8 @@ Option Compare Text
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Business.SasData
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses.GUI
-Imports SU = JalnoRen.NortaNix.SU
+Imports SasBaseClasses.GUI
+Imports SU = NortaNix.SU
 Partial Public Class frmPrEmployees
 	Inherits frmPrMaint
 

@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.GUI.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business
-Imports JalnoRen.GUI.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win

@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.GUI.PayrollUtilities
 Imports JalnoRen.Business

@@ -1,10 +1,10 @@
 Option Compare Text
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMisc
 Imports System.Windows.Forms
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasUIBaseClasses
 Imports JalnoRen.Interfaces
 Imports System.ComponentModel

@@ -1,8 +1,8 @@
 Option Compare Text
 #Region " using "
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix
+Imports NortaNix.SU
+Imports NortaNix
 Imports JalnoRen
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient

@@ -1,9 +1,9 @@
 Option Compare Text
 
-Imports JalnoRen.GUI.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Business
 Imports JalnoRen.Data
 Imports System.Data.SqlClient

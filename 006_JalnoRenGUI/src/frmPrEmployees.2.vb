@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Partial Public Class frmPrEmployees
     Inherits frmPrMaint
 

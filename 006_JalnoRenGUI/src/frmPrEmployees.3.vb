@@ -21,9 +21,9 @@ Partial Public Class frmPrEmployees
 		Dim Appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
 		Me.txtSuffixLkUpKey.TextBoxLocation = New System.Drawing.Point(50, 0)
 		Me.txtSuffixLkUpKey.txtEntryValue = CType(resources.GetObject("txtSuffixLkUpKey.txtEntryValue"), Object)
-		Me.txtPhoneNumber1.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.txtPhoneNumber1.DataFieldName = CType(1602, JalnoRen.NortaNix.SU.Fields)
-		Me.txtPhoneNumber1.DataTableName = CType(330, JalnoRen.NortaNix.SU.Tables)
+		Me.txtPhoneNumber1.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+		Me.txtPhoneNumber1.DataFieldName = CType(1602, NortaNix.SU.Fields)
+		Me.txtPhoneNumber1.DataTableName = CType(330, NortaNix.SU.Tables)
 		Me.txtPhoneNumber1.EditType = CType(10, JalnoRen.SasControls.EditTypes)
 		Me.txtPhoneNumber1.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtPhoneNumber1.LabelText = "Phone Number 1"
@@ -36,9 +36,9 @@ Partial Public Class frmPrEmployees
 		Me.txtPhoneNumber1.SuDataControl = Me.dcMainDataControl
 		Me.txtPhoneNumber1.TabIndex = 16
 		Me.txtPhoneNumber1.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtAddress1.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.txtAddress1.DataFieldName = CType(79, JalnoRen.NortaNix.SU.Fields)
-		Me.txtAddress1.DataTableName = CType(330, JalnoRen.NortaNix.SU.Tables)
+		Me.txtAddress1.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+		Me.txtAddress1.DataFieldName = CType(79, NortaNix.SU.Fields)
+		Me.txtAddress1.DataTableName = CType(330, NortaNix.SU.Tables)
 		Me.txtAddress1.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtAddress1.LabelText = "Address 1"
 		Me.txtAddress1.Location = New System.Drawing.Point(14, 140)
@@ -50,8 +50,8 @@ Partial Public Class frmPrEmployees
 		Me.txtAddress1.SuDataControl = Me.dcMainDataControl
 		Me.txtAddress1.TabIndex = 10
 		Me.txtAddress1.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtFirstName.DataFieldName = CType(994, JalnoRen.NortaNix.SU.Fields)
-		Me.txtFirstName.DataTableName = CType(341, JalnoRen.NortaNix.SU.Tables)
+		Me.txtFirstName.DataFieldName = CType(994, NortaNix.SU.Fields)
+		Me.txtFirstName.DataTableName = CType(341, NortaNix.SU.Tables)
 		Me.txtFirstName.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtFirstName.LabelText = "First Name"
 		Me.txtFirstName.Location = New System.Drawing.Point(14, 96)
@@ -63,9 +63,9 @@ Partial Public Class frmPrEmployees
 		Me.txtFirstName.SuDataControl = Me.dcMainDataControl
 		Me.txtFirstName.TabIndex = 7
 		Me.txtFirstName.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtState.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.txtState.DataFieldName = CType(2053, JalnoRen.NortaNix.SU.Fields)
-		Me.txtState.DataTableName = CType(330, JalnoRen.NortaNix.SU.Tables)
+		Me.txtState.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+		Me.txtState.DataFieldName = CType(2053, NortaNix.SU.Fields)
+		Me.txtState.DataTableName = CType(330, NortaNix.SU.Tables)
 		Me.txtState.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtState.LabelText = "State/Province"
 		Me.txtState.Location = New System.Drawing.Point(14, 206)
@@ -78,8 +78,8 @@ Partial Public Class frmPrEmployees
 		Me.txtState.TabIndex = 13
 		Me.txtState.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtState.txtEntryValue = CType(resources.GetObject("txtState.txtEntryValue"), Object)
-		Me.txtPrefix.DataFieldName = CType(1648, JalnoRen.NortaNix.SU.Fields)
-		Me.txtPrefix.DataTableName = CType(341, JalnoRen.NortaNix.SU.Tables)
+		Me.txtPrefix.DataFieldName = CType(1648, NortaNix.SU.Fields)
+		Me.txtPrefix.DataTableName = CType(341, NortaNix.SU.Tables)
 		Me.txtPrefix.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtPrefix.LabelText = "Prefix"
 		Me.txtPrefix.Location = New System.Drawing.Point(399, 74)
@@ -91,9 +91,9 @@ Partial Public Class frmPrEmployees
 		Me.txtPrefix.TabIndex = 5
 		Me.txtPrefix.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtPrefix.txtEntryValue = CType(resources.GetObject("txtPrefix.txtEntryValue"), Object)
-		Me.txtAddress2.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.txtAddress2.DataFieldName = CType(80, JalnoRen.NortaNix.SU.Fields)
-		Me.txtAddress2.DataTableName = CType(330, JalnoRen.NortaNix.SU.Tables)
+		Me.txtAddress2.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+		Me.txtAddress2.DataFieldName = CType(80, NortaNix.SU.Fields)
+		Me.txtAddress2.DataTableName = CType(330, NortaNix.SU.Tables)
 		Me.txtAddress2.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtAddress2.LabelText = "Address 2"
 		Me.txtAddress2.Location = New System.Drawing.Point(14, 162)
@@ -105,8 +105,8 @@ Partial Public Class frmPrEmployees
 		Me.txtAddress2.SuDataControl = Me.dcMainDataControl
 		Me.txtAddress2.TabIndex = 11
 		Me.txtAddress2.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtLastName.DataFieldName = CType(1239, JalnoRen.NortaNix.SU.Fields)
-		Me.txtLastName.DataTableName = CType(341, JalnoRen.NortaNix.SU.Tables)
+		Me.txtLastName.DataFieldName = CType(1239, NortaNix.SU.Fields)
+		Me.txtLastName.DataTableName = CType(341, NortaNix.SU.Tables)
 		Me.txtLastName.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtLastName.LabelText = "Last Name"
 		Me.txtLastName.Location = New System.Drawing.Point(14, 74)
@@ -119,9 +119,9 @@ Partial Public Class frmPrEmployees
 		Me.txtLastName.SuDataControl = Me.dcMainDataControl
 		Me.txtLastName.TabIndex = 4
 		Me.txtLastName.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtCity.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.txtCity.DataFieldName = CType(465, JalnoRen.NortaNix.SU.Fields)
-		Me.txtCity.DataTableName = CType(330, JalnoRen.NortaNix.SU.Tables)
+		Me.txtCity.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
+		Me.txtCity.DataFieldName = CType(465, NortaNix.SU.Fields)
+		Me.txtCity.DataTableName = CType(330, NortaNix.SU.Tables)
 		Me.txtCity.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCity.LabelText = "City"
 		Me.txtCity.Location = New System.Drawing.Point(14, 184)
@@ -133,8 +133,8 @@ Partial Public Class frmPrEmployees
 		Me.txtCity.SuDataControl = Me.dcMainDataControl
 		Me.txtCity.TabIndex = 12
 		Me.txtCity.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtMiddleName.DataFieldName = CType(1330, JalnoRen.NortaNix.SU.Fields)
-		Me.txtMiddleName.DataTableName = CType(341, JalnoRen.NortaNix.SU.Tables)
+		Me.txtMiddleName.DataFieldName = CType(1330, NortaNix.SU.Fields)
+		Me.txtMiddleName.DataTableName = CType(341, NortaNix.SU.Tables)
 		Me.txtMiddleName.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtMiddleName.LabelText = "Middle Name"
 		Me.txtMiddleName.Location = New System.Drawing.Point(399, 97)
@@ -146,8 +146,8 @@ Partial Public Class frmPrEmployees
 		Me.txtMiddleName.SuDataControl = Me.dcMainDataControl
 		Me.txtMiddleName.TabIndex = 8
 		Me.txtMiddleName.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtLegalBusinessName.DataFieldName = CType(1260, JalnoRen.NortaNix.SU.Fields)
-		Me.txtLegalBusinessName.DataTableName = CType(341, JalnoRen.NortaNix.SU.Tables)
+		Me.txtLegalBusinessName.DataFieldName = CType(1260, NortaNix.SU.Fields)
+		Me.txtLegalBusinessName.DataTableName = CType(341, NortaNix.SU.Tables)
 		Me.txtLegalBusinessName.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtLegalBusinessName.LabelText = "Legal Business Name"
 		Me.txtLegalBusinessName.Location = New System.Drawing.Point(14, 52)
@@ -160,12 +160,12 @@ Partial Public Class frmPrEmployees
 		Me.txtLegalBusinessName.SuDataControl = Me.dcMainDataControl
 		Me.txtLegalBusinessName.TabIndex = 3
 		Me.txtLegalBusinessName.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtComment.AdditionalSelectInfo = CType(1, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
+		Me.txtComment.AdditionalSelectInfo = CType(1, NortaNix.SU.AdditionalSelectInfo)
 		Me.txtComment.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
 					Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-		Me.txtComment.DataFieldName = CType(516, JalnoRen.NortaNix.SU.Fields)
-		Me.txtComment.DataTableName = CType(211, JalnoRen.NortaNix.SU.Tables)
+		Me.txtComment.DataFieldName = CType(516, NortaNix.SU.Fields)
+		Me.txtComment.DataTableName = CType(211, NortaNix.SU.Tables)
 		Me.txtComment.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtComment.LabelPosition = CType(4, JalnoRen.SasControls.LabelPositions)
 		Me.txtComment.LabelText = "Comments"
@@ -218,9 +218,9 @@ Partial Public Class frmPrEmployees
 		Me.splBenefits.TabIndex = 0
 		Me.splBenefits.TabStop = False
 		Me.grdBenefits.AddBlankLine = True
-		Me.grdBenefits.AdditionalSelectInfo = CType(2, JalnoRen.NortaNix.SU.AdditionalSelectInfo)
-		Me.grdBenefits.BatchKeyFieldName = CType(834, JalnoRen.NortaNix.SU.Fields)
-		Me.grdBenefits.DataTableName = CType(118, JalnoRen.NortaNix.SU.Tables)
+		Me.grdBenefits.AdditionalSelectInfo = CType(2, NortaNix.SU.AdditionalSelectInfo)
+		Me.grdBenefits.BatchKeyFieldName = CType(834, NortaNix.SU.Fields)
+		Me.grdBenefits.DataTableName = CType(118, NortaNix.SU.Tables)
 		Me.grdBenefits.DataView = Nothing
 		Me.grdBenefits.DeleteButton = True
 		Me.grdBenefits.DeleteExecute = False
@@ -228,16 +228,16 @@ Partial Public Class frmPrEmployees
 		Me.grdBenefits.ImageList = Me.imgList
 		Me.grdBenefits.Location = New System.Drawing.Point(0, 0)
 		Me.grdBenefits.Name = "grdBenefits"
-		Me.grdBenefits.NonDuplicableFieldName = CType(259, JalnoRen.NortaNix.SU.Fields)
+		Me.grdBenefits.NonDuplicableFieldName = CType(259, NortaNix.SU.Fields)
 		Me.grdBenefits.Size = New System.Drawing.Size(912, 256)
 		Me.grdBenefits.SuDataControl = Me.dcBenefits
 		Me.grdBenefits.TabIndex = 0
 		Me.grdBenefits.Text = "Benefits"
-		Me.dcBenefits.BatchKeyName = CType(834, JalnoRen.NortaNix.SU.Fields)
+		Me.dcBenefits.BatchKeyName = CType(834, NortaNix.SU.Fields)
 		Me.dcBenefits.DataGroup = "Benefits"
 		Me.dcBenefits.DataOption = CType(4, JalnoRen.SasControls.DataOptions)
 		Me.dcBenefits.MainDataGroup = "Benefits"
-		Me.dcBenefits.ProcedureSelect = CType(245, JalnoRen.NortaNix.SU.Procedures.Select)
+		Me.dcBenefits.ProcedureSelect = CType(245, NortaNix.SU.Procedures.Select)
 		Me.dcBenefits.ReloadOnSave = True
 		Me.dcBenefits.SuDataControl = Me.dcMainDataControl
 		Me.splBenefitsPayments.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
@@ -252,7 +252,7 @@ Partial Public Class frmPrEmployees
 		Me.splBenefitsPayments.TabIndex = 0
 		Me.splBenefitsPayments.TabStop = False
 		Me.grdBenefitPayments.AddBlankLine = True
-		Me.grdBenefitPayments.DataTableName = CType(152, JalnoRen.NortaNix.SU.Tables)
+		Me.grdBenefitPayments.DataTableName = CType(152, NortaNix.SU.Tables)
 		Me.grdBenefitPayments.DataView = Nothing
 		Me.grdBenefitPayments.DeleteButton = True
 		Me.grdBenefitPayments.Dock = System.Windows.Forms.DockStyle.Fill
@@ -264,7 +264,7 @@ Partial Public Class frmPrEmployees
 		Me.grdBenefitPayments.TabIndex = 0
 		Me.grdBenefitPayments.Text = "Benefit Payments"
 		Me.grdCobraPayments.AddBlankLine = True
-		Me.grdCobraPayments.DataTableName = CType(152, JalnoRen.NortaNix.SU.Tables)
+		Me.grdCobraPayments.DataTableName = CType(152, NortaNix.SU.Tables)
 		Me.grdCobraPayments.DataView = Nothing
 		Me.grdCobraPayments.DeleteButton = True
 		Me.grdCobraPayments.Dock = System.Windows.Forms.DockStyle.Fill
@@ -325,8 +325,8 @@ Partial Public Class frmPrEmployees
 		Me.splCertificateHeader.TabIndex = 0
 		Me.splCertificateHeader.TabStop = False
 		Me.txtCertState.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-		Me.txtCertState.DataFieldName = CType(2053, JalnoRen.NortaNix.SU.Fields)
-		Me.txtCertState.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtCertState.DataFieldName = CType(2053, NortaNix.SU.Fields)
+		Me.txtCertState.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtCertState.FieldSequence = CType(4, Short)
 		Me.txtCertState.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCertState.LabelText = "State"
@@ -342,13 +342,13 @@ Partial Public Class frmPrEmployees
 		Me.txtCertState.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtCertState.txtEntryValue = CType(resources.GetObject("txtCertState.txtEntryValue"), Object)
 		Me.txtCertState.ValidationMask = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
-		Me.dcCertificates.BatchKeyName = CType(834, JalnoRen.NortaNix.SU.Fields)
+		Me.dcCertificates.BatchKeyName = CType(834, NortaNix.SU.Fields)
 		Me.dcCertificates.DataGroup = "Certificates"
 		Me.dcCertificates.DataOption = CType(7, JalnoRen.SasControls.DataOptions)
 		Me.dcCertificates.MainDataGroup = "Certificates"
-		Me.dcCertificates.PrimaryKeyName = CType(399, JalnoRen.NortaNix.SU.Fields)
-		Me.dcCertificates.ProcedureSearch = CType(203, JalnoRen.NortaNix.SU.Procedures.Search)
-		Me.dcCertificates.ProcedureSelect = CType(257, JalnoRen.NortaNix.SU.Procedures.Select)
+		Me.dcCertificates.PrimaryKeyName = CType(399, NortaNix.SU.Fields)
+		Me.dcCertificates.ProcedureSearch = CType(203, NortaNix.SU.Procedures.Search)
+		Me.dcCertificates.ProcedureSelect = CType(257, NortaNix.SU.Procedures.Select)
 		Me.dcCertificates.SuDataControl = Me.dcMainDataControl
 		Me.panCertificates.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
 					Or System.Windows.Forms.AnchorStyles.Left) _
@@ -371,8 +371,8 @@ Partial Public Class frmPrEmployees
 		Me.panCertificates.Size = New System.Drawing.Size(464, 266)
 		Me.panCertificates.TabIndex = 1
 		Me.panCertificates.Visible = False
-		Me.txtRenewalDate.DataFieldName = CType(1811, JalnoRen.NortaNix.SU.Fields)
-		Me.txtRenewalDate.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtRenewalDate.DataFieldName = CType(1811, NortaNix.SU.Fields)
+		Me.txtRenewalDate.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtRenewalDate.FieldSequence = CType(10, Short)
 		Me.txtRenewalDate.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtRenewalDate.LabelText = "Renewal Date"
@@ -384,8 +384,8 @@ Partial Public Class frmPrEmployees
 		Me.txtRenewalDate.SuDataControl = Me.dcCertificates
 		Me.txtRenewalDate.TabIndex = 16
 		Me.txtRenewalDate.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtGradeLevelKey.DataFieldName = CType(1123, JalnoRen.NortaNix.SU.Fields)
-		Me.txtGradeLevelKey.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtGradeLevelKey.DataFieldName = CType(1123, NortaNix.SU.Fields)
+		Me.txtGradeLevelKey.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtGradeLevelKey.FieldSequence = CType(15, Short)
 		Me.txtGradeLevelKey.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtGradeLevelKey.LabelText = "Grade Level"
@@ -400,8 +400,8 @@ Partial Public Class frmPrEmployees
 		Me.txtGradeLevelKey.txtEntryValue = CType(resources.GetObject("txtGradeLevelKey.txtEntryValue"), Object)
 		Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
 		Me.chkPrimaryCertificate.Appearance = Appearance1
-		Me.chkPrimaryCertificate.DataFieldName = CType(1674, JalnoRen.NortaNix.SU.Fields)
-		Me.chkPrimaryCertificate.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.chkPrimaryCertificate.DataFieldName = CType(1674, NortaNix.SU.Fields)
+		Me.chkPrimaryCertificate.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.chkPrimaryCertificate.FieldSequence = CType(8, Short)
 		Me.chkPrimaryCertificate.InSystemDataChangeFunctions = False
 		Me.chkPrimaryCertificate.Location = New System.Drawing.Point(0, 66)
@@ -412,8 +412,8 @@ Partial Public Class frmPrEmployees
 		Me.chkPrimaryCertificate.Text = "Primary Certificate"
 		Me.txtRenewalRequirements.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.txtRenewalRequirements.DataFieldName = CType(1812, JalnoRen.NortaNix.SU.Fields)
-		Me.txtRenewalRequirements.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtRenewalRequirements.DataFieldName = CType(1812, NortaNix.SU.Fields)
+		Me.txtRenewalRequirements.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtRenewalRequirements.FieldSequence = CType(14, Short)
 		Me.txtRenewalRequirements.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtRenewalRequirements.LabelText = "Renewal Requirements"
@@ -430,8 +430,8 @@ Partial Public Class frmPrEmployees
 		Me.txtRenewalRequirements.TextScrollBars = System.Windows.Forms.ScrollBars.Vertical
 		Me.txtRestrictions.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.txtRestrictions.DataFieldName = CType(1871, JalnoRen.NortaNix.SU.Fields)
-		Me.txtRestrictions.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtRestrictions.DataFieldName = CType(1871, NortaNix.SU.Fields)
+		Me.txtRestrictions.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtRestrictions.FieldSequence = CType(13, Short)
 		Me.txtRestrictions.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtRestrictions.LabelText = "Restrictions"
@@ -446,8 +446,8 @@ Partial Public Class frmPrEmployees
 		Me.txtRestrictions.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtYearsValid.AllowComma = False
 		Me.txtYearsValid.AllowNegatives = False
-		Me.txtYearsValid.DataFieldName = CType(2423, JalnoRen.NortaNix.SU.Fields)
-		Me.txtYearsValid.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtYearsValid.DataFieldName = CType(2423, NortaNix.SU.Fields)
+		Me.txtYearsValid.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtYearsValid.EditType = CType(9, JalnoRen.SasControls.EditTypes)
 		Me.txtYearsValid.FieldSequence = CType(12, Short)
 		Me.txtYearsValid.LabelLocation = New System.Drawing.Point(0, 0)
@@ -461,8 +461,8 @@ Partial Public Class frmPrEmployees
 		Me.txtYearsValid.SuDataControl = Me.dcCertificates
 		Me.txtYearsValid.TabIndex = 7
 		Me.txtYearsValid.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtIssueDate.DataFieldName = CType(1215, JalnoRen.NortaNix.SU.Fields)
-		Me.txtIssueDate.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtIssueDate.DataFieldName = CType(1215, NortaNix.SU.Fields)
+		Me.txtIssueDate.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtIssueDate.FieldSequence = CType(9, Short)
 		Me.txtIssueDate.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtIssueDate.LabelText = "Issue Date"
@@ -474,8 +474,8 @@ Partial Public Class frmPrEmployees
 		Me.txtIssueDate.SuDataControl = Me.dcCertificates
 		Me.txtIssueDate.TabIndex = 5
 		Me.txtIssueDate.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtExpirationDate.DataFieldName = CType(948, JalnoRen.NortaNix.SU.Fields)
-		Me.txtExpirationDate.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtExpirationDate.DataFieldName = CType(948, NortaNix.SU.Fields)
+		Me.txtExpirationDate.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtExpirationDate.FieldSequence = CType(11, Short)
 		Me.txtExpirationDate.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtExpirationDate.LabelText = "Expiration Date"
@@ -488,8 +488,8 @@ Partial Public Class frmPrEmployees
 		Me.txtExpirationDate.SuDataControl = Me.dcCertificates
 		Me.txtExpirationDate.TabIndex = 6
 		Me.txtExpirationDate.TextBoxLocation = New System.Drawing.Point(115, 0)
-		Me.txtCertificateNumber.DataFieldName = CType(401, JalnoRen.NortaNix.SU.Fields)
-		Me.txtCertificateNumber.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtCertificateNumber.DataFieldName = CType(401, NortaNix.SU.Fields)
+		Me.txtCertificateNumber.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtCertificateNumber.FieldSequence = CType(5, Short)
 		Me.txtCertificateNumber.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCertificateNumber.LabelText = "Certificate Number"
@@ -505,8 +505,8 @@ Partial Public Class frmPrEmployees
 		Me.txtCertificateNumber.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtCertificateLevel.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.txtCertificateLevel.DataFieldName = CType(400, JalnoRen.NortaNix.SU.Fields)
-		Me.txtCertificateLevel.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtCertificateLevel.DataFieldName = CType(400, NortaNix.SU.Fields)
+		Me.txtCertificateLevel.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtCertificateLevel.FieldSequence = CType(7, Short)
 		Me.txtCertificateLevel.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCertificateLevel.LabelText = "Certificate Level"
@@ -521,8 +521,8 @@ Partial Public Class frmPrEmployees
 		Me.txtCertificateLevel.TextBoxLocation = New System.Drawing.Point(115, 0)
 		Me.txtCertificateTitle.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.txtCertificateTitle.DataFieldName = CType(403, JalnoRen.NortaNix.SU.Fields)
-		Me.txtCertificateTitle.DataTableName = CType(121, JalnoRen.NortaNix.SU.Tables)
+		Me.txtCertificateTitle.DataFieldName = CType(403, NortaNix.SU.Fields)
+		Me.txtCertificateTitle.DataTableName = CType(121, NortaNix.SU.Tables)
 		Me.txtCertificateTitle.FieldSequence = CType(6, Short)
 		Me.txtCertificateTitle.LabelLocation = New System.Drawing.Point(0, 0)
 		Me.txtCertificateTitle.LabelText = "Certificate Title"

@@ -2,7 +2,7 @@
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolBars

@@ -1,14 +1,14 @@
 Option Compare Text
 Option Strict On
 
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.UpdateInformation
 Imports System.Reflection
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 #Region " Class Information "
 ''' <summary>
@@ -16,7 +16,7 @@ Imports JalnoRen.NortaNix
 ''' </summary>
 #End Region
 Partial Public Class frmPrEmployees
-    Inherits JalnoRen.SasBaseClasses.frmPrMaint
+    Inherits SasBaseClasses.frmPrMaint
 
     Protected WithEvents tsIllinoisEIS As System.Windows.Forms.ToolStrip
     Protected WithEvents tsbIllinoisEISCopyToPayCodes As System.Windows.Forms.ToolStripButton

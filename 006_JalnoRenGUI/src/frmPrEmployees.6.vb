@@ -7,10 +7,10 @@ Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen
 Imports JalnoRen.SasControls
-Imports JalnoRen.SU
+Imports NortaNix.SU
 Imports JalnoRen.SUConstants
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.EVDERELControls
 
 Partial Public Class frmPrEmployees

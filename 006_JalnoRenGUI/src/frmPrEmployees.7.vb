@@ -10,7 +10,7 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports NortaNix
 Imports EVDEREL
 Imports JalnoRen
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
 

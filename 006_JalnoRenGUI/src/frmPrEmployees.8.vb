@@ -6,7 +6,7 @@ Imports JalnoRen.SasControls
 Imports SU = NortaNix.SU
 Imports JalnoRen.Interfaces
 Imports Infragistics.Win.UltraWinTabControl
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data
 Imports System.Data.SqlClient
 Imports Infragistics.Win

@@ -679,15 +679,15 @@ Partial Class frmPrEmployees
     'grdExpenseAccounts
     '
     Me.grdExpenseAccounts.AddBlankLine = True
-    Me.grdExpenseAccounts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.None
-    Me.grdExpenseAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.EmployeeWageExpenseAccounts
+    Me.grdExpenseAccounts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.None
+    Me.grdExpenseAccounts.DataTableName = NortaNix.SU.Tables.EmployeeWageExpenseAccounts
     Me.grdExpenseAccounts.DataView = Nothing
     Me.grdExpenseAccounts.DeleteButton = True
     Me.grdExpenseAccounts.Dock = System.Windows.Forms.DockStyle.Fill
     Me.grdExpenseAccounts.ImageList = Me.imgList
     Me.grdExpenseAccounts.Location = New System.Drawing.Point(0, 0)
     Me.grdExpenseAccounts.Name = "grdExpenseAccounts"
-    Me.grdExpenseAccounts.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.WageEmployeeExpenseKey
+    Me.grdExpenseAccounts.PrimaryKeyFieldName = NortaNix.SU.Fields.WageEmployeeExpenseKey
     Me.grdExpenseAccounts.Size = New System.Drawing.Size(345, 277)
     Me.grdExpenseAccounts.SortColumns = CType(0, Byte)
     Me.grdExpenseAccounts.SuDataControl = Me.dcWages
@@ -696,13 +696,13 @@ Partial Class frmPrEmployees
     '
     'dcWages
     '
-    Me.dcWages.BatchKeyName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+    Me.dcWages.BatchKeyName = NortaNix.SU.Fields.EmployeeKey
     Me.dcWages.DataGroup = "Wages"
     Me.dcWages.DataOption = CType(7, JalnoRen.SasControls.DataOptions)
     Me.dcWages.MainDataGroup = "Wages"
-    Me.dcWages.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.WageEmployeeKey
-    Me.dcWages.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.pov_EmployeeWages
-    Me.dcWages.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Pr_WagesSel
+    Me.dcWages.PrimaryKeyName = NortaNix.SU.Fields.WageEmployeeKey
+    Me.dcWages.ProcedureSearch = NortaNix.SU.Procedures.Search.pov_EmployeeWages
+    Me.dcWages.ProcedureSelect = NortaNix.SU.Procedures.Select.Pr_WagesSel
     Me.dcWages.ReloadOnSave = True
     Me.dcWages.SuDataControl = Me.dcMainDataControl
     '
@@ -727,8 +727,8 @@ Partial Class frmPrEmployees
     '
     'txtTotalExpensed
     '
-    Me.txtTotalExpensed.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrepaidExpenseRemaining
-    Me.txtTotalExpensed.DataTableName = JalnoRen.NortaNix.SU.Tables.WageEmployeeExpenseAccounts
+    Me.txtTotalExpensed.DataFieldName = NortaNix.SU.Fields.PrepaidExpenseRemaining
+    Me.txtTotalExpensed.DataTableName = NortaNix.SU.Tables.WageEmployeeExpenseAccounts
     Me.txtTotalExpensed.EditType = JalnoRen.SasControls.EditTypes.DollarEdit
     Me.txtTotalExpensed.FieldSequence = CType(14, Short)
     Me.txtTotalExpensed.LabelLocation = New System.Drawing.Point(0, 0)
@@ -745,8 +745,8 @@ Partial Class frmPrEmployees
     '
     'txtRemainingExpense
     '
-    Me.txtRemainingExpense.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrepaidExpenseAmount
-    Me.txtRemainingExpense.DataTableName = JalnoRen.NortaNix.SU.Tables.WageEmployeeExpenseAccounts
+    Me.txtRemainingExpense.DataFieldName = NortaNix.SU.Fields.PrepaidExpenseAmount
+    Me.txtRemainingExpense.DataTableName = NortaNix.SU.Tables.WageEmployeeExpenseAccounts
     Me.txtRemainingExpense.EditType = JalnoRen.SasControls.EditTypes.DollarEdit
     Me.txtRemainingExpense.FieldSequence = CType(14, Short)
     Me.txtRemainingExpense.LabelLocation = New System.Drawing.Point(0, 0)
@@ -767,8 +767,8 @@ Partial Class frmPrEmployees
     Appearance1.TextHAlignAsString = "Left"
     Appearance1.TextVAlignAsString = "Middle"
     Me.chkWagesExpensed.Appearance = Appearance1
-    Me.chkWagesExpensed.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrepaidExpense
-    Me.chkWagesExpensed.DataTableName = JalnoRen.NortaNix.SU.Tables.WageEmployeeExpenseAccounts
+    Me.chkWagesExpensed.DataFieldName = NortaNix.SU.Fields.PrepaidExpense
+    Me.chkWagesExpensed.DataTableName = NortaNix.SU.Tables.WageEmployeeExpenseAccounts
     Me.chkWagesExpensed.InSystemDataChangeFunctions = False
     Me.chkWagesExpensed.Location = New System.Drawing.Point(20, 13)
     Me.chkWagesExpensed.Name = "chkWagesExpensed"

@@ -86,7 +86,7 @@ Partial Class frmPrIaBEDS
         '
         Me.dcMainDataControl.DataGroup = "Generate"
         Me.dcMainDataControl.MainDataGroup = "Generate"
-        Me.dcMainDataControl.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.PRIA_BEDS_BatchKey
+        Me.dcMainDataControl.PrimaryKeyName = NortaNix.SU.Fields.PRIA_BEDS_BatchKey
         Me.dcMainDataControl.ReloadOnSave = True
         '
         'tpReportOptions
@@ -117,8 +117,8 @@ Partial Class frmPrIaBEDS
         '
         'txtGenerateOption
         '
-        Me.txtGenerateOption.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_BEDS_GenerateOption
-        Me.txtGenerateOption.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtGenerateOption.DataFieldName = NortaNix.SU.Fields.PRIA_BEDS_GenerateOption
+        Me.txtGenerateOption.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtGenerateOption.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtGenerateOption.LabelText = "Generate Option"
         Me.txtGenerateOption.Location = New System.Drawing.Point(11, 60)
@@ -135,8 +135,8 @@ Partial Class frmPrIaBEDS
         '
         'txtDaysDefault
         '
-        Me.txtDaysDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_ContractDaysDefaultValue
-        Me.txtDaysDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtDaysDefault.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_ContractDaysDefaultValue
+        Me.txtDaysDefault.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtDaysDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDaysDefault.LabelText = "Default Value"
         Me.txtDaysDefault.Location = New System.Drawing.Point(357, 156)
@@ -153,8 +153,8 @@ Partial Class frmPrIaBEDS
         '
         'txtDaysPers
         '
-        Me.txtDaysPers.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_OptionBPersonnelField
-        Me.txtDaysPers.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtDaysPers.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_OptionBPersonnelField
+        Me.txtDaysPers.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtDaysPers.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDaysPers.LabelText = "Contract Days/ Work Days"
         Me.txtDaysPers.Location = New System.Drawing.Point(11, 156)
@@ -173,8 +173,8 @@ Partial Class frmPrIaBEDS
         '
         'txtHighestDegreePers
         '
-        Me.txtHighestDegreePers.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_OptionAPersonnelField
-        Me.txtHighestDegreePers.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtHighestDegreePers.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_OptionAPersonnelField
+        Me.txtHighestDegreePers.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtHighestDegreePers.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtHighestDegreePers.LabelText = "Highest Degree"
         Me.txtHighestDegreePers.Location = New System.Drawing.Point(11, 132)
@@ -194,8 +194,8 @@ Partial Class frmPrIaBEDS
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHrHigestDegree.Appearance = Appearance1
         Me.chkHrHigestDegree.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkHrHigestDegree.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_OptionAHumanResourcesFlag
-        Me.chkHrHigestDegree.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.chkHrHigestDegree.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_OptionAHumanResourcesFlag
+        Me.chkHrHigestDegree.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.chkHrHigestDegree.Location = New System.Drawing.Point(357, 132)
         Me.chkHrHigestDegree.Name = "chkHrHigestDegree"
         Me.chkHrHigestDegree.OverrideHelpTopic = "CSH-IA_BEDS_Report_Use_Human_Resources_Field_for_Highest_Degree.htm"
@@ -206,8 +206,8 @@ Partial Class frmPrIaBEDS
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYear
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.FiscalYear
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(11, 14)
@@ -225,8 +225,8 @@ Partial Class frmPrIaBEDS
         '
         'txtSystemKey
         '
-        Me.txtSystemKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_BEDS_SystemKey
-        Me.txtSystemKey.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtSystemKey.DataFieldName = NortaNix.SU.Fields.PRIA_BEDS_SystemKey
+        Me.txtSystemKey.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtSystemKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtSystemKey.LabelText = "System Key"
         Me.txtSystemKey.Location = New System.Drawing.Point(11, 38)
@@ -246,8 +246,8 @@ Partial Class frmPrIaBEDS
         Appearance2.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHrFolder.Appearance = Appearance2
         Me.chkHrFolder.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkHrFolder.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_FolderHumanResourcesFlag
-        Me.chkHrFolder.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.chkHrFolder.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_FolderHumanResourcesFlag
+        Me.chkHrFolder.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.chkHrFolder.Location = New System.Drawing.Point(357, 108)
         Me.chkHrFolder.Name = "chkHrFolder"
         Me.chkHrFolder.OverrideHelpTopic = "CSH-IA_BEDS_Report_Use_Human_Resources_Field_for_Folder.htm"
@@ -258,8 +258,8 @@ Partial Class frmPrIaBEDS
         '
         'txtFolderPers
         '
-        Me.txtFolderPers.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_FolderPersonnelField
-        Me.txtFolderPers.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtFolderPers.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_FolderPersonnelField
+        Me.txtFolderPers.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtFolderPers.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFolderPers.LabelText = "Folder"
         Me.txtFolderPers.Location = New System.Drawing.Point(11, 108)
@@ -276,8 +276,8 @@ Partial Class frmPrIaBEDS
         '
         'txtPrimarySchoolDefault
         '
-        Me.txtPrimarySchoolDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_PrimarySchoolDefaultValue
-        Me.txtPrimarySchoolDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtPrimarySchoolDefault.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_PrimarySchoolDefaultValue
+        Me.txtPrimarySchoolDefault.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtPrimarySchoolDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPrimarySchoolDefault.LabelText = "Default Value"
         Me.txtPrimarySchoolDefault.Location = New System.Drawing.Point(357, 84)
@@ -294,8 +294,8 @@ Partial Class frmPrIaBEDS
         '
         'txtPrimarySchoolPers
         '
-        Me.txtPrimarySchoolPers.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_GEN_OptionBHumanResourcesField
-        Me.txtPrimarySchoolPers.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_BEDS
+        Me.txtPrimarySchoolPers.DataFieldName = NortaNix.SU.Fields.PRIA_GEN_OptionBHumanResourcesField
+        Me.txtPrimarySchoolPers.DataTableName = NortaNix.SU.Tables.IA_BEDS
         Me.txtPrimarySchoolPers.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPrimarySchoolPers.LabelText = "Primary School"
         Me.txtPrimarySchoolPers.Location = New System.Drawing.Point(11, 84)
@@ -357,12 +357,12 @@ Partial Class frmPrIaBEDS
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DistinctValues
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DistinctValues
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.TR_PayrollGroup
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.TR_PayrollGroup
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.EditSort
@@ -387,9 +387,9 @@ Partial Class frmPrIaBEDS
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DistinctValues
+        Me.grdDeducts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DistinctValues
         Me.grdDeducts.AllowFiltering = True
-        Me.grdDeducts.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_Deductions
+        Me.grdDeducts.DataTableName = NortaNix.SU.Tables.PR_Deductions
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.AllowUserPinning = True
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -412,9 +412,9 @@ Partial Class frmPrIaBEDS
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.DistinctValues
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.DistinctValues
         Me.grdPayCodes.AllowFiltering = True
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.TR_PayrollBenefitCode
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.TR_PayrollBenefitCode
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.DoValidate = False
@@ -446,7 +446,7 @@ Partial Class frmPrIaBEDS
         '
         'txtFieldID
         '
-        Me.txtFieldID.DataFieldName = JalnoRen.NortaNix.SU.Fields.FieldID
+        Me.txtFieldID.DataFieldName = NortaNix.SU.Fields.FieldID
         Me.txtFieldID.IgnoreAddNew = True
         Me.txtFieldID.IgnoreEdit = True
         Me.txtFieldID.IgnoreSave = True
@@ -477,14 +477,14 @@ Partial Class frmPrIaBEDS
         Me.grdPermittedValues.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPermittedValues.DataTableName = JalnoRen.NortaNix.SU.Tables.Translations
+        Me.grdPermittedValues.DataTableName = NortaNix.SU.Tables.Translations
         Me.grdPermittedValues.DataView = Nothing
         Me.grdPermittedValues.DeleteButton = True
         Me.grdPermittedValues.AllowUserPinning = True
         Me.grdPermittedValues.ImageList = Me.imgList
         Me.grdPermittedValues.Location = New System.Drawing.Point(3, 72)
         Me.grdPermittedValues.Name = "grdPermittedValues"
-        Me.grdPermittedValues.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.ValueID
+        Me.grdPermittedValues.NonDuplicableFieldName = NortaNix.SU.Fields.ValueID
         Me.grdPermittedValues.Size = New System.Drawing.Size(850, 476)
         Me.grdPermittedValues.SortColumns = 2
         Me.grdPermittedValues.SuDataControl = Me.dcPermittedValues
@@ -501,7 +501,7 @@ Partial Class frmPrIaBEDS
         'grdEdit
         '
         Me.grdEdit.AddBlankLine = True
-        Me.grdEdit.DataTableName = JalnoRen.NortaNix.SU.Tables.IA_Bedsro
+        Me.grdEdit.DataTableName = NortaNix.SU.Tables.IA_Bedsro
         Me.grdEdit.DataView = Nothing
         Me.grdEdit.DeleteButton = True
         Me.grdEdit.AllowUserPinning = True
@@ -509,7 +509,7 @@ Partial Class frmPrIaBEDS
         Me.grdEdit.ImageList = Me.imgList
         Me.grdEdit.Location = New System.Drawing.Point(0, 0)
         Me.grdEdit.Name = "grdEdit"
-        Me.grdEdit.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.BuildingKey
+        Me.grdEdit.NonDuplicableFieldName = NortaNix.SU.Fields.BuildingKey
         Me.grdEdit.Size = New System.Drawing.Size(856, 551)
         Me.grdEdit.SortColumns = 1
         Me.grdEdit.SuDataControl = Me.dcEdit
@@ -521,7 +521,7 @@ Partial Class frmPrIaBEDS
         Me.dcEdit.DataGroup = "Edit"
         Me.dcEdit.DataOption = JalnoRen.SasControls.DataOptions.GetData
         Me.dcEdit.MainDataGroup = "Edit"
-        Me.dcEdit.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.IA_Bedsro
+        Me.dcEdit.ProcedureSelect = NortaNix.SU.Procedures.Select.IA_Bedsro
         Me.dcEdit.SuDataControl = Me.dcMainDataControl
         '
         'tcBeds
@@ -570,9 +570,9 @@ Partial Class frmPrIaBEDS
         '
         Me.ClientSize = New System.Drawing.Size(860, 647)
         Me.Controls.Add(Me.tcBeds)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PRIA_BEDS_BatchKey
+        Me.KeyFieldName = NortaNix.SU.Fields.PRIA_BEDS_BatchKey
         Me.Name = "frmPrIaBEDS"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.IaBEDS
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.IaBEDS
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcBeds

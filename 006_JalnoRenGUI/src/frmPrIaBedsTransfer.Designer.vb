@@ -51,8 +51,8 @@ Partial Class frmPrIaBedsTransfer
         '
         'txtYearsOfService
         '
-        Me.txtYearsOfService.DataFieldName = JalnoRen.NortaNix.SU.Fields.YearsOfService_2197
-        Me.txtYearsOfService.DataTableName = JalnoRen.NortaNix.SU.Tables.Persons_001
+        Me.txtYearsOfService.DataFieldName = NortaNix.SU.Fields.YearsOfService_2197
+        Me.txtYearsOfService.DataTableName = NortaNix.SU.Tables.Persons_001
         Me.txtYearsOfService.Editable = False
         Me.txtYearsOfService.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtYearsOfService.LabelText = "Years of Service"

@@ -1,7 +1,7 @@
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Partial Class frmPrInquiry
     Inherits frmPrMaint
 
@@ -70,20 +70,20 @@ Partial Class frmPrInquiry
         '
         'grdChecks
         '
-        Me.grdChecks.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.Empty
+        Me.grdChecks.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.Empty
         Me.grdChecks.AllowFiltering = True
         Me.grdChecks.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdChecks.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdChecks.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PrHeader
+        Me.grdChecks.DataTableName = Global.NortaNix.SU.Tables.PrHeader
         Me.grdChecks.DataView = Nothing
         Me.grdChecks.Editable = JalnoRen.SasControls.GridEditOptions.NoEdit
         Me.grdChecks.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.MultiRowSelect
         Me.grdChecks.ImageList = Me.imgList
         Me.grdChecks.Location = New System.Drawing.Point(0, 55)
         Me.grdChecks.Name = "grdChecks"
-        Me.grdChecks.PrimaryKeyFieldName = Global.JalnoRen.NortaNix.SU.Fields.dPrHeaderId
+        Me.grdChecks.PrimaryKeyFieldName = Global.NortaNix.SU.Fields.dPrHeaderId
         Me.grdChecks.Size = New System.Drawing.Size(782, 190)
         Me.grdChecks.SortColumns = JalnoRen.SasControls.GridSortColumns.NONE
         Me.grdChecks.SuDataControl = Me.dcMainDataControl
@@ -93,7 +93,7 @@ Partial Class frmPrInquiry
         'txtEntityKey
         '
         Me.txtEntityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEntityKey.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.sEntityKey
+        Me.txtEntityKey.DataFieldName = Global.NortaNix.SU.Fields.sEntityKey
         Me.txtEntityKey.EditType = JalnoRen.SasControls.EditTypes.IS_ID_CONTROL
         Me.txtEntityKey.IDColumn = True
         Me.txtEntityKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -152,7 +152,7 @@ Partial Class frmPrInquiry
         '
         'grdEmployeeWages
         '
-        Me.grdEmployeeWages.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PrDetailEx
+        Me.grdEmployeeWages.DataTableName = Global.NortaNix.SU.Tables.PrDetailEx
         Me.grdEmployeeWages.DataView = Nothing
         Me.grdEmployeeWages.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmployeeWages.Editable = JalnoRen.SasControls.GridEditOptions.EditableGrid
@@ -168,7 +168,7 @@ Partial Class frmPrInquiry
         '
         'grdEmployeeDeductions
         '
-        Me.grdEmployeeDeductions.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PrDetail
+        Me.grdEmployeeDeductions.DataTableName = Global.NortaNix.SU.Tables.PrDetail
         Me.grdEmployeeDeductions.DataView = Nothing
         Me.grdEmployeeDeductions.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmployeeDeductions.Editable = JalnoRen.SasControls.GridEditOptions.EditableGrid
@@ -184,7 +184,7 @@ Partial Class frmPrInquiry
         '
         'grdPayeeDetail
         '
-        Me.grdPayeeDetail.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PrDetailEx
+        Me.grdPayeeDetail.DataTableName = Global.NortaNix.SU.Tables.PrDetailEx
         Me.grdPayeeDetail.DataView = Nothing
         Me.grdPayeeDetail.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayeeDetail.Editable = JalnoRen.SasControls.GridEditOptions.EditableGrid
@@ -202,13 +202,13 @@ Partial Class frmPrInquiry
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.splMain)
-        Me.FormType = Global.JalnoRen.NortaNix.SU.FormTypes.PR_INQUIRY
-        Me.IdFieldName = Global.JalnoRen.NortaNix.SU.Fields.sPayee
-        Me.KeyFieldName = Global.JalnoRen.NortaNix.SU.Fields.sEntityKey
+        Me.FormType = Global.NortaNix.SU.FormTypes.PR_INQUIRY
+        Me.IdFieldName = Global.NortaNix.SU.Fields.sPayee
+        Me.KeyFieldName = Global.NortaNix.SU.Fields.sEntityKey
         Me.Name = "frmPrInquiry"
-        Me.ProcedureComboSearch = Global.JalnoRen.NortaNix.SU.Procedures.Search.None_PrPayeeIdComboKey
-        Me.ProcedureSearch = Global.JalnoRen.NortaNix.SU.Procedures.Search.None_PrPayeeIdSearchKey
-        Me.ProcedureSelect = Global.JalnoRen.NortaNix.SU.Procedures.[Select].None_PrHeaderDetailExSelect
+        Me.ProcedureComboSearch = Global.NortaNix.SU.Procedures.Search.None_PrPayeeIdComboKey
+        Me.ProcedureSearch = Global.NortaNix.SU.Procedures.Search.None_PrPayeeIdSearchKey
+        Me.ProcedureSelect = Global.NortaNix.SU.Procedures.[Select].None_PrHeaderDetailExSelect
         Me.SearchButtonAdd = False
         Me.SearchButtonEdit = False
         Me.SearchCaption = "Employee/Payee ID Search"

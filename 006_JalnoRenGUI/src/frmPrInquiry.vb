@@ -1,5 +1,5 @@
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports NortaNix.SU
+Imports EVDEREL.EVDERELNumbers
 Imports System.Reflection.MethodBase
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business

@@ -157,8 +157,8 @@ Partial Class frmPrIxraTro
         '
         'txtIEIN
         '
-        Me.txtIEIN.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PayrollIEIN
-        Me.txtIEIN.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtIEIN.DataFieldName = Global.NortaNix.SU.Fields.PayrollIEIN
+        Me.txtIEIN.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.txtIEIN.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtIEIN.LabelText = "IEIN"
         Me.txtIEIN.Location = New System.Drawing.Point(26, 137)
@@ -188,9 +188,9 @@ Partial Class frmPrIxraTro
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtFiscalYearEnd.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.FiscalYearEnd
-        Me.txtFiscalYearEnd.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtFiscalYearEnd.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtFiscalYearEnd.DataFieldName = Global.NortaNix.SU.Fields.FiscalYearEnd
+        Me.txtFiscalYearEnd.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(14, 19)
@@ -221,9 +221,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate4
         '
-        Me.txtDate4.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate4.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DateLastDataProcessStarted
-        Me.txtDate4.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate4.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate4.DataFieldName = Global.NortaNix.SU.Fields.DateLastDataProcessStarted
+        Me.txtDate4.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate4.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Never
         Me.txtDate4.Editable = False
         Me.txtDate4.LabelLocation = New System.Drawing.Point(0, 0)
@@ -241,9 +241,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate3
         '
-        Me.txtDate3.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate3.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DateLastSalaryPositionProcessStarted
-        Me.txtDate3.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate3.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate3.DataFieldName = Global.NortaNix.SU.Fields.DateLastSalaryPositionProcessStarted
+        Me.txtDate3.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate3.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Never
         Me.txtDate3.Editable = False
         Me.txtDate3.LabelLocation = New System.Drawing.Point(0, 0)
@@ -261,9 +261,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate2
         '
-        Me.txtDate2.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate2.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DateLastDataUpdate
-        Me.txtDate2.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate2.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate2.DataFieldName = Global.NortaNix.SU.Fields.DateLastDataUpdate
+        Me.txtDate2.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate2.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Never
         Me.txtDate2.Editable = False
         Me.txtDate2.LabelLocation = New System.Drawing.Point(0, 0)
@@ -280,9 +280,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate1
         '
-        Me.txtDate1.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate1.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.DateLastDataEntry
-        Me.txtDate1.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate1.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate1.DataFieldName = Global.NortaNix.SU.Fields.DateLastDataEntry
+        Me.txtDate1.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate1.DropDownButtonDisplayStyle = Infragistics.Win.ButtonDisplayStyle.Never
         Me.txtDate1.Editable = False
         Me.txtDate1.LabelLocation = New System.Drawing.Point(0, 0)
@@ -299,9 +299,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate7
         '
-        Me.txtDate7.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate7.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PositionEndDateSummerNight
-        Me.txtDate7.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate7.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate7.DataFieldName = Global.NortaNix.SU.Fields.PositionEndDateSummerNight
+        Me.txtDate7.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate7.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDate7.LabelText = "Position End Date for Summer/Night School"
         Me.txtDate7.Location = New System.Drawing.Point(14, 89)
@@ -315,9 +315,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate5
         '
-        Me.txtDate5.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate5.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.StartDate
-        Me.txtDate5.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate5.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate5.DataFieldName = Global.NortaNix.SU.Fields.StartDate
+        Me.txtDate5.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate5.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDate5.LabelText = "Position Start Date"
         Me.txtDate5.Location = New System.Drawing.Point(14, 43)
@@ -331,9 +331,9 @@ Partial Class frmPrIxraTro
         '
         'txtDate6
         '
-        Me.txtDate6.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
-        Me.txtDate6.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.PositionEndDateRegular
-        Me.txtDate6.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollReportsIEIS
+        Me.txtDate6.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.txtDate6.DataFieldName = Global.NortaNix.SU.Fields.PositionEndDateRegular
+        Me.txtDate6.DataTableName = Global.NortaNix.SU.Tables.PayrollReportsIEIS
         Me.txtDate6.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDate6.LabelText = "Position End Date for Regular"
         Me.txtDate6.Location = New System.Drawing.Point(14, 66)
@@ -347,8 +347,8 @@ Partial Class frmPrIxraTro
         '
         'txtGenerateOption
         '
-        Me.txtGenerateOption.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.IXRATROGenerateOption
-        Me.txtGenerateOption.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtGenerateOption.DataFieldName = Global.NortaNix.SU.Fields.IXRATROGenerateOption
+        Me.txtGenerateOption.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.txtGenerateOption.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtGenerateOption.LabelText = "Generate Option"
         Me.txtGenerateOption.Location = New System.Drawing.Point(26, 65)
@@ -365,8 +365,8 @@ Partial Class frmPrIxraTro
         '
         'txtEmployerRCDTS
         '
-        Me.txtEmployerRCDTS.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.EmplBrndid
-        Me.txtEmployerRCDTS.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtEmployerRCDTS.DataFieldName = Global.NortaNix.SU.Fields.EmplBrndid
+        Me.txtEmployerRCDTS.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.txtEmployerRCDTS.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerRCDTS.LabelText = "Employer RCDTS"
         Me.txtEmployerRCDTS.Location = New System.Drawing.Point(26, 43)
@@ -386,8 +386,8 @@ Partial Class frmPrIxraTro
         '
         Appearance8.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHide.Appearance = Appearance8
-        Me.chkHide.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.HidePayFields
-        Me.chkHide.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.chkHide.DataFieldName = Global.NortaNix.SU.Fields.HidePayFields
+        Me.chkHide.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.chkHide.InSystemDataChangeFunctions = False
         Me.chkHide.Location = New System.Drawing.Point(26, 19)
         Me.chkHide.Name = "chkHide"
@@ -398,8 +398,8 @@ Partial Class frmPrIxraTro
         '
         'txtEmploymentEndReason
         '
-        Me.txtEmploymentEndReason.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.EmploymentEndReason
-        Me.txtEmploymentEndReason.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtEmploymentEndReason.DataFieldName = Global.NortaNix.SU.Fields.EmploymentEndReason
+        Me.txtEmploymentEndReason.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.txtEmploymentEndReason.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmploymentEndReason.LabelText = "Employment End Reason"
         Me.txtEmploymentEndReason.Location = New System.Drawing.Point(26, 113)
@@ -416,8 +416,8 @@ Partial Class frmPrIxraTro
         '
         'txtRetiredEmployee
         '
-        Me.txtRetiredEmployee.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.RetiredEmployeeYN
-        Me.txtRetiredEmployee.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtRetiredEmployee.DataFieldName = Global.NortaNix.SU.Fields.RetiredEmployeeYN
+        Me.txtRetiredEmployee.DataTableName = Global.NortaNix.SU.Tables.Payroll
         Me.txtRetiredEmployee.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRetiredEmployee.LabelText = "Retired Employee"
         Me.txtRetiredEmployee.Location = New System.Drawing.Point(26, 89)
@@ -479,12 +479,12 @@ Partial Class frmPrIxraTro
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdPayGroups.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayGroups
+        Me.grdPayGroups.DataTableName = Global.NortaNix.SU.Tables.PayGroups
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.Selection
@@ -509,10 +509,10 @@ Partial Class frmPrIxraTro
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdDeducts.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdDeducts.AllowFiltering = True
         Me.grdDeducts.AllowUserPinning = True
-        Me.grdDeducts.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollDeductions
+        Me.grdDeducts.DataTableName = Global.NortaNix.SU.Tables.PayrollDeductions
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDeducts.DoValidate = False
@@ -534,9 +534,9 @@ Partial Class frmPrIxraTro
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdPayCodes.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdPayCodes.AllowFiltering = True
-        Me.grdPayCodes.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayCodes
+        Me.grdPayCodes.DataTableName = Global.NortaNix.SU.Tables.PayCodes
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.DoValidate = False
@@ -558,9 +558,9 @@ Partial Class frmPrIxraTro
         '
         'grdLeaves
         '
-        Me.grdLeaves.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdLeaves.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdLeaves.AllowFiltering = True
-        Me.grdLeaves.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollLeaves
+        Me.grdLeaves.DataTableName = Global.NortaNix.SU.Tables.PayrollLeaves
         Me.grdLeaves.DataView = Nothing
         Me.grdLeaves.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdLeaves.DoValidate = False
@@ -582,9 +582,9 @@ Partial Class frmPrIxraTro
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdTaxes.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdTaxes.AllowFiltering = True
-        Me.grdTaxes.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.grdTaxes.DataTableName = Global.NortaNix.SU.Tables.Taxes
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdTaxes.DoValidate = False
@@ -616,7 +616,7 @@ Partial Class frmPrIxraTro
         '
         'txtFieldID
         '
-        Me.txtFieldID.DataFieldName = Global.JalnoRen.NortaNix.SU.Fields.ReportFieldKey
+        Me.txtFieldID.DataFieldName = Global.NortaNix.SU.Fields.ReportFieldKey
         Me.txtFieldID.IgnoreAddNew = True
         Me.txtFieldID.IgnoreEdit = True
         Me.txtFieldID.IgnoreSave = True
@@ -648,13 +648,13 @@ Partial Class frmPrIxraTro
         Me.grdDataElements.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdDataElements.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.DataElements
+        Me.grdDataElements.DataTableName = Global.NortaNix.SU.Tables.DataElements
         Me.grdDataElements.DataView = Nothing
         Me.grdDataElements.DeleteButton = True
         Me.grdDataElements.ImageList = Me.imgList
         Me.grdDataElements.Location = New System.Drawing.Point(11, 72)
         Me.grdDataElements.Name = "grdDataElements"
-        Me.grdDataElements.NonDuplicableFieldName = Global.JalnoRen.NortaNix.SU.Fields.ReportFieldValue
+        Me.grdDataElements.NonDuplicableFieldName = Global.NortaNix.SU.Fields.ReportFieldValue
         Me.grdDataElements.Size = New System.Drawing.Size(831, 362)
         Me.grdDataElements.SortColumns = CType(2, Short)
         Me.grdDataElements.SuDataControl = Me.dcDataElements
@@ -673,7 +673,7 @@ Partial Class frmPrIxraTro
         Me.grdReconcile.AddBlankLine = True
         Me.grdReconcile.AllowFiltering = True
         Me.grdReconcile.DataGroup = "Reconcile"
-        Me.grdReconcile.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollHistory
+        Me.grdReconcile.DataTableName = Global.NortaNix.SU.Tables.PayrollHistory
         Me.grdReconcile.DataView = Nothing
         Me.grdReconcile.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdReconcile.ImageList = Me.imgList
@@ -722,10 +722,10 @@ Partial Class frmPrIxraTro
         'grdIXRATRO
         '
         Me.grdIXRATRO.AddBlankLine = True
-        Me.grdIXRATRO.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdIXRATRO.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdIXRATRO.AllowFiltering = True
         Me.grdIXRATRO.AllowUserPinning = True
-        Me.grdIXRATRO.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollIXRATRO
+        Me.grdIXRATRO.DataTableName = Global.NortaNix.SU.Tables.PayrollIXRATRO
         Me.grdIXRATRO.DataView = Nothing
         Me.grdIXRATRO.DeleteButton = True
         Me.grdIXRATRO.DeleteExecute = False
@@ -733,7 +733,7 @@ Partial Class frmPrIxraTro
         Me.grdIXRATRO.ImageList = Me.imgList
         Me.grdIXRATRO.Location = New System.Drawing.Point(0, 0)
         Me.grdIXRATRO.Name = "grdIXRATRO"
-        Me.grdIXRATRO.NonDuplicableFieldName = Global.JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdIXRATRO.NonDuplicableFieldName = Global.NortaNix.SU.Fields.EmployeeKey
         Me.grdIXRATRO.Size = New System.Drawing.Size(833, 214)
         Me.grdIXRATRO.SortColumns = CType(1, Short)
         Me.grdIXRATRO.SuDataControl = Me.dcEdit
@@ -751,10 +751,10 @@ Partial Class frmPrIxraTro
         'grdIXRATRODetails
         '
         Me.grdIXRATRODetails.AddBlankLine = True
-        Me.grdIXRATRODetails.AdditionalSelectInfo = Global.JalnoRen.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
+        Me.grdIXRATRODetails.AdditionalSelectInfo = Global.NortaNix.SU.AdditionalSelectInfo.ActiveOnly
         Me.grdIXRATRODetails.AllowFiltering = True
         Me.grdIXRATRODetails.AllowUserPinning = True
-        Me.grdIXRATRODetails.DataTableName = Global.JalnoRen.NortaNix.SU.Tables.PayrollIXRATRODetails
+        Me.grdIXRATRODetails.DataTableName = Global.NortaNix.SU.Tables.PayrollIXRATRODetails
         Me.grdIXRATRODetails.DataView = Nothing
         Me.grdIXRATRODetails.DeleteButton = True
         Me.grdIXRATRODetails.Dock = System.Windows.Forms.DockStyle.Fill
@@ -832,9 +832,9 @@ Partial Class frmPrIxraTro
         '
         Me.ClientSize = New System.Drawing.Size(841, 533)
         Me.Controls.Add(Me.tcMain)
-        Me.KeyFieldName = Global.JalnoRen.NortaNix.SU.Fields.EmplKey
+        Me.KeyFieldName = Global.NortaNix.SU.Fields.EmplKey
         Me.Name = "frmPrIxraTro"
-        Me.ProcedureSelect = Global.JalnoRen.NortaNix.SU.Procedures.Select.PayrollReportsIEIS_Select
+        Me.ProcedureSelect = Global.NortaNix.SU.Procedures.Select.PayrollReportsIEIS_Select
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcMain
         Me.Text = "Illinois Employment Information System"

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports Infragistics.Win
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmPrIxraTro

@@ -1,8 +1,8 @@
 Imports JalnoRen.Business
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class frmPrLabelSetup
     Inherits frmSuLabelSetup

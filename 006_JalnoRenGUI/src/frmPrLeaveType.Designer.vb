@@ -104,8 +104,8 @@ Partial Class frmPrLeaveType
         'txtLeaveID
         '
         Me.txtLeaveID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtLeaveID.DataFieldName = JalnoRen.NortaNix.SU.Fields.LeaveID
-        Me.txtLeaveID.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.txtLeaveID.DataFieldName = NortaNix.SU.Fields.LeaveID
+        Me.txtLeaveID.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.txtLeaveID.EditType = JalnoRen.SasControls.EditTypes.Search_Control
         Me.txtLeaveID.IDColumn = True
         Me.txtLeaveID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -128,7 +128,7 @@ Partial Class frmPrLeaveType
         CheckBoxAppearance1.TextHAlignAsString = "Left"
         CheckBoxAppearance1.TextVAlignAsString = "Middle"
         Me.chkCreatePayCode.Appearance = CheckBoxAppearance1
-        Me.chkCreatePayCode.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.chkCreatePayCode.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.chkCreatePayCode.IgnoreEdit = True
         Me.chkCreatePayCode.IgnoreSave = True
         Me.chkCreatePayCode.IgnoreValidate = True
@@ -142,8 +142,8 @@ Partial Class frmPrLeaveType
         '
         'txtLeaveDescription
         '
-        Me.txtLeaveDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.LeaveDescription
-        Me.txtLeaveDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.txtLeaveDescription.DataFieldName = NortaNix.SU.Fields.LeaveDescription
+        Me.txtLeaveDescription.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.txtLeaveDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLeaveDescription.LabelText = "Leave Description"
         Me.txtLeaveDescription.Location = New System.Drawing.Point(12, 36)
@@ -159,8 +159,8 @@ Partial Class frmPrLeaveType
         '
         'txtDisplay
         '
-        Me.txtDisplay.DataFieldName = JalnoRen.NortaNix.SU.Fields.PayCodeDisplay
-        Me.txtDisplay.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.txtDisplay.DataFieldName = NortaNix.SU.Fields.PayCodeDisplay
+        Me.txtDisplay.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.txtDisplay.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDisplay.LabelText = "Display"
         Me.txtDisplay.Location = New System.Drawing.Point(12, 82)
@@ -176,8 +176,8 @@ Partial Class frmPrLeaveType
         'txtMainLeaveKey
         '
         Me.txtMainLeaveKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtMainLeaveKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.MainLeaveID
-        Me.txtMainLeaveKey.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.txtMainLeaveKey.DataFieldName = NortaNix.SU.Fields.MainLeaveID
+        Me.txtMainLeaveKey.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.txtMainLeaveKey.EditType = JalnoRen.SasControls.EditTypes.Search_Control
         Me.txtMainLeaveKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMainLeaveKey.LabelText = "Main Leave ID"
@@ -195,8 +195,8 @@ Partial Class frmPrLeaveType
         '
         'txtUnitOfTracking
         '
-        Me.txtUnitOfTracking.DataFieldName = JalnoRen.NortaNix.SU.Fields.UnitOfTracking
-        Me.txtUnitOfTracking.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.txtUnitOfTracking.DataFieldName = NortaNix.SU.Fields.UnitOfTracking
+        Me.txtUnitOfTracking.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.txtUnitOfTracking.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtUnitOfTracking.LabelText = "Unit of Tracking"
         Me.txtUnitOfTracking.Location = New System.Drawing.Point(12, 106)
@@ -215,8 +215,8 @@ Partial Class frmPrLeaveType
         CheckBoxAppearance2.TextHAlignAsString = "Left"
         CheckBoxAppearance2.TextVAlignAsString = "Middle"
         Me.chkAllowNegativeBalance.Appearance = CheckBoxAppearance2
-        Me.chkAllowNegativeBalance.DataFieldName = JalnoRen.NortaNix.SU.Fields.AllowNegative
-        Me.chkAllowNegativeBalance.DataTableName = JalnoRen.NortaNix.SU.Tables.LeaveInfo
+        Me.chkAllowNegativeBalance.DataFieldName = NortaNix.SU.Fields.AllowNegative
+        Me.chkAllowNegativeBalance.DataTableName = NortaNix.SU.Tables.LeaveInfo
         Me.chkAllowNegativeBalance.Location = New System.Drawing.Point(12, 128)
         Me.chkAllowNegativeBalance.Name = "chkAllowNegativeBalance"
         Me.chkAllowNegativeBalance.Size = New System.Drawing.Size(185, 20)
@@ -227,9 +227,9 @@ Partial Class frmPrLeaveType
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.PayCodes
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.PayCodes
         Me.grdPayCodes.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.PayCodeInfo
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.PayCodeInfo
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.Editable = JalnoRen.SasControls.GridEditOptions.Update_And_Delete
@@ -248,12 +248,12 @@ Partial Class frmPrLeaveType
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(684, 461)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.LeaveID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.LeaveKey
+        Me.IdFieldName = NortaNix.SU.Fields.LeaveID
+        Me.KeyFieldName = NortaNix.SU.Fields.LeaveKey
         Me.Name = "frmPrLeaveType"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.LeaveGetCombo
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.LeaveGets
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].LeaveSelect
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.LeaveGetCombo
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.LeaveGets
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].LeaveSelect
         Me.SearchCaption = "Leaves Search"
         Me.Text = "Leaves"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -144,8 +144,8 @@ Partial Class frmPrMOSIS
         '
         'txtEmail
         '
-        Me.txtEmail.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmailAddressType
-        Me.txtEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MoEmployee
+        Me.txtEmail.DataFieldName = NortaNix.SU.Fields.EmailAddressType
+        Me.txtEmail.DataTableName = NortaNix.SU.Tables.tr_MoEmployee
         Me.txtEmail.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmail.LabelText = "Email Address"
         Me.txtEmail.Location = New System.Drawing.Point(19, 223)
@@ -162,8 +162,8 @@ Partial Class frmPrMOSIS
         '
         'txtEarlyTermDate
         '
-        Me.txtEarlyTermDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplEndDate
-        Me.txtEarlyTermDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtEarlyTermDate.DataFieldName = NortaNix.SU.Fields.EmplEndDate
+        Me.txtEarlyTermDate.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtEarlyTermDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEarlyTermDate.LabelText = "Early Termination Date"
         Me.txtEarlyTermDate.Location = New System.Drawing.Point(19, 175)
@@ -180,8 +180,8 @@ Partial Class frmPrMOSIS
         '
         'txtLateHireDate
         '
-        Me.txtLateHireDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplStartDate
-        Me.txtLateHireDate.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtLateHireDate.DataFieldName = NortaNix.SU.Fields.EmplStartDate
+        Me.txtLateHireDate.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtLateHireDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLateHireDate.LabelText = "Late Hire Date"
         Me.txtLateHireDate.Location = New System.Drawing.Point(19, 151)
@@ -198,8 +198,8 @@ Partial Class frmPrMOSIS
         '
         'txtComments
         '
-        Me.txtComments.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplComments
-        Me.txtComments.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtComments.DataFieldName = NortaNix.SU.Fields.EmplComments
+        Me.txtComments.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtComments.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComments.LabelText = "Comments"
         Me.txtComments.Location = New System.Drawing.Point(19, 199)
@@ -216,8 +216,8 @@ Partial Class frmPrMOSIS
         '
         'txtExtendedContractSalary
         '
-        Me.txtExtendedContractSalary.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplExtendedContractSalary
-        Me.txtExtendedContractSalary.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtExtendedContractSalary.DataFieldName = NortaNix.SU.Fields.EmplExtendedContractSalary
+        Me.txtExtendedContractSalary.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtExtendedContractSalary.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExtendedContractSalary.LabelText = "Extended Contract Salary"
         Me.txtExtendedContractSalary.Location = New System.Drawing.Point(19, 127)
@@ -234,8 +234,8 @@ Partial Class frmPrMOSIS
         '
         'txtExtendedContractDuration
         '
-        Me.txtExtendedContractDuration.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplExtendedContracDuration
-        Me.txtExtendedContractDuration.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtExtendedContractDuration.DataFieldName = NortaNix.SU.Fields.EmplExtendedContracDuration
+        Me.txtExtendedContractDuration.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtExtendedContractDuration.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExtendedContractDuration.LabelText = "Extended Contract Duration"
         Me.txtExtendedContractDuration.Location = New System.Drawing.Point(19, 103)
@@ -252,8 +252,8 @@ Partial Class frmPrMOSIS
         '
         'txtHighestDegreeDefault
         '
-        Me.txtHighestDegreeDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.HighestDegreeDefaultValue
-        Me.txtHighestDegreeDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtHighestDegreeDefault.DataFieldName = NortaNix.SU.Fields.HighestDegreeDefaultValue
+        Me.txtHighestDegreeDefault.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtHighestDegreeDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtHighestDegreeDefault.Location = New System.Drawing.Point(409, 79)
         Me.txtHighestDegreeDefault.MaxLength = 4
@@ -271,8 +271,8 @@ Partial Class frmPrMOSIS
         '
         'txtHigestDegree
         '
-        Me.txtHigestDegree.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplHighestDegree
-        Me.txtHigestDegree.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtHigestDegree.DataFieldName = NortaNix.SU.Fields.EmplHighestDegree
+        Me.txtHigestDegree.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtHigestDegree.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtHigestDegree.LabelText = "Highest Degree"
         Me.txtHigestDegree.Location = New System.Drawing.Point(19, 79)
@@ -290,8 +290,8 @@ Partial Class frmPrMOSIS
         '
         'txtFiscalAgent
         '
-        Me.txtFiscalAgent.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalAgentDistrictNumber
-        Me.txtFiscalAgent.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtFiscalAgent.DataFieldName = NortaNix.SU.Fields.FiscalAgentDistrictNumber
+        Me.txtFiscalAgent.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtFiscalAgent.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalAgent.LabelText = "Fiscal Agent County District"
         Me.txtFiscalAgent.Location = New System.Drawing.Point(19, 31)
@@ -312,8 +312,8 @@ Partial Class frmPrMOSIS
         Appearance1.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHrHighestDegree.Appearance = Appearance1
         Me.chkHrHighestDegree.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkHrHighestDegree.DataFieldName = JalnoRen.NortaNix.SU.Fields.HigestDegreeUseHRWhenInDefaultFolder
-        Me.chkHrHighestDegree.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.chkHrHighestDegree.DataFieldName = NortaNix.SU.Fields.HigestDegreeUseHRWhenInDefaultFolder
+        Me.chkHrHighestDegree.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.chkHrHighestDegree.Location = New System.Drawing.Point(488, 79)
         Me.chkHrHighestDegree.Name = "chkHrHighestDegree"
         Me.chkHrHighestDegree.OverrideHelpTopic = "CSH-IA_BEDS_Report_Use_Human_Resources_Field_for_Folder.htm"
@@ -324,8 +324,8 @@ Partial Class frmPrMOSIS
         '
         'txtCareerLadderDefault
         '
-        Me.txtCareerLadderDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.CareerLadderDefaultValue
-        Me.txtCareerLadderDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtCareerLadderDefault.DataFieldName = NortaNix.SU.Fields.CareerLadderDefaultValue
+        Me.txtCareerLadderDefault.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtCareerLadderDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCareerLadderDefault.Location = New System.Drawing.Point(409, 55)
         Me.txtCareerLadderDefault.MaxLength = 1
@@ -343,8 +343,8 @@ Partial Class frmPrMOSIS
         '
         'txtFiscalAgentDefault
         '
-        Me.txtFiscalAgentDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalAgentDistrictNumberDefaultValue
-        Me.txtFiscalAgentDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtFiscalAgentDefault.DataFieldName = NortaNix.SU.Fields.FiscalAgentDistrictNumberDefaultValue
+        Me.txtFiscalAgentDefault.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtFiscalAgentDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalAgentDefault.Location = New System.Drawing.Point(409, 31)
         Me.txtFiscalAgentDefault.MaxLength = 6
@@ -360,8 +360,8 @@ Partial Class frmPrMOSIS
         '
         'txtCareerLadder
         '
-        Me.txtCareerLadder.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmplCareerLadderStage
-        Me.txtCareerLadder.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtCareerLadder.DataFieldName = NortaNix.SU.Fields.EmplCareerLadderStage
+        Me.txtCareerLadder.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtCareerLadder.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCareerLadder.LabelText = "Career Ladder Stage"
         Me.txtCareerLadder.Location = New System.Drawing.Point(19, 55)
@@ -379,8 +379,8 @@ Partial Class frmPrMOSIS
         '
         'txtDistrictCode
         '
-        Me.txtDistrictCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.DistrictCode
-        Me.txtDistrictCode.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtDistrictCode.DataFieldName = NortaNix.SU.Fields.DistrictCode
+        Me.txtDistrictCode.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtDistrictCode.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDistrictCode.LabelText = "District Code"
         Me.txtDistrictCode.Location = New System.Drawing.Point(596, 53)
@@ -406,8 +406,8 @@ Partial Class frmPrMOSIS
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.FiscalYearEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.FiscalYearEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(596, 29)
@@ -455,9 +455,9 @@ Partial Class frmPrMOSIS
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Blank
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Blank
         Me.grdPayCodes.AllowFiltering = True
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_GenericCode
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.tr_GenericCode
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.DoValidate = False
@@ -509,12 +509,12 @@ Partial Class frmPrMOSIS
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Blank
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Blank
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_PayGroup
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.tr_PayGroup
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.AllowUpdate
@@ -547,7 +547,7 @@ Partial Class frmPrMOSIS
         Me.grdCore.ImageList = Me.imgList
         Me.grdCore.Location = New System.Drawing.Point(0, 0)
         Me.grdCore.Name = "grdCore"
-        Me.grdCore.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeID
+        Me.grdCore.NonDuplicableFieldName = NortaNix.SU.Fields.EmployeeID
         Me.grdCore.Size = New System.Drawing.Size(819, 597)
         Me.grdCore.SortColumns = Infragistics.Win.DefaultableBoolean.True
         Me.grdCore.SuDataControl = Me.dcCoreData
@@ -557,7 +557,7 @@ Partial Class frmPrMOSIS
         'dcCoreData
         '
         Me.dcCoreData.DataOption = JalnoRen.SasControls.DataOptions.ValidationOnEdit
-        Me.dcCoreData.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.tr_MOSIS_Core
+        Me.dcCoreData.ProcedureSearch = NortaNix.SU.Procedures.Search.tr_MOSIS_Core
         Me.dcCoreData.SuDataControl = Me.dcMainDataControl
         '
         'tpSchool
@@ -587,7 +587,7 @@ Partial Class frmPrMOSIS
         'dcSchoolData
         '
         Me.dcSchoolData.DataOption = JalnoRen.SasControls.DataOptions.ValidationOnEdit
-        Me.dcSchoolData.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.tr_MOSIS_School
+        Me.dcSchoolData.ProcedureSearch = NortaNix.SU.Procedures.Search.tr_MOSIS_School
         Me.dcSchoolData.SuDataControl = Me.dcMainDataControl
         '
         'tpImport
@@ -623,8 +623,8 @@ Partial Class frmPrMOSIS
         '
         Appearance2.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkOverride.Appearance = Appearance2
-        Me.chkOverride.DataFieldName = JalnoRen.NortaNix.SU.Fields.HrOverrideSalary
-        Me.chkOverride.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MO_Employee
+        Me.chkOverride.DataFieldName = NortaNix.SU.Fields.HrOverrideSalary
+        Me.chkOverride.DataTableName = NortaNix.SU.Tables.tr_MO_Employee
         Me.chkOverride.Location = New System.Drawing.Point(9, 43)
         Me.chkOverride.Name = "chkOverride"
         Me.chkOverride.Size = New System.Drawing.Size(423, 24)
@@ -636,8 +636,8 @@ Partial Class frmPrMOSIS
         '
         Me.txtFileName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFileName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ImportFileName
-        Me.txtFileName.DataTableName = JalnoRen.NortaNix.SU.Tables.tr_MaintenenceControl
+        Me.txtFileName.DataFieldName = NortaNix.SU.Fields.ImportFileName
+        Me.txtFileName.DataTableName = NortaNix.SU.Tables.tr_MaintenenceControl
         Me.txtFileName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileName.LabelText = "File Name"
         Me.txtFileName.Location = New System.Drawing.Point(9, 15)
@@ -711,9 +711,9 @@ Partial Class frmPrMOSIS
         '
         Me.ClientSize = New System.Drawing.Size(823, 693)
         Me.Controls.Add(Me.tcMOSIS)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.MOEmployeeKey
+        Me.KeyFieldName = NortaNix.SU.Fields.MOEmployeeKey
         Me.Name = "frmPrMOSIS"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.tr_MO_Employee
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.tr_MO_Employee
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcMOSIS

@@ -2,9 +2,9 @@ Option Compare Text
 Option Explicit On
 Option Strict On
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.SasControls
 
 'Summary:

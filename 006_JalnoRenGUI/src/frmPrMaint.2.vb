@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports System.CodeDom.Compiler
 Imports System.ComponentModel
 Imports Infragistics.Win

@@ -5,8 +5,8 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports FarPoint.Win.Spread
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 #End Region
 
 Partial Public Class frmPrMaint

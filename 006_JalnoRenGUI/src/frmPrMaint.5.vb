@@ -1,12 +1,12 @@
 Option Compare Text
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
 Imports Infragistics.Win
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Partial Public Class frmPrMaint : Inherits frmMaint
 

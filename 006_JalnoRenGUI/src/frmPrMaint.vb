@@ -1,5 +1,5 @@
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.SasBaseClasses
+Imports EVDEREL
+Imports SasBaseClasses
 Imports JalnoRen.Data
 Imports JalnoRen.CalleRix
 Imports JalnoRen.Business

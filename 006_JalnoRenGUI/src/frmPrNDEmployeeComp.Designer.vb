@@ -124,8 +124,8 @@ Partial Class frmPrNDEmployeeComp
         '
         'txtDaysPers
         '
-        Me.txtDaysPers.DataFieldName = JalnoRen.NortaNix.SU.Fields.EDDaysPer
-        Me.txtDaysPers.DataTableName = JalnoRen.NortaNix.SU.Tables.Employees
+        Me.txtDaysPers.DataFieldName = NortaNix.SU.Fields.EDDaysPer
+        Me.txtDaysPers.DataTableName = NortaNix.SU.Tables.Employees
         Me.txtDaysPers.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDaysPers.LabelText = "Days Employed"
         Me.txtDaysPers.Location = New System.Drawing.Point(23, 66)
@@ -143,8 +143,8 @@ Partial Class frmPrNDEmployeeComp
         '
         'txtLicense
         '
-        Me.txtLicense.DataFieldName = JalnoRen.NortaNix.SU.Fields.EDCustText
-        Me.txtLicense.DataTableName = JalnoRen.NortaNix.SU.Tables.Employees
+        Me.txtLicense.DataFieldName = NortaNix.SU.Fields.EDCustText
+        Me.txtLicense.DataTableName = NortaNix.SU.Tables.Employees
         Me.txtLicense.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLicense.LabelText = "License"
         Me.txtLicense.Location = New System.Drawing.Point(23, 42)
@@ -162,8 +162,8 @@ Partial Class frmPrNDEmployeeComp
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.CompFYEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.Company
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.CompFYEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.Company
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(23, 18)
@@ -187,8 +187,8 @@ Partial Class frmPrNDEmployeeComp
         Me.txtDaysEmployed.AllowNegatives = False
         Me.txtDaysEmployed.AllowNulls = False
         Me.txtDaysEmployed.AllowZeros = False
-        Me.txtDaysEmployed.DataFieldName = JalnoRen.NortaNix.SU.Fields.CompDays
-        Me.txtDaysEmployed.DataTableName = JalnoRen.NortaNix.SU.Tables.Company
+        Me.txtDaysEmployed.DataFieldName = NortaNix.SU.Fields.CompDays
+        Me.txtDaysEmployed.DataTableName = NortaNix.SU.Tables.Company
         Me.txtDaysEmployed.EditType = JalnoRen.SasControls.EditTypes.eWholeNumber
         Me.txtDaysEmployed.Incrementable = True
         Me.txtDaysEmployed.LabelLocation = New System.Drawing.Point(0, 0)
@@ -250,12 +250,12 @@ Partial Class frmPrNDEmployeeComp
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Company
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Company
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.PayGroups
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.PayGroups
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.eGridUseGridEditing
@@ -280,10 +280,10 @@ Partial Class frmPrNDEmployeeComp
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Company
+        Me.grdDeducts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Company
         Me.grdDeducts.AllowFiltering = True
         Me.grdDeducts.AllowUserPinning = True
-        Me.grdDeducts.DataTableName = JalnoRen.NortaNix.SU.Tables.Deductions
+        Me.grdDeducts.DataTableName = NortaNix.SU.Tables.Deductions
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDeducts.DoValidate = False
@@ -306,9 +306,9 @@ Partial Class frmPrNDEmployeeComp
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Company
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Company
         Me.grdPayCodes.AllowFiltering = True
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.PayCodes
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.PayCodes
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.DoValidate = False
@@ -331,9 +331,9 @@ Partial Class frmPrNDEmployeeComp
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Company
+        Me.grdTaxes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Company
         Me.grdTaxes.AllowFiltering = True
-        Me.grdTaxes.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.grdTaxes.DataTableName = NortaNix.SU.Tables.Taxes
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdTaxes.DoValidate = False
@@ -358,15 +358,15 @@ Partial Class frmPrNDEmployeeComp
         Me.grdEdit.AddBlankLine = True
         Me.grdEdit.AllowFiltering = True
         Me.grdEdit.AllowUserPinning = True
-        Me.grdEdit.DataTableName = JalnoRen.NortaNix.SU.Tables.NDEmpComp
+        Me.grdEdit.DataTableName = NortaNix.SU.Tables.NDEmpComp
         Me.grdEdit.DataView = Nothing
         Me.grdEdit.DeleteButton = True
         Me.grdEdit.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEdit.ImageList = Me.imgList
         Me.grdEdit.Location = New System.Drawing.Point(0, 0)
         Me.grdEdit.Name = "grdEdit"
-        Me.grdEdit.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.PayGroupID
-        Me.grdEdit.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdEdit.NonDuplicableFieldName = NortaNix.SU.Fields.PayGroupID
+        Me.grdEdit.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdEdit.Size = New System.Drawing.Size(780, 468)
         Me.grdEdit.SortColumns = 0
         Me.grdEdit.SuDataControl = Me.dcEdit
@@ -376,7 +376,7 @@ Partial Class frmPrNDEmployeeComp
         'dcEdit
         '
         Me.dcEdit.DataOption = JalnoRen.SasControls.DataOptions.eDataOptionSearchSelect
-        Me.dcEdit.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PrNDEmployeeCompSearch
+        Me.dcEdit.ProcedureSearch = NortaNix.SU.Procedures.Search.PrNDEmployeeCompSearch
         Me.dcEdit.SuDataControl = Me.dcMainDataControl
         '
         'tpExport
@@ -428,7 +428,7 @@ Partial Class frmPrNDEmployeeComp
         'dcExport
         '
         Me.dcExport.DataOption = JalnoRen.SasControls.DataOptions.eDataOptionSearchSelect
-        Me.dcExport.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PrNDEmployeeCompSearch
+        Me.dcExport.ProcedureSearch = NortaNix.SU.Procedures.Search.PrNDEmployeeCompSearch
         Me.dcExport.SuDataControl = Me.dcMainDataControl
         '
         'txtStateFileName
@@ -451,7 +451,7 @@ Partial Class frmPrNDEmployeeComp
         'grdExportErrors
         '
         Me.grdExportErrors.AllowUserPinning = True
-        Me.grdExportErrors.DataTableName = JalnoRen.NortaNix.SU.Tables.NDEmpComp
+        Me.grdExportErrors.DataTableName = NortaNix.SU.Tables.NDEmpComp
         Me.grdExportErrors.DataView = Nothing
         Me.grdExportErrors.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdExportErrors.DoValidate = False
@@ -460,8 +460,8 @@ Partial Class frmPrNDEmployeeComp
         Me.grdExportErrors.ImageList = Me.imgList
         Me.grdExportErrors.Location = New System.Drawing.Point(0, 0)
         Me.grdExportErrors.Name = "grdExportErrors"
-        Me.grdExportErrors.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.PayGroupID
-        Me.grdExportErrors.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+        Me.grdExportErrors.NonDuplicableFieldName = NortaNix.SU.Fields.PayGroupID
+        Me.grdExportErrors.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
         Me.grdExportErrors.Size = New System.Drawing.Size(146, 42)
         Me.grdExportErrors.SortColumns = 0
         Me.grdExportErrors.SuDataControl = Me.dcExport
@@ -473,14 +473,14 @@ Partial Class frmPrNDEmployeeComp
         Me.grdEmplComp.AddBlankLine = True
         Me.grdEmplComp.AllowFiltering = True
         Me.grdEmplComp.AllowUserPinning = True
-        Me.grdEmplComp.DataTableName = JalnoRen.NortaNix.SU.Tables.NDEmpComp
+        Me.grdEmplComp.DataTableName = NortaNix.SU.Tables.NDEmpComp
         Me.grdEmplComp.DataView = Nothing
         Me.grdEmplComp.DeleteButton = True
         Me.grdEmplComp.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdEmplComp.ImageList = Me.imgList
         Me.grdEmplComp.Location = New System.Drawing.Point(0, 0)
         Me.grdEmplComp.Name = "grdEmplComp"
-        Me.grdEmplComp.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.PayGroupID
+        Me.grdEmplComp.NonDuplicableFieldName = NortaNix.SU.Fields.PayGroupID
         Me.grdEmplComp.Size = New System.Drawing.Size(780, 468)
         Me.grdEmplComp.SortColumns = 1
         Me.grdEmplComp.SuDataControl = Me.dcEdit
@@ -542,9 +542,9 @@ Partial Class frmPrNDEmployeeComp
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.tcMain)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PrNDCompKey
+        Me.KeyFieldName = NortaNix.SU.Fields.PrNDCompKey
         Me.Name = "frmPrNDEmployeeComp"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].PrNDEmployeeCompSelect
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].PrNDEmployeeCompSelect
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcMain
         Me.Text = "North Dakota Employee Compensation Report"

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.IO
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Partial Public Class frmPrNDEmployeeComp : Inherits frmPrMaint

@@ -139,8 +139,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtStaffID
         '
-        Me.txtStaffID.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfStaffNo
-        Me.txtStaffID.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtStaffID.DataFieldName = NortaNix.SU.Fields.stfStaffNo
+        Me.txtStaffID.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtStaffID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStaffID.LabelText = "Staff ID"
         Me.txtStaffID.Location = New System.Drawing.Point(11, 148)
@@ -158,8 +158,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtFiscalYearEnd
         '
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.dstpr_FiscalPeriodEnd
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.District_hst
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.dstpr_FiscalPeriodEnd
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.District_hst
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFiscalYearEnd.LabelText = "Fiscal Year End"
         Me.txtFiscalYearEnd.Location = New System.Drawing.Point(586, 28)
@@ -178,8 +178,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtDfltEducation
         '
-        Me.txtDfltEducation.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfEdAttFacDflt
-        Me.txtDfltEducation.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtDfltEducation.DataFieldName = NortaNix.SU.Fields.stfEdAttFacDflt
+        Me.txtDfltEducation.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtDfltEducation.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDfltEducation.Location = New System.Drawing.Point(407, 28)
         Me.txtDfltEducation.MaxLength = 2
@@ -195,8 +195,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtDfltContractDate
         '
-        Me.txtDfltContractDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfDateOfContrDflt
-        Me.txtDfltContractDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtDfltContractDate.DataFieldName = NortaNix.SU.Fields.stfDateOfContrDflt
+        Me.txtDfltContractDate.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtDfltContractDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDfltContractDate.Location = New System.Drawing.Point(407, 101)
         Me.txtDfltContractDate.Name = "txtDfltContractDate"
@@ -208,8 +208,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtEducation
         '
-        Me.txtEducation.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfEducAttain
-        Me.txtEducation.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtEducation.DataFieldName = NortaNix.SU.Fields.stfEducAttain
+        Me.txtEducation.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtEducation.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEducation.LabelText = "Education Attained"
         Me.txtEducation.Location = New System.Drawing.Point(11, 28)
@@ -226,8 +226,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtDfltNSSRS
         '
-        Me.txtDfltNSSRS.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfSSRSDeflt
-        Me.txtDfltNSSRS.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtDfltNSSRS.DataFieldName = NortaNix.SU.Fields.stfSSRSDeflt
+        Me.txtDfltNSSRS.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtDfltNSSRS.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDfltNSSRS.Location = New System.Drawing.Point(407, 124)
         Me.txtDfltNSSRS.MaxLength = 3
@@ -244,8 +244,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtParaprofAss
         '
-        Me.txtParaprofAss.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfParaprofAssess
-        Me.txtParaprofAss.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtParaprofAss.DataFieldName = NortaNix.SU.Fields.stfParaprofAssess
+        Me.txtParaprofAss.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtParaprofAss.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtParaprofAss.LabelText = "Paraprofessional Assessment"
         Me.txtParaprofAss.Location = New System.Drawing.Point(11, 52)
@@ -262,8 +262,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtDfltContract
         '
-        Me.txtDfltContract.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfCntrctDflt
-        Me.txtDfltContract.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtDfltContract.DataFieldName = NortaNix.SU.Fields.stfCntrctDflt
+        Me.txtDfltContract.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtDfltContract.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDfltContract.Location = New System.Drawing.Point(407, 76)
         Me.txtDfltContract.MaxLength = 1
@@ -282,8 +282,8 @@ Partial Class frmPrNEStaffTemplate
         Appearance3.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkHrEducation.Appearance = Appearance3
         Me.chkHrEducation.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkHrEducation.DataFieldName = JalnoRen.NortaNix.SU.Fields.loecdUseEntityRef
-        Me.chkHrEducation.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.chkHrEducation.DataFieldName = NortaNix.SU.Fields.loecdUseEntityRef
+        Me.chkHrEducation.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.chkHrEducation.Location = New System.Drawing.Point(474, 28)
         Me.chkHrEducation.Name = "chkHrEducation"
         Me.chkHrEducation.Size = New System.Drawing.Size(88, 24)
@@ -293,8 +293,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtDfltParaprofAss
         '
-        Me.txtDfltParaprofAss.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfParaprof_Assess_dflt
-        Me.txtDfltParaprofAss.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtDfltParaprofAss.DataFieldName = NortaNix.SU.Fields.stfParaprof_Assess_dflt
+        Me.txtDfltParaprofAss.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtDfltParaprofAss.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDfltParaprofAss.Location = New System.Drawing.Point(407, 52)
         Me.txtDfltParaprofAss.MaxLength = 1
@@ -310,8 +310,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtCountyDistrictNumber
         '
-        Me.txtCountyDistrictNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.dstdCtyDistNo
-        Me.txtCountyDistrictNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.District_hst
+        Me.txtCountyDistrictNumber.DataFieldName = NortaNix.SU.Fields.dstdCtyDistNo
+        Me.txtCountyDistrictNumber.DataTableName = NortaNix.SU.Tables.District_hst
         Me.txtCountyDistrictNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCountyDistrictNumber.LabelText = "County District Number"
         Me.txtCountyDistrictNumber.Location = New System.Drawing.Point(586, 52)
@@ -327,8 +327,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtNSSRS
         '
-        Me.txtNSSRS.DataFieldName = JalnoRen.NortaNix.SU.Fields.dblAssignOrig
-        Me.txtNSSRS.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtNSSRS.DataFieldName = NortaNix.SU.Fields.dblAssignOrig
+        Me.txtNSSRS.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtNSSRS.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtNSSRS.LabelText = "Include on NSSRS Report"
         Me.txtNSSRS.Location = New System.Drawing.Point(11, 124)
@@ -345,8 +345,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtContract
         '
-        Me.txtContract.DataFieldName = JalnoRen.NortaNix.SU.Fields.stfContract
-        Me.txtContract.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtContract.DataFieldName = NortaNix.SU.Fields.stfContract
+        Me.txtContract.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtContract.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtContract.LabelText = "Contract"
         Me.txtContract.Location = New System.Drawing.Point(11, 76)
@@ -363,8 +363,8 @@ Partial Class frmPrNEStaffTemplate
         '
         'txtContractDate
         '
-        Me.txtContractDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.dtsdLastCntt
-        Me.txtContractDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Staff_hst
+        Me.txtContractDate.DataFieldName = NortaNix.SU.Fields.dtsdLastCntt
+        Me.txtContractDate.DataTableName = NortaNix.SU.Tables.Staff_hst
         Me.txtContractDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtContractDate.LabelText = "Date of Contract"
         Me.txtContractDate.Location = New System.Drawing.Point(11, 100)
@@ -444,12 +444,12 @@ Partial Class frmPrNEStaffTemplate
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.PayGrouping
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.PayGrouping
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = CType((JalnoRen.SasControls.GridEditOptions.AllowUpdate Or JalnoRen.SasControls.GridEditOptions.AllowDelete), JalnoRen.SasControls.GridEditOptions)
@@ -474,9 +474,9 @@ Partial Class frmPrNEStaffTemplate
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
+        Me.grdDeducts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
         Me.grdDeducts.AllowFiltering = True
-        Me.grdDeducts.DataTableName = JalnoRen.NortaNix.SU.Tables.Deduction
+        Me.grdDeducts.DataTableName = NortaNix.SU.Tables.Deduction
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.AllowUserPinning = True
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -500,9 +500,9 @@ Partial Class frmPrNEStaffTemplate
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
         Me.grdPayCodes.AllowFiltering = True
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.PayType
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.PayType
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdPayCodes.DoValidate = False
@@ -525,9 +525,9 @@ Partial Class frmPrNEStaffTemplate
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
+        Me.grdTaxes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.IncludeCreationInfo
         Me.grdTaxes.AllowFiltering = True
-        Me.grdTaxes.DataTableName = JalnoRen.NortaNix.SU.Tables.Tax
+        Me.grdTaxes.DataTableName = NortaNix.SU.Tables.Tax
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdTaxes.Editable = CType((JalnoRen.SasControls.GridEditOptions.AllowUpdate Or JalnoRen.SasControls.GridEditOptions.AllowDelete), JalnoRen.SasControls.GridEditOptions)
@@ -551,7 +551,7 @@ Partial Class frmPrNEStaffTemplate
         'grdDemographics
         '
         Me.grdDemographics.AllowFiltering = True
-        Me.grdDemographics.DataTableName = JalnoRen.NortaNix.SU.Tables.StaffM_jn
+        Me.grdDemographics.DataTableName = NortaNix.SU.Tables.StaffM_jn
         Me.grdDemographics.DataView = Nothing
         Me.grdDemographics.DeleteButton = True
         Me.grdDemographics.AllowUserPinning = True
@@ -559,7 +559,7 @@ Partial Class frmPrNEStaffTemplate
         Me.grdDemographics.ImageList = Me.imgList
         Me.grdDemographics.Location = New System.Drawing.Point(0, 0)
         Me.grdDemographics.Name = "grdDemographics"
-        Me.grdDemographics.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.pstdPayStatus
+        Me.grdDemographics.NonDuplicableFieldName = NortaNix.SU.Fields.pstdPayStatus
         Me.grdDemographics.Size = New System.Drawing.Size(939, 503)
         Me.grdDemographics.SortColumns = 1
         Me.grdDemographics.SuDataControl = Me.dcDemographics
@@ -569,7 +569,7 @@ Partial Class frmPrNEStaffTemplate
         'dcDemographics
         '
         Me.dcDemographics.DataOption = JalnoRen.SasControls.DataOptions.None
-        Me.dcDemographics.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.StaffMultipleJoinSearch
+        Me.dcDemographics.ProcedureSearch = NortaNix.SU.Procedures.Search.StaffMultipleJoinSearch
         Me.dcDemographics.SuDataControl = Me.dcMainDataControl
         '
         'tpAssignments
@@ -583,7 +583,7 @@ Partial Class frmPrNEStaffTemplate
         '
         Me.grdAssignments.AddBlankLine = True
         Me.grdAssignments.AllowFiltering = True
-        Me.grdAssignments.DataTableName = JalnoRen.NortaNix.SU.Tables.PeriodPermittedValues
+        Me.grdAssignments.DataTableName = NortaNix.SU.Tables.PeriodPermittedValues
         Me.grdAssignments.DataView = Nothing
         Me.grdAssignments.DeleteButton = True
         Me.grdAssignments.AllowUserPinning = True
@@ -600,7 +600,7 @@ Partial Class frmPrNEStaffTemplate
         'dcAssignments
         '
         Me.dcAssignments.DataOption = JalnoRen.SasControls.DataOptions.Unlimited
-        Me.dcAssignments.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.PeriodPermittedValuesSelect
+        Me.dcAssignments.ProcedureSelect = NortaNix.SU.Procedures.Select.PeriodPermittedValuesSelect
         Me.dcAssignments.SuDataControl = Me.dcMainDataControl
         '
         'tpPermittedValues
@@ -623,7 +623,7 @@ Partial Class frmPrNEStaffTemplate
         '
         Me.grdPermittedValues.AddBlankLine = True
         Me.grdPermittedValues.AllowFiltering = True
-        Me.grdPermittedValues.DataTableName = JalnoRen.NortaNix.SU.Tables.PermittedValues
+        Me.grdPermittedValues.DataTableName = NortaNix.SU.Tables.PermittedValues
         Me.grdPermittedValues.DataView = Nothing
         Me.grdPermittedValues.DeleteButton = True
         Me.grdPermittedValues.AllowUserPinning = True
@@ -631,7 +631,7 @@ Partial Class frmPrNEStaffTemplate
         Me.grdPermittedValues.ImageList = Me.imgList
         Me.grdPermittedValues.Location = New System.Drawing.Point(0, 0)
         Me.grdPermittedValues.Name = "grdPermittedValues"
-        Me.grdPermittedValues.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.colCollection
+        Me.grdPermittedValues.NonDuplicableFieldName = NortaNix.SU.Fields.colCollection
         Me.grdPermittedValues.Size = New System.Drawing.Size(939, 503)
         Me.grdPermittedValues.SortColumns = 2
         Me.grdPermittedValues.SuDataControl = Me.dcPermittedValues
@@ -643,7 +643,7 @@ Partial Class frmPrNEStaffTemplate
         Me.dcPermittedValues.DataGroup = "PermittedValues"
         Me.dcPermittedValues.DataOption = JalnoRen.SasControls.DataOptions.None
         Me.dcPermittedValues.MainDataGroup = "PermittedValues"
-        Me.dcPermittedValues.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PermittedValuesSearch
+        Me.dcPermittedValues.ProcedureSearch = NortaNix.SU.Procedures.Search.PermittedValuesSearch
         Me.dcPermittedValues.SuDataControl = Me.dcMainDataControl
         '
         'tpUpdateDates
@@ -671,7 +671,7 @@ Partial Class frmPrNEStaffTemplate
         'dcUpdateDates
         '
         Me.dcUpdateDates.DataOption = JalnoRen.SasControls.DataOptions.None
-        Me.dcUpdateDates.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.StaffUpdateDatesSearch
+        Me.dcUpdateDates.ProcedureSearch = NortaNix.SU.Procedures.Search.StaffUpdateDatesSearch
         Me.dcUpdateDates.SuDataControl = Me.dcMainDataControl
         '
         'tcMain
@@ -737,9 +737,9 @@ Partial Class frmPrNEStaffTemplate
         Me.ClientSize = New System.Drawing.Size(943, 599)
         Me.Controls.Add(Me.tcMain)
         Me.ExportableGrid = Me.grdDemographics
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.proExtId
+        Me.KeyFieldName = NortaNix.SU.Fields.proExtId
         Me.Name = "frmPrNEStaffTemplate"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.DistrictSelect
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.DistrictSelect
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcMain
         Me.Text = "Nebraska Staff Reporting"

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' This form covers state staff reporting. Each tab has its own data control and data group, and

@@ -66,8 +66,8 @@ Partial Class frmPrNdPersDffrdComp
         '
         'txtPPStartDate
         '
-        Me.txtPPStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PPStartDate
-        Me.txtPPStartDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtPPStartDate.DataFieldName = NortaNix.SU.Fields.PPStartDate
+        Me.txtPPStartDate.DataTableName = NortaNix.SU.Tables.Payroll
         Me.txtPPStartDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPPStartDate.LabelText = "Pay Period Start Date"
         Me.txtPPStartDate.Location = New System.Drawing.Point(23, 41)
@@ -82,8 +82,8 @@ Partial Class frmPrNdPersDffrdComp
         '
         'txtPPEndDate
         '
-        Me.txtPPEndDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PPEndDate
-        Me.txtPPEndDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtPPEndDate.DataFieldName = NortaNix.SU.Fields.PPEndDate
+        Me.txtPPEndDate.DataTableName = NortaNix.SU.Tables.Payroll
         Me.txtPPEndDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPPEndDate.LabelText = "Pay Period End Date"
         Me.txtPPEndDate.Location = New System.Drawing.Point(23, 64)
@@ -98,8 +98,8 @@ Partial Class frmPrNdPersDffrdComp
         '
         'txtOrgCode
         '
-        Me.txtOrgCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.OrgCode
-        Me.txtOrgCode.DataTableName = JalnoRen.NortaNix.SU.Tables.Payroll
+        Me.txtOrgCode.DataFieldName = NortaNix.SU.Fields.OrgCode
+        Me.txtOrgCode.DataTableName = NortaNix.SU.Tables.Payroll
         Me.txtOrgCode.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtOrgCode.LabelText = "ORG Code ID"
         Me.txtOrgCode.Location = New System.Drawing.Point(23, 19)

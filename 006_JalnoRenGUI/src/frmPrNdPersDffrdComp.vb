@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 <CLSCompliant(False)> _

@@ -2,19 +2,19 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.SasBaseClasses.frmMaint
+Imports SasBaseClasses.frmMaint
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports FarPoint.Win.Spread
-Imports JalnoRen.EVDEREL.EVDERELApp
-Imports JalnoRen.EVDEREL.EVDERELControls
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELFiles
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELMath
+Imports EVDEREL.EVDERELApp
+Imports EVDEREL.EVDERELControls
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELFiles
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMath
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinStatusBar
 Imports Infragistics.Win

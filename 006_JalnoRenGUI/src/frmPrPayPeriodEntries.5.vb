@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports NortaNix
+Imports EVDEREL
 Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports System.Reflection

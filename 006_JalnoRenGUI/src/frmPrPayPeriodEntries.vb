@@ -1,9 +1,9 @@
 Imports JalnoRen.SasBase
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
-Imports JalnoRen.SU
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix.SU
+Imports NortaNix
+Imports SasBaseClasses
 Imports JalnoRen.SasReports
 Imports JalnoRen.UpdateReceiver
 Imports System.Data.OleDb

@@ -53,8 +53,8 @@
            '
            'txtBatchDescription
            '
-           Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.BA__Batch_Description
-           Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.BA_Batches
+           Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.BA__Batch_Description
+           Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.BA_Batches
            Me.txtBatchDescription.DefaultText = "Pay Period Entries"
            Me.txtBatchDescription.IDColumn = false
            Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
@@ -83,8 +83,8 @@
            '
            'chkExpensePayroll
            '
-           Me.chkExpensePayroll.DataFieldName = JalnoRen.NortaNix.SU.Fields.Payroll__Expense_Payroll
-           Me.chkExpensePayroll.DataTableName = JalnoRen.NortaNix.SU.Tables.BA_Batches
+           Me.chkExpensePayroll.DataFieldName = NortaNix.SU.Fields.Payroll__Expense_Payroll
+           Me.chkExpensePayroll.DataTableName = NortaNix.SU.Tables.BA_Batches
            Me.chkExpensePayroll.Location = New System.Drawing.Point(12, 106)
            Me.chkExpensePayroll.Name = "chkExpensePayroll"
            Me.chkExpensePayroll.Size = New System.Drawing.Size(119, 20)
@@ -94,8 +94,8 @@
            '
            'txtLastWorkedDate
            '
-           Me.txtLastWorkedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR__Last_Worked_Date
-           Me.txtLastWorkedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_Pay_Periods
+           Me.txtLastWorkedDate.DataFieldName = NortaNix.SU.Fields.PR__Last_Worked_Date
+           Me.txtLastWorkedDate.DataTableName = NortaNix.SU.Tables.PR_Pay_Periods
            Me.txtLastWorkedDate.LabelLocation = New System.Drawing.Point(0, 0)
            Me.txtLastWorkedDate.LabelText = "Last Worked Date"
            Me.txtLastWorkedDate.Location = New System.Drawing.Point(12, 62)
@@ -109,8 +109,8 @@
            '
            'chkRecurringEntries
            '
-           Me.chkRecurringEntries.DataFieldName = JalnoRen.NortaNix.SU.Fields.Payroll__Recurring_Entries
-           Me.chkRecurringEntries.DataTableName = JalnoRen.NortaNix.SU.Tables.BA_Batches
+           Me.chkRecurringEntries.DataFieldName = NortaNix.SU.Fields.Payroll__Recurring_Entries
+           Me.chkRecurringEntries.DataTableName = NortaNix.SU.Tables.BA_Batches
            Me.chkRecurringEntries.Location = New System.Drawing.Point(12, 86)
            Me.chkRecurringEntries.Name = "chkRecurringEntries"
            Me.chkRecurringEntries.Size = New System.Drawing.Size(119, 20)
@@ -125,8 +125,8 @@
            Me.txtFiscalYearEnd.AllowNegatives = false
            Me.txtFiscalYearEnd.AllowNulls = false
            Me.txtFiscalYearEnd.AllowZeros = false
-           Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.PR__FY_End_MMYY
-           Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_Pay_Periods
+           Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.PR__FY_End_MMYY
+           Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.PR_Pay_Periods
            Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.LongNumber
            Me.txtFiscalYearEnd.Incrementable = true
            Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
@@ -147,7 +147,7 @@
            '
            'frmPrPayPeriodEntriesBatch
            '
-           Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.PayPeriodEntriesBatch
+           Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.PayPeriodEntriesBatch
            Me.ClientSize = New System.Drawing.Size(583, 238)
            Me.Controls.Add(Me.panInner)
            Me.Name = "frmPrPayPeriodEntriesBatch"

@@ -1,9 +1,9 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 
 <CLSCompliant(False)> Public Class frmPrPayPeriodEntriesBatch
 

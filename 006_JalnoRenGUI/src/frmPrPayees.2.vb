@@ -2,10 +2,10 @@ Imports Infragistics.Win.FormattedLinkLabel
 Imports JalnoRen.Business
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win
 

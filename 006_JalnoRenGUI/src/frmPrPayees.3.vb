@@ -1,9 +1,9 @@
 Option Compare Text
 
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinToolbars
 

@@ -225,8 +225,8 @@ Partial Class frmPrRun
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkTestPayroll.Appearance = Appearance1
-        Me.chkTestPayroll.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_RunTestPayroll_tiny
-        Me.chkTestPayroll.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkTestPayroll.DataFieldName = NortaNix.SU.Fields.Pr_RunTestPayroll_tiny
+        Me.chkTestPayroll.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkTestPayroll.Enabled = False
         Me.chkTestPayroll.Location = New System.Drawing.Point(10, 270)
         Me.chkTestPayroll.Name = "chkTestPayroll"
@@ -241,8 +241,8 @@ Partial Class frmPrRun
         Appearance7.TextHAlignAsString = "Left"
         Appearance7.TextVAlignAsString = "Middle"
         Me.chkOverrideNoDirectDeposit.Appearance = Appearance7
-        Me.chkOverrideNoDirectDeposit.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_OverrideNoDirectDeposit_tiny
-        Me.chkOverrideNoDirectDeposit.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkOverrideNoDirectDeposit.DataFieldName = NortaNix.SU.Fields.Pr_OverrideNoDirectDeposit_tiny
+        Me.chkOverrideNoDirectDeposit.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkOverrideNoDirectDeposit.Enabled = False
         Me.chkOverrideNoDirectDeposit.Location = New System.Drawing.Point(10, 250)
         Me.chkOverrideNoDirectDeposit.Name = "chkOverrideNoDirectDeposit"
@@ -254,8 +254,8 @@ Partial Class frmPrRun
         '
         'txtOverrideGeneralLedgerEntryDate
         '
-        Me.txtOverrideGeneralLedgerEntryDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_OverrideGeneralLedgerEntryDate_nvarchar
-        Me.txtOverrideGeneralLedgerEntryDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtOverrideGeneralLedgerEntryDate.DataFieldName = NortaNix.SU.Fields.Pr_OverrideGeneralLedgerEntryDate_nvarchar
+        Me.txtOverrideGeneralLedgerEntryDate.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtOverrideGeneralLedgerEntryDate.Enabled = False
         Me.txtOverrideGeneralLedgerEntryDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtOverrideGeneralLedgerEntryDate.LabelText = "Override General Ledger Entry Date"
@@ -273,8 +273,8 @@ Partial Class frmPrRun
         Me.txtFiscalYearEnd.AllowComma = False
         Me.txtFiscalYearEnd.AllowDecimals = False
         Me.txtFiscalYearEnd.AllowNegatives = False
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_FiscalYearEnd_nvarchar
-        Me.txtFiscalYearEnd.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.Pr_FiscalYearEnd_nvarchar
+        Me.txtFiscalYearEnd.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.Whole_Number
         Me.txtFiscalYearEnd.Enabled = False
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
@@ -294,8 +294,8 @@ Partial Class frmPrRun
         Me.txtDaysThisPayPeriod.AllowComma = False
         Me.txtDaysThisPayPeriod.AllowDecimals = False
         Me.txtDaysThisPayPeriod.AllowNegatives = False
-        Me.txtDaysThisPayPeriod.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_DaysThisPayPeriod_tinyint
-        Me.txtDaysThisPayPeriod.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtDaysThisPayPeriod.DataFieldName = NortaNix.SU.Fields.Pr_DaysThisPayPeriod_tinyint
+        Me.txtDaysThisPayPeriod.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtDaysThisPayPeriod.EditType = JalnoRen.SasControls.EditTypes.Whole_Number
         Me.txtDaysThisPayPeriod.Enabled = False
         Me.txtDaysThisPayPeriod.LabelLocation = New System.Drawing.Point(0, 0)
@@ -312,8 +312,8 @@ Partial Class frmPrRun
         '
         'txtDeductionFrequencyLkUpKey
         '
-        Me.txtDeductionFrequencyLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_DeductionFrequencyLkUpKey_int
-        Me.txtDeductionFrequencyLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Pr_nvarchar
+        Me.txtDeductionFrequencyLkUpKey.DataFieldName = NortaNix.SU.Fields.Pr_DeductionFrequencyLkUpKey_int
+        Me.txtDeductionFrequencyLkUpKey.DataTableName = NortaNix.SU.Tables.Pr_Pr_nvarchar
         Me.txtDeductionFrequencyLkUpKey.DefaultText = "Every Pay Period"
         Me.txtDeductionFrequencyLkUpKey.FieldSequence = CType(2, Short)
         Me.txtDeductionFrequencyLkUpKey.IgnoreEdit = True
@@ -332,8 +332,8 @@ Partial Class frmPrRun
         '
         'txtLastWorkedDate
         '
-        Me.txtLastWorkedDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_LastWorkedDate_nvarchar
-        Me.txtLastWorkedDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtLastWorkedDate.DataFieldName = NortaNix.SU.Fields.Pr_LastWorkedDate_nvarchar
+        Me.txtLastWorkedDate.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtLastWorkedDate.Enabled = False
         Me.txtLastWorkedDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLastWorkedDate.LabelText = "Last Worked Date"
@@ -351,8 +351,8 @@ Partial Class frmPrRun
         Appearance14.TextHAlignAsString = "Left"
         Appearance14.TextVAlignAsString = "Middle"
         Me.chkWritePayeeChecks.Appearance = Appearance14
-        Me.chkWritePayeeChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_WritePayeeChecks_tiny
-        Me.chkWritePayeeChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkWritePayeeChecks.DataFieldName = NortaNix.SU.Fields.Pr_WritePayeeChecks_tiny
+        Me.chkWritePayeeChecks.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkWritePayeeChecks.Enabled = False
         Me.chkWritePayeeChecks.Location = New System.Drawing.Point(10, 230)
         Me.chkWritePayeeChecks.Name = "chkWritePayeeChecks"
@@ -364,8 +364,8 @@ Partial Class frmPrRun
         '
         'txtMonth
         '
-        Me.txtMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_PeriodMonth_nvarchar
-        Me.txtMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Batch_nvarchar
+        Me.txtMonth.DataFieldName = NortaNix.SU.Fields.Pr_PeriodMonth_nvarchar
+        Me.txtMonth.DataTableName = NortaNix.SU.Tables.Pr_Batch_nvarchar
         Me.txtMonth.EditType = JalnoRen.SasControls.EditTypes.[Date]
         Me.txtMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtMonth.LabelText = "Processing Month"
@@ -381,8 +381,8 @@ Partial Class frmPrRun
         '
         'txtPayrollTypeKey
         '
-        Me.txtPayrollTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_PayrollTypeLkUpKey_int
-        Me.txtPayrollTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtPayrollTypeKey.DataFieldName = NortaNix.SU.Fields.Pr_PayrollTypeLkUpKey_int
+        Me.txtPayrollTypeKey.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtPayrollTypeKey.DefaultText = "Regular"
         Me.txtPayrollTypeKey.FieldSequence = CType(2, Short)
         Me.txtPayrollTypeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -399,8 +399,8 @@ Partial Class frmPrRun
         '
         'txtCheckDate
         '
-        Me.txtCheckDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.Gen_Date_nvarchar
-        Me.txtCheckDate.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Pr_nvarchar
+        Me.txtCheckDate.DataFieldName = NortaNix.SU.Fields.Gen_Date_nvarchar
+        Me.txtCheckDate.DataTableName = NortaNix.SU.Tables.Pr_Pr_nvarchar
         Me.txtCheckDate.IgnoreEdit = True
         Me.txtCheckDate.IgnoreSave = True
         Me.txtCheckDate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -420,8 +420,8 @@ Partial Class frmPrRun
         '
         Me.txtBatchDescription.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtBatchDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Gen_BatchDescription_nvarchar
-        Me.txtBatchDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Batch_nvarchar
+        Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.Gen_BatchDescription_nvarchar
+        Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.Pr_Batch_nvarchar
         Me.txtBatchDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtBatchDescription.LabelText = "Batch Description"
         Me.txtBatchDescription.Location = New System.Drawing.Point(10, 48)
@@ -499,19 +499,19 @@ Partial Class frmPrRun
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SelectAll
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SelectAll
         Me.grdPayGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.Gen_BatchNumber_int
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_PayGroupList_nvarchar
+        Me.grdPayGroups.BatchKeyFieldName = NortaNix.SU.Fields.Gen_BatchNumber_int
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.Pr_PayGroupList_nvarchar
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.All
         Me.grdPayGroups.ImageList = Me.imgList
         Me.grdPayGroups.Location = New System.Drawing.Point(0, 24)
         Me.grdPayGroups.Name = "grdPayGroups"
-        Me.grdPayGroups.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.Pr_PayGroupLkUpKey_int
+        Me.grdPayGroups.PrimaryKeyFieldName = NortaNix.SU.Fields.Pr_PayGroupLkUpKey_int
         Me.grdPayGroups.SelectAllButton = Me.tsbPGSelectAll
         Me.grdPayGroups.SelectedCheckBox = True
         Me.grdPayGroups.Size = New System.Drawing.Size(440, 166)
@@ -562,17 +562,17 @@ Partial Class frmPrRun
         '
         'grdBatches
         '
-        Me.grdBatches.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SelectAll
+        Me.grdBatches.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SelectAll
         Me.grdBatches.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdBatches.BatchKeyFieldName = JalnoRen.NortaNix.SU.Fields.Pr_PayGroupBatchLkUpKey_int
-        Me.grdBatches.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.grdBatches.BatchKeyFieldName = NortaNix.SU.Fields.Pr_PayGroupBatchLkUpKey_int
+        Me.grdBatches.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.grdBatches.DataView = Nothing
         Me.grdBatches.ImageList = Me.imgList
         Me.grdBatches.Location = New System.Drawing.Point(0, 24)
         Me.grdBatches.Name = "grdBatches"
-        Me.grdBatches.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.Gen_BatchNumber_int
+        Me.grdBatches.PrimaryKeyFieldName = NortaNix.SU.Fields.Gen_BatchNumber_int
         Me.grdBatches.SelectAllButton = Me.tsbBatchSelectAll
         Me.grdBatches.SelectedCheckBox = True
         Me.grdBatches.Size = New System.Drawing.Size(440, 161)
@@ -649,8 +649,8 @@ Partial Class frmPrRun
         Appearance8.TextHAlignAsString = "Left"
         Appearance8.TextVAlignAsString = "Middle"
         Me.chkAdditionalTaxOnAllChecks.Appearance = Appearance8
-        Me.chkAdditionalTaxOnAllChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.Cfg_AdditionalTaxOnAllChecks_tiny
-        Me.chkAdditionalTaxOnAllChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkAdditionalTaxOnAllChecks.DataFieldName = NortaNix.SU.Fields.Cfg_AdditionalTaxOnAllChecks_tiny
+        Me.chkAdditionalTaxOnAllChecks.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkAdditionalTaxOnAllChecks.Location = New System.Drawing.Point(6, 19)
         Me.chkAdditionalTaxOnAllChecks.Name = "chkAdditionalTaxOnAllChecks"
         Me.chkAdditionalTaxOnAllChecks.Size = New System.Drawing.Size(199, 20)
@@ -664,8 +664,8 @@ Partial Class frmPrRun
         Appearance9.TextHAlignAsString = "Left"
         Appearance9.TextVAlignAsString = "Middle"
         Me.chkCombinePayeeChecks.Appearance = Appearance9
-        Me.chkCombinePayeeChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_CombinePayeeChecks_tiny
-        Me.chkCombinePayeeChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkCombinePayeeChecks.DataFieldName = NortaNix.SU.Fields.Pr_CombinePayeeChecks_tiny
+        Me.chkCombinePayeeChecks.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkCombinePayeeChecks.Location = New System.Drawing.Point(6, 59)
         Me.chkCombinePayeeChecks.Name = "chkCombinePayeeChecks"
         Me.chkCombinePayeeChecks.Size = New System.Drawing.Size(199, 20)
@@ -677,8 +677,8 @@ Partial Class frmPrRun
         'txtOverrideCheckingAccountKey
         '
         Me.txtOverrideCheckingAccountKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtOverrideCheckingAccountKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_OverrideCheckingAccountLkUpKey_nvarchar
-        Me.txtOverrideCheckingAccountKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtOverrideCheckingAccountKey.DataFieldName = NortaNix.SU.Fields.Pr_OverrideCheckingAccountLkUpKey_nvarchar
+        Me.txtOverrideCheckingAccountKey.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtOverrideCheckingAccountKey.EditType = JalnoRen.SasControls.EditTypes.Free_Form
         Me.txtOverrideCheckingAccountKey.FieldSequence = CType(2, Short)
         Me.txtOverrideCheckingAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -698,8 +698,8 @@ Partial Class frmPrRun
         Appearance10.TextHAlignAsString = "Left"
         Appearance10.TextVAlignAsString = "Middle"
         Me.chkCombineEmployeeChecks.Appearance = Appearance10
-        Me.chkCombineEmployeeChecks.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_CombineEmployeeChecks_tiny
-        Me.chkCombineEmployeeChecks.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.chkCombineEmployeeChecks.DataFieldName = NortaNix.SU.Fields.Pr_CombineEmployeeChecks_tiny
+        Me.chkCombineEmployeeChecks.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.chkCombineEmployeeChecks.Location = New System.Drawing.Point(6, 39)
         Me.chkCombineEmployeeChecks.Name = "chkCombineEmployeeChecks"
         Me.chkCombineEmployeeChecks.Size = New System.Drawing.Size(199, 20)
@@ -725,11 +725,11 @@ Partial Class frmPrRun
         'grdEmployees
         '
         Me.grdEmployees.AddBlankLine = True
-        Me.grdEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SelectAll
+        Me.grdEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SelectAll
         Me.grdEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_PrEmployee_nvarchar
+        Me.grdEmployees.DataTableName = NortaNix.SU.Tables.Pr_PrEmployee_nvarchar
         Me.grdEmployees.DataView = Nothing
         Me.grdEmployees.DeleteButton = True
         Me.grdEmployees.ImageList = Me.imgList
@@ -744,8 +744,8 @@ Partial Class frmPrRun
         '
         'txtCalculationOptionLkUpKey
         '
-        Me.txtCalculationOptionLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.Pr_CalculationOptionLkUpKey_int
-        Me.txtCalculationOptionLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Run_nvarchar
+        Me.txtCalculationOptionLkUpKey.DataFieldName = NortaNix.SU.Fields.Pr_CalculationOptionLkUpKey_int
+        Me.txtCalculationOptionLkUpKey.DataTableName = NortaNix.SU.Tables.Pr_Run_nvarchar
         Me.txtCalculationOptionLkUpKey.FieldSequence = CType(2, Short)
         Me.txtCalculationOptionLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCalculationOptionLkUpKey.LabelText = "Calculation Option"
@@ -761,15 +761,15 @@ Partial Class frmPrRun
         'grdDates
         '
         Me.grdDates.AddBlankLine = True
-        Me.grdDates.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.SelectAll
-        Me.grdDates.DataTableName = JalnoRen.NortaNix.SU.Tables.Pr_Pr_nvarchar
+        Me.grdDates.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.SelectAll
+        Me.grdDates.DataTableName = NortaNix.SU.Tables.Pr_Pr_nvarchar
         Me.grdDates.DataView = Nothing
         Me.grdDates.DeleteButton = True
         Me.grdDates.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDates.ImageList = Me.imgList
         Me.grdDates.Location = New System.Drawing.Point(0, 0)
         Me.grdDates.Name = "grdDates"
-        Me.grdDates.NonDuplicableFieldName = JalnoRen.NortaNix.SU.Fields.Gen_SequenceNumber_tinyint
+        Me.grdDates.NonDuplicableFieldName = NortaNix.SU.Fields.Gen_SequenceNumber_tinyint
         Me.grdDates.Size = New System.Drawing.Size(560, 378)
         Me.grdDates.SortColumns = CType(2, Short)
         Me.grdDates.SuDataControl = Me.dcMainDataControl
@@ -804,14 +804,14 @@ Partial Class frmPrRun
         '
         'frmPrRun
         '
-        Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.Payroll
+        Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.Payroll
         Me.ClientSize = New System.Drawing.Size(918, 478)
         Me.Controls.Add(Me.tcPrRun)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Gen_BatchDescription_nvarchar
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Gen_BatchNumber_int
+        Me.IdFieldName = NortaNix.SU.Fields.Gen_BatchDescription_nvarchar
+        Me.KeyFieldName = NortaNix.SU.Fields.Gen_BatchNumber_int
         Me.Name = "frmPrRun"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.Batch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.Batch
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Batch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.Batch
         Me.SearchAddIfEmpty = True
         Me.SearchCaption = "Calculate Payroll Batch Search"
         Me.ShowPrintGrid = True

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Windows.Forms
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmPrRun

@@ -272,7 +272,7 @@ Partial Class frmPrSSNVS
         Me.ExportableGrid = Me.grdEmployeeSelection
         Me.Name = "frmPrSSNVS"
         Me.PrintableGrid = Me.grdEmployeeSelection
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.EmployeeVerificationSSN
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.EmployeeVerificationSSN
         Me.ShowExportGrid = True
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False

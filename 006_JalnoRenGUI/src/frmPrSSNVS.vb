@@ -1,9 +1,9 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix
+Imports SU = NortaNix.SU
+Imports NortaNix
 Imports System.IO
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports System.Text
 
 <System.CLSCompliant(False)> _

@@ -151,12 +151,12 @@ Partial Class frmPrStateReports
         '
         'grdPayGroups
         '
-        Me.grdPayGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Join
+        Me.grdPayGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Join
         Me.grdPayGroups.AllowFiltering = True
         Me.grdPayGroups.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayGroups.DataTableName = JalnoRen.NortaNix.SU.Tables.PayGroup
+        Me.grdPayGroups.DataTableName = NortaNix.SU.Tables.PayGroup
         Me.grdPayGroups.DataView = Nothing
         Me.grdPayGroups.DoValidate = False
         Me.grdPayGroups.Editable = JalnoRen.SasControls.GridEditOptions.Code
@@ -181,9 +181,9 @@ Partial Class frmPrStateReports
         '
         'grdDeducts
         '
-        Me.grdDeducts.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Join
+        Me.grdDeducts.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Join
         Me.grdDeducts.AllowFiltering = True
-        Me.grdDeducts.DataTableName = JalnoRen.NortaNix.SU.Tables.PRDeduction
+        Me.grdDeducts.DataTableName = NortaNix.SU.Tables.PRDeduction
         Me.grdDeducts.DataView = Nothing
         Me.grdDeducts.AllowUserPinning = True
         Me.grdDeducts.Dock = System.Windows.Forms.DockStyle.Fill
@@ -245,12 +245,12 @@ Partial Class frmPrStateReports
         '
         'grdPayCodes
         '
-        Me.grdPayCodes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Join
+        Me.grdPayCodes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Join
         Me.grdPayCodes.AllowFiltering = True
         Me.grdPayCodes.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdPayCodes.DataTableName = JalnoRen.NortaNix.SU.Tables.PayCode
+        Me.grdPayCodes.DataTableName = NortaNix.SU.Tables.PayCode
         Me.grdPayCodes.DataView = Nothing
         Me.grdPayCodes.Editable = JalnoRen.SasControls.GridEditOptions.Code
         Me.grdPayCodes.ImageList = Me.imgList
@@ -274,9 +274,9 @@ Partial Class frmPrStateReports
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Join
+        Me.grdTaxes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Join
         Me.grdTaxes.AllowFiltering = True
-        Me.grdTaxes.DataTableName = JalnoRen.NortaNix.SU.Tables.PRTax
+        Me.grdTaxes.DataTableName = NortaNix.SU.Tables.PRTax
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdTaxes.Editable = JalnoRen.SasControls.GridEditOptions.Code
@@ -299,10 +299,10 @@ Partial Class frmPrStateReports
         '
         'grdHoursWorked
         '
-        Me.grdHoursWorked.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Manual
+        Me.grdHoursWorked.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Manual
         Me.grdHoursWorked.AllowFiltering = True
         Me.grdHoursWorked.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdHoursWorked.DataTableName = JalnoRen.NortaNix.SU.Tables.PRHours
+        Me.grdHoursWorked.DataTableName = NortaNix.SU.Tables.PRHours
         Me.grdHoursWorked.DataView = Nothing
         Me.grdHoursWorked.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdHoursWorked.Editable = JalnoRen.SasControls.GridEditOptions.Update
@@ -318,10 +318,10 @@ Partial Class frmPrStateReports
         '
         'dcHoursWorked
         '
-        Me.dcHoursWorked.BatchKeyName = JalnoRen.NortaNix.SU.Fields.PRBatchKey
+        Me.dcHoursWorked.BatchKeyName = NortaNix.SU.Fields.PRBatchKey
         Me.dcHoursWorked.DataOption = JalnoRen.SasControls.DataOptions.CodeV
-        Me.dcHoursWorked.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.PRHoursNumber
-        Me.dcHoursWorked.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.PRHours_SelectPRHoursForWeekEnd
+        Me.dcHoursWorked.PrimaryKeyName = NortaNix.SU.Fields.PRHoursNumber
+        Me.dcHoursWorked.ProcedureSelect = NortaNix.SU.Procedures.Select.PRHours_SelectPRHoursForWeekEnd
         Me.dcHoursWorked.SuDataControl = Me.dcMainDataControl
         '
         'tpViewEditData
@@ -350,7 +350,7 @@ Partial Class frmPrStateReports
         '
         'dcViewEditData
         '
-        Me.dcViewEditData.BatchKeyName = JalnoRen.NortaNix.SU.Fields.PRBatchKey
+        Me.dcViewEditData.BatchKeyName = NortaNix.SU.Fields.PRBatchKey
         Me.dcViewEditData.DataOption = JalnoRen.SasControls.DataOptions.CodeV
         Me.dcViewEditData.SuDataControl = Me.dcMainDataControl
         '
@@ -365,7 +365,7 @@ Partial Class frmPrStateReports
         '
         Me.grd12thPayrolls.AllowFiltering = True
         Me.grd12thPayrolls.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grd12thPayrolls.DataTableName = JalnoRen.NortaNix.SU.Tables.PRChecks
+        Me.grd12thPayrolls.DataTableName = NortaNix.SU.Tables.PRChecks
         Me.grd12thPayrolls.DataView = Nothing
         Me.grd12thPayrolls.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grd12thPayrolls.ImageList = Me.imgList
@@ -380,8 +380,8 @@ Partial Class frmPrStateReports
         '
         Me.dc12thPayrolls.DataOption = JalnoRen.SasControls.DataOptions.CodeIV
         Me.dc12thPayrolls.IgnoreEdit = True
-        Me.dc12thPayrolls.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.PRCheckKey
-        Me.dc12thPayrolls.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PRChecks_SearchState12Payrolls
+        Me.dc12thPayrolls.PrimaryKeyName = NortaNix.SU.Fields.PRCheckKey
+        Me.dc12thPayrolls.ProcedureSearch = NortaNix.SU.Procedures.Search.PRChecks_SearchState12Payrolls
         Me.dc12thPayrolls.SuDataControl = Me.dcMainDataControl
         '
         'tcReport
@@ -449,9 +449,9 @@ Partial Class frmPrStateReports
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.tcReport)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PRBatchKey
+        Me.KeyFieldName = NortaNix.SU.Fields.PRBatchKey
         Me.Name = "frmPrStateReports"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.PRBatches_SearchStateReports
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.PRBatches_SearchStateReports
         Me.ShowRepeatBar = False
         Me.TabControl = Me.tcReport
         Me.Text = "State Report"

@@ -12,7 +12,7 @@ Partial Public Class frmPrStateReports
     Protected mdatReportDate As Date
     Protected _ReportOptionsGrid As Boolean = False
     Private _ReportDateControl As SasControls.SuControlParent = Nothing
-    Private _ReportDateField As JalnoRen.NortaNix.SU.Fields
+    Private _ReportDateField As NortaNix.SU.Fields
 
     Private Sub frmPrStateReports_Load(sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.DesignMode Then Exit Sub
@@ -33,7 +33,7 @@ Partial Public Class frmPrStateReports
             ' changes the parameter that DataFind sends.
             Me.SelectParameters = New SqlClient.SqlParameter() _
                 {New SqlClient.SqlParameter("@" & _
-                JalnoRen.NortaNix.SU.Fields.BatchKey.ToString, Me.FormKey)}
+                NortaNix.SU.Fields.BatchKey.ToString, Me.FormKey)}
             dcMainDataControl.DataFind()
 
         Catch ex As Exception
@@ -94,7 +94,7 @@ Partial Public Class frmPrStateReports
                     ' mdatReportDate drives the quarter parameters of the 12th Payrolls tab and
                     ' the report parameters.
                     Me.mdatReportDate = EVDEREL.EVDERELDates.DateValue(e.SelectedDataRow, _
-                    JalnoRen.NortaNix.SU.Fields.PRReportDate.ToString, True, False)
+                    NortaNix.SU.Fields.PRReportDate.ToString, True, False)
                 End If
             End If
         Catch ex As Exception
@@ -172,13 +172,13 @@ Partial Public Class frmPrStateReports
             If e.DataGroup = Me.tpReportOptions.Tab.Key Then
                 ' Start and end dates are recomputed from the report date on every save, so direct
                 ' edits to them are overwritten.
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PRStartDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PRStartDate.ToString) = _
                     EVDEREL.EVDERELDates.FirstOfMonth(EVDEREL.EVDERELDates.DateValue(e.SelectedDataRow, _
-                    JalnoRen.NortaNix.SU.Fields.PRReportDate.ToString, True, False))
+                    NortaNix.SU.Fields.PRReportDate.ToString, True, False))
 
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PREndDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PREndDate.ToString) = _
                     EVDEREL.EVDERELDates.EndOfMonth(EVDEREL.EVDERELDates.DateValue(e.SelectedDataRow, _
-                    JalnoRen.NortaNix.SU.Fields.PRReportDate.ToString, True, False))
+                    NortaNix.SU.Fields.PRReportDate.ToString, True, False))
             End If
         Catch ex As Exception
             ' Log the error
@@ -202,18 +202,18 @@ Partial Public Class frmPrStateReports
         Try
             If e.DataGroup = Me.tpReportOptions.Tab.Key Then
                 Me.mdatReportDate = EVDEREL.EVDERELDates.DateValue(e.SelectedDataRow, _
-                        JalnoRen.NortaNix.SU.Fields.PRReportDate.ToString, True, False)
+                        NortaNix.SU.Fields.PRReportDate.ToString, True, False)
 
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PRStartDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PRStartDate.ToString) = _
                     EVDEREL.EVDERELDates.FirstOfQuarter(Me.mdatReportDate)
 
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PREndDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PREndDate.ToString) = _
                     EVDEREL.EVDERELDates.EndOfQuarter(Me.mdatReportDate)
 
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PRJanFirstDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PRJanFirstDate.ToString) = _
                     EVDEREL.EVDERELDates.FirstOfCalendar(Me.mdatReportDate)
 
-                e.SelectedDataRow(JalnoRen.NortaNix.SU.Fields.PRDecLastDate.ToString) = _
+                e.SelectedDataRow(NortaNix.SU.Fields.PRDecLastDate.ToString) = _
                     EVDEREL.EVDERELDates.EndOfCalendar(Me.mdatReportDate)
 
             End If
@@ -224,7 +224,7 @@ Partial Public Class frmPrStateReports
     End Sub
 
     Protected Sub ReportDate(ByVal suEntry1 As SasControls.SuControlParent, _
-        ByVal FieldName As JalnoRen.NortaNix.SU.Fields)
+        ByVal FieldName As NortaNix.SU.Fields)
         ' The control and field are kept so that EditAdditional can refill the date if the user
         ' blanks the control.
         _ReportDateControl = suEntry1
@@ -246,7 +246,7 @@ Partial Public Class frmPrStateReports
         End If
     End Sub
 
-    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As JalnoRen.NortaNix.ReportDefaults)
+    Protected Overrides Sub ReportParametersSet(ByRef ReportDefaults As NortaNix.ReportDefaults)
         StateReportParametersSet(ReportDefaults, Me.mdatReportDate)
     End Sub
 

@@ -56,8 +56,8 @@ Partial Class frmPrStateReportsIAMTD
         '
         'txtEmployerID
         '
-        Me.txtEmployerID.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerID
-        Me.txtEmployerID.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_setup_TB
+        Me.txtEmployerID.DataFieldName = NortaNix.SU.Fields.EmployerID
+        Me.txtEmployerID.DataTableName = NortaNix.SU.Tables.PR_setup_TB
         Me.txtEmployerID.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerID.LabelText = "Employer ID"
         Me.txtEmployerID.Location = New System.Drawing.Point(20, 45)
@@ -73,8 +73,8 @@ Partial Class frmPrStateReportsIAMTD
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportEndingPeriod
-        Me.txtEndingMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_setup_TB
+        Me.txtEndingMonth.DataFieldName = NortaNix.SU.Fields.ReportEndingPeriod
+        Me.txtEndingMonth.DataTableName = NortaNix.SU.Tables.PR_setup_TB
         Me.txtEndingMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingMonth.LabelText = "Ending Month"
         Me.txtEndingMonth.Location = New System.Drawing.Point(20, 21)

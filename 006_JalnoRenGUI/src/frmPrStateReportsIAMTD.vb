@@ -5,8 +5,8 @@ Option Explicit On
 #End Region
 
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.IO
 Imports System.Text
 

@@ -4,7 +4,7 @@ Imports JalnoRen.SasControls
 Imports NortaNix
 Imports NortaNix.SU
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports System.IO
 Imports EVDEREL.EVDERELControls
 Imports EVDEREL.EVDERELDates

@@ -56,8 +56,8 @@ Partial Class frmPrStateReportsILIMRF
         '
         'txtDefault
         '
-        Me.txtDefault.DataFieldName = JalnoRen.NortaNix.SU.Fields.Default
-        Me.txtDefault.DataTableName = JalnoRen.NortaNix.SU.Tables.PluPayrollStateReports
+        Me.txtDefault.DataFieldName = NortaNix.SU.Fields.Default
+        Me.txtDefault.DataTableName = NortaNix.SU.Tables.PluPayrollStateReports
         Me.txtDefault.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDefault.LabelText = "Default"
         Me.txtDefault.Location = New System.Drawing.Point(408, 62)
@@ -73,8 +73,8 @@ Partial Class frmPrStateReportsILIMRF
         '
         'txtPlanType
         '
-        Me.txtPlanType.DataFieldName = JalnoRen.NortaNix.SU.Fields.PlanType
-        Me.txtPlanType.DataTableName = JalnoRen.NortaNix.SU.Tables.PluPayrollStateReports
+        Me.txtPlanType.DataFieldName = NortaNix.SU.Fields.PlanType
+        Me.txtPlanType.DataTableName = NortaNix.SU.Tables.PluPayrollStateReports
         Me.txtPlanType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPlanType.LabelText = "Plan Type"
         Me.txtPlanType.Location = New System.Drawing.Point(21, 62)
@@ -91,8 +91,8 @@ Partial Class frmPrStateReportsILIMRF
         '
         'txtEmployerNumber
         '
-        Me.txtEmployerNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerNbr
-        Me.txtEmployerNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.PluPayrollStateReports
+        Me.txtEmployerNumber.DataFieldName = NortaNix.SU.Fields.EmployerNbr
+        Me.txtEmployerNumber.DataTableName = NortaNix.SU.Tables.PluPayrollStateReports
         Me.txtEmployerNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerNumber.LabelText = "Employer Number "
         Me.txtEmployerNumber.Location = New System.Drawing.Point(21, 40)
@@ -109,8 +109,8 @@ Partial Class frmPrStateReportsILIMRF
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.PeriodEnding
-        Me.txtEndingMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.PluPayrollStateReports
+        Me.txtEndingMonth.DataFieldName = NortaNix.SU.Fields.PeriodEnding
+        Me.txtEndingMonth.DataTableName = NortaNix.SU.Tables.PluPayrollStateReports
         Me.txtEndingMonth.EditType = JalnoRen.SasControls.EditTypes.EndingMonth
         Me.txtEndingMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingMonth.LabelText = "Ending Month"

@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data
 Imports System.Text.RegularExpressions
 

@@ -8,10 +8,10 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls.SuComboEntry
 Imports JalnoRen.SasControls.SUEntry
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 
 Public Class frmPrStateReportsILITRS
 

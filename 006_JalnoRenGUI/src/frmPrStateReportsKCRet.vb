@@ -8,7 +8,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class frmPrStateReportsKCRet
     Inherits frmPrStateReports

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports system.io
 Imports System.Text.RegularExpressions
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmPrStateReportsKSSUTA

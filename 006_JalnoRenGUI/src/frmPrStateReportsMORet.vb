@@ -1,6 +1,6 @@
 Option Strict On
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports System.IO
 Imports System.Text.RegularExpressions

@@ -4,10 +4,10 @@ Option Explicit On
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL
 Imports JalnoRen.SasInterfaceTypes
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinToolbars
 Imports System.IO
 Imports System.Data.SqlClient

@@ -53,8 +53,8 @@ Partial Class frmPrStateReportsMOSUTA
         '
         'txtEmployerAccountNumber
         '
-        Me.txtEmployerAccountNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerAccountNumber
-        Me.txtEmployerAccountNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployerControl
+        Me.txtEmployerAccountNumber.DataFieldName = NortaNix.SU.Fields.EmployerAccountNumber
+        Me.txtEmployerAccountNumber.DataTableName = NortaNix.SU.Tables.PrEmployerControl
         Me.txtEmployerAccountNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerAccountNumber.LabelText = "Employer Account Number "
         Me.txtEmployerAccountNumber.Location = New System.Drawing.Point(31, 37)
@@ -71,8 +71,8 @@ Partial Class frmPrStateReportsMOSUTA
         '
         'txtEndingQuarter
         '
-        Me.txtEndingQuarter.DataFieldName = JalnoRen.NortaNix.SU.Fields.DateCreated
-        Me.txtEndingQuarter.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployerControl
+        Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.DateCreated
+        Me.txtEndingQuarter.DataTableName = NortaNix.SU.Tables.PrEmployerControl
         Me.txtEndingQuarter.EditType = JalnoRen.SasControls.EditTypes.DropDownList
         Me.txtEndingQuarter.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingQuarter.LabelText = "Ending Quarter"
@@ -88,8 +88,8 @@ Partial Class frmPrStateReportsMOSUTA
         '
         'txtProbationCode
         '
-        Me.txtProbationCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.ProbationCode
-        Me.txtProbationCode.DataTableName = JalnoRen.NortaNix.SU.Tables.PrEmployerControl
+        Me.txtProbationCode.DataFieldName = NortaNix.SU.Fields.ProbationCode
+        Me.txtProbationCode.DataTableName = NortaNix.SU.Tables.PrEmployerControl
         Me.txtProbationCode.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtProbationCode.LabelText = "Probation Code"
         Me.txtProbationCode.Location = New System.Drawing.Point(31, 59)

@@ -5,9 +5,9 @@ Option Explicit On
 Imports System.IO
 Imports System.Security
 Imports System.Security.Permissions
-Imports EVDERELStrings = JalnoRen.EVDEREL.EVDERELStrings
-Imports EVDERELNumbers = JalnoRen.EVDEREL.EVDERELNumbers
-Imports EVDERELDates = JalnoRen.EVDEREL.EVDERELDates
+Imports EVDERELStrings = EVDEREL.EVDERELStrings
+Imports EVDERELNumbers = EVDEREL.EVDERELNumbers
+Imports EVDERELDates = EVDEREL.EVDERELDates
 
 ''' <summary>
 ''' Missouri unemployment report: builds a review grid of quarterly wages per employee and writes it

@@ -57,8 +57,8 @@ Partial Class frmPrStateReportsNDPERS
         'txtDefaultPlan
         '
         Me.txtDefaultPlan.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDefaultPlan.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRSTTERM_PR_STT_TERM_DEFAULT_POPLETTER_CODE
-        Me.txtDefaultPlan.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_STT_TERM
+        Me.txtDefaultPlan.DataFieldName = NortaNix.SU.Fields.PRSTTERM_PR_STT_TERM_DEFAULT_POPLETTER_CODE
+        Me.txtDefaultPlan.DataTableName = NortaNix.SU.Tables.PR_STT_TERM
         Me.txtDefaultPlan.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDefaultPlan.LabelText = "Default"
         Me.txtDefaultPlan.Location = New System.Drawing.Point(433, 63)
@@ -73,8 +73,8 @@ Partial Class frmPrStateReportsNDPERS
         '
         'txtPlan
         '
-        Me.txtPlan.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRSTTCL_PR_STT_TAX_CLASS_POPLETTER_CODE
-        Me.txtPlan.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_STT_TERM
+        Me.txtPlan.DataFieldName = NortaNix.SU.Fields.PRSTTCL_PR_STT_TAX_CLASS_POPLETTER_CODE
+        Me.txtPlan.DataTableName = NortaNix.SU.Tables.PR_STT_TERM
         Me.txtPlan.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtPlan.LabelText = "Plan"
         Me.txtPlan.Location = New System.Drawing.Point(25, 63)
@@ -91,8 +91,8 @@ Partial Class frmPrStateReportsNDPERS
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRRPT_TERM_ENDING_MONTH
-        Me.txtEndingMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_STT_TERM
+        Me.txtEndingMonth.DataFieldName = NortaNix.SU.Fields.PRRPT_TERM_ENDING_MONTH
+        Me.txtEndingMonth.DataTableName = NortaNix.SU.Tables.PR_STT_TERM
         Me.txtEndingMonth.EditType = JalnoRen.SasControls.EditTypes.Date
         Me.txtEndingMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingMonth.LabelText = "Ending Month"
@@ -108,8 +108,8 @@ Partial Class frmPrStateReportsNDPERS
         '
         'txtDistrictNumber
         '
-        Me.txtDistrictNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.PRCMP_CO_ORG_CODE_ID
-        Me.txtDistrictNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.PR_STT_TERM
+        Me.txtDistrictNumber.DataFieldName = NortaNix.SU.Fields.PRCMP_CO_ORG_CODE_ID
+        Me.txtDistrictNumber.DataTableName = NortaNix.SU.Tables.PR_STT_TERM
         Me.txtDistrictNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDistrictNumber.LabelText = "ORG Code ID"
         Me.txtDistrictNumber.Location = New System.Drawing.Point(25, 41)

@@ -1,6 +1,6 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 <CLSCompliant(False)> _
 Public Class frmPrStateReportsNDPERS

@@ -49,8 +49,8 @@ Partial Class frmPrStateReportsNDSUTA
     '
     'txtEndingQuarter
     '
-    Me.txtEndingQuarter.DataFieldName = JalnoRen.NortaNix.SU.Fields.PaCoStEndDate
-    Me.txtEndingQuarter.DataTableName = JalnoRen.NortaNix.SU.Tables.Pa_Co_State_
+    Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.PaCoStEndDate
+    Me.txtEndingQuarter.DataTableName = NortaNix.SU.Tables.Pa_Co_State_
     Me.txtEndingQuarter.EditType = JalnoRen.SasControls.EditTypes.edDate
     Me.txtEndingQuarter.LabelLocation = New System.Drawing.Point(0, 0)
     Me.txtEndingQuarter.LabelText = "Ending Quarter"

@@ -1,6 +1,6 @@
 Option Compare Text
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 <CLSCompliant(False)> _
 Public Class frmPrStateReportsNDSUTA
   Inherits JalnoRen.GUI.frmPrStateReports

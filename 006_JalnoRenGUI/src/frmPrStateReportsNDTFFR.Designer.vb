@@ -66,8 +66,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.bper
-        Me.txtEndingMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.txtEndingMonth.DataFieldName = NortaNix.SU.Fields.bper
+        Me.txtEndingMonth.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.txtEndingMonth.EditType = JalnoRen.SasControls.EditTypes.DateMonthYear
         Me.txtEndingMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingMonth.LabelText = "Ending Month"
@@ -83,8 +83,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'txtEmployerNumber
         '
-        Me.txtEmployerNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.employer_number
-        Me.txtEmployerNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.txtEmployerNumber.DataFieldName = NortaNix.SU.Fields.employer_number
+        Me.txtEmployerNumber.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.txtEmployerNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerNumber.LabelText = "Employer Number"
         Me.txtEmployerNumber.Location = New System.Drawing.Point(22, 44)
@@ -101,8 +101,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'txtRetirementModel
         '
-        Me.txtRetirementModel.DataFieldName = JalnoRen.NortaNix.SU.Fields.retirement_model
-        Me.txtRetirementModel.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.txtRetirementModel.DataFieldName = NortaNix.SU.Fields.retirement_model
+        Me.txtRetirementModel.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.txtRetirementModel.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRetirementModel.LabelText = "Retirement Model"
         Me.txtRetirementModel.Location = New System.Drawing.Point(22, 66)
@@ -118,8 +118,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'txtRehiredRetiree
         '
-        Me.txtRehiredRetiree.DataFieldName = JalnoRen.NortaNix.SU.Fields.rehired_retiree
-        Me.txtRehiredRetiree.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.txtRehiredRetiree.DataFieldName = NortaNix.SU.Fields.rehired_retiree
+        Me.txtRehiredRetiree.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.txtRehiredRetiree.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtRehiredRetiree.LabelText = "Rehired Retiree"
         Me.txtRehiredRetiree.Location = New System.Drawing.Point(22, 90)
@@ -136,8 +136,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'chkSubtractExpensed
         '
-        Me.chkSubtractExpensed.DataFieldName = JalnoRen.NortaNix.SU.Fields.subtract_expensed
-        Me.chkSubtractExpensed.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.chkSubtractExpensed.DataFieldName = NortaNix.SU.Fields.subtract_expensed
+        Me.chkSubtractExpensed.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.chkSubtractExpensed.Location = New System.Drawing.Point(0, 0)
         Me.chkSubtractExpensed.Name = "chkSubtractExpensed"
         Me.chkSubtractExpensed.Size = New System.Drawing.Size(138, 20)
@@ -148,8 +148,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'chkIncludeExpensed
         '
-        Me.chkIncludeExpensed.DataFieldName = JalnoRen.NortaNix.SU.Fields.include_expensed
-        Me.chkIncludeExpensed.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.chkIncludeExpensed.DataFieldName = NortaNix.SU.Fields.include_expensed
+        Me.chkIncludeExpensed.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.chkIncludeExpensed.Location = New System.Drawing.Point(0, 20)
         Me.chkIncludeExpensed.Name = "chkIncludeExpensed"
         Me.chkIncludeExpensed.Size = New System.Drawing.Size(138, 20)
@@ -160,8 +160,8 @@ Partial Class frmPrStateReportsNDTFFR
         '
         'chkIncludeHours
         '
-        Me.chkIncludeHours.DataFieldName = JalnoRen.NortaNix.SU.Fields.include_hours
-        Me.chkIncludeHours.DataTableName = JalnoRen.NortaNix.SU.Tables.pr_state_reports
+        Me.chkIncludeHours.DataFieldName = NortaNix.SU.Fields.include_hours
+        Me.chkIncludeHours.DataTableName = NortaNix.SU.Tables.pr_state_reports
         Me.chkIncludeHours.Location = New System.Drawing.Point(22, 154)
         Me.chkIncludeHours.Name = "chkIncludeHours"
         Me.chkIncludeHours.Size = New System.Drawing.Size(138, 25)

@@ -2,10 +2,10 @@ Option Compare Text
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELDates
+Imports NortaNix
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELDates
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.IO

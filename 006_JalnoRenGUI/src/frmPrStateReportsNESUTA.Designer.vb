@@ -52,8 +52,8 @@ Partial Class frmPrStateReportsNESUTA
         '
         'txtEndingQuarter
         '
-        Me.txtEndingQuarter.DataFieldName = JalnoRen.NortaNix.SU.Fields.EndingQuarter
-        Me.txtEndingQuarter.DataTableName = JalnoRen.NortaNix.SU.Tables.SutaBonds
+        Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.EndingQuarter
+        Me.txtEndingQuarter.DataTableName = NortaNix.SU.Tables.SutaBonds
         Me.txtEndingQuarter.EditType = JalnoRen.SasControls.EditTypes.uppercase
         Me.txtEndingQuarter.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingQuarter.LabelText = "Ending Quarter"
@@ -70,8 +70,8 @@ Partial Class frmPrStateReportsNESUTA
         '
         'txtEmployerAccountNumber
         '
-        Me.txtEmployerAccountNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmpMasterAccountNumber
-        Me.txtEmployerAccountNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.SutaBonds
+        Me.txtEmployerAccountNumber.DataFieldName = NortaNix.SU.Fields.EmpMasterAccountNumber
+        Me.txtEmployerAccountNumber.DataTableName = NortaNix.SU.Tables.SutaBonds
         Me.txtEmployerAccountNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerAccountNumber.LabelText = "Employer Account Number"
         Me.txtEmployerAccountNumber.Location = New System.Drawing.Point(22, 39)

@@ -1,11 +1,11 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports System.IO
 Imports System.Security
 Imports System.Text.RegularExpressions

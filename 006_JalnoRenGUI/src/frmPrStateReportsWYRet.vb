@@ -1,6 +1,6 @@
 Imports JalnoRen.SasBusinessLayer
 Imports JalnoRen.SasExceptions
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmPrStateReportsWYRet

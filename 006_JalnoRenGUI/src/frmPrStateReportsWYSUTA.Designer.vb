@@ -59,8 +59,8 @@ Partial Class frmPrStateReportsWYSUTA
         '
         'txtReportType
         '
-        Me.txtReportType.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportType
-        Me.txtReportType.DataTableName = JalnoRen.NortaNix.SU.Tables.PRCompanyMaster_CMP
+        Me.txtReportType.DataFieldName = NortaNix.SU.Fields.ReportType
+        Me.txtReportType.DataTableName = NortaNix.SU.Tables.PRCompanyMaster_CMP
         Me.txtReportType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportType.LabelText = "Report Type"
         Me.txtReportType.Location = New System.Drawing.Point(23, 62)
@@ -75,8 +75,8 @@ Partial Class frmPrStateReportsWYSUTA
         '
         'txtEmployerNumber
         '
-        Me.txtEmployerNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployerNumber
-        Me.txtEmployerNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.PRCompanyMaster_CMP
+        Me.txtEmployerNumber.DataFieldName = NortaNix.SU.Fields.EmployerNumber
+        Me.txtEmployerNumber.DataTableName = NortaNix.SU.Tables.PRCompanyMaster_CMP
         Me.txtEmployerNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerNumber.LabelText = "Employer Number"
         Me.txtEmployerNumber.Location = New System.Drawing.Point(23, 40)
@@ -93,8 +93,8 @@ Partial Class frmPrStateReportsWYSUTA
         '
         'txtEndingQuarter
         '
-        Me.txtEndingQuarter.DataFieldName = JalnoRen.NortaNix.SU.Fields.EndingQuarter
-        Me.txtEndingQuarter.DataTableName = JalnoRen.NortaNix.SU.Tables.PRCompanyMaster_CMP
+        Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.EndingQuarter
+        Me.txtEndingQuarter.DataTableName = NortaNix.SU.Tables.PRCompanyMaster_CMP
         Me.txtEndingQuarter.EditType = JalnoRen.SasControls.EditTypes.DropDownDate
         Me.txtEndingQuarter.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingQuarter.LabelText = "Ending Quarter"
@@ -110,8 +110,8 @@ Partial Class frmPrStateReportsWYSUTA
         '
         'txtWorkersCompClass
         '
-        Me.txtWorkersCompClass.DataFieldName = JalnoRen.NortaNix.SU.Fields.WorkerCompClass
-        Me.txtWorkersCompClass.DataTableName = JalnoRen.NortaNix.SU.Tables.PRCompanyMaster_CMP
+        Me.txtWorkersCompClass.DataFieldName = NortaNix.SU.Fields.WorkerCompClass
+        Me.txtWorkersCompClass.DataTableName = NortaNix.SU.Tables.PRCompanyMaster_CMP
         Me.txtWorkersCompClass.Editable = False
         Me.txtWorkersCompClass.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWorkersCompClass.LabelText = "Workers' Compensation Class"
@@ -130,8 +130,8 @@ Partial Class frmPrStateReportsWYSUTA
         '
         'txtWorkersCompEmplyrNmbr
         '
-        Me.txtWorkersCompEmplyrNmbr.DataFieldName = JalnoRen.NortaNix.SU.Fields.WCEmployerNumber
-        Me.txtWorkersCompEmplyrNmbr.DataTableName = JalnoRen.NortaNix.SU.Tables.PRCompanyMaster_CMP
+        Me.txtWorkersCompEmplyrNmbr.DataFieldName = NortaNix.SU.Fields.WCEmployerNumber
+        Me.txtWorkersCompEmplyrNmbr.DataTableName = NortaNix.SU.Tables.PRCompanyMaster_CMP
         Me.txtWorkersCompEmplyrNmbr.Editable = False
         Me.txtWorkersCompEmplyrNmbr.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWorkersCompEmplyrNmbr.LabelText = "Workers' Compensation Employer Number"

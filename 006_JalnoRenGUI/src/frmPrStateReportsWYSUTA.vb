@@ -7,9 +7,9 @@ Imports JalnoRen.SasInterface
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasBusinessLayer
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports NortaNix
+Imports EVDEREL
 
 
 Public Class frmPrStateReportsWYSUTA

@@ -57,8 +57,8 @@ Partial Public Class frmPrStateReportsWYWC
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportDate
-        Me.txtEndingMonth.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrState
+        Me.txtEndingMonth.DataFieldName = NortaNix.SU.Fields.ReportDate
+        Me.txtEndingMonth.DataTableName = NortaNix.SU.Tables.tPrState
         Me.txtEndingMonth.EditType = JalnoRen.SasControls.EditTypes.Date
         Me.txtEndingMonth.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEndingMonth.LabelText = "Ending Month"
@@ -75,8 +75,8 @@ Partial Public Class frmPrStateReportsWYWC
         '
         'txtEmployerAccountNumber
         '
-        Me.txtEmployerAccountNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.AccountNumber
-        Me.txtEmployerAccountNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrState
+        Me.txtEmployerAccountNumber.DataFieldName = NortaNix.SU.Fields.AccountNumber
+        Me.txtEmployerAccountNumber.DataTableName = NortaNix.SU.Tables.tPrState
         Me.txtEmployerAccountNumber.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtEmployerAccountNumber.LabelText = "Employer Account Number "
         Me.txtEmployerAccountNumber.Location = New System.Drawing.Point(26, 42)
@@ -93,8 +93,8 @@ Partial Public Class frmPrStateReportsWYWC
         '
         'txtWorkCompClass
         '
-        Me.txtWorkCompClass.DataFieldName = JalnoRen.NortaNix.SU.Fields.WorkCompClass
-        Me.txtWorkCompClass.DataTableName = JalnoRen.NortaNix.SU.Tables.tPrState
+        Me.txtWorkCompClass.DataFieldName = NortaNix.SU.Fields.WorkCompClass
+        Me.txtWorkCompClass.DataTableName = NortaNix.SU.Tables.tPrState
         Me.txtWorkCompClass.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWorkCompClass.LabelText = "Workers' Compensation Class"
         Me.txtWorkCompClass.Location = New System.Drawing.Point(26, 64)

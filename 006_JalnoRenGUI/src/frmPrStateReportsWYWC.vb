@@ -1,8 +1,8 @@
 Option Compare Text
 Imports JalnoRen
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.SasControls
 Imports System.IO
 Imports System.Text.RegularExpressions

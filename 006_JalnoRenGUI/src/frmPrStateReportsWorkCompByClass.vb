@@ -8,12 +8,12 @@ Imports System.Data.OleDb
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports JalnoRen.TRS.BusinessLayer
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.SasBaseClasses.Extensions
+Imports SasBaseClasses
+Imports SasBaseClasses.Extensions
 Imports JalnoRen.SasControls
 Imports JalnoRen.Database
-Imports JalnoRen.SasBaseClasses.SessionService
-Imports JalnoRen.SasBaseClasses.Dictionary
+Imports SasBaseClasses.SessionService
+Imports SasBaseClasses.Dictionary
 Imports JalnoRen.GUI.SASBaseClasses.Schema
 Imports NortaNix
 Imports EVDEREL

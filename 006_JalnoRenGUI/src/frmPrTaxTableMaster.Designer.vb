@@ -105,8 +105,8 @@ Partial Class frmPrTaxTableMaster
         '
         'txtChangedVersion
         '
-        Me.txtChangedVersion.DataFieldName = JalnoRen.NortaNix.SU.Fields.SUM_Changed_Version
-        Me.txtChangedVersion.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtChangedVersion.DataFieldName = NortaNix.SU.Fields.SUM_Changed_Version
+        Me.txtChangedVersion.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtChangedVersion.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtChangedVersion.LabelText = "Changed Version"
         Me.txtChangedVersion.Location = New System.Drawing.Point(10, 328)
@@ -123,8 +123,8 @@ Partial Class frmPrTaxTableMaster
         'txtStateProvinceKey
         '
         Me.txtStateProvinceKey.CompositeKey = True
-        Me.txtStateProvinceKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.STP_State_Province_ID
-        Me.txtStateProvinceKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtStateProvinceKey.DataFieldName = NortaNix.SU.Fields.STP_State_Province_ID
+        Me.txtStateProvinceKey.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtStateProvinceKey.IDColumn = True
         Me.txtStateProvinceKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStateProvinceKey.LabelText = "State/Province"
@@ -144,8 +144,8 @@ Partial Class frmPrTaxTableMaster
         'txtTaxTypeLkUpKey
         '
         Me.txtTaxTypeLkUpKey.CompositeKey = True
-        Me.txtTaxTypeLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.TXL_Tax_Type_Lk_Up_Key
-        Me.txtTaxTypeLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtTaxTypeLkUpKey.DataFieldName = NortaNix.SU.Fields.TXL_Tax_Type_Lk_Up_Key
+        Me.txtTaxTypeLkUpKey.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtTaxTypeLkUpKey.IDColumn = True
         Me.txtTaxTypeLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxTypeLkUpKey.LabelText = "Tax Type"
@@ -181,8 +181,8 @@ Partial Class frmPrTaxTableMaster
         'txtAllowance3
         '
         Me.txtAllowance3.AllowNegatives = False
-        Me.txtAllowance3.DataFieldName = JalnoRen.NortaNix.SU.Fields.ASA3_Actual_Salary_Allowance_3
-        Me.txtAllowance3.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtAllowance3.DataFieldName = NortaNix.SU.Fields.ASA3_Actual_Salary_Allowance_3
+        Me.txtAllowance3.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtAllowance3.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtAllowance3.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAllowance3.LabelText = "Each Subsequent Personal Allowance"
@@ -200,8 +200,8 @@ Partial Class frmPrTaxTableMaster
         'txtExemption2
         '
         Me.txtExemption2.AllowNegatives = False
-        Me.txtExemption2.DataFieldName = JalnoRen.NortaNix.SU.Fields.EXM1_Exemption_Allowance_2
-        Me.txtExemption2.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtExemption2.DataFieldName = NortaNix.SU.Fields.EXM1_Exemption_Allowance_2
+        Me.txtExemption2.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtExemption2.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtExemption2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExemption2.LabelText = "Exemption2"
@@ -219,8 +219,8 @@ Partial Class frmPrTaxTableMaster
         'txtLimit1
         '
         Me.txtLimit1.AllowNegatives = False
-        Me.txtLimit1.DataFieldName = JalnoRen.NortaNix.SU.Fields.STG_Standard_Tax_Amount
-        Me.txtLimit1.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtLimit1.DataFieldName = NortaNix.SU.Fields.STG_Standard_Tax_Amount
+        Me.txtLimit1.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtLimit1.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtLimit1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLimit1.LabelText = "Limit"
@@ -238,8 +238,8 @@ Partial Class frmPrTaxTableMaster
         'txtAllowances2
         '
         Me.txtAllowances2.AllowNegatives = False
-        Me.txtAllowances2.DataFieldName = JalnoRen.NortaNix.SU.Fields.ASA2_Actual_Salary_Allowance_2
-        Me.txtAllowances2.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtAllowances2.DataFieldName = NortaNix.SU.Fields.ASA2_Actual_Salary_Allowance_2
+        Me.txtAllowances2.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtAllowances2.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtAllowances2.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAllowances2.LabelText = "Dollars Per Line 2 Allowances"
@@ -257,8 +257,8 @@ Partial Class frmPrTaxTableMaster
         'txtAllowances1
         '
         Me.txtAllowances1.AllowNegatives = False
-        Me.txtAllowances1.DataFieldName = JalnoRen.NortaNix.SU.Fields.ASA1_Actual_Salary_Allowance_1
-        Me.txtAllowances1.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtAllowances1.DataFieldName = NortaNix.SU.Fields.ASA1_Actual_Salary_Allowance_1
+        Me.txtAllowances1.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtAllowances1.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtAllowances1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAllowances1.LabelText = "Dollars Per Withholding Allowance"
@@ -276,8 +276,8 @@ Partial Class frmPrTaxTableMaster
         'txtSupplementalRate
         '
         Me.txtSupplementalRate.AllowNegatives = False
-        Me.txtSupplementalRate.DataFieldName = JalnoRen.NortaNix.SU.Fields.STA_Separate_Supplemental_Tax_Amount
-        Me.txtSupplementalRate.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtSupplementalRate.DataFieldName = NortaNix.SU.Fields.STA_Separate_Supplemental_Tax_Amount
+        Me.txtSupplementalRate.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtSupplementalRate.Decimals = CType(4, Byte)
         Me.txtSupplementalRate.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtSupplementalRate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -297,8 +297,8 @@ Partial Class frmPrTaxTableMaster
         'txtTaxRate
         '
         Me.txtTaxRate.AllowNegatives = False
-        Me.txtTaxRate.DataFieldName = JalnoRen.NortaNix.SU.Fields.TXR_Tax_Rate
-        Me.txtTaxRate.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtTaxRate.DataFieldName = NortaNix.SU.Fields.TXR_Tax_Rate
+        Me.txtTaxRate.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtTaxRate.Decimals = CType(4, Byte)
         Me.txtTaxRate.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtTaxRate.LabelLocation = New System.Drawing.Point(0, 0)
@@ -318,8 +318,8 @@ Partial Class frmPrTaxTableMaster
         'txtExemption1
         '
         Me.txtExemption1.AllowNegatives = False
-        Me.txtExemption1.DataFieldName = JalnoRen.NortaNix.SU.Fields.EXM_Exemption_Allowance
-        Me.txtExemption1.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtExemption1.DataFieldName = NortaNix.SU.Fields.EXM_Exemption_Allowance
+        Me.txtExemption1.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtExemption1.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtExemption1.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtExemption1.LabelText = "Standard Tax"
@@ -339,8 +339,8 @@ Partial Class frmPrTaxTableMaster
         Me.txtTaxTableLkUpKey.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtTaxTableLkUpKey.CompositeKey = True
-        Me.txtTaxTableLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.TXT_Tax_Name_Lk_Up_Key
-        Me.txtTaxTableLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtTaxTableLkUpKey.DataFieldName = NortaNix.SU.Fields.TXT_Tax_Name_Lk_Up_Key
+        Me.txtTaxTableLkUpKey.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtTaxTableLkUpKey.IDColumn = True
         Me.txtTaxTableLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtTaxTableLkUpKey.LabelText = "Tax Table"
@@ -365,8 +365,8 @@ Partial Class frmPrTaxTableMaster
         Me.txtTaxYear.AllowNegatives = False
         Me.txtTaxYear.AllowZeros = False
         Me.txtTaxYear.CompositeKey = True
-        Me.txtTaxYear.DataFieldName = JalnoRen.NortaNix.SU.Fields.TXY_Tax_Year
-        Me.txtTaxYear.DataTableName = JalnoRen.NortaNix.SU.Tables.Taxes
+        Me.txtTaxYear.DataFieldName = NortaNix.SU.Fields.TXY_Tax_Year
+        Me.txtTaxYear.DataTableName = NortaNix.SU.Tables.Taxes
         Me.txtTaxYear.EditType = JalnoRen.SasControls.EditTypes.CurrencyEdit
         Me.txtTaxYear.IDColumn = True
         Me.txtTaxYear.LabelLocation = New System.Drawing.Point(0, 0)
@@ -389,9 +389,9 @@ Partial Class frmPrTaxTableMaster
         'grdTaxTable
         '
         Me.grdTaxTable.AddBlankLine = True
-        Me.grdTaxTable.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.OrderFollowsPrimaryKeySort
+        Me.grdTaxTable.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.OrderFollowsPrimaryKeySort
         Me.grdTaxTable.AllowUserSort = False
-        Me.grdTaxTable.DataTableName = JalnoRen.NortaNix.SU.Tables.TaxTables
+        Me.grdTaxTable.DataTableName = NortaNix.SU.Tables.TaxTables
         Me.grdTaxTable.DataView = Nothing
         Me.grdTaxTable.DeleteButton = True
         Me.grdTaxTable.Dock = System.Windows.Forms.DockStyle.Fill
@@ -399,7 +399,7 @@ Partial Class frmPrTaxTableMaster
         Me.grdTaxTable.Location = New System.Drawing.Point(0, 0)
         Me.grdTaxTable.Name = "grdTaxTable"
         Me.grdTaxTable.OverridePrintHeading = ""
-        Me.grdTaxTable.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.TTL_Tax_Table_Lk_Up_Key
+        Me.grdTaxTable.PrimaryKeyFieldName = NortaNix.SU.Fields.TTL_Tax_Table_Lk_Up_Key
         Me.grdTaxTable.Size = New System.Drawing.Size(559, 563)
         Me.grdTaxTable.SortColumns = 0
         Me.grdTaxTable.SuDataControl = Me.dcMainDataControl
@@ -411,8 +411,8 @@ Partial Class frmPrTaxTableMaster
         Me.ClientSize = New System.Drawing.Size(971, 637)
         Me.Controls.Add(Me.splTaxTable)
         Me.Name = "frmPrTaxTableMaster"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.PrTaxTableSearch
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].PrTaxTableSelect
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.PrTaxTableSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].PrTaxTableSelect
         Me.SearchCaption = "Tax Table Master Search"
         Me.Text = "Tax Table Master Maintenance"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Business
@@ -61,7 +61,7 @@ Protected Overrides Sub FormLoadedDataView(ByVal FormDataIsLoaded As Boolean)
     If DesignMode Then Return
     Try
         Me.txtConnectionString.TextBoxText = "Data Source=.;Initial Catalog=SU_1_Install;Integrated Security=SSPI;"
-        Global.JalnoRen.NortaNix.SystemSettings.connectionString = Me.txtConnectionString.TextBoxText
+        Global.NortaNix.SystemSettings.connectionString = Me.txtConnectionString.TextBoxText
     Catch ex As Exception
     Finally
         ' Runs even when setting the connection fails, so the form is still marked loaded and

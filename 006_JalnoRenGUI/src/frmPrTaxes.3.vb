@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports JalnoRen.Data

@@ -1,5 +1,5 @@
 Imports System.Math
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>

@@ -135,8 +135,8 @@
         '
         'txtStartingMonth
         '
-        Me.txtStartingMonth.DataFieldName = CType(609, JalnoRen.NortaNix.SU.Fields)
-        Me.txtStartingMonth.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtStartingMonth.DataFieldName = CType(609, NortaNix.SU.Fields)
+        Me.txtStartingMonth.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtStartingMonth.Editable = False
         Me.txtStartingMonth.EditType = JalnoRen.SasControls.EditTypes.MaskedEdit
         Me.txtStartingMonth.IgnoreEdit = True
@@ -157,8 +157,8 @@
         '
         'txtEndingMonth
         '
-        Me.txtEndingMonth.DataFieldName = CType(611, JalnoRen.NortaNix.SU.Fields)
-        Me.txtEndingMonth.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtEndingMonth.DataFieldName = CType(611, NortaNix.SU.Fields)
+        Me.txtEndingMonth.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtEndingMonth.Editable = False
         Me.txtEndingMonth.EditType = JalnoRen.SasControls.EditTypes.MaskedEdit
         Me.txtEndingMonth.IgnoreEdit = True
@@ -181,8 +181,8 @@
         '
         Me.txtBatchKey.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtBatchKey.DataFieldName = CType(236, JalnoRen.NortaNix.SU.Fields)
-        Me.txtBatchKey.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtBatchKey.DataFieldName = CType(236, NortaNix.SU.Fields)
+        Me.txtBatchKey.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtBatchKey.Editable = False
         Me.txtBatchKey.IgnoreEdit = True
         Me.txtBatchKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -203,8 +203,8 @@
         '
         'txtStartingDate
         '
-        Me.txtStartingDate.DataFieldName = CType(253, JalnoRen.NortaNix.SU.Fields)
-        Me.txtStartingDate.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtStartingDate.DataFieldName = CType(253, NortaNix.SU.Fields)
+        Me.txtStartingDate.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtStartingDate.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtStartingDate.Editable = False
         Me.txtStartingDate.IgnoreEdit = True
@@ -223,8 +223,8 @@
         '
         'txtEndingDate
         '
-        Me.txtEndingDate.DataFieldName = CType(876, JalnoRen.NortaNix.SU.Fields)
-        Me.txtEndingDate.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtEndingDate.DataFieldName = CType(876, NortaNix.SU.Fields)
+        Me.txtEndingDate.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtEndingDate.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtEndingDate.Editable = False
         Me.txtEndingDate.IgnoreEdit = True
@@ -243,8 +243,8 @@
         '
         'txtGenerateOption
         '
-        Me.txtGenerateOption.DataFieldName = CType(2197, JalnoRen.NortaNix.SU.Fields)
-        Me.txtGenerateOption.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtGenerateOption.DataFieldName = CType(2197, NortaNix.SU.Fields)
+        Me.txtGenerateOption.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtGenerateOption.IgnoreEdit = True
         Me.txtGenerateOption.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtGenerateOption.LabelText = "Generate By"
@@ -278,8 +278,8 @@
         '
         'txtDateLastGenerated
         '
-        Me.txtDateLastGenerated.DataFieldName = CType(1818, JalnoRen.NortaNix.SU.Fields)
-        Me.txtDateLastGenerated.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtDateLastGenerated.DataFieldName = CType(1818, NortaNix.SU.Fields)
+        Me.txtDateLastGenerated.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtDateLastGenerated.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtDateLastGenerated.Editable = False
         Me.txtDateLastGenerated.IgnoreAddNew = True
@@ -299,8 +299,8 @@
         '
         'txtLastStartingMonth
         '
-        Me.txtLastStartingMonth.DataFieldName = CType(609, JalnoRen.NortaNix.SU.Fields)
-        Me.txtLastStartingMonth.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtLastStartingMonth.DataFieldName = CType(609, NortaNix.SU.Fields)
+        Me.txtLastStartingMonth.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtLastStartingMonth.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtLastStartingMonth.Editable = False
         Me.txtLastStartingMonth.EditType = JalnoRen.SasControls.EditTypes.MaskedEdit
@@ -322,8 +322,8 @@
         '
         'txtLastEndingMonth
         '
-        Me.txtLastEndingMonth.DataFieldName = CType(611, JalnoRen.NortaNix.SU.Fields)
-        Me.txtLastEndingMonth.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtLastEndingMonth.DataFieldName = CType(611, NortaNix.SU.Fields)
+        Me.txtLastEndingMonth.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtLastEndingMonth.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtLastEndingMonth.Editable = False
         Me.txtLastEndingMonth.EditType = JalnoRen.SasControls.EditTypes.MaskedEdit
@@ -347,8 +347,8 @@
         '
         Me.txtLastBatchKey.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtLastBatchKey.DataFieldName = CType(236, JalnoRen.NortaNix.SU.Fields)
-        Me.txtLastBatchKey.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtLastBatchKey.DataFieldName = CType(236, NortaNix.SU.Fields)
+        Me.txtLastBatchKey.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtLastBatchKey.Editable = False
         Me.txtLastBatchKey.IgnoreAddNew = True
         Me.txtLastBatchKey.IgnoreSave = True
@@ -370,8 +370,8 @@
         '
         'txtLastStartingDate
         '
-        Me.txtLastStartingDate.DataFieldName = CType(253, JalnoRen.NortaNix.SU.Fields)
-        Me.txtLastStartingDate.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtLastStartingDate.DataFieldName = CType(253, NortaNix.SU.Fields)
+        Me.txtLastStartingDate.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtLastStartingDate.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtLastStartingDate.Editable = False
         Me.txtLastStartingDate.IgnoreAddNew = True
@@ -392,8 +392,8 @@
         '
         'txtLastEndingDate
         '
-        Me.txtLastEndingDate.DataFieldName = CType(876, JalnoRen.NortaNix.SU.Fields)
-        Me.txtLastEndingDate.DataTableName = CType(261, JalnoRen.NortaNix.SU.Tables)
+        Me.txtLastEndingDate.DataFieldName = CType(876, NortaNix.SU.Fields)
+        Me.txtLastEndingDate.DataTableName = CType(261, NortaNix.SU.Tables)
         Me.txtLastEndingDate.DropDownButtonDisplayStyle = CType(0, Infragistics.Win.ButtonDisplayStyle)
         Me.txtLastEndingDate.Editable = False
         Me.txtLastEndingDate.IgnoreAddNew = True
@@ -435,9 +435,9 @@
         '
         'grdTaxes
         '
-        Me.grdTaxes.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Unspecified
+        Me.grdTaxes.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Unspecified
         Me.grdTaxes.AllowFiltering = True
-        Me.grdTaxes.DataTableName = CType(270, JalnoRen.NortaNix.SU.Tables)
+        Me.grdTaxes.DataTableName = CType(270, NortaNix.SU.Tables)
         Me.grdTaxes.DataView = Nothing
         Me.grdTaxes.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdTaxes.Editable = JalnoRen.SasControls.GridEditOptions.AllowAdd
@@ -489,9 +489,9 @@
         '
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.splMain)
-        Me.KeyFieldName = CType(2058, JalnoRen.NortaNix.SU.Fields)
+        Me.KeyFieldName = CType(2058, NortaNix.SU.Fields)
         Me.Name = "frmPrTestTaxableWages"
-        Me.ProcedureSelect = CType(538, JalnoRen.NortaNix.SU.Procedures.Select)
+        Me.ProcedureSelect = CType(538, NortaNix.SU.Procedures.Select)
         Me.ShowRepeatBar = False
         Me.Text = "Test Taxable Wages"
         Me.Controls.SetChildIndex(Me.splMain, 0)

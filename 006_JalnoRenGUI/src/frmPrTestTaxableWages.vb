@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports Infragistics.Win.UltraWinToolbars
 

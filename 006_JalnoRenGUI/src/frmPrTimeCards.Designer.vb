@@ -70,7 +70,7 @@ Partial Class frmPrTimeCards
         Me.dcMainDataControl.DataGroup = "MainEntry"
         Me.dcMainDataControl.DataOption = CType(2, JalnoRen.SasControls.DataOptions)
         Me.dcMainDataControl.MainDataGroup = "MainEntry"
-        Me.dcMainDataControl.PrimaryKeyName = CType(2210, JalnoRen.NortaNix.SU.Fields)
+        Me.dcMainDataControl.PrimaryKeyName = CType(2210, NortaNix.SU.Fields)
         '
         'imgList
         '
@@ -141,8 +141,8 @@ Partial Class frmPrTimeCards
         '
         'txtImportOverrideExpenseAccountKey
         '
-        Me.txtImportOverrideExpenseAccountKey.DataFieldName = CType(1169, JalnoRen.NortaNix.SU.Fields)
-        Me.txtImportOverrideExpenseAccountKey.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtImportOverrideExpenseAccountKey.DataFieldName = CType(1169, NortaNix.SU.Fields)
+        Me.txtImportOverrideExpenseAccountKey.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtImportOverrideExpenseAccountKey.FieldSequence = CType(11, Short)
         Me.txtImportOverrideExpenseAccountKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtImportOverrideExpenseAccountKey.LabelPosition = CType(4, JalnoRen.SasControls.LabelPositions)
@@ -164,8 +164,8 @@ Partial Class frmPrTimeCards
         Me.txtOvertimeHours.AllowComma = False
         Me.txtOvertimeHours.AllowNegatives = False
         Me.txtOvertimeHours.AllowNulls = False
-        Me.txtOvertimeHours.DataFieldName = CType(1466, JalnoRen.NortaNix.SU.Fields)
-        Me.txtOvertimeHours.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtOvertimeHours.DataFieldName = CType(1466, NortaNix.SU.Fields)
+        Me.txtOvertimeHours.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtOvertimeHours.Decimals = CType(4, Byte)
         Me.txtOvertimeHours.Editable = False
         Me.txtOvertimeHours.EditType = CType(9, JalnoRen.SasControls.EditTypes)
@@ -188,8 +188,8 @@ Partial Class frmPrTimeCards
         '
         Me.txtHours.AllowComma = False
         Me.txtHours.AllowNulls = False
-        Me.txtHours.DataFieldName = CType(1163, JalnoRen.NortaNix.SU.Fields)
-        Me.txtHours.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtHours.DataFieldName = CType(1163, NortaNix.SU.Fields)
+        Me.txtHours.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtHours.Decimals = CType(4, Byte)
         Me.txtHours.EditType = CType(9, JalnoRen.SasControls.EditTypes)
         Me.txtHours.FieldSequence = CType(9, Short)
@@ -210,8 +210,8 @@ Partial Class frmPrTimeCards
         Me.txtBreakMinutesToSubtract.AllowComma = False
         Me.txtBreakMinutesToSubtract.AllowDecimals = False
         Me.txtBreakMinutesToSubtract.AllowNegatives = False
-        Me.txtBreakMinutesToSubtract.DataFieldName = CType(320, JalnoRen.NortaNix.SU.Fields)
-        Me.txtBreakMinutesToSubtract.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtBreakMinutesToSubtract.DataFieldName = CType(320, NortaNix.SU.Fields)
+        Me.txtBreakMinutesToSubtract.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtBreakMinutesToSubtract.EditType = CType(9, JalnoRen.SasControls.EditTypes)
         Me.txtBreakMinutesToSubtract.FieldSequence = CType(8, Short)
         Me.txtBreakMinutesToSubtract.LabelLocation = New System.Drawing.Point(0, 0)
@@ -229,8 +229,8 @@ Partial Class frmPrTimeCards
         'txtTimeOut
         '
         Me.txtTimeOut.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtTimeOut.DataFieldName = CType(2214, JalnoRen.NortaNix.SU.Fields)
-        Me.txtTimeOut.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtTimeOut.DataFieldName = CType(2214, NortaNix.SU.Fields)
+        Me.txtTimeOut.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtTimeOut.EditType = CType(12, JalnoRen.SasControls.EditTypes)
         Me.txtTimeOut.FieldSequence = CType(7, Short)
         Me.txtTimeOut.LabelLocation = New System.Drawing.Point(0, 0)
@@ -248,8 +248,8 @@ Partial Class frmPrTimeCards
         'txtTimeIn
         '
         Me.txtTimeIn.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtTimeIn.DataFieldName = CType(2212, JalnoRen.NortaNix.SU.Fields)
-        Me.txtTimeIn.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtTimeIn.DataFieldName = CType(2212, NortaNix.SU.Fields)
+        Me.txtTimeIn.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtTimeIn.EditType = CType(12, JalnoRen.SasControls.EditTypes)
         Me.txtTimeIn.FieldSequence = CType(6, Short)
         Me.txtTimeIn.LabelLocation = New System.Drawing.Point(0, 0)
@@ -267,8 +267,8 @@ Partial Class frmPrTimeCards
         'txtDayOfWeek
         '
         Me.txtDayOfWeek.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtDayOfWeek.DataFieldName = CType(628, JalnoRen.NortaNix.SU.Fields)
-        Me.txtDayOfWeek.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtDayOfWeek.DataFieldName = CType(628, NortaNix.SU.Fields)
+        Me.txtDayOfWeek.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtDayOfWeek.FieldSequence = CType(5, Short)
         Me.txtDayOfWeek.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDayOfWeek.LabelText = "Day of Week"
@@ -287,8 +287,8 @@ Partial Class frmPrTimeCards
         '
         'chkSubjectToOvertime
         '
-        Me.chkSubjectToOvertime.DataFieldName = CType(2119, JalnoRen.NortaNix.SU.Fields)
-        Me.chkSubjectToOvertime.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.chkSubjectToOvertime.DataFieldName = CType(2119, NortaNix.SU.Fields)
+        Me.chkSubjectToOvertime.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.chkSubjectToOvertime.FieldSequence = CType(4, Short)
         Me.chkSubjectToOvertime.InSystemDataChangeFunctions = False
         Me.chkSubjectToOvertime.Location = New System.Drawing.Point(18, 87)
@@ -302,8 +302,8 @@ Partial Class frmPrTimeCards
         'txtPayCodeKey
         '
         Me.txtPayCodeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtPayCodeKey.DataFieldName = CType(1526, JalnoRen.NortaNix.SU.Fields)
-        Me.txtPayCodeKey.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtPayCodeKey.DataFieldName = CType(1526, NortaNix.SU.Fields)
+        Me.txtPayCodeKey.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtPayCodeKey.EditType = CType(8, JalnoRen.SasControls.EditTypes)
         Me.txtPayCodeKey.FieldSequence = CType(3, Short)
         Me.txtPayCodeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -323,8 +323,8 @@ Partial Class frmPrTimeCards
         '
         'txtWeekEnding
         '
-        Me.txtWeekEnding.DataFieldName = CType(2373, JalnoRen.NortaNix.SU.Fields)
-        Me.txtWeekEnding.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtWeekEnding.DataFieldName = CType(2373, NortaNix.SU.Fields)
+        Me.txtWeekEnding.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtWeekEnding.FieldSequence = CType(2, Short)
         Me.txtWeekEnding.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtWeekEnding.LabelText = "Week Ending"
@@ -340,8 +340,8 @@ Partial Class frmPrTimeCards
         'txtEmployeeKey
         '
         Me.txtEmployeeKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.txtEmployeeKey.DataFieldName = CType(834, JalnoRen.NortaNix.SU.Fields)
-        Me.txtEmployeeKey.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.txtEmployeeKey.DataFieldName = CType(834, NortaNix.SU.Fields)
+        Me.txtEmployeeKey.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.txtEmployeeKey.EditType = CType(8, JalnoRen.SasControls.EditTypes)
         Me.txtEmployeeKey.FieldSequence = CType(1, Short)
         Me.txtEmployeeKey.LabelLocation = New System.Drawing.Point(0, 0)
@@ -361,9 +361,9 @@ Partial Class frmPrTimeCards
         'grdDetail
         '
         Me.grdDetail.AllowFiltering = True
-        Me.grdDetail.BatchKeyFieldName = CType(236, JalnoRen.NortaNix.SU.Fields)
+        Me.grdDetail.BatchKeyFieldName = CType(236, NortaNix.SU.Fields)
         Me.grdDetail.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdDetail.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.grdDetail.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDetail.Editable = CType(2, JalnoRen.SasControls.GridEditOptions)
@@ -371,7 +371,7 @@ Partial Class frmPrTimeCards
         Me.grdDetail.ImageList = Me.imgList
         Me.grdDetail.Location = New System.Drawing.Point(0, 0)
         Me.grdDetail.Name = "grdDetail"
-        Me.grdDetail.PrimaryKeyFieldName = CType(2210, JalnoRen.NortaNix.SU.Fields)
+        Me.grdDetail.PrimaryKeyFieldName = CType(2210, NortaNix.SU.Fields)
         Me.grdDetail.Size = New System.Drawing.Size(428, 355)
         Me.grdDetail.SortColumns = 0
         Me.grdDetail.SuDataControl = Me.dcMainDataControl
@@ -390,9 +390,9 @@ Partial Class frmPrTimeCards
         '
         Me.grdGridEntry.AddBlankLine = True
         Me.grdGridEntry.AllowFiltering = True
-        Me.grdGridEntry.BatchKeyFieldName = CType(236, JalnoRen.NortaNix.SU.Fields)
+        Me.grdGridEntry.BatchKeyFieldName = CType(236, NortaNix.SU.Fields)
         Me.grdGridEntry.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdGridEntry.DataTableName = CType(279, JalnoRen.NortaNix.SU.Tables)
+        Me.grdGridEntry.DataTableName = CType(279, NortaNix.SU.Tables)
         Me.grdGridEntry.DataView = Nothing
         Me.grdGridEntry.DeleteButton = True
         Me.grdGridEntry.DeleteExecute = False
@@ -400,7 +400,7 @@ Partial Class frmPrTimeCards
         Me.grdGridEntry.ImageList = Me.imgList
         Me.grdGridEntry.Location = New System.Drawing.Point(0, 0)
         Me.grdGridEntry.Name = "grdGridEntry"
-        Me.grdGridEntry.PrimaryKeyFieldName = CType(2210, JalnoRen.NortaNix.SU.Fields)
+        Me.grdGridEntry.PrimaryKeyFieldName = CType(2210, NortaNix.SU.Fields)
         Me.grdGridEntry.Size = New System.Drawing.Size(764, 368)
         Me.grdGridEntry.SortColumns = 0
         Me.grdGridEntry.SuDataControl = Me.dcMainDataControl
@@ -490,15 +490,15 @@ Partial Class frmPrTimeCards
         '
         'frmPrTimeCards
         '
-        Me.BatchType = CType(580, JalnoRen.NortaNix.SU.LookUpValues.BatchTypes)
+        Me.BatchType = CType(580, NortaNix.SU.LookUpValues.BatchTypes)
         Me.ClientSize = New System.Drawing.Size(768, 464)
         Me.Controls.Add(Me.tcTimeCards)
-        Me.FormType = CType(1, JalnoRen.NortaNix.SU.FormTypes)
-        Me.KeyFieldName = CType(2210, JalnoRen.NortaNix.SU.Fields)
+        Me.FormType = CType(1, NortaNix.SU.FormTypes)
+        Me.KeyFieldName = CType(2210, NortaNix.SU.Fields)
         Me.Name = "frmPrTimeCards"
         Me.NavigationGrid = Me.grdDetail
-        Me.ProcedureSearch = CType(452, JalnoRen.NortaNix.SU.Procedures.Search)
-        Me.ProcedureSelect = CType(561, JalnoRen.NortaNix.SU.Procedures.Select)
+        Me.ProcedureSearch = CType(452, NortaNix.SU.Procedures.Search)
+        Me.ProcedureSelect = CType(561, NortaNix.SU.Procedures.Select)
         Me.SearchCaption = "Time Cards Search"
         Me.ShowPrintGrid = True
         Me.Text = "Time Cards"

@@ -3,10 +3,10 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Interfaces
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELData
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELData
+Imports EVDEREL.EVDERELStrings
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
 

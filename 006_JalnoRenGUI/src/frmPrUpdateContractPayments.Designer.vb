@@ -97,8 +97,8 @@ Partial Class frmPrUpdateContractPayments
         '
         'txtTotalPayments
         '
-        Me.txtTotalPayments.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrContractPayount
-        Me.txtTotalPayments.DataTableName = JalnoRen.NortaNix.SU.Tables.PrContract
+        Me.txtTotalPayments.DataFieldName = NortaNix.SU.Fields.PrContractPayount
+        Me.txtTotalPayments.DataTableName = NortaNix.SU.Tables.PrContract
         Me.txtTotalPayments.Decimals = CType(4, Byte)
         Me.txtTotalPayments.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtTotalPayments.FieldSequence = CType(14, Short)
@@ -116,8 +116,8 @@ Partial Class frmPrUpdateContractPayments
         '
         'txtRemainingPayments
         '
-        Me.txtRemainingPayments.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrContractRemainingPayments
-        Me.txtRemainingPayments.DataTableName = JalnoRen.NortaNix.SU.Tables.PrContract
+        Me.txtRemainingPayments.DataFieldName = NortaNix.SU.Fields.PrContractRemainingPayments
+        Me.txtRemainingPayments.DataTableName = NortaNix.SU.Tables.PrContract
         Me.txtRemainingPayments.Decimals = CType(4, Byte)
         Me.txtRemainingPayments.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtRemainingPayments.FieldSequence = CType(14, Short)
@@ -151,7 +151,7 @@ Partial Class frmPrUpdateContractPayments
         '
         'txtStartDate
         '
-        Me.txtStartDate.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrContractStartDate
+        Me.txtStartDate.DataFieldName = NortaNix.SU.Fields.PrContractStartDate
         Me.txtStartDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtStartDate.LabelText = "Start Date"
         Me.txtStartDate.Location = New System.Drawing.Point(10, 103)
@@ -169,7 +169,7 @@ Partial Class frmPrUpdateContractPayments
         Me.txtFiscalYearEnd.AllowNegatives = False
         Me.txtFiscalYearEnd.AllowNulls = False
         Me.txtFiscalYearEnd.AllowZeros = False
-        Me.txtFiscalYearEnd.DataFieldName = JalnoRen.NortaNix.SU.Fields.PrContractFiscalYear
+        Me.txtFiscalYearEnd.DataFieldName = NortaNix.SU.Fields.PrContractFiscalYear
         Me.txtFiscalYearEnd.EditType = JalnoRen.SasControls.EditTypes.Amount
         Me.txtFiscalYearEnd.Incrementable = True
         Me.txtFiscalYearEnd.LabelLocation = New System.Drawing.Point(0, 0)
@@ -232,14 +232,14 @@ Partial Class frmPrUpdateContractPayments
         Me.grdEmployeeSelection.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.PrContract
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.PrContract
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.DoValidate = False
         Me.grdEmployeeSelection.Editable = JalnoRen.SasControls.GridEditOptions.AllowEditWithNoDelete
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 24)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.PrContractKey
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = NortaNix.SU.Fields.PrContractKey
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(780, 326)

@@ -3,9 +3,9 @@ Option Strict On
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinToolbars
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinGrid
 

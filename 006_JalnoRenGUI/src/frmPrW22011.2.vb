@@ -2,7 +2,7 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class frmPrW22011
     Inherits JalnoRen.GUI.frmPrMaint

@@ -2,10 +2,10 @@ Option Compare Text
 
 Imports System.Windows.Forms
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix.SU
+Imports NortaNix
+Imports EVDEREL
+Imports SasBaseClasses
 Imports System.ComponentModel
 
 Partial Class frmPrW22011

@@ -1,9 +1,9 @@
 Option Compare Text
 
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 Imports Infragistics.Win.UltraWinToolbars

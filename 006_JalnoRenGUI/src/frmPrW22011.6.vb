@@ -12,14 +12,14 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.Misc
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELData
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELData
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
 
 #End Region ' Imports
 

@@ -5,7 +5,7 @@ Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
-Imports EVDEREL = JalnoRen.SasUserInterface.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Data
 

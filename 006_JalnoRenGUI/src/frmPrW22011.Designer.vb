@@ -1,17 +1,17 @@
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.NortaNix.IO
-Imports JalnoRen.NortaNix.DateUtils
-Imports JalnoRen.NortaNix.LookUp
-Imports JalnoRen.NortaNix.SystemClass
-Imports JalnoRen.NortaNix.SystemClass.Fields
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix.IO
+Imports NortaNix.DateUtils
+Imports NortaNix.LookUp
+Imports NortaNix.SystemClass
+Imports NortaNix.SystemClass.Fields
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl
-Imports JalnoRen.NortaNix.BaseClass
+Imports NortaNix.BaseClass
 
 Partial Class frmPrW22011
    Inherits frmPrMaint
@@ -287,11 +287,11 @@ Partial Class frmPrW22011
       '
       'txtBox11bAmount
       '
-      Me.txtBox11bAmount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox11bAmount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox11bAmount.AllowNegatives = False
       Me.txtBox11bAmount.BackColor = System.Drawing.Color.White
-      Me.txtBox11bAmount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Nonqualified_457
-      Me.txtBox11bAmount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox11bAmount.DataFieldName = NortaNix.SU.Fields.W2_IC_Nonqualified_457
+      Me.txtBox11bAmount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox11bAmount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox11bAmount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox11bAmount.Location = New System.Drawing.Point(613, 252)
@@ -330,12 +330,12 @@ Partial Class frmPrW22011
       '
       'grdBox12
       '
-      Me.grdBox12.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.grdBox12.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.grdBox12.AllowFiltering = True
       Me.grdBox12.AllowUserSort = False
       Me.grdBox12.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                   Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-      Me.grdBox12.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Box12
+      Me.grdBox12.DataTableName = NortaNix.SU.Tables.W2Box12
       Me.grdBox12.DataView = Nothing
       Me.grdBox12.Location = New System.Drawing.Point(0, 0)
       Me.grdBox12.Name = "grdBox12"
@@ -368,12 +368,12 @@ Partial Class frmPrW22011
       '
       'grdBox14
       '
-      Me.grdBox14.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.grdBox14.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.grdBox14.AllowFiltering = True
       Me.grdBox14.AllowUserSort = False
       Me.grdBox14.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                   Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-      Me.grdBox14.DataTableName = JalnoRen.NortaNix.SU.Tables.TaxCode
+      Me.grdBox14.DataTableName = NortaNix.SU.Tables.TaxCode
       Me.grdBox14.DataView = Nothing
       Me.grdBox14.Location = New System.Drawing.Point(0, 0)
       Me.grdBox14.Name = "grdBox14"
@@ -428,11 +428,11 @@ Partial Class frmPrW22011
       '
       'txtLIT2Amount
       '
-      Me.txtLIT2Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT2Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtLIT2Amount.AllowNegatives = False
       Me.txtLIT2Amount.BackColor = System.Drawing.Color.White
-      Me.txtLIT2Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L2_LITAmount
-      Me.txtLIT2Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT2Amount.DataFieldName = NortaNix.SU.Fields.W2_2011L2_LITAmount
+      Me.txtLIT2Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT2Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtLIT2Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT2Amount.Location = New System.Drawing.Point(715, 453)
@@ -446,11 +446,11 @@ Partial Class frmPrW22011
       '
       'txtLIT1Amount
       '
-      Me.txtLIT1Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT1Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtLIT1Amount.AllowNegatives = False
       Me.txtLIT1Amount.BackColor = System.Drawing.Color.White
-      Me.txtLIT1Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L1_LITAmount
-      Me.txtLIT1Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT1Amount.DataFieldName = NortaNix.SU.Fields.W2_2011L1_LITAmount
+      Me.txtLIT1Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT1Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtLIT1Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT1Amount.Location = New System.Drawing.Point(715, 423)
@@ -464,11 +464,11 @@ Partial Class frmPrW22011
       '
       'txtLIT2Gross
       '
-      Me.txtLIT2Gross.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT2Gross.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtLIT2Gross.AllowNegatives = False
       Me.txtLIT2Gross.BackColor = System.Drawing.Color.White
-      Me.txtLIT2Gross.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L2_LITWageAmount
-      Me.txtLIT2Gross.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT2Gross.DataFieldName = NortaNix.SU.Fields.W2_2011L2_LITWageAmount
+      Me.txtLIT2Gross.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT2Gross.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtLIT2Gross.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT2Gross.Location = New System.Drawing.Point(569, 453)
@@ -482,11 +482,11 @@ Partial Class frmPrW22011
       '
       'txtLIT1Gross
       '
-      Me.txtLIT1Gross.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT1Gross.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtLIT1Gross.AllowNegatives = False
       Me.txtLIT1Gross.BackColor = System.Drawing.Color.White
-      Me.txtLIT1Gross.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L1_LITWageAmount
-      Me.txtLIT1Gross.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT1Gross.DataFieldName = NortaNix.SU.Fields.W2_2011L1_LITWageAmount
+      Me.txtLIT1Gross.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT1Gross.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtLIT1Gross.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT1Gross.Location = New System.Drawing.Point(569, 423)
@@ -500,11 +500,11 @@ Partial Class frmPrW22011
       '
       'txtSIT2Amount
       '
-      Me.txtSIT2Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT2Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT2Amount.AllowNegatives = False
       Me.txtSIT2Amount.BackColor = System.Drawing.Color.White
-      Me.txtSIT2Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S2_SITAmount
-      Me.txtSIT2Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT2Amount.DataFieldName = NortaNix.SU.Fields.W2_2011S2_SITAmount
+      Me.txtSIT2Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT2Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtSIT2Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT2Amount.Location = New System.Drawing.Point(430, 453)
@@ -518,11 +518,11 @@ Partial Class frmPrW22011
       '
       'txtSIT1Amount
       '
-      Me.txtSIT1Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT1Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT1Amount.AllowNegatives = False
       Me.txtSIT1Amount.BackColor = System.Drawing.Color.White
-      Me.txtSIT1Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S1_SITAmount
-      Me.txtSIT1Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT1Amount.DataFieldName = NortaNix.SU.Fields.W2_2011S1_SITAmount
+      Me.txtSIT1Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT1Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtSIT1Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT1Amount.Location = New System.Drawing.Point(430, 423)
@@ -536,11 +536,11 @@ Partial Class frmPrW22011
       '
       'txtSIT2Gross
       '
-      Me.txtSIT2Gross.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT2Gross.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT2Gross.AllowNegatives = False
       Me.txtSIT2Gross.BackColor = System.Drawing.Color.White
-      Me.txtSIT2Gross.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S2_SITWage
-      Me.txtSIT2Gross.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT2Gross.DataFieldName = NortaNix.SU.Fields.W2_2011S2_SITWage
+      Me.txtSIT2Gross.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT2Gross.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtSIT2Gross.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT2Gross.Location = New System.Drawing.Point(284, 453)
@@ -554,11 +554,11 @@ Partial Class frmPrW22011
       '
       'txtSIT1Gross
       '
-      Me.txtSIT1Gross.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT1Gross.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT1Gross.AllowNegatives = False
       Me.txtSIT1Gross.BackColor = System.Drawing.Color.White
-      Me.txtSIT1Gross.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S1_SITWage
-      Me.txtSIT1Gross.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT1Gross.DataFieldName = NortaNix.SU.Fields.W2_2011S1_SITWage
+      Me.txtSIT1Gross.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT1Gross.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtSIT1Gross.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT1Gross.Location = New System.Drawing.Point(284, 423)
@@ -572,10 +572,10 @@ Partial Class frmPrW22011
       '
       'txtSIT2StateID
       '
-      Me.txtSIT2StateID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT2StateID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT2StateID.BackColor = System.Drawing.Color.White
-      Me.txtSIT2StateID.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S2_SITStateID
-      Me.txtSIT2StateID.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT2StateID.DataFieldName = NortaNix.SU.Fields.W2_2011S2_SITStateID
+      Me.txtSIT2StateID.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT2StateID.Editable = False
       Me.txtSIT2StateID.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT2StateID.Location = New System.Drawing.Point(93, 453)
@@ -591,10 +591,10 @@ Partial Class frmPrW22011
       '
       'txtSIT1StateID
       '
-      Me.txtSIT1StateID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT1StateID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSIT1StateID.BackColor = System.Drawing.Color.White
-      Me.txtSIT1StateID.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S1_SITStateID
-      Me.txtSIT1StateID.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT1StateID.DataFieldName = NortaNix.SU.Fields.W2_2011S1_SITStateID
+      Me.txtSIT1StateID.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT1StateID.Editable = False
       Me.txtSIT1StateID.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT1StateID.Location = New System.Drawing.Point(93, 423)
@@ -610,9 +610,9 @@ Partial Class frmPrW22011
       '
       'txtLIT2Key
       '
-      Me.txtLIT2Key.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
-      Me.txtLIT2Key.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L2_LITID
-      Me.txtLIT2Key.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT2Key.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT2Key.DataFieldName = NortaNix.SU.Fields.W2_2011L2_LITID
+      Me.txtLIT2Key.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT2Key.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT2Key.Location = New System.Drawing.Point(838, 449)
       Me.txtLIT2Key.Name = "txtLIT2Key"
@@ -625,9 +625,9 @@ Partial Class frmPrW22011
       '
       'txtLIT1Key
       '
-      Me.txtLIT1Key.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
-      Me.txtLIT1Key.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L1_LITID
-      Me.txtLIT1Key.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtLIT1Key.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLIT1Key.DataFieldName = NortaNix.SU.Fields.W2_2011L1_LITID
+      Me.txtLIT1Key.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtLIT1Key.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLIT1Key.Location = New System.Drawing.Point(838, 419)
       Me.txtLIT1Key.Name = "txtLIT1Key"
@@ -640,9 +640,9 @@ Partial Class frmPrW22011
       '
       'txtSIT2Key
       '
-      Me.txtSIT2Key.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
-      Me.txtSIT2Key.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S2_SITID
-      Me.txtSIT2Key.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT2Key.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT2Key.DataFieldName = NortaNix.SU.Fields.W2_2011S2_SITID
+      Me.txtSIT2Key.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT2Key.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT2Key.Location = New System.Drawing.Point(3, 449)
       Me.txtSIT2Key.Name = "txtSIT2Key"
@@ -671,10 +671,10 @@ Partial Class frmPrW22011
       '
       'txtSuffix
       '
-      Me.txtSuffix.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSuffix.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtSuffix.BackColor = System.Drawing.Color.White
-      Me.txtSuffix.DataFieldName = JalnoRen.NortaNix.SU.Fields.Suffix
-      Me.txtSuffix.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.txtSuffix.DataFieldName = NortaNix.SU.Fields.Suffix
+      Me.txtSuffix.DataTableName = NortaNix.SU.Tables.Employee2
       Me.txtSuffix.Editable = False
       Me.txtSuffix.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSuffix.Location = New System.Drawing.Point(471, 245)
@@ -690,10 +690,10 @@ Partial Class frmPrW22011
       '
       'txtLastName
       '
-      Me.txtLastName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtLastName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtLastName.BackColor = System.Drawing.Color.White
-      Me.txtLastName.DataFieldName = JalnoRen.NortaNix.SU.Fields.LastName
-      Me.txtLastName.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.txtLastName.DataFieldName = NortaNix.SU.Fields.LastName
+      Me.txtLastName.DataTableName = NortaNix.SU.Tables.Employee2
       Me.txtLastName.Editable = False
       Me.txtLastName.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtLastName.Location = New System.Drawing.Point(239, 245)
@@ -709,10 +709,10 @@ Partial Class frmPrW22011
       '
       'txtFirstName
       '
-      Me.txtFirstName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtFirstName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtFirstName.BackColor = System.Drawing.Color.White
-      Me.txtFirstName.DataFieldName = JalnoRen.NortaNix.SU.Fields.FirstName
-      Me.txtFirstName.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.txtFirstName.DataFieldName = NortaNix.SU.Fields.FirstName
+      Me.txtFirstName.DataTableName = NortaNix.SU.Tables.Employee2
       Me.txtFirstName.Editable = False
       Me.txtFirstName.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtFirstName.Location = New System.Drawing.Point(22, 245)
@@ -728,10 +728,10 @@ Partial Class frmPrW22011
       '
       'txtControlNumber
       '
-      Me.txtControlNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtControlNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtControlNumber.AllowInvalidID = False
-      Me.txtControlNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeIDNumber
-      Me.txtControlNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.txtControlNumber.DataFieldName = NortaNix.SU.Fields.EmployeeIDNumber
+      Me.txtControlNumber.DataTableName = NortaNix.SU.Tables.Employee2
       Me.txtControlNumber.EditType = JalnoRen.SasControls.EditTypes.IDField
       Me.txtControlNumber.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtControlNumber.Location = New System.Drawing.Point(3, 208)
@@ -746,9 +746,9 @@ Partial Class frmPrW22011
       '
       'txtSIT1Key
       '
-      Me.txtSIT1Key.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
-      Me.txtSIT1Key.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S1_SITID
-      Me.txtSIT1Key.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtSIT1Key.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtSIT1Key.DataFieldName = NortaNix.SU.Fields.W2_2011S1_SITID
+      Me.txtSIT1Key.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtSIT1Key.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtSIT1Key.Location = New System.Drawing.Point(3, 419)
       Me.txtSIT1Key.Name = "txtSIT1Key"
@@ -761,10 +761,10 @@ Partial Class frmPrW22011
       '
       'chkSickPay
       '
-      Me.chkSickPay.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.chkSickPay.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.chkSickPay.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-      Me.chkSickPay.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Third_Party_Sick_Pay
-      Me.chkSickPay.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.chkSickPay.DataFieldName = NortaNix.SU.Fields.W2_IC_Third_Party_Sick_Pay
+      Me.chkSickPay.DataTableName = NortaNix.SU.Tables.W2Values
       Me.chkSickPay.InSystemDataChangeFunctions = False
       Me.chkSickPay.Location = New System.Drawing.Point(654, 292)
       Me.chkSickPay.Name = "chkSickPay"
@@ -774,10 +774,10 @@ Partial Class frmPrW22011
       '
       'chkRetirement
       '
-      Me.chkRetirement.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.chkRetirement.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.chkRetirement.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-      Me.chkRetirement.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Retirement_Plan
-      Me.chkRetirement.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.chkRetirement.DataFieldName = NortaNix.SU.Fields.W2_IC_Retirement_Plan
+      Me.chkRetirement.DataTableName = NortaNix.SU.Tables.W2Values
       Me.chkRetirement.InSystemDataChangeFunctions = False
       Me.chkRetirement.Location = New System.Drawing.Point(593, 292)
       Me.chkRetirement.Name = "chkRetirement"
@@ -787,10 +787,10 @@ Partial Class frmPrW22011
       '
       'chkStatuatory
       '
-      Me.chkStatuatory.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.chkStatuatory.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.chkStatuatory.CheckAlign = System.Drawing.ContentAlignment.MiddleCenter
-      Me.chkStatuatory.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_StatutoryEmployee
-      Me.chkStatuatory.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.chkStatuatory.DataFieldName = NortaNix.SU.Fields.W2_IC_StatutoryEmployee
+      Me.chkStatuatory.DataTableName = NortaNix.SU.Tables.W2Values
       Me.chkStatuatory.InSystemDataChangeFunctions = False
       Me.chkStatuatory.Location = New System.Drawing.Point(537, 292)
       Me.chkStatuatory.Name = "chkStatuatory"
@@ -800,11 +800,11 @@ Partial Class frmPrW22011
       '
       'txtBox11Amount
       '
-      Me.txtBox11Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox11Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox11Amount.AllowNegatives = False
       Me.txtBox11Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox11Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_DEF_COMP
-      Me.txtBox11Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox11Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_DEF_COMP
+      Me.txtBox11Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox11Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox11Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox11Amount.Location = New System.Drawing.Point(509, 252)
@@ -820,11 +820,11 @@ Partial Class frmPrW22011
       '
       'txtBox10Amount
       '
-      Me.txtBox10Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox10Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox10Amount.AllowNegatives = False
       Me.txtBox10Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox10Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Undesignated
-      Me.txtBox10Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox10Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Undesignated
+      Me.txtBox10Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox10Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox10Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox10Amount.Location = New System.Drawing.Point(741, 210)
@@ -839,11 +839,11 @@ Partial Class frmPrW22011
       '
       'txtBox9Amount
       '
-      Me.txtBox9Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox9Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox9Amount.AllowNegatives = False
       Me.txtBox9Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox9Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_A_POSSIBLE_DEDUCTIBLE_CLAIM
-      Me.txtBox9Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox9Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_A_POSSIBLE_DEDUCTIBLE_CLAIM
+      Me.txtBox9Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox9Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox9Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox9Amount.Location = New System.Drawing.Point(531, 210)
@@ -858,11 +858,11 @@ Partial Class frmPrW22011
       '
       'txtBox8Amount
       '
-      Me.txtBox8Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox8Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox8Amount.AllowNegatives = False
       Me.txtBox8Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox8Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Tips
-      Me.txtBox8Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox8Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Tips
+      Me.txtBox8Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox8Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox8Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox8Amount.Location = New System.Drawing.Point(741, 172)
@@ -877,11 +877,11 @@ Partial Class frmPrW22011
       '
       'txtBox7Amount
       '
-      Me.txtBox7Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox7Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox7Amount.AllowNegatives = False
       Me.txtBox7Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox7Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Group_Life_Ins
-      Me.txtBox7Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox7Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Group_Life_Ins
+      Me.txtBox7Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox7Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox7Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox7Amount.Location = New System.Drawing.Point(531, 172)
@@ -896,11 +896,11 @@ Partial Class frmPrW22011
       '
       'txtBox6Amount
       '
-      Me.txtBox6Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox6Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox6Amount.AllowNegatives = False
       Me.txtBox6Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox6Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Medicare
-      Me.txtBox6Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox6Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Medicare
+      Me.txtBox6Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox6Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox6Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox6Amount.Location = New System.Drawing.Point(741, 134)
@@ -915,11 +915,11 @@ Partial Class frmPrW22011
       '
       'txtBox5Amount
       '
-      Me.txtBox5Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox5Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox5Amount.AllowNegatives = False
       Me.txtBox5Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox5Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Medicare_WageAmount
-      Me.txtBox5Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox5Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Medicare_WageAmount
+      Me.txtBox5Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox5Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox5Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox5Amount.Location = New System.Drawing.Point(531, 134)
@@ -934,11 +934,11 @@ Partial Class frmPrW22011
       '
       'txtBox4Amount
       '
-      Me.txtBox4Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox4Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox4Amount.AllowNegatives = False
       Me.txtBox4Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox4Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Social_Security
-      Me.txtBox4Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox4Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Social_Security
+      Me.txtBox4Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox4Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox4Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox4Amount.Location = New System.Drawing.Point(741, 95)
@@ -953,11 +953,11 @@ Partial Class frmPrW22011
       '
       'txtBox3Amount
       '
-      Me.txtBox3Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox3Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox3Amount.AllowNegatives = False
       Me.txtBox3Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox3Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Social_Security_WageAmount
-      Me.txtBox3Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox3Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Social_Security_WageAmount
+      Me.txtBox3Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox3Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox3Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox3Amount.Location = New System.Drawing.Point(531, 95)
@@ -972,11 +972,11 @@ Partial Class frmPrW22011
       '
       'txtBox2Amount
       '
-      Me.txtBox2Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox2Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox2Amount.AllowNegatives = False
       Me.txtBox2Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox2Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_FEDERAL_TAX
-      Me.txtBox2Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox2Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_FEDERAL_TAX
+      Me.txtBox2Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox2Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox2Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox2Amount.Location = New System.Drawing.Point(741, 56)
@@ -991,11 +991,11 @@ Partial Class frmPrW22011
       '
       'txtBox1Amount
       '
-      Me.txtBox1Amount.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtBox1Amount.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtBox1Amount.AllowNegatives = False
       Me.txtBox1Amount.BackColor = System.Drawing.Color.White
-      Me.txtBox1Amount.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_IC_Wages
-      Me.txtBox1Amount.DataTableName = JalnoRen.NortaNix.SU.Tables.W2Values
+      Me.txtBox1Amount.DataFieldName = NortaNix.SU.Fields.W2_IC_Wages
+      Me.txtBox1Amount.DataTableName = NortaNix.SU.Tables.W2Values
       Me.txtBox1Amount.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtBox1Amount.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtBox1Amount.Location = New System.Drawing.Point(531, 56)
@@ -1010,10 +1010,10 @@ Partial Class frmPrW22011
       '
       'txtFederalID
       '
-      Me.txtFederalID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.txtFederalID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.txtFederalID.BackColor = System.Drawing.Color.White
-      Me.txtFederalID.DataFieldName = JalnoRen.NortaNix.SU.Fields.SocialSecurityNumber
-      Me.txtFederalID.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.txtFederalID.DataFieldName = NortaNix.SU.Fields.SocialSecurityNumber
+      Me.txtFederalID.DataTableName = NortaNix.SU.Tables.Employee2
       Me.txtFederalID.Editable = False
       Me.txtFederalID.EditType = JalnoRen.SasControls.EditTypes.SocialSecurityNumberWWODecimal
       Me.txtFederalID.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1100,7 +1100,7 @@ Partial Class frmPrW22011
       '
       'txtFile3rdPart
       '
-      Me.txtFile3rdPart.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFile3rdPart.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFile3rdPart.AllowNegatives = False
       Me.txtFile3rdPart.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
       Me.txtFile3rdPart.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
@@ -1118,8 +1118,8 @@ Partial Class frmPrW22011
       'txtFileCityKey
       '
       Me.txtFileCityKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileCityKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011L1_LITID
-      Me.txtFileCityKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Employer
+      Me.txtFileCityKey.DataFieldName = NortaNix.SU.Fields.W2_2011L1_LITID
+      Me.txtFileCityKey.DataTableName = NortaNix.SU.Tables.Employer
       Me.txtFileCityKey.Editable = False
       Me.txtFileCityKey.IgnoreAddNew = True
       Me.txtFileCityKey.IgnoreEdit = True
@@ -1152,8 +1152,8 @@ Partial Class frmPrW22011
       'txtFileStateProvinceKey
       '
       Me.txtFileStateProvinceKey.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileStateProvinceKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.W2_2011S1_SITID
-      Me.txtFileStateProvinceKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Employer
+      Me.txtFileStateProvinceKey.DataFieldName = NortaNix.SU.Fields.W2_2011S1_SITID
+      Me.txtFileStateProvinceKey.DataTableName = NortaNix.SU.Tables.Employer
       Me.txtFileStateProvinceKey.Editable = False
       Me.txtFileStateProvinceKey.IgnoreAddNew = True
       Me.txtFileStateProvinceKey.IgnoreEdit = True
@@ -1177,9 +1177,9 @@ Partial Class frmPrW22011
       '
       'txtFileState
       '
-      Me.txtFileState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileState.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileState.DataFieldName = JalnoRen.NortaNix.SU.Fields._intState
+      Me.txtFileState.DataFieldName = NortaNix.SU.Fields._intState
       Me.txtFileState.Editable = False
       Me.txtFileState.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtFileState.LabelText = "State"
@@ -1236,7 +1236,7 @@ Partial Class frmPrW22011
       '
       'txtFileOtherEIN
       '
-      Me.txtFileOtherEIN.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileOtherEIN.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileOtherEIN.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
       Me.txtFileOtherEIN.EditType = JalnoRen.SasControls.EditTypes.StreetAddress
       Me.txtFileOtherEIN.IgnoreAddNew = True
@@ -1286,9 +1286,9 @@ Partial Class frmPrW22011
       '
       'txtFileContactPhoneExtension
       '
-      Me.txtFileContactPhoneExtension.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileContactPhoneExtension.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileContactPhoneExtension.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileContactPhoneExtension.DataFieldName = JalnoRen.NortaNix.SU.Fields.ContactExt
+      Me.txtFileContactPhoneExtension.DataFieldName = NortaNix.SU.Fields.ContactExt
       Me.txtFileContactPhoneExtension.IgnoreAddNew = True
       Me.txtFileContactPhoneExtension.IgnoreEdit = True
       Me.txtFileContactPhoneExtension.IgnoreSave = True
@@ -1307,9 +1307,9 @@ Partial Class frmPrW22011
       '
       'txtFileContactName
       '
-      Me.txtFileContactName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileContactName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileContactName.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileContactName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ContactName
+      Me.txtFileContactName.DataFieldName = NortaNix.SU.Fields.ContactName
       Me.txtFileContactName.IgnoreAddNew = True
       Me.txtFileContactName.IgnoreEdit = True
       Me.txtFileContactName.IgnoreSave = True
@@ -1328,7 +1328,7 @@ Partial Class frmPrW22011
       '
       'txtFileResubTLCN
       '
-      Me.txtFileResubTLCN.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileResubTLCN.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileResubTLCN.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
       Me.txtFileResubTLCN.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtFileResubTLCN.LabelText = "Resub Wage File Identifier (WFID)"
@@ -1343,7 +1343,7 @@ Partial Class frmPrW22011
       '
       'txtFileUserID
       '
-      Me.txtFileUserID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileUserID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileUserID.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
       Me.txtFileUserID.IgnoreAddNew = True
       Me.txtFileUserID.IgnoreEdit = True
@@ -1364,9 +1364,9 @@ Partial Class frmPrW22011
       '
       'txtFileEIN
       '
-      Me.txtFileEIN.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileEIN.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileEIN.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileEIN.DataFieldName = JalnoRen.NortaNix.SU.Fields.SocialSecurityNumber
+      Me.txtFileEIN.DataFieldName = NortaNix.SU.Fields.SocialSecurityNumber
       Me.txtFileEIN.Editable = False
       Me.txtFileEIN.EditType = JalnoRen.SasControls.EditTypes.StreetAddress
       Me.txtFileEIN.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1385,8 +1385,8 @@ Partial Class frmPrW22011
       '
       'txtFileEmailAddress
       '
-      Me.txtFileEmailAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
-      Me.txtFileEmailAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.Email_Address
+      Me.txtFileEmailAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileEmailAddress.DataFieldName = NortaNix.SU.Fields.Email_Address
       Me.txtFileEmailAddress.IgnoreAddNew = True
       Me.txtFileEmailAddress.IgnoreEdit = True
       Me.txtFileEmailAddress.IgnoreSave = True
@@ -1405,9 +1405,9 @@ Partial Class frmPrW22011
       '
       'txtFileContactPhone
       '
-      Me.txtFileContactPhone.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileContactPhone.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileContactPhone.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileContactPhone.DataFieldName = JalnoRen.NortaNix.SU.Fields.Phone1
+      Me.txtFileContactPhone.DataFieldName = NortaNix.SU.Fields.Phone1
       Me.txtFileContactPhone.EditType = JalnoRen.SasControls.EditTypes.TelephoneNumberWWExtension
       Me.txtFileContactPhone.IgnoreAddNew = True
       Me.txtFileContactPhone.IgnoreEdit = True
@@ -1427,9 +1427,9 @@ Partial Class frmPrW22011
       '
       'txtFileFaxNumber
       '
-      Me.txtFileFaxNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileFaxNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileFaxNumber.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileFaxNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.IntFax
+      Me.txtFileFaxNumber.DataFieldName = NortaNix.SU.Fields.IntFax
       Me.txtFileFaxNumber.EditType = JalnoRen.SasControls.EditTypes.TelephoneNumberWWExtension
       Me.txtFileFaxNumber.IgnoreAddNew = True
       Me.txtFileFaxNumber.IgnoreEdit = True
@@ -1448,9 +1448,9 @@ Partial Class frmPrW22011
       '
       'txtFileZipCode
       '
-      Me.txtFileZipCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileZipCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileZipCode.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileZipCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.VariantZipCode
+      Me.txtFileZipCode.DataFieldName = NortaNix.SU.Fields.VariantZipCode
       Me.txtFileZipCode.Editable = False
       Me.txtFileZipCode.EditType = JalnoRen.SasControls.EditTypes.ZipCode
       Me.txtFileZipCode.LabelLocation = New System.Drawing.Point(0, 0)
@@ -1468,9 +1468,9 @@ Partial Class frmPrW22011
       '
       'txtFileCity
       '
-      Me.txtFileCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileCity.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.IntCity
+      Me.txtFileCity.DataFieldName = NortaNix.SU.Fields.IntCity
       Me.txtFileCity.Editable = False
       Me.txtFileCity.LabelLocation = New System.Drawing.Point(0, 0)
       Me.txtFileCity.LabelText = "City"
@@ -1487,9 +1487,9 @@ Partial Class frmPrW22011
       '
       'txtFileDeliveryAddress
       '
-      Me.txtFileDeliveryAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileDeliveryAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileDeliveryAddress.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileDeliveryAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.DeliveryAddress
+      Me.txtFileDeliveryAddress.DataFieldName = NortaNix.SU.Fields.DeliveryAddress
       Me.txtFileDeliveryAddress.IgnoreAddNew = True
       Me.txtFileDeliveryAddress.IgnoreEdit = True
       Me.txtFileDeliveryAddress.IgnoreSave = True
@@ -1508,9 +1508,9 @@ Partial Class frmPrW22011
       '
       'txtFileLocationAddress
       '
-      Me.txtFileLocationAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileLocationAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileLocationAddress.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-      Me.txtFileLocationAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.LocationAddress
+      Me.txtFileLocationAddress.DataFieldName = NortaNix.SU.Fields.LocationAddress
       Me.txtFileLocationAddress.IgnoreAddNew = True
       Me.txtFileLocationAddress.IgnoreEdit = True
       Me.txtFileLocationAddress.IgnoreSave = True
@@ -1529,7 +1529,7 @@ Partial Class frmPrW22011
       '
       'txtFileCompanyName
       '
-      Me.txtFileCompanyName.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.CurrentRecord
+      Me.txtFileCompanyName.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.CurrentRecord
       Me.txtFileCompanyName.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
       Me.txtFileCompanyName.IgnoreAddNew = True
       Me.txtFileCompanyName.IgnoreEdit = True
@@ -1612,12 +1612,12 @@ Partial Class frmPrW22011
       '
       'grdFileEmployees
       '
-      Me.grdFileEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.grdFileEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.grdFileEmployees.AllowFiltering = True
       Me.grdFileEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                   Or System.Windows.Forms.AnchorStyles.Left) _
                   Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-      Me.grdFileEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.grdFileEmployees.DataTableName = NortaNix.SU.Tables.Employee2
       Me.grdFileEmployees.DataView = Nothing
       Me.grdFileEmployees.DoValidate = False
       Me.grdFileEmployees.Editable = JalnoRen.SasControls.GridEditOptions.Partial
@@ -1625,7 +1625,7 @@ Partial Class frmPrW22011
       Me.grdFileEmployees.ImageList = Me.imgList
       Me.grdFileEmployees.Location = New System.Drawing.Point(3, 27)
       Me.grdFileEmployees.Name = "grdFileEmployees"
-      Me.grdFileEmployees.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+      Me.grdFileEmployees.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
       Me.grdFileEmployees.SelectAllButton = Me.tsbFileSelectAll
       Me.grdFileEmployees.SelectedCheckBox = True
       Me.grdFileEmployees.Size = New System.Drawing.Size(997, 334)
@@ -1708,7 +1708,7 @@ Partial Class frmPrW22011
       '
       'txtSortField
       '
-      Me.txtSortField.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisplayOrder
+      Me.txtSortField.DataFieldName = NortaNix.SU.Fields.DisplayOrder
       Me.txtSortField.FieldSequence = CType(8, Short)
       Me.txtSortField.IgnoreAddNew = True
       Me.txtSortField.IgnoreEdit = True
@@ -1729,7 +1729,7 @@ Partial Class frmPrW22011
       '
       Me.txtMarginTop.AllowComma = False
       Me.txtMarginTop.AllowNegatives = False
-      Me.txtMarginTop.DataFieldName = JalnoRen.NortaNix.SU.Fields.Top_Margin
+      Me.txtMarginTop.DataFieldName = NortaNix.SU.Fields.Top_Margin
       Me.txtMarginTop.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtMarginTop.IgnoreAddNew = True
       Me.txtMarginTop.IgnoreEdit = True
@@ -1753,7 +1753,7 @@ Partial Class frmPrW22011
       '
       Me.txtMarginLeft.AllowComma = False
       Me.txtMarginLeft.AllowNegatives = False
-      Me.txtMarginLeft.DataFieldName = JalnoRen.NortaNix.SU.Fields.Left_Margin
+      Me.txtMarginLeft.DataFieldName = NortaNix.SU.Fields.Left_Margin
       Me.txtMarginLeft.EditType = JalnoRen.SasControls.EditTypes.SignedNumber
       Me.txtMarginLeft.IgnoreAddNew = True
       Me.txtMarginLeft.IgnoreEdit = True
@@ -1936,7 +1936,7 @@ Partial Class frmPrW22011
       '
       Me.txtReport.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                   Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-      Me.txtReport.DataFieldName = JalnoRen.NortaNix.SU.Fields.RD_Program_NameKey
+      Me.txtReport.DataFieldName = NortaNix.SU.Fields.RD_Program_NameKey
       Me.txtReport.IgnoreAddNew = True
       Me.txtReport.IgnoreEdit = True
       Me.txtReport.IgnoreSave = True
@@ -2018,12 +2018,12 @@ Partial Class frmPrW22011
       '
       'grdPrintEmployees
       '
-      Me.grdPrintEmployees.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.EmployerID
+      Me.grdPrintEmployees.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.EmployerID
       Me.grdPrintEmployees.AllowFiltering = True
       Me.grdPrintEmployees.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                   Or System.Windows.Forms.AnchorStyles.Left) _
                   Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-      Me.grdPrintEmployees.DataTableName = JalnoRen.NortaNix.SU.Tables.Employee2
+      Me.grdPrintEmployees.DataTableName = NortaNix.SU.Tables.Employee2
       Me.grdPrintEmployees.DataView = Nothing
       Me.grdPrintEmployees.DoValidate = False
       Me.grdPrintEmployees.Editable = JalnoRen.SasControls.GridEditOptions.Partial
@@ -2031,7 +2031,7 @@ Partial Class frmPrW22011
       Me.grdPrintEmployees.ImageList = Me.imgList
       Me.grdPrintEmployees.Location = New System.Drawing.Point(3, 27)
       Me.grdPrintEmployees.Name = "grdPrintEmployees"
-      Me.grdPrintEmployees.PrimaryKeyFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeKey
+      Me.grdPrintEmployees.PrimaryKeyFieldName = NortaNix.SU.Fields.EmployeeKey
       Me.grdPrintEmployees.SelectAllButton = Me.tsbPrintSelectAll
       Me.grdPrintEmployees.SelectedCheckBox = True
       Me.grdPrintEmployees.Size = New System.Drawing.Size(997, 383)
@@ -2093,14 +2093,14 @@ Partial Class frmPrW22011
       '
       'frmPrW22011
       '
-      Me.BatchType = JalnoRen.NortaNix.SU.LookUpValues.BatchTypes.W2_Forms_2011
+      Me.BatchType = NortaNix.SU.LookUpValues.BatchTypes.W2_Forms_2011
       Me.ClientSize = New System.Drawing.Size(1008, 730)
       Me.Controls.Add(Me.tcMain)
-      Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.EmployeeID
-      Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.IntEmployeeKey
+      Me.IdFieldName = NortaNix.SU.Fields.EmployeeID
+      Me.KeyFieldName = NortaNix.SU.Fields.IntEmployeeKey
       Me.Name = "frmPrW22011"
-      Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SAS_PR_Function_EY_W2_Values_E
-      Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SAS_PR_Function_EY_W2_Values_S
+      Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SAS_PR_Function_EY_W2_Values_E
+      Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SAS_PR_Function_EY_W2_Values_S
       Me.SearchCaption = "Employee W2 Search"
       Me.ShowRepeatBar = False
       Me.Sort = "EmployeeID"

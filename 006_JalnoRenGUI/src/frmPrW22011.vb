@@ -1,6 +1,6 @@
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

@@ -1,5 +1,5 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business
 Imports NortaNix
 

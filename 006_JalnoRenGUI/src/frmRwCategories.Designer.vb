@@ -53,8 +53,8 @@ Partial Class frmRwCategories
         '
         'txtModuleLkUpKey
         '
-        Me.txtModuleLkUpKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.ModuleKey
-        Me.txtModuleLkUpKey.DataTableName = JalnoRen.NortaNix.SU.Tables.dtFormPermission
+        Me.txtModuleLkUpKey.DataFieldName = NortaNix.SU.Fields.ModuleKey
+        Me.txtModuleLkUpKey.DataTableName = NortaNix.SU.Tables.dtFormPermission
         Me.txtModuleLkUpKey.EditType = JalnoRen.SasControls.EditTypes.DropDownList
         Me.txtModuleLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtModuleLkUpKey.LabelText = "Module ID"
@@ -75,8 +75,8 @@ Partial Class frmRwCategories
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkUserCategory.Appearance = Appearance1
         Me.chkUserCategory.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkUserCategory.DataFieldName = JalnoRen.NortaNix.SU.Fields.GroupUserCategory
-        Me.chkUserCategory.DataTableName = JalnoRen.NortaNix.SU.Tables.dtFormPermission
+        Me.chkUserCategory.DataFieldName = NortaNix.SU.Fields.GroupUserCategory
+        Me.chkUserCategory.DataTableName = NortaNix.SU.Tables.dtFormPermission
         Me.chkUserCategory.Enabled = False
         Me.chkUserCategory.Location = New System.Drawing.Point(488, 35)
         Me.chkUserCategory.Name = "chkUserCategory"
@@ -89,12 +89,12 @@ Partial Class frmRwCategories
         '
         'grdCategoriesReports
         '
-        Me.grdCategoriesReports.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoNullForeignKeys
+        Me.grdCategoriesReports.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoNullForeignKeys
         Me.grdCategoriesReports.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdCategoriesReports.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdCategoriesReports.DataTableName = JalnoRen.NortaNix.SU.Tables.dtFormPermissionLkup
+        Me.grdCategoriesReports.DataTableName = NortaNix.SU.Tables.dtFormPermissionLkup
         Me.grdCategoriesReports.DataView = Nothing
         Me.grdCategoriesReports.ImageList = Me.imgList
         Me.grdCategoriesReports.Location = New System.Drawing.Point(3, 88)
@@ -112,8 +112,8 @@ Partial Class frmRwCategories
         Appearance2.TextVAlignAsString = "Middle"
         Me.chkSystemFormula.Appearance = Appearance2
         Me.chkSystemFormula.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.chkSystemFormula.DataFieldName = JalnoRen.NortaNix.SU.Fields.GroupSystemFormula
-        Me.chkSystemFormula.DataTableName = JalnoRen.NortaNix.SU.Tables.dtFormPermission
+        Me.chkSystemFormula.DataFieldName = NortaNix.SU.Fields.GroupSystemFormula
+        Me.chkSystemFormula.DataTableName = NortaNix.SU.Tables.dtFormPermission
         Me.chkSystemFormula.Enabled = False
         Me.chkSystemFormula.Location = New System.Drawing.Point(488, 19)
         Me.chkSystemFormula.Name = "chkSystemFormula"
@@ -126,8 +126,8 @@ Partial Class frmRwCategories
         '
         'txtCategoryDescription
         '
-        Me.txtCategoryDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.Name
-        Me.txtCategoryDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.dtFormPermission
+        Me.txtCategoryDescription.DataFieldName = NortaNix.SU.Fields.Name
+        Me.txtCategoryDescription.DataTableName = NortaNix.SU.Tables.dtFormPermission
         Me.txtCategoryDescription.IDColumn = True
         Me.txtCategoryDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCategoryDescription.LabelText = "Category Description"
@@ -148,11 +148,11 @@ Partial Class frmRwCategories
         '
         Me.ClientSize = New System.Drawing.Size(664, 481)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Name
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.PermissionGroupController
+        Me.IdFieldName = NortaNix.SU.Fields.Name
+        Me.KeyFieldName = NortaNix.SU.Fields.PermissionGroupController
         Me.Name = "frmRwCategories"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SearchReportCategories
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SelectReportCategories
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SearchReportCategories
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SelectReportCategories
         Me.Text = "Report Categories"
         Me.Controls.SetChildIndex(Me.panInner, 0)
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,4 +1,4 @@
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Business
 Imports DataDynamics
 Imports DataDynamics.ActiveReports.Design

@@ -5,7 +5,7 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win
 Imports System.ComponentModel
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL.Misc
+Imports EVDEREL.Misc
 Imports NortaNix
 
 Partial Public Class frmRwDesigner

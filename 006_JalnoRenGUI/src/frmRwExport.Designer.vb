@@ -117,8 +117,8 @@ Partial Class frmRwExport
         '
         'txtFileType
         '
-        Me.txtFileType.DataFieldName = JalnoRen.NortaNix.SU.Fields.mlkpFIELDcode_990
-        Me.txtFileType.DataTableName = JalnoRen.NortaNix.SU.Tables.mlkpTABLEcode
+        Me.txtFileType.DataFieldName = NortaNix.SU.Fields.mlkpFIELDcode_990
+        Me.txtFileType.DataTableName = NortaNix.SU.Tables.mlkpTABLEcode
         Me.txtFileType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileType.LabelText = "File Type"
         Me.txtFileType.Location = New System.Drawing.Point(12, 39)
@@ -135,8 +135,8 @@ Partial Class frmRwExport
         '
         Me.txtFileName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFileName.DataFieldName = JalnoRen.NortaNix.SU.Fields.mlkpFIELDsystemSetting_1168
-        Me.txtFileName.DataTableName = JalnoRen.NortaNix.SU.Tables.mlkpTABLEcode
+        Me.txtFileName.DataFieldName = NortaNix.SU.Fields.mlkpFIELDsystemSetting_1168
+        Me.txtFileName.DataTableName = NortaNix.SU.Tables.mlkpTABLEcode
         Me.txtFileName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileName.LabelText = "File Name"
         Me.txtFileName.Location = New System.Drawing.Point(12, 17)
@@ -174,7 +174,7 @@ Partial Class frmRwExport
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.ReportWriter
+        Me.Module = NortaNix.SU.LookUpValues.Modules.ReportWriter
         Me.Name = "frmRwExport"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Export Options"

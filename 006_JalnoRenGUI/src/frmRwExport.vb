@@ -16,7 +16,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports SasBaseClasses
 Public Class frmRwExport
     Inherits SasBaseClasses.frmMiscBase

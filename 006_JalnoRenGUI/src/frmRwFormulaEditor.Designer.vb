@@ -85,8 +85,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtAsPercentOf
         '
-        Me.txtAsPercentOf.DataFieldName = JalnoRen.NortaNix.SU.Fields.AsPercentOf
-        Me.txtAsPercentOf.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtAsPercentOf.DataFieldName = NortaNix.SU.Fields.AsPercentOf
+        Me.txtAsPercentOf.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtAsPercentOf.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtAsPercentOf.LabelText = "As Percent Of"
         Me.txtAsPercentOf.Location = New System.Drawing.Point(380, 21)
@@ -101,8 +101,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtCalculate
         '
-        Me.txtCalculate.DataFieldName = JalnoRen.NortaNix.SU.Fields.CalculateFields
-        Me.txtCalculate.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtCalculate.DataFieldName = NortaNix.SU.Fields.CalculateFields
+        Me.txtCalculate.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtCalculate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtCalculate.LabelText = "Calculate"
         Me.txtCalculate.Location = New System.Drawing.Point(6, 21)
@@ -117,8 +117,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtFormulaHeading
         '
-        Me.txtFormulaHeading.DataFieldName = JalnoRen.NortaNix.SU.Fields.FormulaHeading
-        Me.txtFormulaHeading.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtFormulaHeading.DataFieldName = NortaNix.SU.Fields.FormulaHeading
+        Me.txtFormulaHeading.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtFormulaHeading.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFormulaHeading.LabelText = "Formula Heading"
         Me.txtFormulaHeading.Location = New System.Drawing.Point(3, 36)
@@ -133,8 +133,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtFormulaDescription
         '
-        Me.txtFormulaDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.FormulaDescription
-        Me.txtFormulaDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtFormulaDescription.DataFieldName = NortaNix.SU.Fields.FormulaDescription
+        Me.txtFormulaDescription.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtFormulaDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFormulaDescription.LabelText = "Formula Description"
         Me.txtFormulaDescription.Location = New System.Drawing.Point(3, 58)
@@ -153,8 +153,8 @@ Partial Class frmRwFormulaEditor
         '
         Me.txtFormulaGroupTypeLkupKey.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFormulaGroupTypeLkupKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.FormulaGroupTypeLkupKey
-        Me.txtFormulaGroupTypeLkupKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtFormulaGroupTypeLkupKey.DataFieldName = NortaNix.SU.Fields.FormulaGroupTypeLkupKey
+        Me.txtFormulaGroupTypeLkupKey.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtFormulaGroupTypeLkupKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFormulaGroupTypeLkupKey.LabelText = "Formula Group Type"
         Me.txtFormulaGroupTypeLkupKey.Location = New System.Drawing.Point(544, 78)
@@ -176,8 +176,8 @@ Partial Class frmRwFormulaEditor
         _Infragistics_Win_Appearance.TextHAlignAsString = "Left"
         _Infragistics_Win_Appearance.TextVAlignAsString = "Middle"
         Me.chkSystemFormula.Appearance = _Infragistics_Win_Appearance
-        Me.chkSystemFormula.DataFieldName = JalnoRen.NortaNix.SU.Fields.SystemTableFlag
-        Me.chkSystemFormula.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.chkSystemFormula.DataFieldName = NortaNix.SU.Fields.SystemTableFlag
+        Me.chkSystemFormula.DataTableName = NortaNix.SU.Tables.Formulas
         Me.chkSystemFormula.Enabled = False
         Me.chkSystemFormula.Location = New System.Drawing.Point(544, 58)
         Me.chkSystemFormula.Name = "chkSystemFormula"
@@ -193,8 +193,8 @@ Partial Class frmRwFormulaEditor
         Me.txtFormulaLength.AllowComma = False
         Me.txtFormulaLength.AllowDecimals = False
         Me.txtFormulaLength.AllowNegatives = False
-        Me.txtFormulaLength.DataFieldName = JalnoRen.NortaNix.SU.Fields.FormulaLength
-        Me.txtFormulaLength.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtFormulaLength.DataFieldName = NortaNix.SU.Fields.FormulaLength
+        Me.txtFormulaLength.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtFormulaLength.EditType = JalnoRen.SasControls.EditTypes.Number
         Me.txtFormulaLength.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFormulaLength.LabelText = "Formula Length"
@@ -211,8 +211,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtDefaultDataTypeKey
         '
-        Me.txtDefaultDataTypeKey.DataFieldName = JalnoRen.NortaNix.SU.Fields.DefaultDataTypeKey
-        Me.txtDefaultDataTypeKey.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtDefaultDataTypeKey.DataFieldName = NortaNix.SU.Fields.DefaultDataTypeKey
+        Me.txtDefaultDataTypeKey.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtDefaultDataTypeKey.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDefaultDataTypeKey.LabelText = "Data Type"
         Me.txtDefaultDataTypeKey.Location = New System.Drawing.Point(544, 12)
@@ -229,8 +229,8 @@ Partial Class frmRwFormulaEditor
         '
         'txtFormulaName
         '
-        Me.txtFormulaName.DataFieldName = JalnoRen.NortaNix.SU.Fields.FormulaName
-        Me.txtFormulaName.DataTableName = JalnoRen.NortaNix.SU.Tables.Formulas
+        Me.txtFormulaName.DataFieldName = NortaNix.SU.Fields.FormulaName
+        Me.txtFormulaName.DataTableName = NortaNix.SU.Tables.Formulas
         Me.txtFormulaName.IDColumn = True
         Me.txtFormulaName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFormulaName.LabelText = "Formula Name"
@@ -253,11 +253,11 @@ Partial Class frmRwFormulaEditor
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(839, 582)
         Me.CloseIfModal = False
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.FormulaName
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.FormulaKey
+        Me.IdFieldName = NortaNix.SU.Fields.FormulaName
+        Me.KeyFieldName = NortaNix.SU.Fields.FormulaKey
         Me.Name = "frmRwFormulaEditor"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SelectSearchFormulas
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].SelectFormulas
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SelectSearchFormulas
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].SelectFormulas
         Me.SearchCaption = "Formulas Search"
         Me.splMainSplitter.Panel1.ResumeLayout(False)
         Me.splMainSplitter.ResumeLayout(False)

@@ -1,7 +1,7 @@
 Option Compare Text
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports System.Data.SqlClient
 Imports JalnoRen.Business
 

@@ -1,9 +1,9 @@
 Option Compare Text
 
 Imports JalnoRen.Business
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELControl
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELControl
 Imports NortaNix
 
 <CLSCompliant(False)> _

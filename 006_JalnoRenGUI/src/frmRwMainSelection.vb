@@ -14,7 +14,7 @@ Option Compare Text
 #Region " Imports "
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 
 #End Region

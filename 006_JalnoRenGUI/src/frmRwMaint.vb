@@ -3,7 +3,7 @@ Option Strict On
 Option Explicit On
 
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 
 <System.CLSCompliant(False)> _

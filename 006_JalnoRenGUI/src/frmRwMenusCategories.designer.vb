@@ -63,10 +63,10 @@ Partial Class frmRwMenusCategories
 		'
 		'grdCategoriesReports
 		'
-		Me.grdCategoriesReports.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.cdsSort
+		Me.grdCategoriesReports.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.cdsSort
 		Me.grdCategoriesReports.AllowFiltering = true
 		Me.grdCategoriesReports.Cursor = System.Windows.Forms.Cursors.Default
-		Me.grdCategoriesReports.DataTableName = JalnoRen.NortaNix.SU.Tables.tblRwCategories
+		Me.grdCategoriesReports.DataTableName = NortaNix.SU.Tables.tblRwCategories
 		Me.grdCategoriesReports.DataView = Nothing
 		Me.grdCategoriesReports.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.grdCategoriesReports.ImageList = Me.imgList
@@ -79,10 +79,10 @@ Partial Class frmRwMenusCategories
 		'
 		'grdFormsReports
 		'
-		Me.grdFormsReports.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.cdsSort
+		Me.grdFormsReports.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.cdsSort
 		Me.grdFormsReports.AllowFiltering = true
 		Me.grdFormsReports.Cursor = System.Windows.Forms.Cursors.Default
-		Me.grdFormsReports.DataTableName = JalnoRen.NortaNix.SU.Tables.tblRwMenusForms
+		Me.grdFormsReports.DataTableName = NortaNix.SU.Tables.tblRwMenusForms
 		Me.grdFormsReports.DataView = Nothing
 		Me.grdFormsReports.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.grdFormsReports.ImageList = Me.imgList
@@ -98,7 +98,7 @@ Partial Class frmRwMenusCategories
 		Me.ClientSize = New System.Drawing.Size(664,481)
 		Me.Controls.Add(Me.panInner)
 		Me.Name = "frmRwMenusCategories"
-		Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].tblRwReportsForm_Menus_Categories_Select
+		Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].tblRwReportsForm_Menus_Categories_Select
 		Me.Text = "Categories/Screens"
 		Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)
 		Me.Controls.SetChildIndex(Me.panInner, 0)

@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Form to all multiple categories for a core form (or user form) to be assigned to.

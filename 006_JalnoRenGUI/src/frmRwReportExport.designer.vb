@@ -57,7 +57,7 @@ Partial Class frmRwReportExport
 		'
 		Me.grdReports.AllowFiltering = true
 		Me.grdReports.Cursor = System.Windows.Forms.Cursors.Default
-		Me.grdReports.DataTableName = JalnoRen.NortaNix.SU.Tables.tblRwReports
+		Me.grdReports.DataTableName = NortaNix.SU.Tables.tblRwReports
 		Me.grdReports.DataView = Nothing
 		Me.grdReports.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.grdReports.Editable = JalnoRen.SasControls.GridEditOptions.Edit
@@ -82,8 +82,8 @@ Partial Class frmRwReportExport
 		Me.Controls.Add(Me.panInner)
 		Me.Name = "frmRwReportExport"
 		Me.PrintableGrid = Me.grdReports
-		Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.tblRwReports_Search
-		Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].tblRwReports_Select
+		Me.ProcedureSearch = NortaNix.SU.Procedures.Search.tblRwReports_Search
+		Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].tblRwReports_Select
 		Me.ShowPrintGrid = true
 		Me.ShowRepeatBar = false
 		Me.Text = "Export Reports"

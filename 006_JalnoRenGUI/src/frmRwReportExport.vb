@@ -1,5 +1,5 @@
 Imports JalnoRen.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 
 Public Class frmRwReportExport

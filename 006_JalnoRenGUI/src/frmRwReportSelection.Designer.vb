@@ -69,7 +69,7 @@ Imports JalnoRen.SasControls
                     Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
         Me.grdDetail.BatchKeyFieldName = NortaNix.SU.Fields.prsAllowNegativeInventory
         Me.grdDetail.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.System_Ledger_Numbers
+        Me.grdDetail.DataTableName = NortaNix.SU.Tables.System_Ledger_Numbers
         Me.grdDetail.DataView = Nothing
         Me.grdDetail.Editable = JalnoRen.SasControls.GridEditOptions.EditOnCellClicks
         Me.grdDetail.EditableGrid = False
@@ -96,8 +96,8 @@ Imports JalnoRen.SasControls
         '
         Me.txtReportSelection.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReportSelection.DataFieldName = JalnoRen.NortaNix.SU.Fields.prsRecordSelection
-        Me.txtReportSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.System_Ledger_Numbers
+        Me.txtReportSelection.DataFieldName = NortaNix.SU.Fields.prsRecordSelection
+        Me.txtReportSelection.DataTableName = NortaNix.SU.Tables.System_Ledger_Numbers
         Me.txtReportSelection.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportSelection.LabelText = "Report Selection"
         Me.txtReportSelection.Location = New System.Drawing.Point(12, 83)
@@ -119,8 +119,8 @@ Imports JalnoRen.SasControls
         appearance5.TextHAlignAsString = "Left"
         appearance5.TextVAlignAsString = "Middle"
         Me.txtSuppressDetail.Appearance = appearance5
-        Me.txtSuppressDetail.DataFieldName = JalnoRen.NortaNix.SU.Fields.prsUseStandardNumbering
-        Me.txtSuppressDetail.DataTableName = JalnoRen.NortaNix.SU.Tables.System_Ledger_Numbers
+        Me.txtSuppressDetail.DataFieldName = NortaNix.SU.Fields.prsUseStandardNumbering
+        Me.txtSuppressDetail.DataTableName = NortaNix.SU.Tables.System_Ledger_Numbers
         Me.txtSuppressDetail.Location = New System.Drawing.Point(12, 59)
         Me.txtSuppressDetail.Name = "txtSuppressDetail"
         Me.txtSuppressDetail.Size = New System.Drawing.Size(171, 24)
@@ -131,8 +131,8 @@ Imports JalnoRen.SasControls
         '
         'txtReportSelectionDescription
         '
-        Me.txtReportSelectionDescription.DataFieldName = JalnoRen.NortaNix.SU.Fields.prsDescription
-        Me.txtReportSelectionDescription.DataTableName = JalnoRen.NortaNix.SU.Tables.System_Ledger_Numbers
+        Me.txtReportSelectionDescription.DataFieldName = NortaNix.SU.Fields.prsDescription
+        Me.txtReportSelectionDescription.DataTableName = NortaNix.SU.Tables.System_Ledger_Numbers
         Me.txtReportSelectionDescription.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportSelectionDescription.LabelText = "Report Selection Description"
         Me.txtReportSelectionDescription.Location = New System.Drawing.Point(12, 37)
@@ -151,8 +151,8 @@ Imports JalnoRen.SasControls
         Me.txtReportSelectionNumber.AllowComma = False
         Me.txtReportSelectionNumber.AllowDecimals = False
         Me.txtReportSelectionNumber.AllowNegatives = False
-        Me.txtReportSelectionNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.prsLedgerNumberCategoryNumber
-        Me.txtReportSelectionNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.System_Ledger_Numbers
+        Me.txtReportSelectionNumber.DataFieldName = NortaNix.SU.Fields.prsLedgerNumberCategoryNumber
+        Me.txtReportSelectionNumber.DataTableName = NortaNix.SU.Tables.System_Ledger_Numbers
         Me.txtReportSelectionNumber.EditType = SasControls.EditTypes.Vanguard_String_Up
         Me.txtReportSelectionNumber.IDColumn = True
         Me.txtReportSelectionNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -176,12 +176,12 @@ Imports JalnoRen.SasControls
         Me.ClientSize = New System.Drawing.Size(472, 373)
         Me.CloseIfModal = False
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.prsLedgerNumberCategoryNumber
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.prsRecordSelectionDescription
+        Me.IdFieldName = NortaNix.SU.Fields.prsLedgerNumberCategoryNumber
+        Me.KeyFieldName = NortaNix.SU.Fields.prsRecordSelectionDescription
         Me.Name = "frmRwReportSelection"
         Me.NavigationGrid = Me.grdDetail
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.prc_SelectSystem_Ledger_Numbers_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.prc_SelectSystem_Ledger_Numbers
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.prc_SelectSystem_Ledger_Numbers_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.prc_SelectSystem_Ledger_Numbers
         Me.ShowRepeatBar = False
         Me.Text = "Report Selections"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

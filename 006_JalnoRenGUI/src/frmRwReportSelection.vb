@@ -3,8 +3,8 @@ Option Explicit On
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 
 <System.CLSCompliant(False)> Partial Public Class frmRwReportSelection
 

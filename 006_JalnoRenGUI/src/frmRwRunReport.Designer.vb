@@ -206,11 +206,11 @@ Partial Class frmRwRunReport
         '
         'grdReportParameters
         '
-        Me.grdReportParameters.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Description
+        Me.grdReportParameters.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Description
         Me.grdReportParameters.AllowUserSort = False
         Me.grdReportParameters.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdReportParameters.DataTableName = JalnoRen.NortaNix.SU.Tables.tblReportParameters
+        Me.grdReportParameters.DataTableName = NortaNix.SU.Tables.tblReportParameters
         Me.grdReportParameters.DataView = Nothing
         Me.grdReportParameters.GridStyle = JalnoRen.SasControls.SuGrid.GridStyles.Header
         Me.grdReportParameters.HeadersVisible = False
@@ -240,9 +240,9 @@ Partial Class frmRwRunReport
         '
         'txtReportSelection
         '
-        Me.txtReportSelection.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Description
-        Me.txtReportSelection.DataFieldName = JalnoRen.NortaNix.SU.Fields.ReportSelectionDescription
-        Me.txtReportSelection.DataTableName = JalnoRen.NortaNix.SU.Tables.tblRwReportSelection
+        Me.txtReportSelection.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Description
+        Me.txtReportSelection.DataFieldName = NortaNix.SU.Fields.ReportSelectionDescription
+        Me.txtReportSelection.DataTableName = NortaNix.SU.Tables.tblRwReportSelection
         Me.txtReportSelection.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportSelection.LabelText = "Report Selection Description"
         Me.txtReportSelection.Location = New System.Drawing.Point(11, 20)
@@ -265,7 +265,7 @@ Partial Class frmRwRunReport
         Me.Name = "frmRwRunReport"
         Me.OverrideHelpFormText = "Report_Printing_Options"
         Me.OverrideHelpTopic = "Report_Printing_Options.htm"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].spwRwRunReportGet
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].spwRwRunReportGet
         Me.ShowRepeatBar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "frmRwRunReport"

@@ -9,7 +9,7 @@ Imports DataDynamics.ActiveReports.Document
 Imports DataDynamics.ActiveReports.ToolBar.ToolbarControls
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports JalnoRen.Interfaces
 Imports System.Text.RegularExpressions
 Imports System.IO

@@ -6,7 +6,7 @@ Imports DataDynamics.ActiveReports.DataSources
 Imports DataDynamics.ActiveReports.Toolbar
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 ''' <summary>
 ''' Preview window for one ActiveReport. It adds an orientation drop-down and an email button to
 ''' the viewer toolbar, and it stores its size and position per form name.

@@ -69,7 +69,7 @@ Public Class frmRwWizard
 
     Protected Overrides Sub ImportReportFile()
         Dim dstData As System.Data.DataSet
-        Dim udrResult As JalnoRen.NortaNix.UpdateResults
+        Dim udrResult As NortaNix.UpdateResults
         Try
             FormBusy(True, "Importing report...")
 

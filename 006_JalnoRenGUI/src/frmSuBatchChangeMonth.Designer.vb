@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

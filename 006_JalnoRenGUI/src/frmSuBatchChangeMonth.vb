@@ -2,10 +2,10 @@
 
 #Region "Imports"
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Business
 Imports System.Data.SqlClient
 #End Region

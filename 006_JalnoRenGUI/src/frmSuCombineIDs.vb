@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports JalnoRen.Business
-Imports JalnoRen.SU
+Imports NortaNix.SU
 Imports JalnoRen.Interfaces
 Imports JalnoRen
 

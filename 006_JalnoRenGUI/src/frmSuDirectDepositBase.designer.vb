@@ -359,7 +359,7 @@ Partial Class frmSuDirectDepositBase
         Me.grdEntities.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdEntities.DataTableName = JalnoRen.NortaNix.SU.Tables.StateTaxEntity_tbl
+        Me.grdEntities.DataTableName = NortaNix.SU.Tables.StateTaxEntity_tbl
         Me.grdEntities.DataView = Nothing
         Me.grdEntities.DoValidate = False
         Me.grdEntities.Editable = JalnoRen.SasControls.GridEditOptions.AllOptions
@@ -420,7 +420,7 @@ Partial Class frmSuDirectDepositBase
         Me.grdCheckingAccounts.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grdCheckingAccounts.DataTableName = JalnoRen.NortaNix.SU.Tables.ChartOfAccount_tbl
+        Me.grdCheckingAccounts.DataTableName = NortaNix.SU.Tables.ChartOfAccount_tbl
         Me.grdCheckingAccounts.DataView = Nothing
         Me.grdCheckingAccounts.DoValidate = False
         Me.grdCheckingAccounts.Editable = JalnoRen.SasControls.GridEditOptions.AllOptions

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Explicit On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class frmSuDirectDepositBase
     Inherits frmSuMaint

@@ -44,10 +44,10 @@ Partial Class frmSuDirectoryTree
         'trFolders
         '
         Me.trFolders.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.trFolders.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Folders
+        Me.trFolders.KeyFieldName = NortaNix.SU.Fields.Folders
         Me.trFolders.Location = New System.Drawing.Point(0, 22)
         Me.trFolders.Name = "trFolders"
-        Me.trFolders.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].Folder
+        Me.trFolders.ProcedureSelect = NortaNix.SU.Procedures.[Select].Folder
         Me.trFolders.Size = New System.Drawing.Size(648, 447)
         Me.trFolders.TabIndex = 0
         '

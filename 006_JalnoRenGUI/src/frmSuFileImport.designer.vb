@@ -76,8 +76,8 @@ Partial Class frmSuFileImport
         Me.txtWorksheetNumber.AllowComma = False
         Me.txtWorksheetNumber.AllowDecimals = False
         Me.txtWorksheetNumber.AllowNegatives = False
-        Me.txtWorksheetNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.WorksheetNumber
-        Me.txtWorksheetNumber.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtWorksheetNumber.DataFieldName = NortaNix.SU.Fields.WorksheetNumber
+        Me.txtWorksheetNumber.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtWorksheetNumber.DefaultText = "0"
         Me.txtWorksheetNumber.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtWorksheetNumber.LabelLocation = New System.Drawing.Point(0, 0)
@@ -95,8 +95,8 @@ Partial Class frmSuFileImport
         '
         'txtFileType
         '
-        Me.txtFileType.DataFieldName = JalnoRen.NortaNix.SU.Fields.FileType
-        Me.txtFileType.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtFileType.DataFieldName = NortaNix.SU.Fields.FileType
+        Me.txtFileType.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtFileType.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileType.LabelText = "File Type"
         Me.txtFileType.Location = New System.Drawing.Point(16, 38)
@@ -112,12 +112,12 @@ Partial Class frmSuFileImport
         '
         'grdFields
         '
-        Me.grdFields.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.Entity
+        Me.grdFields.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.Entity
         Me.grdFields.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.grdFields.Cursor = System.Windows.Forms.Cursors.Default
-        Me.grdFields.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportFieldSpecification
+        Me.grdFields.DataTableName = NortaNix.SU.Tables.tblSuImportFieldSpecification
         Me.grdFields.DataView = Nothing
         Me.grdFields.ImageList = Me.imgList
         Me.grdFields.Location = New System.Drawing.Point(267, 42)
@@ -134,8 +134,8 @@ Partial Class frmSuFileImport
         Appearance1.TextHAlignAsString = "Left"
         Appearance1.TextVAlignAsString = "Middle"
         Me.chkAssumedDecimal.Appearance = Appearance1
-        Me.chkAssumedDecimal.DataFieldName = JalnoRen.NortaNix.SU.Fields.AssumedDecimal
-        Me.chkAssumedDecimal.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.chkAssumedDecimal.DataFieldName = NortaNix.SU.Fields.AssumedDecimal
+        Me.chkAssumedDecimal.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.chkAssumedDecimal.Location = New System.Drawing.Point(16, 150)
         Me.chkAssumedDecimal.Name = "chkAssumedDecimal"
         Me.chkAssumedDecimal.SasForm = Me
@@ -148,8 +148,8 @@ Partial Class frmSuFileImport
         'txtHeaderLines
         '
         Me.txtHeaderLines.AllowDecimals = False
-        Me.txtHeaderLines.DataFieldName = JalnoRen.NortaNix.SU.Fields.HeaderRows
-        Me.txtHeaderLines.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtHeaderLines.DataFieldName = NortaNix.SU.Fields.HeaderRows
+        Me.txtHeaderLines.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtHeaderLines.DefaultText = "0"
         Me.txtHeaderLines.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtHeaderLines.LabelLocation = New System.Drawing.Point(0, 0)
@@ -169,8 +169,8 @@ Partial Class frmSuFileImport
         '
         Me.txtFileName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtFileName.DataFieldName = JalnoRen.NortaNix.SU.Fields.ImportFileName
-        Me.txtFileName.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtFileName.DataFieldName = NortaNix.SU.Fields.ImportFileName
+        Me.txtFileName.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtFileName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFileName.LabelText = "File Name"
         Me.txtFileName.Location = New System.Drawing.Point(16, 16)
@@ -188,8 +188,8 @@ Partial Class frmSuFileImport
         '
         Me.txtLength.AllowDecimals = False
         Me.txtLength.AllowNegatives = False
-        Me.txtLength.DataFieldName = JalnoRen.NortaNix.SU.Fields.Length
-        Me.txtLength.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtLength.DataFieldName = NortaNix.SU.Fields.Length
+        Me.txtLength.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtLength.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtLength.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtLength.LabelText = "Length"
@@ -207,8 +207,8 @@ Partial Class frmSuFileImport
         'txtNumberOfFields
         '
         Me.txtNumberOfFields.AllowDecimals = False
-        Me.txtNumberOfFields.DataFieldName = JalnoRen.NortaNix.SU.Fields.NumberOfFields
-        Me.txtNumberOfFields.DataTableName = JalnoRen.NortaNix.SU.Tables.tblSuImportSpecification
+        Me.txtNumberOfFields.DataFieldName = NortaNix.SU.Fields.NumberOfFields
+        Me.txtNumberOfFields.DataTableName = NortaNix.SU.Tables.tblSuImportSpecification
         Me.txtNumberOfFields.DefaultText = "0"
         Me.txtNumberOfFields.EditType = JalnoRen.SasControls.EditTypes.Integer
         Me.txtNumberOfFields.LabelLocation = New System.Drawing.Point(0, 0)
@@ -269,11 +269,11 @@ Partial Class frmSuFileImport
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(784, 564)
         Me.Controls.Add(Me.splImport)
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.ImportSpecificationId
+        Me.KeyFieldName = NortaNix.SU.Fields.ImportSpecificationId
         Me.Name = "frmSuFileImport"
         Me.OverrideHelpFormText = "Import"
         Me.OverrideHelpTopic = "Import.htm"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.SelImportSpecificationDetails
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.SelImportSpecificationDetails
         Me.ShowPrintGrid = True
         Me.ShowRepeatBar = False
         Me.Text = "File Import"

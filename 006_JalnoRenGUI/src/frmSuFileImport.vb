@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports System.Reflection
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Collections
 Imports Infragistics.Win

@@ -146,8 +146,8 @@ Partial Class frmSuLabelSetup
         Me.txtNumberOfColumns.AllowComma = False
         Me.txtNumberOfColumns.AllowDecimals = False
         Me.txtNumberOfColumns.AllowZeros = False
-        Me.txtNumberOfColumns.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptLabelNumberOfColumns
-        Me.txtNumberOfColumns.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtNumberOfColumns.DataFieldName = NortaNix.SU.Fields.RptLabelNumberOfColumns
+        Me.txtNumberOfColumns.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtNumberOfColumns.DefaultText = "3"
         Me.txtNumberOfColumns.EditType = JalnoRen.SasControls.EditTypes.SuNumeric
         Me.txtNumberOfColumns.Incrementable = True
@@ -171,8 +171,8 @@ Partial Class frmSuLabelSetup
         Me.txtReportName.AllowLookUpNotFound = True
         Me.txtReportName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.txtReportName.DataFieldName = JalnoRen.NortaNix.SU.Fields.Report_Name
-        Me.txtReportName.DataTableName = JalnoRen.NortaNix.SU.Tables.UserReports
+        Me.txtReportName.DataFieldName = NortaNix.SU.Fields.Report_Name
+        Me.txtReportName.DataTableName = NortaNix.SU.Tables.UserReports
         Me.txtReportName.IDColumn = True
         Me.txtReportName.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtReportName.LabelText = "Report Name"
@@ -206,8 +206,8 @@ Partial Class frmSuLabelSetup
         '
         'txtOrientation
         '
-        Me.txtOrientation.DataFieldName = JalnoRen.NortaNix.SU.Fields.Rpt_Orientation
-        Me.txtOrientation.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtOrientation.DataFieldName = NortaNix.SU.Fields.Rpt_Orientation
+        Me.txtOrientation.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtOrientation.DefaultText = "Portrait"
         Me.txtOrientation.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtOrientation.LabelText = "Orientation"
@@ -228,8 +228,8 @@ Partial Class frmSuLabelSetup
         '
         Me.txtMarginTop.AllowComma = False
         Me.txtMarginTop.AllowNegatives = False
-        Me.txtMarginTop.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptPageMarginTop
-        Me.txtMarginTop.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtMarginTop.DataFieldName = NortaNix.SU.Fields.RptPageMarginTop
+        Me.txtMarginTop.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtMarginTop.DefaultText = "0.60"
         Me.txtMarginTop.EditType = JalnoRen.SasControls.EditTypes.SuNumeric
         Me.txtMarginTop.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
@@ -250,8 +250,8 @@ Partial Class frmSuLabelSetup
         '
         Me.txtMarginBottom.AllowComma = False
         Me.txtMarginBottom.AllowNegatives = False
-        Me.txtMarginBottom.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptPageMarginBottom
-        Me.txtMarginBottom.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtMarginBottom.DataFieldName = NortaNix.SU.Fields.RptPageMarginBottom
+        Me.txtMarginBottom.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtMarginBottom.DefaultText = "0.40"
         Me.txtMarginBottom.EditType = JalnoRen.SasControls.EditTypes.SuNumeric
         Me.txtMarginBottom.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
@@ -272,8 +272,8 @@ Partial Class frmSuLabelSetup
         '
         Me.txtMarginLeft.AllowComma = False
         Me.txtMarginLeft.AllowNegatives = False
-        Me.txtMarginLeft.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptPageMarginLeft
-        Me.txtMarginLeft.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtMarginLeft.DataFieldName = NortaNix.SU.Fields.RptPageMarginLeft
+        Me.txtMarginLeft.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtMarginLeft.DefaultText = "0.25"
         Me.txtMarginLeft.EditType = JalnoRen.SasControls.EditTypes.SuNumeric
         Me.txtMarginLeft.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
@@ -294,8 +294,8 @@ Partial Class frmSuLabelSetup
         '
         Me.txtMarginRight.AllowComma = False
         Me.txtMarginRight.AllowNegatives = False
-        Me.txtMarginRight.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptPageMarginRight
-        Me.txtMarginRight.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtMarginRight.DataFieldName = NortaNix.SU.Fields.RptPageMarginRight
+        Me.txtMarginRight.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtMarginRight.DefaultText = "0.00"
         Me.txtMarginRight.EditType = JalnoRen.SasControls.EditTypes.SuNumeric
         Me.txtMarginRight.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
@@ -314,8 +314,8 @@ Partial Class frmSuLabelSetup
         '
         'txtDetailFont
         '
-        Me.txtDetailFont.DataFieldName = JalnoRen.NortaNix.SU.Fields.RptFont
-        Me.txtDetailFont.DataTableName = JalnoRen.NortaNix.SU.Tables.Reports
+        Me.txtDetailFont.DataFieldName = NortaNix.SU.Fields.RptFont
+        Me.txtDetailFont.DataTableName = NortaNix.SU.Tables.Reports
         Me.txtDetailFont.EditType = JalnoRen.SasControls.EditTypes.SuFontViewer
         Me.txtDetailFont.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtDetailFont.LabelText = "Font Information"
@@ -332,19 +332,19 @@ Partial Class frmSuLabelSetup
         '
         'dcMainFields
         '
-        Me.dcMainFields.BatchKeyName = JalnoRen.NortaNix.SU.Fields.Rpt_RptLabel_Key
-        Me.dcMainFields.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.RptField_Select
+        Me.dcMainFields.BatchKeyName = NortaNix.SU.Fields.Rpt_RptLabel_Key
+        Me.dcMainFields.ProcedureSelect = NortaNix.SU.Procedures.Select.RptField_Select
         Me.dcMainFields.SuDataControl = Me.dcMainDataControl
         '
         'frmSuLabelSetup
         '
         Me.ClientSize = New System.Drawing.Size(648, 517)
         Me.Controls.Add(Me.panInner)
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.Report_Name
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.Rpt_RptLabel_Key
+        Me.IdFieldName = NortaNix.SU.Fields.Report_Name
+        Me.KeyFieldName = NortaNix.SU.Fields.Rpt_RptLabel_Key
         Me.Name = "frmSuLabelSetup"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.UserReports_Search
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.RptLabelWizard_Select
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.UserReports_Search
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.RptLabelWizard_Select
         Me.Text = "Label Setup"
         Me.Controls.SetChildIndex(Me.panInner, 0)
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,12 +1,12 @@
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Business
 Imports infg = Infragistics.Win.UltraWinGrid
 Imports SUGUI = JalnoRen.GUI
-Imports SUIC = JalnoRen.EVDEREL.EVDERELConversions
-Imports SUIM = JalnoRen.EVDEREL.EVDERELMisc
-Imports SUIN = JalnoRen.EVDEREL.EVDERELNumbers
-Imports SUIS = JalnoRen.EVDEREL.EVDERELStrings
+Imports SUIC = EVDEREL.EVDERELConversions
+Imports SUIM = EVDEREL.EVDERELMisc
+Imports SUIN = EVDEREL.EVDERELNumbers
+Imports SUIS = EVDEREL.EVDERELStrings
 
 <CLSCompliant(False)> _
 Public Class frmSuLabelSetup

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Configuration
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class frmSuLogin
     Dim mintLoginCount As Integer

@@ -3,7 +3,7 @@ Option Compare Text
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinStatusBar
 Imports FarPoint.Win.Spread
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win
 
 Partial Public Class frmSuMasterMenu

@@ -1,10 +1,10 @@
 Option Compare Text
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.IO
 Imports System.ComponentModel
 Imports FarPoint.Win.Spread

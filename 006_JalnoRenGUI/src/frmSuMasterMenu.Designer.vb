@@ -717,7 +717,7 @@ Partial Class frmSuMasterMenu
         Me.Controls.Add(Me._frmMaint_Toolbars_Dock_Area_Bottom)
         Me.Controls.Add(Me._frmMaint_Toolbars_Dock_Area_Top)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = JalnoRen.NortaNix.SU.LookUpValues.Modules.SAS
+        Me.Module = NortaNix.SU.LookUpValues.Modules.SAS
         Me.Name = "frmSuMasterMenu"
         Me.OverrideHelpTopic = "School_Accounting_System.htm"
         Me.Text = "JalnoRen, Inc. School Accounting System"

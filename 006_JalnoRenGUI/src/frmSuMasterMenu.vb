@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports JalnoRen.Controls.nortaNix
+Imports NortaNix
 Imports System.Collections.Generic
 Imports JalnoRen.Business.suBusiness
 Imports JalnoRen.Controls.suControls

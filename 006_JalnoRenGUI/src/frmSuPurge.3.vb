@@ -1,13 +1,13 @@
 Option Compare Text
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Controls
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class frmSuPurge
     Inherits frmSuMaint
@@ -28,7 +28,7 @@ Partial Public Class frmSuPurge
 
                 ' ToUpper matters only if this file's Option Compare Text is dropped; with it,
                 ' Select Case already matches without regard to case.
-                Select Case EVDEREL.StringValue(dr, SU.Fields.Module_Id_c.ToString).ToUpper
+                Select Case EVDEREL.EVDERELStrings.StringValue(dr, SU.Fields.Module_Id_c.ToString).ToUpper
                     Case "SU"
                         RecordCount(lblSuAuditEntries, dr)
 

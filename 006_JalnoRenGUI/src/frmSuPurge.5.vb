@@ -1,9 +1,9 @@
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Imports Infragistics.Win.UltraWinStatusBar
 Imports Infragistics.Win.UltraWinToolbars

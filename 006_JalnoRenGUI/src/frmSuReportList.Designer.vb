@@ -41,7 +41,7 @@ Partial Class frmSuReportList
         Me.dcMainDataControl.AllowSaveAs = False
         Me.dcMainDataControl.BusLayer = SasBusiness1
         Me.dcMainDataControl.DataOption = JalnoRen.SasControls.DataOptions.NoDataLoad
-        Me.dcMainDataControl.PrimaryKeyName = JalnoRen.NortaNix.SU.Fields.ReportKey
+        Me.dcMainDataControl.PrimaryKeyName = NortaNix.SU.Fields.ReportKey
         '
         'panInner
         '
@@ -58,7 +58,7 @@ Partial Class frmSuReportList
         Me.grdReportList.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdReportList.DataTableName = JalnoRen.NortaNix.SU.Tables.REPORT
+        Me.grdReportList.DataTableName = NortaNix.SU.Tables.REPORT
         Me.grdReportList.DataView = Nothing
         Me.grdReportList.ImageList = Me.imgList
         Me.grdReportList.Location = New System.Drawing.Point(0, 27)
@@ -116,7 +116,7 @@ Partial Class frmSuReportList
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Controls.Add(Me.panInner)
         Me.Name = "frmSuReportList"
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.FORM_REPORT_LIST
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.FORM_REPORT_LIST
         Me.ShowRepeatBar = False
         Me.Text = "Report List"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Explicit On
 Imports System.Reflection
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports JalnoRen.SasControls
@@ -77,7 +77,7 @@ Public Class frmSuReportList
             'Now run all the report where box is checkabled (grid must change cell value to true)
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow
             For Each row In grdReportList.Rows
-                If EVDEREL.ToBoolean(row.Cells(SU.Fields.Selected.ToString).Value) Then
+                If EVDEREL.EVDERELMisc.ToBoolean(row.Cells(SU.Fields.Selected.ToString).Value) Then
                     ' The first ticked report shows the export dialog and uses the name picked
                     ' there. Later reports reuse that folder and extension, with a name built from
                     ' their own description.
@@ -91,7 +91,7 @@ Public Class frmSuReportList
                         If frmExport.FormCanceled Then Exit Sub
                         Dim strFName As String = frmExport.ReportName
                         strFPath = Path.GetDirectoryName(strFName)
-                        Dim intFName As Integer = EVDEREL.LastIndexOf(strFName, "."c)
+                        Dim intFName As Integer = EVDEREL.EVDERELStrings.LastIndexOf(strFName, "."c)
                         ' The extension is kept only when the last dot lies past the folder part
                         ' and is not the final character. For example, "C:\Out\Sales.pdf" gives
                         ' folder "C:\Out" (length 6) and the dot at 12, so ".pdf" is kept. A dot
@@ -153,10 +153,10 @@ Public Class frmSuReportList
     ''' cell's list is a suGridDropDown. Otherwise it is 0.
     ''' </summary>
     Protected Overridable Sub ReportSelection(ByRef sReportDefaults As NortaNix.ReportDefaults, ByVal row As UltraGridRow)
-        sReportDefaults.ReportSelectionKey = EVDEREL.IntegerValue(row.Cells(SU.Fields.ReportSelectionKey.ToString).Value)
+        sReportDefaults.ReportSelectionKey = EVDEREL.EVDERELNumbers.IntegerValue(row.Cells(SU.Fields.ReportSelectionKey.ToString).Value)
         If sReportDefaults.ReportSelectionKey > 0 AndAlso TypeOf (row.Cells(SU.Fields.ReportSelectionKey.ToString).ValueList) Is suGridDropDown Then
             Dim v As suGridDropDown = CType(row.Cells(SU.Fields.ReportSelectionKey.ToString).ValueList, suGridDropDown)
-            sReportDefaults.ReportSelectionNumber = EVDEREL.IntegerValue(v.SelectedDataRow(sReportDefaults.ReportSelectionKey), SU.Fields.ReportSelectionNumber.ToString)
+            sReportDefaults.ReportSelectionNumber = EVDEREL.EVDERELNumbers.IntegerValue(v.SelectedDataRow(sReportDefaults.ReportSelectionKey), SU.Fields.ReportSelectionNumber.ToString)
             v = Nothing
         Else
             sReportDefaults.ReportSelectionNumber = 0
@@ -173,7 +173,7 @@ Public Class frmSuReportList
             'Now run all the report where box is checkabled (grid must change cell value to true)
             Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow
             For Each row In grdReportList.Rows
-                If EVDEREL.ToBoolean(row.Cells(NortaNix.SU.Fields.Selected.ToString).Value) Then
+                If EVDEREL.EVDERELMisc.ToBoolean(row.Cells(NortaNix.SU.Fields.Selected.ToString).Value) Then
                     Call StatusMessage("Generating " & row.Cells(SU.Fields.ReportDescription.ToString).Text)
                     Windows.Forms.Application.DoEvents()
                     ReportSelection(sReportDefaults, row)
@@ -204,7 +204,7 @@ Public Class frmSuReportList
         Try
             Dim frmRw As New frmRwRunReport
             frmRw.FormPermission = FormPermission
-            frmRw.ParentKey = EVDEREL.IntegerValue(row.Cells(SU.Fields.ReportKey.ToString).Value)   'Since thr prime key is data row and report_Sel is linked up, then add the report key for heading
+            frmRw.ParentKey = EVDEREL.EVDERELNumbers.IntegerValue(row.Cells(SU.Fields.ReportKey.ToString).Value)   'Since thr prime key is data row and report_Sel is linked up, then add the report key for heading
             frmRw.SubHeading = row.Cells(SU.Fields.Packages.ToString).Text 'used to see which packages run for Project or Financing
             frmRw.PrintDialog = PrintDlg
             Select Case ToolKey

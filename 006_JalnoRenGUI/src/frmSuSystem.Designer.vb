@@ -179,7 +179,7 @@ Partial Class frmSuSystem
         '
         'txtAccountingBasis
         '
-        Me.txtAccountingBasis.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtAccountingBasis.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtAccountingBasis.Editable = False
         Me.txtAccountingBasis.IgnoreAddNew = True
         Me.txtAccountingBasis.IgnoreEdit = True
@@ -199,7 +199,7 @@ Partial Class frmSuSystem
         '
         'chkReversingGaap
         '
-        Me.chkReversingGaap.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.chkReversingGaap.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Appearance132.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Appearance132.TextHAlignAsString = "Left"
         Appearance132.TextVAlignAsString = "Middle"
@@ -275,7 +275,7 @@ Partial Class frmSuSystem
         '
         'txtPauseBetweenGroups
         '
-        Me.txtPauseBetweenGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtPauseBetweenGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtPauseBetweenGroups.AllowComma = False
         Me.txtPauseBetweenGroups.AllowDecimals = False
         Me.txtPauseBetweenGroups.AllowNegatives = False
@@ -301,7 +301,7 @@ Partial Class frmSuSystem
         '
         'txtNumberOfEmailsPerGroup
         '
-        Me.txtNumberOfEmailsPerGroup.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtNumberOfEmailsPerGroup.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtNumberOfEmailsPerGroup.AllowComma = False
         Me.txtNumberOfEmailsPerGroup.AllowDecimals = False
         Me.txtNumberOfEmailsPerGroup.AllowNegatives = False
@@ -327,7 +327,7 @@ Partial Class frmSuSystem
         '
         'chkSendEmailsInGroups
         '
-        Me.chkSendEmailsInGroups.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.chkSendEmailsInGroups.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Appearance133.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSendEmailsInGroups.Appearance = Appearance133
         Me.chkSendEmailsInGroups.Location = New System.Drawing.Point(550, 19)
@@ -341,8 +341,8 @@ Partial Class frmSuSystem
         '
         Me.txtDisclaimerFont.AllowComma = False
         Me.txtDisclaimerFont.AllowNegatives = False
-        Me.txtDisclaimerFont.DataFieldName = JalnoRen.NortaNix.SU.Fields.DisclaimerFont
-        Me.txtDisclaimerFont.DataTableName = JalnoRen.NortaNix.SU.Tables.System
+        Me.txtDisclaimerFont.DataFieldName = NortaNix.SU.Fields.DisclaimerFont
+        Me.txtDisclaimerFont.DataTableName = NortaNix.SU.Tables.System
         Me.txtDisclaimerFont.EditType = JalnoRen.SasControls.EditTypes.Font
         Me.txtDisclaimerFont.IgnoreEdit = True
         Me.txtDisclaimerFont.IgnoreSave = True
@@ -364,8 +364,8 @@ Partial Class frmSuSystem
         '
         Me.txtMessageFont.AllowComma = False
         Me.txtMessageFont.AllowNegatives = False
-        Me.txtMessageFont.DataFieldName = JalnoRen.NortaNix.SU.Fields.MessageFont
-        Me.txtMessageFont.DataTableName = JalnoRen.NortaNix.SU.Tables.System
+        Me.txtMessageFont.DataFieldName = NortaNix.SU.Fields.MessageFont
+        Me.txtMessageFont.DataTableName = NortaNix.SU.Tables.System
         Me.txtMessageFont.EditType = JalnoRen.SasControls.EditTypes.Font
         Me.txtMessageFont.IgnoreEdit = True
         Me.txtMessageFont.IgnoreSave = True
@@ -385,7 +385,7 @@ Partial Class frmSuSystem
         '
         'txtDisclaimer
         '
-        Me.txtDisclaimer.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtDisclaimer.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtDisclaimer.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
@@ -409,7 +409,7 @@ Partial Class frmSuSystem
         '
         'txtPortNumber
         '
-        Me.txtPortNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtPortNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtPortNumber.AllowComma = False
         Me.txtPortNumber.AllowDecimals = False
         Me.txtPortNumber.AllowNegatives = False
@@ -431,7 +431,7 @@ Partial Class frmSuSystem
         '
         'txtMailServer
         '
-        Me.txtMailServer.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtMailServer.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtMailServer.IgnoreAddNew = True
         Me.txtMailServer.IgnoreEdit = True
         Me.txtMailServer.IgnoreSave = True
@@ -449,7 +449,7 @@ Partial Class frmSuSystem
         '
         'chkSSL
         '
-        Me.chkSSL.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.chkSSL.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Appearance134.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkSSL.Appearance = Appearance134
         Me.chkSSL.Location = New System.Drawing.Point(16, 19)
@@ -461,7 +461,7 @@ Partial Class frmSuSystem
         '
         'txtFyEndMonth
         '
-        Me.txtFyEndMonth.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtFyEndMonth.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtFyEndMonth.AllowComma = False
         Me.txtFyEndMonth.AllowDecimals = False
         Me.txtFyEndMonth.AllowNegatives = False
@@ -485,7 +485,7 @@ Partial Class frmSuSystem
         '
         'txtArea
         '
-        Me.txtArea.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtArea.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtArea.IgnoreAddNew = True
         Me.txtArea.IgnoreEdit = True
         Me.txtArea.IgnoreSave = True
@@ -503,7 +503,7 @@ Partial Class frmSuSystem
         '
         'txtDistrict
         '
-        Me.txtDistrict.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtDistrict.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtDistrict.IgnoreAddNew = True
         Me.txtDistrict.IgnoreEdit = True
         Me.txtDistrict.IgnoreSave = True
@@ -521,7 +521,7 @@ Partial Class frmSuSystem
         '
         'txtCounty
         '
-        Me.txtCounty.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtCounty.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtCounty.IgnoreAddNew = True
         Me.txtCounty.IgnoreEdit = True
         Me.txtCounty.IgnoreSave = True
@@ -540,8 +540,8 @@ Partial Class frmSuSystem
         '
         'txtFederalID
         '
-        Me.txtFederalID.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtFederalID.DataFieldName = JalnoRen.NortaNix.SU.Fields.FederalID
+        Me.txtFederalID.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtFederalID.DataFieldName = NortaNix.SU.Fields.FederalID
         Me.txtFederalID.EditType = JalnoRen.SasControls.EditTypes.Alpha
         Me.txtFederalID.IgnoreAddNew = True
         Me.txtFederalID.IgnoreEdit = True
@@ -561,8 +561,8 @@ Partial Class frmSuSystem
         '
         'txtEmailAddress
         '
-        Me.txtEmailAddress.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtEmailAddress.DataFieldName = JalnoRen.NortaNix.SU.Fields.EmailAddress
+        Me.txtEmailAddress.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtEmailAddress.DataFieldName = NortaNix.SU.Fields.EmailAddress
         Me.txtEmailAddress.IgnoreAddNew = True
         Me.txtEmailAddress.IgnoreEdit = True
         Me.txtEmailAddress.IgnoreSave = True
@@ -580,8 +580,8 @@ Partial Class frmSuSystem
         '
         'txtPhoneNumber1
         '
-        Me.txtPhoneNumber1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtPhoneNumber1.DataFieldName = JalnoRen.NortaNix.SU.Fields.PhoneNumber
+        Me.txtPhoneNumber1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtPhoneNumber1.DataFieldName = NortaNix.SU.Fields.PhoneNumber
         Me.txtPhoneNumber1.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPhoneNumber1.IgnoreAddNew = True
         Me.txtPhoneNumber1.IgnoreEdit = True
@@ -600,8 +600,8 @@ Partial Class frmSuSystem
         '
         'txtFaxNumber
         '
-        Me.txtFaxNumber.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtFaxNumber.DataFieldName = JalnoRen.NortaNix.SU.Fields.FaxNumber
+        Me.txtFaxNumber.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtFaxNumber.DataFieldName = NortaNix.SU.Fields.FaxNumber
         Me.txtFaxNumber.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtFaxNumber.IgnoreAddNew = True
         Me.txtFaxNumber.IgnoreEdit = True
@@ -620,8 +620,8 @@ Partial Class frmSuSystem
         '
         'txtPostalCode
         '
-        Me.txtPostalCode.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtPostalCode.DataFieldName = JalnoRen.NortaNix.SU.Fields.PostalCode
+        Me.txtPostalCode.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtPostalCode.DataFieldName = NortaNix.SU.Fields.PostalCode
         Me.txtPostalCode.EditType = JalnoRen.SasControls.EditTypes.ZipCode
         Me.txtPostalCode.IgnoreAddNew = True
         Me.txtPostalCode.IgnoreEdit = True
@@ -640,8 +640,8 @@ Partial Class frmSuSystem
         '
         'txtPhoneNumber2
         '
-        Me.txtPhoneNumber2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtPhoneNumber2.DataFieldName = JalnoRen.NortaNix.SU.Fields.PhoneNumber2
+        Me.txtPhoneNumber2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtPhoneNumber2.DataFieldName = NortaNix.SU.Fields.PhoneNumber2
         Me.txtPhoneNumber2.EditType = JalnoRen.SasControls.EditTypes.Phone
         Me.txtPhoneNumber2.IgnoreAddNew = True
         Me.txtPhoneNumber2.IgnoreEdit = True
@@ -660,8 +660,8 @@ Partial Class frmSuSystem
         '
         'txtState
         '
-        Me.txtState.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtState.DataFieldName = JalnoRen.NortaNix.SU.Fields.State
+        Me.txtState.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtState.DataFieldName = NortaNix.SU.Fields.State
         Me.txtState.IgnoreAddNew = True
         Me.txtState.IgnoreEdit = True
         Me.txtState.IgnoreSave = True
@@ -680,8 +680,8 @@ Partial Class frmSuSystem
         '
         'txtCity
         '
-        Me.txtCity.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtCity.DataFieldName = JalnoRen.NortaNix.SU.Fields.City
+        Me.txtCity.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtCity.DataFieldName = NortaNix.SU.Fields.City
         Me.txtCity.IgnoreAddNew = True
         Me.txtCity.IgnoreEdit = True
         Me.txtCity.IgnoreSave = True
@@ -699,8 +699,8 @@ Partial Class frmSuSystem
         '
         'txtAddress2
         '
-        Me.txtAddress2.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtAddress2.DataFieldName = JalnoRen.NortaNix.SU.Fields.Address2
+        Me.txtAddress2.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtAddress2.DataFieldName = NortaNix.SU.Fields.Address2
         Me.txtAddress2.IgnoreAddNew = True
         Me.txtAddress2.IgnoreEdit = True
         Me.txtAddress2.IgnoreSave = True
@@ -718,8 +718,8 @@ Partial Class frmSuSystem
         '
         'txtAddress1
         '
-        Me.txtAddress1.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
-        Me.txtAddress1.DataFieldName = JalnoRen.NortaNix.SU.Fields.Address1
+        Me.txtAddress1.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtAddress1.DataFieldName = NortaNix.SU.Fields.Address1
         Me.txtAddress1.IgnoreAddNew = True
         Me.txtAddress1.IgnoreEdit = True
         Me.txtAddress1.IgnoreSave = True
@@ -737,7 +737,7 @@ Partial Class frmSuSystem
         '
         'txtOrganization
         '
-        Me.txtOrganization.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtOrganization.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtOrganization.Editable = False
         Me.txtOrganization.IgnoreAddNew = True
         Me.txtOrganization.IgnoreEdit = True
@@ -757,7 +757,7 @@ Partial Class frmSuSystem
         '
         'txtDbVersion
         '
-        Me.txtDbVersion.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtDbVersion.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtDbVersion.EditType = JalnoRen.SasControls.EditTypes.MultiLineText
         Me.txtDbVersion.IgnoreAddNew = True
         Me.txtDbVersion.IgnoreEdit = True
@@ -924,7 +924,7 @@ Partial Class frmSuSystem
         Me.txtToEmail.AllowDecimals = False
         Me.txtToEmail.AllowNegatives = False
         Me.txtToEmail.AllowZeros = False
-        Me.txtToEmail.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolSystem
+        Me.txtToEmail.DataTableName = NortaNix.SU.Tables.SchoolSystem
         Me.txtToEmail.EditType = JalnoRen.SasControls.EditTypes.Email
         Me.txtToEmail.IgnoreAddNew = True
         Me.txtToEmail.IgnoreEdit = True
@@ -945,7 +945,7 @@ Partial Class frmSuSystem
         '
         'chkEmailNotification
         '
-        Me.chkEmailNotification.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.chkEmailNotification.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Appearance135.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkEmailNotification.Appearance = Appearance135
         Me.chkEmailNotification.Location = New System.Drawing.Point(21, 110)
@@ -957,7 +957,7 @@ Partial Class frmSuSystem
         '
         'txtBackupTime
         '
-        Me.txtBackupTime.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolSystem
+        Me.txtBackupTime.DataTableName = NortaNix.SU.Tables.SchoolSystem
         Me.txtBackupTime.EditType = JalnoRen.SasControls.EditTypes.Time
         Me.txtBackupTime.IgnoreAddNew = True
         Me.txtBackupTime.IgnoreEdit = True
@@ -980,7 +980,7 @@ Partial Class frmSuSystem
         Me.txtFromDisplayName.AllowDecimals = False
         Me.txtFromDisplayName.AllowNegatives = False
         Me.txtFromDisplayName.AllowZeros = False
-        Me.txtFromDisplayName.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolSystem
+        Me.txtFromDisplayName.DataTableName = NortaNix.SU.Tables.SchoolSystem
         Me.txtFromDisplayName.IgnoreAddNew = True
         Me.txtFromDisplayName.IgnoreEdit = True
         Me.txtFromDisplayName.IgnoreSave = True
@@ -1002,7 +1002,7 @@ Partial Class frmSuSystem
         Me.txtFromEmailAddress.AllowDecimals = False
         Me.txtFromEmailAddress.AllowNegatives = False
         Me.txtFromEmailAddress.AllowZeros = False
-        Me.txtFromEmailAddress.DataTableName = JalnoRen.NortaNix.SU.Tables.SchoolSystem
+        Me.txtFromEmailAddress.DataTableName = NortaNix.SU.Tables.SchoolSystem
         Me.txtFromEmailAddress.EditType = JalnoRen.SasControls.EditTypes.Email
         Me.txtFromEmailAddress.IgnoreAddNew = True
         Me.txtFromEmailAddress.IgnoreEdit = True
@@ -1022,7 +1022,7 @@ Partial Class frmSuSystem
         '
         'chkDailyBackup
         '
-        Me.chkDailyBackup.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.chkDailyBackup.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Appearance136.ForeColorDisabled = System.Drawing.SystemColors.WindowText
         Me.chkDailyBackup.Appearance = Appearance136
         Me.chkDailyBackup.Location = New System.Drawing.Point(21, 68)
@@ -1034,7 +1034,7 @@ Partial Class frmSuSystem
         '
         'txtBackupCopies
         '
-        Me.txtBackupCopies.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtBackupCopies.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtBackupCopies.AllowComma = False
         Me.txtBackupCopies.AllowDecimals = False
         Me.txtBackupCopies.AllowNegatives = False
@@ -1057,7 +1057,7 @@ Partial Class frmSuSystem
         '
         'txtBackupDays
         '
-        Me.txtBackupDays.AdditionalSelectInfo = JalnoRen.NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
+        Me.txtBackupDays.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.NoBusinessLogic
         Me.txtBackupDays.AllowComma = False
         Me.txtBackupDays.AllowDecimals = False
         Me.txtBackupDays.AllowNegatives = False
@@ -1117,7 +1117,7 @@ Partial Class frmSuSystem
         Me.ClientSize = New System.Drawing.Size(826, 607)
         Me.Controls.Add(Me.tcMain)
         Me.Name = "frmSuSystem"
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.[Select].SchoolSystemSelect
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].SchoolSystemSelect
         Me.ShowRepeatBar = False
         Me.Text = "System File"
         Me.Controls.SetChildIndex(Me.tcMain, 0)

@@ -4,10 +4,10 @@ Imports System.Reflection
 Imports JalnoRen.Business
 Imports JalnoRen.Interfaces
 Imports Infragistics.Win.UltraWinEditors.UltraColorPicker
-Imports JalnoRen.GUI.EVDEREL
-Imports JalnoRen.GUI.EVDEREL.EVDERELFonts
+Imports EVDEREL
+Imports EVDEREL.EVDERELFonts
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <System.CLSCompliant(False)> _
 Public Class frmSuSystem

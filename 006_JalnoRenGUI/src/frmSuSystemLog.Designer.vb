@@ -200,7 +200,7 @@ Partial Class frmSuSystemLog
         '
         Me.ClientSize = New System.Drawing.Size(648, 517)
         Me.Controls.Add(Me.tcSystemLog)
-        Me.FormType = JalnoRen.NortaNix.SU.FormTypes.Report
+        Me.FormType = NortaNix.SU.FormTypes.Report
         Me.Name = "frmSuSystemLog"
         Me.ShowExportGrid = True
         Me.ShowPrintGrid = True

@@ -705,13 +705,13 @@ Partial Class frmSuUserSecurity
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(808, 648)
         Me.Controls.Add(Me.tcSecurity)
-        Me.DescriptionFieldName = JalnoRen.NortaNix.SU.Fields.sName
-        Me.IdFieldName = JalnoRen.NortaNix.SU.Fields.sID
-        Me.KeyFieldName = JalnoRen.NortaNix.SU.Fields.UserKey
+        Me.DescriptionFieldName = NortaNix.SU.Fields.sName
+        Me.IdFieldName = NortaNix.SU.Fields.sID
+        Me.KeyFieldName = NortaNix.SU.Fields.UserKey
         Me.Name = "frmSuUserSecurity"
-        Me.ProcedureComboSearch = JalnoRen.NortaNix.SU.Procedures.Search.SuUserComboSearchProcedure
-        Me.ProcedureSearch = JalnoRen.NortaNix.SU.Procedures.Search.SuUserSearchProcedure
-        Me.ProcedureSelect = JalnoRen.NortaNix.SU.Procedures.Select.UserSecurityProcedure
+        Me.ProcedureComboSearch = NortaNix.SU.Procedures.Search.SuUserComboSearchProcedure
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SuUserSearchProcedure
+        Me.ProcedureSelect = NortaNix.SU.Procedures.Select.UserSecurityProcedure
         Me.SearchCaption = "Users Search"
         Me.ShowPrintGrid = True
         Me.ShowSearchBar = True

@@ -1,6 +1,6 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 #Region "   Option Statements"
 '*******************************************************************************

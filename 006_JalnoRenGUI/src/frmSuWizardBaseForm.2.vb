@@ -8,10 +8,10 @@ Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 Imports JalnoRen.Interfaces
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports Excel = Infragistics.Documents.Excel
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinTabControl

@@ -5,10 +5,10 @@ Option Compare Text
 Imports System.Windows.Forms
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.ControlUtilities
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.ControlUtilities
+Imports EVDEREL.EVDERELStrings
 
 Imports DataDynamics.ActiveReports
 Imports DataDynamics.ActiveReports.Document

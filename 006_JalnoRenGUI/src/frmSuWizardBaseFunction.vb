@@ -11,7 +11,7 @@ Imports System.Data
 Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.Misc
 Imports System.Windows.Forms
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports NortaNix
 
 Partial Public Class frmSuWizardBaseFunction
@@ -430,7 +430,7 @@ Partial Public Class frmSuWizardBaseFunction
                                 "='" & row.Cells(SU.Fields.WizardSectionName.ToString).Text & "'"
             'Detail fields have a key of zero.  They could be different for each group, but should
             'never display as seperate groups in a report.
-            intWizardSectionKey = JalnoRen.EVDEREL.EVDERELNumbers.IntegerValue(row.Cells(SU.Fields.WizardSectionKey.ToString).Text)
+            intWizardSectionKey = EVDEREL.EVDERELNumbers.IntegerValue(row.Cells(SU.Fields.WizardSectionKey.ToString).Text)
 
             ' The new field goes last in its section, at the highest sequence plus 1, or at 1 when
             ' the section is empty.

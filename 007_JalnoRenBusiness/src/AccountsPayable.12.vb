@@ -7,9 +7,9 @@ Imports Infragistics.Win.UltraWinTree
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports EVDEREL
+Imports NortaNix
 Imports System.Data.Odbc
 Imports System.Data.OleDb
 Imports System.Data.SqlClient

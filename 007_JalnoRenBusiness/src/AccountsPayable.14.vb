@@ -4,7 +4,7 @@ Option Strict On
 Imports System.Data.SqlClient
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix.SU
 Imports EVDEREL
 Imports NortaNix

@@ -4,9 +4,9 @@ Option Compare Text
 
 Imports JalnoRen.Data
 Imports JalnoRen.Controls
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.SusiUserInterface
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasBusinessTypedDataSets

@@ -4,8 +4,8 @@ Imports JalnoRen.Data
 Imports JalnoRen.SasBiz
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 Partial Public Class AccountsPayable
     Inherits SasBusiness

@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL = EVDEREL
 
 
 Partial Public Class AccountsPayable

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Imports System.Data.SqlDbType
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports SU = JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports SU = NortaNix.SU
 
 Partial Public Class AccountsPayable
 	Inherits SasBusiness

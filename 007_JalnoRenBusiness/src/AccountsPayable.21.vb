@@ -2,12 +2,12 @@ Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELMisc
 
-Imports JalnoRen.EVDEREL.EVDERELGrid
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
+Imports EVDEREL.EVDERELGrid
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports JalnoRen

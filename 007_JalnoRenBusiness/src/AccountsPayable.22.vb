@@ -2,12 +2,12 @@ Option Compare Text
 Option Explicit On
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SUProjectConstants
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasInterfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Imports System.ComponentModel
 Imports System.Data

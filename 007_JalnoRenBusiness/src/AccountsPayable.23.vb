@@ -6,10 +6,10 @@ Imports System.Data
 Imports System.Windows.Forms
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Partial Public Class AccountsPayable
     Inherits SasBusiness
 

@@ -8,7 +8,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.SasUI
 Imports JalnoRen.Interfaces
 Imports NortaNix
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports SasControls
 
 Partial Public Class AccountsPayable

@@ -3,8 +3,8 @@ Option Compare Text
 Imports CookComputing.XmlRpc
 Imports JalnoRen.RssBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.EVDERELControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL.EVDERELControls
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinToolbars
 Imports NortaNix
 Imports System.Text

@@ -3,12 +3,12 @@ Option Explicit On
 
 Imports System.Data
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SystemSettings
-Imports JalnoRen.NortaNix.SystemConstants
+Imports SasBaseClasses
+Imports NortaNix
+Imports NortaNix.SystemSettings
+Imports NortaNix.SystemConstants
 
 
 Partial Public Class WebLink

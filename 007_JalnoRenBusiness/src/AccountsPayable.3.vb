@@ -3,14 +3,14 @@ Imports JalnoRen.Data
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Math
 Imports System.Net.Mail
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 
 Partial Public Class AccountsPayable

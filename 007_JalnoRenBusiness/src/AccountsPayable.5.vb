@@ -8,7 +8,7 @@ Imports JalnoRen.Data
 Imports JalnoRen.Global
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasGlobal
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class AccountsPayable
     Inherits SasBusiness

@@ -1,9 +1,9 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELArrays
-Imports JalnoRen.EVDEREL.EVDERELDataSets
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELArrays
+Imports EVDEREL.EVDERELDataSets
 Imports FarPoint.Excel
 Imports System.Drawing
 

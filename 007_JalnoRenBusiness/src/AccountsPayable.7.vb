@@ -1,12 +1,12 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class AccountsPayable
     Inherits SasBusiness

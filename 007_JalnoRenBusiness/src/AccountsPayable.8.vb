@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Data
 Imports System.Data.SqlClient
 

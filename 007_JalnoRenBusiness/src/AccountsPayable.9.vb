@@ -1,9 +1,9 @@
 Imports System
 Imports System.Data
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class AccountsPayable
     Inherits SasBusiness

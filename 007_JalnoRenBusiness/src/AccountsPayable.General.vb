@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 
 Partial Public Class AccountsPayable

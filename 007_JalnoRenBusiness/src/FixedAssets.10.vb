@@ -1,8 +1,8 @@
 Option Compare Text
 Imports JalnoRen.SasControls
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix
 Partial Public Class FixedAssets
     Inherits SasBusiness
 

@@ -3,8 +3,8 @@ Option Compare Text
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Reflection
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data

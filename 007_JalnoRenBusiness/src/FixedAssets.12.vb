@@ -9,16 +9,16 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.SasControls.SuToolStrip
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.SasBaseClasses.SasForm
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.Actions
-Imports JalnoRen.NortaNix.SU.Forms
-Imports JalnoRen.NortaNix.SU.Tables
+Imports SasBaseClasses
+Imports SasBaseClasses.SasForm
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.Actions
+Imports NortaNix.SU.Forms
+Imports NortaNix.SU.Tables
 Imports JalnoRen.Data
 Imports ActiveReports
-Imports FA = JalnoRen.NortaNix.SU.Fields
+Imports FA = NortaNix.SU.Fields
 
 Partial Public Class FixedAssets
     Inherits SasBusiness

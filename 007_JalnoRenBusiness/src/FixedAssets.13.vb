@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasForms
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
 Imports System.Windows.Forms

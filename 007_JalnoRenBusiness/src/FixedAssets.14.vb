@@ -2,11 +2,11 @@ Option Compare Text
 Option Explicit On
 
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix.SystemSettings
-Imports JalnoRen.NortaNix.SystemConstants
+Imports SasBaseClasses
+Imports NortaNix.SystemSettings
+Imports NortaNix.SystemConstants
 
 
 Partial Public Class WebLink

@@ -47,7 +47,7 @@ Partial Public Class FixedAssets
             ' stored pre-existing copy removed. The removal runs before the asset insert or
             ' update and inside the same transaction, so a later failure undoes it. The asset
             ' must be at row 0 of ds.Tables(0).
-            If ds.Tables(0).Rows(0).RowState = DataRowState.Modified AndAlso Not EVDEREL.BooleanValue(ds, SU.Fields.pre_exist.ToString) AndAlso ToBoolean(ds.Tables(0).Rows(0)(SU.Fields.pre_exist.ToString, DataRowVersion.Original)) Then
+            If ds.Tables(0).Rows(0).RowState = DataRowState.Modified AndAlso Not EVDEREL.EVDERELMisc.BooleanValue(ds, SU.Fields.pre_exist.ToString) AndAlso ToBoolean(ds.Tables(0).Rows(0)(SU.Fields.pre_exist.ToString, DataRowVersion.Original)) Then
                 'Delete original
                 Dim OriginalRow As DataRow = GetDataRow(SU.Procedures.Select.faassets.ToString, "@Key", ds.Tables(0).Rows(0)(SU.Fields.asset_key.ToString))
                 ' If no stored row is found for the key, nothing is deleted and the save
@@ -103,7 +103,7 @@ Partial Public Class FixedAssets
                 ' the same for every row.
                 .Parameters.Add(New SqlClient.SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
 
-                Dim vendorKey As Integer = EVDEREL.IntegerValue(ds, SU.Tables.vendors.ToString, SU.Fields.vendor_key.ToString)
+                Dim vendorKey As Integer = EVDEREL.EVDERELNumbers.IntegerValue(ds, SU.Tables.vendors.ToString, SU.Fields.vendor_key.ToString)
                 ' The vendor parameter is added only for a key above zero. For zero or a
                 ' negative key the procedure receives no vendor value. The key is a fixed
                 ' value read once from the vendors table, so every inserted row gets the same
@@ -111,7 +111,7 @@ Partial Public Class FixedAssets
                 ' values are sent only on insert.
                 If vendorKey > 0 Then .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.vendor_key.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, vendorKey))
 
-                Dim CurrencyKey As Integer = EVDEREL.IntegerValue(ds, SU.Tables.currency_types.ToString, SU.Fields.currency_type_key.ToString)
+                Dim CurrencyKey As Integer = EVDEREL.EVDERELNumbers.IntegerValue(ds, SU.Tables.currency_types.ToString, SU.Fields.currency_type_key.ToString)
                 ' Currency follows the same rule: the parameter is added only for a key above
                 ' zero, and the same value goes to every inserted row.
                 If CurrencyKey > 0 Then .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.currency_type_key.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, CurrencyKey))
@@ -179,7 +179,7 @@ Partial Public Class FixedAssets
                 ' the key the asset row holds once its own save has run. The child insert
                 ' commands pass this value as a fixed parameter. They do not map the asset_key
                 ' column of each child row.
-                Dim AssetKey As Integer = EVDEREL.IntegerValue(ds, SU.Fields.asset_key.ToString)
+                Dim AssetKey As Integer = EVDEREL.EVDERELNumbers.IntegerValue(ds, SU.Fields.asset_key.ToString)
 
                 'Accounts
                 If DataGroup = "General" Or DataGroup = "AcquisitionDepreciation" Or UpdateOption = SasControls.UpdateOptions.Full Then

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.ComponentModel
 Imports System.Math
 Partial Public Class FixedAssets

@@ -6,13 +6,13 @@ Imports FarPoint.Win.Spread
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.Fields
-Imports JalnoRen.NortaNix.SU.Tables
-Imports JalnoRen.NortaNix.SU.Procedures
-Imports JalnoRen.NortaNix.SU.AdditionalSelectInfo
-Imports JalnoRen.NortaNix.SystemSettings
-Imports JalnoRen.NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.Fields
+Imports NortaNix.SU.Tables
+Imports NortaNix.SU.Procedures
+Imports NortaNix.SU.AdditionalSelectInfo
+Imports NortaNix.SystemSettings
+Imports NortaNix
 
 Partial Public Class FixedAssets
     Inherits SasBusiness

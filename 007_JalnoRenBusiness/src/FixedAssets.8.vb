@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Partial Public Class FixedAssets
     Inherits SasBusiness
 

@@ -3,8 +3,8 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 ''' <summary>
 ''' Handles general Sas Functions.

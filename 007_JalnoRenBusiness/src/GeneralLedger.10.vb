@@ -1,10 +1,10 @@
 Option Compare Text
 
-Imports JalnoRen.EVDEREL.EVDERELConvert
+Imports EVDEREL.EVDERELConvert
 Imports JalnoRen.SasBusiness
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports FarPoint.Win.Spread
 
 Partial Public Class GeneralLedger

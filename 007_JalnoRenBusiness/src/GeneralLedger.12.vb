@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports FarPoint.Win.Spread
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports FarPoint.Win.Spread.CellType
 
 Imports JalnoRen.SasControls

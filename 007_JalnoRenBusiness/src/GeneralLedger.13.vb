@@ -5,9 +5,9 @@ Imports System.Data.Sql
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports EVDEREL
+Imports SasBaseClasses
 Imports System.ComponentModel
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType

@@ -3,9 +3,9 @@ Option Compare Text
 Imports System.IO
 Imports JalnoRen.Data
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness
@@ -16,7 +16,7 @@ Partial Public Class GeneralLedger
     ''' inserts the report data. For A, B and C it also writes a text file. It returns -999 when no
     ''' report is selected, and the error result if the workbook fails to open or anything throws.
     ''' </summary>
-    Public Function ND_ARGenerate(ByVal ds As DataSet, ByVal YearValueDataRow As DataRow, ByVal StateReportsNames As DataTable, ByVal ReportFileName As String, ByVal County As String, ByVal District As String) As JalnoRen.NortaNix.UpdateResults
+    Public Function ND_ARGenerate(ByVal ds As DataSet, ByVal YearValueDataRow As DataRow, ByVal StateReportsNames As DataTable, ByVal ReportFileName As String, ByVal County As String, ByVal District As String) As NortaNix.UpdateResults
         Dim cn As SqlClient.SqlConnection
         Dim aParams() As SqlClient.SqlParameter
         Dim Prefix As String

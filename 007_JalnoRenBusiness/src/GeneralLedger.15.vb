@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELStrings
 Imports CookComputing.XmlRpc
 Imports FarPoint.win.spread
 Imports FarPoint.win.spread.CellType

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports FarPoint.Win.Spread
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 

@@ -4,9 +4,9 @@ Option Compare Text
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SystemSettings
+Imports EVDEREL.EVDERELNumbers
+Imports NortaNix
+Imports NortaNix.SystemSettings
 
 
 Partial Public Class GeneralLedger

@@ -1,13 +1,13 @@
 Option Compare Text
 Imports System.Data.SqlClient
 Imports CookComputing.XmlRpc
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 Partial Public Class GeneralLedger
     Inherits SasBusiness
 

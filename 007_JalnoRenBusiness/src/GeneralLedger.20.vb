@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Reflection
 Imports Infragistics.Win
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

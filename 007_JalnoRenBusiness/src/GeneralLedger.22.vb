@@ -4,9 +4,9 @@ Imports JalnoRen.Data
 Imports System
 Imports System.Data
 Imports System.Data.SqlClient
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
 
 Partial public Class GeneralLedger

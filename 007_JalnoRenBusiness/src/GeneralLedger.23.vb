@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Data.SqlClient
 
 Imports JalnoRen.Data
-Imports SuGb = JalnoRen.NortaNix
+Imports SuGb = NortaNix
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness
@@ -13,7 +13,7 @@ Partial Public Class GeneralLedger
     ''' exception is caught and turned into the returned result, so callers must check that result
     ''' rather than expect an exception.
     ''' </summary>
-    Private Function GlTransactionsSave(ByVal ds As DataSet) As JalnoRen.NortaNix.UpdateResults
+    Private Function GlTransactionsSave(ByVal ds As DataSet) As NortaNix.UpdateResults
         ' Generated Routine
         Dim myConnection As New SqlClient.SqlConnection(ConnectionString)
         Dim myInsertCommand As New SqlClient.SqlCommand
@@ -109,7 +109,7 @@ Partial Public Class GeneralLedger
     ''' pattern. It also sends the cash receipt header, customer, receipt number and reference. Any
     ''' exception becomes the returned result.
     ''' </summary>
-    Friend Function GLCashReceiptsSave(ByVal ds As DataSet) As JalnoRen.NortaNix.UpdateResults
+    Friend Function GLCashReceiptsSave(ByVal ds As DataSet) As NortaNix.UpdateResults
         ' Generated Routine
         Dim myConnection As New SqlClient.SqlConnection(ConnectionString)
         Dim myInsertCommand As New SqlClient.SqlCommand

@@ -1,8 +1,8 @@
 Option Compare Text
 
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.NortaNixs
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.NortaNixs
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 Imports JalnoRen.Data

@@ -6,12 +6,12 @@ Imports Infragistics.Win.UltraWinEditors
 
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
-Imports UpdateResults = JalnoRen.NortaNix.UpdateResults
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.FlexGrid
-Imports SUF = JalnoRen.NortaNix.SuFunctions
-Imports SU = JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports UpdateResults = NortaNix.UpdateResults
+Imports EVDEREL
+Imports EVDEREL.FlexGrid
+Imports SUF = NortaNix.SuFunctions
+Imports SU = NortaNix.SU
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

@@ -3,9 +3,9 @@ Option Explicit On
 Option Strict On
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Data
 
 Imports System.Data.SqlClient

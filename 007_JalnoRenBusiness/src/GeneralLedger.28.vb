@@ -5,9 +5,9 @@ Option Explicit On
 Imports System.Data
 Imports System.Data.SqlClient
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Data
 
 Partial Public Class GeneralLedger

@@ -5,7 +5,7 @@ Imports System.Math
 Imports FarPoint.Win
 Imports JalnoRen.Data
 Imports NortaNix
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Linq
 Partial Public Class GeneralLedger
     Inherits SasBusiness

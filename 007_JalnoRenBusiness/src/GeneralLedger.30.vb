@@ -3,10 +3,10 @@ Option Compare Text
 #Region "Imports"
 
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports SasBaseClasses
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
 Imports JalnoRen.Data
 
 #End Region ' Imports

@@ -6,9 +6,9 @@ Imports CookComputing.XmlRpc
 
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SuComponents
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class GeneralLedger
  Inherits SasBusiness

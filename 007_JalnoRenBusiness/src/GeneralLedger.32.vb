@@ -2,7 +2,7 @@ Option Compare Text
 Imports System.Windows.Forms
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasForms
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
 Imports CookComputing.XmlRpc
 

@@ -2,11 +2,11 @@ Option Compare Text
 
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports System.Reflection
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports Infragistics.Win.UltraWinGrid
 
 Partial Public Class GeneralLedger : Inherits SasBusiness

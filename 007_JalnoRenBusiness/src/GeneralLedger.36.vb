@@ -1,8 +1,8 @@
 Option Compare Text
 
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business.BD
 Imports JalnoRen.Business.AR
@@ -10,7 +10,7 @@ Imports JalnoRen.Business.PA
 Imports JalnoRen.Business.SysAdmin
 Imports System.Data.SqlClient
 Imports JalnoRen.Business.BN
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports System.Math
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Business.CP

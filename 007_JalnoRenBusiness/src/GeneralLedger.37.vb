@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

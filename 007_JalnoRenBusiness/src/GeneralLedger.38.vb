@@ -3,8 +3,8 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
 Imports FarPoint.Excel
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

@@ -4,8 +4,8 @@ Option Compare Text
 
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 

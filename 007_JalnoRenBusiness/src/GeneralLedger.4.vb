@@ -1,6 +1,6 @@
 Option Compare Text
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Windows.Forms
 Imports FarPoint.Excel
 Imports JalnoRen.EnumHelper

@@ -4,7 +4,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Data
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Windows.Forms
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Partial Public Class GeneralLedger
     Inherits SasBusiness
 

@@ -4,10 +4,10 @@ Imports System.Reflection
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 
 Partial Public Class GeneralLedger
 

@@ -1,10 +1,10 @@
 Option Compare Text
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasBusiness.ActivityLog
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.SUIDBMisc
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.SUIDBMisc
+Imports EVDEREL.EVDERELMisc
 
 Imports <xmlns:ns="urn:sus-schema">
 Partial Public Class GeneralLedger

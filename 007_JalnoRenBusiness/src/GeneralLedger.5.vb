@@ -5,12 +5,12 @@ Imports System.Data.SqlClient
 Imports FarPoint.Win
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls.SuSpread
-Imports JalnoRen.EVDEREL.Globals
-Imports JalnoRen.EVDEREL.SpreadExcel
+Imports EVDEREL.Globals
+Imports EVDEREL.SpreadExcel
 Imports SuDatabase = JalnoRen.Data
 Imports SuContext = JalnoRen.SasControls.SuContext
-Imports JalnoRen.EVDEREL.Controls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL.Controls
+Imports EVDEREL
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

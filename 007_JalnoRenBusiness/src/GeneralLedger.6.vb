@@ -7,8 +7,8 @@ Imports FarPoint.Win
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.Model
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.Data
+Imports EVDEREL
+Imports EVDEREL.Data
 Imports System.Threading.Thread
 Imports JalnoRen.Data.General
 
@@ -16,7 +16,7 @@ Imports System.Windows.Forms
 Imports System.Reflection
 Imports System.Drawing
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Collections.Generic
 Imports CookComputing.XmlRpc
 Imports System.Data.SqlClient
@@ -28,12 +28,12 @@ Imports Infragistics.Win.UltraWinEditors
 Imports ActiveReports.Design
 Imports System.CodeDom.Compiler
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen
-Imports JalnoRen.EVDEREL.Dates
-Imports JalnoRen.EVDEREL.Numbers
-Imports JalnoRen.EVDEREL.Objects
-Imports JalnoRen.EVDEREL.Strings
+Imports EVDEREL.Dates
+Imports EVDEREL.Numbers
+Imports EVDEREL.Objects
+Imports EVDEREL.Strings
 
 
 #End Region

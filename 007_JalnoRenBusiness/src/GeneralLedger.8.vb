@@ -5,10 +5,10 @@ Imports FarPoint.Win.Spread
 Imports JalnoRen.Data
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasControls.Business
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports FarPoint.Win.Spread.CellType
 Imports System.IO
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.SasControls
 
 Partial Public Class GeneralLedger

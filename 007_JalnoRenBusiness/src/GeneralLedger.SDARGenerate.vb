@@ -1,11 +1,11 @@
 Option Compare Text
 Imports System.Data.Sql
 Imports System.Data.SqlTypes
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
 Imports FarPoint.Win.Spread
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class GeneralLedger
     Inherits SasBusiness

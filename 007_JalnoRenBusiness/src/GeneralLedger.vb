@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports EVDEREL
 Imports EVDEREL.EVDERELNumbers

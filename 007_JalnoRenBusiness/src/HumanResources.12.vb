@@ -1,7 +1,7 @@
 Option Compare Text
 Option Explicit On
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Data.SqlHelper
 Imports JalnoRen.Data.SqlStatementBuilder
 Imports System.Data.SqlClient

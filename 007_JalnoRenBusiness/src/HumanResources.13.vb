@@ -1,16 +1,16 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.Fields
-Imports JalnoRen.NortaNix.SU.Procedures
-Imports JalnoRen.NortaNix.SU.Tables
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports NortaNix
+Imports NortaNix.SU.Fields
+Imports NortaNix.SU.Procedures
+Imports NortaNix.SU.Tables
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.SU.EntityRoles
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.SU.EntityRoles
 Partial Public Class HumanResources
     Inherits SasBusiness
 #Region " Imports "

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class HumanResources
     Inherits SasBusiness

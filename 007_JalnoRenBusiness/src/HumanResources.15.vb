@@ -1,8 +1,8 @@
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.Enums
+Imports NortaNix
+Imports NortaNix.Enums
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix.Utilities
+Imports NortaNix.Utilities
 
 
 

@@ -1,10 +1,10 @@
 Imports ActiveReports
 Imports System.Data.SqlClient
-Imports JalnoRen.Business.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 Imports NortaNix.SU
 Imports NortaNix.StringFunctions
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class HumanResources
 	Inherits SasBusiness

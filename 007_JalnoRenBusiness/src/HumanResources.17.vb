@@ -9,7 +9,7 @@ Imports FarPoint.Excel
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellTypes
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Controls
 

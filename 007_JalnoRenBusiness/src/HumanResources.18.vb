@@ -2,14 +2,14 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
 Imports JalnoRen.Sas
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Reports
 Imports JalnoRen.Controls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasGlobal
 Imports JalnoRen.Classes
 

@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.SasBase
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 

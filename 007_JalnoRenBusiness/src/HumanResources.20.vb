@@ -1,11 +1,11 @@
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.Procedures
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.Procedures
+Imports SasBaseClasses
+Imports EVDEREL
 Imports System.Text
 
 Partial Public Class HumanResources

@@ -3,8 +3,8 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports CookComputing.XmlRpc
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.EVDERELArray
 Imports JalnoRen.SUDate
 Imports JalnoRen.SUString

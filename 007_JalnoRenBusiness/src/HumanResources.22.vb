@@ -1,8 +1,8 @@
 Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Partial Public Class HumanResources
     Inherits SasBusiness
 

@@ -1,9 +1,9 @@
 Imports System.Data.SqlTypes
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.NortaNix
+Imports NortaNix
+Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELNumbers
 Imports System.Windows.Forms
 Imports JalnoRen.Controls
 Imports System.Management

@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Data
 Imports System.Text
 

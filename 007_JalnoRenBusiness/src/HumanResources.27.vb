@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasWinForms
 Imports NortaNix

@@ -4,7 +4,7 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinMaskedEdit
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class HumanResources
     Inherits SasBusiness

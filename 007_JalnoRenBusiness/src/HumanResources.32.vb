@@ -4,10 +4,10 @@ Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasControls.SuControlParent
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class HumanResources
     Inherits SasBusiness

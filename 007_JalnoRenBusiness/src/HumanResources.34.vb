@@ -2,8 +2,8 @@ Option Compare Text
 Option Explicit On
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
 

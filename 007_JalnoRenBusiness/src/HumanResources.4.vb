@@ -4,9 +4,9 @@ Imports System.Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen
 Imports JalnoRen.Business.Accounting
 Imports JalnoRen.Business.SystemGlobal

@@ -1,5 +1,5 @@
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 
 Partial Public Class HumanResources

@@ -1,7 +1,7 @@
 Option Explicit On
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 

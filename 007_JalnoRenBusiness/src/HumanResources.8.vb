@@ -2,12 +2,12 @@ Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Imports System.Data.SqlDbType
 Imports System.Data.DataSet
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Controls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 
 Partial Public Class HumanResources

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports SU = JalnoRen
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports CookComputing.XmlRpc
 Imports JalnoRen
 

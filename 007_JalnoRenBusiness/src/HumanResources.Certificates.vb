@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class HumanResources
     Inherits SasBusiness

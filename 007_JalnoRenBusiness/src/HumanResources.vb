@@ -5,7 +5,7 @@ Option Compare Text
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports NortaNix
 Imports NortaNix.SU
 Imports NortaNix.Global

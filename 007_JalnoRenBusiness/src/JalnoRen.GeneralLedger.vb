@@ -3,10 +3,10 @@ Imports JalnoRen
 Imports JalnoRen.Data
 Imports System.Data
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELNumbers
+Imports SasBaseClasses
 Partial Public Class GeneralLedger
 	Inherits SasBusiness
 

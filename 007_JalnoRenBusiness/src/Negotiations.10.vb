@@ -1,10 +1,10 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
-Imports CC = JalnoRen.NortaNix.SuConstants
+Imports CC = NortaNix.SuConstants
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELNumbers
 
 Partial Public Class Negotiations
     Inherits SasBusiness

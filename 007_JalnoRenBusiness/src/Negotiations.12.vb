@@ -1,5 +1,5 @@
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Partial Public Class Negotiations
     Inherits SasBusiness

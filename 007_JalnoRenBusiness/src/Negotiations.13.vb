@@ -5,8 +5,8 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 
 #End Region  'Imports
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlSettings
-Imports SU = JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix
+Imports SU = NortaNix.SU
+Imports NortaNix
 Imports JalnoRen.Data
 
 

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports System.Reflection
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 Partial Public Class Negotiations

@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix.SU
 Imports JalnoRen.Data
 Imports System.Data.SqlClient
 

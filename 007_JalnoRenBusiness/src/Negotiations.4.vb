@@ -10,8 +10,8 @@ Option Strict On
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 #End Region 'namespaces
 

@@ -2,10 +2,10 @@ Option Compare Text
 
 Imports NortaNix
 Imports JalnoRen.Controls.SplashScreen
-Imports JalnoRen.SasBaseClasses.EVDERELBaseFormTools
+Imports SasBaseClasses.EVDERELBaseFormTools
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports FarPoint.Win.Spread
 
 Partial Public Class Negotiations

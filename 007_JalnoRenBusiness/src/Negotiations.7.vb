@@ -1,9 +1,9 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELNumbers
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Windows.Forms
 

@@ -5,10 +5,10 @@ Option Compare Text
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Globalization.CultureInfo

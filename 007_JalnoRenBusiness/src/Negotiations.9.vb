@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELValidations
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELValidations
 Imports NortaNix
 
 Partial Public Class Negotiations

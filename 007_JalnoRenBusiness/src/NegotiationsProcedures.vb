@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen
-Imports JalnoRen.Global.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 
 <CLSCompliant(False)> _

@@ -2,7 +2,7 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELDates
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -15,9 +15,9 @@ Imports JalnoRen.Data
 Imports JalnoRen.Data.SuDatabase
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.SuReportDesigner
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.SuReportDesigner
 
 #End Region
 

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Strict Off
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 
 Partial Public Class Payroll
 	Inherits SasBusiness

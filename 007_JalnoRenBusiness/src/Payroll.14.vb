@@ -4,10 +4,10 @@ Option Strict On
 Imports System.Data.SqlClient
 Imports System.IO
 Imports JalnoRen.Data
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports JalnoRen.Interfaces
-Imports SU = JalnoRen.Global.NortaNix.SU
-Imports NortaNix = JalnoRen.Global.NortaNix
+Imports SU = NortaNix.SU
+Imports NortaNix = NortaNix
 Partial Public Class Payroll
     Inherits SasBusiness
 #Region "Methods: Public"

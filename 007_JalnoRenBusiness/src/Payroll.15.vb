@@ -5,9 +5,9 @@ Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.SluBase
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasReports
 Imports System.Drawing
 

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasControls.ComboEntry
 Imports JalnoRen.SasControls.DateTimeEntry
@@ -8,8 +8,8 @@ Imports JalnoRen.SasControls.NumericEntry
 Imports JalnoRen.SasControls.TextEntry
 Imports JalnoRen.SasControls.YesNoComboEntry
 Imports JalnoRen.SasGrid
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Imports System.Windows.Forms
 

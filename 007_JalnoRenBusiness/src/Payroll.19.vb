@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Text.RegularExpressions
 Imports System.Reflection
@@ -238,7 +238,7 @@ Partial Public Class Payroll
         Return MainDataView
     End Function
 
-    Friend Overrides Function SearchColumnFilters(ByRef suGrid1 As SasControls.SuGrid, ByRef suGridCell As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal ColumnKey As String) As JalnoRen.NortaNix.ColumnFilter()
+    Friend Overrides Function SearchColumnFilters(ByRef suGrid1 As SasControls.SuGrid, ByRef suGridCell As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal ColumnKey As String) As NortaNix.ColumnFilter()
         Try
             ' The column key may be remapped from the cell before any lookup. The base call at the
             ' end also receives the remapped key.
@@ -267,7 +267,7 @@ Partial Public Class Payroll
         Return MyBase.SearchColumnFilters(suGrid1, suGridCell, ColumnKey)
     End Function
 
-    Friend Overrides Function SearchColumnSorts(ByRef suGrid1 As SasControls.SuGrid, ByRef suGridCell As Infragistics.Win.UltraWinGrid.UltraGridCell) As JalnoRen.NortaNix.ColumnSort()
+    Friend Overrides Function SearchColumnSorts(ByRef suGrid1 As SasControls.SuGrid, ByRef suGridCell As Infragistics.Win.UltraWinGrid.UltraGridCell) As NortaNix.ColumnSort()
         Try
             With suGridCell.Column
                 Select Case .Key
@@ -277,7 +277,7 @@ Partial Public Class Payroll
                                 ' Rows are ordered by the employee payroll sort descending, then
                                 ' by pay code ID ascending. Other forms and columns use the base
                                 ' sort.
-                                Return New JalnoRen.NortaNix.ColumnSort() {New JalnoRen.NortaNix.ColumnSort(SU.Fields.EmployeesPayrollSort.ToString, SortIndicator.Descending), New JalnoRen.NortaNix.ColumnSort(SU.Fields.PayCodesID.ToString, SortIndicator.Ascending)}
+                                Return New NortaNix.ColumnSort() {New NortaNix.ColumnSort(SU.Fields.EmployeesPayrollSort.ToString, SortIndicator.Descending), New NortaNix.ColumnSort(SU.Fields.PayCodesID.ToString, SortIndicator.Ascending)}
                         End Select
                 End Select
             End With

@@ -4,11 +4,11 @@ Imports System.IO
 Imports System.Text
 Imports JalnoRen.Data
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 
 Imports JalnoRen.Controls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Partial Public Class Payroll
     Inherits SasBusiness
 #Region " Payroll UpdateResults "

@@ -1,10 +1,10 @@
 Option Compare Text
 Option Strict On
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports NortaNix
+Imports EVDEREL.EVDERELNumbers
 
 Partial Public Class Payroll
     Inherits SasBusiness

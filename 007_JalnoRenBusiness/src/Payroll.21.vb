@@ -1,12 +1,12 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 Partial Public Class Payroll
     Inherits SasBusiness

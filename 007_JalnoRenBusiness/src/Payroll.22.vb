@@ -3,11 +3,11 @@ Option Compare Text
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasForms
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Partial Public Class Payroll
     Inherits SasBusiness
 

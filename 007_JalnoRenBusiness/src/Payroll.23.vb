@@ -2,9 +2,9 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 
 Imports System.Data.SqlClient

@@ -5,12 +5,12 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Shared
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix.SU
+Imports SasBaseClasses
+Imports NortaNix.SU
 #End Region
 
 Partial Public Class Payroll

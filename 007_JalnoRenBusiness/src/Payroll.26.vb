@@ -2,17 +2,17 @@ Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasForms
 Imports JalnoRen.SasJobs
 Imports JalnoRen.SasProgramLinks
 Imports JalnoRen.SasReports
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
 Imports System.Data.SqlClient
 
 Partial Public Class Payroll : Inherits SasBusiness

@@ -10,7 +10,7 @@ Imports NortaNix.SU
 Imports NortaNix.SU.Fields
 Imports NortaNix.SuForms
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Reflection
 
 Partial Public Class Payroll

@@ -8,8 +8,8 @@ Imports JalnoRen.SasControls.suGridDropDown
 Imports JalnoRen.SasControls.suForm
 Imports JalnoRen.SasControls.suControls
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 Partial Public Class Payroll
     Inherits SasBusiness

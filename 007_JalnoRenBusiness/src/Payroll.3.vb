@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -2,7 +2,7 @@ Option Compare Text
 
 #Region " --- R e c o r d   D e f i n i t i o n --- "
 
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports JalnoRen.Data
 
 Partial Public Class Payroll

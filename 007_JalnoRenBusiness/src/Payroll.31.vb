@@ -9,11 +9,11 @@ Imports Microsoft.VisualBasic
 
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.General
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports NortaNix
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.General
+Imports EVDEREL
+Imports EVDEREL.EVDERELMisc
 
 #End Region
 

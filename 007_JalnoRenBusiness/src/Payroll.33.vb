@@ -6,8 +6,8 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Plugins.SasInterfaces
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 #End Region
 

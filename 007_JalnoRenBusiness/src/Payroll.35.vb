@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -5,8 +5,8 @@ Option Explicit On
 Imports System.Data.SqlClient
 Imports JalnoRen.Controls.Formatting
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class Payroll
     Inherits SasBusiness

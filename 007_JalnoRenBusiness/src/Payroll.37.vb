@@ -12,7 +12,7 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinTabControl
 Imports CookComputing.XmlRpc
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business.Helper

@@ -2,10 +2,10 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
+Imports SasBaseClasses
+Imports EVDEREL
 
 Partial Public Class Payroll
     Inherits SasBusiness

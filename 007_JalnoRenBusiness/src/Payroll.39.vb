@@ -1,10 +1,10 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.SasBaseClasses.SasComponentBase
+Imports SasBaseClasses.SasComponentBase
 Imports JalnoRen.Controls.FormBase
 Imports JalnoRen.Controls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Interfaces.UI
 

@@ -1,6 +1,6 @@
 Option Compare Text
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Partial Public Class Payroll
     Inherits JalnoRen.SasBusinessClasses.SasBusiness

@@ -1,10 +1,10 @@
 Imports System.Runtime.InteropServices
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
@@ -160,10 +160,10 @@ Partial Public Class Payroll
         Dim intPrtype As Integer = EVDERELNumbers.IntegerValue(dr, SU.Fields.PrType.ToString)
         If Not intPrtype = 0 Then
           ' With PrType Both, the Optional settings are written before the Mandatory ones.
-          For Each intType As Integer In {JalnoRen.NortaNix.SU.PrTypes.Optional, JalnoRen.NortaNix.SU.PrTypes.Mandatory}
+          For Each intType As Integer In {NortaNix.SU.PrTypes.Optional, NortaNix.SU.PrTypes.Mandatory}
             If intType = intPrtype Or intPrtype = NortaNix.SU.PrTypes.Both Then
               Dim dtFromTable As DataTable = Nothing
-              If intType = JalnoRen.NortaNix.SU.PrTypes.Mandatory Then
+              If intType = NortaNix.SU.PrTypes.Mandatory Then
                 ' Mandatory settings come from the base table, Optional ones from the table whose
                 ' name adds the Options suffix.
                 dtFromTable = dsCurrentRecord.Tables(SU.Tables.PrDeductionDeductionTypes.ToString)
@@ -229,7 +229,7 @@ Partial Public Class Payroll
               ' Without a frequency key, intervals are neither written nor deleted.
               If Not dr.Item(SU.Fields.PrFrequencyKey.ToString) Is DBNull.Value Then
                 Dim dtFrequencies As DataTable = Nothing
-                If intType = JalnoRen.NortaNix.SU.PrTypes.Mandatory Then
+                If intType = NortaNix.SU.PrTypes.Mandatory Then
                   dtFrequencies = dsCurrentRecord.Tables(SU.Tables.PrDeductionIntervals.ToString)
                 Else
                   dtFrequencies = dsCurrentRecord.Tables(SU.Tables.PrDeductionIntervals.ToString & SU.AdditionalSelectInfo.Options.ToString)

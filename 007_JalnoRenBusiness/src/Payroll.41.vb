@@ -1,9 +1,9 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELDateTime
+Imports NortaNix
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELDateTime
 Imports JalnoRen.Business.FieldLists
 Imports JalnoRen.Data.SqlHelper
 Imports System.Data.SqlClient

@@ -1,10 +1,10 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 
 Partial Public Class Payroll
     Inherits SasBusiness

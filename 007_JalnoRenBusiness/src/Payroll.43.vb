@@ -1,16 +1,16 @@
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 Imports EVDEREL
 Imports System.Management
 Imports JalnoRen
 Imports CookComputing.XmlRpc
-Imports JalnoRen.EVDEREL.UI
+Imports EVDEREL.UI
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 Imports JalnoRen.Data
 
 Partial Public Class Payroll
-    Inherits JalnoRen.SasBaseClasses.SasBusiness
+    Inherits SasBaseClasses.SasBusiness
 
 
 #Region "   Direct Deposit"

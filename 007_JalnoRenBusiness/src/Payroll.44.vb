@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen
 Imports System.Data
 Imports System.Data.SqlClient

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 
 Partial Public Class Payroll

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper

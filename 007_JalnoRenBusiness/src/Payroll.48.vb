@@ -2,12 +2,12 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.NortaNix
+Imports EVDEREL.EVDERELNumbers
+Imports NortaNix
 
 Partial Public Class Payroll
 
-    Inherits JalnoRen.SasBaseClasses.SasBusiness
+    Inherits SasBaseClasses.SasBusiness
 
     ''' <summary>
     ''' Saves the employee-tax table (table 0), then its per-pay-period tax amounts and state
@@ -16,7 +16,7 @@ Partial Public Class Payroll
     ''' must check what comes back.
     ''' </summary>
     Private Function PrEmployeeTaxesSave(ByVal ds As DataSet, _
-                                           ByVal EmployeeKey As Integer) As JalnoRen.NortaNix.UpdateResults
+                                           ByVal EmployeeKey As Integer) As NortaNix.UpdateResults
 
 
         Dim cnStaff As New SqlClient.SqlConnection(ConnectionString)
@@ -24,7 +24,7 @@ Partial Public Class Payroll
         Dim cmdUpdateCommand As New SqlClient.SqlCommand
         Dim cmdDeleteCommand As New SqlClient.SqlCommand
         Dim trnUpdateImportPayrolls As SqlClient.SqlTransaction = Nothing
-        Dim overall As New JalnoRen.NortaNix.UpdateResults(0, "")
+        Dim overall As New NortaNix.UpdateResults(0, "")
 
         Try
             cnStaff.Open()

@@ -1,10 +1,10 @@
 Imports Microsoft.VisualBasic
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports System.Windows.Forms
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Partial Public Class Payroll
 
     Inherits SasBusiness

@@ -3,7 +3,7 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class Payroll
 	Inherits SasBusiness

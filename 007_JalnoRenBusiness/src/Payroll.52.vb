@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix.Enums
+Imports NortaNix.Enums
 Imports JalnoRen.Data
 Imports System.Data.SqlClient
 Imports System.Data.Common
@@ -7,7 +7,7 @@ Imports JalnoRen.Interfaces
 Imports System.Windows.Forms
 Imports JalnoRen.Controls
 Imports JalnoRen.EVDEREL5
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 
 Partial Public Class Payroll

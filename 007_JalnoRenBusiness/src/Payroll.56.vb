@@ -1,9 +1,9 @@
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELMisc
 Imports FarPoint.Win.Spread.CellType
 
 Imports NortaNix

@@ -2,8 +2,8 @@ Option Compare Text
 Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports SasParms = JalnoRen.NortaNix.Global.SharedStructures.ParmValues
+Imports NortaNix
+Imports SasParms = NortaNix.Global.SharedStructures.ParmValues
 Imports JalnoRen.Interfaces
 
 <CLSCompliant(False)> _

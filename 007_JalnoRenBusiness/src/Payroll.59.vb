@@ -5,8 +5,8 @@ Imports System.Data.SqlClient
 Imports System.Data.SqlDbType
 Imports System.Data.OleDb
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.BusinessClasses 
 Imports JalnoRen.Controls
 Imports <xmlns:ns="urn:schemas-microsoft-com:office:spreadsheet">

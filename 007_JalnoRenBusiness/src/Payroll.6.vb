@@ -14,8 +14,8 @@ Imports FarPoint.Excel
 Imports System.Drawing
 
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports SasGridDataSet = JalnoRen.Data.SasGridDataSet
 Imports SasDataTable = JalnoRen.Data.SasGridDataSet.SasGridDataTable

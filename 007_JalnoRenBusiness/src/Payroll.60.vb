@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class Payroll
     Inherits SasBusiness

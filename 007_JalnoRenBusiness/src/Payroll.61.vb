@@ -3,9 +3,9 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports System.Data.SqlTypes
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports CookComputing.XmlRpc
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -5,9 +5,9 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL.EVDERELMisc
+Imports NortaNix
+Imports NortaNix.SU
 Imports JalnoRen.Data
 
 

@@ -1,21 +1,21 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix.SystemSettings
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.Fields
-Imports JalnoRen.NortaNix.SU.Format
-Imports JalnoRen.NortaNix.SU.Constants
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.SU.Tables
-Imports JalnoRen.NortaNix.SU.Procedures
+Imports NortaNix.SystemSettings
+Imports NortaNix.SU
+Imports NortaNix.SU.Fields
+Imports NortaNix.SU.Format
+Imports NortaNix.SU.Constants
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.SU.Tables
+Imports NortaNix.SU.Procedures
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMisc
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.LookUpValues.ItemTypes
-Imports JalnoRen.NortaNix.SU.LookUpValues.VoiceMail
-Imports JalnoRen.NortaNix.SystemSettings.SasWebServices
+Imports NortaNix
+Imports NortaNix.SU.LookUpValues.ItemTypes
+Imports NortaNix.SU.LookUpValues.VoiceMail
+Imports NortaNix.SystemSettings.SasWebServices
 
 ''' <summary>
 ''' Contains all of the business functions that are related to accounting.

@@ -28,12 +28,12 @@ Imports Microsoft.Win32
 Imports Microsoft.SqlServer
 '*** Application Specific Imports Go Here ***
 '********************************************
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELBooleans
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELBooleans
 Imports JalnoRen.Controls.Convert
 Imports JalnoRen.Controls.CustomGridLayout
 Imports JalnoRen.Windows.UltraGridColumn

@@ -1,9 +1,9 @@
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports JalnoRen.Controls
 Imports System.Data.Common
-Imports JalnoRen.SASBaseClasses
+Imports SasBaseClasses
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Business.Payroll.Receipts
 

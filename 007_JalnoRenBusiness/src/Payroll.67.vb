@@ -2,7 +2,7 @@ Option Compare Text
 
 #Region "Imports"
 Imports System
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
 #End Region
 

@@ -2,9 +2,9 @@ Imports System
 Imports System.Data
 Imports System.Data.SqlClient
 Imports Microsoft.VisualBasic
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELNumbers
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -2,9 +2,9 @@ Imports JalnoRen.SasControls
 Imports System.Data.Common
 Imports System.Data.SqlClient
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 
 Partial Public Class Payroll
 	Inherits SasBusiness

@@ -7,7 +7,7 @@ Imports FarPoint.Excel
 Imports FarPoint.Win.Spread
 
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
 

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.Data
 Imports System.Data.SqlClient
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 
 Partial Public Class Payroll

@@ -1,7 +1,7 @@
 Option Compare Text
 Option Strict On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports JalnoRen.Global.Dates
 Imports JalnoRen.Global.Strings

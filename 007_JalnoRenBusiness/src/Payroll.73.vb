@@ -2,7 +2,7 @@ Option Compare Text
 Option Explicit On
 
 Imports JalnoRen.SasControls
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -5,10 +5,10 @@ Imports System.Windows.Forms
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Partial Public Class Payroll
     Inherits SasBusiness

@@ -2,14 +2,14 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinTree
 Imports Infragistics.Win
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class Payroll
   Inherits SasBusiness

@@ -2,12 +2,12 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasInterfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELDateTime
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELDateTime
 Imports System.ComponentModel
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasBusiness

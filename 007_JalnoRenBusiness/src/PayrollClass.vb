@@ -4,7 +4,7 @@ Option Explicit On
 
 Imports System.Data.SqlClient
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class Payroll
     Inherits SasBusiness

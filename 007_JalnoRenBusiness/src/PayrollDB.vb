@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Data
 
 Partial Public Class Payroll

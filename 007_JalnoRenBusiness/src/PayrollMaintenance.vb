@@ -2,24 +2,24 @@ Imports JalnoRen.Settings
 Imports JalnoRen.Data
 Imports JalnoRen.Business.Search
 Imports JalnoRen.Reporting
-Imports JalnoRen.NortaNix.SystemSettings.Globals
+Imports NortaNix.SystemSettings.Globals
 Imports JalnoRen.Attributes
 Imports JalnoRen.Strings
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports JalnoRen.Controls
 Imports JalnoRen.Interfaces
 Imports System.Windows.Forms
-Imports JalnoRen.NortaNix.SystemSettings.SystemDates
+Imports NortaNix.SystemSettings.SystemDates
 Imports System.Data.SqlClient
 Imports JalnoRen.Settings.Reporting
-Imports JalnoRen.NortaNix.SystemSettings
+Imports NortaNix.SystemSettings
 Imports JalnoRen.Business.Wcf.Reports.Extension
 
 
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix.SystemSettings.Globals.Types.Properties
+Imports NortaNix.SystemSettings.Globals.Types.Properties
 Imports JalnoRen.Business.Types.PayrollMaintenance.Overtime
 Imports JalnoRen.Business.Types.PayrollMaintenance.Garnishment
 Imports JalnoRen.Business.Types.PayrollMaintenance.Employee
@@ -29,7 +29,7 @@ Imports JalnoRen.Business.Scm
 Imports JalnoRen.Settings.CompanySettings
 Imports System.Security.Cryptography
 Imports System.Security.Permissions
-Imports JalnoRen.NortaNix.AdditionalEmployeeFieldsCaptions
+Imports NortaNix.AdditionalEmployeeFieldsCaptions
 Imports JalnoRen.Business.PayrollAudit
 Imports JalnoRen.Ste
 Imports System.Data.Common

@@ -1,13 +1,13 @@
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports FarPoint.Win.Spread
 Imports System.Data.SqlClient
 Imports System.Data
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports FarPoint.Win.Spread.CellType
 Imports JalnoRen.Controls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports System.Runtime.InteropServices
 
 Partial Public Class Payroll

@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports DDActiveReports = DataDynamics.ActiveReports
 Imports DDActiveReportsDoc = DataDynamics.ActiveReports.Document
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports SU = JalnoRen.NortaNix.SU
+Imports NortaNix.SU.LookUpValues
+Imports SU = NortaNix.SU
 
 
 ''' <summary>

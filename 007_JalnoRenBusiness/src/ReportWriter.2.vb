@@ -6,8 +6,8 @@ Imports JalnoRen.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinTree
 Imports System.Drawing
 Imports System.Windows.Forms

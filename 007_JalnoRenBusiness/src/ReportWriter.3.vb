@@ -8,11 +8,11 @@ Imports DataDynamics.ActiveReports
 Imports DataDynamics.ActiveReports.Document
 Imports DataDynamics.ActiveReports.Toc
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports NortaNix.SU
 
 Partial Public Class ReportWriter
   Inherits SasBusiness

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports security = JalnoRen.Interfaces.SasSecurityConstants
 
 Partial Public Class ReportWriter

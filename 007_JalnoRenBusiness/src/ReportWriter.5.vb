@@ -4,8 +4,8 @@ Option Compare Text
 
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 

@@ -1,9 +1,9 @@
 Option Compare Text
 
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 
 Imports System.Drawing
 Imports System.IO

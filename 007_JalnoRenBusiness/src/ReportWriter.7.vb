@@ -5,7 +5,7 @@ Imports System
 Imports System.Data
 Imports Infragistics.Win
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class ReportWriter
     Inherits SasBusiness

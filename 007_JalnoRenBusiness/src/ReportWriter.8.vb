@@ -2,8 +2,8 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.SasControls.SharedFunctions
 
 

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class ReportWriter
   Inherits JalnoRen.Business.SasBusiness

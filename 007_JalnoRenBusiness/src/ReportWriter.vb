@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.sasControls
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMisc
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Imports System.Windows.Forms
 
@@ -26,10 +26,10 @@ Partial Public Class ReportWriter
 
 #Region " IMPORT-EXPORT "
 
-   Public Function ImportReport(ByVal ReportsToImport As DataSet) As JalnoRen.NortaNix.UpdateResults
+   Public Function ImportReport(ByVal ReportsToImport As DataSet) As NortaNix.UpdateResults
       ' This cancel result is what the early returns hand back when a report import fails or the
       ' user picks Cancel.
-      Dim uResults As New JalnoRen.NortaNix.UpdateResults(-999, "Import cancelled.")
+      Dim uResults As New NortaNix.UpdateResults(-999, "Import cancelled.")
 
       Using sqlConnection As New SqlConnection(ConnectionString())
          Dim sqlTransaction As SqlTransaction = Nothing
@@ -173,7 +173,7 @@ Partial Public Class ReportWriter
             ' leaves the database unchanged.
             sqlTransaction.Commit()
 
-            uResults = New JalnoRen.NortaNix.UpdateResults(0, "Import completed.")
+            uResults = New NortaNix.UpdateResults(0, "Import completed.")
          Catch ex As Exception
             ' The transaction is still Nothing if opening the connection or adding relations
             ' failed.

@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.Controls.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix.SU
+Imports EVDEREL
 Imports JalnoRen.Sql
 Imports JalnoRen.DataTypes
 Imports JalnoRen.SasControls
@@ -14,8 +14,8 @@ Imports JalnoRen.Enums
 Imports System.ComponentModel
 Imports TT.Interfaces
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 
 Partial Public Class SasBusiness

@@ -1,8 +1,8 @@
 Option Compare Text
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports NortaNix
+Imports SasBaseClasses
 
 Partial Public Class SasBusiness
     Implements IBusiness

@@ -1,14 +1,14 @@
 #Region " Imports "
 
 Imports SA = JalnoRen.Shared
-Imports SasBaseClass = JalnoRen.SasBaseClasses
+Imports SasBaseClass = SasBaseClasses
 Imports System.Data.SqlClient
 Imports SC = JalnoRen.Controls
 Imports NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Windows.Forms
 Imports SC.Forms
 

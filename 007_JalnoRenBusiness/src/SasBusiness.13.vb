@@ -1,24 +1,24 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix.STATIC_DATA_FILTER_TYPE
-Imports JalnoRen.NortaNix.ENTITY_REFERENCE_TYPE
-Imports JalnoRen.NortaNix.SystemSettings
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.SU.SOP
-Imports JalnoRen.NortaNix.SU.Tables
+Imports NortaNix.STATIC_DATA_FILTER_TYPE
+Imports NortaNix.ENTITY_REFERENCE_TYPE
+Imports NortaNix.SystemSettings
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.SU.SOP
+Imports NortaNix.SU.Tables
 Imports System
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU.LISTING_TYPES
+Imports NortaNix
+Imports NortaNix.SU.LISTING_TYPES
 Imports System.Data
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
 Imports JalnoRen.Controls
 Imports JalnoRen.Business.SasBusiness.Inventory
-Imports JalnoRen.NortaNix.SU.Inventory
+Imports NortaNix.SU.Inventory
 Imports JalnoRen.Business.SasBusiness.Finance
-Imports JalnoRen.NortaNix.SystemSettings.FinanceApp
+Imports NortaNix.SystemSettings.FinanceApp
 
 Partial Public Class SasBusiness
     Inherits Interfaces.IBusiness

@@ -8,8 +8,8 @@ Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 #End Region
 

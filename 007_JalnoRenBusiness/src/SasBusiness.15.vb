@@ -8,9 +8,9 @@ Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
 Imports JalnoRen.Interfaces
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.Extensions
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.Extensions
 
 Partial Public Class SasBusiness
 

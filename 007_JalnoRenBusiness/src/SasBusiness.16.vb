@@ -7,10 +7,10 @@ Imports System.Windows.Forms
 Imports CookComputing.XmlRpc
 
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.BinaryPacker
 
-Imports JalnoRen.EVDEREL.InfoTracking
+Imports EVDEREL.InfoTracking
 Imports JalnoRen.Controls
 
 Partial Public Class SasBusiness

@@ -11,9 +11,9 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Controls.UltraGridExtensions
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELReflection
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELReflection
 Imports JalnoRen.Controls
 Imports JalnoRen.Controls.UltraGridExtensions.UltraGridExtender
 Imports System.Data

@@ -1,5 +1,5 @@
 Option Explicit On
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 
 Partial Public Class SasBusiness

@@ -1,14 +1,14 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Reflection
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Text
 
 Partial Public Class SasBusiness

@@ -1,9 +1,9 @@
 Imports System.Data.SqlClient
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 Partial Public Class SasBusiness
 	Inherits IBusiness

@@ -4,9 +4,9 @@ Imports System.Data.SqlClient
 Imports System.Reflection
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 
 Partial Public Class SasBusiness
     Implements IBusiness, IDisposable

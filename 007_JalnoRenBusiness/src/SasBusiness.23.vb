@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports System.ComponentModel
 Imports System.Data.OleDb
 Imports System.Security.Cryptography
@@ -18,8 +18,8 @@ Imports System.Data.SqlClient
 Imports System.Management
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 Imports FP = FarPoint.Win.Spread
 Imports SpecialFunctions = JalnoRen.Business.SasSpecialFunctions
 

@@ -10,8 +10,8 @@ Imports JalnoRen.Data.DataHelpers
 Imports JalnoRen.Data.SasData
 Imports JalnoRen.Data.Declares
 
-Imports JalnoRen.EVDEREL.UtilsUI
-Imports JalnoRen.EVDEREL.SasUI
+Imports EVDEREL.UtilsUI
+Imports EVDEREL.SasUI
 
 Imports JalnoRen.Controls.EvderelForm
 Imports JalnoRen.Controls.SasForm
@@ -26,11 +26,11 @@ Imports JalnoRen.Interfaces.sShort
 Imports JalnoRen.Interfaces.sInteger
 Imports JalnoRen.Interfaces.sLong
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SystemSettings
+Imports NortaNix
+Imports NortaNix.SystemSettings
 
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.SasBaseClasses.RecordKey
+Imports SasBaseClasses
+Imports SasBaseClasses.RecordKey
 
 Partial Public Class SasBusiness
     Implements Interfaces.IBusiness

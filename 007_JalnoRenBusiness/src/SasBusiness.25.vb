@@ -1,16 +1,16 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.LookUpValues
-Imports JalnoRen.NortaNix.NortaNixs
-Imports JalnoRen.NortaNix.SU.Tables
-Imports JalnoRen.NortaNix.SU.Fields
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.LookUpValues
+Imports NortaNix.NortaNixs
+Imports NortaNix.SU.Tables
+Imports NortaNix.SU.Fields
 Imports JalnoRen.Data.SqlClient
 Imports JalnoRen.Interfaces.IBusiness
-Imports JalnoRen.SasBaseClasses.SasBaseConstants
-Imports JalnoRen.SasBaseClasses.SasBaseGlobals
-Imports JalnoRen.SasBaseClasses.SasBaseDataSets
+Imports SasBaseClasses.SasBaseConstants
+Imports SasBaseClasses.SasBaseGlobals
+Imports SasBaseClasses.SasBaseDataSets
 Imports JalnoRen.SasControls
 
 Imports JalnoRen.Controls

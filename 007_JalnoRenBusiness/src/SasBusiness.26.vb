@@ -6,10 +6,10 @@ Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Business.DataSet
 Imports JalnoRen.Controls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports NortaNix
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 
 
 Partial Public Class SasBusiness

@@ -7,11 +7,11 @@ Imports System.Windows.Forms
 Imports System.Text
 Imports System.Math
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELDateTimes
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELDataRowViews
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELDateTimes
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELDataRowViews
 
 Partial Public Class SasBusiness
     Implements JalnoRen.Interfaces.IBusiness

@@ -4,8 +4,8 @@ Option Strict Off
 
 #Region "Imports Statements"
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.Data
 

@@ -1,11 +1,11 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix.SU
 Imports JalnoRen.SasControls
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class SasBusiness
 

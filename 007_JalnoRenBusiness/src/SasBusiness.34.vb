@@ -1,11 +1,11 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.Evderel
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinEditors
 Imports System.Text.RegularExpressions
 

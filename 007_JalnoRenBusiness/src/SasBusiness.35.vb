@@ -13,7 +13,7 @@ Imports SuCollections = JalnoRen.SasControls.Collections
 
 Imports NortaNix.SU
 Imports SU = NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL
+Imports EVDEREL = EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasCustomAttributes
 

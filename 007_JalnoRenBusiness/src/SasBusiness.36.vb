@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasUtility
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Business.Security

@@ -2,12 +2,12 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELControl
-Imports JalnoRen.EVDEREL.SUIDB
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELControl
+Imports EVDEREL.SUIDB
 Imports JalnoRen.Data.DBaseControl
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL.EVDERELFile
+Imports EVDEREL.EVDERELFile
 Imports Infragistics.Win.Misc
 Imports Infragistics.Win.UltraWinTree
 Imports Infragistics.Win.UltraWinToolbars
@@ -18,13 +18,13 @@ Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.Model
 Imports JalnoRen.Interfaces
 Imports System.Reflection
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Business.Parameters
 Imports JalnoRen.Business.Parameters.CBRevisePO
 Imports JalnoRen.Business.Parameters.SOPreinvoicing
 Imports JalnoRen.Business.ReportParameters
 Imports JalnoRen.Business.Parameters.CBComprehensivePI
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports CookComputing.XmlRpc
 Imports JalnoRen.Business.XmlRpcCalls
 Imports JalnoRen.Business.Parameters.SOCustomInvoice

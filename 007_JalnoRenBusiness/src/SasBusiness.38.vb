@@ -15,8 +15,8 @@ Imports JalnoRen.SasUserControls
 Imports JalnoRen.SasViews
 Imports JalnoRen.SasViews2
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
-Imports QueueModeEnum = JalnoRen.NortaNix.SU.QueueModeEnum
+Imports NortaNix
+Imports QueueModeEnum = NortaNix.SU.QueueModeEnum
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Reflection

@@ -5,8 +5,8 @@ Option Compare Text
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL
+Imports NortaNix.SU
 Imports System.Text.RegularExpressions
 Imports System.Data
 

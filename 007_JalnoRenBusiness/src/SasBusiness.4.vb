@@ -7,7 +7,7 @@ Imports JalnoRen.Data.SqlHelper
 Imports JalnoRen.SasControls
 Imports System.Reflection
 Imports NortaNix
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.UltraWinGrid
 Imports System.Data.DataTableExtensions
 Imports System.Data.DataRowExtensions

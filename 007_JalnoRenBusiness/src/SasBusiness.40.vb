@@ -7,12 +7,12 @@ Imports System.Data.SqlClient
 Imports CookComputing.XmlRpc
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.SasBaseClasses.BaseModule
+Imports SasBaseClasses
+Imports SasBaseClasses.BaseModule
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasData
 Imports JalnoRen.JalnoRen.Common
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 #End Region
 

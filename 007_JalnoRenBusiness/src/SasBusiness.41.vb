@@ -5,9 +5,9 @@ Imports System.Reflection
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class SasBusiness
     Implements IBusiness, IDisposable

@@ -1,13 +1,13 @@
 Option Compare Text
 
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasData
 Imports System.Runtime.InteropServices
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.IO
 Imports System.Management
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMisc
 Imports System.Reflection
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid

@@ -6,11 +6,11 @@ Option Explicit On
 
 Imports Infragistics.Win.UltraWinGrid
 
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 #End Region ' Imported Namespaces
 

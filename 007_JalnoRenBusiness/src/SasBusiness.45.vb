@@ -4,7 +4,7 @@ Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 Imports EVDEREL
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 

@@ -19,12 +19,12 @@ Imports JalnoRen.Data.SqlHelper
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasForms
 
-Imports SU = JalnoRen.NortaNix.SU
+Imports SU = NortaNix.SU
 
 Imports JalnoRen.Interfaces
 
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELStrings
 
 Partial Public Class SasBusiness
     Inherits System.Object
@@ -451,7 +451,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' Success is UpdateResults(0, ""). Failures are turned into a result, not thrown.
     ''' </summary>
-    Public Function RunQuery(ByVal strSQL As String) As JalnoRen.NortaNix.UpdateResults
+    Public Function RunQuery(ByVal strSQL As String) As NortaNix.UpdateResults
         Dim ApplicationException As New NortaNix.UpdateResults(0, "")
         Try
             JalnoRen.Data.SqlHelper.ExecuteNonQuery(ConnectionString, CommandType.Text, strSQL)
@@ -465,7 +465,7 @@ Partial Public Class SasBusiness
     ''' This overload goes through AsyncExecuteNonQuery. The flag only affects the debug message on
     ''' failure.
     ''' </summary>
-    Public Function RunQuery(ByVal strSQL As String, bSuppressDebugMessage As Boolean) As JalnoRen.NortaNix.UpdateResults
+    Public Function RunQuery(ByVal strSQL As String, bSuppressDebugMessage As Boolean) As NortaNix.UpdateResults
         Dim ApplicationException As New NortaNix.UpdateResults(0, "")
         Try
             JalnoRen.Data.SqlHelper.AsyncExecuteNonQuery(ConnectionString, CommandType.Text, strSQL)
@@ -497,7 +497,7 @@ Partial Public Class SasBusiness
     ''' Routing depends on the first table being named after its search or select procedure. Every
     ''' failure, including an exception from a save routine, is swallowed and returns -100.
     ''' </summary>
-    Public Overridable Function SaveDataset(ByRef ds As DataSet) As JalnoRen.NortaNix.UpdateResults
+    Public Overridable Function SaveDataset(ByRef ds As DataSet) As NortaNix.UpdateResults
         Try
             If Not ds Is Nothing AndAlso Not ds.Tables Is Nothing Then
                 Select Case ds.Tables(0).TableName
@@ -513,32 +513,32 @@ Partial Public Class SasBusiness
             End If
         Catch ex As Exception
         End Try
-        Return New JalnoRen.NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
+        Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
     End Function
 
     ''' <summary>
     ''' Always -100 at this level.
     ''' </summary>
-    Public Overridable Function SaveDataset(ByVal ProcedureName As String, ByRef ds As DataSet) As JalnoRen.NortaNix.UpdateResults
-        Return New JalnoRen.NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
+    Public Overridable Function SaveDataset(ByVal ProcedureName As String, ByRef ds As DataSet) As NortaNix.UpdateResults
+        Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
     End Function
 
     ''' <summary>
     ''' Only SuDataControl is handled. A Nothing form goes on as Nothing, and any other control
     ''' returns -100.
     ''' </summary>
-    Friend Overridable Function SaveDataset(ByVal SasBaseForm As ISasForms, ByVal SuDataControl As ISasControls) As JalnoRen.NortaNix.UpdateResults Implements IBusiness.SaveDataset
+    Friend Overridable Function SaveDataset(ByVal SasBaseForm As ISasForms, ByVal SuDataControl As ISasControls) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         If SasBaseForm Is Nothing And TypeOf SuDataControl Is SuDataControl Then Return SaveDataset(Nothing, CType(SuDataControl, SuDataControl))
         If TypeOf SuDataControl Is SuDataControl Then Return SaveDataset(SasBaseForm, CType(SuDataControl, SuDataControl))
-        Return New JalnoRen.NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
+        Return New NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
     End Function
 
     ''' <summary>
     ''' Only SuGrid is handled; any other control returns -100.
     ''' </summary>
-    Public Function SaveDataset(objGrid As ISasControls, dr As DataRow) As JalnoRen.NortaNix.UpdateResults Implements IBusiness.SaveDataset
+    Public Function SaveDataset(objGrid As ISasControls, dr As DataRow) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         If TypeOf objGrid Is SuGrid Then Return SaveDataset(CType(objGrid, SuGrid), dr)
-        Return New JalnoRen.NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
+        Return New NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
     End Function
 
 End Class

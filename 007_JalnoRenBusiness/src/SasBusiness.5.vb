@@ -4,7 +4,7 @@ Imports JalnoRen.Data
 Imports JalnoRen.SasControls
 Imports NortaNix
 Imports NortaNix.SU
-Imports NortaNix.NortaNix
+Imports NortaNix
 Imports System.Data.SqlClient
 Imports NortaNix.SU.Modules
 Imports EVDEREL

@@ -5,8 +5,8 @@ Imports System.Web.HttpUtility
 
 Imports CookComputing.XmlRpc
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Data
 
 Imports JalnoRen.Interfaces

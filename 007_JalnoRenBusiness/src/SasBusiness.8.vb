@@ -6,9 +6,9 @@ Imports System.Management
 Imports CookComputing.XmlRpc
 Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
+Imports SasBaseClasses
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
 Imports NortaNix
 Imports NortaNix.SU
 

@@ -1,10 +1,10 @@
 Option Compare Text
 
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELMisc
+Imports NortaNix
 
 Imports System.Data.SqlClient
 

@@ -3,7 +3,7 @@ Option Strict Off
 Option Explicit On
 Imports System.Windows.Forms
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinGrid
 Imports NortaNix

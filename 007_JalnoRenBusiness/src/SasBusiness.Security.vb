@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 #Region "Updates"
 Partial Public Class SasBusiness

@@ -3,9 +3,9 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports System.Text
 Imports System.Drawing
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Net.Mail
 Imports System.Windows.Forms
 

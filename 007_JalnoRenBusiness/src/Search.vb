@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Keeps the options and the last result of one search in stSearch, so the properties can be

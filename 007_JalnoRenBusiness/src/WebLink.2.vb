@@ -1,6 +1,6 @@
 Option Compare Text
 Imports CookComputing.XmlRpc
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Partial Public Class WebLink : Inherits Business.SasBusiness
 

@@ -1,14 +1,14 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL.EVDERELData
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports EVDEREL.EVDERELData
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELMisc
+Imports SasBaseClasses
+Imports NortaNix
 
 Partial Public Class WebLink
 	Inherits SasBusiness

@@ -1,7 +1,7 @@
 Option Compare Text
 
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Partial Public Class WebLink
     Inherits SasBusiness

@@ -1,4 +1,4 @@
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class WebLink
 	Inherits SasBusiness

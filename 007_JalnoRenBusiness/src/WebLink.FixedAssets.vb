@@ -6,8 +6,8 @@ Imports System.Data
 Imports System.Data.SqlClient
 Imports JalnoRen.Controls
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 #End Region
 

@@ -3,16 +3,16 @@ Imports system.Reflection
 Imports system.Diagnostics
 Imports System.text
 Imports JalnoRen
-Imports SU = JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELDates
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELNumbers
-Imports JalnoRen.EVDEREL.EVDERELBooleans
-Imports JalnoRen.EVDEREL.EVDERELCurrency
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.NortaNix.SU.Fields
+Imports SU = NortaNix.SU
+Imports NortaNix.SU
+Imports EVDEREL
+Imports EVDEREL.EVDERELDates
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELNumbers
+Imports EVDEREL.EVDERELBooleans
+Imports EVDEREL.EVDERELCurrency
+Imports EVDEREL.EVDERELMisc
+Imports NortaNix.SU.Fields
 
 Partial Public Class WebLink
 	Inherits SasBusiness

@@ -1,12 +1,12 @@
 Option Compare Text
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Microsoft.VisualBasic
-Imports JalnoRen.EVDEREL.BLL.Storage
+Imports EVDEREL.BLL.Storage
 Imports System.Reflection
 Imports JalnoRen.Data
 Imports System.Data.SqlClient
 Imports System.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 Partial Public Class WebLink
     Inherits SasBusiness

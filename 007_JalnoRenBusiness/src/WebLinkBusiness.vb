@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Data.SqlClient
-Imports SU = JalnoRen.Business.NortaNix.SU
+Imports SU = NortaNix.SU
 Imports JalnoRen.Data
 
 Partial Public Class WebLink

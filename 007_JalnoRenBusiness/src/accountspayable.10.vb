@@ -2,8 +2,8 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
 Imports JalnoRen.Data.SqlHelper
-Imports JalnoRen.SasBaseClasses
-Imports JalnoRen.NortaNix
+Imports SasBaseClasses
+Imports NortaNix
 
 Partial Public Class AccountsPayable
     Inherits SasBusiness

@@ -4,7 +4,7 @@ Option Strict On
 Imports System.Data
 Imports DataDynamics.ActiveReports
 Imports JalnoRen
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 ''' <summary>

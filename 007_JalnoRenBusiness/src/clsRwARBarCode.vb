@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports.Barcode
 Imports DataDynamics.ActiveReports
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' <summary>
 ''' Property-grid wrapper for a barcode control. Every setter goes through UpdateProperty on the

@@ -2,7 +2,7 @@
 #End Region
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports
-Imports SU = JalnoRen.nortaNix.SU
+Imports SU = NortaNix.SU
 ''' <summary>
 ''' Wraps an ActiveReports Picture for the property grid. Getters read the control directly, and
 ''' setters go through the inherited UpdateProperty instead of writing _ctl.

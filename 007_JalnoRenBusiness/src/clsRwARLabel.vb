@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports
 Imports System.ComponentModel.Design
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' <summary>
 ''' Property-grid wrapper for a label control. Text is the default property, so the grid selects it

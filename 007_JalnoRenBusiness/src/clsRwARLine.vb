@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' <summary>
 ''' Property-grid wrapper for a line control. The position setters move both endpoints together, and

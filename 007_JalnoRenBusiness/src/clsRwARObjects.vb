@@ -2,8 +2,8 @@ Imports DataDynamics.ActiveReports
 Imports System.ComponentModel
 Imports System.Drawing.Design
 Imports System.Drawing
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix.SU
+Imports EVDEREL.EVDERELStrings
+Imports NortaNix.SU
 
 ''' <summary>
 ''' Base wrapper for the property grid. It reads and writes the wrapped object's properties by name,

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 ''' <summary>
 ''' Property-grid wrapper for a page break. Only Enabled and the vertical position are editable.

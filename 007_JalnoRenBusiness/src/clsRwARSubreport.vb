@@ -2,7 +2,7 @@
 #End Region
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports
-Imports SU = JalnoRen.nortaNix.SU
+Imports SU = NortaNix.SU
 #Region "Classes"
 #Region "SubreportLinkEditor"
 ''' <summary>

@@ -2,7 +2,7 @@
 #End Region
 Imports System.ComponentModel
 Imports DataDynamics.ActiveReports
-Imports SU = JalnoRen.nortaNix.SU
+Imports SU = NortaNix.SU
 ''' <summary>
 ''' Makes DataField the property the grid selects first.
 ''' </summary>

@@ -1,6 +1,6 @@
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL
 
 ''' <summary>
 ''' Prepares one clsRwReport for a run by editing its ActiveReport in place: sections, controls,

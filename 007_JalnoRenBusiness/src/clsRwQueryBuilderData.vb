@@ -1,10 +1,10 @@
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL.EVDERELMisc
-Imports JalnoRen.EVDEREL.EVDERELDates
+Imports NortaNix
+Imports NortaNix.SU
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELDates
 Imports JalnoRen.Data.ReportWriter
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports JalnoRen.Business.clsRwFormulas

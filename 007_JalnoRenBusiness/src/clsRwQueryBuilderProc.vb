@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL.EVDERELStrings
 
 ''' <summary>
 ''' Asks the query-building stored procedure for a report's SQL text and then brackets field names

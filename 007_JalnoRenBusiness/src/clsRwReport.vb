@@ -3,7 +3,7 @@ Imports System.IO
 Imports DataDynamics.ActiveReports
 Imports ActiveReports = DataDynamics.ActiveReports
 Imports JalnoRen.Data
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports NortaNix.ExceptionHandling
 
 ''' <summary>

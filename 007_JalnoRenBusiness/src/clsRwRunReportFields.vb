@@ -1,7 +1,7 @@
 Imports DataDynamics
 Imports DataDynamics.ActiveReports
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL.EVDERELStrings
 
 ''' <summary>
 ''' Walks a report design and fills a dsRunReportSelections with the subreports, group sections,

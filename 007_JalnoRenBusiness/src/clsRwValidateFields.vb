@@ -1,6 +1,6 @@
 Imports JalnoRen
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 ''' <summary>
 ''' Checks a report design against its view group details, formulas, variables and system fields.

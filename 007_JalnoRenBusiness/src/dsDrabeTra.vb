@@ -1,5 +1,5 @@
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class dsDrabeTra
     Inherits DataSet

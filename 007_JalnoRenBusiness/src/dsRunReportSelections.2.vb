@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports JalnoRen.NortaNix 
+Imports NortaNix 
 Imports JalnoRen.Data 
 
 Partial Public Class dsRunReportSelections

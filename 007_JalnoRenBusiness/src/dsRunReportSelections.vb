@@ -2,8 +2,8 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Reflection.MethodBase
-Imports JalnoRen.NortaNix.ExceptionHandling
-Imports JalnoRen.EVDEREL
+Imports NortaNix.ExceptionHandling
+Imports EVDEREL
 
 '''<summary>
 '''Represents a strongly typed in-memory cache of data.

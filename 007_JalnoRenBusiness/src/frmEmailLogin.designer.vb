@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmEmailLogin
-    Inherits JalnoRen.SasBaseClasses.frmMiscBase
+    Inherits SasBaseClasses.frmMiscBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELStrings
 Imports NortaNix.SU
 Imports NortaNix.SystemSettings
 <CLSCompliant(False)> _

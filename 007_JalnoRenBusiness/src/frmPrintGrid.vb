@@ -1,11 +1,11 @@
 Option Explicit On
 Option Strict On
 Imports FarPoint.Win.Spread
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.SasControls
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 <CLSCompliant(False)> _
 Public Class frmPrintGrid

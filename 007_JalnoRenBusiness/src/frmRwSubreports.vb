@@ -1,10 +1,10 @@
 Option Compare Text
-Imports JalnoRen.SasBaseClasses
+Imports SasBaseClasses
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports EVDEREL.EVDERELStrings
 Imports JalnoRen.SasControls
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix
+Imports NortaNix.SU
 
 Public Class frmRwSubreports
   Inherits frmMiscBase

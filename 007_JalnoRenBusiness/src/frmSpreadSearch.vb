@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports FarPoint.Win.Spread
-Imports JalnoRen.EVDEREL.EVDERELMisc
+Imports EVDEREL.EVDERELMisc
 
 <CLSCompliant(False)> _
 Public Class frmSpreadSearch

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports System.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ''' <summary>
 ''' Carries a validation outcome; both messages are stored as given, so either may be Nothing or

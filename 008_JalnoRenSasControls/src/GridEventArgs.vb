@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports System.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports Infragistics.Win.UltraWinGrid
 
 Public Class GridEventArgs

@@ -1,6 +1,6 @@
 Option Compare Text
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
+Imports NortaNix
 ''' <summary>
 ''' Used when a field is being merged with the field directly above it.
 ''' In this case only consecutive cells with the same PrimaryKey will

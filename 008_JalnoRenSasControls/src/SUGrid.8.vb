@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
-Imports JalnoRen.NortaNix.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 Imports System.Data
 Imports Infragistics.Win.UltraWinGrid
@@ -13,7 +13,7 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinTree
 Imports System.IO
 Imports Infragistics.Win.Misc
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports Infragistics.Win.Formulas
 Imports System.Drawing
 Imports Infragistics.Win.UltraWinEditors

@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports System.Data
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class SearchEventArgs
     Inherits System.EventArgs

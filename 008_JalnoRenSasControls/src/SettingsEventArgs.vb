@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 Public Class SettingsEventArgs
     Inherits System.EventArgs

@@ -1,8 +1,8 @@
 Imports System.Drawing
 Imports System.ComponentModel
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 ''' <summary>
 ''' Check box bound to one field through SuDataControl. It answers AddNew, Edit, Save and Validate
 ''' only for events whose DataGroup matches its own.

@@ -1,7 +1,7 @@
 Option Infer On
 Imports System.ComponentModel
 Imports Infragistics.Win
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 <DefaultProperty("TextBoxText")>

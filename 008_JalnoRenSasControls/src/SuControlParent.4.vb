@@ -6,7 +6,7 @@ Imports System.ComponentModel
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Interfaces.ISasControls
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Imports System.Windows.Forms
 

@@ -1,9 +1,9 @@
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports JalnoRen.SasControls.SharedFunctions
 Imports JalnoRen.EvderelControls
-Imports NortaNix = JalnoRen.NortaNix.Functions
+Imports NortaNix = NortaNix.Functions
 
 Partial Public Class SuControlParent
     Inherits UserControl

@@ -4,11 +4,11 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL.EVDERELStrings
+Imports EVDEREL
+Imports NortaNix
 Imports System.Data.OleDb
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports JalnoRen.SharedFunctions
 
 Partial Public Class SuControlParent

@@ -3,7 +3,7 @@ Imports System.Drawing
 Imports System.Data.OleDb
 Imports System.Diagnostics
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports System.Reflection
 Imports Infragistics.Documents.Excel
 Imports Infragistics.Win

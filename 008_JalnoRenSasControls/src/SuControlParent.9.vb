@@ -2,7 +2,7 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolTip
 Imports Infragistics.Win
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 
 Partial Public Class SuControlParent
     Inherits System.Windows.Forms.UserControl

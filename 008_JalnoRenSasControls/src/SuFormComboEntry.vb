@@ -1,5 +1,5 @@
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.ComponentModel
 
 ''' <summary>

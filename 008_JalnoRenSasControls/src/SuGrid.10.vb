@@ -3,8 +3,8 @@ Option Compare Text
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Partial Public Class SuGrid
     Inherits UltraGrid

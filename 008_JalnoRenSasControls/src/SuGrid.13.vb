@@ -1,12 +1,12 @@
 Option Compare Text
 
 #Region "   Imports"
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix.SharedFunctions
-Imports JalnoRen.NortaNix.Switches
-Imports JalnoRen.EVDEREL.EVDERELData
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL
+Imports NortaNix.SharedFunctions
+Imports NortaNix.Switches
+Imports EVDEREL.EVDERELData
+Imports EVDEREL.EVDERELStrings
 Imports System.ComponentModel
 Imports System.Data
 Imports System.Drawing

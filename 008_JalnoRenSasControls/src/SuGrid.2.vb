@@ -4,8 +4,8 @@ Imports System.ComponentModel
 Imports System.Reflection
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Interfaces.EVDERELEnums
 

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU
 Imports JalnoRen.Interfaces
 
 Partial Public Class SuGrid

@@ -7,8 +7,8 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinMaskedEdit
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 Partial Public Class SuGrid
   Inherits UltraGrid

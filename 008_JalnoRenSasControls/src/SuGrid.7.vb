@@ -5,10 +5,10 @@ Option Compare Text
 Imports System.Data.SqlClient
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
-Imports JalnoRen.NortaNix.SU
-Imports JalnoRen.NortaNix.SU.SiteUser
+Imports EVDEREL
+Imports NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.SiteUser
 
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
@@ -186,16 +186,16 @@ Partial Public Class SuGrid
       If TypeOf Row.Tag Is ValidationCodes AndAlso _
       CType(Row.Tag, Byte) = ValidationCodes.Duplicate Or _
       CType(Row.Tag, Byte) = ValidationCodes.NewData Then bolValidField = 1
-      If bolValidField Or SearchSelection = JalnoRen.NortaNix.SearchSelection.All Or _
-      SearchSelection = JalnoRen.NortaNix.SearchSelection.ImportedData Then
+      If bolValidField Or SearchSelection = NortaNix.SearchSelection.All Or _
+      SearchSelection = NortaNix.SearchSelection.ImportedData Then
         If CType(Row.Tag, Byte) = ValidationCodes.Duplicate Then
           Row.Tag = ValidationCodes.Changed
         End If
         Dim NewActualB As UltraGridCell
-        If SearchSelection = JalnoRen.NortaNix.SearchSelection.All Or _
-        SearchSelection = JalnoRen.NortaNix.SearchSelection.ImportedData Then
+        If SearchSelection = NortaNix.SearchSelection.All Or _
+        SearchSelection = NortaNix.SearchSelection.ImportedData Then
           For Each NewActualB In Row.Cells
-            If SearchSelection = JalnoRen.NortaNix.SearchSelection.ImportedData _
+            If SearchSelection = NortaNix.SearchSelection.ImportedData _
             AndAlso Imported(NewActualB.Column.Key) Then
               ' Cells already flagged with an import or data error keep that flag so they still
               ' fail in the loop below.
@@ -219,7 +219,7 @@ Partial Public Class SuGrid
           ' In ImportedData mode only Unknown, Changed and Imported cells reach the business
           ' layer. Cells still carrying error or pending codes fail without a call, and any
           ' other code neither validates nor fails.
-          If SearchSelection = JalnoRen.NortaNix.SearchSelection.ImportedData Then
+          If SearchSelection = NortaNix.SearchSelection.ImportedData Then
             Select Case ValidationCode(NewActual)
               Case ValidationCodes.Unknown, ValidationCodes.Changed, _
               ValidationCodes.Imported

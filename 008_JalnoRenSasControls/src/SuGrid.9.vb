@@ -13,8 +13,8 @@ Imports System.Drawing.Printing
 Imports System.Windows.Forms.Design
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports NortaNix
+Imports EVDEREL
 
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinToolbars

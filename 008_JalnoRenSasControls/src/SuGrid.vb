@@ -10,10 +10,10 @@ Imports Infragistics.Win.UltraWinToolTip
 
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasForms
-Imports JalnoRen.SU
-Imports JalnoRen.SU.DataAccess
-Imports JalnoRen.SU.GlobalDeclares
-Imports JalnoRen.NortaNix
+Imports NortaNix.SU
+Imports NortaNix.SU.DataAccess
+Imports NortaNix.SU.GlobalDeclares
+Imports NortaNix
 
 <CLSCompliant(False)>
 Partial Public Class SuGrid

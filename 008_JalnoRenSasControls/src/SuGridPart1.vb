@@ -3,10 +3,10 @@ Option Compare Text
 Imports System.ComponentModel
 Imports System.Drawing.Imaging
 Imports Infragistics.Win
-Imports SU = JalnoRen.NortaNix.SU
-Imports EVDEREL = JalnoRen.EVDEREL.EVDERELStrings
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
+Imports SU = NortaNix.SU
+Imports EVDEREL = EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 
 

@@ -2,8 +2,8 @@ Option Compare Text
 Option Explicit On
 Option Strict On
 
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 Imports JalnoRen.Interfaces
 
 ''' <summary>

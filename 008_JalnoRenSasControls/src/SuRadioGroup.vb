@@ -5,8 +5,8 @@ Imports System.ComponentModel
 Imports System.Runtime.InteropServices
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.NortaNix
+Imports EVDEREL
+Imports NortaNix
 
 ''' <summary>
 ''' Group of radio buttons

@@ -7,8 +7,8 @@ Imports System.Windows.Forms
 Imports FarPoint.Win.Spread
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasResources
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.LabelMethods
+Imports EVDEREL
+Imports EVDEREL.LabelMethods
 
 <CLSCompliant(False)> _
 Public Class SuSpread

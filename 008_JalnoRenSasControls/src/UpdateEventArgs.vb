@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports JalnoRen.NortaNix
+Imports NortaNix
 
 ' Update Event Args
 '-----------------------------------------------------------

@@ -1,9 +1,9 @@
 Imports Infragistics.Win
 Imports Infragistics.Win.Misc
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
-Imports JalnoRen.EVDEREL
-Imports JalnoRen.EVDEREL.EVDERELStrings
+Imports NortaNix
+Imports EVDEREL
+Imports EVDEREL.EVDERELStrings
 Imports System.ComponentModel
 
 <CLSCompliant(False)> _

@@ -203,8 +203,8 @@ Friend Class Columns
     Friend Required As Boolean?
     'Search info
     Friend SearchSettingsSaved As Boolean
-    Friend SearchColumnFilters As JalnoRen.NortaNix.ColumnFilter()
-    Friend SearchColumnSorts As JalnoRen.NortaNix.ColumnSort()
+    Friend SearchColumnFilters As NortaNix.ColumnFilter()
+    Friend SearchColumnSorts As NortaNix.ColumnSort()
     Friend SearchDataView As System.Data.DataView
     Friend Imported As Boolean
     ''' <summary>

@@ -10,7 +10,7 @@ Option Explicit On
 #Region " Imports "
 
 Imports Infragistics.Win.UltraWinToolbars
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 
 #End Region
 

@@ -1,4 +1,4 @@
-Imports JalnoRen.EVDEREL
+Imports EVDEREL
 Imports JalnoRen.Interfaces
 
 ''' <summary>

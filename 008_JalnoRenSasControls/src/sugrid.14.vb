@@ -1,6 +1,6 @@
 Option Compare Text
-Imports JalnoRen.NortaNix.SU.Fields
-Imports JalnoRen.NortaNix.SU
+Imports NortaNix.SU.Fields
+Imports NortaNix.SU
 Imports JalnoRen.Interfaces
 
 Imports CheckState = System.Windows.Forms.CheckState

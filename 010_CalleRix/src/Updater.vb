@@ -3,7 +3,7 @@ Option Strict On
 Option Explicit On
 
 Imports JalnoRen.Interfaces
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.IO
 Imports Microsoft.Web.Services2
 Imports System.Text
@@ -11,9 +11,9 @@ Imports System.Web
 Imports System.Web.Services.Protocols
 Imports System.Net
 Imports System.Configuration
-Imports JalnoRen.NortaNix.BufferToStringFunctions
-Imports JalnoRen.NortaNix.FileOperations
-Imports JalnoRen.NortaNix.ExceptionHandling
+Imports NortaNix.BufferToStringFunctions
+Imports NortaNix.FileOperations
+Imports NortaNix.ExceptionHandling
 Imports System.Data
 Imports CalleRix.Updater3
 

@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict On
 Imports System.ComponentModel
-Imports JalnoRen.NortaNix
+Imports NortaNix
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
