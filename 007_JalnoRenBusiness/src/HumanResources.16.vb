@@ -98,7 +98,7 @@ Partial Public Class HumanResources
 
       ' The leave table is saved first, because the leave key passed on below is read from this
       ' DataSet after that save.
-      Data.SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, ds.Tables(0).TableName)
+      SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, ds.Tables(0).TableName)
 
       ' Leave-hour rows are saved only when a second table exists and table 0 has at least one
       ' row. An empty leave table skips the hours table, even if it holds changes.
@@ -107,7 +107,7 @@ Partial Public Class HumanResources
         ' UpdateDataset call after this runs with whatever that call leaves in the commands,
         ' inside the same transaction.
         HrMiscelleaneousPaymentsProcs(inscmd, updcmd, delcmd, cn, tn, 0, 0, EVDEREL.EVDERELNumbers.IntegerValue(ds, Fields.EmployeeLeaveKey.ToString), 0, 0)
-        Data.SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, Tables.EmployeeLeaveHours.ToString)
+        SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, Tables.EmployeeLeaveHours.ToString)
       End If
 
       ' Commit happens only after both tables are saved. An exception in either save skips this
@@ -195,7 +195,7 @@ Partial Public Class HumanResources
       ' leaves it closed, and then Finally has nothing to close.
       cn.Open()
 
-      Data.SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, ds.Tables(0).TableName)
+      SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, ds.Tables(0).TableName)
 
       If Not tn Is Nothing Then
         tn.Commit()

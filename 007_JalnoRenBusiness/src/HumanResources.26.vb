@@ -81,7 +81,7 @@ Partial Public Class HumanResources
                     ' The command must carry the open transaction. SqlClient rejects commands
                     ' on a connection that has a pending local transaction unless the command
                     ' is given that transaction.
-                    Data.SqlHelper.ExecuteNonQuery(Transaction, CommandType.Text, sql.ToString,
+                    SqlHelper.ExecuteNonQuery(Transaction, CommandType.Text, sql.ToString,
                                                    New SqlParameter() {New SqlParameter("@PrimaryAddressID", dr(SU.Fields.PrimaryAddressKey.ToString))})
                 End If
             Next
@@ -151,7 +151,7 @@ Partial Public Class HumanResources
                                             New SqlParameter("@" & SU.Fields.InactivationReason.ToString, dr(SU.Fields.InactivationReason.ToString)),
                                             New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)
                                             }
-                        Data.SqlHelper.ExecuteNonQuery(Transaction, CommandType.StoredProcedure, SU.Procedures.Insert.HrEmployees.ToString, params)
+                        SqlHelper.ExecuteNonQuery(Transaction, CommandType.StoredProcedure, SU.Procedures.Insert.HrEmployees.ToString, params)
                     Else
                         ' The Key and all fields the import does not carry are taken from the
                         ' stored row, so the update leaves them as they were. For the imported
@@ -205,7 +205,7 @@ Partial Public Class HumanResources
                            }
                         ' As with the insert, this runs on the shared transaction so it
                         ' commits or rolls back with the rest of the import.
-                        Data.SqlHelper.ExecuteNonQuery(Transaction, CommandType.StoredProcedure, SU.Procedures.Update.HrEmployees.ToString, params)
+                        SqlHelper.ExecuteNonQuery(Transaction, CommandType.StoredProcedure, SU.Procedures.Update.HrEmployees.ToString, params)
                     End If
                 Next
 

@@ -431,7 +431,7 @@ Partial Public Class Payroll
                                                New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
                 ' Every call passes the same transaction, so each update runs on this connection
                 ' inside it.
-                Data.SqlHelper.ExecuteNonQuery(trUpdate, CommandType.StoredProcedure, SU.Procedures.Update.PayrollContractPayments.ToString, adParams)
+                SqlHelper.ExecuteNonQuery(trUpdate, CommandType.StoredProcedure, SU.Procedures.Update.PayrollContractPayments.ToString, adParams)
 
             Next
             If trUpdate IsNot Nothing Then trUpdate.Commit()

@@ -144,7 +144,7 @@ Partial Public Class Payroll
             DataZeroNulls(ds.Tables(ds.Tables(0).TableName))
 
             EmployeeeCommands(cnMain, trans, comInsert, comDelete, comUpdate, EmployeeKey)
-            Data.SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
+            SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
 
             ' Commit runs only when a transaction object exists.
             If Not trans Is Nothing Then
@@ -225,7 +225,7 @@ Partial Public Class Payroll
                 ' its own.
                 Me.EntityCommands(cnMain, Nothing, comInsert, comDelete, comUpdate, EntityRoles.Employee)
 
-                Data.SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
+                SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
             Else
                 cnMain.Open()
                 ' Serializable isolation holds range locks until the commit or rollback below. It

@@ -51,7 +51,7 @@ Partial Public Class Payroll
             tprBatchParameters(cn, tr, cmInsert, cmUpdate, cmDelete)
             ' The header is saved first, and BA_BatchKey is read only after this, so child
             ' rows get the key as it stands once the header is saved.
-            Data.SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, ds.Tables(0).TableName)
+            SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, ds.Tables(0).TableName)
 
             ' Child tables and dates are saved only when a header row remains after the header
             ' save.
@@ -111,7 +111,7 @@ Partial Public Class Payroll
                             .Parameters.Add(New SqlParameter("@" + SU.Fields.PG_PayrollGroupKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.PG_PayrollGroupKey.ToString, DataRowVersion.Current, Nothing))
                         End With
 
-                        Data.SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, dsTemp, tbTemp.TableName)
+                        SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, dsTemp, tbTemp.TableName)
 
                         ' Only modified rows are sent; added or deleted rows in this table are
                         ' not saved here.
@@ -132,7 +132,7 @@ Partial Public Class Payroll
                             perParams(1) = New SqlParameter("@" + SU.Fields.PP_CO_Order.ToString, drv.Item(SU.Fields.PP_CO_Order.ToString))
                             perParams(2) = New SqlParameter("@" + SU.Fields.PT_PayrollGroupKey.ToString, drv.Item(SU.Fields.PT_PayrollGroupKey.ToString))
                             perParams(3) = New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)
-                            Data.SqlHelper.ExecuteNonQuery(tr, CommandType.StoredProcedure, SU.Procedures.Update.PayrollTemporaryPayrollGroupStatus.ToString, perParams)
+                            SqlHelper.ExecuteNonQuery(tr, CommandType.StoredProcedure, SU.Procedures.Update.PayrollTemporaryPayrollGroupStatus.ToString, perParams)
                         Next
                         ' This marks the rows unchanged only after every modified row has been
                         ' sent.
@@ -177,14 +177,14 @@ Partial Public Class Payroll
                             .Parameters.Add(New SqlParameter("@" + SU.Fields.DD_DeductionDefaultKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.DD_DeductionDefaultKey.ToString, DataRowVersion.Current, Nothing))
                         End With
 
-                        Data.SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, SU.Tables.DeductionDefaults.ToString)
+                        SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, SU.Tables.DeductionDefaults.ToString)
                 End Select
 
                 ' The dates are saved for every DataGroup value, after the group-specific
                 ' table.
                 DataClearNulls(ds, SU.Tables.DeductionDates.ToString, SU.Fields.DT_ProcessDeduct.ToString)
                 tprOptionsDatesParameters(cn, tr, cmInsert, cmUpdate, cmDelete, BA_BatchKey)
-                Data.SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, SU.Tables.DeductionDates.ToString)
+                SqlHelper.UpdateDataset(cmInsert, cmDelete, cmUpdate, ds, SU.Tables.DeductionDates.ToString)
 
             End If
             ' The commit is reached only when all saves above succeed.

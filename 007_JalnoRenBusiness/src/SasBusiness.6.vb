@@ -255,7 +255,7 @@ Partial Public Class SasBusiness
 
 			cnMain.Open()
 
-			Data.SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, dsMain, dsMain.Tables(0).TableName)
+			SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, dsMain, dsMain.Tables(0).TableName)
 
 			If Not trans Is Nothing Then trans.Commit()
 

@@ -447,7 +447,7 @@ Imports EVDEREL
         strSelect &= oParse.Where & Environment.NewLine
         strSelect &= "ORDER BY " & _Report.CrosstabFieldX()
 
-        Dim result As DataSet = Data.SqlHelper.ExecuteDataset(SystemSettings.connectionString, CommandType.Text, strSelect, Nothing)
+        Dim result As DataSet = SqlHelper.ExecuteDataset(SystemSettings.connectionString, CommandType.Text, strSelect, Nothing)
         Dim dvhorzcolumns As New DataView(result.Tables(0))
 
         Dim dtCrosstabFields As DataTable = Crosstab_ParseFields(strSQL)
@@ -1023,7 +1023,7 @@ Imports EVDEREL
             ' Only the exact "SET NOCOUNT ON;" + newline + "SELECT " prefix becomes "SELECT TOP 1
             ' ", so at most one row is fetched. Without that prefix the whole query runs.
             strTempSQL = strTempSQL.Replace("SET NOCOUNT ON;" & Environment.NewLine & "SELECT ", "SELECT TOP 1 ")
-            dsReportData = Data.SqlHelper.ExecuteDataset(SystemSettings.connectionString, CommandType.Text, strTempSQL)
+            dsReportData = SqlHelper.ExecuteDataset(SystemSettings.connectionString, CommandType.Text, strTempSQL)
 
             iRows = dsReportData.Tables(0).Rows.Count
             i = Environment.TickCount - lTickCount

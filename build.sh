@@ -1,0 +1,57 @@
+#!/usr/bin/env bash
+# Builds, tests and starts the programs. See README.md.
+#   ./build.sh test                        install what a fresh machine lacks, build, run every test
+#   ./build.sh build                       build the solution only
+#   ./build.sh start                       start the main program (later issues)
+#   ./build.sh start-dbutilities [switch]  start the Database Utilities program (later issues)
+set -uo pipefail
+cd "$(dirname "$0")"
+ROOT=$(pwd)
+export MONO_IOMAP=${MONO_IOMAP:-all}
+
+install_deps() {
+    local need=""
+    command -v mono >/dev/null || need=1
+    command -v Xvfb >/dev/null || need=1
+    [ -f /usr/lib/mono/4.5/Microsoft.VisualBasic.dll ] || need=1
+    if [ -n "$need" ] && [ "$(id -u)" = 0 ]; then
+        apt-get update -q >/dev/null
+        DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete xvfb xauth >/dev/null
+    fi
+}
+
+build() {
+    dotnet build "$ROOT/JalnoRen.sln" -v q -nologo -clp:ErrorsOnly
+}
+
+run_tests() {
+    local runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+    local passed=0 failed=0 out dll total bad
+    for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
+        [ -f "$dll" ] || continue
+        out=$(mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
+        echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
+        total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
+        bad=$(echo "$out" | grep -oE "Failed: [0-9]+" | tail -1 | grep -oE "[0-9]+")
+        errs=$(echo "$out" | grep -oE "Errors: [0-9]+" | tail -1 | grep -oE "[0-9]+")
+        if [ -z "$total" ]; then failed=$((failed + 1)); continue; fi
+        failed=$((failed + bad + errs))
+        passed=$((passed + total - bad))
+    done
+    echo "$passed passed, $failed failed"
+    [ "$failed" = 0 ] && [ "$passed" -gt 0 ]
+}
+
+case "${1:-test}" in
+    build) install_deps; build ;;
+    test)
+        install_deps
+        if ! build; then echo "0 passed, 1 failed"; exit 1; fi
+        if [ -z "${DISPLAY:-}" ]; then
+            xvfb-run -a -s "-screen 0 1280x1024x24" "$0" test-only
+        else
+            run_tests
+        fi ;;
+    test-only) run_tests ;;
+    *) echo "usage: $0 test|build|start|start-dbutilities" >&2; exit 2 ;;
+esac

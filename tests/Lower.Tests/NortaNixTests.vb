@@ -1,0 +1,70 @@
+Imports NortaNix
+
+Public Class NortaNixTests
+
+    <Fact>
+    Public Sub UpdateResultsFailOnAnyNonZeroErrorNumber()
+        Assert.Equal(Results.Succeeded, New UpdateResults(0, "ok").UpdateResult)
+        Dim failed As New UpdateResults(2812, "missing")
+        Assert.Equal(Results.Failed, failed.UpdateResult)
+        Assert.Null(failed.InnerException)
+        Dim ex As New InvalidOperationException("boom")
+        Dim fromException As New UpdateResults(ex)
+        Assert.Equal(-999, fromException.ErrorNumber)
+        Assert.Equal(Results.Failed, fromException.UpdateResult)
+        Assert.Same(ex, fromException.InnerException)
+    End Sub
+
+    <Fact>
+    Public Sub ModulePermissionNeedsExactlyOneRowAndFallsBackFromRwToFr()
+        Dim saved = (SystemSettings.GodMode, SystemSettings.Supervisor, SystemSettings.ModulePermissions, SystemSettings.DatabaseType)
+        Try
+            Dim dt As New DataTable
+            dt.Columns.Add(SU.Fields.Module.ToString)
+            dt.Columns.Add(SU.Fields.FormTypeID.ToString)
+            dt.Columns.Add(SU.Fields.DefaultPermissionType.ToString)
+            dt.Rows.Add("AP", "Mntnnc", "R")
+            dt.Rows.Add("FR", "Rprt", "F")
+            dt.Rows.Add("GL", "Mntnnc", "F")
+            dt.Rows.Add("GL", "Mntnnc", "F")
+            SystemSettings.GodMode = False
+            SystemSettings.Supervisor = False
+            SystemSettings.DatabaseType = SU.DatabaseType.SQL
+            SystemSettings.ModulePermissions = New DataView(dt)
+            Assert.Equal(SU.LookUpValues.PermissionTypes.R, SystemSettings.ModulePermission("AP", "Mntnnc"))
+            Assert.Equal(SU.LookUpValues.PermissionTypes.F, SystemSettings.ModulePermission("RW", "Rprt"))
+            Assert.Equal(SU.LookUpValues.PermissionTypes.N, SystemSettings.ModulePermission("GL", "Mntnnc"))
+            Assert.Equal(SU.LookUpValues.PermissionTypes.N, SystemSettings.ModulePermission("PR", "Mntnnc"))
+            Assert.True(SystemSettings.CustomerHasModule("AP", True))
+            Assert.False(SystemSettings.CustomerHasModule("PR", True))
+        Finally
+            SystemSettings.GodMode = saved.Item1
+            SystemSettings.Supervisor = saved.Item2
+            SystemSettings.ModulePermissions = saved.Item3
+            SystemSettings.DatabaseType = saved.Item4
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExceptionHandlingWritesTheLogFileLine()
+        Dim file = IO.Path.GetTempFileName()
+        Dim saved = (SystemSettings.ErrorLogFile, SystemSettings.CurrentUserID)
+        Try
+            SystemSettings.ErrorLogFile = file
+            SystemSettings.CurrentUserID = "JDOE"
+            ExceptionHandling.WriteToLogFile(New ApplicationException("disk full"), "SaveVendor", "retry")
+            Dim line = IO.File.ReadAllText(file).Trim()
+            Assert.Contains(",""JDOE"",", line)
+            Assert.Contains(",""SaveVendor"",", line)
+            Assert.EndsWith(",-999,""disk full retry""", line)
+            SystemSettings.ErrorLogFile = ""
+            ExceptionHandling.WriteToLogFile(New ApplicationException("ignored"), "x", "")
+            Assert.DoesNotContain("ignored", IO.File.ReadAllText(file))
+        Finally
+            SystemSettings.ErrorLogFile = saved.Item1
+            SystemSettings.CurrentUserID = saved.Item2
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+End Class
