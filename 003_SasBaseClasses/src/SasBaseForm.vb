@@ -68,6 +68,11 @@ Public Class SasBaseForm
         Go
         FilterRecords
         Lightning
+        Critical
+        imgError
+        imgErrorGreen
+        Information
+        Warning
     End Enum
 
     Protected sFormText As String = "" 'Caption/Text for the form

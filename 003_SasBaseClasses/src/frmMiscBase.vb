@@ -810,6 +810,16 @@ Public Class frmMiscBase
         Process
         Record
         Search
+        BrowseToolBar
+        Common
+        Edit
+        EditToolBar
+        FileToolBar
+        ItemListToolBar
+        Nav
+        SearchToolbar
+        SortToolbar
+        tlbrBottom
     End Enum
 
     ''' <summary>
@@ -847,6 +857,9 @@ Public Class frmMiscBase
         SearchNew
         ViewLogFile
         WhatsThisHelp
+        btnAdd
+        btnEdit
+        mnuContactList
     End Enum
 
 End Class

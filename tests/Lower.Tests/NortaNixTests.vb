@@ -68,3 +68,34 @@ Public Class NortaNixTests
     End Sub
 
 End Class
+
+Public Class NortaNixDatabaseTests
+    Implements IClassFixture(Of SqlStandIn)
+
+    Private ReadOnly mServer As SqlStandIn
+
+    Public Sub New(server As SqlStandIn)
+        mServer = server
+    End Sub
+
+    <Fact>
+    Public Sub LoggedExceptionReachesTheSystemLogProcedureWithTheUnknownUser()
+        Dim saved = (SystemSettings.connectionString, SystemSettings.CurrentUserKey)
+        Try
+            SystemSettings.connectionString = mServer.ConnectionString
+            SystemSettings.CurrentUserKey = 0
+            Try
+                Throw New ApplicationException(New String("x"c, 250))
+            Catch ex As ApplicationException
+                ExceptionHandling.WriteToSqlDatabase(ex, "SaveVendor", "")
+            End Try
+            Dim line = mServer.Requests().Last(Function(l) l.StartsWith("RPC "))
+            Assert.StartsWith("RPC spsuSystemLogInsert @UserKey=-2147483646 @EntryDescription='" & New String("x"c, 200) & "' ", line)
+            Assert.Contains("@SubroutineName='SaveVendor' @ErrorNumber=-999", line)
+        Finally
+            SystemSettings.connectionString = saved.Item1
+            SystemSettings.CurrentUserKey = saved.Item2
+        End Try
+    End Sub
+
+End Class
