@@ -519,7 +519,6 @@ Partial Public Class frmMaint : Inherits SasBaseForm
 #End Region
 
 #Region " Properties "
-    Public WithEvents BusLayer As IBusiness
 #End Region
 
 End Class

@@ -20,7 +20,6 @@ Partial Public Class frmMaint
 #End Region
 
 #Region " Properties "
-    Friend WithEvents SearchDataView As System.Data.DataView
 
 #End Region
 

@@ -12,9 +12,6 @@ Imports FarPoint.Win.Spread
 Partial Public Class frmSuMasterMenu
     Inherits frmMenuParent
 
-    Private Delegate Sub FeedVisibleDelegate(ByVal FeedIsVisible As Boolean)
-    Private Delegate Sub LinksAddDelegate(ByVal ctl As System.Windows.Forms.Control)
-    Private Delegate Sub LinksRemoveDelegate()
 
 #Region "Left Menu Links"
     Private Sub picClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles picFA.Click, picPR.Click, picBackup.Click, picQ.Click, picRw.Click, picNg.Click, picHR.Click, picAP.Click, picGL.Click
