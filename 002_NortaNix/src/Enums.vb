@@ -7,6 +7,20 @@ Public Enum Results As Byte
     Failed
     Succeeded
     Unknown
+    Complete
+    Exception
+    NoAction
+    OK
+    RecordsUpdated
+    SystemError
+    Updated
+    ValidationMessage
+    ' Names callers use for the values above.
+    Cancel = Canceled
+    Cancelled = Canceled
+    Failure = Failed
+    Success = Succeeded
+    Successful = Succeeded
 End Enum
 
 ''' <summary>

@@ -42,6 +42,15 @@ Partial Public Structure SU
       spprNEStaffAssignmentTruncate
       ''' <summary>This constant is used to identify the query associated with the spprTaxTestTruncate table component.</summary>
       spprTaxTestTruncate
+      AssetScan
+      DepreciationBaseSummary
+      DepreciationBumpSummary
+      Description
+      FaImportStageTruncate
+      PrMOSISImport
+      prNEStaffAssignmentTruncate
+      prStateReportEmployeesTruncate
+      tmpFaProcessReplacementCost
     End Enum
 
     ''' <summary>
@@ -910,6 +919,323 @@ Partial Public Structure SU
       spwlW2ConsentUpdate
       ''' <summary>This constant is used to identify the query associated with the spwlW2YearsUpdate table component.</summary>
       spwlW2YearsUpdate
+      _1099Adjust
+      Addresses
+      AdjustmentsEntriesUpd
+      AdjustPostedEntries
+      ApApprovalTreeEmailsUpdate
+      ApApprovalTreeUpdate
+      ApApprovalTreeUsersUpdate
+      APCheckWizardVendors
+      APControlTableUpdate
+      APCostCenters
+      apentities_u
+      apentitiesalternates_u
+      apentitiesbranches_u
+      Apentrydetailreset
+      APForm1099
+      APInvoiceDetail
+      ApInvoiceDetails
+      APInvoicePayments
+      ApInvoices
+      APPostedDetailChartOfAccount
+      ApprovalRelations
+      ApprovalTrees
+      ApprovalUserDataItems
+      ApprovalUsers
+      APPurchaseOrderDetailUpdate
+      APPurchaseOrderHeaders_Update
+      APPurchaseOrderRequisitionUpdate
+      APPurchaseOrderUpdate
+      APRequisitionApprovalDetails_Update
+      APRequisitionApprovals_Update
+      ApRequisitionInventories
+      ApRequisitionOtherCharges
+      ApRequisitions
+      ApRequisitions_GLPmt
+      ApTran
+      ApVendorFollowUp
+      APVendorGroups
+      ApVendorNote
+      BankRegisterClear
+      Batch
+      BatchCheckMessage
+      Batches
+      BatchLocked
+      BeginningBalanceTaxes
+      CheckListInstancesUpdate
+      CheckListTaskInstancesUpdate
+      CustomFieldByUpdate
+      CustomFieldsReferenceUpdate
+      CvApOfficeContactUpdate
+      DirectDepositHeaders
+      DirectDeposits
+      EmailAddress_Update
+      EmployeeDeduction
+      EmployeeDeductionBenefit
+      EmployeeDeductionFrequencies
+      EmployeeDeductionItems
+      EmployeeDeductions
+      EmployeeDeductionsAdjustment
+      EmployeeDetailBatchUpd
+      EmployeeDirectDeposit
+      EmployeeEmailUpdate
+      EmployeeEmployment
+      EmployeePayCodes
+      EmployeeWageCoa
+      EntityOffice
+      FA_Web_Device_Reports
+      faaccounts
+      FaAcctSubClasses
+      faassets
+      faassetscustom
+      faassetscustomuser
+      faAssetsScanned
+      FaAssetsUpdate
+      FaBatchesUpdate
+      FaBuilding
+      FaChartOfAcctAccts
+      FaClass
+      faconditions_update
+      fadepartments_update
+      fadisposalreasons_update
+      faowners_update
+      faSites
+      FaTrans
+      FederalFormPrintOptions
+      FixedAssetsUpdateSubClassFloor
+      FormActivityUpdate
+      GeneralLedgerFunds
+      GL_CrossWalk
+      GL_ReconciliationStatements
+      GL_ReconciliationTransactions
+      GL_ReconciliationTransactionsReconcile
+      GlAccountDefaultsUpdate
+      GLAccountGroups
+      GlAccountStructureUpdate
+      GLBatchesUpdate
+      GlChartOfAccountsUpdate
+      GlControlCheck
+      GlDirectDepositBanks
+      GlDirectDepositDebits
+      GLFundsActivity
+      GlFundsChartOfAccounts
+      GlFundTriggers
+      GlJournalTransfer
+      GlManualJournal
+      GLStateReportBudgetBatchesUpdate
+      GLStateReportsChartOfAccounts
+      GLStateReportsIABudgetSummary
+      GlStateReportsRevenueUpdate
+      GLStateReportsValues
+      GLStateReportValuesDelete
+      Hr_Endorsements
+      Hr_EndorsementTypes
+      Hr_EvaluationRatingTypes
+      HrBenefit
+      HrBenefitLevel
+      hrBenefitsEmployeesUpdate
+      HrBenefitsTypesUpdate
+      HrBuildingsUpdate
+      HrCertificateCertificateTypes
+      HrCertificates
+      HrCoursesUpdate
+      HrCourseTypesUpdate
+      HrDepartmentsUpdate
+      HrDependents
+      HREducationHistory
+      HREmpCertReqUpdate
+      HREmpCertUpdate
+      HrEmployeePositionsUpdate
+      HrEmployees
+      HrMilitaryServiceUpdate
+      HRMiscellaneousPayments
+      HrMiscellaneousPaymentUpdate
+      HrPosition
+      HrPositionEmployeesUpdate
+      HrPositionTitleUpdate
+      HrPositionType
+      HrRoomsUpdate
+      HrSchoolTypesUpdate
+      hrSitesUpdate
+      HrTrainingEvents
+      HrTrainingTypes
+      HumanResourceCertificateTypesUpdate
+      HumanResourceCheckListsUpdate
+      HumanResourceCheckListTasksUpdate
+      IaSecurityGroupItemsUpdate
+      IaSecurityGroupsUpdate
+      IaSecurityItemsUpdate
+      ImpSpc
+      ImpSpcHdr
+      InvoiceDetailCheckKey
+      NegotiationSalaryTotalCalculationsUpdate
+      NegotiationsPackageDetails
+      NegotiationStepsUpdate
+      NegotiationsVolumePercentages
+      NgLanes
+      NgLanesDtl
+      NgLanesTo
+      NgPackagesUpdate
+      NgSalaryScheduleDetails
+      NgStepsAdmin
+      Package
+      PayrollBatchDeductionDefaults
+      PayrollBatchDeductionPayGroups
+      PayrollContractPayments
+      PayrollTemporaryPayrollGroupStatus
+      PostedDetailChartOfAccount
+      PPEntriesWageXRefTax
+      Pr941Update
+      PrBatchCalculatingReset
+      PrBatchPostUpdate
+      PrBeginningBalanceWagesUpdate
+      PrCustomizedTableValues
+      PrDeductionAdjustmentsUpdate
+      PrDeductionIntervals
+      PrDeductionPayablesUpdate
+      PRDeductions
+      PrDeductionsCrossReferences
+      PrDeductionsHistoricalRates
+      PrDeductionsTableRates
+      PrDeductionTypes
+      PrEmployeeAddressesUpdate
+      PrEmployeeCoaAttachmentUpdate
+      PrEmployeeCrossReferenceUpdate
+      PrEmployeeDeduction
+      PrEmployeeDeductionUpdates
+      PrEmployeeLeaveDetail
+      PrEmployeeLeaves
+      PrEmployeePhoneNumbersUpdate
+      PrEmployees
+      PrEmployeeStateTaxesUpdate
+      PrEmployeesUpdate
+      PrEmployeeTaxesUpdate
+      PrEmployeeTaxInfoUpdate
+      PrEmployeeTriggers
+      PrEmployeeWagesEISUpdate
+      prLeaveEmployeesUpdate
+      PrMOSISCore
+      PrMOSISSalaryOverride
+      prNE03020MOSIS_SchoolUpdate
+      prNEStaffAssignmentDatesUpdate
+      PrNEStaffTemplate
+      prPayCodeLimitUpdate
+      prPayCodeSchedDayUpdate
+      prPayCodeTaxScheduleUpdate
+      PrPayees
+      prPayGroupsUpdate
+      PrPayPeriodEntriesCoaUpdate
+      PrPayPeriodEntriesUpdate
+      PrPayPeriodEntryBatchLastWorkedDate
+      PrPayPeriodEntryDeductionXrefs
+      prPayPeriodEntryPayCodesUpdate
+      prPrPayCodesUpdate
+      prStateReportDeductionsUpdate
+      prStateReportDetailsUpdate
+      prStateReportGrossWagesUpdate
+      prStateReportLeaveCodesUpdate
+      prStateReportRangesUpdate
+      prStateReportsUpdate
+      prStateReportUnemploymentUpdate
+      PrTaxesTextCrossReferenceUpdate
+      PrTaxesUpdate
+      PrTaxFrequencyUpdate
+      PrTaxTableDetailUpdate
+      PrTaxTableMasterUpdate
+      PrTaxTables
+      PrTaxTLimits
+      PrTimeCardsUpdate
+      PrW2LocationDepartment
+      PrW2s
+      PrWorkersCompUpdate
+      PurchaseOrder
+      PurchaseOrderDetail
+      QueryDefs
+      Report
+      ReportCategories
+      ReportCategoryReports
+      ReportOptions
+      ReportProperties
+      ReportSubTotals
+      Requisition
+      RequisitionAccounts
+      RequisitionDetail
+      RequisitionDetailPO
+      RequisitionNotes
+      Rw_Formulas
+      RwReportParameterLists
+      RwReportParameters
+      RwReportSelectionUpdate
+      sas_GLReferences_Update
+      sas_MailingAddress_Update
+      sas_ReceivedFrom_Update
+      spARFileBatchUpdate
+      spEMPLOYEES_PER_INSURANCE_UPDATE
+      spfaAssetDisposalUpdate
+      spGLStateReportLines_Update
+      spGLStateReports_Update
+      spLastFileLoadsUpdate
+      spNG_Update_EmployeeNegotiationRates
+      spReportSelectionsUpdate
+      sprIncrementYearsOfServiceUpdate
+      spsuPayrl215
+      spsuPayrl216
+      spUserReportCritUpdate
+      spwlUserPasswordUpdate
+      spwlUsersRoomsUpdate
+      SUCustomerUpdate
+      suLeavesUpdate
+      SuScreenPreference
+      suSystemFieldValuesUpdate
+      suUserApplicationUpdate
+      suUserDataAccessUpdate
+      suUserDiagnosticUpdate
+      suUserFeatureUpdate
+      suUserReportsUpdate
+      suUsersGroupsUpdate
+      suUsersMenusUpdate
+      suUsersRegionsUpdate
+      SuUsersSecurityCategories
+      SuUsersSecurityReports
+      SuUsersSecuritySubReports
+      suWizardSectionNarrativeUpdate
+      suWizardSectionUpdate
+      SystemData
+      TableTriggers
+      TaskTime
+      tblUsers
+      tpr_sp_IXRATROPayPeriodEntryUpd
+      tprIXRATROHistoryUpdate
+      tprIXRATROUpdate
+      Update_APRequisitionApprovalApproval
+      Update_GL_Batches_Batch_Approve
+      Update_suCustomFields
+      UpdateCreateZeroBalance
+      UpdateCustomDateValue
+      UpdateCustomNumericValue
+      UpdateCustomReferencedValue
+      UpdateCustomStringValue
+      UpdateDataFormatKeys
+      UpdateDefaultSettings
+      UpdateNegotiationPackageDeduction
+      UpdateNegotiationPackageDeductionRate
+      UpdateNegotiationPackageDollarCalculation
+      UpdateReportLanguages
+      UpdateReportParameterChoices
+      UpdateReportRegions
+      UpdateSectionFont
+      uprOptionsDate
+      UserActivityUpdate
+      UserPreferenceUpdate
+      Users
+      VerificationSent
+      vsp_LkupCustomerLinkUpdate
+      WorkersCompInjuries
+      WorkersCompInjuriesMonthlyExpenses
+      WorkersCompInjuriesNotes
+      WorkersCompInjuriesPaymentHistory
+      WyomingParrascopeTransactions
     End Enum
 
     ''' <summary>
@@ -964,6 +1290,27 @@ Partial Public Structure SU
       spsuUsersWebReportsValidate
       ''' <summary>This constant is used to identify the query associated with the spwlUserIDEmailAddressValidate table component.</summary>
       spwlUserIDEmailAddressValidate
+      ChartOfAccountNumber
+      CheckPaidDate
+      Checks
+      CombineChartOfAccounts
+      DeductionRateTable
+      FiscalYearStarted
+      GL_CrossWalk
+      GlCashAccountValidate
+      GLCrosswalk
+      GlFundValidate
+      GlJournalTransfer
+      InvoiceBatch
+      Invoicebatchkey
+      PayablesMonthFunds
+      ReceivablesMonthFunds
+      ReportAccess
+      spwlApproverValidate
+      UserIDEmail
+      ValidateChangeAccountStructure
+      ' Some callers write NONE for _none; it is the same value.
+      NONE = _none
     End Enum
   End Structure
 
@@ -986,6 +1333,28 @@ Partial Public Structure SU
     V
     ''' <summary>This constant is used to identify colums to be displayed as Selection properties.</summary>
     S
+    AddIn
+    CN
+    CodeLookup
+    Filter
+    Formula
+    Formulas
+    GC
+    rwColumnTypeFormula
+    rwColumnTypeVariable
+    rwColumnTypeView
+    rwFormula
+    Sort
+    System
+    SystemField
+    SystemFields
+    TextBoxConstant
+    Unknown
+    Value
+    Variable
+    Variables
+    View
+    ViewGroupDetails
   End Enum
 
   ''' <summary>
@@ -1008,6 +1377,14 @@ Partial Public Structure SU
     Number = 3
     ''' For text type data types.
     Text = 4
+    date_time = 5
+    DateAndTime = 6
+    DateTime = 7
+    Numeric = 8
+    rwCategoryNumeric = 9
+    [String] = 10
+    ' Some callers write None for _none; it is the same value.
+    None = _none
   End Enum
 
   ''' <summary>
@@ -1056,6 +1433,62 @@ Partial Public Structure SU
     SpecialUserID = 17
     ''' <summary>System data type of text.</summary>
     Text = 7
+    A = 19
+    C = 20
+    [Char] = 21
+    CompanyId = 22
+    ControllerID = 23
+    Currency = 24
+    CurrentDate = 25
+    CurrentDateTime = 26
+    D = 27
+    DataSecurity_Unit = 28
+    DataSecurity_User = 29
+    DataSecurity_UserID = 30
+    DateAndTime = 31
+    DateField = 32
+    DateFormat = 33
+    DateFormula = 34
+    DateMonthYear = 35
+    DateSpecial2 = 36
+    DateTime = 37
+    dtBoolean = 38
+    dtCurrency = 39
+    dtDate = 40
+    dtDateNow = 41
+    dtPageNumber = 42
+    dtPercent = 43
+    dtRecordCount = 44
+    dtReportName = 45
+    dtReportSubheading = 46
+    dtReportUser = 47
+    dtString = 48
+    N = 49
+    Na = 50
+    ntVarchar = 51
+    Number = 52
+    Numeric = 53
+    NumericFormula = 54
+    PageNumberSpecial = 55
+    PageNumberX_of_Y = 56
+    Pages = 57
+    PercentOf = 58
+    PrintDate = 59
+    PrintDateSpecial = 60
+    RecordCountSpecial = 61
+    ReportName = 62
+    ReportNameSpecial = 63
+    rwMemo = 64
+    SubHeading = 65
+    SubHeadingSpecial = 66
+    T = 67
+    Time = 68
+    TimeOfDay = 69
+    Undefined = 70
+    UserIDSpecial = 71
+    X = 72
+    ' Some callers write None for _none; it is the same value.
+    None = _none
   End Enum
 
   ''' <summary>
@@ -1071,6 +1504,18 @@ Partial Public Structure SU
     ''' A type added after Variables gets 4 and leaves the other numbers as they are.
     ''' </summary>
     Variables
+    _none
+    CodeLookups
+    Fields
+    Formula
+    Link
+    rwdsFormula
+    SubReport
+    SystemFields
+    U
+    User
+    Variable
+    ViewGroupFormula
   End Enum
 
   ''' <summary>
@@ -1082,6 +1527,33 @@ Partial Public Structure SU
     S 'Single
     C 'Column
     G 'Group
+    ActiveReport
+    Aggregate
+    B
+    Calendar
+    Crosstab
+    Crosstab_Table
+    Crosstabs
+    Custom
+    Entity
+    Flex
+    FlexXTab
+    Group
+    GroupBy
+    J
+    Label
+    Listing
+    ParameterForm
+    Report
+    rwCrosstabLandscape
+    rwRegLandscape
+    rwTypeCrosstab
+    Section
+    [Select]
+    Standard
+    StandardLabels
+    ' Some callers write None for _none; it is the same value.
+    None = _none
   End Enum
 
   ''' <summary>
@@ -1139,6 +1611,97 @@ Partial Public Structure SU
     TXTWDTH = 24
     ''' <summary>The VEN constants represent parameters specific to vendors.</summary>
     VEN = 33
+    Account = 37
+    AccountID = 38
+    Address = 39
+    Addresses = 40
+    AddtlAddr = 41
+    ADLocationTypes = 42
+    AsOfDate = 43
+    Bank = 44
+    BankAccount = 45
+    BankAccountKey = 46
+    Banks = 47
+    Batch = 48
+    Batch_Payroll = 49
+    Batch_Type = 50
+    BatchArray = 51
+    BatchSearch = 52
+    BeginingPage = 53
+    BeginningCheckNumber = 54
+    CALENDAR_YEAR_END_YEAR = 55
+    CalendarYear = 56
+    CheckBatchDescription = 57
+    CheckBook = 58
+    CheckingAccount = 59
+    CheckingAccountID = 60
+    CheckingAccountKey = 61
+    CheckNumber = 62
+    CheckSearch = 63
+    CheckStartingAndEndingNumber = 64
+    CheckType = 65
+    CheckTypeDescription = 66
+    CheckTypeTitle = 67
+    COA = 68
+    DefaultText = 69
+    DisplayDate = 70
+    EmployeeID = 71
+    EmployeeID_Criteria = 72
+    EmployeeKey = 73
+    EmpStatus = 74
+    Exclude = 75
+    FEDID = 76
+    Inc0 = 77
+    IncludeMonths = 78
+    JournalCode = 79
+    LastOfMonthParameter = 80
+    Localities = 81
+    Login = 82
+    LowReportSequence = 83
+    MaximumColumnWidth = 84
+    MaximumTextWidth = 85
+    MaxTextWidth = 86
+    [Module] = 87
+    Month = 88
+    MonthYear = 89
+    Negotiations = 90
+    NumberOfRecords = 91
+    PartStatus = 92
+    PayDate = 93
+    Payee_Location = 94
+    PayType = 95
+    PeriodDate = 96
+    PeriodElapsedDaysEnd = 97
+    PeriodUserDefinedLength = 98
+    PeriodYearNumeric = 99
+    ProcedureLookup = 100
+    RadioButtonSelection = 101
+    RangeBegin = 102
+    RankBy = 103
+    RefName = 104
+    REPORT_DATE = 105
+    Report_On = 106
+    Report_Paper_Orientation = 107
+    ReportCriteria = 108
+    ReportDateMonth = 109
+    ReportTitle = 110
+    rpAgencies = 111
+    rpEmployees = 112
+    rpEmployeeSupersedings = 113
+    RptDate = 114
+    rpUsers = 115
+    rw_value = 116
+    RWAG_ADDRESS = 117
+    SingleSelectString = 118
+    States = 119
+    [String] = 120
+    SystemTaxFormSet = 121
+    TaxFormAddress = 122
+    TextFieldWidth = 123
+    VendorID = 124
+    ViewGroup = 125
+    WhatToCheck = 126
+    Year = 127
   End Enum
 
   Partial Public Structure SystemFields
@@ -1242,6 +1805,99 @@ Partial Public Structure SU
       VerificationBy
       WarnIfPurchaseOrderOverBudget
       WarnIfRequisitionOverBudget
+      ActivityHistory
+      ap12
+      ap13
+      ap14
+      ap43
+      ap44
+      ap51
+      ap54
+      ap58
+      ap71
+      ap_APPROVER_TREE_NOTIFICATION
+      AP_BankAccountKeyAllowBlank
+      ap_receiving_rejection_message
+      ap_req_accepted_email_message
+      ap_req_APPROVAL_MESSAGE
+      ap_REQ_FROM_EMAIL_ADDRESS
+      ap_REQ_FROM_NAME
+      ap_REQ_SMTP_LOGIN
+      ap_REQ_SMTP_PASSWORD
+      ap_requisition_approval_email
+      ap_requisition_email
+      ap_SENDING_APPROVAL_MESSAGE
+      AP_Vendor_Required_Flag
+      ApAutoCalculateTotal
+      ApInvoiceTransferPath
+      ApplyCreditAllUsers
+      ApPoSameAsReq
+      ApWarnPoOverBudget
+      AutoCalculateInvoiceTotal
+      AutoCreatePO
+      BranchingApprovalLevels
+      Calc_Total
+      File1099Combined
+      File1099CompanyName
+      File1099CompanyNameContinuation
+      File1099ContactName
+      File1099ContactPhone
+      File1099ControlCode
+      File1099EmailAddress
+      File1099LastFiling
+      File1099MailingAddress
+      File1099Minimum
+      File1099NameControl
+      File1099StateEmployerID
+      File1099StateProvinceCode
+      File1099Test
+      InventoryAmount
+      IvTransferPath
+      MInInventoryAmount
+      POLongDescription
+      PositivePay_CarriageReturn
+      PositivePay_CompanyId
+      PositivePay_FileHeader
+      PositivePay_ImmediateDestination
+      PositivePay_ImmediateDestinationName
+      PositivePay_ImmediateOrigin
+      PositivePay_ImmediateOriginName
+      PositivePay_OriginationDFI
+      PurchaseSameAsRequisition
+      RequireChartOfAccount
+      RequisitionAllowOverride
+      RequisitionAllowShowAllSequence
+      RequisitionApprovedEmailNotification
+      RequisitionApproverMessage
+      RequisitionApproverSendEmail
+      RequisitionApproverSendFirstEmail
+      RequisitionChartOfAccountNumberRequired
+      RequisitionDefaultVendorKey
+      RequisitionEmailApproval
+      RequisitionEmailDisposition
+      RequisitionEmailFromAddress
+      RequisitionEmailFromName
+      RequisitionEmailLoginName
+      RequisitionEmailPw
+      RequisitionFullyApprovedMessage
+      RequisitionMinimumBidAmount
+      RequisitionMultipleSelectionsForEditMessage
+      RequisitionOverBudgetWarn
+      RequisitionRejectedEmailNotification
+      RequisitionRejectedMessage
+      RequisitionSubmitterSendEmail
+      RequisitionSubmitterSendFirstEmail
+      SendRequisitionEmail
+      SequentialApproval
+      TaxFormSet
+      Track_User_Activity
+      UserActivityTracking
+      UserRequisitionPermissionCreated
+      UseSmtpServer
+      WarningReqOverBudget
+      WarningVendor
+      WarnPOOverBudget
+      WarnRequisitionOverBudget
     End Enum
 
     ''' <summary>
@@ -1300,6 +1956,27 @@ Partial Public Structure SU
       PurchaseOrdersAccount
       PurchaseOrdersType
       StructureKey
+      AccumulatedDepreciationAccount
+      CurrentProfitAndLossAccount
+      DefaultGlPostingType
+      DepositClearingAccount
+      DepositSuspenseAccount
+      DepreciationDefaultAccount
+      DiscountAccount
+      EncumberedAccount
+      ExpenseAccount
+      ExpenseType
+      FixedAssetAccount
+      JournalAccount
+      PaymentAccount
+      PostingType
+      RetainedEarningsAccount
+      RevenueAccount
+      RevenueType
+      UnappliedCashAccount
+      UnappliedPaymentAccount
+      UserDueFromAccount
+      UserDueToAccount
     End Enum
 
     ''' <summary>
@@ -1314,6 +1991,11 @@ Partial Public Structure SU
       FromDisplayName
       FromEmailAddress
       ShowInactiveEmployees
+      EmailFromAddress
+      EmailFromDisplayName
+      EnforceEmployeeUsage
+      ShowInactiveEmployee
+      UPSActive
     End Enum
 
     ''' <summary>
@@ -1324,7 +2006,24 @@ Partial Public Structure SU
       _none
       NegotiationYear
       UpdateStepLane
+      BranchKey
+      FiscalYearEnd
+      NegotiationYearEnd
+      Next_Year
     End Enum
+
+    ''' <summary>
+    ''' Setting names that callers read straight from SystemFields with ToString.
+    ''' </summary>
+    Public Const AddressLine1 As String = "AddressLine1"
+    Public Const AddressLine2 As String = "AddressLine2"
+    Public Const City As String = "City"
+    Public Const DefaultAccount As String = "DefaultAccount"
+    Public Const EmployerAccountNumber As String = "EmployerAccountNumber"
+    Public Const FederalID As String = "FederalID"
+    Public Const FirstMonthOfFiscalYearKey As String = "FirstMonthOfFiscalYearKey"
+    Public Const State As String = "State"
+    Public Const Zip As String = "Zip"
   End Structure
 
 End Structure

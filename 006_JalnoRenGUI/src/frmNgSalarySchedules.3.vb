@@ -55,7 +55,7 @@ Partial Public Class frmNgSalarySchedules
             MaxCols = MaxLane
             ' With 10 steps, 5 lanes and MinStep 0, the grid is 11 rows by 5 columns when steps
             ' run in rows, and 5 rows by 11 columns when steps run in columns.
-            If _StepOrientation = SU.Constants.StepOrientationColumns Then
+            If _StepOrientation = SU.LookUpValues.StepOrientations.Across Then
                 MaxRows = MaxLane
                 MaxCols = MaxStep
                 If IntegerValue(dcMainDataControl.EditDataRow, SU.ProcessDataFields.MinStep.ToString) = 0 Then MaxCols += 1
@@ -183,7 +183,7 @@ Partial Public Class frmNgSalarySchedules
                 .ColumnHeader.Cells(0, 0).ColumnSpan = intMaxCols
 
                 Select Case _StepOrientation
-                    Case SU.Constants.StepOrientationRows
+                    Case SU.LookUpValues.StepOrientations.Down
                         ' Orientation is Rows
                         LaneRow = 0
                         For Each rLane In dvLanes
@@ -251,7 +251,7 @@ Partial Public Class frmNgSalarySchedules
 
                         ' Size the row header column to fit the widest label
                         .RowHeader.Columns(0).Width = Width
-                    Case SU.Constants.StepOrientationColumns
+                    Case SU.LookUpValues.StepOrientations.Across
                         'Orientation is Columns
                         LaneRow = 0
                         colWidth = 0
@@ -341,7 +341,7 @@ Partial Public Class frmNgSalarySchedules
         ' tags, so each one resolves the same step and lane.
         Cell = CType(sprSalarySchedules.ActiveSheet.Cells(e.Row, e.Column), FarPoint.Win.Spread.Cell)
 
-        If _StepOrientation = SU.Constants.StepOrientationRows Then
+        If _StepOrientation = SU.LookUpValues.StepOrientations.Down Then
             'For some spreadsheets the orientation of the rows and columns is switched.
             ' For example in the Salary Schedule Editor the lanes are the columns and the steps are the rows.
             ' However, on the Salary Schedule Speadsheet to match other spreadsheets in the system the

@@ -147,7 +147,7 @@ Partial Public Class Payroll
                                     SU.LookUpValues.CustomFields.Locality_1_State.ToString, SU.LookUpValues.CustomFields.Locality_ST_State.ToString, _
                                     SU.LookUpValues.CustomFields.Locality_Local_State.ToString
 
-                                    ComboBoxDropDownList(comboEntry1, SU.Modules.Payroll, SU.LookUpTypes.states, , GetDataView(SU.Procedures.Search.co_s_tx_DefaultTypeSearch.ToString, "@ID", suEntry1.Tag))
+                                    ComboBoxDropDownList(comboEntry1, SU.LookUpValues.Modules.Payroll, SU.LookUpTypes.states, , GetDataView(SU.Procedures.Search.co_s_tx_DefaultTypeSearch.ToString, "@ID", suEntry1.Tag))
                                     ' The entry keys on its own field, but search results are
                                     ' matched on state_code.
                                     .KeyFieldName = .DataFieldName

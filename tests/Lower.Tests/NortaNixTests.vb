@@ -99,3 +99,26 @@ Public Class NortaNixDatabaseTests
     End Sub
 
 End Class
+
+Public Class SUNamesTests
+
+    <Fact>
+    Public Sub EnumValuesTurnIntoTheDatabaseNamesTheCallersUse()
+        ' HumanResources.18.vb converts a lane column to SU.Fields before naming the parameter.
+        Assert.Equal("bemCode", CType(SU.NgLaneDtl.bemCode, SU.Fields).ToString)
+        Assert.Equal("Benefit_Types_SEL", SU.Procedures.Benefit_Types_SEL.ToString)
+        Assert.Equal("PurgeCount", SU.Procedures.PurgeCount.ToString)
+        Assert.Equal("Format", SU.Fields.Format.ToString)
+        Assert.Equal("spsuSystemLogInsert", SU.Procedures.Insert.spsuSystemLogInsert.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub AddedValuesLeaveTheNumbersTheDatabaseKeysOnUntouched()
+        Assert.Equal(761, CInt(SU.LookUpValues.AddressTypes.Pri))
+        Assert.Equal(763, CInt(SU.LookUpValues.AddressTypes.Tax))
+        Assert.True(CInt(SU.LookUpValues.AddressTypes.Home) > 763)
+        Assert.Equal(390, CInt(SU.Tables.twlW2Years))
+        Assert.Equal(CInt(SU.Fields._none), CInt(SU.Fields.None))
+    End Sub
+
+End Class
