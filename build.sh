@@ -14,9 +14,10 @@ install_deps() {
     command -v mono >/dev/null || need=1
     command -v Xvfb >/dev/null || need=1
     [ -f /usr/lib/mono/4.5/Microsoft.VisualBasic.dll ] || need=1
+    [ -f /usr/lib/python3/dist-packages/aiosmtpd/__init__.py ] || need=1
     if [ -n "$need" ] && [ "$(id -u)" = 0 ]; then
         apt-get update -q >/dev/null
-        DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete xvfb xauth >/dev/null
+        DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete xvfb xauth python3-aiosmtpd >/dev/null
     fi
 }
 
