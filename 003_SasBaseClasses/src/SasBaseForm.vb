@@ -85,7 +85,7 @@ Public Class SasBaseForm
 #Region "Properties"
 
     <Category("Business Properties")> _
-    Public Property BatchDataRow As DataRow
+    Public Property BatchDataRow As DataRow Implements Interfaces.ISasForms.BatchDataRow
         Get
             Return drBatch
         End Get
@@ -94,7 +94,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property BatchKey() As Integer
+    Public Property BatchKey() As Integer Implements Interfaces.ISasForms.BatchKey
         ' **********************************************************************************************************************
         ' This property is used to set/retrieve the key of current batch header
         ' **********************************************************************************************************************
@@ -109,7 +109,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property BatchType() As SU.LookUpValues.BatchTypes
+    Public Property BatchType() As SU.LookUpValues.BatchTypes Implements Interfaces.ISasForms.BatchType
         ' **********************************************************************************************************************
         ' This property is used to set/retrieve the batch type of current screen
         ' **********************************************************************************************************************
@@ -147,7 +147,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Overridable Property FormIsClosing() As Boolean
+    Public Overridable Property FormIsClosing() As Boolean Implements Interfaces.ISasForms.FormIsClosing
         '**********************************************************************************************************************
         ' Description: GetSet Property for the Form closing boolean
         '
@@ -190,7 +190,7 @@ Public Class SasBaseForm
     <Category("Business Properties"), _
     Browsable(False), _
     Description("The unique Description field for this Form")> _
-    Public Property FormDescription() As String
+    Public Property FormDescription() As String Implements Interfaces.ISasForms.FormDescription
         '**********************************************************************************************************************
         ' Description: Gets/Sets the form description name
         '
@@ -209,7 +209,7 @@ Public Class SasBaseForm
     <Category("Business Properties"), _
     Browsable(True), _
     Description("The unique Key field for this Form")> _
-    Public Property FormKey() As Integer
+    Public Property FormKey() As Integer Implements Interfaces.ISasForms.FormKey
         '**********************************************************************************************************************
         ' Description: Gets/Sets the Form key
         '
@@ -237,7 +237,7 @@ Public Class SasBaseForm
         End If
     End Sub
 
-    Public Property FormMoved() As Boolean
+    Public Property FormMoved() As Boolean Implements Interfaces.ISasForms.FormMoved
         '**********************************************************************************************************************
         ' Description: Gets/Sets the form moved boolean if the user has moved or resized the form
         '
@@ -254,10 +254,13 @@ Public Class SasBaseForm
     End Property
 
     <Browsable(False)> _
-    Public Shadows ReadOnly Property Name() As String
+    Public Shadows Property Name() As String Implements Interfaces.ISasForms.Name
         Get
             Return MyBase.Name
         End Get
+        Set(ByVal value As String)
+            MyBase.Name = value
+        End Set
     End Property
 
 
@@ -349,7 +352,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property FormType() As SU.FormTypes
+    Public Property FormType() As SU.FormTypes Implements Interfaces.ISasForms.FormType
         '**********************************************************************************************************************
         ' Description: gets/sets the form type such as main, search etc.
         '
@@ -374,7 +377,7 @@ Public Class SasBaseForm
     Category("Help"), _
     DefaultValue(""), _
     Description("The path to the help file")> _
-    Public ReadOnly Property HelpNameSpace() As String
+    Public ReadOnly Property HelpNameSpace() As String Implements Interfaces.ISasForms.HelpNameSpace
         '**********************************************************************************************************************
         ' Description: Creates the appropriate help namespace path 
         '
@@ -501,7 +504,7 @@ Public Class SasBaseForm
             sHelpFormText = Value
         End Set
     End Property
-    Public Function GetHelpTopic() As String
+    Public Function GetHelpTopic() As String Implements Interfaces.ISasForms.GetHelpTopic
         '**********************************************************************************************************************
         ' Description: Gets the HelpTopicID, built from the form caption when no override is set
         '
@@ -567,7 +570,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property KeyFieldName() As SU.Fields
+    Public Property KeyFieldName() As SU.Fields Implements Interfaces.ISasForms.KeyFieldName
         '**********************************************************************************************************************
         ' Description: Get/Sets the iKeyFieldName name
         '
@@ -587,7 +590,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property ProcedureComboSearch() As SU.Procedures.Search
+    Public Property ProcedureComboSearch() As SU.Procedures.Search Implements Interfaces.ISasForms.ProcedureComboSearch
         '**********************************************************************************************************************
         ' Description: Get/Sets the iProcedureComboSearch name
         '
@@ -607,7 +610,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property ProcedureSearch() As SU.Procedures.Search
+    Public Property ProcedureSearch() As SU.Procedures.Search Implements Interfaces.ISasForms.ProcedureSearch
         '**********************************************************************************************************************
         ' Description: Get/Sets the iProcedureSearch name
         '
@@ -627,7 +630,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property ProcedureSelect() As SU.Procedures.Select
+    Public Property ProcedureSelect() As SU.Procedures.Select Implements Interfaces.ISasForms.ProcedureSelect
         '**********************************************************************************************************************
         ' Description: Get/Sets the iProcedureSelect name
         '
@@ -648,7 +651,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Overridable Overloads Property ReadOnlyRights(ByVal InitialSetting As Boolean) As Boolean
+    Public Overridable Overloads Property ReadOnlyRights(ByVal InitialSetting As Boolean) As Boolean Implements Interfaces.ISasForms.Item
         '**********************************************************************************************************************
         ' Description: Get/Sets the ReadOnlyRights boolean
         '
@@ -668,7 +671,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Overloads Property ReadOnlyRights() As Boolean
+    Public Overloads Property ReadOnlyRights() As Boolean Implements Interfaces.ISasForms.ReadOnlyRights
         Get
             Return ReadOnlyRights(False)
         End Get
@@ -677,7 +680,7 @@ Public Class SasBaseForm
         End Set
     End Property
 
-    Public Property [Module]() As SU.LookUpValues.Modules
+    Public Property [Module]() As SU.LookUpValues.Modules Implements Interfaces.ISasForms.[Module]
         '**********************************************************************************************************************
         ' Description: Get/Sets the iModule object
         '
@@ -697,7 +700,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property SearchParameters() As System.Data.IDbDataParameter()
+    Public Property SearchParameters() As System.Data.IDbDataParameter() Implements Interfaces.ISasForms.SearchParameters
         '**********************************************************************************************************************
         ' Description: Get/Sets the SearchParameters object
         '
@@ -717,7 +720,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property SelectParameters() As System.Data.IDbDataParameter()
+    Public Property SelectParameters() As System.Data.IDbDataParameter() Implements Interfaces.ISasForms.SelectParameters
         '**********************************************************************************************************************
         ' Description: Get/Sets the SelectParameters object
         '
@@ -736,7 +739,7 @@ Public Class SasBaseForm
         End Set
 
     End Property
-    Public Property SearchAddIfEmpty() As Boolean
+    Public Property SearchAddIfEmpty() As Boolean Implements Interfaces.ISasForms.SearchAddIfEmpty
         '**********************************************************************************************************************
         ' Description: Get/Sets the SearchAddIfEmpty object
         '
@@ -756,7 +759,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property SearchButtonAdd() As Boolean
+    Public Property SearchButtonAdd() As Boolean Implements Interfaces.ISasForms.SearchButtonAdd
         '**********************************************************************************************************************
         ' Description: Get/Sets the SearchButtonAdd object
         '
@@ -776,7 +779,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property SearchButtonEdit() As Boolean
+    Public Property SearchButtonEdit() As Boolean Implements Interfaces.ISasForms.SearchButtonEdit
         '**********************************************************************************************************************
         ' Description: Get/Sets the SearchButtonEdit object
         '
@@ -824,7 +827,7 @@ Public Class SasBaseForm
     '**********************************************************************************************************************
     Public Property SearchEditScreen() As Boolean = False Implements Interfaces.ISasForms.SearchEditScreen
 
-    Public Property InSelectedTabChangingEvents() As Boolean
+    Public Property InSelectedTabChangingEvents() As Boolean Implements Interfaces.ISasForms.InSelectedTabChangingEvents
 
 
     Public Property Sort() As String _
@@ -848,7 +851,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public Property TopControl() As Interfaces.ISasControls
+    Public Property TopControl() As Interfaces.ISasControls Implements Interfaces.ISasForms.TopControl
         '**********************************************************************************************************************
         ' Description: Gets/sets the top control of the screen
         '
@@ -868,7 +871,7 @@ Public Class SasBaseForm
 
     End Property
 
-    Public ReadOnly Property WindowsForm() As System.Windows.Forms.Form
+    Public ReadOnly Property WindowsForm() As System.Windows.Forms.Form Implements Interfaces.ISasForms.WindowsForm
         '**********************************************************************************************************************
         ' Description: Gets the form as an object
         '
@@ -1387,7 +1390,7 @@ Public Class SasBaseForm
 
 #Region " Form Busy "
 
-    Public Function FormIsBusy() As Boolean
+    Public Function FormIsBusy() As Boolean Implements Interfaces.ISasForms.FormIsBusy
         '**********************************************************************************************************************
         ' Description: Tells whether the form is busy (disabled)
         '
@@ -1398,7 +1401,7 @@ Public Class SasBaseForm
         Return Not Me.Enabled
     End Function
 
-    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String)
+    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String) Implements Interfaces.ISasForms.FormBusy
         '**********************************************************************************************************************
         ' Description: defaults the message box display to false and calls the formbusy routine. 
         '
@@ -1407,7 +1410,7 @@ Public Class SasBaseForm
         '**********************************************************************************************************************
         FormBusy(Busy, StatusMessage, False)
     End Sub
-    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String, ByVal DisplayMessageBox As Boolean)
+    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String, ByVal DisplayMessageBox As Boolean) Implements Interfaces.ISasForms.FormBusy
         '**********************************************************************************************************************
         ' Description: defaults the message box icon to information and calls the formbusy routine. 
         '
@@ -1417,7 +1420,7 @@ Public Class SasBaseForm
         FormBusy(Busy, StatusMessage, DisplayMessageBox, System.Windows.Forms.MessageBoxIcon.Information)
     End Sub
 
-    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String, ByVal DisplayMessageBox As Boolean, ByVal MessageBoxIcon As MessageBoxIcon)
+    Public Sub FormBusy(ByVal Busy As Boolean, ByVal StatusMessage As String, ByVal DisplayMessageBox As Boolean, ByVal MessageBoxIcon As MessageBoxIcon) Implements Interfaces.ISasForms.FormBusy
         '**********************************************************************************************************************
         ' Description: Shows the status message, sets the busy state of the form and optionally shows the message in a message box
         '
@@ -1441,7 +1444,7 @@ Public Class SasBaseForm
         End Try
     End Sub
 
-    Public Sub FormBusy(ByVal Busy As Boolean)
+    Public Sub FormBusy(ByVal Busy As Boolean) Implements Interfaces.ISasForms.FormBusy
         '**********************************************************************************************************************
         ' Description: Defaults the message box display to false
         '
@@ -1586,7 +1589,7 @@ Public Class SasBaseForm
 
 #Region " Form Active Controls "
 
-    Public Function ActiveChildControl() As System.Windows.Forms.Control
+    Public Function ActiveChildControl() As System.Windows.Forms.Control Implements Interfaces.ISasForms.ActiveChildControl
         '**********************************************************************************************************************
         ' Description: Gets the active child control through an indirect call to a protected procedure.
         '
@@ -1625,7 +1628,7 @@ Public Class SasBaseForm
         Return ctl
     End Function
 
-    Public Function ActiveControl() As System.Windows.Forms.Control
+    Public Function ActiveControl() As System.Windows.Forms.Control Implements Interfaces.ISasForms.ActiveControl
         '**********************************************************************************************************************
         ' Description: Gets the active control
         '
@@ -1741,7 +1744,7 @@ Public Class SasBaseForm
 
 #Region "Validation"
 
-    Public Overridable Sub SetValidationInformation(ByVal ValidationObject As Object)
+    Public Overridable Sub SetValidationInformation(ByVal ValidationObject As Object) Implements Interfaces.ISasForms.SetValidationInformation
         '**********************************************************************************************************************
         ' Description: Sets the information validation object
         '

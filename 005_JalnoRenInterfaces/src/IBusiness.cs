@@ -18,6 +18,13 @@ namespace JalnoRen.Interfaces
         /// </summary>
         void AddRows(ref DataTable MainDataTable, ref DataTable TableToAdd, string PrimaryKeyColumn);
         UpdateResults AsyncExecuteStoredProcedure(string ProcedureName, IDbDataParameter[] commandParameters);
+        UpdateResults BackupDatabase(ref string BackupPath, string SharePath, string SavePath, string Comment);
+        UpdateResults DBIntegrityCheck();
+        void GetDirectoryStructure(Infragistics.Win.UltraWinTree.UltraTreeNode aNode, string Path);
+        UpdateResults RwReportsSave(DataSet ds);
+        UpdateResults RwReportsSave(DataSet ds, System.Data.SqlClient.SqlTransaction trans, System.Data.SqlClient.SqlConnection conn);
+        void SendBackupEmail(UpdateResults results, string HDR);
+        UpdateResults UpdateCheckMessage(string CheckMessage, int BatchKey);
         /// <summary>
         /// DeleteZeros and RecurringMonth are passed straight through with the batch key; the type
         /// selects which posting rules apply to that batch.

@@ -50,6 +50,7 @@ namespace JalnoRen.Interfaces
         /// </summary>
         ISuDataControl ISuDataControl { get; }
         SU.Fields TextFieldName { get; set; }
+        string TextBoxText { get; }
         string GetHelpTopic(string CallingFormText, string HelpPrefix);
         /// <summary>
         /// True when the control handled the search itself, so the caller should not run its own.

@@ -76,10 +76,9 @@ namespace JalnoRen.Interfaces
         System.Windows.Forms.Control ActiveControl();
         bool FormIsBusy();
         string GetHelpTopic();
-        /// <summary>
-        /// IdentityControl is optional and defaults to null when not supplied.
-        /// </summary>
-        bool SetFocusTopControl(string DataGroup, ISasControls DataControl, ISasControls IdentityControl = null);
+        bool SetFocusTopControl(string DataGroup, ISasControls DataControl, ISasControls IdentityControl);
+        string HelpPrefix { get; set; }
+        string OverrideHelpFormText { get; set; }
 
     }
 }

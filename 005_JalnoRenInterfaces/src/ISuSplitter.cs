@@ -16,5 +16,6 @@ namespace JalnoRen.Interfaces
         bool SplitterHasMoved();
         int GetSplitterDistance();
         void SetSplitterDistance(int Distance);
+        void FixPosition();
     }
 }

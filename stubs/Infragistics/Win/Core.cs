@@ -42,6 +42,13 @@ namespace Infragistics.Win
 
         public virtual IUIElementCreationFilter CreationFilter { get; set; }
         public virtual IUIElementDrawFilter DrawFilter { get; set; }
+
+        // Raised as the mouse moves onto and off the elements of the control's drawing.
+        public event UIElementEventHandler MouseEnterElement;
+        public event UIElementEventHandler MouseLeaveElement;
+
+        protected virtual void OnMouseEnterElement(UIElementEventArgs e) => MouseEnterElement?.Invoke(this, e);
+        protected virtual void OnMouseLeaveElement(UIElementEventArgs e) => MouseLeaveElement?.Invoke(this, e);
     }
 
     public interface IUIElementCreationFilter
@@ -136,7 +143,7 @@ namespace Infragistics.Win
 
         public event UIElementEventHandler ElementClick;
 
-        public object GetContext(Type type)
+        public virtual object GetContext(Type type)
         {
             for (UIElement e = this; e != null; e = e.Parent)
                 if (e.PrimaryContext != null && (type == null || type.IsInstanceOfType(e.PrimaryContext))) return e.PrimaryContext;
@@ -345,14 +352,13 @@ namespace Infragistics.Win
         public virtual bool SupportsDropDown => false;
         public virtual bool IsDroppedDown => false;
 
-        public virtual bool ExitEditMode(bool forceExit, bool applyChanges)
+        public virtual void ExitEditMode(bool forceExit, bool applyChanges)
         {
             ExitingEditMode?.Invoke(this, new ExitEditModeEventArgs(forceExit, applyChanges));
             IsInEditMode = false;
-            return true;
         }
 
-        public virtual bool DropDown() => false;
+        public virtual void DropDown() { }
         public virtual void CloseUp() { }
 
         public event EventHandler<ExitEditModeEventArgs> ExitingEditMode;
