@@ -31,7 +31,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal List<UltraGridColumn> displayColumns = new List<UltraGridColumn>();
         private readonly Dictionary<UltraGridBand, List<UltraGridColumn>> bandVisible = new Dictionary<UltraGridBand, List<UltraGridColumn>>();
         private string columnsSignature = "";
-        private UltraGridCell editCell;
+        private UltraGridCell editCell, checkboxApplied;
         private string editStartText;
         private bool editRejected, editConvertedValid, checkboxChanging;
         private object editConverted;
@@ -59,6 +59,8 @@ namespace Infragistics.Win.UltraWinGrid
             v.CurrentCellDirtyStateChanged += View_CurrentCellDirtyStateChanged;
             v.CellMouseClick += View_CellMouseClick;
             v.CellClick += View_CellClick;
+            v.CellContentClick += (s, e) => { if (View.CurrentCell is DataGridViewCheckBoxCell) BeginInvoke((MethodInvoker)CheckboxEdited); };
+            v.KeyUp += (s, e) => { if (e.KeyCode == Keys.Space && View.CurrentCell is DataGridViewCheckBoxCell) BeginInvoke((MethodInvoker)CheckboxEdited); };
             v.CellDoubleClick += View_CellDoubleClick;
             v.ColumnHeaderMouseClick += View_ColumnHeaderMouseClick;
             v.RowHeaderMouseClick += View_RowHeaderMouseClick;
@@ -429,10 +431,13 @@ namespace Infragistics.Win.UltraWinGrid
         {
             var cell = ModelCell(e.RowIndex, e.ColumnIndex);
             if (cell == null) return;
-            if (cell == editCell)
+            if (cell == checkboxApplied) { checkboxApplied = null; return; }
+            if (cell == editCell && !(e.Value is bool))
             {
+                if (!editConvertedValid && !editRejected) CheckEditorValue(cell, e.Value, false);
                 if (editRejected) return;
-                if (editConvertedValid) { editConvertedValid = false; SetCellValueAfterBefore(cell, editConverted); return; }
+                if (editConvertedValid) { editConvertedValid = false; SetCellValueAfterBefore(cell, editConverted); }
+                return;
             }
             SetCellValue(cell, e.Value, true);
         }
@@ -641,42 +646,64 @@ namespace Infragistics.Win.UltraWinGrid
             if (editCell != null && View.IsCurrentCellInEditMode) RaiseCellChange(new CellEventArgs(editCell));
         }
 
-        private void View_CurrentCellDirtyStateChanged(object sender, EventArgs e)
+        // A check box cell that was clicked or toggled with the space bar: raise CellChange and store the
+        // new value at once (the framework raises CurrentCellDirtyStateChanged; Mono only marks the cell).
+        private void View_CurrentCellDirtyStateChanged(object sender, EventArgs e) => CheckboxEdited();
+
+        private void CheckboxEdited()
         {
-            if (!(View.CurrentCell is DataGridViewCheckBoxCell) || !View.IsCurrentCellDirty || checkboxChanging) return;
-            var cell = editCell ?? ModelCell(View.CurrentCell.RowIndex, View.CurrentCell.ColumnIndex);
+            if (checkboxChanging || !(View.CurrentCell is DataGridViewCheckBoxCell cb)) return;
+            var ec = (IDataGridViewEditingCell)cb;
+            if (!ec.EditingCellValueChanged && !View.IsCurrentCellDirty) return;
+            var cell = editCell ?? ModelCell(cb.RowIndex, cb.ColumnIndex);
             if (cell == null) return;
             checkboxChanging = true;
             try
             {
                 RaiseCellChange(new CellEventArgs(cell));
-                if (View.IsCurrentCellDirty) View.CommitEdit(DataGridViewDataErrorContexts.Commit);
+                if (ec.EditingCellValueChanged || View.IsCurrentCellDirty)
+                {
+                    object v = ec.GetEditingCellFormattedValue(DataGridViewDataErrorContexts.Commit);
+                    if (v is bool b && CanEdit(cell)) { SetCellValue(cell, b, true); checkboxApplied = cell; }
+                    ec.EditingCellValueChanged = false;
+                    View.NotifyCurrentCellDirty(false);
+                    if (View.IsCurrentCellInEditMode) View.EndEdit();
+                }
             }
             finally { checkboxChanging = false; }
         }
 
         private void View_CellValidating(object sender, DataGridViewCellValidatingEventArgs e)
         {
-            if (editCell == null || !View.IsCurrentCellInEditMode || !View.IsCurrentCellDirty || View.CurrentCell is DataGridViewCheckBoxCell) return;
-            var cell = editCell;
-            object raw = e.FormattedValue;
+            if (editCell == null || !View.IsCurrentCellInEditMode || View.CurrentCell is DataGridViewCheckBoxCell) return;
+            if (editConvertedValid || editRejected) return;
+            if (!CheckEditorValue(editCell, e.FormattedValue, true)) e.Cancel = true;
+        }
+
+        // Runs the grid's checks on an edited value once: BeforeCellUpdate, then the conversion to the
+        // column's type (CellDataError and Error when it fails). Returns False to stay in edit mode.
+        private bool CheckEditorValue(UltraGridCell cell, object raw, bool canStay)
+        {
             string text = Convert.ToString(raw);
-            if (text == editStartText) { editRejected = true; return; }
+            if (text == editStartText) { editRejected = true; return true; }
             var be = new BeforeCellUpdateEventArgs(cell, raw);
             RaiseBeforeCellUpdate(be);
-            if (be.Cancel) { editRejected = true; View.CancelEdit(); return; }
-            if (!TryConvert(cell, raw, out object v, out string err) || !ValueAllowed(cell, v, text, ref err))
+            if (be.Cancel) { editRejected = true; if (canStay) View.CancelEdit(); return true; }
+            string err = null;
+            if (!TryConvert(cell, raw, out object v, out err) || !ValueAllowed(cell, v, text, ref err))
             {
-                var de = new CellDataErrorEventArgs(false);
+                var de = new CellDataErrorEventArgs(!canStay);
                 RaiseCellDataError(de);
                 if (de.RaiseErrorEvent) FireDataError(cell, raw, "Unable to update the data value: " + err, null);
-                if (de.StayInEditMode) { e.Cancel = true; return; }
+                if (de.StayInEditMode && canStay) return false;
                 editRejected = true;
-                if (de.RestoreOriginalValue) View.CancelEdit();
-                return;
+                if (de.RestoreOriginalValue && canStay) View.CancelEdit();
+                InvalidateRow(cell.row);
+                return true;
             }
             editRejected = false;
             editConverted = v; editConvertedValid = true;
+            return true;
         }
 
         private static bool ValueAllowed(UltraGridCell cell, object value, string text, ref string err)
@@ -699,6 +726,7 @@ namespace Infragistics.Win.UltraWinGrid
         private void View_CellEndEdit(object sender, DataGridViewCellEventArgs e)
         {
             editCell = null;
+            BeginInvoke((MethodInvoker)(() => checkboxApplied = null));
             editRejected = false; editConvertedValid = false;
             RaiseAfterExitEditMode();
             if (displayDirty) BeginInvoke((MethodInvoker)EnsureDisplay);

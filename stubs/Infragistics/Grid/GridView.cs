@@ -147,16 +147,17 @@ namespace Infragistics.Win.UltraWinGrid
             base.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle);
             var view = DataGridView as GridView;
             var m = view?.Owner.ModelCell(rowIndex, ColumnIndex);
+            string text = m != null ? view.Owner.FormatValue(m, UltraGridBase.ReadCellValue(m)) : Convert.ToString(initialFormattedValue);
             if (DataGridView.EditingControl is GridComboEditingControl combo)
             {
-                combo.Fill(m, Convert.ToString(initialFormattedValue));
+                combo.Fill(m, text);
             }
             else if (DataGridView.EditingControl is TextBox tb && m != null)
             {
                 int max = m.Column.MaxLength;
                 tb.MaxLength = max > 0 ? max : 32767;
                 tb.CharacterCasing = m.Column.CharacterCasing;
-                tb.Text = Convert.ToString(initialFormattedValue);
+                tb.Text = text;
             }
         }
 

@@ -166,7 +166,7 @@ namespace Infragistics.Win.UltraWinToolbars
         internal override void Changed(bool structural)
         {
             UltraToolbarsManager m = Tool.Manager;
-            if (m == null) return;
+            if (m == null || Tool.IsRootTool) return;   // a root tool is a definition; its instances show
             if (structural) m.OnToolsChanged(Tool.OwnerCollection as ToolsCollection);
             else m.OnInstancePropsChanged(Tool);
         }
@@ -234,11 +234,8 @@ namespace Infragistics.Win.UltraWinToolbars
             copy.OwnerCollection = null;
             copy.instanceProps = null;
             if (instanceProps != null) instanceProps.CopyValuesTo(copy.InstanceProps);
-            copy.ShareDefinitionWith(this);
             return copy;
         }
-
-        internal virtual void ShareDefinitionWith(ToolBase original) { }
 
         // What the tool shows on a toolbar or in a menu.
         internal virtual ToolStripItem CreateItem(bool inMenu, UltraToolbarsManager manager) =>
@@ -350,13 +347,6 @@ namespace Infragistics.Win.UltraWinToolbars
 
         // The tools of the popup: those of the root tool of the key, so every instance shows the same menu.
         public ToolsCollection Tools => RootTool is PopupToolBase r && r != this ? r.tools : tools;
-
-        internal override ToolBase CreateInstance()
-        {
-            var copy = (PopupToolBase)base.CreateInstance();
-            // A copy shares the definition's list until it is linked to its root tool.
-            return copy;
-        }
 
         internal override ToolStripItem CreateItem(bool inMenu, UltraToolbarsManager manager) =>
             inMenu ? (ToolStripItem)new ToolStripMenuItem() : new ToolStripDropDownButton();
@@ -958,6 +948,7 @@ namespace Infragistics.Win.UltraWinToolbars
             get => container;
             set
             {
+                if (container is Form old) old.KeyDown -= ContainerKeyDown;
                 container = value;
                 if (container != null && !filterAdded)
                 {
@@ -965,6 +956,8 @@ namespace Infragistics.Win.UltraWinToolbars
                     filterAdded = true;
                     lock (Live) Live.Add(this);
                 }
+                // Where a key reaches the form (its KeyPreview is on) without passing the message filter.
+                if (container is Form form) form.KeyDown += ContainerKeyDown;
                 Rebuild();
             }
         }
@@ -1250,6 +1243,12 @@ namespace Infragistics.Win.UltraWinToolbars
             return false;
         }
 
+        private void ContainerKeyDown(object sender, KeyEventArgs e)
+        {
+            if (e.Handled || !built || !visible) return;
+            if (ProcessShortcut(e.KeyData)) { e.Handled = true; e.SuppressKeyPress = true; }
+        }
+
         // Clicks the tool whose shortcut the keys are, if it is visible and enabled.
         public bool ProcessShortcut(Keys keys)
         {
@@ -1266,6 +1265,7 @@ namespace Infragistics.Win.UltraWinToolbars
             if (disposing)
             {
                 if (filterAdded) { Application.RemoveMessageFilter(this); filterAdded = false; }
+                if (container is Form form) form.KeyDown -= ContainerKeyDown;
                 lock (Live) Live.Remove(this);
                 foreach (UltraToolbar tb in Toolbars) { tb.Strip?.Dispose(); tb.Strip = null; }
             }
