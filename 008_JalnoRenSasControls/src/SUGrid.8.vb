@@ -129,10 +129,10 @@ Partial Public Class SuGrid
                 Exit Sub
             End If
 
-            If ActiveCell.StyleResolved = ColumnStyle.CheckBox AndAlso
+            If ActiveCell.StyleResolved = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox AndAlso
                ActiveCell.Activation = Activation.AllowEdit AndAlso
                e.NewSelections.Cells.Count > 1 AndAlso
-               e.NewSelections.Cells(e.NewSelections.Cells.Count - 1).StyleResolved = ColumnStyle.CheckBox AndAlso
+               e.NewSelections.Cells(e.NewSelections.Cells.Count - 1).StyleResolved = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox AndAlso
                e.NewSelections.Cells(0).Column.CellActivation = Activation.AllowEdit Then
 
                 Dim bolCheck As Boolean
@@ -202,7 +202,7 @@ Partial Public Class SuGrid
                     e.Cell.Row.Tag = ValidationCodes.Changed
                     ' Checkbox clicks are committed at once, so validation runs on each click
                     ' rather than when the cell is left.
-                    If e.Cell.StyleResolved = ColumnStyle.CheckBox Then
+                    If e.Cell.StyleResolved = Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox Then
                         Me.PerformAction(UltraGridAction.ExitEditMode, False, False)
                         AfterExitEditModeValidation(e.Cell)
                     End If
@@ -722,7 +722,7 @@ Partial Public Class SuGrid
                         ' The Selected column is added when the first row is initialized.
                         ' After that, each null Selected cell is set to 0 and committed with
                         ' Update.
-                        ColumnAdd([SpecialColumnKeys].[Selected].ToString, "Selected", False, ColumnStyle.CheckBox, GetType(Boolean), True, 0)
+                        ColumnAdd([SpecialColumnKeys].[Selected].ToString, "Selected", False, Infragistics.Win.UltraWinGrid.ColumnStyle.CheckBox, GetType(Boolean), True, 0)
                     End If
                     If e.Row.Cells([SpecialColumnKeys].[Selected].ToString).Value Is DBNull.Value Then
                         e.Row.Cells([SpecialColumnKeys].[Selected].ToString).Value = 0

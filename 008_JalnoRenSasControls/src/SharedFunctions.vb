@@ -21,7 +21,7 @@ Imports JalnoRen.SasGlobal
                 .BorderStyleCell = BorderStyleValue
                 .RowSelectorStyle = Infragistics.Win.HeaderStyle.WindowsXPCommand
                 If ShowHeaders Then
-                    grid.DisplayLayout.CaptionVisible = True
+                    grid.DisplayLayout.CaptionVisible = DefaultableBoolean.True
 
                     If grid.DisplayLayout.Caption = "" Then
                         grid.DisplayLayout.Caption = "  "
@@ -54,7 +54,7 @@ Imports JalnoRen.SasGlobal
                     grid.DisplayLayout.Bands(0).Header.VisiblePosition = 0
 
                 Else
-                    grid.DisplayLayout.CaptionVisible = False
+                    grid.DisplayLayout.CaptionVisible = DefaultableBoolean.False
                     grid.DisplayLayout.CaptionAppearance.BackColor = grid.BackColor
                     grid.DisplayLayout.CaptionAppearance.BorderColor = grid.BackColor
 
@@ -359,10 +359,17 @@ Imports JalnoRen.SasGlobal
 
     End Function
 
+    ''' <summary>
+    ''' The control as its ISasControls interface, or Nothing when it has none.
+    ''' </summary>
+    Public Shared Function ISasControlsInterface(ByVal Control As Object) As ISasControls
+        Return TryCast(Control, ISasControls)
+    End Function
+
     Public Overloads Shared Sub LogSystemException(ByVal ex As System.Exception, ByVal ErrorSubroutine As String, ByVal AdditionalNotes As String)
         NortaNix.ExceptionHandling.LogException(ex, ErrorSubroutine, AdditionalNotes)
     End Sub
-    Public Overloads Shared Sub LogSystemException(ByVal Control As ISasControls, ByVal ex As System.Exception, ByVal ErrorSubroutine As String, ByVal AdditionalNotes As String)
+    Public Overloads Shared Sub LogSystemException(ByVal Control As ISasControls, ByVal ex As System.Exception, ByVal ErrorSubroutine As String, Optional ByVal AdditionalNotes As String = "")
         ' Errors raised while the control's form is closing are dropped instead of logged.
         If Control.SasForm IsNot Nothing AndAlso Control.SasForm.FormIsClosing Then Exit Sub
         NortaNix.ExceptionHandling.LogException(ex, ErrorSubroutine, AdditionalNotes)
@@ -516,6 +523,18 @@ Imports JalnoRen.SasGlobal
             LogSystemException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
         Return SearchColumnFilter
+    End Function
+
+    ''' <summary>
+    ''' Adds a filter on ColumnKey; with ClearPreviousFilter the column's earlier filters go first.
+    ''' </summary>
+    Public Shared Function SearchColumnFiltersAdd(ByVal SearchColumnFilter() As NortaNix.ColumnFilter, ByVal ColumnKey As String, _
+            ByVal Comparision As FilterComparisionOperator, ByVal Value As Object, ByVal ClearPreviousFilter As Boolean) As NortaNix.ColumnFilter()
+        Dim lstFilters As New System.Collections.Generic.List(Of NortaNix.ColumnFilter)
+        If SearchColumnFilter IsNot Nothing Then lstFilters.AddRange(SearchColumnFilter)
+        If ClearPreviousFilter Then lstFilters.RemoveAll(Function(f As NortaNix.ColumnFilter) f.ColumnKey = ColumnKey)
+        lstFilters.Add(New NortaNix.ColumnFilter(ColumnKey, Comparision, Value))
+        Return lstFilters.ToArray
     End Function
 
 End Class

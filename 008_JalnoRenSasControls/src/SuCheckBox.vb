@@ -81,7 +81,7 @@ Imports NortaNix
     <Category("Data")> _
     <Description("If the dataset returns multiple tables.")> _
     <DefaultValue(GetType(SU.AdditionalSelectInfo), "_none")> _
-    Public Property AdditionalSelectInfo() As SU.AdditionalSelectInfo Implements ISasControls.AdditionalSelectInfo
+    Public Property AdditionalSelectInfo() As SU.AdditionalSelectInfo
         Get
             Return intAdditionalSelectInfo
         End Get
@@ -92,7 +92,7 @@ Imports NortaNix
     <DefaultValue(False)> _
     <Category("Data")> _
     <Description("Will ignore the datacontrol event AddNew.")> _
-    Public Property IgnoreAddNew() As Boolean Implements ISasControls.IgnoreAddNew
+    Public Property IgnoreAddNew() As Boolean
         Get
             Return bolIgnoreAddNew
         End Get
@@ -103,7 +103,7 @@ Imports NortaNix
     <DefaultValue(True)> _
     <Category("Data")> _
     <Description("Will ignore the datacontrol event DataRowChanged.")> _
-    Public Property IgnoreDataRowChanged() As Boolean Implements ISasControls.IgnoreDataRowChanged
+    Public Property IgnoreDataRowChanged() As Boolean
         Get
             Return bolIgnoreDataRowChanged
         End Get
@@ -114,7 +114,7 @@ Imports NortaNix
     <DefaultValue(False)> _
     <Category("Data")> _
     <Description("Will ignore the datacontrol event Edit.")> _
-    Public Property IgnoreEdit() As Boolean Implements ISasControls.IgnoreEdit
+    Public Property IgnoreEdit() As Boolean
         Get
             Return bolIgnoreEdit
         End Get
@@ -125,7 +125,7 @@ Imports NortaNix
     <DefaultValue(False)> _
     <Category("Data")> _
     <Description("Will ignore the datacontrol event Save.")> _
-    Public Property IgnoreSave() As Boolean Implements ISasControls.IgnoreSave
+    Public Property IgnoreSave() As Boolean
         Get
             Return bolIgnoreSave
         End Get
@@ -142,7 +142,7 @@ Imports NortaNix
             bolIgnoreValidate = Value
         End Set
     End Property
-    Public Function IsInvalid() As Boolean Implements ISasControls.IsInvalid
+    Public Function IsInvalid() As Boolean
         Return SharedFunctions.IsInvalid(Me.ValidCode)
     End Function
     Public Property OwnerName() As String Implements Interfaces.ISasControls.OwnerName
@@ -176,7 +176,7 @@ Imports NortaNix
     <Category("Data")> _
     <Description("Additional information needed to validate.")> _
     <DefaultValue(GetType(Object), Nothing)> _
-    Public Property ValidationInformation() As Object Implements ISasControls.ValidationInformation
+    Public Property ValidationInformation() As Object
         Get
             Return Me.objValidationInformation
         End Get
@@ -188,7 +188,7 @@ Imports NortaNix
     <Category("Data")> _
     <DefaultValue(False)> _
     <Description("Whether the value has been modified")> _
-    Public Property Modified() As Boolean Implements ISasControls.Modified
+    Public Property Modified() As Boolean
         Get
             Return bolModified
         End Get
@@ -213,7 +213,7 @@ Imports NortaNix
     <Description("The value from the previous record displayed in the text box. Used for repeats.")> _
     <Category("Data")> _
     <Browsable(False)> _
-    Public Property PreviousText() As Boolean Implements ISasControls.PreviousText
+    Public Property PreviousText() As Boolean
         Get
             Return bolPreviousChecked
         End Get
@@ -225,7 +225,7 @@ Imports NortaNix
     <Browsable(False)> _
     <Description("Shows if the data has been validated")> _
     <Category("Data")> _
-    Public Property ValidCode() As ValidationCodes Implements ISasControls.ValidCode
+    Public Property ValidCode() As ValidationCodes
         Get
             Return bytValidCode
         End Get
@@ -236,7 +236,7 @@ Imports NortaNix
     <Category("Data")> _
     <Description("Table Name used to populate field.")> _
     <DefaultValue(GetType(SU.Tables), "_none")> _
-    Public Property DataTableName() As SU.Tables Implements ISasControls.DataTableName
+    Public Property DataTableName() As SU.Tables
         Get
             Return intDataTableName
         End Get
@@ -291,7 +291,7 @@ Imports NortaNix
             bolEditable = Value
         End Set
     End Property
-    Public Overloads Property Enabled() As Boolean Implements ISasControls.Enabled
+    Public Overloads Property Enabled() As Boolean
         Get
             Return MyBase.Enabled
         End Get
@@ -513,7 +513,7 @@ Imports NortaNix
             Me.InSystemDataChangeFunctions = False
         End Try
     End Sub
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         ' Resets to unchecked with code 0; DefaultChecked is not applied here.
         Me.NewData(False, 0)
     End Sub
@@ -549,7 +549,7 @@ Imports NortaNix
             InSystemDataChangeFunctions = False
         End Try
     End Sub
-    Public Sub FieldSaveEdit(ByVal bolSave As Boolean, ByVal FieldName As String, ByVal drvSystem As System.Data.DataRowView) Implements ISasControls.FieldSaveEdit
+    Public Sub FieldSaveEdit(ByVal bolSave As Boolean, ByVal FieldName As String, ByVal drvSystem As System.Data.DataRowView)
         Try
             If bolSave Then
                 If drvSystem(FieldName) Is DBNull.Value Then
@@ -746,7 +746,7 @@ Imports NortaNix
     ComponentModel.DefaultValue(""), _
     ComponentModel.Browsable(False), _
     ComponentModel.Category("BehaviorExtended")> _
-    Public Property ValidationMessageWarning() As String Implements ISasControls.ValidationMessageWarning
+    Public Property ValidationMessageWarning() As String
         Get
             Return strValidationMessageWarning
         End Get
@@ -761,7 +761,7 @@ Imports NortaNix
     ComponentModel.DefaultValue(""), _
     ComponentModel.Browsable(False), _
     ComponentModel.Category("BehaviorExtended")> _
-    Public Property ValidationMessageError() As String Implements ISasControls.ValidationMessageError
+    Public Property ValidationMessageError() As String
         Get
             Return strValidationMessageError
         End Get
@@ -771,7 +771,7 @@ Imports NortaNix
         End Set
     End Property
 
-    Public Sub ValidationChange(ByVal ErrorMessage As String, ByVal WarningMessage As String, ByVal ValidationCode As ValidationCodes, ByVal ShowMessage As Boolean) Implements ISasControls.ValidationChange
+    Public Sub ValidationChange(ByVal ErrorMessage As String, ByVal WarningMessage As String, ByVal ValidationCode As ValidationCodes, ByVal ShowMessage As Boolean)
         Try
             Me.ValidCode = ValidationCode
             strValidationMessageError = ErrorMessage
@@ -942,7 +942,7 @@ Imports NortaNix
     <Description("Override help topic if not defaulting to Screen Name plus Label."), _
     DefaultValue(""), _
     Category("Help"), _
-    Browsable(True)> Property OverrideHelpTopic() As String Implements ISasControls.HelpTopic
+    Browsable(True)> Property OverrideHelpTopic() As String
         Get
             Return strHelpTopic
         End Get
@@ -951,4 +951,12 @@ Imports NortaNix
         End Set
     End Property
 #End Region
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

@@ -350,7 +350,7 @@ DefaultValue(True)>
                 End If
                 GetValidationMessageSearch(SearchDataRow, False)
             End If
-            Me(False) = ""
+            ValidationMessageWarning(False) = ""
             ValidationMessageError = ""
             ' A load is not a user edit, so the modified flag is cleared last, after the steps
             ' above have changed the text.
@@ -384,7 +384,7 @@ DefaultValue(True)>
             Else
                 ValidCode = Validation
             End If
-            Me(False) = ""
+            ValidationMessageWarning(False) = ""
             ValidationMessageError = ""
         Catch ex As Exception
             SharedFunctions.LogSystemException(Me, ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
@@ -1098,7 +1098,7 @@ DefaultValue(True)>
         End Try
     End Function
 
-    Public Function ColumnExists(ColumnKey As String, BandIndex As Integer) As Boolean
+    Public Overloads Function ColumnExists(ColumnKey As String, BandIndex As Integer) As Boolean
         ' The band count is checked before indexing, so a missing band returns False instead of
         ' throwing.
         If ColumnKey = "" Or txtEntry.DisplayLayout.Bands.Count <= BandIndex Then Return False

@@ -32,7 +32,7 @@ Partial Public Class SuControlParent
     Dim bolDecimalTime As Boolean = False
     Dim bolDoDefault As Boolean = True
     Dim bolEditable As Boolean = True
-    Dim bolModified As Boolean = False
+    Protected bolModified As Boolean = False
     Dim bolModifiedAlready As Boolean = False
     Dim bolHidden As Boolean = False
     Dim bolIDColumn As Boolean = False
@@ -62,16 +62,15 @@ Partial Public Class SuControlParent
     Dim bolTextBoxValidatedEventRaised As Boolean = False
     Dim bolUpdateReferences As Boolean = True
     Dim bolValidationRequiresAdditional As Boolean = False
-
-    Public Processing As Boolean = False
+    Dim bolTextChangedRunning As Boolean = False
 
     'added so don't need be empty to fill defaults
     Dim bytDecimals As Byte = 2
     Dim bytDisplayDecimals As Byte = 2
 
-    Dim bytEditType As EditTypes = EditTypes.AnyType
+    Protected bytEditType As EditTypes = EditTypes.AnyType
     Dim bytValidCode As ValidationCodes = ValidationCodes.Unknown
-    Dim bytLabelPosition As LabelPositions = LabelPositions.Left
+    Protected bytLabelPosition As LabelPositions = LabelPositions.Left
     Dim bytSearchImage As SearchImages = SearchImages.MagnifyingGlass
     Dim bytTimeCardTimeDisplay As TimeCardTimeDisplays = TimeCardTimeDisplays.Regular
 
@@ -105,7 +104,7 @@ Partial Public Class SuControlParent
     ''' <summary>
     ''' Each of these arrays has five slots, indices 0 to 4.
     ''' </summary>
-    Dim locLabel(4) As Point   'for Control Bar Initialization
+    Protected locLabel(4) As Point   'for Control Bar Initialization
     Dim locText(4) As Point    'for Control Bar Initialization
     Dim sizMe(4) As Size       'for Control Bar Initialization
 
@@ -114,7 +113,7 @@ Partial Public Class SuControlParent
     ''' unset key or default reads as a database null.
     ''' </summary>
     Dim objPrimaryKey As Object = DBNull.Value
-    Dim objDefaultValue As Object = DBNull.Value
+    Protected objDefaultValue As Object = DBNull.Value
     Dim strBeforeEdit As String = ""
     Dim strBeforeEdit2 As String = ""
     Dim strDataGroup As String = "" '<added 10/06 to select specific sets of tables
@@ -129,7 +128,7 @@ Partial Public Class SuControlParent
     Dim strToolTipOverride As String = ""
     Dim strValidationMessageError As String = ""
     Dim strValidationMessageWarning As String = ""
-    Dim strValidationMessageReference As String = ""
+    Protected strValidationMessageReference As String = ""
 
     Dim strAmTo As String = "11:59"
     Dim strAmFrom As String = "07:00"
@@ -141,7 +140,6 @@ Partial Public Class SuControlParent
     ''' This starts as a plain Control, so every TypeOf NumericUpDown test fails until a real editor
     ''' is assigned. Until then the numeric properties read and write the local fields.
     ''' </summary>
-    Friend cEntryBox As New Control
     Private WithEvents cEntryBox2 As New Control
     Private WithEvents cmdSearch As New Button
     Private WithEvents calSuEntry As MonthCalendar 'control used to select a date to put in cEntryBox
@@ -448,7 +446,7 @@ Public Property AllowDuplidateIDs() As Boolean
         End Set
     End Property
 
-    Public Overridable Property Editable() As Boolean
+    Public Overridable Property Editable() As Boolean Implements ISasControls.Editable
         Get
             Return bolEditable
         End Get
@@ -540,7 +538,7 @@ Public Property AllowDuplidateIDs() As Boolean
          Browsable(False), _
          DefaultValue(0), _
          Description("Field Sequence for Composite Key processing. Zero is first.")> _
-    Public Overridable Property FieldSequence() As Short
+    Public Overridable Property FieldSequence() As Short Implements ISasControls.FieldSequence
         Get
             Return intFieldSequence
         End Get
@@ -659,7 +657,7 @@ Public Property AllowDuplidateIDs() As Boolean
     ' ++++++++++++++++++++++++++++++++++++++++++++
     ' one time (but repeated as necessary) processing on unvalidated controls
 
-    Property QuickTab() As Boolean
+    Property QuickTab() As Boolean Implements ISasControls.QuickTab
         Get
             Return bolQuickTab
         End Get
@@ -672,7 +670,7 @@ Public Property AllowDuplidateIDs() As Boolean
         End Set
     End Property
 
-    Property Repeat() As Boolean
+    Property Repeat() As Boolean Implements ISasControls.Repeat
         Get
             Return bolRepeat
         End Get
@@ -681,7 +679,7 @@ Public Property AllowDuplidateIDs() As Boolean
         End Set
     End Property
 
-    Property Required() As Boolean
+    Property Required() As Boolean Implements ISasControls.Required
         Get
             Return bolRequired
         End Get
@@ -689,6 +687,11 @@ Public Property AllowDuplidateIDs() As Boolean
             bolRequired = Value
         End Set
     End Property
+
+    ' Set by the business layer's SetControlProperties for the lookups it describes.
+    <Browsable(False)> Public Property SystemTable As Boolean
+    <Browsable(False)> Public Property IncludeGroup As Boolean
+    <Browsable(False)> Public Property IsSate As Boolean
 #End Region
 
     <Category("Data"), _

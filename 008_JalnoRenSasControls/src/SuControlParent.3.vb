@@ -41,13 +41,13 @@ Implements ICloneable
 
             ' If neither the text nor DefaultText is a date, the calendar keeps whatever selection
             ' it last had, possibly from another control.
-            If IsDate(TextBoxText) Then
+            If Information.IsDate(TextBoxText) Then
                 calSuEntry.SelectionStart = CDate(TextBoxText)
                 ' Start and end are set equal so a single day is selected, not a range.
                 calSuEntry.SelectionEnd = calSuEntry.SelectionStart
             Else
                 'fall back to the default text
-                If IsDate(DefaultText) Then
+                If Information.IsDate(DefaultText) Then
                     calSuEntry.SelectionStart = CDate(DefaultText)
                     calSuEntry.SelectionEnd = calSuEntry.SelectionStart
                 End If
@@ -190,7 +190,7 @@ Implements ICloneable
 #End Region
 
 #Region " Data Control Events "
-    Private Sub dcSuDataControl_AddNew(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.AddNew
+    Private Sub dcSuDataControl_AddNew(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.AddNew
         Try
             If IgnoreAddNew Then Exit Sub
             ' AddNew only resets controls in the same data group; ID columns get no exception
@@ -203,7 +203,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_DataRowChanged(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.DataRowChanged
+    Private Sub dcSuDataControl_DataRowChanged(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.DataRowChanged
         Try
             If IgnoreDataRowChanged Then Exit Sub
             ' ID columns react to row changes from every data group; other controls only react to
@@ -227,7 +227,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_DataViewRefresh(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.DataViewRefresh
+    Private Sub dcSuDataControl_DataViewRefresh(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.DataViewRefresh
         Try
             ' The view is copied into a new DataView over the same table, filter, sort and row
             ' state. Changing this control's filter or sort then leaves the data control's shared
@@ -248,7 +248,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_DeleteDone(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.UpdateEventArgs) Handles dcSuDataControl.DeleteDone
+    Private Sub dcSuDataControl_DeleteDone(ByVal Sender As System.Object, ByVal e As UpdateEventArgs) Handles dcSuDataControl.DeleteDone
         Try
             ' ID columns in the active group refresh the search view after a delete only when no
             ' search view is loaded.
@@ -262,7 +262,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_Edit(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.Edit
+    Private Sub dcSuDataControl_Edit(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.Edit
         Try
             ' IgnoreEdit is tested before the closing check, so an ignored edit exits even during
             ' form close.
@@ -362,7 +362,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_Save(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.Save
+    Private Sub dcSuDataControl_Save(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.Save
         Try
             Dim dr As DataRow
 
@@ -407,7 +407,7 @@ Implements ICloneable
     '''  monkeying around with lots of interface functions.
     ''' </summary>
     ''' <remarks></remarks>
-    Public Overridable Sub DataSave(ByVal dr As DataRow)
+    Public Overridable Sub DataSave(ByVal dr As DataRow) Implements ISasControls.DataSave
         Try
             ' Holds 0 or -1 (VB's False and True) so it can be combined with the Boolean tests in
             ' the And expression that follows.
@@ -478,7 +478,7 @@ Implements ICloneable
                     'do not save this field
                 Case EditTypes.DateTimeType, EditTypes.DateType, EditTypes.FiscalType
                     'Save date
-                    If IsDate(TextBoxText) Then
+                    If Information.IsDate(TextBoxText) Then
                         ' Any text that IsDate rejects is stored as DBNull whatever AllowNulls
                         ' says. The conversion follows the current culture, so "03/04/2020" is
                         ' read day-first or month-first depending on the machine.
@@ -539,7 +539,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_SaveDone(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.UpdateEventArgs) Handles dcSuDataControl.SaveDone
+    Private Sub dcSuDataControl_SaveDone(ByVal Sender As System.Object, ByVal e As UpdateEventArgs) Handles dcSuDataControl.SaveDone
         Try
             If IDColumn And _
                dcSuDataControl.DataGroup = DataGroup And _
@@ -555,7 +555,7 @@ Implements ICloneable
         End Try
     End Sub
 
-    Private Sub dcSuDataControl_Validate(ByVal Sender As System.Object, ByVal e As JalnoRen.Interfaces.DataEventArgs) Handles dcSuDataControl.Validate
+    Private Sub dcSuDataControl_Validate(ByVal Sender As System.Object, ByVal e As DataEventArgs) Handles dcSuDataControl.Validate
         Try
             If IgnoreValidate Then Exit Sub
             If e.DataGroup <> strDataGroup Then Exit Sub
@@ -710,7 +710,7 @@ Implements ICloneable
      System.ComponentModel.DefaultValue(""), _
      System.ComponentModel.Browsable(False), _
      System.ComponentModel.Description("The value from the textbox before the user starts to key")> _
-    Public Overridable Property BeforeEdit() As String Implements ISasControls.BeforeEdit
+    Public Overridable Property BeforeEdit() As String
         Get
             BeforeEdit = strBeforeEdit
         End Get
@@ -758,7 +758,7 @@ Implements ICloneable
         End Set
     End Property
 
-    Public Overridable Property DataFieldName() As SU.Fields
+    Public Overridable Property DataFieldName() As SU.Fields Implements ISasControls.DataFieldName
         Get
             Return intDataFieldName
         End Get

@@ -5,7 +5,6 @@ Option Explicit On
 Imports System.ComponentModel
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.Interfaces
-Imports JalnoRen.Interfaces.ISasControls
 Imports NortaNix.SU
 
 Imports System.Windows.Forms
@@ -26,7 +25,7 @@ Partial Public Class SuControlParent
 
 #Region " Data Control Member Properties "
     <Category("Data"), DefaultValue(""), Browsable(False), Description("The starting value of the text box when it is reset. Used for canceling changes")> _
-Public Overridable Property OriginalText() As String Implements ISasControls.OriginalText
+Public Overridable Property OriginalText() As String
         Get
             Return strOriginalText
         End Get
@@ -51,7 +50,7 @@ Public Overridable Property OriginalText() As String Implements ISasControls.Ori
 
 
     <Category("Data"), Description("Used for updates. For lookup fields."), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), Browsable(False)> _
-Public Overridable Property PrimaryKeyValue() As Object Implements ISasControls.PrimaryKeyValue
+Public Overridable Property PrimaryKeyValue() As Object
         Get
             Return objPrimaryKey
         End Get
@@ -93,7 +92,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     End Property
 
     <Category("Data"), Description("Set this if the data validation process cannot be performed by the generic validation routine."), Browsable(True), DefaultValue(False)> _
-    Public Property RequiresAdditionalValidation() As Boolean Implements ISasControls.RequiresAdditionalValidation
+    Public Property RequiresAdditionalValidation() As Boolean
         Get
             Return bolValidationRequiresAdditional
         End Get
@@ -106,7 +105,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     ''' Slot 0 is always written, even with a zero field, unlike slots 1 and 2 in the longer
     ''' overloads. TextFieldName is set before RefFieldName.
     ''' </summary>
-    Public Sub SetSelectInformation(ByVal KeyFieldName As Fields, ByVal RefFieldName As Fields, ByVal TextFieldName As Fields) Implements ISasControls.SetSelectInformation
+    Public Sub SetSelectInformation(ByVal KeyFieldName As Fields, ByVal RefFieldName As Fields, ByVal TextFieldName As Fields)
         Try
             Me.KeyFieldName = KeyFieldName
             Me.TextFieldName = TextFieldName
@@ -142,7 +141,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
         End Try
     End Sub
 
-    Public Overridable Property TextFieldName() As Fields
+    Public Overridable Property TextFieldName() As Fields Implements ISasControls.TextFieldName
         Get
             TextFieldName = intTextFieldName
         End Get
@@ -171,7 +170,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     End Property
 
     <Description("Shows if the data has been validated"), DefaultValue(GetType(ValidationCodes), "Unknown"), Category("Data"), Browsable(False)> _
-     Public Overridable Property ValidCode() As ValidationCodes Implements ISasControls.ValidCode
+     Public Overridable Property ValidCode() As ValidationCodes
         Get
             Return bytValidCode
         End Get
@@ -180,7 +179,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
         End Set
     End Property
 
-    Public Function IsValid() As Boolean Implements ISasControls.IsValid
+    Public Function IsValid() As Boolean
         Return SharedFunctions.IsValid(ValidCode)
     End Function
 
@@ -234,7 +233,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     End Property
 
     <Description("The text contained in the text control."), DefaultValue(""), Category("TextBox")> _
-    Public Overridable Property TextBoxText() As String
+    Public Overridable Property TextBoxText() As String Implements ISasControls.TextBoxText
         Get
             ' Both guards make the getter return "" rather than Nothing. TextBoxValue and
             ' TextBoxIntegerOrNullValue rely on that to call Replace.
@@ -252,7 +251,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     End Property
 
     <Description("Decimal value of text box."), Category("Data"), BrowsableAttribute(False)> _
-Public Overridable ReadOnly Property TextBoxValue() As Decimal Implements ISasControls.TextBoxValue
+Public Overridable ReadOnly Property TextBoxValue() As Decimal
         Get
             Dim strValue As String = TextBoxText
             ' Commas are stripped as grouping separators before the check, so "1,234.50" becomes
@@ -269,7 +268,7 @@ Public Overridable ReadOnly Property TextBoxValue() As Decimal Implements ISasCo
     ''' blank, is not a date, fails to convert, or there is no entry box. In the last case the code
     ''' leaves the Try without a Return and gets the same default.
     ''' </summary>
-    Public Overridable Function DateValue() As Date Implements ISasControls.DateValue
+    Public Overridable Function DateValue() As Date
         Try
             If Not cEntryBox Is Nothing Then
                 If cEntryBox.Text = "" OrElse Not EVDEREL.EVDERELDates.IsDate(cEntryBox.Text) Then
@@ -284,7 +283,7 @@ Public Overridable ReadOnly Property TextBoxValue() As Decimal Implements ISasCo
     End Function
 
     <Description("Integer value of text box. Will return Null for blank or invalid integer"), Category("Data"), Browsable(False)> _
-    Public Overridable ReadOnly Property TextBoxIntegerOrNullValue() As Object Implements ISasControls.TextBoxIntegerOrNullValue
+    Public Overridable ReadOnly Property TextBoxIntegerOrNullValue() As Object
         Get
             Dim strValue As String = TextBoxText
             ' Blank text yields DBNull.Value, not 0, unlike TextBoxValue.
@@ -338,7 +337,7 @@ Public Overridable Property TextTabStop() As Boolean
         End Set
     End Property
 
-    Public Overridable Function ColumnExists(ByVal ColumnKey As String) As Boolean Implements ISasControls.ColumnExists
+    Public Overridable Function ColumnExists(ByVal ColumnKey As String) As Boolean
         If ColumnKey = "" Then Return False
         Try
             If TypeOf (cEntryBox) Is UltraCombo Then
@@ -352,7 +351,7 @@ Public Overridable Property TextTabStop() As Boolean
             Return False
         End Try
     End Function
-    Public Function ColumnHide(ByVal ColumnKey As String, ByVal Hide As Boolean) As Boolean Implements ISasControls.ColumnHide
+    Public Function ColumnHide(ByVal ColumnKey As String, ByVal Hide As Boolean) As Boolean
         ' The column helpers check ColumnExists first, so they return False for a missing key or
         ' for an entry box that is not an UltraCombo. Their own exceptions return False without
         ' logging.
@@ -368,7 +367,7 @@ Public Overridable Property TextTabStop() As Boolean
         End Try
     End Function
 
-    Public Sub ColumnHideExcluding(ByVal ColumnKey As String, ByVal Hide As Boolean, ByVal BandIndex As Integer) Implements ISasControls.ColumnHideExcluding
+    Public Sub ColumnHideExcluding(ByVal ColumnKey As String, ByVal Hide As Boolean, ByVal BandIndex As Integer)
         Dim SendingColumn As Infragistics.Win.UltraWinGrid.UltraGridColumn
         Try
             ' This throws if the entry box is not an UltraCombo or BandIndex is out of range, and
@@ -387,7 +386,7 @@ Public Overridable Property TextTabStop() As Boolean
         End Try
     End Sub
 
-    Public Function ColumnHeader(ByVal ColumnKey As String, ByVal ColumnHeading As String) As Boolean Implements ISasControls.ColumnHeader
+    Public Function ColumnHeader(ByVal ColumnKey As String, ByVal ColumnHeading As String) As Boolean
         If Not ColumnExists(ColumnKey) Then Return False
         Try
             If TypeOf (cEntryBox) Is UltraCombo Then
@@ -400,7 +399,7 @@ Public Overridable Property TextTabStop() As Boolean
         End Try
     End Function
 
-    Public Function ColumnMinimumWidth(ByVal ColumnKey As String, ByVal MinWidth As Integer) As Boolean Implements ISasControls.ColumnMinimumWidth
+    Public Function ColumnMinimumWidth(ByVal ColumnKey As String, ByVal MinWidth As Integer) As Boolean
         If Not ColumnExists(ColumnKey) Then Return False
         Try
             If TypeOf (cEntryBox) Is UltraCombo Then
@@ -434,7 +433,7 @@ Public Overridable Property ValueMember() As String
     End Property
 
     <Description("Indicates if all characters should be left alone or converted to uppercase or lowercase in the TextBox."), DefaultValue(GetType(System.Windows.Forms.CharacterCasing), "Normal"), Category("TextBox")> _
-           Public Overridable Property CharacterCasing() As System.Windows.Forms.CharacterCasing Implements ISasControls.CharacterCasing
+           Public Overridable Property CharacterCasing() As System.Windows.Forms.CharacterCasing
         Get
         End Get
         Set(ByVal Value As System.Windows.Forms.CharacterCasing)
@@ -442,7 +441,7 @@ Public Overridable Property ValueMember() As String
     End Property
 
     <Description("Specifies the minimum number of characters that are valid for the the TextBox."), DefaultValue(0), Category("TextBox")> _
-Public Overridable Property MinLength() As Integer Implements ISasControls.MinLength
+Public Overridable Property MinLength() As Integer
         Get
             MinLength = intMinimumTextLength
         End Get
@@ -452,7 +451,7 @@ Public Overridable Property MinLength() As Integer Implements ISasControls.MinLe
     End Property
 
     <Description("Specifies the maximum number of characters that can be entered into the TextBox."), DefaultValue(conDefTextMax), Category("TextBox")> _
- Public Overridable Property MaxLength() As Integer Implements ISasControls.MaxLength
+ Public Overridable Property MaxLength() As Integer
         Get
             ' This always reports conDefTextMax, and any value set is discarded unless a derived
             ' class overrides the property.
@@ -464,7 +463,7 @@ Public Overridable Property MinLength() As Integer Implements ISasControls.MinLe
     End Property
 
     <Description("If true, the user can't type into this box."), DefaultValue(False), Browsable(True), Category("TextBox")> _
-Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls.TextBoxReadOnly
+Public Overridable Property TextBoxReadOnly() As Boolean
         Get
             Return False
         End Get
@@ -483,7 +482,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
     End Property
 
     <Description("Indicates whether the TextBox is enabled."), DefaultValue(False), Browsable(False), Category("TextBox")> _
-    Public Overridable Property TextBoxModified() As Boolean Implements ISasControls.TextBoxModified
+    Public Overridable Property TextBoxModified() As Boolean
         Get
             ' A TextBox keeps its own Modified flag, so bolModified is used only for other entry
             ' box types. Reads and writes must go through this property to reach the right flag.
@@ -543,7 +542,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
     End Property
 
     <Description("The border style for the TextBox."), DefaultValue(GetType(BorderStyle), "Fixed3D"), Category("TextBox")> _
-          Public Overridable Property TextBorderStyle() As System.Windows.Forms.BorderStyle Implements ISasControls.TextBorderStyle
+          Public Overridable Property TextBorderStyle() As System.Windows.Forms.BorderStyle
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).BorderStyle
@@ -559,7 +558,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
         End Set
     End Property
 
-    <Description("Scroll Bars for the TextBox."), DefaultValue(GetType(ScrollBars), "None"), Category("TextBox")> _
+    <Description("Scroll Bars for the TextBox."), DefaultValue(GetType(System.Windows.Forms.ScrollBars), "None"), Category("TextBox")> _
     Public Property TextScrollBars() As System.Windows.Forms.ScrollBars
         Get
             If TypeOf (cEntryBox) Is TextBox Then
@@ -576,7 +575,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
     End Property
 
     <Description("Indicates how the text should be aligned in the TextBox."), DefaultValue(GetType(HorizontalAlignment), "Left"), Category("TextBox")> _
-           Public Overridable Property TextTextAlign() As System.Windows.Forms.HorizontalAlignment Implements ISasControls.TextTextAlign
+           Public Overridable Property TextTextAlign() As System.Windows.Forms.HorizontalAlignment
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).TextAlign
@@ -610,7 +609,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
     End Property
 
     <Description("Indicates if tab characters are accepted as input for multi-line TextBox."), DefaultValue(False), Category("TextBox")> _
-    Public Overridable Property AcceptsTab() As Boolean Implements ISasControls.AcceptsTab
+    Public Overridable Property AcceptsTab() As Boolean
         Get
             Return False
         End Get
@@ -619,7 +618,7 @@ Public Overridable Property TextBoxReadOnly() As Boolean Implements ISasControls
     End Property
 
     <Description("Indicates that the selection should be hidden when the TextBox loses focus."), DefaultValue(True), Category("TextBox")> _
-Public Overridable Property HideSelection() As Boolean Implements ISasControls.HideSelection
+Public Overridable Property HideSelection() As Boolean
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).HideSelection
@@ -636,7 +635,7 @@ Public Overridable Property HideSelection() As Boolean Implements ISasControls.H
     End Property
 
     <Description("Determines whether the text in the TextBox can be split into more than on line."), DefaultValue(False), Category("TextBox")> _
-    Public Property MultiLine() As Boolean Implements ISasControls.MultiLine
+    Public Property MultiLine() As Boolean
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).Multiline
@@ -652,7 +651,7 @@ Public Overridable Property HideSelection() As Boolean Implements ISasControls.H
     End Property
 
     <Description("Indicates the character to display for password input in single line TextBox."), DefaultValue(GetType(Char), vbNullChar), Category("TextBox")> _
-    Public Property PasswordChar() As Char Implements ISasControls.PasswordChar
+    Public Property PasswordChar() As Char
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).PasswordChar
@@ -668,7 +667,7 @@ Public Overridable Property HideSelection() As Boolean Implements ISasControls.H
     End Property
 
     <Description("Indicates if lines are automatically word-wrapped for multiline TextBox."), DefaultValue(True), Category("TextBox")> _
-    Public Overridable Property WordWrap() As Boolean Implements ISasControls.WordWrap
+    Public Overridable Property WordWrap() As Boolean
         Get
             If TypeOf (cEntryBox) Is TextBox Then
                 Return CType(cEntryBox, TextBox).WordWrap

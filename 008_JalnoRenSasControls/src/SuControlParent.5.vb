@@ -3,7 +3,6 @@ Imports Infragistics.Win.UltraWinGrid
 Imports NortaNix
 Imports JalnoRen.SasControls.SharedFunctions
 Imports JalnoRen.EvderelControls
-Imports NortaNix = NortaNix.Functions
 
 Partial Public Class SuControlParent
     Inherits UserControl
@@ -152,7 +151,7 @@ Partial Public Class SuControlParent
         Select Case EditType
             Case EditTypes.DateTimeType, EditTypes.DateType, EditTypes.FiscalType
                 ' increments a date with pageup or pagedown keys
-                If IsDate(TextBoxText) Then
+                If Information.IsDate(TextBoxText) Then
                     Select Case e.KeyCode
                         Case Keys.PageUp
                             IncrementMonth(TextBoxText, -decIncrement)
@@ -490,7 +489,7 @@ Partial Public Class SuControlParent
         Select Case EditType
             ' The second box steps months on key up, for date and fiscal types only.
             Case EditTypes.DateType, EditTypes.FiscalType
-                If IsDate(cEntryBox2.Text) Then
+                If Information.IsDate(cEntryBox2.Text) Then
                     If e.KeyCode = Keys.PageUp Then
                         IncrementMonth(cEntryBox2.Text, -decIncrement)
                     ElseIf e.KeyCode = Keys.PageDown Then
@@ -555,7 +554,7 @@ Partial Public Class SuControlParent
     ''' when anchored on that side and the size stays positive. For example, parent width 400
     ''' and Left 100 give width 298.
     ''' </summary>
-    Public Sub FixPosition()
+    Public Sub FixPosition() Implements ISasControls.FixPosition
         If (Me.Parent.Width - Me.Left - 2) > 0 And (Me.Anchor And AnchorStyles.Right) = AnchorStyles.Right Then
             Me.Width = Me.Parent.Width - Me.Left - 2
         End If
@@ -569,10 +568,14 @@ Partial Public Class SuControlParent
     End Sub
 
     <System.ComponentModel.DefaultValue(GetType(LabelPositions), "Left"), System.ComponentModel.Category("Label"), System.ComponentModel.Description("The position of the label in relation to the textbox.")>
-    Public Overridable ReadOnly Property LabelPosition() As LabelPositions
+    Public Overridable Property LabelPosition() As LabelPositions
         Get
             Return bytLabelPosition
         End Get
+        Set(ByVal value As LabelPositions)
+            bytLabelPosition = value
+            ResizeMe()
+        End Set
     End Property
 
     <System.ComponentModel.Category("Label"), System.ComponentModel.DefaultValue(""), System.ComponentModel.Description("The text contained in the label control.")>

@@ -27,7 +27,7 @@ Partial Public Class SuControlParent
             ResizeMe()
         End Set
     End Property 'LabelLocation
-    Public Overridable Property LabelLocation(ByVal LabelPosition As LabelPositions) As System.Drawing.Point Implements ISasControls.LabelLocation
+    Public Overridable Property LabelLocation(ByVal LabelPosition As LabelPositions) As System.Drawing.Point
         Get
             ' Each label position keeps its own stored location.
             Return locLabel(LabelPosition)
@@ -178,7 +178,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Overridable Function SearchHandled() As Boolean
+    Public Overridable Function SearchHandled() As Boolean Implements ISasControls.SearchHandled
         Dim bolSearchHandled As Boolean = False
         Dim bolFormEnabled As Boolean
 
@@ -663,7 +663,7 @@ Partial Public Class SuControlParent
     '                    These settings will be used when displaying the
     '                    results of the search in the data grid.
     '------------------------------------------------------------------------
-    Public Sub SaveSearchSettings(ByVal ColumnFilters() As ColumnFilter, _
+    Public Sub SaveSearchSettings(ByVal ColumnFilters() As NortaNix.ColumnFilter, _
                             ByVal ColumnSorts() As ColumnSort)
         Try
             ' The arrays are stored by reference, so later changes to the caller's arrays also
@@ -692,12 +692,12 @@ Partial Public Class SuControlParent
     End Property
 
     <Browsable(False), _
-    System.ComponentModel.DefaultValue(GetType(ColumnFilter), Nothing)> _
-     Public Property SearchColumnFilters() As ColumnFilter()
+    System.ComponentModel.DefaultValue(GetType(NortaNix.ColumnFilter), Nothing)> _
+     Public Property SearchColumnFilters() As NortaNix.ColumnFilter()
         Get
             Return grdSearchColumnFilters
         End Get
-        Set(ByVal Value() As ColumnFilter)
+        Set(ByVal Value() As NortaNix.ColumnFilter)
             grdSearchColumnFilters = Value
         End Set
     End Property
@@ -769,8 +769,7 @@ Partial Public Class SuControlParent
         End Set
     End Property
 
-    <save(6, SU.Fields._none) _
-      , Browsable(False), _
+    <Browsable(False), _
      Category("Data"), _
      Description("The Field returned from the search used in the Reference Message."), _
      DisplayName("Reference Field"), _
@@ -934,7 +933,7 @@ Partial Public Class SuControlParent
 
     End Sub
 
-    Public Overridable Property SearchDataView() As DataView
+    Public Overridable Property SearchDataView() As DataView Implements ISasControls.SearchDataView
         Get
             Return dvSearch
         End Get

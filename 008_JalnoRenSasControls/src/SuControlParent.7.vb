@@ -40,17 +40,11 @@ Partial Public Class SuControlParent
         End Set
     End Property
 
-    Public Overridable WriteOnly Property SearchDataView(ByVal Refresh As Boolean, ByVal FullSearch As Boolean) As System.Data.DataView Implements ISasControls.SearchDataView
-        Set(ByVal Value As System.Data.DataView)
-            SearchDataView = Value
-        End Set
-    End Property
-
 #End Region
 
 #Region "Functions"
 
-    Public Function SearchDataViewRowAdd(ByVal FoundRow As System.Data.DataRow) As Boolean Implements JalnoRen.Interfaces.ISasControls.SearchDataViewRowAdd
+    Public Function SearchDataViewRowAdd(ByVal FoundRow As System.Data.DataRow) As Boolean
         Dim dvTemp As System.Data.DataView
         Dim bolFound As Boolean
 
@@ -121,7 +115,7 @@ Partial Public Class SuControlParent
         RaiseEvent SearchDataViewRefresh(Me, New System.EventArgs)
     End Sub
 
-    Public Overridable Sub SearchDataRowReturned(ByVal dr As System.Data.DataRow, ByVal FromMaintenanceScreen As Boolean) Implements ISasControls.SearchDataRowReturned
+    Public Overridable Sub SearchDataRowReturned(ByVal dr As System.Data.DataRow, ByVal FromMaintenanceScreen As Boolean)
         'Should be set in the Child Usercontrol
         If FromMaintenanceScreen = True Then
             ' Called with False, as the setter does, the base does nothing. With True, the row
@@ -130,7 +124,7 @@ Partial Public Class SuControlParent
         End If
     End Sub
 
-    Public Property SearchDataRow(ByVal RaiseEvents As Boolean) As System.Data.DataRow Implements ISasControls.SearchDataRow
+    Public Property SearchDataRow(ByVal RaiseEvents As Boolean) As System.Data.DataRow
         Get
             Return drSearch
         End Get
@@ -139,7 +133,7 @@ Partial Public Class SuControlParent
         End Set
     End Property
 
-    Public Property SearchDataRow(ByVal RaiseEvents As Boolean, ByVal ChangeTextBoxData As Boolean) As DataRow Implements ISasControls.SearchDataRow
+    Public Property SearchDataRow(ByVal RaiseEvents As Boolean, ByVal ChangeTextBoxData As Boolean) As DataRow
         Get
             Return drSearch
         End Get
@@ -155,7 +149,7 @@ Partial Public Class SuControlParent
         End Set
     End Property
 
-    Public Overridable Property SearchDataRow(ByVal RaiseEvents As Boolean, ByVal ChangeTextBoxData As Boolean, ByVal ValidationCode As ValidationCodes) As System.Data.DataRow Implements ISasControls.SearchDataRow
+    Public Overridable Property SearchDataRow(ByVal RaiseEvents As Boolean, ByVal ChangeTextBoxData As Boolean, ByVal ValidationCode As ValidationCodes) As System.Data.DataRow
         Get
             Return drSearch
         End Get
@@ -334,7 +328,7 @@ Partial Public Class SuControlParent
             LogSystemException(Me, exError, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
-    Public Overridable Sub ChangeData(ByVal TextValue As Object) Implements ISasControls.ChangeData
+    Public Overridable Sub ChangeData(ByVal TextValue As Object)
         Try
             If Me.DesignMode Or Me.ParentFormIsClosing = True Then
             Else
@@ -355,7 +349,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object)
         Try
             Me.ChangeData(TextValue)
             Me.PrimaryKeyValue = PrimaryKeyValue
@@ -364,7 +358,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal Validation As ValidationCodes) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal Validation As ValidationCodes)
         Try
             Me.ChangeData(TextValue)
             Me.PrimaryKeyValue = PrimaryKeyValue
@@ -374,7 +368,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal TextValue As Object, ByVal Validation As ValidationCodes) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal TextValue As Object, ByVal Validation As ValidationCodes)
         Try
             Me.ChangeData(TextValue)
             Me.ValidCode = Validation
@@ -387,7 +381,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal Value As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal Value As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String)
         Try
             Me.ChangeData(Value, PrimaryKeyValue)
             Me.ValidationMessageReference = ValidationMessageReference
@@ -409,7 +403,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal Value As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal Value As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes)
         Try
             Me.ChangeData(Value, PrimaryKeyValue, Validation)
             Me.ValidationMessageReference = ValidationMessageReference
@@ -422,7 +416,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub ChangeData(ByVal dr As System.Data.DataRow, ByVal Validation As ValidationCodes) Implements ISasControls.ChangeData
+    Public Sub ChangeData(ByVal dr As System.Data.DataRow, ByVal Validation As ValidationCodes)
         Try
             ' When dr is a new row, this assignment runs the full setter. That setter stores the
             ' row and calls back into this method with the same row, and its identity check ends
@@ -461,7 +455,7 @@ Partial Public Class SuControlParent
         Return DBNull.Value
     End Function
 
-    Public Sub FocusTextBox() Implements ISasControls.FocusTextBox
+    Public Sub FocusTextBox()
         Try
             If Me.cEntryBox.Focused = False _
               OrElse Me.TextBoxText = "" Then
@@ -480,7 +474,7 @@ Partial Public Class SuControlParent
         Me.RepeatReset()
     End Sub
 
-    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal Validation As ValidationCodes) Implements ISasControls.NewData
+    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal Validation As ValidationCodes)
         Try
             Me.OriginalText = EVDERELStrings.ToString(TextValue)
             Me.bolModified = False
@@ -510,7 +504,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Sub NewData(ByVal dr As System.Data.DataRow, ByVal Validation As ValidationCodes) Implements ISasControls.NewData
+    Public Sub NewData(ByVal dr As System.Data.DataRow, ByVal Validation As ValidationCodes)
         Try
             ' For an UltraCombo, the data field value goes in as the primary key with empty text.
             ' OriginalText is then taken from whatever text the box shows.
@@ -543,7 +537,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal Validation As ValidationCodes) Implements ISasControls.NewData
+    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal Validation As ValidationCodes)
         Try
             Me.NewData(TextValue, Validation)
             Me.PrimaryKeyValue = PrimaryKeyValue
@@ -551,7 +545,7 @@ Partial Public Class SuControlParent
             LogSystemException(Me, excpError, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
-    Public Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes) Implements ISasControls.NewData
+    Public Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes)
         Try
             Me.NewData(TextValue, PrimaryKeyValue, Validation)
             Me.ValidationMessageReference = ValidationMessageReference
@@ -559,7 +553,7 @@ Partial Public Class SuControlParent
             LogSystemException(Me, excpError, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
-    Public Sub NewData(ByVal TextValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes) Implements ISasControls.NewData
+    Public Sub NewData(ByVal TextValue As Object, ByVal ValidationMessageReference As String, ByVal Validation As ValidationCodes)
         Try
             Me.NewData(TextValue, Validation)
             Me.ValidationMessageReference = ValidationMessageReference
@@ -568,7 +562,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Protected Overridable Sub SetValidationMessage() Implements JalnoRen.Interfaces.ISasControls.SetValidationMessage
+    Protected Overridable Sub SetValidationMessage()
         If Me.DesignMode Or Me.ParentFormIsClosing = True Then
         Else
             ' An error message wins over a warning, and setting one icon clears the other, so at
@@ -601,7 +595,7 @@ Partial Public Class SuControlParent
     ''' <summary>
     ''' Does nothing here; derived controls override it.
     ''' </summary>
-    Public Overridable Sub FieldSaveEdit(ByVal bolSave As Boolean, ByVal FieldName As String, ByVal drvSystem As System.Data.DataRowView) Implements ISasControls.FieldSaveEdit
+    Public Overridable Sub FieldSaveEdit(ByVal bolSave As Boolean, ByVal FieldName As String, ByVal drvSystem As System.Data.DataRowView)
     End Sub
 
 #End Region
@@ -610,7 +604,7 @@ Partial Public Class SuControlParent
     Protected Function DateFormat(ByVal Value As Object, ByRef strText As String) As Boolean
         Try
             strText = DateSlashes(Value)
-            If IsDate(strText) Then
+            If Information.IsDate(strText) Then
                 ' The sentinel date counts as empty and returns True with empty text. Anything
                 ' that is not a date returns False with empty text.
                 If CDate(strText) = #1/1/1900# Then

@@ -180,7 +180,7 @@ Partial Public Class SuControlParent
 
         Try
             ' Nothing converts to False here, so nothing is validated in the designer.
-            If mbDesignMode Then Return Nothing
+            If DesignMode Then Return Nothing
             ' The current text is checked without being redisplayed, and the message is shown
             ' afterwards. After an exception the function falls through to the default False.
             Dim FormatStatus As Boolean = ValidateFormat(TextBoxText, False, AssumeDecimal, cEntryBox)
@@ -194,7 +194,7 @@ Partial Public Class SuControlParent
     End Function
 
     Protected Overridable Function ValidateFormat(ByVal strText As String, ByVal bolRedisplay As Boolean, ByVal DoAssumeDecimal As Boolean, ByVal EntryCtrl As Control) As Boolean
-        If mbDesignMode Then Return Nothing
+        If DesignMode Then Return Nothing
         ' Time entries are handled entirely by ValidateTime, before ValidationMessageError is
         ' cleared.
         If EditType = EditTypes.TimeType Then
@@ -597,7 +597,7 @@ Partial Public Class SuControlParent
     ''' is committed first so the checks see its value. Then ValidCode decides whether to skip,
     ''' force a failure, or validate again.
     ''' </summary>
-    Public Function ValidateControl() As Boolean
+    Public Function ValidateControl() As Boolean Implements ISasControls.ValidateControl
         Try
             Dim CellStatus As Boolean = True
             ' Check to see if can edit the control.

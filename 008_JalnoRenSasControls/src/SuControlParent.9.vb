@@ -68,7 +68,6 @@ Partial Public Class SuControlParent
 #End Region
 
 #Region "Properties and private declarations"
-    Private strHelpTopic$ 'used for override help topic if not default form and label
 
 #Region "CustomControls"
 #End Region
@@ -252,7 +251,7 @@ Partial Public Class SuControlParent
     ''' Does nothing when this is already the active child and has text, so busy state and focus
     ''' handling aren't repeated. All exceptions are swallowed.
     ''' </summary>
-    Public Sub ControlFocus()
+    Public Sub ControlFocus() Implements ISasControls.ControlFocus
         Try
             If SasForm IsNot Nothing Then
                 If SasForm.ActiveChildControl Is Me Then
@@ -304,7 +303,7 @@ Partial Public Class SuControlParent
     ''' Nothing leaves the colour unchanged. The value is a packed ARGB integer, so -1
     ''' (&amp;HFFFFFFFF) gives opaque white.
     ''' </summary>
-    Public Sub SetBackColor(ByVal BackColor As Integer?)
+    Public Sub SetBackColor(ByVal BackColor As Integer?) Implements ISasControls.SetBackColor
         If BackColor IsNot Nothing Then
             Me.BackColor = Color.FromArgb(BackColor.Value)
         End If

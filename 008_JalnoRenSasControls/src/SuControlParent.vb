@@ -72,7 +72,7 @@ Partial Public Class SuControlParent
     ''' Typed as Control so any kind of entry box can be held here; using anything beyond Control
     ''' members needs a cast.
     ''' </summary>
-    Private WithEvents cEntryBox As System.Windows.Forms.Control
+    Friend WithEvents cEntryBox As System.Windows.Forms.Control = New Control
 #End Region
 
 #Region "Search Button, Calendar and Label"

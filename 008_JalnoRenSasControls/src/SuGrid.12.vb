@@ -237,7 +237,7 @@ Partial Public Class SuGrid
                 With DisplayLayout.Bands(BandIndex).Columns(ColumnKey)
                     .Hidden = False
                     ColumnHeader(ColumnKey, HeaderCaption, BandIndex)
-                    .Style = ColumnStyle.DropDownValidate
+                    .Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownValidate
                     .ValueList = ValueListAdd(ListName, dv, KeyColumnName, DescriptionColumnName, BlankLine)
                 End With
             End If
@@ -385,7 +385,7 @@ Partial Public Class SuGrid
         Try
             ud.Required = Required
             With DisplayLayout.Bands(BandIndex).Columns(ColumnKey)
-                .Style = ColumnStyle.DropDownValidate
+                .Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownValidate
                 .ValueList = ud
                 .Hidden = False
                 .CellAppearance.TextHAlign = HAlign.Left

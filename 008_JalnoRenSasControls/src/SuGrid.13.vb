@@ -906,7 +906,7 @@ Partial Public Class SuGrid
     DefaultValue(""), _
     Browsable(True), _
     Description("Override help topic if not defaulting to Screen Name plus Label.")> _
-    Public Property OverrideHelpTopic() As String Implements ISasControls.OverrideHelpTopic
+    Public Property OverrideHelpTopic() As String
         Get
             Return strHelpTopic
         End Get
@@ -942,8 +942,7 @@ Partial Public Class SuGrid
 
     '   Resize and/or re-position a control that needs to change when the screen changes
     '   dimensions. Used in the container version of SAS.
-    Public Sub FixPosition(RightBorder As Integer, BottomBorder As Integer) _
-    Implements ISasControls.FixPosition
+    Public Sub FixPosition(RightBorder As Integer, BottomBorder As Integer)
 
         '   Position to not hit the margin
         If RightBorder > 0 AndAlso Parent.Width - Left - 2 > 0 Then

@@ -40,7 +40,7 @@ Partial Public Class SuGrid
     End Property
 
     <Browsable(False), Category("BehaviorExtended"), DefaultValue(True), Description("If users can edit information in the grid")> _
-    Private Property ISasControls_Editable() As Boolean Implements JalnoRen.Interfaces.ISasControls.Editable
+    Public Property EditableGrid() As Boolean Implements JalnoRen.Interfaces.ISasControls.Editable
         Get
             ' Any option other than NoEdit reports True.
             If Editable = GridEditOptions.NoEdit Then
@@ -72,7 +72,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Shadows Property FieldSequence() As Short
+    Public Shadows Property FieldSequence() As Short Implements ISasControls.FieldSequence
         Get
             Return intFieldSequence
         End Get
@@ -207,7 +207,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Overloads Property QuickTab() As Boolean
+    Public Overloads Property QuickTab() As Boolean Implements ISasControls.QuickTab
         Get
             Return bolQuickTab
         End Get
@@ -605,7 +605,7 @@ Partial Public Class SuGrid
 
         If Not ColumnKey = "" Then
             Try
-                If colColumns.ContainsKey(ColumnKey) Then Return colColumns(ColumnKey).ImageIndex()
+                If colColumns.ContainsKey(ColumnKey) Then Return colColumns(ColumnKey).ImageIndex
 
             Catch ex As Exception
                 LogSystemException(ex, MethodBase.GetCurrentMethod.Name, "")
@@ -688,7 +688,7 @@ Partial Public Class SuGrid
             With Me.DisplayLayout.Bands(BandIndex).Columns(ColumnKey)
                 .AllowRowFiltering = DefaultableBoolean.False
                 .Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Button
-                .ButtonDisplayStyle = ButtonDisplayStyle.OnMouseEnter
+                .ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle.OnMouseEnter
                 .Header.VisiblePosition = VisiblePosition
                 .CellButtonAppearance.Image = GetImage(ColumnKey, ImageIndex)
                 ' Equal minimum, maximum and width fix the column at 20 pixels so the user cannot

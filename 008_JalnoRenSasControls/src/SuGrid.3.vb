@@ -431,7 +431,7 @@ Partial Public Class SuGrid
 
 #End Region
 
-    Public Sub SetBackColor(ByVal BackColor As Integer?)
+    Public Sub SetBackColor(ByVal BackColor As Integer?) Implements ISasControls.SetBackColor
         ' Nothing leaves the current appearance untouched.
         If BackColor Is Nothing Then Exit Sub
         ' OS themes are turned off because otherwise they draw over these appearance colors. The
@@ -461,7 +461,7 @@ Partial Public Class SuGrid
 
     <Category("DataExtended"), DefaultValue(GetType(SU.Fields), "_none"), _
      Description("Usually the name of the primary key from the main table.")> _
-    Public Property DataFieldName() As SU.Fields
+    Public Property DataFieldName() As SU.Fields Implements ISasControls.DataFieldName
         Get
             Return intBatchKeyFieldName
         End Get
@@ -470,7 +470,20 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Property BusLayer() As IBusiness
+    ''' <summary>
+    ''' The batch key's field, the same field as DataFieldName.
+    ''' </summary>
+    <Category("DataExtended"), DefaultValue(GetType(SU.Fields), "_none")> _
+    Public Property BatchKeyFieldName() As SU.Fields
+        Get
+            Return intBatchKeyFieldName
+        End Get
+        Set(ByVal Value As SU.Fields)
+            intBatchKeyFieldName = Value
+        End Set
+    End Property
+
+    Public Property BusLayer() As IBusiness Implements ISasControls.BusLayer
         Get
             Return mBusLayer
         End Get
@@ -479,7 +492,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Property DataGroup() As String
+    Public Property DataGroup() As String Implements ISasControls.DataGroup
         Get
             Return strDataGroup
         End Get
@@ -510,7 +523,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Property DataIsChanged(ByVal PassToDataControl As Boolean) As Boolean
+    Public Property DataIsChanged(Optional ByVal PassToDataControl As Boolean = False) As Boolean
         Get
             ' With PassToDataControl True, the flag is read from the linked data control, not the
             ' local one. That reads False when no data control is linked.
@@ -578,7 +591,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Property SearchDataView() As DataView
+    Public Property SearchDataView() As DataView Implements ISasControls.SearchDataView
         Get
             Return dvGrid
         End Get
@@ -587,16 +600,16 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public Property DataView(ByVal ColumnFilters As NortaNix.ColumnFilter()) As DataView
+#End Region
+
+#End Region
+
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
         Get
-            Return dvGrid
+            Return Me.Text
         End Get
-        Set(ByVal value As DataView)
-        End Set
     End Property
-
-#End Region
-
-#End Region
-
 End Class

@@ -8,35 +8,6 @@ Partial Public Class SuGrid
     Inherits Infragistics.Win.UltraWinGrid.UltraGrid
     Implements JalnoRen.Interfaces.ISasControls
 
-    ''' <summary>
-    ''' Writes Value into the column named at position ItemNum of ValidationColumn(Cell, False).
-    ''' A Nothing cell or an empty column name writes nothing. DoValidate is off during the
-    ''' write and RowUpdate, and the old value is put back afterwards.
-    ''' </summary>
-    Private WriteOnly Property ValidationMessage(ByVal Cell As UltraGridCell, ByVal ItemNum As Integer) As String
-        Set(ByVal Value As String)
-            Try
-                If Cell Is Nothing Then
-                    Exit Property
-                End If
-                Dim strColumns As String() = ValidationColumn(Cell, False)
-                If strColumns(ItemNum) <> "" Then
-                    Dim bolOldDoValidate As Boolean = DoValidate
-                    DoValidate = False
-                    ' Only a column that exists and is hidden or not editable gets the
-                    ' message, so a column the user can edit is never overwritten here.
-                    If ColumnExists(strColumns(ItemNum), Cell.Band.Index) AndAlso _
-                            (Cell.Band.Columns(strColumns(ItemNum)).Hidden Or Not (Cell.Band.Columns(strColumns(ItemNum)).CellActivation = Activation.AllowEdit)) Then
-                        Cell.Row.Cells(strColumns(ItemNum)).Value = Value
-                        RowUpdate(Cell.Row)
-                    End If
-                    DoValidate = bolOldDoValidate
-                End If
-            Catch ex As Exception
-                LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
-            End Try
-        End Set
-    End Property
 
 #Region " SasProperties "
     <System.ComponentModel.DefaultValue(GetType(String), ""), _
@@ -74,7 +45,7 @@ Partial Public Class SuGrid
         End If
         NewData()
     End Sub
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         Try
             ' Only a multi band grid with a business layer is rebuilt. The changed flag is
             ' then reset.
@@ -554,7 +525,7 @@ Partial Public Class SuGrid
 
         bolOldDontInitialize = DontInitialize
         Try
-            ColumnAdd(ColumnKey, ColumnCaption, Hide, ColumnStyle.Default, GetType(System.String), False, -1)
+            ColumnAdd(ColumnKey, ColumnCaption, Hide, Infragistics.Win.UltraWinGrid.ColumnStyle.Default, GetType(System.String), False, -1)
         Catch ex As Exception
             LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally
@@ -563,11 +534,11 @@ Partial Public Class SuGrid
     End Sub
 
     Public Sub ColumnAdd(ByVal ColumnKey As String, ByVal Hide As Boolean)
-        ColumnAdd(ColumnKey, ColumnKey, Hide, ColumnStyle.Default, GetType(System.String), False, -1)
+        ColumnAdd(ColumnKey, ColumnKey, Hide, Infragistics.Win.UltraWinGrid.ColumnStyle.Default, GetType(System.String), False, -1)
     End Sub
     Public Sub ColumnAdd(ByVal ColumnKey As String, ByVal Hide As Boolean, ByVal VisiblePosition As Integer)
         Try
-            ColumnAdd(ColumnKey, ColumnKey, Hide, ColumnStyle.Default, GetType(System.String), False, -1)
+            ColumnAdd(ColumnKey, ColumnKey, Hide, Infragistics.Win.UltraWinGrid.ColumnStyle.Default, GetType(System.String), False, -1)
             ' Unlike the main overload, this sets VisiblePosition without checking for a
             ' negative value.
             DisplayLayout.Bands(0).Columns(ColumnKey).Header.VisiblePosition = VisiblePosition

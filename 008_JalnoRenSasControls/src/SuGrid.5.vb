@@ -384,7 +384,7 @@ Partial Public Class SuGrid
     ColumnFormat(Nothing)
   End Sub
 
-  Sub ColumnFormat(ByVal ColumnFilters() As ColumnFilter)
+  Sub ColumnFormat(ByVal ColumnFilters() As NortaNix.ColumnFilter)
     Dim b As Boolean = DontInitialize
     ' Initialization is suppressed while columns are formatted. The caller's value is restored in
     ' Finally, so a nested call or an exception does not leave it switched on.
@@ -419,14 +419,14 @@ Partial Public Class SuGrid
     End Try
   End Sub
 
-  Sub ColumnFilter(ByVal ColumnFilters() As ColumnFilter)
+  Sub ColumnFilter(ByVal ColumnFilters() As NortaNix.ColumnFilter)
     Dim i As Integer
     Try
       If ColumnFilters Is Nothing Then Exit Sub
       ' Filters apply to band 0 only. All existing filters are cleared first, so the passed array
       ' replaces them rather than adding to them.
       Me.DisplayLayout.Bands(0).ColumnFilters.ClearAllFilters()
-      For Each rowFilter As ColumnFilter In ColumnFilters
+      For Each rowFilter As NortaNix.ColumnFilter In ColumnFilters
         i = ColumnIndex(rowFilter.ColumnKey)
         ' Keys that do not match a column in band 0 are skipped without logging.
         If i >= 0 Then

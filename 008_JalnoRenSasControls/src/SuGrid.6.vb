@@ -227,7 +227,7 @@ Partial Public Class SuGrid
                 ' The cell button is forced always visible only in Maintenance grids.
                 If GridStyle = GridStyles.Maintenance And Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Button Then
                     'Always show the button
-                    .ButtonDisplayStyle = ButtonDisplayStyle.Always
+                    .ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle.Always
                 End If
 
             End With
@@ -239,7 +239,7 @@ Partial Public Class SuGrid
         End Try
     End Function
 
-    Public Function ColumnStyle(ByVal ColumnKey As String, ByVal Style As ColumnStyle, ByVal BandIndex As Integer, ByVal ButtonDisplayStyle As ButtonDisplayStyle, ByVal ImageIndex As Integer) As Boolean
+    Public Function ColumnStyle(ByVal ColumnKey As String, ByVal Style As ColumnStyle, ByVal BandIndex As Integer, ByVal ButtonDisplayStyle As Infragistics.Win.UltraWinGrid.ButtonDisplayStyle, ByVal ImageIndex As Integer) As Boolean
         Dim ex As Exception
 
         If Not ColumnExists(ColumnKey, BandIndex) Then
@@ -619,7 +619,7 @@ Partial Public Class SuGrid
         Catch ex As Exception
             ' A failed update marks the row as an invalid format and, when a data control is
             ' attached, flags this grid's data as invalid.
-            GridRow.Tag = Interfaces.ValidationCodes.InvalidFormat
+            GridRow.Tag = ValidationCodes.InvalidFormat
             If Not SuDataControl Is Nothing Then
                 SuDataControl.DataValid(Me) = False
             End If
@@ -653,7 +653,7 @@ Partial Public Class SuGrid
             For Each row In Rows
                 ' Returns the first row tagged InvalidEdit. Any error while scanning gives
                 ' Nothing.
-                If CType(row.Tag, Interfaces.ValidationCodes) = Interfaces.ValidationCodes.InvalidEdit Then
+                If CType(row.Tag, ValidationCodes) = ValidationCodes.InvalidEdit Then
                     Return row
                 End If
             Next
@@ -667,7 +667,7 @@ Partial Public Class SuGrid
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function ValidateControl() As Boolean
+    Public Function ValidateControl() As Boolean Implements ISasControls.ValidateControl
         'This sub is called from the base class of validate control. This should only be called if doval=true
         Dim ex As Exception
 
@@ -713,11 +713,11 @@ Partial Public Class SuGrid
                 End If
 
                 'Lets validate the row now
-                Dim args As New GridEventArgs(ActiveCell.Row, ActiveCell, DataGroup, Interfaces.ButtonPressed.Validated)
+                Dim args As New GridEventArgs(ActiveCell.Row, ActiveCell, DataGroup, ButtonPressed.Validated)
                 Try
                     ' Resetting the tag makes the row update run the cell's validation again
                     ' instead of reusing an earlier result.
-                    ActiveCell.Tag = Interfaces.ValidationCodes.Unknown
+                    ActiveCell.Tag = ValidationCodes.Unknown
                     'Lets force the update code to work again in the cell and update the entire row
                     ActiveRow.Update()
 
@@ -750,14 +750,14 @@ Partial Public Class SuGrid
         End If
         ' A reverted cell loses its error image. When OnlyIfReverted is True, only reverted cells
         ' are marked Changed; otherwise every cell is marked Changed.
-        If ValidationCode(cell) = Interfaces.ValidationCodes.Reverted Then
+        If ValidationCode(cell) = ValidationCodes.Reverted Then
             cell.Appearance.Image = Nothing
             If OnlyIfReverted Then
-                cell.Tag = Interfaces.ValidationCodes.Changed
+                cell.Tag = ValidationCodes.Changed
             End If
         End If
         If Not OnlyIfReverted Then
-            cell.Tag = Interfaces.ValidationCodes.Changed
+            cell.Tag = ValidationCodes.Changed
         End If
     End Sub
 

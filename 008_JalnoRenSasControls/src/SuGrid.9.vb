@@ -629,7 +629,7 @@ Public Class SuGrid
     End Sub
 
     'For Search
-    Public Function SearchHandled() As Boolean
+    Public Function SearchHandled() As Boolean Implements ISasControls.SearchHandled
         ' Returns True when it opened a search screen or a date dropdown, telling the caller
         ' the key was used. Add and Delete button columns and non-editable cells return False.
         Try

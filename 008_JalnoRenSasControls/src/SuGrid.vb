@@ -295,7 +295,7 @@ Partial Public Class SuGrid
   ''' </summary>
   <Description("Assumes the decimal point."), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)>
   <Category("BehaviorExtended"), DefaultValue(False), Browsable(True)>
-  Public Property AssumeDecimal() As Boolean
+  Public Property AssumeDecimal() As Boolean Implements ISasControls.AssumeDecimal
     Get
       Return bolAssumeDecimal
     End Get

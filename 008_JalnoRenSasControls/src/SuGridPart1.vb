@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Imports System.Drawing.Imaging
 Imports Infragistics.Win
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL.EVDERELStrings
 Imports NortaNix
 Imports EVDEREL
 Imports JalnoRen.Interfaces
@@ -39,6 +38,7 @@ Partial Public Class SuGrid
 
     Public Property DataView(Optional ByVal ColumnFilters() As ColumnFilter = Nothing) As DataView
         Get
+            Return dvGrid
         End Get
         Set(ByVal Value As DataView)
             Try
@@ -227,7 +227,7 @@ Partial Public Class SuGrid
     End Property
 
     <DefaultValue(False), Description("Will prevent DataChanged event in the datacontrol."), Category("DataExtended")> _
-    Public Property IgnoreDataChanged() As Boolean Implements ISasControls.IgnoreDataChanged
+    Public Property IgnoreDataChanged() As Boolean
         Get
             Return bolIgnoreDataChanged
         End Get
@@ -237,7 +237,7 @@ Partial Public Class SuGrid
     End Property
 
     <DefaultValue(False), Browsable(False), Category("BehaviorExtended"), Description("Set while initializing so it won't recursive re-initialize.")> _
-    Public Property Initializing() As Boolean Implements ISasControls.Initializing
+    Public Property Initializing() As Boolean
         Get
             Return bolInInitializeEvents
         End Get
@@ -247,7 +247,7 @@ Partial Public Class SuGrid
     End Property
 
     <Browsable(False), DefaultValue(False), Category("BehaviorExtended"), Description("Set by the business layer after there is data to format in the grid.")> _
-    Public Property Initialized() As Boolean Implements ISasControls.Initialized
+    Public Property Initialized() As Boolean
         Get
             Return bolInitialized
         End Get
@@ -293,7 +293,7 @@ Partial Public Class SuGrid
     End Property
 
     <DefaultValue(GetType(SU.Fields), "_none"), Browsable(True), Description("The primary key name"), Category("DataExtended")> _
-    Public Property PrimaryKeyFieldName() As SU.Fields Implements ISasControls.PrimaryKeyFieldName
+    Public Property PrimaryKeyFieldName() As SU.Fields
         Get
             Return intPrimaryKeyFieldName
         End Get
@@ -312,7 +312,7 @@ Partial Public Class SuGrid
         End Set
     End Property
 
-    Public ReadOnly Property ISuDataControl() As ISuDataControl Implements ISasControls.SuDataControl
+    Public ReadOnly Property ISuDataControl() As ISuDataControl Implements ISasControls.ISuDataControl
         Get
             Return dcSuDataControl
         End Get
@@ -403,7 +403,7 @@ Partial Public Class SuGrid
             ' Reads the field from the data row when it has that column; otherwise, or for a
             ' Nothing row, the business layer supplies an alias value. Any failure gives "".
             If (dr IsNot Nothing) AndAlso (dr.Table.Columns.Contains(FieldName.ToString)) Then
-                Return StringValue(dr, FieldName.ToString)
+                Return EVDERELStrings.StringValue(dr, FieldName.ToString)
             Else
                 Return EVDERELStrings.ToString(BusLayer.FieldAliasValue(Me, FieldName, dr))
             End If
@@ -634,14 +634,14 @@ Partial Public Class SuGrid
                 ' cells is.
                 If (strFields(0) = "") = False AndAlso Not dr Is Nothing AndAlso Not strFields(0).EndsWith("Validation") Then
                     If (ItemNum < 0) Or (ItemNum > strFields.GetUpperBound(0)) Then
-                        Dim strAns As String = StringValue(dr, strFields(0))
+                        Dim strAns As String = EVDERELStrings.StringValue(dr, strFields(0))
                         Dim iIndex As Integer
                         For iIndex = 1 To strFields.GetUpperBound(0)
-                            strAns &= " " & StringValue(dr, strFields(iIndex))
+                            strAns &= " " & EVDERELStrings.StringValue(dr, strFields(iIndex))
                         Next
                         Return strAns
                     Else
-                        Return StringValue(dr, strFields(ItemNum))
+                        Return EVDERELStrings.StringValue(dr, strFields(ItemNum))
                     End If
                 ElseIf (strFields(0) = "") = False AndAlso (Cell.Text = "") = False Then
                     If (ItemNum < 0) Or (ItemNum > strFields.GetUpperBound(0)) Then
@@ -673,8 +673,26 @@ Partial Public Class SuGrid
             Return ""
         End Get
         Set(ByVal Value As String)
-            ' ItemNum is not passed on, so every item writes the same stored message.
-            PropertySet("ValidationMessage", Cell, Nothing, Value)
+            Try
+                If Cell Is Nothing Then
+                    Exit Property
+                End If
+                Dim strColumns As String() = ValidationColumn(Cell, False)
+                If strColumns(ItemNum) <> "" Then
+                    Dim bolOldDoValidate As Boolean = DoValidate
+                    DoValidate = False
+                    ' Only a column that exists and is hidden or not editable gets the
+                    ' message, so a column the user can edit is never overwritten here.
+                    If ColumnExists(strColumns(ItemNum), Cell.Band.Index) AndAlso _
+                            (Cell.Band.Columns(strColumns(ItemNum)).Hidden Or Not (Cell.Band.Columns(strColumns(ItemNum)).CellActivation = UltraWinGrid.Activation.AllowEdit)) Then
+                        Cell.Row.Cells(strColumns(ItemNum)).Value = Value
+                        RowUpdate(Cell.Row)
+                    End If
+                    DoValidate = bolOldDoValidate
+                End If
+            Catch ex As Exception
+                LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
+            End Try
         End Set
     End Property
 

@@ -155,7 +155,7 @@ Public Class SuRadioButton
     System.ComponentModel.Category("BehaviorExtended"), _
     System.ComponentModel.Description("The message created by the business logic if the data entered is invalid."), _
      System.ComponentModel.DefaultValue("")> _
-    Public Property ValidationMessageWarning() As String Implements ISasControls.ValidationMessageWarning
+    Public Property ValidationMessageWarning() As String
         Get
             Return strValidationMessageWarning
         End Get
@@ -171,7 +171,7 @@ Public Class SuRadioButton
     System.ComponentModel.Description("The message created by the business logic if the data entered is invalid."), _
      System.ComponentModel.DefaultValue(""), _
      System.ComponentModel.Browsable(False)> _
-    Public Property ValidationMessageError() As String Implements ISasControls.ValidationMessageError
+    Public Property ValidationMessageError() As String
         Get
             Return strValidationMessageError
         End Get
@@ -232,7 +232,7 @@ Public Class SuRadioButton
     ''' <summary>
     ''' Save the selected value to the DataTable
     ''' </summary>
-    Public Sub DataSave(ByVal dr As System.Data.DataRow)
+    Public Sub DataSave(ByVal dr As System.Data.DataRow) Implements ISasControls.DataSave
         Try
             ' An unbound control or a missing row writes nothing.
             If DataFieldName = 0 Or dr Is Nothing Then
@@ -307,7 +307,7 @@ Public Class SuRadioButton
     <System.ComponentModel.DefaultValue(GetType(SU.Tables), "_none"), _
      System.ComponentModel.Category("DataExtended"), _
      System.ComponentModel.Description("Table Name used to populate field.")> _
-    Public Property DataTableName() As SU.Tables Implements Interfaces.ISasControls.DataTableName
+    Public Property DataTableName() As SU.Tables
         Get
             Return intDataTableName
         End Get
@@ -334,7 +334,7 @@ Public Class SuRadioButton
     <System.ComponentModel.Browsable(False), _
      System.ComponentModel.Category("DataExtended"), _
      System.ComponentModel.Description("The database field value that the button returns.")> _
-    Public Property FieldValue() As Object Implements Interfaces.ISasControls.FieldValue
+    Public Property FieldValue() As Object
         Get
             Return objFieldValue
         End Get
@@ -375,7 +375,7 @@ Public Class SuRadioButton
      System.ComponentModel.Browsable(True), _
      System.ComponentModel.Description("String information about the field."), _
       System.ComponentModel.DefaultValue("")> _
-    Public Property StringValue() As String Implements Interfaces.ISasControls.StringValue
+    Public Property StringValue() As String
         Get
             Return strValue
         End Get
@@ -391,7 +391,7 @@ Public Class SuRadioButton
      System.ComponentModel.Browsable(False), _
      System.ComponentModel.Category("DataExtended"), _
     System.ComponentModel.DefaultValue(GetType(Object), Nothing)> _
-    Public Property ValidationInformation() As Object Implements ISasControls.ValidationInformation
+    Public Property ValidationInformation() As Object
         Get
             Return objValidationInformation
         End Get
@@ -407,7 +407,7 @@ Public Class SuRadioButton
      System.ComponentModel.Category("DataExtended"), _
      System.ComponentModel.Browsable(False), _
      System.ComponentModel.DefaultValue(False)> _
-    Public Property Modified() As Boolean Implements Interfaces.ISasControls.Modified
+    Public Property Modified() As Boolean
         Get
             Return bolModified
         End Get
@@ -549,7 +549,7 @@ Public Class SuRadioButton
     Public Sub ControlFocus() Implements Interfaces.ISasControls.ControlFocus
         ' The SasForm is told first; without one, focus still moves.
         If Not SasForm Is Nothing Then
-            SasForm.FormBusy()
+            SasForm.FormBusy(False)
         End If
         Focus()
     End Sub
@@ -689,7 +689,7 @@ Public Class SuRadioButton
      System.ComponentModel.DefaultValue(""), _
      System.ComponentModel.Browsable(True), _
      System.ComponentModel.Category("TextBox")> _
-    Public Property OverrideHelpTopic() As String Implements Interfaces.ISasControls.OverrideHelpTopic
+    Public Property OverrideHelpTopic() As String
         Get
             Return strHelpTopic
         End Get
@@ -738,7 +738,7 @@ Public Class SuRadioButton
     ''' <summary>
     ''' Prepare for a new form.
     ''' </summary>
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         ' Resets to unchecked with whichever ValidationCodes member has value 0.
         NewData(False, CType(0, ValidationCodes))
     End Sub
@@ -794,4 +794,12 @@ Public Class SuRadioButton
 
 #End Region
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

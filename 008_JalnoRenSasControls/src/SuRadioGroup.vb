@@ -70,7 +70,7 @@ Partial Public Class SuRadioGroup
     <Category("DataExtended"),
     Description("Table Name used to populate field."),
     DefaultValue(GetType(Tables), "_none")> _
-    Public Property DataTableName() As Tables Implements ISasControls.DataTableName
+    Public Property DataTableName() As Tables
         Get
             Return intDataTableName
         End Get
@@ -103,7 +103,7 @@ Partial Public Class SuRadioGroup
     Description("The message created by the business logic if the data entered is invalid."),
     Browsable(False),
     DefaultValue("")> _
-    Public Property ValidationMessageError() As String Implements JalnoRen.Interfaces.ISasControls.ValidationMessageError
+    Public Property ValidationMessageError() As String
         Get
             Return strValidationMessageError
         End Get
@@ -126,7 +126,7 @@ Partial Public Class SuRadioGroup
     ''' <param name="WarningMessage">Warning message</param>
     Public Overloads Sub ValidationChange(ByVal ValidationMessage As String, _
         ByVal WarningMessage As String, _
-        ByVal ValidationCode As ValidationCodes) Implements JalnoRen.Interfaces.ISasControls.ValidationChange
+        ByVal ValidationCode As ValidationCodes)
 
         ' The messages are set through the properties so the error providers update, and then
         ' the code is stored. DataValid is only ever set to False here, never back to True.
@@ -146,7 +146,7 @@ Partial Public Class SuRadioGroup
     ''' </summary>
     ''' <param name="ValidationMessage">Error message equal to critical.</param>
     Public Overloads Sub ValidationChange(ByVal ValidationMessage As String, _
-       ByVal ValidationCode As ValidationCodes) Implements JalnoRen.Interfaces.ISasControls.ValidationChange
+       ByVal ValidationCode As ValidationCodes)
 
         ' This overload leaves any existing warning message in place.
         ValidationMessageError = ValidationMessage
@@ -161,7 +161,7 @@ Partial Public Class SuRadioGroup
     Description("The message created extbox if the data entry might be invalid."),
     Category("BehaviorExtended"),
     DefaultValue("")> _
-    Public Property ValidationMessageWarning() As String Implements JalnoRen.Interfaces.ISasControls.ValidationMessageWarning
+    Public Property ValidationMessageWarning() As String
         Get
             Return strValidationMessageWarning
         End Get
@@ -208,7 +208,7 @@ Partial Public Class SuRadioGroup
     <DefaultValue(False), Browsable(True),
     Category("BehaviorExtended"),
     Description("Set this if the data validation process cannot be performed by the generic validation routine.")> _
-    Public Property RequiresAdditionalValidation() As Boolean Implements JalnoRen.Interfaces.ISasControls.RequiresAdditionalValidation
+    Public Property RequiresAdditionalValidation() As Boolean
         Get
             Return bolValidationRequiresAdditional
         End Get
@@ -265,7 +265,7 @@ Partial Public Class SuRadioGroup
     ''' Used by SearchHandleObject for non-standard searches.
     ''' </summary>
     ''' <param name="ds">Data set</param>
-    Public Sub DataEdit(ByVal ds As DataSet) Implements ISasControls.DataEdit
+    Public Sub DataEdit(ByVal ds As DataSet)
         ' Loads from the first row of the first table only. Passing this control's own
         ' DataGroup means the group check in the other overload always passes.
         Dim dr As DataRow = Nothing
@@ -309,7 +309,7 @@ Partial Public Class SuRadioGroup
         End If
     End Sub
 
-    Public Sub DataSave(ByVal dr As DataRow)
+    Public Sub DataSave(ByVal dr As DataRow) Implements ISasControls.DataSave
         Try
             ' With no field bound, nothing is written. A missing or unconvertible column is
             ' logged rather than thrown.
@@ -415,7 +415,7 @@ Partial Public Class SuRadioGroup
     <Category("DataExtended"),
     Description(""),
     Browsable(False)>
-    Public Property RadioFieldValue() As Object Implements ISasControls.FieldValue
+    Public Property RadioFieldValue() As Object
         Get
             ' Returns the value of the first checked button in Controls order. If none is
             ' checked it falls back to the last DefaultButton seen, then to DBNull, so a save
@@ -630,7 +630,7 @@ Partial Public Class SuRadioGroup
     Description("The error provider for critical messages."),
     DefaultValue(GetType(ErrorProvider), Nothing),
     Browsable(True)> _
-    Public Property ErrorProviderCritical() As ErrorProvider Implements JalnoRen.Interfaces.ISasControls.ErrorProviderCritical
+    Public Property ErrorProviderCritical() As ErrorProvider
         Get
             Return epCritical
         End Get
@@ -644,7 +644,7 @@ Partial Public Class SuRadioGroup
     Description("The error provider for Warning messages."),
     Category("DataExtended"),
     DefaultValue(GetType(ErrorProvider), Nothing)> _
-    Public Property ErrorProviderWarning() As ErrorProvider Implements JalnoRen.Interfaces.ISasControls.ErrorProviderWarning
+    Public Property ErrorProviderWarning() As ErrorProvider
         Get
             Return epWarning
         End Get
@@ -659,7 +659,7 @@ Partial Public Class SuRadioGroup
     Category("DataExtended"),
     Description("Shows if the data has been validated"),
     DefaultValue(GetType(ValidationCodes), "Unknown")> _
-    Public Property ValidCode() As ValidationCodes Implements JalnoRen.Interfaces.ISasControls.ValidCode
+    Public Property ValidCode() As ValidationCodes
         Get
             Return bytValidCode
         End Get
@@ -680,7 +680,7 @@ Partial Public Class SuRadioGroup
     Category("DataExtended"),
     Description("Additional information needed to validate."),
     DefaultValue(GetType(Object), Nothing)> _
-    Public Property ValidationInformation() As Object Implements JalnoRen.Interfaces.ISasControls.ValidationInformation
+    Public Property ValidationInformation() As Object
         Get
             Return objValidationInformation
         End Get
@@ -709,7 +709,7 @@ Partial Public Class SuRadioGroup
     End Sub
 
     ''------------------ Sub ---------------------
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         NewData("", ValidationCodes.NoData)
     End Sub
 
@@ -1093,4 +1093,12 @@ Partial Public Class SuRadioGroup
     End Property
     Private strHelpTopic As String
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

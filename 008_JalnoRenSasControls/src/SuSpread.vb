@@ -206,7 +206,7 @@ Public Property DoValidate() As Boolean
 
     'Also indicates in the parent SAS control that some review is needed.
     Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal WarningMessage As String, _
-                                ByVal ValidationCode As ValidationCodes) Implements ISasControls.ValidationChange
+                                ByVal ValidationCode As ValidationCodes)
         Try
             ValidCode = ValidationCode
             ValidationMessageError = ValidationMessage
@@ -220,8 +220,7 @@ Public Property DoValidate() As Boolean
     End Sub
     ' Used when the validation function cannot show error to user (error does not concern data in control
     ' Following cases being used for At Open errors
-    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal ValidationCode As ValidationCodes) _
-    Implements ISasControls.ValidationChange
+    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal ValidationCode As ValidationCodes)
         Try
             ' The warning message is left as it was; only the error text and the code change.
             ValidCode = ValidationCode
@@ -236,7 +235,7 @@ Public Property DoValidate() As Boolean
 
 #End Region
 
-    Public Function ValidateControl() As Boolean Implements ISasControls.Validate
+    Public Function ValidateControl() As Boolean Implements ISasControls.ValidateControl
         If Not DoValidate Then Return True 'Exit if we are already checking it...
         If Not Validate() Then
             If Not dcSuDataControl Is Nothing Then
@@ -273,7 +272,7 @@ Public Property DoValidate() As Boolean
     Category("Data"), _
     Browsable(False), _
     Description("The message created by the textbox if the format of the data entry is invalid.")> _
-    Public Property ValidationMessageError() As String Implements ISasControls.ValidationMessageError
+    Public Property ValidationMessageError() As String
         Get
             Return strValidationMessageError
         End Get
@@ -288,7 +287,7 @@ Public Property DoValidate() As Boolean
     Category("Data"), _
     Browsable(False), _
     Description("More information such as the item description.")> _
-    Public Property ValidationMessageReference() As String Implements ISasControls.ValidationMessageReference
+    Public Property ValidationMessageReference() As String
         Get
             Return strValidationMessageReference
         End Get
@@ -300,7 +299,7 @@ Public Property DoValidate() As Boolean
     Category("Data"), _
     Browsable(False), _
     Description("The message created by the business logic if the data entered is invalid.")> _
-    Public Property ValidationMessageWarning() As String Implements ISasControls.ValidationMessageWarning
+    Public Property ValidationMessageWarning() As String
         Get
             Return strValidationMessageWarning
         End Get
@@ -337,12 +336,12 @@ Public Property DoValidate() As Boolean
         ValidCode = ValidationCodes.FromTable
     End Sub
 
-    Private Sub dcSuDataControl_Validate(ByVal Sender As Object, ByVal e As JalnoRen.DataEventArgs) Handles dcSuDataControl.Validate
+    Private Sub dcSuDataControl_Validate(ByVal Sender As Object, ByVal e As DataEventArgs) Handles dcSuDataControl.Validate
         ' Goes through ValidateControl so a failure also marks the data control invalid.
         ValidateControl()
     End Sub
 
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         ' Only tagged cells are emptied; fixed template text and tags stay.
         If Not ActiveSheet Is Nothing Then CellsClear(ActiveSheet, False)
         ValidCode = ValidationCodes.Unknown
@@ -351,7 +350,7 @@ Public Property DoValidate() As Boolean
     <Description("If the dataset returns multiple tables."), _
   Category("DataExtended"), _
   DefaultValue(GetType(SU.AdditionalSelectInfo), "_none")> _
-    Public Property AdditionalSelectInfo() As SU.AdditionalSelectInfo Implements ISasControls.AdditionalSelectInfo
+    Public Property AdditionalSelectInfo() As SU.AdditionalSelectInfo
         Get
             Return Me.intAdditionalSelectInfo
         End Get
@@ -363,7 +362,7 @@ Public Property DoValidate() As Boolean
               Category("DataExtended"), _
               Description("Usually the primary key of the main table."), _
               DefaultValue(0)> _
-    Public Property BatchKey() As Integer Implements ISasControls.BatchKey
+    Public Property BatchKey() As Integer
         Get
             Return intBatchKey
         End Get
@@ -417,7 +416,7 @@ Public Property DoValidate() As Boolean
     <Description("Table Name used to populate field."), _
                   DefaultValue(GetType(SU.Tables), "_none"), _
                  Category("DataExtended")> _
-            Public Property DataTableName() As SU.Tables Implements ISasControls.DataTableName
+            Public Property DataTableName() As SU.Tables
         Get
             Return intDataTableName
         End Get
@@ -430,7 +429,7 @@ Public Property DoValidate() As Boolean
                  DefaultValue(GetType(DataView), Nothing), _
                  Browsable(False), _
                 Category("DataExtended")> _
-    Public Property DataViewExtra() As DataView Implements ISasControls.DataViewExtra
+    Public Property DataViewExtra() As DataView
         Get
             Return dvExtra
         End Get
@@ -1087,4 +1086,12 @@ Public Property ValidCode() As ValidationCodes
         End Set
     End Property
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

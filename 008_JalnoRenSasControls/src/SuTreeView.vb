@@ -223,7 +223,20 @@ Public Class SuTreeView
     <Category("DataExtended")> _
     <Browsable(False)> _
     <Description("The Primary Key field that is returned from the search")> _
-    Public Property DataFieldName() As SU.Fields
+    Public Property DataFieldName() As SU.Fields Implements ISasControls.DataFieldName
+        Get
+            Return intKeyFieldName
+        End Get
+        Set(ByVal Value As SU.Fields)
+            intKeyFieldName = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The name the designer files set: the same key field as DataFieldName.
+    ''' </summary>
+    <Browsable(False)> _
+    Public Property KeyFieldName() As SU.Fields
         Get
             Return intKeyFieldName
         End Get
@@ -265,7 +278,7 @@ Public Class SuTreeView
 
 #Region " Methods"
 
-    Public Sub FixPosition()
+    Public Sub FixPosition() Implements ISasControls.FixPosition
         ' The parent must be set. "And" evaluates both sides. Resizes only when anchored and room
         ' stays positive, keeping a 2 pixel margin: parent width 300 and Left 10 gives Width 288.
         If (Me.Parent.Width - Me.Left - 2) > 0 And (Me.Anchor And AnchorStyles.Right) _
@@ -615,7 +628,7 @@ Public Class SuTreeView
         End Set
     End Property
 
-    Public Sub ControlFocus() Implements ISasControls.Focus
+    Public Sub ControlFocus() Implements ISasControls.ControlFocus
         ' Clears the host form's busy state before taking focus.
         If SasForm IsNot Nothing Then SasForm.FormBusy(False)
         Me.Focus()
@@ -730,7 +743,7 @@ Public Class SuTreeView
     <Category("TextBox")> _
     <Description("Override help topic if not defaulting to Screen Name plus Label.")> _
     <Browsable(True)> _
-    Public Property OverrideHelpTopic() As String Implements ISasControls.OverrideHelpTopic
+    Public Property OverrideHelpTopic() As String
         Get
             Return strHelpTopic
         End Get
@@ -743,4 +756,12 @@ Public Class SuTreeView
 
 #End Region
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

@@ -26,7 +26,7 @@ Imports JalnoRen.Interfaces
         ' Only a SuControlParent receives the result; any other parent leaves the form open.
         If e.Button.Key = "=" AndAlso TypeOf mctlParentControl Is SuControlParent Then
             With DirectCast(mctlParentControl, SuControlParent)
-                .ChangeData(calc.DisplayValue, JalnoRen.SasGlobal.ValidationCodes.FromSearch)
+                .ChangeData(calc.DisplayValue, ValidationCodes.FromSearch)
                 If .SuDataControl IsNot Nothing Then .SuDataControl.DataIsChanged = True
                 Me.Close()
             End With
@@ -37,7 +37,7 @@ Imports JalnoRen.Interfaces
     ''' The number is typed one character at a time from its current-culture ToString, so 12.50
     ''' pushes 1, 2, ., 5 and 0 before CalcButton.
     ''' </summary>
-    Public Sub StartCalculation(ByVal StartingNumber As Decimal, ByVal CalcButton As String)
+    Public Sub StartCalculation(ByVal StartingNumber As Decimal, ByVal CalcButton As String) Implements ISasCalculator.StartCalculation
         Dim strLoaded As String = StartingNumber.ToString
         Dim intChar As Integer
         For intChar = 0 To strLoaded.Length - 1

@@ -85,7 +85,7 @@ Partial Public Class suCheckGroup
 
     <Description("The message created by the business logic if the data entered is invalid."), Browsable(False), Category("BehaviorExtended"), _
         DefaultValue("")> _
-    Public Property ValidationMessageError() As String Implements ISasControls.ValidationMessageError
+    Public Property ValidationMessageError() As String
         Get
             Return strValidationMessageError
         End Get
@@ -95,7 +95,7 @@ Partial Public Class suCheckGroup
         End Set
     End Property
 
-    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal WarningMessage As String, ByVal ValidationCode As ValidationCodes) Implements ISasControls.ValidationChange
+    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal WarningMessage As String, ByVal ValidationCode As ValidationCodes)
         ' The error must be set before the warning. The warning setter only shows its marker while
         ' the error text is empty.
         ValidationMessageError = ValidationMessage
@@ -109,7 +109,7 @@ Partial Public Class suCheckGroup
         End If
     End Sub
 
-    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal ValidationCode As ValidationCodes) Implements ISasControls.ValidationChange
+    Public Sub ValidationChange(ByVal ValidationMessage As String, ByVal ValidationCode As ValidationCodes)
         ' This overload leaves the warning message and its marker as they were.
         ValidationMessageError = ValidationMessage
         bytValidCode = ValidationCode
@@ -120,7 +120,7 @@ Partial Public Class suCheckGroup
     End Sub
     <Description("The message created if the data entry might be invalid."), Browsable(False), Category("BehaviorExtended"), _
      DefaultValue("")> _
-    Public Property ValidationMessageWarning() As String Implements ISasControls.ValidationMessageWarning
+    Public Property ValidationMessageWarning() As String
         Get
             Return strValidationMessageWarning
         End Get
@@ -153,7 +153,7 @@ Partial Public Class suCheckGroup
     End Property
 
     <Description("Set this if the data validation process cannot be performed by the generic validation routine."), DefaultValue(False), Browsable(True), Category("BehaviorExtended")> _
-    Public Property RequiresAdditionalValidation() As Boolean Implements ISasControls.RequiresAdditionalValidation
+    Public Property RequiresAdditionalValidation() As Boolean
         Get
             Return bolValidationRequiresAdditional
         End Get
@@ -266,7 +266,7 @@ Partial Public Class suCheckGroup
     End Property
 
     <Category("DataExtended"), DefaultValue(GetType(SU.Tables), "_none"), Description("Table Name used to populate field.")> _
-    Public Property DataTableName() As SU.Tables Implements ISasControls.DataTableName
+    Public Property DataTableName() As SU.Tables
         Get
             Return intDataTableName
         End Get
@@ -414,7 +414,7 @@ Partial Public Class suCheckGroup
     End Property
 
     <Description("Additional information needed to validate."), Browsable(False), Category("DataExtended"), DefaultValue(GetType(Object), Nothing)> _
-    Public Property ValidationInformation() As Object Implements ISasControls.ValidationInformation
+    Public Property ValidationInformation() As Object
         Get
             Return objValidationInformation
         End Get
@@ -431,7 +431,7 @@ Partial Public Class suCheckGroup
     ''' bottom edge, but only on an anchored side and only for a positive result. For example,
     ''' parent width 400 and Left 10 give Width 388.
     ''' </summary>
-    Public Sub FixPosition()
+    Public Sub FixPosition() Implements ISasControls.FixPosition
         If Parent.Width - Left - 2 > 0 And (Anchor And AnchorStyles.Right) = AnchorStyles.Right Then
             Width = Parent.Width - Left - 2
         End If
@@ -455,7 +455,7 @@ Partial Public Class suCheckGroup
         bytValidCode = Validation
     End Sub
 
-    Public Sub NewData()
+    Public Sub NewData() Implements ISasControls.NewData
         NewData("", ValidationCodes.Initialized)
     End Sub
     Public Sub NewData(ByVal CheckBoxStringValue As String, ByVal Validation As ValidationCodes)
@@ -477,7 +477,7 @@ Partial Public Class suCheckGroup
         bytValidCode = Validation
     End Sub
 
-    Public Function IsValid() As Boolean Implements ISasControls.IsValid
+    Public Function IsValid() As Boolean
         Return SharedFunctions.IsValid(ValidCode)
     End Function
 
@@ -625,7 +625,7 @@ Partial Public Class suCheckGroup
         End Set
     End Property
 
-    Public Sub SetBackColor(ByVal BackColor As Integer?)
+    Public Sub SetBackColor(ByVal BackColor As Integer?) Implements ISasControls.SetBackColor
         ' Nothing leaves the colour unchanged. The integer is read as ARGB, so &HFFFF0000 gives
         ' opaque red.
         If BackColor.HasValue Then
@@ -643,7 +643,7 @@ Partial Public Class suCheckGroup
         End Set
     End Property
 
-    Public Function GetHelpTopic(ByVal CallingFormText As String, ByVal HelpPrefix As String) As String
+    Public Function GetHelpTopic(ByVal CallingFormText As String, ByVal HelpPrefix As String) As String Implements ISasControls.GetHelpTopic
         ' An override topic wins. Otherwise the topic is built from the trimmed caption, so "
         ' Status " becomes "Status_Field".
         If strHelpTopic = "" Then
@@ -664,4 +664,12 @@ Partial Public Class suCheckGroup
 #End Region
 
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

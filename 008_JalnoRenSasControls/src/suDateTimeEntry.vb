@@ -79,7 +79,7 @@ Public Class suDateTimeEntry
       > _
     Public Overrides Property LabelLocation(ByVal LabelPosition As LabelPositions) As System.Drawing.Point
         Get
-            LabelLocation = locLabel.Item(LabelPosition)
+            LabelLocation = locLabel(LabelPosition)
         End Get
         Set(ByVal Value As System.Drawing.Point)
             ' *****DOES NOT READ OR WRITE TO REGISTRY*****
@@ -644,7 +644,7 @@ Public Class suDateTimeEntry
             ' *****DOES NOT READ OR WRITE TO REGISTRY*****
             If DataTableName = NortaNix.SU.Tables.None Or DataFieldName = NortaNix.SU.Fields.None Then Exit Sub
             ' A blank or unparsable date writes DBNull, whatever is in the time box.
-            If IsDate(txtDateEntry.Text) Then
+            If Information.IsDate(txtDateEntry.Text) Then
                 ' Only the date text is checked by IsDate. A blank time adds only a trailing
                 ' space, so CDate stores midnight. Time text that CDate cannot parse throws; the
                 ' catch logs it, and then neither the field nor BeforeEdit is changed.
@@ -771,7 +771,7 @@ Public Class suDateTimeEntry
             ' Nothing or DBNull leaves both strings empty. The Finally block then blanks both
             ' boxes, and the function returns False.
             If Value Is Nothing OrElse Value Is DBNull.Value Then Exit Try
-            If IsDate(Value) Then
+            If Information.IsDate(Value) Then
                 ' Worked example: a value at 14:05 gives StrTime "02:05 PM". The "MM/dd/yyyy" date
                 ' string carries no time.
                 strDate = CDate(Value).ToString("MM/dd/yyyy")

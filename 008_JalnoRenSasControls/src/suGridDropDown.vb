@@ -582,7 +582,7 @@ Public Class suGridDropDown
             Dim KeyValue As Object = Me.SelectedRow.Cells(Me.ValueMemberResolved).Value
             ' The cell leaves edit mode first so the editor's pending text cannot overwrite
             ' the value written on the next line.
-            If grdParentControl.ActiveCell.IsInEditMode Then grdParentControl.PerformAction(CType(Constants.UltraGridAction.ExitEditMode, Infragistics.Win.UltraWinGrid.UltraGridAction), False, False)
+            If grdParentControl.ActiveCell.IsInEditMode Then grdParentControl.PerformAction(UltraGridAction.ExitEditMode, False, False)
             grdParentControl.ActiveCell.SetValue(KeyValue, True)
             ' The grid's post-edit validation is invoked explicitly because the value was set
             ' in code rather than by the user leaving the cell. All errors in this handler are
@@ -751,4 +751,12 @@ Public Class suGridDropDown
         End With
     End Sub
 
+    ''' <summary>
+    ''' The control's own text, for callers that read a text box's text through ISasControls.
+    ''' </summary>
+    Public ReadOnly Property TextBoxText() As String Implements ISasControls.TextBoxText
+        Get
+            Return Me.Text
+        End Get
+    End Property
 End Class

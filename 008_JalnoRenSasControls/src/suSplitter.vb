@@ -150,7 +150,7 @@ Imports JalnoRen.Interfaces
     End Try
   End Sub
 
-  Public Sub SetSplitterDistance(ByVal Distance As Integer)
+  Public Sub SetSplitterDistance(ByVal Distance As Integer) Implements ISuSplitter.SetSplitterDistance
     If Me.Orientation = System.Windows.Forms.Orientation.Vertical Then
       SetSplitterDistanceWidth(Distance)
     Else
@@ -224,7 +224,7 @@ Imports JalnoRen.Interfaces
   ''' Check to see if the Splitter is moved by the user.
   ''' </summary>
   ''' <returns>True if moved false otherwise</returns>
-  Public Function SplitterHasMoved() As Boolean
+  Public Function SplitterHasMoved() As Boolean Implements ISuSplitter.SplitterHasMoved
     ' A saved position of 0 or less counts as none here. Without a drag, the result is True only
     ' when the current distance differs from a positive saved value.
     If Not _SplitterMoved AndAlso (_SavedSplitterPosition <= 0 OrElse _SavedSplitterPosition = Me.SplitterDistance) Then
@@ -233,7 +233,7 @@ Imports JalnoRen.Interfaces
     Return True
   End Function
 
-  Public Function GetSplitterDistance() As Integer
+  Public Function GetSplitterDistance() As Integer Implements ISuSplitter.GetSplitterDistance
     Return Me.SplitterDistance
   End Function
 

@@ -150,9 +150,34 @@ namespace Infragistics.Win.UltraWinGrid
         public LogicalPageLayoutInfo DefaultLogicalPageLayoutInfo { get; }
     }
 
-    // The dialog the grid would show for a custom row filter; the code sets its icon and reads its result.
+    // The dialog for a custom row filter on one column: an operator and a value.
     public class CustomRowFiltersDialog : Form
     {
-        public CustomRowFiltersDialog() { Text = "Custom Filter"; }
+        private readonly ComboBox op = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 160, Location = new System.Drawing.Point(12, 36) };
+        private readonly TextBox value = new TextBox { Width = 200, Location = new System.Drawing.Point(180, 36) };
+
+        public CustomRowFiltersDialog() : this(null) { }
+        public CustomRowFiltersDialog(UltraGridColumn column)
+        {
+            Column = column;
+            Text = "Custom Filter";
+            FormBorderStyle = FormBorderStyle.FixedDialog;
+            MaximizeBox = MinimizeBox = false;
+            StartPosition = FormStartPosition.CenterParent;
+            ClientSize = new System.Drawing.Size(394, 110);
+            Controls.Add(new Label { Text = "Show rows where " + (column?.Header.Caption ?? "") + ":", AutoSize = true, Location = new System.Drawing.Point(12, 12) });
+            foreach (FilterComparisionOperator o in Enum.GetValues(typeof(FilterComparisionOperator))) if (o != FilterComparisionOperator.Custom) op.Items.Add(o);
+            op.SelectedItem = FilterComparisionOperator.Equals;
+            Controls.Add(op);
+            Controls.Add(value);
+            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK, Location = new System.Drawing.Point(224, 74) };
+            var cancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel, Location = new System.Drawing.Point(306, 74) };
+            Controls.Add(ok); Controls.Add(cancel);
+            AcceptButton = ok; CancelButton = cancel;
+        }
+
+        public UltraGridColumn Column { get; }
+        public FilterComparisionOperator Operator { get => (FilterComparisionOperator)op.SelectedItem; set => op.SelectedItem = value; }
+        public string FilterValue { get => value.Text; set => this.value.Text = value ?? ""; }
     }
 }

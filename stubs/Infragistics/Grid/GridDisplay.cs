@@ -101,13 +101,18 @@ namespace Infragistics.Win.UltraWinGrid
             base.OnGotFocus(e);
         }
         protected override void OnLostFocus(EventArgs e) { if (View == null || View.Parent != this) base.OnLostFocus(e); }
+        private bool focusWithin;
         protected override void OnEnter(EventArgs e)
         {
+            if (focusWithin) return;
+            focusWithin = true;
             base.OnEnter(e);
             if (View != null && View.Parent == this) base.OnGotFocus(e);
         }
         protected override void OnLeave(EventArgs e)
         {
+            if (!focusWithin) return;
+            focusWithin = false;
             base.OnLeave(e);
             if (View != null && View.Parent == this) { LeftGrid(); base.OnLostFocus(e); }
         }
@@ -156,6 +161,7 @@ namespace Infragistics.Win.UltraWinGrid
                     if (View.IsCurrentCellInEditMode) View.CancelEdit();
                     try { View.RowCount = n; } catch (InvalidOperationException) { View.RowCount = 0; View.RowCount = n; }
                 }
+                groupElements.Clear();
                 View.Invalidate();
                 SyncCurrentCell();
                 UpdateCaption();
@@ -217,6 +223,7 @@ namespace Infragistics.Win.UltraWinGrid
                     ha == HAlign.Left ? DataGridViewContentAlignment.MiddleLeft : (IsNumericType(c.DataType) && c.ValueList == null ? DataGridViewContentAlignment.MiddleRight : DataGridViewContentAlignment.MiddleLeft);
             }
             View.ColumnHeadersVisible = band0 == null || band0.ColHeadersVisible;
+            View.ShowCellToolTips = band0 == null || band0.Resolve(o => o.TipStyleCell, TipStyle.Show) != TipStyle.Hide;
             View.RowHeadersVisible = band0 == null || band0.Resolve(o => o.RowSelectors, DefaultableBoolean.True) != DefaultableBoolean.False;
             var back = layout.Appearance.BackColor;
             View.BackgroundColor = back.IsEmpty ? SystemColors.Window : back;
@@ -516,9 +523,42 @@ namespace Infragistics.Win.UltraWinGrid
             return null;
         }
 
+        // Summary cells of group-by rows are built as UI elements so that the creation filter can add to
+        // them (the project puts check boxes there); clicks reach the elements.
+        private readonly Dictionary<long, UIElement> groupElements = new Dictionary<long, UIElement>();
+
+        private UIElement GroupSummaryElement(UltraGridGroupByRow g, int rowIndex, int colIndex, Rectangle cellRect)
+        {
+            if (CreationFilter == null || colIndex >= displayColumns.Count) return null;
+            var col = displayColumns[colIndex];
+            SummarySettings settings = null;
+            foreach (var s in g.band.Summaries) if (s.SourceColumn == col) { settings = s; break; }
+            if (settings == null) return null;
+            object value = settings.Compute(g.children.GetAllNonGroupByRows());
+            var rowEl = new GroupByRowUIElement(this, g, View.GetRowDisplayRectangle(rowIndex, false));
+            var sv = new SummaryValueUIElement(rowEl, new SummaryValue(settings, value), cellRect);
+            rowEl.ChildElements.Add(sv);
+            sv.ChildElements.Add(new TextUIElement(sv, settings.Format(value)) { Rect = cellRect, TextAlign = ContentAlignment.MiddleRight });
+            try { sv.VerifyChildElements(CreationFilter); } catch (Exception) { }
+            groupElements[((long)rowIndex << 16) | (uint)colIndex] = sv;
+            return sv;
+        }
+
         private void View_CellPainting(object sender, DataGridViewCellPaintingEventArgs e)
         {
+            if (e.RowIndex == -1 && e.ColumnIndex >= 0) { PaintHeader(e); return; }
             if (e.RowIndex < 0 || e.ColumnIndex < 0) return;
+            if (e.RowIndex < display.Count && display[e.RowIndex].Row is UltraGridGroupByRow gr && e.ColumnIndex > 0)
+            {
+                var el = GroupSummaryElement(gr, e.RowIndex, e.ColumnIndex, e.CellBounds);
+                if (el != null)
+                {
+                    e.PaintBackground(e.ClipBounds, false);
+                    try { el.Draw(e.Graphics, DrawFilter); } catch (Exception) { }
+                    e.Handled = true;
+                }
+                return;
+            }
             var cell = ModelCell(e.RowIndex, e.ColumnIndex);
             if (cell == null) return;
             var style = cell.StyleResolved;
@@ -746,6 +786,13 @@ namespace Infragistics.Win.UltraWinGrid
         private void View_CellMouseClick(object sender, DataGridViewCellMouseEventArgs e)
         {
             if (e.RowIndex < 0 || e.ColumnIndex < 0 || e.Button != MouseButtons.Left) return;
+            if (groupElements.TryGetValue(((long)e.RowIndex << 16) | (uint)e.ColumnIndex, out var gel) && e.RowIndex < display.Count && display[e.RowIndex].Row is UltraGridGroupByRow)
+            {
+                var cr = View.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, false);
+                var hit = gel.ElementFromPoint(new Point(cr.X + e.X, cr.Y + e.Y));
+                if (hit is CheckBoxUIElement) { hit.OnClick(); View.InvalidateRow(e.RowIndex); }
+                return;
+            }
             var cell = ModelCell(e.RowIndex, e.ColumnIndex);
             if (cell == null) return;
             var style = cell.StyleResolved;
@@ -780,8 +827,18 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void View_ColumnHeaderMouseClick(object sender, DataGridViewCellMouseEventArgs e)
         {
-            if (e.ColumnIndex < 0 || e.ColumnIndex >= displayColumns.Count || e.Button != MouseButtons.Left) return;
+            if (e.ColumnIndex < 0 || e.ColumnIndex >= displayColumns.Count) return;
             var col = displayColumns[e.ColumnIndex];
+            if (FilterAllowed(col))
+            {
+                var hr = View.GetCellDisplayRectangle(e.ColumnIndex, -1, false);
+                if (e.Button == MouseButtons.Right || (e.Button == MouseButtons.Left && e.X >= hr.Width - 14))
+                {
+                    ShowFilterMenu(col, View.PointToClient(Cursor.Position));
+                    return;
+                }
+            }
+            if (e.Button != MouseButtons.Left) return;
             var band = col.band;
             var action = band.Resolve(o => o.HeaderClickAction, HeaderClickAction.Select);
             if (action == HeaderClickAction.Select || col.SortDisabled) return;
@@ -793,6 +850,74 @@ namespace Infragistics.Win.UltraWinGrid
                     if (!band.SortedColumns.GroupBy[i] && band.SortedColumns[i] != col) band.SortedColumns.Remove(band.SortedColumns[i]);
             col.SortIndicator = current == SortIndicator.Ascending ? SortIndicator.Descending : SortIndicator.Ascending;
             OnAfterSortChange(new BandEventArgs(band));
+        }
+
+        // ---- row filtering from the column headers ----
+        internal bool FilterAllowed(UltraGridColumn col)
+        {
+            if (col.AllowRowFiltering == DefaultableBoolean.False) return false;
+            if (col.AllowRowFiltering == DefaultableBoolean.True) return true;
+            return col.band.Resolve(o => o.AllowRowFiltering, DefaultableBoolean.False) == DefaultableBoolean.True;
+        }
+
+        private void ShowFilterMenu(UltraGridColumn col, Point at)
+        {
+            var menu = new ContextMenuStrip();
+            var filter = col.band.ColumnFilters[col];
+            menu.Items.Add("(All)", null, (s, e) => { filter.FilterConditions.Clear(); FilterChangedByUser(col); });
+            menu.Items.Add("(Custom)...", null, (s, e) => ShowCustomFilter(col));
+            menu.Items.Add("(Blanks)", null, (s, e) => SetFilter(col, FilterComparisionOperator.Equals, DBNull.Value));
+            menu.Items.Add("(NonBlanks)", null, (s, e) => SetFilter(col, FilterComparisionOperator.NotEquals, DBNull.Value));
+            menu.Items.Add(new ToolStripSeparator());
+            var values = new SortedDictionary<string, object>(StringComparer.CurrentCultureIgnoreCase);
+            foreach (var r in AllDataRows(col.band))
+            {
+                var c = r.Cells[col];
+                object v = c.Value;
+                if (v == null || v is DBNull) continue;
+                string t = c.Text;
+                if (!values.ContainsKey(t)) values[t] = v;
+                if (values.Count >= 200) break;
+            }
+            foreach (var kv in values) { var v = kv.Value; menu.Items.Add(kv.Key, null, (s, e) => SetFilter(col, FilterComparisionOperator.Equals, v)); }
+            menu.Show(View, at);
+        }
+
+        private void SetFilter(UltraGridColumn col, FilterComparisionOperator op, object value)
+        {
+            var filter = col.band.ColumnFilters[col];
+            filter.FilterConditions.ClearSilently();
+            filter.FilterConditions.Add(op, value);
+            FilterChangedByUser(col);
+        }
+
+        private void ShowCustomFilter(UltraGridColumn col)
+        {
+            using (var dlg = new CustomRowFiltersDialog(col))
+            {
+                var be = new BeforeCustomRowFilterDialogEventArgs(dlg, col);
+                OnBeforeCustomRowFilterDialog(be);
+                if (be.Cancel) return;
+                if (dlg.ShowDialog(FindForm()) == DialogResult.OK) SetFilter(col, dlg.Operator, dlg.FilterValue);
+                else FilterChangedByUser(col);
+            }
+        }
+
+        private void FilterChangedByUser(UltraGridColumn col)
+        {
+            OnAfterRowFilterChanged(new AfterRowFilterChangedEventArgs(col, col.band.ColumnFilters[col]));
+            View.Invalidate();
+        }
+
+        private void PaintHeader(DataGridViewCellPaintingEventArgs e)
+        {
+            if (e.ColumnIndex >= displayColumns.Count || !FilterAllowed(displayColumns[e.ColumnIndex])) return;
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.All);
+            var col = displayColumns[e.ColumnIndex];
+            bool active = col.band.ColumnFilters[col].FilterConditions.Count > 0;
+            var r = new Rectangle(e.CellBounds.Right - 14, e.CellBounds.Y + 2, 12, 12);
+            TextRenderer.DrawText(e.Graphics, "\u25BE", View.Font, r, active ? Color.Blue : SystemColors.ControlDark, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            e.Handled = true;
         }
 
         private void View_ColumnWidthChanged(object sender, DataGridViewColumnEventArgs e)
@@ -906,7 +1031,7 @@ namespace Infragistics.Win.UltraWinGrid
             if (length >= 0) tb.SelectionLength = Math.Min(length, tb.TextLength - tb.SelectionStart);
         }
 
-        internal EmbeddableEditorBase EditorFor(UltraGridCell cell) => null;
+        internal EmbeddableEditorBase EditorFor(UltraGridCell cell) => new CellEditor(this, cell, IsCellInEditMode(cell) ? View.EditingControl : null);
 
         internal bool ExitEditModeInternal(bool commit)
         {

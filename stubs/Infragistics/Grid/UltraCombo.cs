@@ -140,6 +140,9 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly ToolStripDropDown popup;
         private readonly ToolStripControlHost host;
         private bool droppedDown, settingText, readOnly;
+        private object pendingValue;
+
+        private void SetText(string t) { settingText = true; try { textBox.Text = t ?? ""; } finally { settingText = false; } }
         private UltraComboStyle dropDownStyle = UltraComboStyle.DropDown;
         private Appearance appearance;
         private Infragistics.Win.ButtonDisplayStyle buttonStyle = Infragistics.Win.ButtonDisplayStyle.Always;
@@ -245,6 +248,7 @@ namespace Infragistics.Win.UltraWinGrid
             set
             {
                 var r = FindByValue(value);
+                pendingValue = r == null && BoundView == null ? value : null;
                 if (r != null) { SelectRow(r, true); return; }
                 SelectRow(null, true);
                 settingText = true;
@@ -271,6 +275,7 @@ namespace Infragistics.Win.UltraWinGrid
 
         internal override void OnBound()
         {
+            if (pendingValue != null) { var pv = pendingValue; pendingValue = null; var pr = FindByValue(pv); if (pr != null) { base.SelectRow(pr, true); SetText(RowText(pr)); return; } }
             string t = textBox.Text;
             if (!string.IsNullOrEmpty(t)) { var r = FindByText(t); if (r != null) base.SelectRow(r, true); }
         }

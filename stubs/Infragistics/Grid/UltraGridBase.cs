@@ -127,7 +127,13 @@ namespace Infragistics.Win.UltraWinGrid
         }
 
         // ---- binding ----
-        public void DataBind() => Bind();
+        // Binds again only when the source now resolves to another view; otherwise the rows are re-read.
+        public void DataBind()
+        {
+            var view = ResolveView(dataSource, dataMember);
+            if (view != null && view == boundView && rows != null) { rows.MarkDirty(); rows.EnsureSynced(); RefreshDisplay(false); return; }
+            Bind();
+        }
 
         private void Bind()
         {
@@ -359,7 +365,7 @@ namespace Infragistics.Win.UltraWinGrid
         internal void LayoutChanged(bool structure)
         {
             if (structure && rows != null && !rows.dirty && layout.Bands.Count > 0 && layout.Bands[0].SortedColumns.HasGroupBy) rows.Arrange();
-            RefreshDisplay(structure);
+            DisplayChanged();
         }
 
         // ---- cell values ----

@@ -1,0 +1,59 @@
+Imports NortaNix
+
+''' <summary>
+''' The entry controls' validation and the data control's change tracking, through the real
+''' controls on a shown form.
+''' </summary>
+Public Class SasControlsTests
+
+    Private Shared Function ShowOnForm(ByVal ParamArray Controls() As Control) As Form
+        Dim frm As New Form
+        frm.Controls.AddRange(Controls)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub EntryValidationFlagsEmptyRequiredAndWrongTypedValues()
+        Dim txtRequired As New SuEntry With {.Required = True}
+        Dim txtDate As New SuEntry With {.EditType = EditTypes.DateType}
+        Using frm As Form = ShowOnForm(txtRequired, txtDate)
+            ' An empty required field fails with its own message.
+            txtRequired.ValidCode = ValidationCodes.Changed
+            Assert.False(txtRequired.ValidateControl())
+            Assert.Equal(ValidationCodes.InvalidFormat, txtRequired.ValidCode)
+            Assert.Equal("This is a required field.", txtRequired.ValidationMessageError)
+
+            ' Text that is not a date fails a date entry.
+            txtDate.TextBoxText = "not a date"
+            Assert.Equal(ValidationCodes.Changed, txtDate.ValidCode)
+            Assert.False(txtDate.ValidateControl())
+            Assert.Equal(ValidationCodes.InvalidFormat, txtDate.ValidCode)
+
+            ' A date passes and is shown in the date format.
+            txtDate.TextBoxText = "3/4/2024"
+            txtDate.ValidCode = ValidationCodes.Changed
+            Assert.True(txtDate.ValidateControl())
+            Assert.Equal("03/04/2024", txtDate.TextBoxText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DataControlReportsChangeAfterBoundControlEdit()
+        Dim ds As New DataSet
+        ds.Tables.Add("Vendor").Columns.Add(SU.Fields.VendorName.ToString)
+        ds.Tables(0).Rows.Add("Acme")
+        Dim dc As New SuDataControl
+        Dim txtName As New SuEntry With {.DataFieldName = SU.Fields.VendorName, .SuDataControl = dc}
+        Using frm As Form = ShowOnForm(txtName)
+            dc.DataEdit(ds)
+            Assert.Equal("Acme", txtName.TextBoxText)
+            Assert.False(dc.DataIsChanged)
+
+            txtName.TextBoxText = "Acme Supply"
+            Assert.True(dc.DataIsChanged)
+        End Using
+    End Sub
+
+End Class
