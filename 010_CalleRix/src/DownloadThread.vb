@@ -183,3 +183,5 @@ Friend Class DownloadThread
 #End Region
 
 End Class
+
+Friend Delegate Sub delDownloadCallback()

@@ -170,8 +170,8 @@ Public Class Updater
         Dim strFile As FileStream = Nothing
         Try
             _ws.Timeout = 3600000
-            Dim baseDir As String = Path.GetFullPath("c:\temp\")
-            Dim targetPath As String = Path.GetFullPath("c:\temp\" & FullPath)
+            Dim baseDir As String = Path.GetFullPath("c:\temp") & Path.DirectorySeparatorChar
+            Dim targetPath As String = Path.GetFullPath(Path.Combine("c:\temp", FullPath))
             If Not targetPath.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) Then
                 Return False
             End If
@@ -259,7 +259,7 @@ Friend Class SimpleHash
             ReDim saltBytes(saltSize - 1)
 
             ' Initialize a random number generator.
-            Dim rng As New Security.Cryptography.RNGCryptoServiceProvider()
+            Dim rng As New System.Security.Cryptography.RNGCryptoServiceProvider()
 
             ' Fill the salt with cryptographically strong byte values.
             rng.GetNonZeroBytes(saltBytes)
@@ -288,7 +288,7 @@ Friend Class SimpleHash
         ' Because we support multiple hashing algorithms, we must define
         ' hash object as a common (abstract) base class. We will specify the 
         ' actual hashing algorithm class later during object creation. 
-        Dim hashVerbose As Security.Cryptography.HashAlgorithm
+        Dim hashVerbose As System.Security.Cryptography.HashAlgorithm
 
         If hashAlgorithm Is Nothing Then
             hashAlgorithm = ""
@@ -298,19 +298,19 @@ Friend Class SimpleHash
         Select Case hashAlgorithm.ToUpper()
 
             Case "SHA1"
-                hashVerbose = New Security.Cryptography.SHA1Managed()
+                hashVerbose = New System.Security.Cryptography.SHA1Managed()
 
             Case "SHA256"
-                hashVerbose = New Security.Cryptography.SHA256Managed()
+                hashVerbose = New System.Security.Cryptography.SHA256Managed()
 
             Case "SHA384"
-                hashVerbose = New Security.Cryptography.SHA384Managed()
+                hashVerbose = New System.Security.Cryptography.SHA384Managed()
 
             Case "SHA512"
-                hashVerbose = New Security.Cryptography.SHA512Managed()
+                hashVerbose = New System.Security.Cryptography.SHA512Managed()
 
             Case Else
-                hashVerbose = New Security.Cryptography.MD5CryptoServiceProvider()
+                hashVerbose = New System.Security.Cryptography.MD5CryptoServiceProvider()
 
         End Select
 

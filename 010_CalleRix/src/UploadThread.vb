@@ -161,3 +161,5 @@ Friend Class UploadThread
 
 #End Region
 End Class
+
+Friend Delegate Sub delUploadCallback()

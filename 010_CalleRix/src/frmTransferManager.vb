@@ -126,7 +126,7 @@ Partial Public Class frmTransferManager
             chunkedFileInfo = Me._Updater.GetChunkedFileInfoByName(_UpdateList.Tables("AvailableUpdates").Rows(0).Item("FileName").ToString())
             ' The customer and user IDs in the temp name keep partial downloads of the same file
             ' apart.
-            tempFileName = "c:\temp\tmp_" & _UpdateList.Tables("AvailableUpdates").Rows(0).Item("FileName").ToString() & "_" & _Updater.CustomerID & "_" & NortaNix.SystemSettings.CurrentUserID
+            tempFileName = Path.GetFullPath("c:\temp\tmp_" & _UpdateList.Tables("AvailableUpdates").Rows(0).Item("FileName").ToString() & "_" & _Updater.CustomerID & "_" & NortaNix.SystemSettings.CurrentUserID)
             _DownLoadComplete = False
             dl = New DownloadThread(tempFileName, _Updater.Token, _SaveFileName, _UpdateList.Tables("AvailableUpdates").Rows(0).Item("FileName").ToString(), Me, chunkedFileInfo, _Updater.WS, _Updater, AddressOf DownLoadComplete)
             _Thread = New Thread(AddressOf dl.DownloadFile)

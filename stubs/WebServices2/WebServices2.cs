@@ -1,6 +1,6 @@
 // Stand-in for Microsoft.Web.Services2 (WSE 2.0), written for this project.
 // WebServicesClientProtocol is a plain SoapHttpClientProtocol; the SOAP contexts hold the
-// attachments that the code adds or reads, and are not sent as DIME.
+// attachments that the code adds or reads, and go over the wire as DIME records (Dime.cs).
 using System;
 using System.Collections.ObjectModel;
 using System.IO;
@@ -13,6 +13,24 @@ namespace Microsoft.Web.Services2
     {
         public SoapContext RequestSoapContext { get; } = new SoapContext();
         public SoapContext ResponseSoapContext { get; } = new SoapContext();
+        protected override System.Net.WebRequest GetWebRequest(Uri uri)
+        {
+            var req = (System.Net.HttpWebRequest)base.GetWebRequest(uri);
+            ResponseSoapContext.Attachments.Clear();
+            if (RequestSoapContext.Attachments.Count == 0) return req;
+            var list = new System.Collections.Generic.List<DimeAttachment>(RequestSoapContext.Attachments);
+            RequestSoapContext.Attachments.Clear();
+            return new DimeRequest(req, list);
+        }
+        protected override System.Net.WebResponse GetWebResponse(System.Net.WebRequest request)
+        {
+            var resp = base.GetWebResponse(request);
+            if (!(resp.ContentType ?? "").StartsWith("application/dime")) return resp;
+            var m = new MemoryStream(); using (var s = resp.GetResponseStream()) s.CopyTo(m);
+            var records = DimeFormat.Read(m.ToArray());
+            for (int i = 1; i < records.Count; i++) ResponseSoapContext.Attachments.Add(new DimeAttachment("application/octet-stream", TypeFormat.MediaType, null) { Stream = new MemoryStream(records[i]) });
+            return new DimeResponse(resp, records[0]);
+        }
     }
 
     public class SoapContext
