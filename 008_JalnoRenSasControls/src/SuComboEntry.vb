@@ -1110,13 +1110,13 @@ DefaultValue(True)>
         End Try
     End Function
 
-    Public Sub ColumnVisiblePositionSet(ColumnKey As String, VisiblePosition As Integer, BandIndex As Integer)
+    Public Sub ColumnVisiblePositionSet(ColumnKey As String, VisiblePosition As Integer, Optional BandIndex As Integer = 0)
         If ColumnExists(ColumnKey, BandIndex) Then
             txtEntry.DisplayLayout.Bands(BandIndex).Columns(ColumnKey).Hidden = False
             txtEntry.DisplayLayout.Bands(BandIndex).Columns(ColumnKey).Header.VisiblePosition = VisiblePosition
         End If
     End Sub
-    Public Sub SetColumnFormat(ColumnKey As String, FormatString As String, BandIndex As Integer)
+    Public Sub SetColumnFormat(ColumnKey As String, FormatString As String, Optional BandIndex As Integer = 0)
         Try
             If Not ColumnExists(ColumnKey, BandIndex) Then Exit Sub
             With txtEntry.DisplayLayout.Bands(BandIndex)
@@ -1376,11 +1376,11 @@ DefaultValue(True)>
         End Try
     End Sub
 
-    Public Sub SortedColumnsClear(ByVal BandIndex As Integer)
+    Public Sub SortedColumnsClear(Optional ByVal BandIndex As Integer = 0)
         txtEntry.DisplayLayout.Bands(BandIndex).SortedColumns.Clear()
     End Sub
 
-    Public Sub SortedColumnsAdd(ByVal ColumnKey As String, ByVal BandIndex As Integer, ByVal Descending As Boolean, ByVal GroupBy As Boolean)
+    Public Sub SortedColumnsAdd(ByVal ColumnKey As String, Optional ByVal BandIndex As Integer = 0, Optional ByVal Descending As Boolean = False, Optional ByVal GroupBy As Boolean = False)
         Try
             If ColumnExists(ColumnKey, BandIndex) Then
                 With txtEntry.DisplayLayout.Bands(BandIndex)

@@ -105,7 +105,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
     ''' Slot 0 is always written, even with a zero field, unlike slots 1 and 2 in the longer
     ''' overloads. TextFieldName is set before RefFieldName.
     ''' </summary>
-    Public Sub SetSelectInformation(ByVal KeyFieldName As Fields, ByVal RefFieldName As Fields, ByVal TextFieldName As Fields)
+    Public Sub SetSelectInformation(Optional ByVal KeyFieldName As Fields = SU.Fields._none, Optional ByVal RefFieldName As Fields = SU.Fields._none, Optional ByVal TextFieldName As Fields = SU.Fields._none)
         Try
             Me.KeyFieldName = KeyFieldName
             Me.TextFieldName = TextFieldName
@@ -128,7 +128,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
         End Try
     End Sub
 
-    Public Sub SetSelectInformation(ByVal KeyFieldName As Fields, ByVal RefFieldName0 As Fields, ByVal RefFieldName1 As Fields, ByVal TextFieldName As Fields)
+    Public Sub SetSelectInformation(Optional ByVal KeyFieldName As Fields = SU.Fields._none, Optional ByVal RefFieldName0 As Fields = SU.Fields._none, Optional ByVal RefFieldName1 As Fields = SU.Fields._none, Optional ByVal TextFieldName As Fields = SU.Fields._none)
         Try
             ' Same rule as slot 2: a zero field leaves slot 1 unchanged. Errors thrown inside the
             ' nested call are caught and logged there, not here.
@@ -351,7 +351,7 @@ Public Overridable Property TextTabStop() As Boolean
             Return False
         End Try
     End Function
-    Public Function ColumnHide(ByVal ColumnKey As String, ByVal Hide As Boolean) As Boolean
+    Public Function ColumnHide(ByVal ColumnKey As String, Optional ByVal Hide As Boolean = True) As Boolean
         ' The column helpers check ColumnExists first, so they return False for a missing key or
         ' for an entry box that is not an UltraCombo. Their own exceptions return False without
         ' logging.

@@ -740,8 +740,8 @@ Partial Public Class SuGrid
     End Property
 
     '   Add references to the sorted collection
-    Public Sub SortedColumnsAdd(ColumnKey As String, BandIndex As Integer, _
-                                Descending As Boolean, GroupBy As Boolean)
+    Public Sub SortedColumnsAdd(ColumnKey As String, Optional BandIndex As Integer = 0, _
+                                Optional Descending As Boolean = False, Optional GroupBy As Boolean = False)
         Try
             If ColumnExists(ColumnKey, BandIndex) Then
                 With DisplayLayout.Bands(BandIndex)

@@ -203,7 +203,7 @@ Partial Public Class SuGrid
   End Sub
 
   Sub ColumnCellActivation(ByVal ColumnKey As String, _
-                           ByVal Activation As Activation, ByVal BandIndex As Integer)
+                           ByVal Activation As Activation, Optional ByVal BandIndex As Integer = 0)
     Dim i As Integer
     Try
       i = ColumnIndex(ColumnKey, BandIndex)
@@ -305,7 +305,7 @@ Partial Public Class SuGrid
     End Try
   End Sub
 
-  Sub SetColumnFormat(ByVal ColumnKey As String, ByVal FormatString As String, ByVal BandIndex As Integer)
+  Sub SetColumnFormat(ByVal ColumnKey As String, ByVal FormatString As String, Optional ByVal BandIndex As Integer = 0)
     Try
       If Not ColumnExists(ColumnKey, BandIndex) Then Exit Sub
       With Me.DisplayLayout.Bands(BandIndex)
@@ -483,7 +483,7 @@ Partial Public Class SuGrid
     End Try
   End Function
 
-  Function ColumnHide(ByVal ColumnKey As String, ByVal Hide As Boolean) As Boolean
+  Function ColumnHide(ByVal ColumnKey As String, Optional ByVal Hide As Boolean = True) As Boolean
     Return ColumnHide(ColumnKey, Hide, 0)
   End Function
 

@@ -329,7 +329,7 @@ Partial Public Class SuGrid
         ColumnVisiblePositionSet(ColumnKey, VisiblePosition, 0)
     End Sub
 
-    Public Sub ColumnVisiblePositionSet(ByVal ColumnKey As String, ByVal VisiblePosition As Integer, ByVal BandIndex As Integer)
+    Public Sub ColumnVisiblePositionSet(ByVal ColumnKey As String, ByVal VisiblePosition As Integer, Optional ByVal BandIndex As Integer = 0)
         If ColumnExists(ColumnKey, BandIndex) Then
             ' Setting a position also unhides the column.
             Me.DisplayLayout.Bands(BandIndex).Columns(ColumnKey).Hidden = False

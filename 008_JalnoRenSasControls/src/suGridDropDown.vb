@@ -89,7 +89,7 @@ Public Class suGridDropDown
         End Try
     End Function
 
-    Public Function ColumnHide(ByVal ColumnKey As String, ByVal Hide As Boolean) As Boolean
+    Public Function ColumnHide(ByVal ColumnKey As String, Optional ByVal Hide As Boolean = True) As Boolean
         If Not ColumnExists(ColumnKey, 0) Then Return False
 
         Try
@@ -248,7 +248,7 @@ Public Class suGridDropDown
         Return Nothing
     End Function
 
-    Public Sub SetColumnFormat(ByVal ColumnKey As String, ByVal FormatString As String, ByVal BandIndex As Integer)
+    Public Sub SetColumnFormat(ByVal ColumnKey As String, ByVal FormatString As String, Optional ByVal BandIndex As Integer = 0)
         Try
             If Not ColumnExists(ColumnKey, BandIndex) Then Exit Sub
 
