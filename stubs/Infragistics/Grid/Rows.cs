@@ -67,6 +67,14 @@ namespace Infragistics.Win.UltraWinGrid
         public bool HasChild(bool spanBands) => HasChild(null);
         public bool HasChild(UltraGridBand childBand)
         {
+            if (childBands == null && !IsGroupByRow && listObject is DataRowView drv && band?.layout != null)
+            {
+                // Answered from the relations without opening child views.
+                foreach (var b in band.layout.Bands)
+                    if (b.parentBand == band && b.Relation != null && (childBand == null || b == childBand))
+                        try { if (drv.Row.GetChildRows(b.Relation).Length > 0) return true; } catch { }
+                return false;
+            }
             foreach (UltraGridChildBand cb in ChildBands)
                 if ((childBand == null || cb.Band == childBand) && cb.Rows.Count > 0) return true;
             return false;

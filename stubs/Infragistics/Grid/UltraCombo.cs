@@ -60,6 +60,17 @@ namespace Infragistics.Win.UltraWinGrid
 
         public virtual void PerformAction(UltraDropDownAction action) { }
 
+        // A ValueMember or DisplayMember the new source lacks is refused with an ArgumentException that
+        // names it (the combo entry swaps in another field and binds again).
+        internal override void OnBound()
+        {
+            var band = DisplayLayout.Bands[0];
+            if (!string.IsNullOrEmpty(valueMember) && band.Columns.IndexOf(valueMember) < 0)
+                throw new ArgumentException("The data source has no column named " + valueMember + ".", valueMember);
+            if (!string.IsNullOrEmpty(displayMember) && band.Columns.IndexOf(displayMember) < 0)
+                throw new ArgumentException("The data source has no column named " + displayMember + ".", displayMember);
+        }
+
         internal static object CellValue(UltraGridRow r, string key)
         {
             if (r == null || string.IsNullOrEmpty(key) || r.band.Columns.IndexOf(key) < 0) return null;
@@ -140,7 +151,17 @@ namespace Infragistics.Win.UltraWinGrid
         private readonly ToolStripDropDown popup;
         private readonly ToolStripControlHost host;
         private bool droppedDown, settingText, readOnly;
-        private object pendingValue;
+        private object pendingValue, lastValue;
+
+        // ValueChanged is raised only when the value really changes.
+        private void NotifyValue()
+        {
+            object v = Value;
+            bool same = (v == null || v is DBNull) ? (lastValue == null || lastValue is DBNull) : Equals(v, lastValue);
+            if (same) return;
+            lastValue = v;
+            ValueChanged?.Invoke(this, EventArgs.Empty);
+        }
 
         private void SetText(string t) { settingText = true; try { textBox.Text = t ?? ""; } finally { settingText = false; } }
         private UltraComboStyle dropDownStyle = UltraComboStyle.DropDown;
@@ -253,7 +274,7 @@ namespace Infragistics.Win.UltraWinGrid
                 SelectRow(null, true);
                 settingText = true;
                 try { textBox.Text = value == null || value is DBNull ? "" : Convert.ToString(value); } finally { settingText = false; }
-                ValueChanged?.Invoke(this, EventArgs.Empty);
+                NotifyValue();
             }
         }
 
@@ -269,12 +290,13 @@ namespace Infragistics.Win.UltraWinGrid
             if (old != row)
             {
                 RowSelected?.Invoke(this, new RowSelectedEventArgs(row));
-                ValueChanged?.Invoke(this, EventArgs.Empty);
+                NotifyValue();
             }
         }
 
         internal override void OnBound()
         {
+            base.OnBound();
             if (pendingValue != null) { var pv = pendingValue; pendingValue = null; var pr = FindByValue(pv); if (pr != null) { base.SelectRow(pr, true); SetText(RowText(pr)); return; } }
             string t = textBox.Text;
             if (!string.IsNullOrEmpty(t)) { var r = FindByText(t); if (r != null) base.SelectRow(r, true); }
@@ -315,7 +337,7 @@ namespace Infragistics.Win.UltraWinGrid
                 base.SelectRow(r, fromCode);
                 RowSelected?.Invoke(this, new RowSelectedEventArgs(r));
             }
-            ValueChanged?.Invoke(this, EventArgs.Empty);
+            NotifyValue();
         }
 
         private void ComboKey(KeyEventArgs e)

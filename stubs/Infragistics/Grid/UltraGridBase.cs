@@ -26,7 +26,7 @@ namespace Infragistics.Win.UltraWinGrid
         private UltraGridCell activeCell;
         private readonly RowScrollRegion rowScrollRegion;
         internal readonly RowScrollRegionsCollection RowScrollRegionsInternal;
-        private readonly List<WeakReference> childCollections = new List<WeakReference>();
+        private readonly List<RowsCollection> childCollections = new List<RowsCollection>();
         private Dictionary<string, UltraGridGroupByRow> groupRows = new Dictionary<string, UltraGridGroupByRow>();
         private readonly Selected selected;
         internal bool suppressInitializeRow;
@@ -34,6 +34,7 @@ namespace Infragistics.Win.UltraWinGrid
         public UltraGridBase()
         {
             layout = new UltraGridLayout(this);
+            layout.Bands.Add(new UltraGridBand("Band 0", -1));
             rowScrollRegion = new RowScrollRegion(this);
             RowScrollRegionsInternal = new RowScrollRegionsCollection(rowScrollRegion);
             selected = new Selected(this);
@@ -142,7 +143,7 @@ namespace Infragistics.Win.UltraWinGrid
             DataView view = ResolveView(dataSource, dataMember);
             activeRow = null; activeCell = null;
             groupRows = new Dictionary<string, UltraGridGroupByRow>();
-            childCollections.Clear();
+            ReleaseChildViews();
             boundView = view;
             if (view == null)
             {
@@ -193,8 +194,14 @@ namespace Infragistics.Win.UltraWinGrid
                 UltraGridBand preset = null;
                 foreach (var b in layout.BandsSerializer) if (string.Equals(b.Key, table.TableName, StringComparison.OrdinalIgnoreCase)) { preset = b; break; }
                 if (preset == null && layout.BandsSerializer.Count > 0 && layout.BandsSerializer.List[0].ParentIndex < 0) preset = layout.BandsSerializer.List[0];
-                bool keep = band0 != null && layout.Bands.Count > 0 && band0.Columns.Count > 0 && SameSchema(band0, table);
-                if (!keep) band0 = preset ?? new UltraGridBand(table.TableName, -1);
+                bool keep = band0 != null && band0.Columns.Count > 0 && SameSchema(band0, table);
+                if (!keep)
+                {
+                    // An unbound grid's empty band 0 takes the table, keeping what the code set on it.
+                    if (preset != null) band0 = preset;
+                    else if (band0 != null && band0.Columns.Count == 0) band0.Key = table.TableName;
+                    else band0 = new UltraGridBand(table.TableName, -1);
+                }
             }
             var bands = new List<UltraGridBand>();
             var old = new List<UltraGridBand>(layout.Bands.List);
@@ -276,8 +283,8 @@ namespace Infragistics.Win.UltraWinGrid
 
         private void ChildView_ListChanged(object sender, ListChangedEventArgs e)
         {
-            foreach (var w in childCollections)
-                if (w.Target is RowsCollection rc && rc.view == sender)
+            foreach (var rc in childCollections.ToArray())
+                if (rc.view == sender)
                 {
                     if (e.ListChangedType == ListChangedType.ItemChanged && !rc.dirty && e.NewIndex >= 0 && e.NewIndex < rc.view.Count)
                     {
@@ -303,10 +310,17 @@ namespace Infragistics.Win.UltraWinGrid
             if (view != null)
             {
                 view.ListChanged += ChildView_ListChanged;
-                childCollections.RemoveAll(w => !w.IsAlive);
-                childCollections.Add(new WeakReference(rc));
+                childCollections.Add(rc);
             }
             return rc;
+        }
+
+        // Child views listen to their table; they are closed when the grid binds again or is disposed.
+        private void ReleaseChildViews()
+        {
+            foreach (var rc in childCollections)
+                if (rc.view != null) { rc.view.ListChanged -= ChildView_ListChanged; try { rc.view.Dispose(); } catch { } }
+            childCollections.Clear();
         }
 
         internal void RowsSynced(RowsCollection rc)
@@ -350,14 +364,14 @@ namespace Infragistics.Win.UltraWinGrid
         {
             if (band == null || band.Index == 0) return Rows.GetAllNonGroupByRows();
             var list = new List<UltraGridRow>();
-            foreach (var w in childCollections) if (w.Target is RowsCollection rc && rc.band == band) list.AddRange(rc.GetAllNonGroupByRows());
+            foreach (var rc in childCollections.ToArray()) if (rc.band == band) list.AddRange(rc.GetAllNonGroupByRows());
             return list;
         }
 
         internal void BandSortOrFilterChanged(UltraGridBand band, bool sort)
         {
             if (band.Index == 0) { if (rows != null && !rows.dirty) rows.Arrange(); }
-            else foreach (var w in childCollections) if (w.Target is RowsCollection rc && rc.band == band && !rc.dirty) rc.Arrange();
+            else foreach (var rc in childCollections.ToArray()) if (rc.band == band && !rc.dirty) rc.Arrange();
             if (!sort) { var r = ActiveRowInternal; }
             DisplayChanged();
         }
@@ -687,6 +701,7 @@ namespace Infragistics.Win.UltraWinGrid
         protected override void Dispose(bool disposing)
         {
             if (disposing && boundView != null) boundView.ListChanged -= BoundView_ListChanged;
+            if (disposing) ReleaseChildViews();
             base.Dispose(disposing);
         }
     }
