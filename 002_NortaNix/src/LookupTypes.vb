@@ -2471,6 +2471,10 @@ Partial Public Structure SU
         Worksheet = 2092
         XMLTemplateFieldsReportFields = 2093
         Xref = 2094
+        tblFAClass = 2095
+        tblFASubClass = 2096
+        tblFAClassSubClass = 2097
+        tblChartOfAccountActiveFundsWithBalance = 2098
         ' Some callers write None for _none; it is the same value.
         None = _none
     End Enum

@@ -12196,6 +12196,9 @@ Partial Public Structure SU
 		ZipCodeExtension
 		ZipCodeID
 		ZipPlus4
+		AdjustmentRate
+		AdjustmentTaxable
+		DeductionTaxAdjustmentType
 		' Some callers write None for _none; it is the same value.
 		None = _none
 	End Enum

@@ -22,7 +22,7 @@ Partial Public Class AccountsPayable
             With daUpdate
                 .Connection = cn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Update.ToString
+                .CommandText = NameOf(SU.Procedures.Update)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.RequisitionKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.RequisitionKey.ToString, DataRowVersion.Current, Nothing))
@@ -87,7 +87,7 @@ Partial Public Class AccountsPayable
                                              New SqlParameter("@Original_" & Fields.LastUpdate.ToString, ds.Tables(Tables.ShipTo.ToString).Rows(0)(Fields.LastUpdate.ToString)), _
                                              New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey) _
                                          }
-                    ReturnValue = ExecuteStoredProcedure(Procedures.Delete.ToString, DeletionParameters)
+                    ReturnValue = ExecuteStoredProcedure(NameOf(Procedures.Delete), DeletionParameters)
                     ' A failed delete returns before table 0 is touched. Finally still runs
                     ' and disposes the connection, which was never opened.
                     If ReturnValue.ErrorNumber <> 0 Then
@@ -129,7 +129,7 @@ Partial Public Class AccountsPayable
                         .Connection = cn
                         .Transaction = Transaction
                         .CommandType = CommandType.StoredProcedure
-                        .CommandText = Procedures.Insert.ToString
+                        .CommandText = NameOf(Procedures.Insert)
                         .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                         ' Every inserted phone row gets ApShipToKey as a fixed value rather
                         ' than a column of the row. The update and delete commands below take
@@ -148,7 +148,7 @@ Partial Public Class AccountsPayable
                         .Connection = cn
                         .Transaction = Transaction
                         .CommandType = CommandType.StoredProcedure
-                        .CommandText = Procedures.Update.ToString
+                        .CommandText = NameOf(Procedures.Update)
                         .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@" & SU.Fields.ApVendorKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.ApVendorKey.ToString, DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@" & Fields.Phone.ToString, SqlDbType.VarChar, 11, ParameterDirection.Input, False, 0, 0, Fields.Phone.ToString, DataRowVersion.Current, Nothing))
@@ -164,7 +164,7 @@ Partial Public Class AccountsPayable
                         .Connection = cn
                         .Transaction = Transaction
                         .CommandType = CommandType.StoredProcedure
-                        .CommandText = Procedures.Delete.ToString
+                        .CommandText = NameOf(Procedures.Delete)
                         .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@" & Fields.ApVendorKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, Fields.ApVendorKey.ToString, DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.CreateTime.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.CreateTime.ToString, DataRowVersion.Original, Nothing))
@@ -226,7 +226,7 @@ Partial Public Class AccountsPayable
                     ' the first line-item row's key and quantity change are posted, always
                     ' with Reversal False.
                     SqlHelper.ExecuteNonQuery(TheTransaction, CommandType.StoredProcedure, _
-                                              Procedures.Process.ToString, _
+                                              NameOf(Procedures.Process), _
                                               New SqlParameter("@" & Fields.ApPurchaseOrderLineItemKey.ToString, ds.Tables(Tables.ApPurchaseOrderLineItem.ToString).Rows(0)(Fields.ApPurchaseOrderLineItemKey.ToString)), _
                                               New SqlParameter("@AdjustmentAmount", Adjustment), _
                                               New SqlParameter("@Reversal", False), _
@@ -239,7 +239,7 @@ Partial Public Class AccountsPayable
                 .Connection = cn
                 .Transaction = TheTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Update.ToString
+                .CommandText = NameOf(SU.Procedures.Update)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.ApPurchaseOrderLineItemKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.ApPurchaseOrderLineItemKey.ToString, DataRowVersion.Current, Nothing))

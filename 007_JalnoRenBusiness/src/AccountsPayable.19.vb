@@ -3,7 +3,6 @@ Option Compare Text
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 Imports NortaNix
-Imports EVDEREL = EVDEREL
 
 
 Partial Public Class AccountsPayable

@@ -1,6 +1,7 @@
 Option Compare Text
 
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports JalnoRen.SasControls
 Imports EVDEREL.EVDERELNumbers
 Imports EVDEREL.EVDERELMisc
@@ -45,13 +46,13 @@ Partial Public Class AccountsPayable
                     ' The invoice number is searched for only when text was typed and the first
                     ' identity control is empty. Option Compare Text makes this a text comparison.
                     If suEntry1.TextBoxText > "" AndAlso suEntry1.SuDataControl.IdentityControl(0).TextBoxText = "" Then ' Search for invoice #.
-                        dr = ValidateControlLookup(suEntry1, dr, SU.Procedures.Search.ToString, _
+                        dr = ValidateControlLookup(suEntry1, dr, NameOf(SU.Procedures.Search), _
                                                    New SqlParameter() {New SqlParameter("@InvoiceNumber", suEntry1.TextBoxText)})
                         If dr IsNot Nothing Then
                             ' The search row is replaced by the full record, reloaded by its
                             ' Accounts_Payable_Key through the Select procedure.
                             NewRecord = False
-                            dr = GetDataRow(SU.Procedures.Select.ToString, "@Key", dr(SU.Fields.Accounts_Payable_Key.ToString))
+                            dr = GetDataRow(NameOf(SU.Procedures.Select), "@Key", dr(SU.Fields.Accounts_Payable_Key.ToString))
                         End If
                     End If
                 End If
@@ -93,7 +94,7 @@ Partial Public Class AccountsPayable
                                 Return False
 
                             Case DialogResult.Yes
-                                Dim UpdateResults As UpdateResults = ExecuteStoredProcedure(SU.Procedures.Process.ToString, _
+                                Dim UpdateResults As UpdateResults = ExecuteStoredProcedure(NameOf(SU.Procedures.Process), _
                                                                                             New SqlParameter() {New SqlParameter("@PurchaseOrderKey", dr(SU.Fields.POKey.ToString)), _
                                                                                                                 New SqlParameter("@PurchaseOrderBatchKey", suEntry1.SasForm.BatchKey), _
                                                                                                                 New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)})
@@ -143,7 +144,7 @@ Partial Public Class AccountsPayable
                 ' positioned and sorted. The cases below then adjust it.
                 .ColumnHide(.KeyFieldName.ToString)
                 .ColumnVisiblePositionSet(.TextFieldName.ToString)
-                .ColumnSort(New ColumnSort(.TextFieldName.ToString))
+                .ColumnSort(New ColumnSort(.TextFieldName.ToString, SortIndicator.Ascending))
 
                 Select Case .SearchDataView.Table.TableName
                     Case SU.Procedures.CountChecks.ToString
@@ -193,7 +194,7 @@ Partial Public Class AccountsPayable
         End Try
     End Sub
 
-    Friend Overrides Function SearchColumnFilters(ByVal SuDataControl1 As SuDataControl, ByVal IgnoreSaved As Boolean) As ColumnFilter()
+    Friend Overrides Function SearchColumnFilters(ByVal SuDataControl1 As SuDataControl, ByVal IgnoreSaved As Boolean) As NortaNix.ColumnFilter()
         Try
             ' Saved user filters win unless the caller asks to ignore them.
             If SuDataControl1.SearchSettingsSaved And IgnoreSaved = False Then Return SuDataControl1.SearchColumnFilters

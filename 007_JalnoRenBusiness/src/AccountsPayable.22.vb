@@ -21,6 +21,7 @@ Imports Infragistics.Win.UltraWinToolbars
 
 
 Imports ActiveReports.Document
+Imports ButtonDisplayStyle = Infragistics.Win.UltraWinGrid.ButtonDisplayStyle
 
 
 Partial Public Class AccountsPayable

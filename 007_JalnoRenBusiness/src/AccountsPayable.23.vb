@@ -10,6 +10,7 @@ Imports EVDEREL
 Imports JalnoRen.Data
 Imports Infragistics.Win.UltraWinGrid
 Imports NortaNix
+Imports ColumnStyle = Infragistics.Win.UltraWinGrid.ColumnStyle
 Partial Public Class AccountsPayable
     Inherits SasBusiness
 

@@ -10,7 +10,6 @@ Imports System.Data.SqlClient
 Imports NortaNix
 Imports JalnoRen.Data
 
-<CLSCompliant(False)> _
 Partial Public Class AccountsPayable
     Inherits SasBusiness
 

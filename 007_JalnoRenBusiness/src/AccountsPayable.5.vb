@@ -317,7 +317,7 @@ Partial Public Class AccountsPayable
                 End With
             End If
             wizSubreports.Tables.Add(MainDataControl.EditDataSet.Tables(SU.Tables.RWReports.ToString).Copy)
-            SetDefaultFonts(wizSubreports, , txtHeaderFont, txtHeaderFont)
+            SetDefaultFonts(wizSubreports, "", txtHeaderFont, txtHeaderFont)
 
             ' Save the stub subreport
             Dim ReportKeySubreport As Integer = EVDERELNumbers.IntegerValue(wizSubreports, SU.Fields.ReportKey.ToString)

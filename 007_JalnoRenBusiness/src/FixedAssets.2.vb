@@ -10,13 +10,13 @@ Partial Public Class FixedAssets
 
     ''' <summary>
     ''' Clears the disposal of an active asset that has no asset number yet. Any other asset is left
-    ''' alone and the method returns the initial UpdateResults(0). Failures come back as results and
+    ''' alone and the method returns the initial UpdateResults(0, ""). Failures come back as results and
     ''' are not thrown.
     ''' </summary>
     Private Function RemoveAccountsPayableAsset(ByVal drRowToDelete As DataRow) As NortaNix.UpdateResults
 
         'Undispose the Asset and should remove it from the AP as well.
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
         Try
             Dim drSelectedAsset As DataRow
             ' The asset is read again from the database, so the version and timestamp sent below
@@ -76,12 +76,12 @@ Partial Public Class FixedAssets
     ''' <summary>
     ''' All selected rows run in one transaction, so one failing row rolls back every row before it.
     ''' A UserSelection that matches neither case commits an empty transaction and returns
-    ''' UpdateResults(0). Under Option Compare Text the case match ignores letter case.
+    ''' UpdateResults(0, ""). Under Option Compare Text the case match ignores letter case.
     ''' </summary>
     Public Function UpdateAssetLocation(ByVal UserSelection As String, ByVal dvRoomInventory As DataView) As NortaNix.UpdateResults
 
         Dim SqlConn As SqlClient.SqlConnection
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
         SqlConn = New SqlClient.SqlConnection(ConnectionString())
 
         Dim sqlTx As SqlClient.SqlTransaction = Nothing
@@ -161,7 +161,7 @@ Partial Public Class FixedAssets
     Public Function UpdateAssetCondition(ByVal UserSelection As String, ByVal dvRoomInventory As DataView) As NortaNix.UpdateResults
 
         Dim SqlConn As SqlClient.SqlConnection
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
         SqlConn = New SqlClient.SqlConnection(ConnectionString())
 
         Dim sqlTx As SqlClient.SqlTransaction = Nothing
@@ -212,7 +212,7 @@ Partial Public Class FixedAssets
     Public Function Undispose(ByVal UserSelection As String, ByVal dvRoomInventory As DataView) As NortaNix.UpdateResults
 
         Dim SqlConn As SqlClient.SqlConnection
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
         SqlConn = New SqlClient.SqlConnection(ConnectionString())
 
         Dim sqlTx As SqlClient.SqlTransaction = Nothing
@@ -266,7 +266,7 @@ Partial Public Class FixedAssets
         Dim sqlInsertCmd As New SqlClient.SqlCommand
         Dim sqlUpdateCmd As New SqlClient.SqlCommand
         Dim sqlDeleteCmd As New SqlClient.SqlCommand
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
 
         Try
             With sqlInsertCmd
@@ -342,7 +342,7 @@ Partial Public Class FixedAssets
     Private Function FaAssetsAdjustSave(ByVal ds As DataSet) As NortaNix.UpdateResults
 
         Dim sqlConn As SqlConnection
-        Dim uResults As New UpdateResults(0)
+        Dim uResults As New UpdateResults(0, "")
 
         sqlConn = New SqlClient.SqlConnection(ConnectionString())
         Try

@@ -54,7 +54,7 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlParameter("@" & FA_DisposedTo.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, FA_DisposedTo.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & FA_DisposalDate.ToString, SqlDbType.Date, 10, ParameterDirection.Input, False, 0, 0, FA_DisposalDate.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & FA_DisposalSalesAmount.ToString, SqlDbType.Decimal, 18, ParameterDirection.Input, False, 0, 0, FA_DisposalSalesAmount.ToString, DataRowVersion.Current, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region
@@ -75,7 +75,7 @@ Partial Public Class FixedAssets
                 ' lets the procedure match the row that was read.
                 .Parameters.Add(New SqlParameter("@Original_" & SystemRowID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SystemRowID.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemReCurTS.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SystemReCurTS.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region
@@ -91,7 +91,7 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlParameter("@" & GL_BatchKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, FA_DisposalCode.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemRowID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SystemRowID.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemReCurTS.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SystemReCurTS.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region
@@ -165,7 +165,7 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlParameter("@" & FA_AssetTransactionCodeKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, FA_AssetTransactionCodeKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & FA_LocalCurrencyFOPost.ToString, SqlDbType.Decimal, 18, ParameterDirection.Input, False, 0, 0, FA_LocalCurrencyFOPost.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & CI_HomeAmountTotalPosted.ToString, SqlDbType.Decimal, 18, ParameterDirection.Input, False, 0, 0, CI_HomeAmountTotalPosted.ToString, DataRowVersion.Current, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
             con.Open()
@@ -208,7 +208,7 @@ Partial Public Class FixedAssets
                 ' to 10 characters for the ID and 40 for the description, with no error.
                 .Parameters.Add(New SqlParameter("@" & FA_Rooms_ID.ToString, SqlDbType.VarChar, 10, ParameterDirection.Input, False, 0, 0, FA_Rooms_ID.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & FA_Rooms_Description.ToString, SqlDbType.VarChar, 40, ParameterDirection.Input, False, 0, 0, FA_Rooms_Description.ToString, DataRowVersion.Current, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region
@@ -227,7 +227,7 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlParameter("@" & FA_Rooms_Description.ToString, SqlDbType.VarChar, 40, ParameterDirection.Input, False, 0, 0, FA_Rooms_Description.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemRowID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SystemRowID.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemReCurTS.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SystemReCurTS.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region
@@ -241,7 +241,7 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlParameter("@" & FA_RoomKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, FA_RoomKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemRowID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SystemRowID.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemReCurTS.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SystemReCurTS.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, CurrentUserKey))
+                .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
 #End Region

@@ -179,7 +179,7 @@ Partial Public Class GeneralLedger
                                         ' three numeric characters.
                                         Dim strs = .Cells(Row, 1).Text.Split(New String() {" "}, 2, StringSplitOptions.RemoveEmptyEntries)
                                         Account = strs(0)
-                                        If Account.Length < 4 OrElse Account.Length > 8 OrElse Not IsNumeric(Account.Substring(0, 3)) Then
+                                        If Account.Length < 4 OrElse Account.Length > 8 OrElse Not EVDERELStrings.IsNumeric(Account.Substring(0, 3)) Then
                                             Account = ""
                                         End If
                                     End If

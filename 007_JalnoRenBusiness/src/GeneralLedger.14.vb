@@ -57,8 +57,8 @@ Partial Public Class GeneralLedger
         Try
             Try
                 SpreadSheet = New SasControls.SuSpread
-                Prefix = YearValueDataRow.StringValue(SU.Fields.FileName.ToString)
-                FiscalYearEnd = ds.Tables(0).Rows(0).DateValue(SU.Fields.FiscalYearEnd.ToString, False, False)
+                Prefix = EVDEREL.EVDERELStrings.StringValue(YearValueDataRow, SU.Fields.FileName.ToString)
+                FiscalYearEnd = EVDEREL.EVDERELDates.DateValue(ds.Tables(0).Rows(0), SU.Fields.FiscalYearEnd.ToString, False, False)
 
                 'Open the spreadsheet.
                 ND_ARGenerate = SpreadSheetOpen(SpreadSheet, System.IO.Path.Combine(Application.StartupPath, Prefix))
@@ -69,7 +69,7 @@ Partial Public Class GeneralLedger
                 'See if there are any reports
                 View = New DataView(StateReportsNames, SU.Fields.Selected.ToString & "=True", "", DataViewRowState.ModifiedCurrent)
                 ' From state report year 2013 on, the report with Reference L is never generated.
-                If YearValueDataRow.IntegerValue(SU.Fields.StateReportYear.ToString) >= 2013 Then
+                If EVDEREL.EVDERELNumbers.IntegerValue(YearValueDataRow, SU.Fields.StateReportYear.ToString) >= 2013 Then
                     View.RowFilter &= " And Reference<>'L'"
                 End If
                 If View.Count = 0 Then
@@ -97,7 +97,7 @@ Partial Public Class GeneralLedger
                     Pass = 0
                     ReportRow = ""
 
-                    ActualSheet = SpreadSheet.Sheets(R.Row.StringValue(SU.Fields.StateReportNameKey_.ToString))
+                    ActualSheet = SpreadSheet.Sheets(EVDEREL.EVDERELStrings.StringValue(R.Row, SU.Fields.StateReportNameKey_.ToString))
 
                     ' Row 0 holds the column headers. Only headers present on this sheet set an
                     ' index, so any index whose header is missing keeps the value from the
@@ -341,7 +341,7 @@ Partial Public Class GeneralLedger
 
                     ' L and S pass a budget year end one year after the fiscal year end. Every
                     ' other report sends DBNull.
-                    Select Case R.Row.StringValue(SU.Fields.StateReportNameKey_.ToString)
+                    Select Case EVDEREL.EVDERELStrings.StringValue(R.Row, SU.Fields.StateReportNameKey_.ToString)
                         Case "L", "S"
                             aParams(1).Value = FiscalYearEnd.AddYears(1)
                     End Select
@@ -351,12 +351,12 @@ Partial Public Class GeneralLedger
                     ' county-district and year, e.g. "01-234","2014", ahead of each line.
                     Select Case Names
                         Case "A", "B", "C"
-                            ND_ARCreateFile(ReportFileName, R.Row.StringValue(SU.Fields.StateReportNameKey_.ToString), _
+                            ND_ARCreateFile(ReportFileName, EVDEREL.EVDERELStrings.StringValue(R.Row, SU.Fields.StateReportNameKey_.ToString), _
                                  Chr(34) & County & "-" & District & Chr(34) & "," & _
                                 Chr(34) & YearValueDataRow(SU.Fields.StateReportYear.ToString).ToString & Chr(34) & ",", _
                                  AccounTypeCol,
-                                 R.Row.IntegerValue(SU.Fields.StateReportNameKey.ToString),
-                                 YearValueDataRow.IntegerValue(SU.Fields.StateReportYearKey.ToString), SpreadSheet)
+                                 EVDEREL.EVDERELNumbers.IntegerValue(R.Row, SU.Fields.StateReportNameKey.ToString),
+                                 EVDEREL.EVDERELNumbers.IntegerValue(YearValueDataRow, SU.Fields.StateReportYearKey.ToString), SpreadSheet)
                     End Select
                 Next
                 If Not trn Is Nothing Then trn.Commit()
@@ -409,7 +409,7 @@ Partial Public Class GeneralLedger
                         ' A row with no saved data is written as 0.
                         Value = "0"
                         If TextView.Count > 0 Then
-                            amt = TextView(0).Row.DecimalValue(SU.Fields.BalanceAmount.ToString)
+                            amt = EVDEREL.EVDERELNumbers.DecimalValue(TextView(0).Row, SU.Fields.BalanceAmount.ToString)
                             ' The format has no thousands separator, so the comma-separated line
                             ' stays intact. For example, 1234.567 becomes 1234.57 and 1000.00
                             ' becomes 1000.

@@ -42,7 +42,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlConn
                 .Transaction = SDARTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Insert.ToString
+                .CommandText = NameOf(SU.Procedures.Insert)
                 ' The stored procedure's return code lands here. No source column is mapped,
                 ' so nothing is written back to the row.
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -69,7 +69,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlConn
                 .Transaction = SDARTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Update.ToString
+                .CommandText = NameOf(SU.Procedures.Update)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 ' GLDistLookupKey identifies the existing row to change. It is read from the
                 ' row's Current version.
@@ -99,7 +99,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlConn
                 .Transaction = SDARTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Delete.ToString
+                .CommandText = NameOf(SU.Procedures.Delete)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 ' Delete needs only the key, the loaded stamp and date, and the user. No other
                 ' column value is sent.

@@ -43,7 +43,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlCn
                 .Transaction = sqlTrn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = NortaNix.SU.Procedures.Insert.ToString
+                .CommandText = NameOf(NortaNix.SU.Procedures.Insert)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 ' Inserted rows get the report name and year keys from the method arguments, not
@@ -74,7 +74,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlCn
                 .Transaction = sqlTrn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = NortaNix.SU.Procedures.Update.ToString
+                .CommandText = NameOf(NortaNix.SU.Procedures.Update)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 ' Unlike the insert, the update takes the report name and year keys from each
@@ -108,7 +108,7 @@ Partial Public Class GeneralLedger
                 .Connection = sqlCn
                 .Transaction = sqlTrn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = NortaNix.SU.Procedures.Delete.ToString
+                .CommandText = NameOf(NortaNix.SU.Procedures.Delete)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.StateReportGlAccountKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.StateReportGlAccountKey.ToString, DataRowVersion.Current, Nothing))
@@ -132,7 +132,7 @@ Partial Public Class GeneralLedger
             ' Runs in the same transaction as the row changes, so it sees the uncommitted inserts,
             ' updates and deletes. Its results replace the initial value and are returned on
             ' success.
-            results = ExecuteStoredProcedure(NortaNix.SU.Procedures.Process.ToString, _
+            results = ExecuteStoredProcedure(NameOf(NortaNix.SU.Procedures.Process), _
                 New SqlParameter() { _
                 New SqlParameter("@" & NortaNix.SU.Fields.StateReportNameKey.ToString, StateReportNameKey), _
                 New SqlParameter("@" & NortaNix.SU.Fields.StateReportYearKey.ToString, StateReportYearKey), _

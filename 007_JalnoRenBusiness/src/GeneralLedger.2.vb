@@ -149,6 +149,7 @@ Partial Public Class GeneralLedger
             Else
                 xcp.Url = "https://www.parrascope.com/cgi-bin/parra_xmlrpc"
             End If
+            If My.Settings.ParrascopeUrl <> "" Then xcp.Url = My.Settings.ParrascopeUrl
             ' This overwrites any filter the caller set. The empty check above runs before it, so
             ' a view holding only void or already uploaded rows ends in "Errors encountered during
             ' upload." rather than "Nothing to report".

@@ -27,7 +27,7 @@ Partial Public Class GeneralLedger
       Dim cmdInsert As New SqlClient.SqlCommand
       Dim cmdUpdate As New SqlClient.SqlCommand
       Dim cmdDelete As New SqlClient.SqlCommand
-      Dim ur As New UpdateResults(0)
+      Dim ur As New UpdateResults(0, "")
       Try
          cn.Open()
          tx = cn.BeginTransaction
@@ -168,7 +168,7 @@ Partial Public Class GeneralLedger
       Dim cmdInsert As New SqlClient.SqlCommand
       Dim cmdUpdate As New SqlClient.SqlCommand
       Dim cmdDelete As New SqlClient.SqlCommand
-      Dim ur As New UpdateResults(0)
+      Dim ur As New UpdateResults(0, "")
       Try
          ' These commands are given no transaction. Rows already saved stay saved if a later
          ' row fails.
@@ -217,7 +217,7 @@ Partial Public Class GeneralLedger
    ''' <returns>Result</returns>
    Private Function AdjustAPPostedEntriesSave(ByVal ds As DataSet) As UpdateResults
 
-      Dim ur As New UpdateResults(0)
+      Dim ur As New UpdateResults(0, "")
       Dim cn As New SqlClient.SqlConnection(ConnectionString)
       Dim tx As SqlClient.SqlTransaction = Nothing
       Try
@@ -280,7 +280,7 @@ Partial Public Class GeneralLedger
    ''' <returns>Result</returns>
    Private Function AdjustPRPostedEntriesSave(ByVal ds As DataSet) As UpdateResults
 
-      Dim ur As New UpdateResults(0)
+      Dim ur As New UpdateResults(0, "")
       Dim cn As New SqlClient.SqlConnection(ConnectionString)
       Dim tx As SqlClient.SqlTransaction = Nothing
       Try

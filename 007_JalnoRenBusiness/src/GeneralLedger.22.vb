@@ -4,7 +4,6 @@ Imports JalnoRen.Data
 Imports System
 Imports System.Data
 Imports System.Data.SqlClient
-Imports EVDEREL = EVDEREL
 Imports JalnoRen
 Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
@@ -20,7 +19,7 @@ Partial public Class GeneralLedger
         Dim cmUpdate As New SqlCommand
         Dim cmInsert As New SqlCommand
         Dim cmDelete As New SqlCommand
-        Dim Result As New NortaNix.UpdateResults(0)
+        Dim Result As New NortaNix.UpdateResults(0, "")
         Dim trans As SqlTransaction = Nothing
 
         Try
@@ -75,12 +74,12 @@ Partial public Class GeneralLedger
     ''' Only the first row is treated as the batch header. The journal code sent with inserted lines
     ''' is derived from the batch type.
     ''' </summary>
-    Friend Function GlBatchesSave(ByVal ds As DataSet, ByVal BatchType As NortaNix.SU.LookUpValues.BatchTypes) As NortaNix.UpdateResults
+    Friend Function GlBatchesSave(ByVal ds As DataSet, Optional ByVal BatchType As NortaNix.SU.LookUpValues.BatchTypes = NortaNix.SU.LookUpValues.BatchTypes._none) As NortaNix.UpdateResults
         '-------------------------------------
         'Only Save one(1) row at a time
         '-------------------------------------
         Dim cn As New SqlConnection(ConnectionString)
-        Dim Result As New NortaNix.UpdateResults(0)
+        Dim Result As New NortaNix.UpdateResults(0, "")
         Dim trans As SqlTransaction = Nothing
         Dim JournalCode As NortaNix.SU.LookUpValues.JournalCodes
 
@@ -165,7 +164,7 @@ Partial public Class GeneralLedger
 
         Dim cmDelete As New SqlCommand
         Dim cmUpdate As New SqlCommand
-        Dim Result As New NortaNix.UpdateResults(0)
+        Dim Result As New NortaNix.UpdateResults(0, "")
 
         ' Null handling runs before any command is built, and only when the table has rows.
         If ds.Tables(0).Rows.Count > 0 Then DataZeroNulls(ds.Tables(0))

@@ -22,7 +22,7 @@ Partial Public Class GeneralLedger
         Dim myTransaction As SqlClient.SqlTransaction = Nothing
         ' This starts as Errors.None with an empty message and only changes when an exception is
         ' caught, so an unchanged value means the save succeeded.
-        Dim myReturn As New SuGb.UpdateResults(SuGb.Errors.None, "")
+        Dim myReturn As New SuGb.UpdateResults(SuGb.SU.Errors.None, "")
         Try
             ' set up insert command
             DataClearNulls(ds, ds.Tables(0).TableName, SuGb.SU.Fields.GlTransactionKey.ToString)
@@ -33,7 +33,7 @@ Partial Public Class GeneralLedger
                 .Connection = myConnection
                 .Transaction = myTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Insert.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Insert)
                 ' The return value has no source column, so it is never written back into the row.
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 ' Each parameter is named "@" plus the field name and bound to the column of the
@@ -57,7 +57,7 @@ Partial Public Class GeneralLedger
                 .Connection = myConnection
                 .Transaction = myTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Update.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Update)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 ' The update procedure receives GlTransactionKeyForeign from the row's current
                 ' version, alongside the original key and update date below.
@@ -80,7 +80,7 @@ Partial Public Class GeneralLedger
                 .Connection = myConnection
                 .Transaction = myTransaction
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Delete.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Delete)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlTransactionKeyForeign.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlTransactionKeyForeign.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SuGb.SU.Fields.RecordKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.RecordKey.ToString, DataRowVersion.Original, Nothing))
@@ -116,7 +116,7 @@ Partial Public Class GeneralLedger
         Dim myUpdateCommand As New SqlClient.SqlCommand
         Dim myDeleteCommand As New SqlClient.SqlCommand
         ' An unchanged result means every row was saved without an exception.
-        Dim myReturn As New SuGb.UpdateResults(SuGb.Errors.None, "")
+        Dim myReturn As New SuGb.UpdateResults(SuGb.SU.Errors.None, "")
         Try
             ' set up insert command
             DataClearNulls(ds, ds.Tables(0).TableName, SuGb.SU.Fields.GlTransactionKey.ToString)
@@ -125,7 +125,7 @@ Partial Public Class GeneralLedger
             With myInsertCommand
                 .Connection = myConnection
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Insert.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Insert)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlTransactionKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlTransactionKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlChartOfAccountKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlChartOfAccountKey.ToString, DataRowVersion.Current, Nothing))
@@ -145,7 +145,7 @@ Partial Public Class GeneralLedger
             With myUpdateCommand
                 .Connection = myConnection
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Update.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Update)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlTransactionKeyForeign.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlTransactionKeyForeign.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlTransactionKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlTransactionKey.ToString, DataRowVersion.Current, Nothing))
@@ -171,7 +171,7 @@ Partial Public Class GeneralLedger
             With myDeleteCommand
                 .Connection = myConnection
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SuGb.SU.Procedures.Delete.ToString
+                .CommandText = NameOf(SuGb.SU.Procedures.Delete)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SuGb.SU.Fields.GlTransactionKeyForeign.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.GlTransactionKeyForeign.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SuGb.SU.Fields.RecordKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SuGb.SU.Fields.RecordKey.ToString, DataRowVersion.Original, Nothing))

@@ -40,7 +40,7 @@ Partial Public Class GeneralLedger
                 .Connection = conn
                 .Transaction = trans
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Insert.ToString
+                .CommandText = NameOf(SU.Procedures.Insert)
 
                 ' The return value parameter has no source column, so it is not copied back into
                 ' any row.
@@ -74,7 +74,7 @@ Partial Public Class GeneralLedger
                 .Connection = conn
                 .Transaction = trans
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Update.ToString
+                .CommandText = NameOf(SU.Procedures.Update)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 With .Parameters
@@ -108,7 +108,7 @@ Partial Public Class GeneralLedger
                 .Connection = conn
                 .Transaction = trans
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Delete.ToString
+                .CommandText = NameOf(SU.Procedures.Delete)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
 
@@ -203,7 +203,7 @@ Partial Public Class GeneralLedger
             With insertCmd
                 .Connection = conn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = SU.Procedures.Insert.ToString
+                .CommandText = NameOf(SU.Procedures.Insert)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 With .Parameters

@@ -46,7 +46,7 @@ Partial Public Class GeneralLedger
         Dim cmdUpdate As New SqlClient.SqlCommand
         Dim cmdDelete As New SqlClient.SqlCommand
 
-        Dim UpdateResult As New UpdateResults(0)
+        Dim UpdateResult As New UpdateResults(0, "")
         Try
 
             'insert table
@@ -173,7 +173,7 @@ Partial Public Class GeneralLedger
         Dim cmdUpdate As New SqlClient.SqlCommand
         Dim cmdDelete As New SqlClient.SqlCommand
 
-        Dim UpdateResult As New UpdateResults(0)
+        Dim UpdateResult As New UpdateResults(0, "")
         Try
 
             'insert table

@@ -205,8 +205,8 @@ Partial Public Class GeneralLedger : Inherits SasBusiness
                      Select Case suGrid1.DataView.Table.TableName
                         Case SU.Procedures.Select.GL_Entry.ToString, SU.Procedures.Search.GL_Entry.ToString, SU.Tables.GL_Account.ToString
                            ' Entry grids and the account table also pass a FilterID "8"
-                           ' condition. The overload's result replaces the Visible-only list.
-                           coColumnFilters = SearchColumnFilters(coColumnFilters, SU.Fields.FilterID.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, "8")
+                           ' condition, added to the Visible filter.
+                           coColumnFilters = SharedFunctions.SearchColumnFiltersAdd(coColumnFilters, SU.Fields.FilterID.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, "8", False)
                      End Select
                      Return coColumnFilters
                   End If

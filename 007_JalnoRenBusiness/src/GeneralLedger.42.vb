@@ -269,7 +269,7 @@ Partial Public Class GeneralLedger
             ' ends the import with a Cancelled result.
             Do
                 ' The prompt defaults to the batch entry date in MM/dd/yyyy form.
-                result = InputBox("Beginning Date to Import", "Import Purchase Orders to Budget", Format(dr(Fields.EntryDate.ToString), "MM/dd/yyyy"))
+                result = InputBox("Beginning Date to Import", "Import Purchase Orders to Budget", EVDERELDates.Format(dr(Fields.EntryDate.ToString), "MM/dd/yyyy"))
                 If result = "" Then
                     Return New UpdateResults(0, "Purchase Order import was cancelled.", NortaNix.Results.Cancelled)
                 End If
@@ -329,7 +329,7 @@ Partial Public Class GeneralLedger
                                             New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)))
 
             ' The new batch key travels back in the result so the caller can open the copy.
-            Return New UpdateResults(0, "Batch successfully copied.", NortaNix.Results.Successful, , BatchKey)
+            Return New UpdateResults(0, "Batch successfully copied.", NortaNix.Results.Successful, "", BatchKey)
 
         Catch ex As Exception
             Return New UpdateResults(-11, ex.Message)
@@ -360,7 +360,7 @@ Partial Public Class GeneralLedger
                     SqlHelper.ExecuteNonQuery(ConnectionString, CommandType.StoredProcedure, Procedures.Process.UnPostBudget.ToString, _
                                                 New SqlParameter("@BatchKey", BatchKey), _
                                                 New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey))
-                    Return New UpdateResults(0, "Budget unposted.", NortaNix.Results.Successful, , BatchKey)
+                    Return New UpdateResults(0, "Budget unposted.", NortaNix.Results.Successful, "", BatchKey)
 
                 Case Else
                     Return New UpdateResults(0, "No batch selected.", NortaNix.Results.Cancelled)

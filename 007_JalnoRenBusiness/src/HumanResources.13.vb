@@ -22,7 +22,7 @@ Partial Public Class HumanResources
         Dim insertCommand As New SqlCommand
         Dim updateCommand As New SqlCommand
         Dim deleteCommand As New SqlCommand
-        Dim results As New UpdateResults(0)
+        Dim results As New UpdateResults(0, "")
         Dim employerKey As Integer
         Dim transaction As SqlTransaction = Nothing
         Dim dv As DataView
@@ -36,7 +36,7 @@ Partial Public Class HumanResources
             ds.AcceptChanges()
             ' The e-mail address types are read once, before the connection opens, and the same
             ' view is reused for every imported row.
-            dv = GetDataView(Search.LookUpListValues.ToString, "@Description", _
+            dv = GetDataView(Procedures.Search.LookUpListValues.ToString, "@Description", _
                              LookUpListDescriptions.EmailAddressTypes.ToString)
             connection.Open()
             ' The whole import is one transaction, so one failing row rolls back every employer
@@ -45,7 +45,7 @@ Partial Public Class HumanResources
             For Each dr In ds.Tables(0).Rows
                 sqlParameters = New SqlParameter() _
                     {New SqlParameter("@" & PayrollNumber.ToString, dr(PayrollNumber.ToString)), _
-                     New SqlParameter("@" & RoleId.ToString, EntityRoles.Employer.ToString), _
+                     New SqlParameter("@" & RoleId.ToString, SU.EntityRoles.Employer.ToString), _
                      New SqlParameter("@" & LongName.ToString, dr(LongName.ToString)), _
                      New SqlParameter("@" & CorporationContact.ToString, dr(CorporationContact.ToString)), _
                      New SqlParameter("@" & IRSDesignationId.ToString, dr(IRSDesignationId.ToString)), _
@@ -63,7 +63,7 @@ Partial Public Class HumanResources
                 If dr(PayrollNumber.ToString) Is DBNull.Value Then
                     dr(PayrollNumber.ToString) = result.Tables(0).Rows(0)(PayrollNumber.ToString)
                 End If
-                employerKey = IntegerValue(result, EntityKey.ToString)
+                employerKey = EVDERELNumbers.IntegerValue(result, EntityKey.ToString)
                 ' The key is stored on the row because the e-mail parameters below are built from
                 ' the row itself.
                 dr(EntityKey.ToString) = employerKey
@@ -153,7 +153,7 @@ Partial Public Class HumanResources
         Dim insertCommand As New SqlCommand
         Dim updateCommand As New SqlCommand
         Dim deleteCommand As New SqlCommand
-        Dim results As New UpdateResults(0)
+        Dim results As New UpdateResults(0, "")
         Dim employerKey As Integer
         Dim transaction As SqlTransaction = Nothing
         Try
@@ -172,7 +172,7 @@ Partial Public Class HumanResources
                          New SqlParameter("@Original_" & StartDate.ToString, _
                              ds.Tables(Tables.HrEmployerHistory.ToString).Rows(0)(StartDate.ToString)), _
                          New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
-                    results = ExecuteStoredProcedure(Delete.EntityHistory.ToString, sqlParameters)
+                    results = ExecuteStoredProcedure(SU.Procedures.Delete.EntityHistory.ToString, sqlParameters)
                     ' Returning here stops the employer delete when the history delete fails.
                     If results.ErrorNumber <> 0 Then
                         Return results
@@ -181,7 +181,7 @@ Partial Public Class HumanResources
                 connection.Open()
                 ' The delete path passes no transaction, so the history delete above and this
                 ' employer delete are not rolled back together.
-                EntityCommands(connection, Nothing, insertCommand, updateCommand, deleteCommand, EntityRoles.Employer)
+                EntityCommands(connection, Nothing, insertCommand, updateCommand, deleteCommand, SU.EntityRoles.Employer)
                 UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, ds.Tables(0).TableName)
                 Return results
             Else
@@ -189,14 +189,14 @@ Partial Public Class HumanResources
                 ' The save path runs at Serializable isolation, and every write below shares this
                 ' one transaction.
                 transaction = connection.BeginTransaction(IsolationLevel.Serializable)
-                EntityCommands(connection, transaction, insertCommand, updateCommand, deleteCommand, EntityRoles.Employer)
+                EntityCommands(connection, transaction, insertCommand, updateCommand, deleteCommand, SU.EntityRoles.Employer)
                 DataZeroNulls(ds.Tables(0))
                 UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, ds.Tables(0).TableName)
                 If ds.Tables(0).Rows.Count > 0 Then
                     ' The employer key comes from the first row once it has been saved; the
                     ' history, address and e-mail saves below all use it.
                     employerKey = CInt(ds.Tables(0).Rows(0)(EntityKey.ToString))
-                    If Not BooleanValue(ds, Master.ToString) Then
+                    If Not EVDERELMisc.BooleanValue(ds, Master.ToString) Then
                         ds.Tables(0).Rows(0)(Master.ToString) = True
                         ' AcceptChanges keeps the Master flag set in memory from being treated as
                         ' a pending change of a table already saved.
@@ -232,7 +232,7 @@ Partial Public Class HumanResources
                         .Connection = connection
                         .Transaction = transaction
                         .CommandType = CommandType.StoredProcedure
-                        .CommandText = Update.EntityOffice.ToString
+                        .CommandText = SU.Procedures.Update.EntityOffice.ToString
                         .Parameters.Add( _
                             New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, _
                                 False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -263,7 +263,7 @@ Partial Public Class HumanResources
                         .Connection = connection
                         .Transaction = transaction
                         .CommandType = CommandType.StoredProcedure
-                        .CommandText = Delete.EntityHistory.ToString
+                        .CommandText = SU.Procedures.Delete.EntityHistory.ToString
                         .Parameters.Add( _
                             New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, _
                                 False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -323,7 +323,7 @@ Partial Public Class HumanResources
         Dim insertCommand As New SqlCommand
         Dim updateCommand As New SqlCommand
         Dim deleteCommand As New SqlCommand
-        Dim results As New UpdateResults(0)
+        Dim results As New UpdateResults(0, "")
         Dim transaction As SqlTransaction = Nothing
         Try
             HrEndorsementProcs(insertCommand, updateCommand, deleteCommand, _
@@ -358,7 +358,7 @@ Partial Public Class HumanResources
         Dim insertCommand As New SqlCommand
         Dim updateCommand As New SqlCommand
         Dim deleteCommand As New SqlCommand
-        Dim results As New UpdateResults(0)
+        Dim results As New UpdateResults(0, "")
         Dim transaction As SqlTransaction = Nothing
         Try
             connection.Open()
@@ -375,7 +375,7 @@ Partial Public Class HumanResources
                 ' The same command variables are rebuilt for the premiums table, tied to the saved
                 ' type id.
                 HrEndorsementProcs(insertCommand, updateCommand, deleteCommand, _
-                    connection, transaction, IntegerValue(ds, PeoEndorsementTypeId.ToString))
+                    connection, transaction, EVDERELNumbers.IntegerValue(ds, PeoEndorsementTypeId.ToString))
                 UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, EndorsementPremiums.ToString)
             End If
             If Not transaction Is Nothing Then

@@ -2,7 +2,6 @@ Imports ActiveReports
 Imports System.Data.SqlClient
 Imports NortaNix.SU
 Imports EVDEREL
-Imports NortaNix.SU
 Imports NortaNix.StringFunctions
 Imports NortaNix
 
@@ -22,7 +21,7 @@ Partial Public Class HumanResources
     Dim updcmd As New SqlCommand
     Dim delcmd As New SqlCommand
 
-    HrFMLALeavesSave = New UpdateResults(Return_Codes.Success)
+    HrFMLALeavesSave = New UpdateResults(0, "")
 
     Try
       cn.Open()
@@ -149,7 +148,7 @@ Partial Public Class HumanResources
     Dim updcmd As New SqlCommand
     Dim delcmd As New SqlCommand
 
-    HrGradeLevelsSave = New UpdateResults(Return_Codes.Success)
+    HrGradeLevelsSave = New UpdateResults(0, "")
 
     Try
       With inscmd

@@ -28,7 +28,7 @@ Partial Public Class HumanResources
         ' a procedure, and u and d stay empty.
         Dim u, i, d As New SqlCommand
         ' The result starts at 0 and only changes when an exception is caught.
-        Dim result As New UpdateResults(0)
+        Dim result As New UpdateResults(0, "")
         Dim beKey As Integer
 
         Try

@@ -7,7 +7,7 @@ Imports JalnoRen.Interfaces
 
 
 Partial Public Class HumanResources
-  Inherits SasBase.SasBusiness
+  Inherits SasBusiness
 
 #Region " Private Methods "
   ''' <summary>

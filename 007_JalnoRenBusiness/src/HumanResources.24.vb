@@ -23,7 +23,7 @@ Partial Public Class HumanResources
         comInsert.Connection = cnMain
         comInsert.Transaction = trans
         comInsert.CommandType = CommandType.StoredProcedure
-        comInsert.CommandText = SU.Procedures.Insert.ToString
+        comInsert.CommandText = NameOf(SU.Procedures.Insert)
         ' Receives the stored procedure's return code. It has no source column, so no row value is
         ' sent for it.
         comInsert.Parameters.Add(New SqlClient.SqlParameter _
@@ -78,7 +78,7 @@ Partial Public Class HumanResources
         comUpdate.Connection = cnMain
         comUpdate.Transaction = trans
         comUpdate.CommandType = CommandType.StoredProcedure
-        comUpdate.CommandText = SU.Procedures.Update.ToString
+        comUpdate.CommandText = NameOf(SU.Procedures.Update)
         comUpdate.Parameters.Add(New SqlClient.SqlParameter _
             ("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, _
             CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -134,7 +134,7 @@ Partial Public Class HumanResources
         comDelete.Connection = cnMain
         comDelete.Transaction = trans
         comDelete.CommandType = CommandType.StoredProcedure
-        comDelete.CommandText = SU.Procedures.Delete.ToString
+        comDelete.CommandText = NameOf(SU.Procedures.Delete)
         comDelete.Parameters.Add(New SqlClient.SqlParameter _
             ("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, _
             CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))

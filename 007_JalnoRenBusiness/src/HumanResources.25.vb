@@ -1,7 +1,6 @@
 Imports System.Data.SqlTypes
 Imports System.Data.SqlClient
 Imports NortaNix
-Imports NortaNix
 Imports JalnoRen.Data.SqlHelper
 Imports EVDEREL.EVDERELNumbers
 Imports System.Windows.Forms

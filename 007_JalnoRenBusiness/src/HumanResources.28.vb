@@ -4,6 +4,7 @@ Imports System.Collections.Generic
 Imports NortaNix
 Imports JalnoRen.SasControls
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports JalnoRen.Data.SQLData
 Partial Public Class HumanResources
     Inherits SasBusiness
@@ -357,7 +358,7 @@ Partial Public Class HumanResources
                     If dr Is Nothing Or suEntry1.TextBoxText = "" Then
                         loValidateInformation.Editable = True
                         If suEntry1.TextBoxText = "" Then
-                            suEntry1.ValidationChange(, ValidationCodes.ValidCorrected)
+                            suEntry1.ValidationChange("", ValidationCodes.ValidCorrected)
                             Return True
                         Else
                             Exit Try
@@ -379,7 +380,7 @@ Partial Public Class HumanResources
                     End If
                     'end ref 17508
                     loValidateInformation.Editable = False
-                    suEntry1.ValidationChange(, ValidationCodes.ValidCorrected)
+                    suEntry1.ValidationChange("", ValidationCodes.ValidCorrected)
                     Return True
                 Case SU.Fields.PositionType
                     ' New records skip the usage checks and always pass.
@@ -423,7 +424,7 @@ Partial Public Class HumanResources
                                 Return False
                         End Select
                     End If
-                    suEntry1.ValidationChange(, ValidationCodes.ValidCorrected)
+                    suEntry1.ValidationChange("", ValidationCodes.ValidCorrected)
                     Return True
                 Case SU.Fields.ParticipantID
 
@@ -466,7 +467,7 @@ Partial Public Class HumanResources
                                                          ValidationCodes.ValidCorrected)
                         End If
 
-                        suEntry1.ValidationChange(, ValidationCodes.ValidCorrected)
+                        suEntry1.ValidationChange("", ValidationCodes.ValidCorrected)
                         loValidateInformation.Editable = False
                         hidValidateInformation.Editable = False
 

@@ -93,7 +93,7 @@ Partial Public Class HumanResources
 
                     End If
                 Case Else
-                    Return MyBase.ValidateIDColumn(suEntry1, dr, NewRecord)
+                    Return MyBase.ValidateIDColumn(suEntry1, dr, NewRecord, FoundNewDataRow)
             End Select
             Return True
         Catch ex As Exception

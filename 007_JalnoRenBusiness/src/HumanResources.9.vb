@@ -2,7 +2,6 @@ Option Compare Text
 
 Imports System.Data.SqlClient
 Imports SU = JalnoRen
-Imports EVDEREL = EVDEREL
 Imports CookComputing.XmlRpc
 Imports JalnoRen
 

@@ -90,7 +90,7 @@ Partial Public Class GeneralLedger
         Dim cmdInsert As New SqlCommand
         Dim cmdUpdate As New SqlCommand
         Dim cmdDelete As New SqlCommand
-        Dim results As New NortaNix.UpdateResults(0)
+        Dim results As New NortaNix.UpdateResults(0, "")
         Dim BeginTrans As Boolean = False
 
         Try
@@ -172,7 +172,7 @@ Partial Public Class GeneralLedger
         Dim cmdInsert As New SqlCommand
         Dim cmdUpdate As New SqlCommand
         Dim cmdDelete As New SqlCommand
-        Dim results As New NortaNix.UpdateResults(0)
+        Dim results As New NortaNix.UpdateResults(0, "")
         Dim BeginTrans As Boolean = False
 
         ' The first row must exist. With an empty table this line throws before the Try, and the
@@ -338,7 +338,7 @@ Partial Public Class GeneralLedger
         Dim cmdInsert As New SqlCommand
         Dim cmdUpdate As New SqlCommand
         Dim cmdDelete As New SqlCommand
-        Dim results As New NortaNix.UpdateResults(0)
+        Dim results As New NortaNix.UpdateResults(0, "")
         Try
             DataClearNulls(ds, SU.Tables.GeneralLedgerFundsChartOfAccounts.ToString, SU.Fields.GlFundsChartOnlyAccountsKey.ToString)
             GlFundsChartOfAccountsProcs(cmdInsert, cmdUpdate, cmdDelete, cnMain, Nothing, FundKey)

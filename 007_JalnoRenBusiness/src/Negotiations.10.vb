@@ -15,7 +15,7 @@ Partial Public Class Negotiations
         Dim deleteCommand As New SqlCommand
         Dim updateCommand As New SqlCommand
         Dim trans As SqlTransaction = Nothing
-        Dim updResults As New UpdateResults(0)
+        Dim updResults As New UpdateResults(0, "")
         Try
             DataZeroNulls(ds.Tables(0))
             cn.Open()

@@ -4,10 +4,8 @@ Option Strict On
 Imports System.Data.SqlClient
 Imports System.IO
 Imports JalnoRen.Data
-Imports EVDEREL = EVDEREL
 Imports JalnoRen.Interfaces
 Imports SU = NortaNix.SU
-Imports NortaNix = NortaNix
 Partial Public Class Payroll
     Inherits SasBusiness
 #Region "Methods: Public"
@@ -19,7 +17,7 @@ Partial Public Class Payroll
     Public Function CreateEmployeeCheckFile(ByVal FileName As String, ByVal BatchKey As Integer, ByVal CheckingAccountKey As Integer, ByVal StartingCheckNumber As Integer, ByVal EndingCheckNumber As Integer,
                                             ByVal CheckTypeLkupKey As Integer, ByVal WizardKey As Integer) As NortaNix.UpdateResults
         '*************************************************     Variables     ********************************************************
-        Dim Result As New NortaNix.UpdateResults(0,) ' Holds results of the update process
+        Dim Result As New NortaNix.UpdateResults(0, "") ' Holds results of the update process
         Dim swReport As StreamWriter = Nothing
         Try
             '*************************************************     Variables     ********************************************************
@@ -409,7 +407,7 @@ Partial Public Class Payroll
         ' *************************************** Variables ************************************************
         Dim cnUpdate As New SqlConnection(ConnectionString)
         Dim trUpdate As SqlTransaction = Nothing
-        Dim Result As New NortaNix.UpdateResults(0)
+        Dim Result As New NortaNix.UpdateResults(0, "")
         ' *************************************** Code *****************************************************
         Try
             Dim drDataRowView As DataRowView

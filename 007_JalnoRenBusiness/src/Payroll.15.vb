@@ -3,6 +3,7 @@ Option Compare Text
 Imports System.ComponentModel
 Imports System.Data.SqlClient
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.SluBase
 Imports NortaNix
@@ -141,7 +142,7 @@ Partial Public Class Payroll
     ''' <summary>
     ''' Returns default grid filters for payroll lookups, keyed by field and sometimes by form.
     ''' </summary>
-    Friend Overrides Function SearchColumnFilters(suEntry1 As SasControls.SuControlParent, IgnoreSaved As Boolean) As ColumnFilter()
+    Friend Overrides Function SearchColumnFilters(suEntry1 As SasControls.SuControlParent, IgnoreSaved As Boolean) As NortaNix.ColumnFilter()
         Try
             ' Saved search settings win unless the caller asks to ignore them.
             If suEntry1.SearchSettingsSaved And Not IgnoreSaved Then

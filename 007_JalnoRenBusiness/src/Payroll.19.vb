@@ -255,7 +255,7 @@ Partial Public Class Payroll
                 Select Case ColumnKey
                     Case SU.Fields.PayCodesKey.ToString, SU.Fields.PayCodeTaxesTaxType.ToString, SU.Fields.PayCodeTaxesTaxTypeExpendOff.ToString
                         ' Only rows whose create-suppression option is not Zero are listed.
-                        Return New NortaNix.ColumnFilter() {New NortaNix.ColumnFilter(SU.Fields.PayCodeTaxesCreateSuppression.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.NotEquals, New TriState.Option(TriState.OptionType.Zero))}
+                        Return New NortaNix.ColumnFilter() {New NortaNix.ColumnFilter(SU.Fields.PayCodeTaxesCreateSuppression.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.NotEquals, 0)}
                     Case SU.Fields.PayrollPayCodes.ToString, SU.Fields.PayrollDeductions.ToString, SU.Fields.PayrollCodes.ToString, SU.Fields.PayrollPayCodeTaxes.ToString, SU.Fields.PayrollTaxSuppressionsPayCodeTaxes.ToString
                         Return New NortaNix.ColumnFilter() {New NortaNix.ColumnFilter(SU.Fields.PayCodeTaxesApplicable.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, True)}
                 End Select

@@ -15,7 +15,7 @@ Partial Public Class Payroll
         If Not (suGrid1.DataView Is Nothing) Then
             With suGrid1
                 Dim strProcedure As String = .DataView.Table.TableName
-                If strProcedure = SU.Procedures.Select.ToString AndAlso ColumnKey = SU.Fields.PayCodeType.ToString Then
+                If strProcedure = NameOf(SU.Procedures.Select) AndAlso ColumnKey = SU.Fields.PayCodeType.ToString Then
                     If TypeOf (.ValidationInformation) Is SU.LookUpValues.PayCodeTypes Then
                         Dim dvSearch As DataView = GetDataView(strSearchProc, Parameters)
                         ' A validation value of 1063 lists only rows whose ChargeToCreditID is

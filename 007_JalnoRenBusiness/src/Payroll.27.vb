@@ -35,8 +35,8 @@ Partial Public Class Payroll
                 Exit Function
             End If
             Dim ValidationCode As ValidationCodes = ValidationCodes.None
-            Dim EmployeeIDValue As Integer = IntegerValue(suGridCell.Row.Cells(EmployeeID.ToString).Value)
-            Dim DeductionTaxAdjustmentIDValue As Integer = IntegerValue(suGridCell.Row.Cells(DeductionTaxAdjustmentID.ToString).Value)
+            Dim EmployeeIDValue As Integer = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(EmployeeID.ToString).Value)
+            Dim DeductionTaxAdjustmentIDValue As Integer = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(DeductionTaxAdjustmentID.ToString).Value)
             Dim AdjustmentNumberValue As Integer
             ' Empty cells in columns not listed below keep ValidationCode None and fall
             ' through to the later checks, which is how an empty amount cell reaches the
@@ -101,7 +101,7 @@ Partial Public Class Payroll
                     Exit Function
                 End If
             End If
-            AdjustmentNumberValue = IntegerValue(suGridCell.Row.Cells(AdjustmentNumber.ToString).Value)
+            AdjustmentNumberValue = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(AdjustmentNumber.ToString).Value)
             ' Rows with no adjustment number or no ID return False here without changing the
             ' cell's mark, because the empty-cell branch above has already flagged them.
             If AdjustmentNumberValue = 0 Then
@@ -135,7 +135,7 @@ Partial Public Class Payroll
                     ' The employee deduction must be active and have at least one rate type.
                     ' Each side's cells are enabled only when that side's rate type is
                     ' present.
-                    If Not BooleanValue(dr, Active.ToString) OrElse
+                    If Not EVDERELMisc.BooleanValue(dr, Active.ToString) OrElse
                     (dr.Item("EmployeeRateType") Is DBNull.Value AndAlso dr.Item("EmployerRateType") Is DBNull.Value) Then
                         suGrid1.ValidationChange(suGridCell, "Invalid data.", ValidationCodes.Required)
                         GridEnabledDeductionTaxAdjustment(suGrid1, suGridCell.Row, False, False)
@@ -151,7 +151,7 @@ Partial Public Class Payroll
                     Dim dr As DataRow = GetDataRow(SU.Procedures.Select.PayrollDeductionTaxAdjustment.ToString,
                                                    New SqlParameter() {New SqlParameter("@" & AdjustmentNumber.ToString, AdjustmentNumberValue),
                                                                        New SqlParameter("@" & DeductionTaxAdjustmentID.ToString, DeductionTaxAdjustmentIDValue)})
-                    If Not BooleanValue(dr, "TaxActive") Then
+                    If Not EVDERELMisc.BooleanValue(dr, "TaxActive") Then
                         suGrid1.ValidationChange(suGridCell, "Invalid data.", ValidationCodes.Required)
                         GridEnabledDeductionTaxAdjustment(suGrid1, suGridCell.Row, False, False)
                         Return False
@@ -160,7 +160,7 @@ Partial Public Class Payroll
                         ' Worker_Compensation are employer only, Medicare, OASDI, Progressive
                         ' and Withholding are employee only, AdditionalMedicare and Other are
                         ' both, and any other type disables both sides.
-                        Select Case IntegerValue(dr, DeductionTaxAdjustmentType.ToString)
+                        Select Case EVDERELNumbers.IntegerValue(dr, DeductionTaxAdjustmentType.ToString)
                             Case LookUpValues.DeductionTaxAdjustmentTypes.Disability,
                                  LookUpValues.DeductionTaxAdjustmentTypes.Unemployment,
                                  LookUpValues.DeductionTaxAdjustmentTypes.Worker_Compensation
@@ -193,7 +193,7 @@ Partial Public Class Payroll
                         Case CalcMethodEmployer.ToString : ActionField = AccWeeksDefltEmpr
                         Case PayWeeksCodeEmp.ToString : ActionField = PayWeeksCodeEmpr
                     End Select
-                    Dim Code As Integer = IntegerValue(suGridCell.Row.Cells(ActionField.ToString).Value)
+                    Dim Code As Integer = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(ActionField.ToString).Value)
                     If suGridCell.Value Is DBNull.Value Then
                         ' For an empty amount, a missing action code is set to None. An action
                         ' code other than None makes the empty amount invalid.
@@ -207,7 +207,7 @@ Partial Public Class Payroll
                             ValidateDeductionTaxAdjustmentImport = False
                             Exit Function
                         End If
-                    ElseIf DecimalValue(suGridCell.Value) = 0 And Code = 0 Then
+                    ElseIf EVDERELNumbers.DecimalValue(suGridCell.Value) = 0 And Code = 0 Then
                         suGridCell.Row.Cells(ActionField.ToString).SetValue(LookUpValues.DeductionTaxAdjustmentActions.None, True)
                         suGrid1.ValidationChange(suGridCell.Row.Cells(ActionField.ToString), ValidationCodes.Valid)
                     ElseIf Code = 0 Then
@@ -228,8 +228,8 @@ Partial Public Class Payroll
                         Case AccWeeksDefltEmpr.ToString : AmountField = CalcMethodEmployer
                         Case PayWeeksCodeEmpr.ToString : AmountField = PayWeeksCodeEmp
                     End Select
-                    Dim PG As Decimal = IntegerValue(suGridCell.Row.Cells(AmountField.ToString).Value)
-                    Dim IG As Integer = IntegerValue(suGridCell.Value)
+                    Dim PG As Decimal = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(AmountField.ToString).Value)
+                    Dim IG As Integer = EVDERELNumbers.IntegerValue(suGridCell.Value)
                     ' If both the action code and the amount are zero, the action code is set
                     ' to None. A None action code is valid only when the amount is zero.
                     If IG = 0 And PG = 0 Then

@@ -3,6 +3,7 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports JalnoRen.SasControls
 Imports JalnoRen.SasControls.suGridDropDown
 Imports JalnoRen.SasControls.suForm

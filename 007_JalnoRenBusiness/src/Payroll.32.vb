@@ -28,7 +28,7 @@ Partial Public Class Payroll
                 .Connection = cn
                 .Transaction = tran
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = NortaNix.SU.Procedures.Update.ToString
+                .CommandText = NameOf(NortaNix.SU.Procedures.Update)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.BatchNo.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), NortaNix.SU.Fields.BatchNo.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.IsClosed.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), NortaNix.SU.Fields.IsClosed.ToString, DataRowVersion.Current, Nothing))

@@ -32,7 +32,7 @@ Partial Public Class Payroll
             ' does not matter. Each name comes from an SU.Fields member's text, so renaming a
             ' member changes both the parameter name and the source column.
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Insert.ToString
+            .CommandText = NameOf(SU.Procedures.Insert)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
             ' Zero means no fixed employee: the key is then read from each row's own EmployeeKey
             ' column.
@@ -72,7 +72,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Update.ToString
+            .CommandText = NameOf(SU.Procedures.Update)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
             ' Update and delete also send the current DeductionSequence. Insert does not send it.
             .Parameters.Add(New SqlParameter("@" & SU.Fields.DeductionSequence.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.DeductionSequence.ToString, DataRowVersion.Current, Nothing))
@@ -111,7 +111,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Delete.ToString
+            .CommandText = NameOf(SU.Procedures.Delete)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.DeductionSequence.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.DeductionSequence.ToString, DataRowVersion.Current, Nothing))
             ' Delete finds the row by its loaded key and loaded DateModified. Edits made to the

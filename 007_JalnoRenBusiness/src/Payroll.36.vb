@@ -137,8 +137,8 @@ Partial Public Class Payroll
         comInsert = New SqlCommand
         comDelete = New SqlCommand
         comUpdate = New SqlCommand
-        ' UpdateResults(0) is the result returned when nothing fails.
-        results = New UpdateResults(0)
+        ' UpdateResults(0, "") is the result returned when nothing fails.
+        results = New UpdateResults(0, "")
 
         Try
             DataZeroNulls(ds.Tables(ds.Tables(0).TableName))
@@ -191,7 +191,7 @@ Partial Public Class Payroll
         comInsert = New SqlCommand
         comDelete = New SqlCommand
         comUpdate = New SqlCommand
-        results = New UpdateResults(0)
+        results = New UpdateResults(0, "")
         EmployeeKey = 0
 
         Try
@@ -223,7 +223,7 @@ Partial Public Class Payroll
                 cnMain.Open()
                 ' No transaction is passed in the delete branch, so the entity delete stands on
                 ' its own.
-                Me.EntityCommands(cnMain, Nothing, comInsert, comDelete, comUpdate, EntityRoles.Employee)
+                Me.EntityCommands(cnMain, Nothing, comInsert, comDelete, comUpdate, SU.EntityRoles.Employee)
 
                 SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
             Else
@@ -232,7 +232,7 @@ Partial Public Class Payroll
                 ' covers the employee, tax, address and e-mail writes.
                 trans = cnMain.BeginTransaction(IsolationLevel.Serializable)
 
-                EntityCommands(cnMain, trans, comInsert, comDelete, comUpdate, EntityRoles.Employee)
+                EntityCommands(cnMain, trans, comInsert, comDelete, comUpdate, SU.EntityRoles.Employee)
                 DataZeroNulls(ds.Tables(0))
 
                 ' Rows that have an SSN but no tax ID type default to the SSN type. Rows with an

@@ -59,7 +59,7 @@ Partial Public Class Payroll
             ' Each parameter name is "@" plus a field name. With CommandType.StoredProcedure,
             ' SqlClient matches parameters to the procedure by name, not by position. A rename
             ' on either side breaks the call, but the order of the Add calls does not matter.
-            .CommandText = SU.Procedures.Insert.ToString
+            .CommandText = NameOf(SU.Procedures.Insert)
             ' The procedure's return code comes back here after the command runs. It has no
             ' source column, so nothing is read from the row into it.
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -131,7 +131,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Update.ToString
+            .CommandText = NameOf(SU.Procedures.Update)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             ' Here the employee key comes from the row's current value rather than from the
             ' EntityKey argument, so each updated row supplies its own key.
@@ -195,7 +195,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Delete.ToString
+            .CommandText = NameOf(SU.Procedures.Delete)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             ' For a row marked deleted, an adapter reads the Original version even when
             ' Current is named here. The key sent is therefore the one the row had before it

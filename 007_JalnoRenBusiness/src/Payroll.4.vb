@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports NortaNix
 Imports JalnoRen.Data
 Partial Public Class Payroll
-    Inherits JalnoRen.SasBusinessClasses.SasBusiness
+    Inherits SasBusiness
 
     ''' <summary>
     ''' Returns the first table of the checks-to-print search. Any exception, including a missing

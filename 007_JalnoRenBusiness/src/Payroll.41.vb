@@ -8,7 +8,6 @@ Imports JalnoRen.Business.FieldLists
 Imports JalnoRen.Data.SqlHelper
 Imports System.Data.SqlClient
 
-<System.CLSCompliant(False)> _
 Partial Public Class Payroll
 	Inherits SasBusiness
 
@@ -25,7 +24,7 @@ Partial Public Class Payroll
 		Dim com As New SqlCommand
 		Dim comInsert As New SqlCommand
 		Dim comDelete As New SqlCommand
-		Dim results As New UpdateResults(0)
+		Dim results As New UpdateResults(0, "")
 
 		Try
 			sql.Open()
@@ -225,7 +224,7 @@ Partial Public Class Payroll
 			sql.Dispose()
 		End Try
 
-		' On success this is still the UpdateResults(0) created at the start.
+		' On success this is still the UpdateResults(0, "") created at the start.
 		Return results
 	End Function
 

@@ -35,7 +35,7 @@ Partial Public Class Payroll
             .CommandType = CommandType.StoredProcedure
 
             '  Specify the Sproc to execute
-            .CommandText = Procedures.Insert.ToString
+            .CommandText = NameOf(Procedures.Insert)
 
             '  Add Parameters to SPROC
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, _
@@ -97,7 +97,7 @@ Partial Public Class Payroll
             .CommandType = CommandType.StoredProcedure
 
             '  Specify the Sproc to execute
-            .CommandText = Procedures.Update.ToString
+            .CommandText = NameOf(Procedures.Update)
 
             '  Add Parameters to SPROC
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, _
@@ -167,7 +167,7 @@ Partial Public Class Payroll
             .CommandType = CommandType.StoredProcedure
 
             '  Specify the Sproc to execute
-            .CommandText = Procedures.Delete.ToString
+            .CommandText = NameOf(Procedures.Delete)
 
             '  Add Parameters to SPROC
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, _

@@ -10,7 +10,7 @@ Imports FarPoint.Win.Spread.CellType
 Imports JalnoRen.Data
 
 Partial Public Class Payroll
-    Inherits SasBaseClasses.SasBusiness
+    Inherits SasBusiness
 
 
 #Region "   Direct Deposit"

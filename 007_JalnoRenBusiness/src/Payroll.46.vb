@@ -38,7 +38,7 @@ Partial Public Class Payroll
 
             ' Update the Entity
 
-            EntityCommands(cn, tx, InsertCommand, UpdateCommand, DeleteCommand, EntityRoles.Force)
+            EntityCommands(cn, tx, InsertCommand, UpdateCommand, DeleteCommand, SU.EntityRoles.Force)
 
             For Each dr As DataRow In ds.Tables(0).Rows
 
@@ -293,6 +293,31 @@ Partial Public Class Payroll
         Return Results
 
     End Function
+
+    ''' <summary>
+    ''' Saves the employee's custom reference rows, when the data set holds them, on the
+    ''' employment save's connection and transaction. Each column goes to the parameter of its
+    ''' name; inserted rows take the employee's entity key.
+    ''' </summary>
+    Private Sub EmployeeCustomReferenceSave(ByVal ds As DataSet, ByVal tx As SqlTransaction, ByVal EntityKey As Integer)
+        Dim dt As DataTable = ds.Tables(SU.Tables.tprEmployeeCustomReference.ToString)
+        If dt Is Nothing Then Exit Sub
+        Dim InsertCommand As New SqlCommand(SU.Procedures.Insert.spprEmployeeCustomReferenceInsert.ToString, tx.Connection, tx)
+        Dim UpdateCommand As New SqlCommand(SU.Procedures.Update.spprEmployeeCustomReferenceUpdate.ToString, tx.Connection, tx)
+        Dim DeleteCommand As New SqlCommand(SU.Procedures.Delete.spprEmployeeCustomReferenceDelete.ToString, tx.Connection, tx)
+        For Each cmd As SqlCommand In New SqlCommand() {InsertCommand, UpdateCommand, DeleteCommand}
+            cmd.CommandType = CommandType.StoredProcedure
+            For Each col As DataColumn In dt.Columns
+                If cmd Is InsertCommand AndAlso col.ColumnName = Fields.EntityKey.ToString Then
+                    cmd.Parameters.Add(New SqlParameter("@" & col.ColumnName, EntityKey))
+                Else
+                    cmd.Parameters.Add(New SqlParameter("@" & col.ColumnName, SqlDbType.Variant, 0, col.ColumnName))
+                End If
+            Next
+            cmd.Parameters.Add(New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey))
+        Next
+        UpdateDataset(InsertCommand, DeleteCommand, UpdateCommand, ds, dt.TableName)
+    End Sub
 
 #End Region
 

@@ -7,7 +7,7 @@ Imports NortaNix
 
 Partial Public Class Payroll
 
-    Inherits SasBaseClasses.SasBusiness
+    Inherits SasBusiness
 
     ''' <summary>
     ''' Saves the employee-tax table (table 0), then its per-pay-period tax amounts and state

@@ -47,7 +47,7 @@ Partial Public Class Payroll
                 .CommandType = CommandType.StoredProcedure
                 ' The procedure name is the text of the Procedures member, so renaming that
                 ' member calls a different procedure.
-                .CommandText = Procedures.Insert.ToString
+                .CommandText = NameOf(Procedures.Insert)
                 ' The return value carries no source column, so it is not copied back into the
                 ' row.
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -87,7 +87,7 @@ Partial Public Class Payroll
                 .Connection = conn
                 .Transaction = tran
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = Procedures.Update.ToString
+                .CommandText = NameOf(Procedures.Update)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 ' Unlike the insert command, update and delete identify the row by
                 ' EmployeeCompensationKey. The insert leaves it out.
@@ -129,7 +129,7 @@ Partial Public Class Payroll
                 .Connection = conn
                 .Transaction = tran
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = Procedures.Delete.ToString
+                .CommandText = NameOf(Procedures.Delete)
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & Fields.EmployeeCompensationKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.EmployeeCompensationKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & Fields.CompensationKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.CompensationKey.ToString, DataRowVersion.Original, Nothing))

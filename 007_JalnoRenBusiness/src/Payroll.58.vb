@@ -6,7 +6,6 @@ Imports NortaNix
 Imports SasParms = NortaNix.Global.SharedStructures.ParmValues
 Imports JalnoRen.Interfaces
 
-<CLSCompliant(False)> _
 Partial Public Class Payroll : Inherits SasBusiness
 
     ''' <summary>
@@ -20,7 +19,7 @@ Partial Public Class Payroll : Inherits SasBusiness
         Dim UpdateInsert As New SqlCommand
         Dim UpdateUpdate As New SqlCommand
         Dim UpdateDelete As New SqlCommand
-        Dim UpdateResult As New UpdateResults(0)
+        Dim UpdateResult As New UpdateResults(0, "")
 
         Try
 
@@ -134,7 +133,7 @@ Partial Public Class Payroll : Inherits SasBusiness
         Dim UpdateInsert As New SqlCommand
         Dim UpdateUpdate As New SqlCommand
         Dim UpdateDelete As New SqlCommand
-        Dim UpdateResult As New UpdateResults(0)
+        Dim UpdateResult As New UpdateResults(0, "")
         Dim trn As SqlTransaction = Nothing
         Try
             ' This runs before the connection opens, so a failure here returns before any database

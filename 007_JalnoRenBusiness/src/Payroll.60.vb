@@ -29,7 +29,7 @@ Partial Public Class Payroll
             ' pending.
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Insert.ToString
+            .CommandText = NameOf(SU.Procedures.Insert)
             ' After the call, the procedure's return code is read from this parameter.
             .Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.DatabaseID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.DatabaseID.ToString, DataRowVersion.Current, Nothing))
@@ -55,7 +55,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Update.ToString
+            .CommandText = NameOf(SU.Procedures.Update)
             .Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             ' Insert sends no StaffAssignmentKey. Update and delete pick out the row by this key,
             ' so it must be present in the row.
@@ -82,7 +82,7 @@ Partial Public Class Payroll
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Delete.ToString
+            .CommandText = NameOf(SU.Procedures.Delete)
             .Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.StaffAssignmentKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.StaffAssignmentKey.ToString, DataRowVersion.Current, Nothing))
             ' Delete also sends the loaded values of NumericCode and LastUpdate, not current ones,

@@ -7,6 +7,7 @@ Imports NortaNix.SU.Format
 Imports NortaNix.SU.Constants
 Imports NortaNix.SU.LookUpValues
 Imports NortaNix.SU.Tables
+Imports Fields = NortaNix.SU.Fields
 Imports NortaNix.SU.Procedures
 Imports System.Data.SqlClient
 Imports JalnoRen.Data
@@ -52,7 +53,7 @@ Partial Public Class Payroll
                         New SqlParameter("@" & Fields.PayeeKey.ToString(), ds.Tables(Tables.PrPayees.ToString()).Rows(0)(Fields.PayeeKey.ToString())), _
                         New SqlParameter("@Original_" & Fields.ChangedBy.ToString(), ds.Tables(Tables.PrPayees.ToString()).Rows(0)(Fields.ChangedBy.ToString())), _
                         New SqlParameter("@Original_" & Fields.ChangedDate.ToString(), ds.Tables(Tables.PrPayees.ToString()).Rows(0)(Fields.ChangedDate.ToString())), _
-                        New SqlParameter("@CurrentUserKey", CurrentUserKey)}
+                        New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
                     Results = ExecuteStoredProcedure(Procedures.Delete.PrPayees.ToString(), Params)
                     ' On a payee delete error the method returns before the entity delete
                     ' starts, so the entity record is left as it was.
@@ -63,7 +64,7 @@ Partial Public Class Payroll
                 ' This branch runs without a transaction. tr stays Nothing, so the Catch block
                 ' has nothing to roll back.
                 cn.Open()
-                EntityCommands(cn, Nothing, cmdInsert, cmdUpdate, cmdDelete, EntityRoles.Payee)
+                EntityCommands(cn, Nothing, cmdInsert, cmdUpdate, cmdDelete, SU.EntityRoles.Payee)
                 SqlHelper.UpdateDataset(cmdInsert, cmdDelete, cmdUpdate, ds, ds.Tables(0).TableName)
             Else
                 cn.Open()
@@ -71,7 +72,7 @@ Partial Public Class Payroll
                 ' Commit, so other sessions cannot change or insert the affected rows while
                 ' the payee is saved.
                 tr = cn.BeginTransaction(IsolationLevel.Serializable)
-                EntityCommands(cn, tr, cmdInsert, cmdUpdate, cmdDelete, EntityRoles.Payee)
+                EntityCommands(cn, tr, cmdInsert, cmdUpdate, cmdDelete, SU.EntityRoles.Payee)
                 DataZeroNulls(ds.Tables(0))
                 SqlHelper.UpdateDataset(cmdInsert, cmdDelete, cmdUpdate, ds, ds.Tables(0).TableName)
 
@@ -86,7 +87,7 @@ Partial Public Class Payroll
                     ' The entity table was saved above, so AcceptChanges marks the Payee flag
                     ' change as already written and it is not sent again by this method. Only
                     ' the in-memory row is updated here.
-                    If Not BooleanValue(ds, Fields.Payee.ToString()) Then
+                    If Not EVDERELMisc.BooleanValue(ds, Fields.Payee.ToString()) Then
                         ds.Tables(0).Rows(0)(Fields.Payee.ToString()) = True
                         ds.Tables(0).AcceptChanges()
                     End If
@@ -118,7 +119,7 @@ Partial Public Class Payroll
                         .Parameters.Add(New SqlParameter("@" & Fields.W9Received.ToString(), SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.W9Received.ToString(), DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@" & Fields.W9Requested.ToString(), SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.W9Requested.ToString(), DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@" & Fields.WithholdingRequired.ToString(), SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.WithholdingRequired.ToString(), DataRowVersion.Current, Nothing))
-                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, CurrentUserKey))
+                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
                     End With
 
                     With cmdUpdate
@@ -143,7 +144,7 @@ Partial Public Class Payroll
                         ' check that the row has not changed since it was read.
                         .Parameters.Add(New SqlParameter("@Original_" & Fields.ChangedBy.ToString(), SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.ChangedBy.ToString(), DataRowVersion.Original, Nothing))
                         .Parameters.Add(New SqlParameter("@Original_" & Fields.ChangedDate.ToString(), SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.ChangedDate.ToString(), DataRowVersion.Original, Nothing))
-                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, CurrentUserKey))
+                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
                     End With
 
                     With cmdDelete
@@ -155,7 +156,7 @@ Partial Public Class Payroll
                         .Parameters.Add(New SqlParameter("@" & Fields.PayeeKey.ToString(), SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.PayeeKey.ToString(), DataRowVersion.Current, Nothing))
                         .Parameters.Add(New SqlParameter("@Original_" & Fields.ChangedBy.ToString(), SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.ChangedBy.ToString(), DataRowVersion.Original, Nothing))
                         .Parameters.Add(New SqlParameter("@Original_" & Fields.ChangedDate.ToString(), SqlDbType.DateTime, 23, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.ChangedDate.ToString(), DataRowVersion.Original, Nothing))
-                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, CurrentUserKey))
+                        .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
                     End With
 
                     ' The payee settings are saved after the entity, so the entity key they

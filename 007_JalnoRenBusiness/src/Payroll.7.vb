@@ -89,7 +89,7 @@ Partial Public Class Payroll
 					If CurrentWeek <> EVDERELDates.DateValue(TimeCardRow.Row, SU.PrTimeCards.WeekEnding.ToString, False, False) Then
 						TimeCardRefigureOvertime(TimeCardRow.Row, TimeCardDataTable, BatchKey, True, CurrentPayCode)
 					Else
-						If CurrentPayCode = TimeCardOvertimeCalculationType.ByDay Then
+						If CurrentPayCode = SU.LookUpValues.TimeCardOvertimeCalculations.Day Then
 							If CurrentPayCodeNumber <> EVDERELNumbers.IntegerValue(TimeCardRow.Row, SU.PrTimeCards.DayOfWeek.ToString) Then
 								TimeCardRefigureOvertime(TimeCardRow.Row, TimeCardDataTable, BatchKey, True, CurrentPayCode)
 							End If
@@ -129,7 +129,7 @@ Partial Public Class Payroll
 					TimeCardRefigureOvertime(TimeCardRow.Row, TimeCardDataTable, BatchKey, ProRateOvertime, TimeCardOvertimeCalculation)
 					CurrentWeek = EVDERELDates.DateValue(TimeCardRow.Row, SU.PrTimeCards.WeekEnding.ToString, False, False)
 				Else
-					If TimeCardOvertimeCalculation = TimeCardOvertimeCalculationType.ByDay AndAlso _
+					If TimeCardOvertimeCalculation = SU.LookUpValues.TimeCardOvertimeCalculations.Day AndAlso _
 																			CurrentPayCodeNumber <> EVDERELNumbers.IntegerValue(TimeCardRow.Row, SU.PrTimeCards.DayOfWeek.ToString) Then
 						TimeCardRefigureOvertime(TimeCardRow.Row, TimeCardDataTable, BatchKey, ProRateOvertime, TimeCardOvertimeCalculation)
 					End If
@@ -168,7 +168,7 @@ Partial Public Class Payroll
 			ReturnParams(3) = New SqlParameter("@DayOfWeek", DBNull.Value)
 			' By day, only the same DayOfWeek is totalled and the threshold drops to 8 hours; by
 			' week it stays 40.
-			If TimeCardOvertimeCalculation = TimeCardOvertimeCalculationType.ByDay Then
+			If TimeCardOvertimeCalculation = SU.LookUpValues.TimeCardOvertimeCalculations.Day Then
 				SelectCommand += " And " + SU.PrTimeCards.DayOfWeek.ToString() + " = " + CurrentDataRow(SU.PrTimeCards.DayOfWeek.ToString).ToString
 				OTThresholdCurrentDay = 8
 				ReturnParams(3).Value = CurrentDataRow(SU.PrTimeCards.DayOfWeek.ToString)

@@ -32,7 +32,7 @@ Partial Public Class Payroll
             ' clears the batch. The delete shares the transaction, so a failed import rolls it
             ' back and the batch keeps its old rows.
             If strOption = "Overwrite" Then
-                SQLHelper.ExecuteNonQuery(trnUpdate, CommandType.StoredProcedure, SU.Procedures.Delete.ToString, _
+                SQLHelper.ExecuteNonQuery(trnUpdate, CommandType.StoredProcedure, NameOf(SU.Procedures.Delete), _
                                           New SqlClient.SqlParameter("@" + SU.Fields.BatchKey.ToString, lngBatchKey), _
                                           New SqlClient.SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey))
             End If
@@ -47,8 +47,8 @@ Partial Public Class Payroll
                 ' The lookup runs on the open transaction, so after an overwrite it sees the
                 ' batch with its rows already deleted. It finds the history row by social
                 ' security number and batch key.
-                Dim dsGetPayrollHistory As DataSet = GetDataSet(SU.Procedures.Select.ToString, prams, CommandType.StoredProcedure, trnUpdate)
-                SQLHelper.ExecuteNonQuery(trnUpdate, CommandType.StoredProcedure, SU.Procedures.Update.ToString, _
+                Dim dsGetPayrollHistory As DataSet = GetDataSet(NameOf(SU.Procedures.Select), prams, CommandType.StoredProcedure, trnUpdate)
+                SQLHelper.ExecuteNonQuery(trnUpdate, CommandType.StoredProcedure, NameOf(SU.Procedures.Update), _
                                           New SqlClient.SqlParameter("@" + SU.Fields.PayrollHistoryKey.ToString, EVDEREL.EVDERELNumbers.IntegerValue(dsGetPayrollHistory, SU.Fields.PayrollHistoryKey.ToString)), _
                                           New SqlClient.SqlParameter("@" + SU.Fields.AmountValue.ToString, drvImport(SU.Fields.AmountValue.ToString)), _
                                           New SqlClient.SqlParameter("@" + SU.Fields.PayrollDiscountCode.ToString, 88), _

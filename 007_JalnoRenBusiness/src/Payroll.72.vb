@@ -304,9 +304,9 @@ Partial Public Class Payroll
             ' count was found, so the user always confirms.
             Dim result As DialogResult = MessageBox.Show(strQuestion, SystemSettings.ApplicationTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result = Windows.Forms.DialogResult.Yes Then
-                Return New UpdateResults(0)
+                Return New UpdateResults(0, "")
             Else
-                Return New UpdateResults(-999)
+                Return New UpdateResults(-999, "")
             End If
         Catch ex As Exception
             ' Any failure, including a bad cast or a missing column, cancels the delete and

@@ -27,7 +27,7 @@ Partial Public Class Payroll
                     Case SU.Procedures.Select.Deductions.ToString, SU.Procedures.Select.DeductionsPayables.ToString
                         Return PrDeductionPayablesSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.EmployeeCustomFields.ToString
-                        Return PrEmployeeCustomFieldsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
+                        Return suCustomCodesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                     Case SU.Procedures.Select.EmployeeDeductions.ToString
                         Return PrEmployeeDeductionsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                     Case SU.Procedures.Select.EmployeeDirectDeposit.ToString

@@ -53,7 +53,7 @@ Partial Public Class ReportWriter
                 ' system-created, or when both the existing and the imported report are
                 ' system-created. Outside GodMode, a user report can never overwrite a system
                 ' report.
-                If SystemSettings.GodMode() Or Not bSystemExists Or _
+                If SystemSettings.GodMode Or Not bSystemExists Or _
                     (EVDERELMisc.BooleanValue(drImport, SU.Fields.SystemCreated.ToString) And bSystemExists) Then
                     OptionalResponses = {"Replace", _
                                          "Rename", _
@@ -233,7 +233,7 @@ Partial Public Class ReportWriter
 
                 ' A system-created report imported in GodMode takes its key from SystemReportKey,
                 ' so the insert uses that key instead of a null one.
-                If SystemSettings.GodMode() AndAlso _
+                If SystemSettings.GodMode AndAlso _
                     EVDERELMisc.BooleanValue(drImport, SU.Fields.SystemCreated.ToString) Then
                     nImportKey = EVDERELNumbers.IntegerValue _
                        (ExecuteScalar(SU.Procedures.Select.SystemReportKey.ToString, Nothing))

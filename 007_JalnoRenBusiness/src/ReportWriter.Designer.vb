@@ -188,7 +188,7 @@ Partial Public Class ReportWriter
     Try
       With GridControl
         .DontInitialize = True
-        Dim dv As DataView = MergedDataView(.DataTableName, .DataView, .ExtraDataSet, .BatchKey)
+        Dim dv As DataView = MergedDataView(.DataTableName, .DataView, .ExtraDataSet, .BatchKey, 0)
         .DontInitialize = False
         .DataView = dv
         Return dv

@@ -15,7 +15,7 @@ Imports System.ComponentModel
 Imports TT.Interfaces
 Imports System.Data.SqlClient
 Imports NortaNix
-Imports NortaNix.SU
+Imports Activation = Infragistics.Win.UltraWinGrid.Activation
 
 
 Partial Public Class SasBusiness

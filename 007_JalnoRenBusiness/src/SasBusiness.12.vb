@@ -43,7 +43,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Insert.ToString
+            .CommandText = NameOf(SU.Procedures.Insert)
             ' Receives the procedure's return value. Callers read it after execution; it is never
             ' sent.
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, String.Empty, DataRowVersion.Current, Nothing))
@@ -81,7 +81,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Update.ToString
+            .CommandText = NameOf(SU.Procedures.Update)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, String.Empty, DataRowVersion.Current, Nothing))
             ' Update and delete find the row by the current EntityKey value. Insert has no key
             ' parameter.
@@ -115,7 +115,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Delete.ToString
+            .CommandText = NameOf(SU.Procedures.Delete)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, String.Empty, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.EntityKey.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, SU.Fields.EntityKey.ToString, DataRowVersion.Current, Nothing))
             ' As in the insert command, the role is a fixed value and does not come from the row.

@@ -7,6 +7,7 @@ Imports NortaNix.SU
 Imports NortaNix.SU.LookUpValues
 Imports NortaNix.SU.SOP
 Imports NortaNix.SU.Tables
+Imports Fields = NortaNix.SU.Fields
 Imports System
 Imports System.Data.SqlClient
 Imports NortaNix
@@ -21,7 +22,7 @@ Imports JalnoRen.Business.SasBusiness.Finance
 Imports NortaNix.SystemSettings.FinanceApp
 
 Partial Public Class SasBusiness
-    Inherits Interfaces.IBusiness
+    Implements Interfaces.IBusiness
 #Region "Private Shared Constants ********************************************************************"
 #End Region
 
@@ -37,7 +38,7 @@ Partial Public Class SasBusiness
         Dim delCom = New SqlCommand
         ' Stays Success unless the Catch replaces it, so a save that throws nothing reports
         ' success.
-        Dim r As UpdateResults = New UpdateResults(ErrorInfo.Success)
+        Dim r As UpdateResults = New UpdateResults(0, "")
 
         Try
             With insCom

@@ -90,15 +90,15 @@ Partial Public Class SasBusiness
 
 			' The lookup runs inside the same transaction, so it sees rows written earlier in
 			' that transaction.
-			drExisting = GetDataRow(SU.Procedures.Select.ToString, New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@Key", SubreportKey)}, trans)
+			drExisting = GetDataRow(NameOf(SU.Procedures.Select), New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@Key", SubreportKey)}, trans)
 			If drExisting Is Nothing Then
-				ExecuteStoredProcedure(SU.Procedures.Insert.ToString, dbInsertCommand, trans)
+				ExecuteStoredProcedure(NameOf(SU.Procedures.Insert), dbInsertCommand, trans)
 			Else
 				' Only the update receives these two extra parameters, taken from the values
 				' read into the dataset.
 				ParameterAdd(dbInsertCommand, "@Original_ChangedByUserKey", drChild(SU.Fields.ChangedByUserKey.ToString))
 				ParameterAdd(dbInsertCommand, "@Original_ChangedDate", drChild(SU.Fields.ChangedDate.ToString))
-				ExecuteStoredProcedure(SU.Procedures.Update.ToString, dbInsertCommand, trans)
+				ExecuteStoredProcedure(NameOf(SU.Procedures.Update), dbInsertCommand, trans)
 			End If
 
 			drChild = Nothing

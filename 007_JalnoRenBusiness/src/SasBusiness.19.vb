@@ -30,7 +30,7 @@ Partial Public Class SasBusiness
 			' connection makes execution fail.
 			.Transaction = trans
 			.CommandType = CommandType.StoredProcedure
-			.CommandText = NortaNix.SU.Procedures.Insert.ToString
+			.CommandText = NameOf(NortaNix.SU.Procedures.Insert)
 			' The return value carries the procedure's return code, which can be read after the
 			' command runs.
 			.Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
@@ -86,7 +86,7 @@ Partial Public Class SasBusiness
 			.Connection = cnMain
 			.Transaction = trans
 			.CommandType = CommandType.StoredProcedure
-			.CommandText = NortaNix.SU.Procedures.Update.ToString
+			.CommandText = NameOf(NortaNix.SU.Procedures.Update)
 			' The update list repeats the insert list in full and then adds the two Original_
 			' parameters. A field added to one list must be added to the other.
 			.Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
@@ -133,7 +133,7 @@ Partial Public Class SasBusiness
 			.Connection = cnMain
 			.Transaction = trans
 			.CommandType = CommandType.StoredProcedure
-			.CommandText = NortaNix.SU.Procedures.Delete.ToString
+			.CommandText = NameOf(NortaNix.SU.Procedures.Delete)
 			.Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
 			.Parameters.Add(New SqlClient.SqlParameter("@" & NortaNix.SU.Fields.OrgKey.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.OrgKey.ToString, DataRowVersion.Current, Nothing))
 			' Delete sends only the key and the original key and last-update date, so the same

@@ -183,7 +183,7 @@ Partial Public Class SasBusiness
         End Try
     End Sub
 
-    Public Sub GetDirectoryStructure(ByVal trDir As SuTreeView) Implements IBusiness.GetDirectoryStructure
+    Public Sub GetDirectoryStructure(ByVal trDir As SuTreeView)
         Try
             Dim ds As DataSet = SqlHelper.ExecuteDataset(SystemSettings.connectionMaster, CommandType.StoredProcedure, "spFixedDrivesSearch", Nothing)
             Dim dvDrives As New DataView(ds.Tables(0), "drive is not null", "Drive", DataViewRowState.CurrentRows)

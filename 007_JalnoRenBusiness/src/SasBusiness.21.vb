@@ -6,7 +6,7 @@ Imports JalnoRen.Interfaces
 Imports SasBaseClasses
 
 Partial Public Class SasBusiness
-	Inherits IBusiness
+	Implements IBusiness
 #Region "Wizard Check Details"
 
   ''' <summary>
@@ -37,7 +37,7 @@ Partial Public Class SasBusiness
       .Connection = cnMain
       .Transaction = trans
       .CommandType = CommandType.StoredProcedure
-      .CommandText = SU.Procedures.Insert.ToString
+      .CommandText = NameOf(SU.Procedures.Insert)
       ' RETURN_VALUE receives the procedure's integer return code after execution. Its empty
       ' source column means an adapter never fills it from the row; the caller reads it from the
       ' parameter.
@@ -114,7 +114,7 @@ Partial Public Class SasBusiness
       .Connection = cnMain
       .Transaction = trans
       .CommandType = CommandType.StoredProcedure
-      .CommandText = SU.Procedures.Update.ToString
+      .CommandText = NameOf(SU.Procedures.Update)
       .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, CType(0, System.Byte), CType(0, System.Byte), "", DataRowVersion.Current, Nothing))
       ' Here WizardKey comes from each row's own column, so intWizardKey plays no part in updates
       ' or deletes. Rows must already carry the key before these commands run.
@@ -181,7 +181,7 @@ Partial Public Class SasBusiness
       .Connection = cnMain
       .Transaction = trans
       .CommandType = CommandType.StoredProcedure
-      .CommandText = SU.Procedures.Delete.ToString
+      .CommandText = NameOf(SU.Procedures.Delete)
       .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
       .Parameters.Add(New SqlParameter("@" & SU.Fields.WizardKey.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.WizardKey.ToString, DataRowVersion.Current, Nothing))
       .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.ErrorCode.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ErrorCode.ToString, DataRowVersion.Original, Nothing))

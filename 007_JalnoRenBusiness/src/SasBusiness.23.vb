@@ -24,7 +24,7 @@ Imports FP = FarPoint.Win.Spread
 Imports SpecialFunctions = JalnoRen.Business.SasSpecialFunctions
 
 Partial Public Class SasBusiness
-    Inherits IBusiness
+    Implements IBusiness
 	Implements IDisposable
 
 

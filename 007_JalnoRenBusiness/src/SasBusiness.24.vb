@@ -60,7 +60,7 @@ Partial Public Class SasBusiness
             ' renaming a member in Procedures or Fields changes what the database is asked for.
             ' Stored-procedure parameters bind by name, not by position, so their order here does
             ' not matter.
-            .CommandText = Procedures.Insert.ToString
+            .CommandText = NameOf(Procedures.Insert)
 
             ' Receives the procedure's return status. The empty SourceColumn keeps it from being
             ' written back into the row.
@@ -197,7 +197,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = Procedures.Update.ToString
+            .CommandText = NameOf(Procedures.Update)
 
             par = New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, 4, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing)
             .Parameters.Add(par)
@@ -336,7 +336,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = Procedures.Delete.ToString
+            .CommandText = NameOf(Procedures.Delete)
 
             ' Delete sends only BatchKey, the two original keys and the current user. None of the
             ' wage fields are sent.

@@ -7,7 +7,6 @@ Imports NortaNix.NortaNixs
 Imports NortaNix.SU.Tables
 Imports NortaNix.SU.Fields
 Imports JalnoRen.Data.SqlClient
-Imports JalnoRen.Interfaces.IBusiness
 Imports SasBaseClasses.SasBaseConstants
 Imports SasBaseClasses.SasBaseGlobals
 Imports SasBaseClasses.SasBaseDataSets

@@ -41,7 +41,7 @@ Partial Public Class SasBusiness
             ' As stored-procedure calls, parameters are bound by name, not by position. That
             ' is why the insert and update lists can appear in different orders.
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Insert.ToString
+            .CommandText = NameOf(SU.Procedures.Insert)
             ' Receives the integer the procedure returns. Its empty source column keeps the
             ' adapter from reading or writing a row column for it.
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
@@ -109,7 +109,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Update.ToString
+            .CommandText = NameOf(SU.Procedures.Update)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             ' Updates find the record by BatchID, which the insert command does not send. The
             ' insert uses BatchKey instead.
@@ -170,7 +170,7 @@ Partial Public Class SasBusiness
             .Connection = cnMain
             .Transaction = trans
             .CommandType = CommandType.StoredProcedure
-            .CommandText = SU.Procedures.Delete.ToString
+            .CommandText = NameOf(SU.Procedures.Delete)
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             ' Deletes identify the record by BatchID, like updates.
             .Parameters.Add(New SqlParameter("@" + SU.Fields.BatchID.ToString, System.Data.SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.BatchID.ToString, DataRowVersion.Current, Nothing))

@@ -15,6 +15,8 @@ Partial Public Class SasBusiness
 
 
 #Region "Get DataView"
+    ''' <summary>The @Years value sent with the year search list (YearID lookups).</summary>
+    Public Property ViewYears() As Integer
     Friend Function GetDataView(ProcedureName As String) As System.Data.DataView
         Dim CommandParameters As SqlClient.SqlParameter() = Nothing
         Return GetDataView(ProcedureName, CommandParameters)
@@ -35,8 +37,13 @@ Partial Public Class SasBusiness
     Private Function IBusiness_GetDataView(ProcedureName As String, ParameterName As String, Parameter As Object) As System.Data.DataView Implements Interfaces.IBusiness.GetDataView
         Return GetDataView(ProcedureName, ParameterName, Parameter)
     End Function
+    Friend Function GetDataTable(ProcedureName As String, ByVal ParameterName As String, Parameter As Object) As DataTable
+        Dim dv As DataView = GetDataView(ProcedureName, ParameterName, Parameter)
+        If dv Is Nothing Then Return Nothing
+        Return dv.Table
+    End Function
 
-    Friend Function GetDataView(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As System.Data.DataView
+    Friend Function GetDataView(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As System.Data.DataView
         Dim cnMain As SqlConnection = Nothing
         Try
             ' The inner Try catches only connection failures and returns Nothing. The outer
@@ -102,7 +109,7 @@ Partial Public Class SasBusiness
         Return GetDataRow(ProcedureName, ParameterName, Parameter)
     End Function
 
-    Protected Function GetDataRow(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As DataRow
+    Protected Function GetDataRow(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As DataRow
         Dim cnMain As SqlConnection = Nothing
         Try
             cnMain = SqlHelper.GetConnection(ConnectionString)
@@ -276,7 +283,7 @@ Partial Public Class SasBusiness
     Friend Function SearchString(Item As String) As String
         ' Doubles each single quote and wraps the result in quotes for inline SQL. For example,
         ' it's becomes 'it''s'.
-        Return "'" & Replace(Item, "'", "''", Compare:=vbTextCompare) & "'"
+        Return "'" & Strings.Replace(Item, "'", "''", Compare:=vbTextCompare) & "'"
     End Function
 #End Region
 

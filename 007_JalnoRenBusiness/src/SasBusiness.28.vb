@@ -6,6 +6,7 @@ Imports JalnoRen.SasControls
 Imports NortaNix
 Imports NortaNix.SU
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports JalnoRen.Interfaces
 Imports EVDEREL
 Imports EVDEREL.EVDERELMisc
@@ -46,7 +47,7 @@ Partial Public Class SasBusiness
 
     End Function
 
-    Protected Overridable Sub LogSystemException(ByVal ex As Exception, ByVal ErrorSubroutine As String, ByVal AdditionalNotes As String)
+    Protected Overridable Sub LogSystemException(ByVal ex As Exception, ByVal ErrorSubroutine As String, Optional ByVal AdditionalNotes As String = "")
         ExceptionHandling.LogException(ex, ErrorSubroutine, AdditionalNotes)
 
     End Sub
@@ -75,7 +76,7 @@ Partial Public Class SasBusiness
                     Case Fields.AllowAccess
                         ' The box can only be edited when the user has rights to the System
                         ' Setup Maintenance module.
-                        suCheckBox1.Editable = ToBoolean(SystemDataRead(NortaNix.SU.SystemFields.SU.ToString, LookUpValues.Modules.SystemSetupMaintenance))
+                        suCheckBox1.Editable = ToBoolean(SystemDataRead(NameOf(NortaNix.SU.SystemFields.SU), LookUpValues.Modules.SystemSetupMaintenance))
                 End Select
             End With
         Catch ex As Exception
@@ -262,7 +263,7 @@ Partial Public Class SasBusiness
         End Try
 
     End Sub
-    Friend Overridable Function SearchColumnFilters(ByVal SuDataControl1 As SuDataControl, ByVal IgnoreSaved As Boolean) As ColumnFilter()
+    Friend Overridable Function SearchColumnFilters(ByVal SuDataControl1 As SuDataControl, ByVal IgnoreSaved As Boolean) As NortaNix.ColumnFilter()
         Try
             Select Case SuDataControl1.OwnerName
                 Case Else
@@ -284,7 +285,7 @@ Partial Public Class SasBusiness
         Return SuDataControl1.SearchColumnSorts
     End Function
 
-    Protected Overridable Sub ComboBoxDropDownList(ByVal suEntry1 As SuControlParent, ByVal LookUpListDescription As LookUpValues.LookUpListDescriptions, ByVal KeyFieldName As Fields, ByVal TextFieldName As Fields, ByVal RefFieldName As Fields)
+    Protected Overridable Sub ComboBoxDropDownList(ByVal suEntry1 As SuControlParent, ByVal LookUpListDescription As LookUpValues.LookUpListDescriptions, Optional ByVal KeyFieldName As Fields = Fields.ListID, Optional ByVal TextFieldName As Fields = Fields.ListName, Optional ByVal RefFieldName As Fields = Nothing)
         Try
             With suEntry1
                 Dim dv As New DataView
@@ -301,7 +302,7 @@ Partial Public Class SasBusiness
         End Try
 
     End Sub
-    Protected Overridable Sub ComboBoxDropDownList(ByVal suEntry1 As SuControlParent, ByVal KeyFieldName As Fields, ByVal TextFieldName As Fields, ByVal RefFieldName As Fields, ByRef dv As DataView)
+    Protected Overridable Sub ComboBoxDropDownList(ByVal suEntry1 As SuControlParent, ByVal KeyFieldName As Fields, ByVal TextFieldName As Fields, Optional ByVal RefFieldName As Fields = Nothing, Optional ByRef dv As DataView = Nothing)
         Try
             With suEntry1
                 .KeyFieldName = KeyFieldName

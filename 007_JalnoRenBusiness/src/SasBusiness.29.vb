@@ -3,6 +3,7 @@ Option Explicit On
 Option Strict On
 
 Imports Infragistics.Win.UltraWinGrid
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Reflection
@@ -266,7 +267,7 @@ Partial Public Class SasBusiness
     ''' Saved search settings win unless IgnoreSaved is True. Fields with no default return
     ''' Nothing when IgnoreSaved is True.
     ''' </summary>
-    Friend Overridable Function SearchColumnFilters(ByVal suEntry1 As SuControlParent, ByVal IgnoreSaved As Boolean) As ColumnFilter()
+    Friend Overridable Function SearchColumnFilters(ByVal suEntry1 As SuControlParent, ByVal IgnoreSaved As Boolean) As NortaNix.ColumnFilter()
         Dim NextGenKey As Integer
 
         Try

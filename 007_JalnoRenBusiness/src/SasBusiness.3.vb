@@ -174,7 +174,7 @@ Partial Public Class SasBusiness
     Public Function ReportImport(ByVal dsImport As DataSet, _
                                  ByRef mainDataControl As JalnoRen.SasControls.SuDataControl, _
                                  ByRef SectionsDataControl As JalnoRen.SasControls.SuDataControl, ByVal WizardType As NortaNix.SU.LookUpValues.WizardTypes) _
-                                     As NortaNix.UpdateResults Implements JalnoRen.Interfaces.IBusiness.ReportImport
+                                     As NortaNix.UpdateResults
 
         Dim results As New NortaNix.UpdateResults(0, "")
 

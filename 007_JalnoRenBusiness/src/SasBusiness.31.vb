@@ -43,7 +43,7 @@ Partial Public Class SasBusiness
                             ' current culture's date separator. On a culture that uses "." or "-",
                             ' the default text shows that character instead of a slash. Hidden
                             ' date controls keep whatever default they already had.
-                            .DefaultText = Format(Date.Now, "MM/dd/yyyy")
+                            .DefaultText = EVDERELDates.Format(Date.Now, "MM/dd/yyyy")
                         End If
                     Case SU.Fields.StatusID
                         ' StatusID is also listed in the second Select. That Select sets select
@@ -808,7 +808,7 @@ Partial Public Class SasBusiness
                     Case SU.Fields.EmployerZipCodeName
                         .ProcedureLookup = SU.Procedures.LookUp.EmployerZip
                     Case SU.Fields.EmployersMedicarePutDate, SU.Fields.EmployersTitle19MedicarePutDate
-                        .SetSelectInformation(SU.Fields.EmployersMedicarePutDate, SU.Fields.EmployersTitle19MedicarePutDate, SU.Fields.EmployersTitle19PutDate, )
+                        .SetSelectInformation(SU.Fields.EmployersMedicarePutDate, SU.Fields.EmployersTitle19MedicarePutDate, SU.Fields.EmployersTitle19PutDate, SU.Fields._none)
                         .ProcedureSearch = SU.Procedures.Search.MedSourceSearchList
                         .ProcedureLookup = SU.Procedures.LookUp.MedSourceListDetail
                         .SearchAddButton = False
@@ -943,7 +943,7 @@ Partial Public Class SasBusiness
                             .SearchEditButton = False
                         End If
                     Case SU.Fields.FileMaintenanceID, SU.Fields.FileMaintenance
-                        .SetSelectInformation(SU.Fields.FileMaintenanceID, SU.Fields.FileMaintenance, SU.Fields.FileMaintenanceID, )
+                        .SetSelectInformation(SU.Fields.FileMaintenanceID, SU.Fields.FileMaintenance, SU.Fields.FileMaintenanceID, SU.Fields._none)
                         .RequiresAdditionalValidation = True
                     Case SU.Fields.FileAssignment
                         .SetSelectInformation(SU.Fields.FileAssignment, SU.Fields.FileAssignmentID, SU.Fields.FileAssignmentDescription)
@@ -1264,18 +1264,18 @@ Partial Public Class SasBusiness
                     Case SU.Fields.LookupTypeName
                         .ProcedureSelect = SU.Procedures.Select.LookUpTypes
                     Case SU.Fields.MailCodes, SU.Fields.FlexPlans, SU.Fields.EmployeeEarningType
-                        ' This sort is the first statement of the branch and needs SourceDataView
+                        ' This sort is the first statement of the branch and needs SearchDataView
                         ' to exist already. If it is Nothing, the NullReferenceException skips the
                         ' key, member and validation settings below, and the second Select as
                         ' well.
-                        .SourceDataView.Sort = SU.Fields.ListValue.ToString
+                        .SearchDataView.Sort = SU.Fields.ListValue.ToString
 
                         .KeyFieldName = SU.Fields.ListValue
                         .DisplayMember = SU.Fields.ListValueDescription.ToString
                         ' The stored value is the bound field itself. KeyFieldName points at
                         ' ListValue, and the displayed text comes from ListValueDescription.
                         .ValueMember = .DataFieldName.ToString
-                        .ValidateItemNotInList = True
+                        DirectCast(suEntry1, SuComboEntry).ValidateItemNotInList = True
                     Case SU.Fields.MrsMr
                         .SearchAddButton = False
                         .SearchEditButton = False
@@ -1657,8 +1657,8 @@ Partial Public Class SasBusiness
                         ' The OFA details are fetched with the control's Value as it stands when
                         ' setup runs, so the list reflects that one ID. If the call returns
                         ' Nothing, the control gets no drop-down list from this branch.
-                        suDT = Me.GetDataTable(SU.Procedures.Search.OfaDetailSearch.ToString, "@OFAID", (suEntry1.Value))
-                        If (Not suDT Is Nothing) Then Me.ComboBoxDropDownList(suEntry1, suDT, Data.DefaultViews.Default)
+                        suDT = Me.GetDataTable(SU.Procedures.Search.OfaDetailSearch.ToString, "@OFAID", (suEntry1.PrimaryKeyValue))
+                        If (Not suDT Is Nothing) Then Me.ComboBoxDropDownList(suEntry1, .KeyFieldName, .TextFieldName, .RefFieldName, suDT.DefaultView)
                     Case SU.Fields.OfasListDetail
                         .SearchAddButton = False
                         .SearchEditButton = False
@@ -2025,14 +2025,14 @@ Partial Public Class SasBusiness
                                 ' If TaId cannot be converted to Long, CLng throws. The Catch then
                                 ' leaves the three procedures set and no SearchDataView. Every
                                 ' form except those in the two Cases above gets this value.
-                                .Value = SU.Data.CompanyInformation.TaId
+                                .PrimaryKeyValue = SU.Data.CompanyInformation.TaId
                                 .ProcedureSearch = SU.Procedures.Search.RequestorSearch
                                 .ProcedureComboSearch = SU.Procedures.Search.RequestorList
                                 .ProcedureLookup = SU.Procedures.LookUp.RequestorListDetail
                                 ' The view is fetched once, at setup, for the receiver assigned
                                 ' above. A later change to the control's value does not fetch it
                                 ' again here.
-                                .SearchDataView = Me.GetDataView(SU.Procedures.Search.RequestorList.ToString, "@ReceiverID", CLng(.Value))
+                                .SearchDataView = Me.GetDataView(SU.Procedures.Search.RequestorList.ToString, "@ReceiverID", CLng(.PrimaryKeyValue))
                         End Select
                     Case SU.Fields.Requestor
                         .SetSelectInformation(SU.Fields.Requestor, SU.Fields.RequestorID, SU.Fields.RequestorDescription)

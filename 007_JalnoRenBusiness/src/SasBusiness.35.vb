@@ -13,7 +13,6 @@ Imports SuCollections = JalnoRen.SasControls.Collections
 
 Imports NortaNix.SU
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasCustomAttributes
 
@@ -57,7 +56,7 @@ Partial Public Class SasBusiness
                                    ByVal KeyField As SU.Fields, ByVal DisplayField As SU.Fields)
         Try
             Dim dv As New DataView
-            dv = GetDataView(Procedures.Search.ToString, "@Description", LookUpListDescription.ToString)
+            dv = GetDataView(NameOf(Procedures.Search), "@Description", LookUpListDescription.ToString)
             ' An empty lookup list leaves the column without a drop-down.
             If dv.Count > 0 Then
                 dv.Sort = DisplayField.ToString

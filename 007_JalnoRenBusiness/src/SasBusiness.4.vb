@@ -51,7 +51,7 @@ Partial Public Class SasBusiness
                                         New SqlParameter("@StartingCheckNumber", StartingCheckNumber), _
                                         New SqlParameter("@EndingCheckNumber", EndingCheckNumber), _
                                         New SqlParameter("@" & SU.Fields.BatchKey.ToString, BatchKey)}
-            arCheckCycles = ExecuteDataset(trans, CommandType.StoredProcedure, SU.Procedures.Select.ToString, prms)
+            arCheckCycles = ExecuteDataset(trans, CommandType.StoredProcedure, NameOf(SU.Procedures.Select), prms)
             vwCheckCycle = New DataView
             vwCheckCycle.Table = arCheckCycles.Tables(0)
             vwCheckCycle.RowFilter = SU.Fields.BatchKey.ToString & " <> " & BatchKey.ToString
@@ -172,7 +172,7 @@ Partial Public Class SasBusiness
                                                     New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
 
                     'Have to Update the database to make sure that the key values are available
-                    ExecuteNonQuery(trans, CommandType.StoredProcedure, SU.Procedures.Update.ToString, prms)
+                    ExecuteNonQuery(trans, CommandType.StoredProcedure, NameOf(SU.Procedures.Update), prms)
                 End If
                 CheckNumber += stepCheckCycle
             Next
@@ -228,7 +228,7 @@ Partial Public Class SasBusiness
                 prms = New SqlParameter() {New SqlParameter("@CheckingAccountKey", txtCheckingAccountKey.PrimaryKeyValue), _
                                         New SqlParameter("@CheckNumber", Convert.ToInt32(txtCheckNumber.TextBoxValue)), _
                                         New SqlParameter("@CheckTypeLkUpKey", CheckType)}
-                ApCheckBatchdr = GetDataRow(SU.Procedures.LookUp.ToString, prms)
+                ApCheckBatchdr = GetDataRow(NameOf(SU.Procedures.LookUp), prms)
                 ' A number found on this same batch counts as free, so revalidating the batch's
                 ' own check passes.
                 If ApCheckBatchdr Is Nothing OrElse BatchKey = EVDERELNumbers.IntegerValue(ApCheckBatchdr, SU.Fields.BatchKey.ToString) Then
@@ -278,7 +278,7 @@ Partial Public Class SasBusiness
             End If
 
 
-            searchResult = s.SearchShow(SU.Procedures.Search.ToString, txtCheckNumber.GetSearchTitle, Nothing, False, False, False, txtCheckNumber.DataFieldName, "", prms, filts, txtCheckNumber.SearchColumnSorts, Me, txtCheckNumber, txtCheckingAccountKey.SasForm.HelpNameSpace, "", "")
+            searchResult = s.SearchShow(NameOf(SU.Procedures.Search), txtCheckNumber.GetSearchTitle, Nothing, False, False, False, txtCheckNumber.DataFieldName, "", prms, filts, txtCheckNumber.SearchColumnSorts, Me, txtCheckNumber, txtCheckingAccountKey.SasForm.HelpNameSpace, "", "")
             Select Case searchResult
                 Case NortaNix.SearchSelection.AddNew, NortaNix.SearchSelection.CellValeSelected
                     intCheckNumber = 0
@@ -360,7 +360,7 @@ Partial Public Class SasBusiness
         End Try
     End Sub
 
-    Friend Sub DataClearNulls(ByVal ds As DataSet, ByVal TableName As String, ByVal ColumnName() As String)
+    Friend Sub DataClearNulls(ByVal ds As DataSet, ByVal TableName As String, ByVal ParamArray ColumnName() As String)
         Dim x As Integer
         Dim NoData As Boolean
         Dim col As String

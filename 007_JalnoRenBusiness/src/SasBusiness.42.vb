@@ -27,7 +27,7 @@ Partial Public Class SasBusiness
       End If
 
       Select Case g.DataView.Table.TableName
-        Case SU.Procedures.[Select].ToString
+        Case NameOf(SU.Procedures.[Select])
           Dim dv As DataView, bValid As Boolean, bDumbo As Boolean
           Dim row As UltraGridRow, fdr() As DataRowView
           dv = g.DataView

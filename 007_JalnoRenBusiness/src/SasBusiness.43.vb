@@ -258,7 +258,7 @@ Partial Public Class SasBusiness
 										Return False
 									End If
 								Case "NumericType"
-									If IsNumeric(suGridCell.Text) Then
+									If EVDERELStrings.IsNumeric(suGridCell.Text) Then
 										'do nothing
 									Else
 										suGrid1.ValidationChange(suGridCell, "Invalid number.", ValidationCodes.suInvalidData)
@@ -811,7 +811,7 @@ Partial Public Class SasBusiness
 
 				Case Else
 					If suGrid1.ColumnEditTypeGet(suGridCell.Column.Key) = EditTypes.PhoneType Then
-						If IsNumeric(alphaValue) Then
+						If EVDERELStrings.IsNumeric(alphaValue) Then
 							Select Case alphaValue.Length
 								Case 7
 									' Seven digits become "555-1234".

@@ -331,7 +331,7 @@ Partial Public Class SasBusiness
 
     End Function
 
-    Public Overridable Sub AddRows(ByRef MainDataTable As DataTable, ByRef TableToAdd As DataTable, PrimaryKeyColumn As String) Implements ISasBusiness.AddRows
+    Public Overridable Sub AddRows(ByRef MainDataTable As DataTable, ByRef TableToAdd As DataTable, PrimaryKeyColumn As String) Implements IBusiness.AddRows
         Dim dr As DataRow
         Dim ndr As DataRow
         ' Deleted rows are skipped because reading values from a deleted DataRow throws. The
@@ -345,7 +345,7 @@ Partial Public Class SasBusiness
         Next
     End Sub
     Public Overridable Function BatchPost(ByVal BatchKey As Long, ByVal BatchType As SU.LookUpValues.BatchTypes, ByVal DeleteZeros As Boolean _
-                                          , ByVal RecurringMonth As Date) As NortaNix.UpdateResults Implements IBatchBusiness.BatchPost
+                                          , ByVal RecurringMonth As Date) As NortaNix.UpdateResults Implements IBusiness.BatchPost
         Dim updateresults As NortaNix.UpdateResults = New NortaNix.UpdateResults(-100, "Batch post code is not completed.")
         Return updateresults
     End Function
@@ -357,7 +357,7 @@ Partial Public Class SasBusiness
     ''' <param name="GridCell"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overridable Function CancelEdit(ByVal objGrid As ISasControls, ByRef GridCell As UltraGridCell) As Boolean
+    Public Overridable Function CancelEdit(ByVal objGrid As ISasControls, ByRef GridCell As UltraGridCell) As Boolean Implements IBusiness.CancelEdit
         ' Any control that is not a SuGrid gets the default False.
         If TypeOf objGrid Is SuGrid Then
             Return CancelEdit(CType(objGrid, SuGrid), GridCell)
@@ -383,7 +383,16 @@ Partial Public Class SasBusiness
         End If
     End Function
 
-    Public Function ExecuteScalar(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As Object Implements IBusiness.ExecuteScalar
+    ' The interface takes the parameters as an array; the calls here pass them one by one.
+    Private Function IBusiness_ExecuteScalar(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As Object Implements IBusiness.ExecuteScalar
+        Return ExecuteScalar(ProcedureName, commandParameters)
+    End Function
+
+    Private Function IBusiness_ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.ExecuteStoredProcedure
+        Return ExecuteStoredProcedure(ProcedureName, commandParameters)
+    End Function
+
+    Public Function ExecuteScalar(ByVal ProcedureName As String, ByVal ParamArray commandParameters As IDbDataParameter()) As Object
         Try
             ' Unlike ExecuteStoredProcedure, errors propagate to the caller. Throw keeps the
             ' original stack trace.
@@ -392,7 +401,7 @@ Partial Public Class SasBusiness
             Throw
         End Try
     End Function
-    Public Function ExecuteScalar(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter(), ByVal trans As SqlClient.SqlTransaction) As Object Implements IBusiness.ExecuteScalar
+    Public Function ExecuteScalar(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter(), ByVal trans As SqlClient.SqlTransaction) As Object
         Try
             Return SqlHelper.ExecuteScalar(trans, CommandType.StoredProcedure, ProcedureName, commandParameters)
         Catch ex As Exception
@@ -403,7 +412,7 @@ Partial Public Class SasBusiness
     ''' This function is to execute a stored procedure.
     ''' </summary>
     ''' <param name="ProcedureName">Procedure to be executed.</param>
-    Public Function ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements ISasBusiness.ExecuteStoredProcedure
+    Public Function ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal ParamArray commandParameters As IDbDataParameter()) As NortaNix.UpdateResults
         Dim updateresults As New NortaNix.UpdateResults(0, "")
         Try
             ' Database errors are not thrown. They come back through the result from
@@ -414,7 +423,7 @@ Partial Public Class SasBusiness
         End Try
         Return updateresults
     End Function
-    Public Function ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter(), ByVal trans As SqlClient.SqlTransaction) As NortaNix.UpdateResults Implements ISasBusiness.ExecuteStoredProcedure
+    Public Function ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter(), ByVal trans As SqlClient.SqlTransaction) As NortaNix.UpdateResults
         Dim updateresults As New NortaNix.UpdateResults(0, "")
         Try
             ' Failure is returned rather than thrown, so the caller must check the result
@@ -426,7 +435,7 @@ Partial Public Class SasBusiness
         Return updateresults
     End Function
 
-    Public Function AsyncExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements ISasBusiness.AsyncExecuteStoredProcedure
+    Public Function AsyncExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.AsyncExecuteStoredProcedure
         Dim updateresults As New NortaNix.UpdateResults(0, "")
 
         Try

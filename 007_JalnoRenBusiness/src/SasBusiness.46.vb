@@ -282,7 +282,7 @@ Partial Public Class SasBusiness
         End Try
         Return Nothing
     End Function
-    Public Overloads Function GetDataSet(ByVal ProcedureName As String, ByVal ParameterName As String, ByVal Parameter As Object) As DataSet
+    Public Overloads Function GetDataSet(ByVal ProcedureName As String, ByVal ParameterName As String, ByVal Parameter As Object) As DataSet Implements IBusiness.GetDataSet
         Try
             ' Wraps a single name and value pair as the only parameter.
             Dim CommandParameters As SqlParameter() = New SqlParameter(0) {}
@@ -294,11 +294,15 @@ Partial Public Class SasBusiness
         Return Nothing
     End Function
 
+    Private Function IBusiness_GetDataSet(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSet
+        Return GetDataSet(ProcedureName, CommandParameters)
+    End Function
+
     ''' <summary>
     ''' Always asks for CommandType.StoredProcedure. The overload below still sends text
     ''' starting with "Select " as CommandType.Text.
     ''' </summary>
-    Public Overloads Function GetDataSet(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSet
+    Public Overloads Function GetDataSet(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As DataSet
         Try
             If ProcedureName = "" Or ProcedureName = "_none" Then
                 Return Nothing
@@ -404,7 +408,7 @@ Partial Public Class SasBusiness
             parameters(0) = New SqlParameter("@ID", LookUpValue)
             parameters(1) = New SqlParameter("@Description", LookUpListDescription)
             Dim ds As DataSet
-            ds = GetDataSet(Procedures.LookUp.ToString, parameters)
+            ds = GetDataSet(NameOf(Procedures.LookUp), parameters)
             If ds Is Nothing = False Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     Return ds.Tables(0).Rows(0)

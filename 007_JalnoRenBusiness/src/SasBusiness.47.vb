@@ -58,13 +58,13 @@ Partial Public Class SasBusiness
         Return Nothing
     End Function
 
-    Public Overridable Function MainDataView(ByVal ProcedureName As String, ByVal lngBatchKey As Long) As DataView
+    Public Overridable Function MainDataView(ByVal ProcedureName As String, ByVal lngBatchKey As Long) As DataView Implements IBusiness.MainDataView
         ' Passes 0 as BatchKeyName, the enum's zero member.
         Return MainDataView(ProcedureName, lngBatchKey, 0)
     End Function
 
     Public Overridable Function MainDataView(ByVal ProcedureName As String, ByVal lngBatchKey As Long, _
-                                                ByVal BatchKeyName As SU.Fields) As DataView
+                                                ByVal BatchKeyName As SU.Fields) As DataView Implements IBusiness.MainDataView
         Try
             Dim SearchParms As SqlClient.SqlParameter() = Nothing
 
@@ -75,7 +75,7 @@ Partial Public Class SasBusiness
         Return Nothing
     End Function
 
-    Public Overridable Function MainDataView(ByVal ProcedureName As String, ByVal commandParameters() As IDbDataParameter) As DataView
+    Public Overridable Function MainDataView(ByVal ProcedureName As String, ByVal commandParameters() As IDbDataParameter) As DataView Implements IBusiness.MainDataView
         Try
             ' commandParameters must hold a SqlParameter array at run time. Otherwise the
             ' conversion throws here, is logged, and Nothing is returned.
@@ -286,7 +286,7 @@ Partial Public Class SasBusiness
 
     Public Function MainSearchScreen(ByRef EditDataRow As DataRow, ByRef EditDataSet As DataSet, ByVal SelectProcedure As String, ByVal SearchProc As String, ByVal SearchCaption As String, _
                                 ByVal SearchDataView As DataView, ByVal SearchAddIfEmpty As Boolean, ByVal SearchButtonEdit As Boolean, ByVal SearchButtonAdd As Boolean, ByVal SortString As String, _
-                                ByVal CommandParameters() As System.Data.IDbDataParameter, ByVal columnFilters() As NortaNix.ColumnFilter, ByVal columnSorts() As NortaNix.ColumnSort, ByVal SasForm1 As ISasForms) As NortaNix.SearchSelection
+                                ByVal CommandParameters() As System.Data.IDbDataParameter, ByVal columnFilters() As NortaNix.ColumnFilter, ByVal columnSorts() As NortaNix.ColumnSort, ByVal SasForm1 As ISasForms) As NortaNix.SearchSelection Implements IBusiness.MainSearchScreen
         Dim clsSearch As New Search
         Dim RowFilter As String = ""
         If Not SearchDataView Is Nothing Then RowFilter = SearchDataView.RowFilter
@@ -326,7 +326,7 @@ Partial Public Class SasBusiness
         Return Nothing
     End Function
 
-    Public Overridable Function MainSelectParameters(ByVal SasBaseForm As ISasForms, ByVal lngPrimaryKey As Long) As IDbDataParameter()
+    Public Overridable Function MainSelectParameters(ByVal SasBaseForm As ISasForms, ByVal lngPrimaryKey As Long) As IDbDataParameter() Implements IBusiness.MainSelectParameters
         Dim SelectParameters(0) As SqlClient.SqlParameter
         SelectParameters(0) = New SqlClient.SqlParameter("@Key", lngPrimaryKey)
 
@@ -351,7 +351,7 @@ Partial Public Class SasBusiness
     ''' </summary>
     Public Overridable Function MergedDataView(ByVal TableName As SU.Tables, ByRef MainDataView As DataView, _
                     ByVal MergeDataSet As DataSet, _
-                    ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView
+                    ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView Implements IBusiness.MergedDataView
 
         Try
             If MergeDataSet Is Nothing Then Return MainDataView
@@ -371,7 +371,7 @@ Partial Public Class SasBusiness
     ''' </summary>
     Public Overridable Function MergedDataView(ByVal TableName As String, ByRef MainDataView As DataView, _
                 ByVal MergeDataSet As DataSet, _
-                ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView
+                ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView Implements IBusiness.MergedDataView
         Dim drMainDataRow As DataRow
         Try
             If MergeDataSet Is Nothing Then Return MainDataView
@@ -433,25 +433,25 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' False for anything but SuGrid; the lookup uses the column Key.
     ''' </summary>
-    Public Function OptionalField(objGrid As ISasControls, GridColumn As UltraGridColumn) As Boolean
+    Public Function OptionalField(objGrid As ISasControls, GridColumn As UltraGridColumn) As Boolean Implements IBusiness.OptionalField
         Return TypeOf objGrid Is SuGrid AndAlso OptionalField(CType(objGrid, SuGrid), GridColumn.Key)
     End Function
 
-    Public Function RequiredField(objGrid As ISasControls, GridColumn As UltraGridColumn) As Boolean
+    Public Function RequiredField(objGrid As ISasControls, GridColumn As UltraGridColumn) As Boolean Implements IBusiness.RequiredField
         Return TypeOf objGrid Is SuGrid AndAlso RequiredField(CType(objGrid, SuGrid), GridColumn.Key)
     End Function
 
     ''' <summary>
     ''' Does nothing unless both controls are of the expected types.
     ''' </summary>
-    Public Sub SetMultiBandGrid(objGrid As ISasControls, objDataControl As ISasControls)
+    Public Sub SetMultiBandGrid(objGrid As ISasControls, objDataControl As ISasControls) Implements IBusiness.SetMultiBandGrid
         If TypeOf objGrid Is SuGrid And TypeOf objDataControl Is SuDataControl Then SetMultiBandGrid(CType(objGrid, SuGrid), CType(objDataControl, SuDataControl))
     End Sub
 
     ''' <summary>
     ''' Success is UpdateResults(0, ""). Failures are turned into a result, not thrown.
     ''' </summary>
-    Public Function RunQuery(ByVal strSQL As String) As NortaNix.UpdateResults
+    Public Function RunQuery(ByVal strSQL As String) As NortaNix.UpdateResults Implements IBusiness.RunQuery
         Dim ApplicationException As New NortaNix.UpdateResults(0, "")
         Try
             JalnoRen.Data.SqlHelper.ExecuteNonQuery(ConnectionString, CommandType.Text, strSQL)
@@ -479,7 +479,7 @@ Partial Public Class SasBusiness
     ''' SuDataControl is checked before SuGrid and SUEntry. Other control types are ignored without
     ''' notice.
     ''' </summary>
-    Public Sub SaveAdditionalValues(ByVal objEntry As ISasControls, ByVal drExtraValues As DataRow)
+    Public Sub SaveAdditionalValues(ByVal objEntry As ISasControls, ByVal drExtraValues As DataRow) Implements IBusiness.SaveAdditionalValues
         Try
             If TypeOf objEntry Is SuDataControl Then
                 SaveAdditionalValues(CType(objEntry, SuDataControl), drExtraValues)
@@ -497,7 +497,7 @@ Partial Public Class SasBusiness
     ''' Routing depends on the first table being named after its search or select procedure. Every
     ''' failure, including an exception from a save routine, is swallowed and returns -100.
     ''' </summary>
-    Public Overridable Function SaveDataset(ByRef ds As DataSet) As NortaNix.UpdateResults
+    Public Overridable Overloads Function SaveDataset(ByRef ds As DataSet) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         Try
             If Not ds Is Nothing AndAlso Not ds.Tables Is Nothing Then
                 Select Case ds.Tables(0).TableName
@@ -519,7 +519,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' Always -100 at this level.
     ''' </summary>
-    Public Overridable Function SaveDataset(ByVal ProcedureName As String, ByRef ds As DataSet) As NortaNix.UpdateResults
+    Public Overridable Overloads Function SaveDataset(ByVal ProcedureName As String, ByRef ds As DataSet) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
     End Function
 
@@ -527,7 +527,7 @@ Partial Public Class SasBusiness
     ''' Only SuDataControl is handled. A Nothing form goes on as Nothing, and any other control
     ''' returns -100.
     ''' </summary>
-    Friend Overridable Function SaveDataset(ByVal SasBaseForm As ISasForms, ByVal SuDataControl As ISasControls) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
+    Friend Overridable Overloads Function SaveDataset(ByVal SasBaseForm As ISasForms, ByVal SuDataControl As ISasControls) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         If SasBaseForm Is Nothing And TypeOf SuDataControl Is SuDataControl Then Return SaveDataset(Nothing, CType(SuDataControl, SuDataControl))
         If TypeOf SuDataControl Is SuDataControl Then Return SaveDataset(SasBaseForm, CType(SuDataControl, SuDataControl))
         Return New NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
@@ -536,7 +536,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' Only SuGrid is handled; any other control returns -100.
     ''' </summary>
-    Public Function SaveDataset(objGrid As ISasControls, dr As DataRow) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
+    Public Overloads Function SaveDataset(objGrid As ISasControls, dr As DataRow) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         If TypeOf objGrid Is SuGrid Then Return SaveDataset(CType(objGrid, SuGrid), dr)
         Return New NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
     End Function

@@ -56,7 +56,7 @@ Partial Public Class SasBusiness
             Return SystemExceptionMessage(exp)
         End Try
     End Function
-    Public Function ScreenSettings(ByVal WindowsForm1 As Windows.Forms.Form) As NortaNix.UpdateResults Implements IBusiness.ScreenSettings
+    Public Function ScreenSettings(ByVal WindowsForm1 As Windows.Forms.Form) As NortaNix.UpdateResults
         Try
             If NortaNix.SystemSettings.connectionString = "" Then
                 Return Nothing
@@ -167,7 +167,7 @@ Partial Public Class SasBusiness
             Return Nothing
         End If
     End Function
-    Public Function SearchDataView(ByVal GridControl As ISasControls, ByVal suGridCell As UltraGridCell, ByVal ColumnKey As String, ByVal FullSearch As Boolean) As DataView
+    Public Function SearchDataView(ByVal GridControl As ISasControls, ByVal suGridCell As UltraGridCell, ByVal ColumnKey As String, ByVal FullSearch As Boolean) As DataView Implements IBusiness.SearchDataView
         If TypeOf GridControl Is SuGrid Then
             Return SearchDataView(DirectCast(GridControl, SuGrid), suGridCell, ColumnKey, "", FullSearch)
         Else
@@ -256,7 +256,7 @@ Partial Public Class SasBusiness
     ''' the exception is logged and no font row changes. If a later row fails, the rows before
     ''' it stay updated.
     ''' </summary>
-    Public Sub SetDefaultFonts(ByRef EditDataSet As DataSet, ByVal HeaderSectionName As String, ByVal HeaderFontControl As ISasControls, ByVal DetailFontControl As ISasControls)
+    Public Sub SetDefaultFonts(ByRef EditDataSet As DataSet, ByVal HeaderSectionName As String, ByVal HeaderFontControl As ISasControls, ByVal DetailFontControl As ISasControls) Implements IBusiness.SetDefaultFonts
         Try
             Dim dtFontTable = EditDataSet.Tables(Tables.FontTable.ToString)
             Dim fromControl = DirectCast(HeaderFontControl, SuControlParent)
@@ -306,7 +306,7 @@ Partial Public Class SasBusiness
     ''' Returns "" for a missing data set, no rows, or an exception, so a missing setting cannot
     ''' be told apart from an empty one.
     ''' </summary>
-    Public Function SystemDataRead(ByVal SystemFieldName As String, ByVal ModuleLkUpKey As NortaNix.SU.LookUpValues.Modules) As String
+    Public Function SystemDataRead(ByVal SystemFieldName As String, ByVal ModuleLkUpKey As NortaNix.SU.LookUpValues.Modules) As String Implements IBusiness.SystemDataRead
         Try
             Dim ds = SystemDataDataset(SystemFieldName, ModuleLkUpKey)
             ' OrElse stops at the first true test. The check assumes at least one table exists
@@ -331,7 +331,7 @@ Partial Public Class SasBusiness
     ''' This expects the setting row to exist. If it does not, indexing row 0 throws, and the
     ''' exception is logged and returned as error -11 with its message.
     ''' </summary>
-    Public Function SystemDataUpdate(ByVal SystemFieldName As String, ByVal ModuleLookUpKey As NortaNix.SU.LookUpValues.Modules, ByVal SystemFieldValue As String) As NortaNix.UpdateResults
+    Public Function SystemDataUpdate(ByVal SystemFieldName As String, ByVal ModuleLookUpKey As NortaNix.SU.LookUpValues.Modules, ByVal SystemFieldValue As String) As NortaNix.UpdateResults Implements IBusiness.SystemDataUpdate
         Try
             Dim updateresults As NortaNix.UpdateResults
             updateresults = New NortaNix.UpdateResults(0, "")
@@ -378,7 +378,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' Only grids are validated at cell level. Every other control passes.
     ''' </summary>
-    Public Overridable Function ValidateData(ByVal objGrid As ISasControls, ByVal GridCell As UltraGridCell) As Boolean
+    Public Overridable Function ValidateData(ByVal objGrid As ISasControls, ByVal GridCell As UltraGridCell) As Boolean Implements IBusiness.ValidateData
         If TypeOf objGrid Is SuGrid Then
             Return ValidateControl(DirectCast(objGrid, SuGrid), GridCell)
         Else
@@ -401,7 +401,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' A non-grid control gets a one-element array holding "", never Nothing or an empty array.
     ''' </summary>
-    Public Overridable Function ValidationColumn(ByVal objGrid As ISasControls, ByVal GridCell As UltraGridCell) As String()
+    Public Overridable Function ValidationColumn(ByVal objGrid As ISasControls, ByVal GridCell As UltraGridCell) As String() Implements IBusiness.ValidationColumn
         If TypeOf objGrid Is SuGrid Then
             Return ValidationColumn(DirectCast(objGrid, SuGrid), GridCell)
         Else

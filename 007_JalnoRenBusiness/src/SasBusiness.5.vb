@@ -4,7 +4,6 @@ Imports JalnoRen.Data
 Imports JalnoRen.SasControls
 Imports NortaNix
 Imports NortaNix.SU
-Imports NortaNix
 Imports System.Data.SqlClient
 Imports NortaNix.SU.Modules
 Imports EVDEREL

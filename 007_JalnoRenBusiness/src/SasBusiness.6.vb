@@ -12,7 +12,7 @@ Imports JalnoRen.Data
 Imports JalnoRen.Interfaces
 
 Partial Public Class SasBusiness
-	Inherits IBusiness
+	Implements IBusiness
 	Implements IDisposable
 
 #Region " Custom Fields "
@@ -123,12 +123,12 @@ Partial Public Class SasBusiness
 	Public Function suUserActivitySave( _
 	 ByVal UserKey As Integer, _
 	 ByVal LastActivityDate As Date?, _
-	 ByVal LastLogin As Date?, _
-	 ByVal MachineName As String, _
-	 ByVal InternetLogin As Boolean?, _
-	 ByVal RequisitionApprovalEmailSent As Boolean?, _
-	 ByVal RequisitionSubmittedEmailSent As Boolean?, _
-	 ByVal ReportExportPath As String) As UpdateResults
+	 Optional ByVal LastLogin As Date? = Nothing, _
+	 Optional ByVal MachineName As String = Nothing, _
+	 Optional ByVal InternetLogin As Boolean? = Nothing, _
+	 Optional ByVal RequisitionApprovalEmailSent As Boolean? = Nothing, _
+	 Optional ByVal RequisitionSubmittedEmailSent As Boolean? = Nothing, _
+	 Optional ByVal ReportExportPath As String = Nothing) As UpdateResults
 
 		' Returns Nothing rather than an UpdateResults when UserKey is negative or CustomerKey is
 		' 1, so callers must check for Nothing before reading the result.

@@ -319,7 +319,7 @@ Partial Public Class SasBusiness
         End Try
     End Sub
 
-    Public Function FormInformation(ByVal FormName As String, ByVal GetCategories As Boolean) As DataSet
+    Public Function FormInformation(ByVal FormName As String, ByVal GetCategories As Boolean) As DataSet Implements IBusiness.FormInformation
         Dim prms() As System.Data.SqlClient.SqlParameter
         Try
             If SystemSettings.connectionString = "" Then Return Nothing
@@ -329,14 +329,14 @@ Partial Public Class SasBusiness
             prms(2) = New System.Data.SqlClient.SqlParameter("@MenuCategories", GetCategories)
             prms(3) = New System.Data.SqlClient.SqlParameter("@" & SU.Fields.uk.ToString, SystemSettings.CurrentUserKey)
 
-            Return SasBusiness.GetDataSet(SU.Procedures.[Select].spFormInformation.ToString, prms)
+            Return GetDataSet(SU.Procedures.[Select].spFormInformation.ToString, prms)
         Catch exp As Exception
             LogSystemException(exp, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
         Return Nothing
     End Function
 
-    Public Function FormPermission(ByVal ds As DataSet, ByVal FormModule As NortaNix.SU.LookUpValues.Modules, ByVal FormType As SU.FormTypes) As NortaNix.SU.LookUpValues.PermissionTypes
+    Public Function FormPermission(ByVal ds As DataSet, ByVal FormModule As NortaNix.SU.LookUpValues.Modules, ByVal FormType As SU.FormTypes) As NortaNix.SU.LookUpValues.PermissionTypes Implements IBusiness.FormPermission
         Try
             If SystemSettings.Developer Then
                 If ds.Tables(SU.Tables.Permissions.ToString).Rows.Count = 0 Then

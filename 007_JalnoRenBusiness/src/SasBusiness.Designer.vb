@@ -5,7 +5,7 @@ Imports JalnoRen.Data
 Imports NortaNix
 
 Partial Public Class SasBusiness
-    Inherits JalnoRen.Interfaces.IBusiness
+    Implements JalnoRen.Interfaces.IBusiness
 
     Private Const COMMON_TASK_LIMIT As Integer = 10
 

@@ -54,7 +54,7 @@ End Function
 ''' Overwrites only the settings whose rows are present, so callers pass in their defaults
 ''' first. ByRef lets the caller see the changes even if FontSettings is a value type.
 ''' </summary>
-Public Sub EmailFontsSet(ByVal dvSystem As DataView, ByRef MessageFont As FontSettings, ByRef DisclaimerFont As FontSettings)
+Public Sub EmailFontsSet(ByVal dvSystem As DataView, ByRef MessageFont As FontSettings, ByRef DisclaimerFont As FontSettings) Implements IBusiness.EmailFontsSet
 
     Try
         Dim rowDefaultBody As DataRowView
@@ -117,7 +117,7 @@ End Sub
 ''' b must mirror the closing order there. If anything fails, the markup built so far is still
 ''' returned.
 ''' </summary>
-Public Function EmailMessageHeader(ByVal MessageFont As FontSettings) As String
+Public Function EmailMessageHeader(ByVal MessageFont As FontSettings) As String Implements IBusiness.EmailMessageHeader
 
     Dim sbString As New StringBuilder("<html><head></head><body>")
     Try
@@ -142,7 +142,7 @@ End Function
 ''' EmailDisclaimerFooter closes. Bodies must be assembled as header, text, this footer,
 ''' disclaimer, disclaimer footer.
 ''' </summary>
-Public Function EmailMessageFooter(ByVal MessageFont As FontSettings, ByVal DisclaimerFont As FontSettings) As String
+Public Function EmailMessageFooter(ByVal MessageFont As FontSettings, ByVal DisclaimerFont As FontSettings) As String Implements IBusiness.EmailMessageFooter
 
     Dim sbString As New StringBuilder("</span>")
     Try
@@ -171,7 +171,7 @@ End Function
 ''' Closes the disclaimer span and tags opened at the end of EmailMessageFooter, in reverse
 ''' order, and ends the HTML document.
 ''' </summary>
-Public Function EmailDisclaimerFooter(ByVal DisclaimerFont As FontSettings) As String
+Public Function EmailDisclaimerFooter(ByVal DisclaimerFont As FontSettings) As String Implements IBusiness.EmailDisclaimerFooter
 
     Dim sbString As New StringBuilder("</span>")
     Try

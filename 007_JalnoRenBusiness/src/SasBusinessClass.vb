@@ -409,7 +409,7 @@ Partial Public Class SasBusiness
                                 ' set. Otherwise it is required.
                                 If suEntry1.TextBoxText = "" Then
                                     If suEntry1.DoDefault Then
-                                        suEntry1.TextBoxText = Format(Date.Now, "MM/yyyy")
+                                        suEntry1.TextBoxText = EVDERELDates.Format(Date.Now, "MM/yyyy")
                                     Else
                                         suEntry1.ValidationChange("This is a required field", "", ValidationCodes.Invalid)
                                         Return False

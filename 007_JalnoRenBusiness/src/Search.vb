@@ -136,11 +136,11 @@ Imports NortaNix
                                ByVal SearchDataView As DataView, ByVal AddIfEmpty As Boolean,
                                ByVal EditButton As Boolean, ByVal AddNewButton As Boolean,
                                ByVal SearchField As NortaNix.SU.Fields,
-                               ByVal SortFields As String, ByVal commandParameters() As IDbDataParameter,
-                               ByVal columnFilters() As ColumnFilter, ByVal columnSorts() As ColumnSort,
-                               ByVal BusinessLayer As Interfaces.IBusiness, ByVal SearchControl As Interfaces.ISasControls,
-                               ByVal HelpNameSpace As String, ByVal OverrideHelpTopic As String,
-                               ByVal DataViewFilter As String) As SearchSelection
+                               Optional ByVal SortFields As String = "", Optional ByVal commandParameters() As IDbDataParameter = Nothing,
+                               Optional ByVal columnFilters() As ColumnFilter = Nothing, Optional ByVal columnSorts() As ColumnSort = Nothing,
+                               Optional ByVal BusinessLayer As Interfaces.IBusiness = Nothing, Optional ByVal SearchControl As Interfaces.ISasControls = Nothing,
+                               Optional ByVal HelpNameSpace As String = "", Optional ByVal OverrideHelpTopic As String = "",
+                               Optional ByVal DataViewFilter As String = "") As SearchSelection
         stSearch.bolAdd = AddNewButton
         stSearch.bolEdit = EditButton
         stSearch.bolAddIfEmpty = AddIfEmpty

@@ -201,8 +201,8 @@ Namespace Global.JalnoRen.Data
 #Region "UpdateDataset"
 
         ''' <summary>
-        ''' Sends the changed rows of one table through the insert, delete and update commands,
-        ''' then accepts the changes of the whole DataSet.
+        ''' Sends the changed rows of one table through the insert, delete and update commands;
+        ''' each row sent is accepted; the other tables keep their pending changes.
         ''' </summary>
         Public Shared Sub UpdateDataset(ByVal insertCommand As SqlCommand, ByVal deleteCommand As SqlCommand, ByVal updateCommand As SqlCommand, ByVal dataSet As DataSet, ByVal tableName As String)
             UpdateDataset(insertCommand, deleteCommand, updateCommand, dataSet, tableName, True)
@@ -220,7 +220,6 @@ Namespace Global.JalnoRen.Data
                 da.AcceptChangesDuringUpdate = acceptChanges
                 da.Update(dataSet, tableName)
             End Using
-            If acceptChanges Then dataSet.AcceptChanges()
         End Sub
 
 #End Region

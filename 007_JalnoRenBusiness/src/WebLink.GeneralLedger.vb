@@ -215,14 +215,14 @@ Partial Public Class WebLink
 					Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Posting Type cannot be null.")
 				End If
 				Dim gl As New WebLink.GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
-				If DateValue(dr(Fields.ProcessingMonth.ToString)) < CDate(Date.Today.AddMonths(-2)) Or DateValue(dr(Fields.ProcessingMonth.ToString)) > gl.MaximumProcessingMonth Then
+				If EVDERELDates.DateValue(dr(Fields.ProcessingMonth.ToString)) < CDate(Date.Today.AddMonths(-2)) Or EVDERELDates.DateValue(dr(Fields.ProcessingMonth.ToString)) > gl.MaximumProcessingMonth Then
 					Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Invalid Processing Month")
 
 				End If
 				gl.Dispose()
 				Select Case dr.RowState
 					Case DataRowState.Added, DataRowState.Modified
-						dr(Fields.ProcessingMonth.ToString) = EVDERELDates.FirstOfMonth(DateValue((dr(Fields.ProcessingMonth.ToString))))
+						dr(Fields.ProcessingMonth.ToString) = EVDERELDates.FirstOfMonth(EVDERELDates.DateValue((dr(Fields.ProcessingMonth.ToString))))
 						If StringValue(ds, Fields.BatchDescription.ToString) = "" Then
 							dr(Fields.BatchDescription.ToString) = "Cash Receipts"
 						End If
@@ -230,7 +230,7 @@ Partial Public Class WebLink
 						Dim Results As NortaNix.UpdateResults
 						Results = GeneralLedger.GlBatchesSave(ds, NortaNix.SU.LookUpValues.BatchTypes.CashReceipt)
 						If Results.ErrorNumber = 0 Then
-							Dim iBatchKey As Integer = IntegerValue(ds, Fields.BatchKey.ToString)
+							Dim iBatchKey As Integer = EVDERELNumbers.IntegerValue(ds, Fields.BatchKey.ToString)
 							ds = GetCRBatch(iBatchKey)
 						Else
 							Throw New Exception("Could not save.")
@@ -322,7 +322,7 @@ Partial Public Class WebLink
 				If ds.Tables(0).Rows.Count = 0 Then
 					Return ds
 				End If
-				If BatchKey <> IntegerValue(ds, Fields.BatchKey.ToString) Then
+				If BatchKey <> EVDERELNumbers.IntegerValue(ds, Fields.BatchKey.ToString) Then
 					Throw New WebLink.InvalidDataError(InvalidDataError.DataException.InvalidBatch, "Cash Receipt is in another batch.")
 				End If
 				Return ds
@@ -352,13 +352,13 @@ Partial Public Class WebLink
 			If dr Is Nothing Then
 				Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Invalid Batch Key.")
 			End If
-			If BooleanValue(dr, Fields.Posted.ToString) Then
+			If EVDERELMisc.BooleanValue(dr, Fields.Posted.ToString) Then
 				Throw New InvalidDataError(WebLink.InvalidDataError.DataException.BatchPostedException, "This batch has already been posted.")
 			End If
-			If IntegerValue(dr, Fields.CreatedByUserKey.ToString) <> UserKey Then
+			If EVDERELNumbers.IntegerValue(dr, Fields.CreatedByUserKey.ToString) <> UserKey Then
 				Throw New InvalidCredentialError(InvalidCredentialError.InvalidCredentialErrors.AccessViolation, "Batch doesn't belong to this user.", _SourceIP, UserKey)
 			End If
-			If IntegerValue(dr, Fields.BatchType.ToString) <> SU.LookUpValues.BatchTypes.CashReceipt Then
+			If EVDERELNumbers.IntegerValue(dr, Fields.BatchType.ToString) <> SU.LookUpValues.BatchTypes.CashReceipt Then
 				Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Invalid Batch Type")
 			End If
 			Dim Security As New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
@@ -381,7 +381,7 @@ Partial Public Class WebLink
 				End If
 				Dim drCR As DataRow = dsCR.Tables(0).Rows(0)
 
-				Dim iBatchKey As Integer = IntegerValue(drCR, Fields.BatchKey.ToString), drBatch As DataRow
+				Dim iBatchKey As Integer = EVDERELNumbers.IntegerValue(drCR, Fields.BatchKey.ToString), drBatch As DataRow
 				Dim ProcessingMonth As DateTime
 				drBatch = GetDataRow(Procedures.Select.GLBatch.ToString, "@Key", iBatchKey)
 				If Not ValidateCRBatch(drBatch) Then
@@ -395,7 +395,7 @@ Partial Public Class WebLink
 				If drCR(Fields.EntryDate.ToString) Is DBNull.Value Then
 					Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Invalid Entry Date.")
 				End If
-				Dim CRKey As Integer = IntegerValue(drCR, Fields.EntryKey.ToString), COA_Num As String = StringValue(drCR, Fields.EntryCOANum.ToString)
+				Dim CRKey As Integer = EVDERELNumbers.IntegerValue(drCR, Fields.EntryKey.ToString), COA_Num As String = StringValue(drCR, Fields.EntryCOANum.ToString)
 				Dim ReceivedFrom As String = StringValue(drCR, Fields.EntryReceivedFrom.ToString), EntryFundNum As String = StringValue(drCR, Fields.EntryFundNum.ToString)
 				Dim dsFund As DataSet, iFundKey As Integer, iCOAKey As Integer
 				Dim dsCOA As DataSet = GetCOA(COA_Num, False)
@@ -403,7 +403,7 @@ Partial Public Class WebLink
 				dsFund = GetCOA(EntryFundNum, False)
 				iFundKey = dsFund.Tables(0).Rows(0)(Fields.ChartOfAccountKey.ToString)
 
-				If Length(ReceivedFrom) = 0 Then
+				If EVDERELStrings.Length(ReceivedFrom) = 0 Then
 					drCR(Fields.ReceivedFromKey.ToString) = DBNull.Value
 				Else
 					Dim ds As DataSet = GetReceivedFrom(ReceivedFrom)

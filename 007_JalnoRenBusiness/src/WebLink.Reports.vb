@@ -38,7 +38,7 @@ Partial Public Class WebLink
                 ParameterKeyFirstParameter = EVDERELNumbers.IntegerValue(dvParameters(0)(SU.Fields.ReportParameterKey.ToString))
 
                 'adds the main table to the view statement for QB.
-                Dim vfvFields As New DataClass.clsRwViewFields(True)
+                Dim vfvFields As New clsRwViewFields(True)
                 Dim MainTable As String() = strQuery.Split(".")
                 vfvFields.Add(MainTable(0), MainTable(1), SU.RWDataTypes.ntVarchar)
 
@@ -80,8 +80,8 @@ Partial Public Class WebLink
                     End If
                 End If
                 dvValues.Dispose()
-                Dim rptList As New DataClass.clsRwReport(ReportKey)
-                Dim clsQBData As New DataClass.clsRwQueryBuilderData(False)
+                Dim rptList As New clsRwReport(ReportKey)
+                Dim clsQBData As New clsRwQueryBuilderData(False)
 
                 Dim strSelect As String = ""
                 Dim strSQLString As String

@@ -148,7 +148,7 @@ Browsable(False)> _
     Dim lds_Report As DataSet
     If Me.SubreportKey() <> 0 Then
       lo_Data = New Business.ReportWriter
-      lds_Report = lo_Data.GetDataSet(SU.Procedures.Select.ToString, "@Key", Me.SubreportKey())
+      lds_Report = lo_Data.GetDataSet(NameOf(SU.Procedures.Select), "@Key", Me.SubreportKey())
       If lds_Report Is Nothing = False AndAlso lds_Report.Tables(0).Rows.Count > 0 Then
         ls_ReportName = lds_Report.Tables(0).Rows(0).Item(SU.Fields.trwReports_ReportName.ToString)
       End If
@@ -229,6 +229,18 @@ Public Overloads Property QueueKey() As Int32
     End Set
   End Property
   ''' <summary>
+  ''' Sets the link from the rows of a links table that belong to one subreport.
+  ''' </summary>
+  Public WriteOnly Property Links(ByVal SubreportKey As Integer) As dsSubreportLinks.LinksDataTable
+    Set(ByVal Value As dsSubreportLinks.LinksDataTable)
+      Dim li_Links As New dsSubreportLinks.LinksDataTable
+      For Each lo_Row As dsSubreportLinks.LinksRow In Value.Rows
+        If lo_Row.SubreportKey = SubreportKey Then li_Links.ImportRow(lo_Row)
+      Next
+      Me.LinkDataset = li_Links
+    End Set
+  End Property
+  ''' <summary>
   ''' Pairwise comparison, so n links cost n(n-1)/2 checks. A duplicate means the same parent field
   ''' and the same child field.
   ''' </summary>
@@ -255,7 +267,7 @@ Public Overloads Property QueueKey() As Int32
   ''' covering several subreports can be passed in.
   ''' </summary>
   <Category("Z_TESTING"), Browsable(False)> _
-  Public Property LinkDataset(ByVal SubReportKey As Integer) As dsSubreportLinks.LinksDataTable
+  Public Overloads Property LinkDataset(ByVal SubReportKey As Integer) As dsSubreportLinks.LinksDataTable
     Get
       Return Me.LinkDataset
     End Get

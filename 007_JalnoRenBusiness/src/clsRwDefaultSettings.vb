@@ -161,7 +161,7 @@ Public Class clsRwDefaultSettings
         Try
             Dim biz As IBusiness = New ReportWriter
 
-            mds = biz.GetDataSet(Procedures.Search.ToString)
+            mds = biz.GetDataSet(NameOf(Procedures.Search))
             ' Only the first row is used and any further rows are ignored. An empty table
             ' throws here and is caught below, leaving mdr Nothing.
             mdr = mds.Tables(0).Rows(0)

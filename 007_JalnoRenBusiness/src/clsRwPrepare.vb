@@ -589,7 +589,7 @@ Imports EVDEREL
     End Function
     Private Function GetVoidSQLField(oDataType As clsRwDefaultDataType, iColumnLength As Integer) As String
         Try
-            If oDataType.DataTypeCategory = RWDataTypeCategories.Text Then
+            If oDataType.DataTypeCategory = SU.RWDataTypeCategories.Text Then
                 If iColumnLength > 30 Then
                     Return "'" & New String("X"c, 30) & "'"
                 Else
@@ -681,7 +681,7 @@ Imports EVDEREL
     Private Sub ChangeSQLLine(ByRef strSQLLine As String, ByVal oDataType As clsRwDefaultDataType, iColumnLength As Integer, ByVal strPartToReplace As String)
         Dim strNewData As String
 
-        If oDataType.DataTypeCategory = RWDataTypeCategories.Text Then
+        If oDataType.DataTypeCategory = SU.RWDataTypeCategories.Text Then
             If iColumnLength > 30 Then
                 strNewData = New String("X"c, 30)
             Else
@@ -791,7 +791,7 @@ Imports EVDEREL
 
         'variable definition
         Select Case oDataTypes(rwtxtPageHeader.DataType).DataTypeCategory
-            Case RWDataTypeCategories.DateTime
+            Case SU.RWDataTypeCategories.DateTime
                 strSectionCode &= "    DateTime " & strPageHeaderText & " = Convert.ToDateTime(" & strHiddenFieldName & ".Text);" & Environment.NewLine
                 ' A format containing "q" is a quarter format.
                 If rwtxt.OutputFormat.Contains("q") Then
@@ -799,7 +799,7 @@ Imports EVDEREL
                 Else
                     strSectionCode &= "    " & txtInPageHeader.Name & ".Text = " & strPageHeaderText & ".ToString(" & txtInPageHeader.Name & ".OutputFormat);" & Environment.NewLine
                 End If
-            Case RWDataTypeCategories.Numeric
+            Case SU.RWDataTypeCategories.Numeric
                 strSectionCode &= "    double " & strPageHeaderText & " = Convert.ToDouble(" & strHiddenFieldName & ".Text);" & Environment.NewLine
                 strSectionCode &= "    " & txtInPageHeader.Name & ".Text = " & strPageHeaderText & ".ToString(" & txtInPageHeader.Name & ".OutputFormat);" & Environment.NewLine
             Case Else
@@ -1181,7 +1181,7 @@ Imports EVDEREL
             Call Script_SubReport_HideIfNoData(oSubreport)
 
         Catch ex As Exception
-            ExceptionHandling.LogException(ex, Reflection.MethodBase.GetCurrentMethod.Name)
+            ExceptionHandling.LogException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Function
 
@@ -2201,7 +2201,7 @@ Imports EVDEREL
     Private Function ValidAggregateControl(rwtxt As clsRwARTextBox, oDefaultDataTypes As clsRwDefaultDataTypes) As Boolean
         Dim oDefaultDataType As clsRwDefaultDataType = oDefaultDataTypes.Item(rwtxt.DataType)
         If Not oDefaultDataType Is Nothing Then
-            If oDefaultDataType.DataTypeCategory = RWDataTypeCategories.Numeric Then
+            If oDefaultDataType.DataTypeCategory = SU.RWDataTypeCategories.Numeric Then
                 If rwtxt.SummaryFunc <> "(None)" Then
                     Return True
                 End If
@@ -2217,7 +2217,7 @@ Imports EVDEREL
         If oDefaultDataType Is Nothing Then
             Exit Sub
         End If
-        If Not oDefaultDataType.DataTypeCategory = RWDataTypeCategories.Numeric Then
+        If Not oDefaultDataType.DataTypeCategory = SU.RWDataTypeCategories.Numeric Then
             'not a numeric type
             Exit Sub
         End If

@@ -746,14 +746,14 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
 
             strDataType = StringValue(ds, SU.Fields.DataTypeCategory.ToString)
 
-            If strDataType = RWDataTypeCategories.Boolean.ToString Then
+            If strDataType = SU.RWDataTypeCategories.Boolean.ToString Then
                 If BooleanValue(ds, SU.Fields.SystemLookupValue.ToString) Then
                     Return "1"
                 End If
                 Return "0"
-            ElseIf strDataType = RWDataTypeCategories.date_time.ToString Then
+            ElseIf strDataType = SU.RWDataTypeCategories.date_time.ToString Then
                 Return "'" & EVDEREL.EVDERELDates.Format(EVDEREL.EVDERELDates.DateValue(ds.Tables(0).Rows(0), SU.Fields.SystemLookupValue.ToString, True, False), "yyyy-MM-dd") & "'"
-            ElseIf strDataType = RWDataTypeCategories.numeric.ToString Then
+            ElseIf strDataType = SU.RWDataTypeCategories.numeric.ToString Then
                 Return StringValue(ds, SU.Fields.SystemLookupValue.ToString)
             End If
             Return "'" & If(StringValue(ds, SU.Fields.SystemLookupValue.ToString), "").Replace("'", "''") & "'"

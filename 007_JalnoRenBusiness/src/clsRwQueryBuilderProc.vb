@@ -28,7 +28,7 @@ Public Class clsRwQueryBuilderProc
             ' call passes them as parameters.
             If _Debug = True Then
                 msg = "The Stored Proc about to be called..." + Environment.NewLine + Environment.NewLine
-                msg += SU.Procedures.Process.ToString + " " + CStr(iViewGroupKey) + ",'" + vReportType.ToString + "','" + strQueryDetails + "', '" + strQueryVariables + "', '" + strQueryCriterion + "'"
+                msg += NameOf(SU.Procedures.Process) + " " + CStr(iViewGroupKey) + ",'" + vReportType.ToString + "','" + strQueryDetails + "', '" + strQueryVariables + "', '" + strQueryCriterion + "'"
                 ShowDebugForm(msg, True)
             End If
 
@@ -39,7 +39,7 @@ Public Class clsRwQueryBuilderProc
             myConnection.ConnectionString = SystemSettings.connectionString
             com.Connection = myConnection
             com.CommandType = CommandType.StoredProcedure
-            com.CommandText = SU.Procedures.Process.ToString
+            com.CommandText = NameOf(SU.Procedures.Process)
             com.Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 4, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             com.Parameters.Add(New SqlParameter("@ViewGroupKey", SqlDbType.Int, 4))
             com.Parameters.Add(New SqlParameter("@QueryType", SqlDbType.VarChar, 1))

@@ -57,7 +57,7 @@ Public Class clsRwReport
     Private Function DB_Select(Optional ByVal iReportKey As Integer = -1) As Boolean
         Try
             Dim oBusiness As Interfaces.IBusiness = New ReportWriter
-            mds = oBusiness.GetDataSet(NortaNix.SU.Procedures.Select.ToString, _
+            mds = oBusiness.GetDataSet(NameOf(NortaNix.SU.Procedures.Select), _
                 "@Key", iReportKey)
 
             If mds.Tables(0).Rows.Count > 0 Then
@@ -152,7 +152,7 @@ Public Class clsRwReport
             With cm
                 .Connection = cn
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = NortaNix.SU.Procedures.Process.ToString
+                .CommandText = NameOf(NortaNix.SU.Procedures.Process)
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", _
                     SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, _

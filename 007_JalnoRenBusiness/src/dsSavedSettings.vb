@@ -39,7 +39,7 @@ Partial Public Class dsSavedSettings
                         Dim BusComponent As IBusiness = New SasBusiness
 
                         Dim dr As DataRow = BusComponent.GetDataRow(
-                                            NortaNix.SU.Procedures.Select.ToString,
+                                            NameOf(NortaNix.SU.Procedures.Select),
                                             "@Key",
                                             intKey)
 

@@ -405,7 +405,7 @@ Partial Public Class frmSearch
 			bolInventory = False
 			' Visible positions are copied only when the table name equals Procedures.Search, and
 			' only for columns that are not hidden.
-			If grdSearch.DataView.Table.TableName = Procedures.Search.ToString Then
+			If grdSearch.DataView.Table.TableName = NameOf(Procedures.Search) Then
 				bolInventory = True
 			End If
 
@@ -432,6 +432,23 @@ Partial Public Class frmSearch
 	''' Reverse of SetSearchGridSettings: writes the user's filters and sorts back to the calling
 	''' control's band.
 	''' </summary>
+	Private Sub SaveSettings()
+		' A data control that started the search keeps the user's sorts and filters for the next one.
+		If Not TypeOf stSearchOptions.SearchControl Is SuDataControl Then Exit Sub
+		Dim sorts As New List(Of NortaNix.ColumnSort)
+		For Each col As Infragistics.Win.UltraWinGrid.UltraGridColumn In grdSearch.DisplayLayout.Bands(0).SortedColumns
+			sorts.Add(New NortaNix.ColumnSort(col.Key, col.SortIndicator))
+		Next
+		Dim filters As New List(Of NortaNix.ColumnFilter)
+		For Each cf As Infragistics.Win.UltraWinGrid.ColumnFilter In grdSearch.DisplayLayout.Bands(0).ColumnFilters
+			For Each fc As Infragistics.Win.UltraWinGrid.FilterCondition In cf.FilterConditions
+				filters.Add(New NortaNix.ColumnFilter(cf.Column.Key, fc.ComparisionOperator, fc.CompareValue))
+			Next
+		Next
+		CType(stSearchOptions.SearchControl, SuDataControl).SaveSearchSettings(filters.ToArray, sorts.ToArray)
+		stSearchOptions.bolSavedSettings = True
+	End Sub
+
 	Private Sub SaveSearchGridSettings(ByVal ctl As Interfaces.ISasControls)
 		'======================================================================================
 		' Procedure:	SaveSearchGridSettings

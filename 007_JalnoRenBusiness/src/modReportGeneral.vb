@@ -244,7 +244,7 @@ Public Module modReportGeneral
     ''' the end. For example, "SELECT a FROM t ORDER BY a" with "WHERE a&gt;1" becomes "SELECT a
     ''' FROM t WHERE a&gt;1" + newline + "ORDER BY a".
     ''' </summary>
-    Public Function WhereHavingInject(ByVal strSQL As String, ByVal strWhere As String, ByVal strHaving As String) As String
+    Public Function WhereHavingInject(ByVal strSQL As String, ByVal strWhere As String, Optional ByVal strHaving As String = "") As String
         Dim strSQLUpper As String
         Dim strPrepend As String
         Dim lPos As Integer

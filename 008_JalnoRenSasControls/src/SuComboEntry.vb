@@ -1086,7 +1086,7 @@ DefaultValue(True)>
     ''' <summary>
     ''' Only widens. A 120-wide column asked for 203 becomes 203, while a 250-wide column stays 250.
     ''' </summary>
-    Public Function ColumnWidth(ColumnKey As String, Width As Integer, BandIndex As Integer) As Boolean
+    Public Function ColumnWidth(ColumnKey As String, Width As Integer, Optional BandIndex As Integer = 0) As Boolean
         If Not ColumnExists(ColumnKey, BandIndex) Then Return False
         Try
             With txtEntry.DisplayLayout.Bands(BandIndex).Columns(ColumnKey)
@@ -1110,7 +1110,7 @@ DefaultValue(True)>
         End Try
     End Function
 
-    Public Sub ColumnVisiblePositionSet(ColumnKey As String, VisiblePosition As Integer, Optional BandIndex As Integer = 0)
+    Public Sub ColumnVisiblePositionSet(ColumnKey As String, Optional VisiblePosition As Integer = 0, Optional BandIndex As Integer = 0)
         If ColumnExists(ColumnKey, BandIndex) Then
             txtEntry.DisplayLayout.Bands(BandIndex).Columns(ColumnKey).Hidden = False
             txtEntry.DisplayLayout.Bands(BandIndex).Columns(ColumnKey).Header.VisiblePosition = VisiblePosition
@@ -1363,7 +1363,7 @@ DefaultValue(True)>
     ''' Existing sorts are not cleared first. The list then scrolls to its first row. A Nothing
     ''' array throws and is logged, which is why SortGrid checks first.
     ''' </summary>
-    Public Sub ColumnSort(ColumnSorts() As ColumnSort)
+    Public Sub ColumnSort(ParamArray ColumnSorts() As ColumnSort)
         Try
             For Each SortClause As ColumnSort In ColumnSorts
                 If ColumnExists(SortClause.ColumnKey) Then

@@ -128,7 +128,7 @@ Public Overridable Property RefFieldName(ByVal ItemNum As Integer) As Fields
         End Try
     End Sub
 
-    Public Sub SetSelectInformation(Optional ByVal KeyFieldName As Fields = SU.Fields._none, Optional ByVal RefFieldName0 As Fields = SU.Fields._none, Optional ByVal RefFieldName1 As Fields = SU.Fields._none, Optional ByVal TextFieldName As Fields = SU.Fields._none)
+    Public Sub SetSelectInformation(ByVal KeyFieldName As Fields, ByVal RefFieldName0 As Fields, ByVal RefFieldName1 As Fields, ByVal TextFieldName As Fields)
         Try
             ' Same rule as slot 2: a zero field leaves slot 1 unchanged. Errors thrown inside the
             ' nested call are caught and logged there, not here.

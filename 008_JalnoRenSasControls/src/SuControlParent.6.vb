@@ -877,10 +877,10 @@ Partial Public Class SuControlParent
     ''' And if we force a reset of the value and display membsers
     ''' </summary>
     ''' <remarks>For lookups and combos - and if we change other field names later that controls it's size</remarks>
-    Public Sub SetSearchInformation(ByVal SearchKeyFieldName As SU.Fields _
-                                , ByVal SearchRefFieldName As SU.Fields _
-                                , ByVal SearchTextFieldName As SU.Fields _
-                                 , ByVal ResetValueAndDisplayMembers As Boolean)
+    Public Sub SetSearchInformation(Optional ByVal SearchKeyFieldName As SU.Fields = SU.Fields._none _
+                                , Optional ByVal SearchRefFieldName As SU.Fields = SU.Fields._none _
+                                , Optional ByVal SearchTextFieldName As SU.Fields = SU.Fields._none _
+                                 , Optional ByVal ResetValueAndDisplayMembers As Boolean = False)
         Try
             ' The reference field is set first, then the text field, then the key field. Only
             ' the text and key setters can rewrite DisplayMember and ValueMember.

@@ -540,7 +540,7 @@ Partial Public Class SuControlParent
     ''' <param name="WarningMessage">Message to display as a warning.</param>
     ''' <param name="ValidationCode">Validataion code.</param>
     ''' <param name="ShowMessage">Boolean value to display the message.</param>
-    Public Sub ValidationChange(ByVal ErrorMessage As String, ByVal WarningMessage As String, ByVal ValidationCode As ValidationCodes, ByVal ShowMessage As Boolean)
+    Public Sub ValidationChange(Optional ByVal ErrorMessage As String = "", Optional ByVal WarningMessage As String = "", Optional ByVal ValidationCode As ValidationCodes = ValidationCodes.Failed, Optional ByVal ShowMessage As Boolean = True)
         Try
             ValidCode = ValidationCode
             strValidationMessageError = ErrorMessage

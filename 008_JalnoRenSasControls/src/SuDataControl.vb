@@ -111,6 +111,8 @@ Public Class SuDataControl
     End Property
 
     <Category("Data"), DefaultValue("")> Public Property MainDataGroup() As String = ""
+    ''' <summary>The data control this one depends on (a detail's main record), set by the form's designer.</summary>
+    <Category("Data"), DefaultValue(GetType(SuDataControl), Nothing)> Public Property SuDataControl() As SuDataControl
     <Category("Data"), DefaultValue(GetType(DataOptions), "None")> Public Property DataOption() As DataOptions
     <Category("Data"), DefaultValue(GetType(SU.Fields), "_none")> Public Property PrimaryKeyName() As SU.Fields
     <Category("Data"), DefaultValue(GetType(SU.Fields), "_none")> Public Property BatchKeyName() As SU.Fields

@@ -377,7 +377,7 @@ Partial Public Class SuGrid
         End Try
         Return ud
     End Function
-    Public Sub DropDownList(ByVal ud As suGridDropDown, ByVal BandIndex As Integer, ByVal ColumnKey As String, ByVal HeaderCaption As String, ByVal Width As Integer, ByVal Required As Boolean)
+    Public Sub DropDownList(ByVal ud As suGridDropDown, ByVal BandIndex As Integer, ByVal ColumnKey As String, ByVal HeaderCaption As String, ByVal Width As Integer, Optional ByVal Required As Boolean = False)
         ' Validation is switched off while the column's style and list are replaced. It is
         ' switched back on only if it was on before.
         Dim intDoValidate As Boolean = DoValidate

@@ -89,7 +89,7 @@ Partial Public Class SuGrid
             dv As DataView, _
             DropDownKey As String, _
             Required As Boolean, _
-            ReferenceMemberKey As String()) As suGridDropDown
+            ParamArray ReferenceMemberKey As String()) As suGridDropDown
 
         Try
 

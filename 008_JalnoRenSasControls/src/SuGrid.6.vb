@@ -161,7 +161,7 @@ Partial Public Class SuGrid
         End Try
     End Function
 
-    Public Function ColumnLength(ByVal ColumnKey As String, ByVal MaxLength As Integer, ByVal MinWidth As Integer) As Boolean
+    Public Function ColumnLength(ByVal ColumnKey As String, ByVal MaxLength As Integer, Optional ByVal MinWidth As Integer = 0) As Boolean
         Return ColumnLength(ColumnKey, MaxLength, MinWidth, 0)
     End Function
 

@@ -731,7 +731,7 @@ Public Class suGridDropDown
         Next
     End Sub
 
-    Public Sub SortGrid(ByVal ColumnSorts As NortaNix.ColumnSort())
+    Public Sub SortGrid(ByVal ParamArray ColumnSorts As NortaNix.ColumnSort())
         Dim iIndex As Integer
         With Me
             Try

@@ -16,6 +16,7 @@ Partial Public Class SuGrid
     DefaultStyle
     Maintenance
     Search
+    [ReadOnly]
   End Enum
   Public Enum ColumnStyles
     DefaultStyle
@@ -24,6 +25,13 @@ Partial Public Class SuGrid
     ButtonOnlyStyle
     DisabledStyle
     DisplayOnly
+    ReadOnly_Input
+    ComboBox
+    TextBoxAndButton
+    Checkbox
+    [ReadOnly]
+    Actual
+    PercentByTextLength
   End Enum
 #End Region
 
@@ -44,6 +52,17 @@ Partial Public Class SuGrid
     AddButton
     DeleteButton
     Selected
+    Blank
+    ArrowColumnIndexKey
+    rownumber
+    Add
+    RowSelectorImage
+    ColumnFiltered
+    Bound
+    ActiveRowPointer
+    LabelFieldKey
+    AuditID
+    AddAll
   End Enum
 
 #End Region
