@@ -1371,7 +1371,7 @@ Public Class SasBaseForm
         End Try
     End Sub
 
-    Protected Overridable Sub LogError(ByVal ex As System.Exception, ByVal ErrorSubroutine As String, ByVal AdditionalNotes As String)
+    Protected Overridable Sub LogError(ByVal ex As System.Exception, ByVal ErrorSubroutine As String, Optional ByVal AdditionalNotes As String = "")
         '**********************************************************************************************************************
         ' Description: Logs the error, unless the form is in design mode or closing
         '

@@ -1,7 +1,6 @@
 Option Compare Text
 
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
 Imports EVDERELStrings = EVDEREL.EVDERELStrings
 Imports EVDERELNumbers = EVDEREL.EVDERELNumbers
 Imports Infragistics.Win.UltraWinGrid

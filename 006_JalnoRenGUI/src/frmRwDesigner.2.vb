@@ -41,7 +41,6 @@ Partial Public Class frmRwDesigner
     Private WithEvents _cboFontSize As Infragistics.Win.UltraWinToolbars.ComboBoxTool
     Private WithEvents _cboZoom As Infragistics.Win.UltraWinToolbars.ComboBoxTool
 
-    Public Property ReportDataset As System.Data.DataSet
     ''' <summary>
     ''' A value of -1 makes ShowDlg create a new report instead of loading a saved one.
     ''' </summary>

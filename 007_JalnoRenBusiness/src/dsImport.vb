@@ -68,6 +68,11 @@ Partial Public Class dsImport
         Return ImportSpecifications.AddRow(FormKey, Import, FormText, TableName)
     End Function
 
+    ' The field of an entry control, placed after VisiblePositionOffset.
+    Public Function ImportSpecificationFieldsAddRow(ByVal Required As Boolean, ByVal ctl As Object, ByVal VisiblePositionOffset As Integer) As ImportSpecificationFieldsRow
+        Return ImportSpecificationFieldsAddRow(Required, ctl.DataTableName.ToString, ctl.DataFieldName.ToString, ctl.TextFieldName.ToString, ctl.LabelText, ctl.Name, ctl.EditType, ctl.TabIndex + VisiblePositionOffset, ctl.MaxLength, "", False)
+    End Function
+
     Public Function ImportSpecificationFieldsAddRow(ByVal Required As Boolean, ByVal TableName As String, ByVal FieldName As String, ByVal TextFieldName As String, ByVal DisplayName As String, ByVal ControlName As String, ByVal EditType As Integer, ByVal TabIndex As Integer, ByVal MaxLength As Integer, ByVal OverrideValue As String, ByVal DisplayOnly As Boolean) As ImportSpecificationFieldsRow
         Return ImportSpecificationFields.AddRow(Nothing, Required, TableName, FieldName, TextFieldName, DisplayName, ControlName, EditType, TabIndex, MaxLength, OverrideValue, DisplayOnly)
     End Function
