@@ -2,8 +2,7 @@
 # Builds, tests and starts the programs. See README.md.
 #   ./build.sh test                        install what a fresh machine lacks, build, run every test
 #   ./build.sh build                       build the solution only
-#   ./build.sh start                       start the main program (later issues)
-#   ./build.sh start-dbutilities [switch]  start the Database Utilities program (later issues)
+#   ./build.sh start-dbutilities [switch]  start the Database Utilities program against the SQL Server stand-in
 set -uo pipefail
 cd "$(dirname "$0")"
 ROOT=$(pwd)
@@ -43,6 +42,39 @@ run_tests() {
     [ "$failed" = 0 ] && [ "$passed" -gt 0 ]
 }
 
+# Starts the SQL Server stand-in (stubs/SqlServer) on a free port; sets SQL_PORT and SQL_PID.
+start_sqlserver() {
+    local out
+    out=$(mktemp)
+    SQL_LOG="${SQL_LOG:-$(mktemp /tmp/sqlserver-standin.XXXXXX.log)}"
+    mono "$ROOT/stubs/SqlServer/bin/Debug/SqlServerStandIn.exe" --port 0 --log "$SQL_LOG" >"$out" &
+    SQL_PID=$!
+    for _ in $(seq 100); do grep -q "listening on" "$out" && break; sleep 0.1; done
+    SQL_PORT=$(grep -oE "[0-9]+$" "$out"); rm -f "$out"
+    [ -n "$SQL_PORT" ] || { kill "$SQL_PID" 2>/dev/null; echo "the SQL Server stand-in did not start" >&2; return 1; }
+    echo "SQL Server stand-in on 127.0.0.1,$SQL_PORT; requests in $SQL_LOG"
+}
+
+# Runs a Windows Forms program under Mono, in Xvfb when there is no display.
+run_program() {
+    if [ -z "${DISPLAY:-}" ]; then
+        xvfb-run -a -s "-screen 0 1280x1024x24" mono "$@"
+    else
+        mono "$@"
+    fi
+}
+
+# Starts the Database Utilities program against the SQL Server stand-in; extra arguments are its switches.
+start_dbutilities() {
+    local exe="$ROOT/004_DatabaseUtilities/src/bin/Debug/DatabaseUtilities.exe" rc
+    [ -f "$exe" ] || { install_deps; build || return 1; }
+    start_sqlserver || return 1
+    run_program "$exe" "/SVR:127.0.0.1,$SQL_PORT" "$@"
+    rc=$?
+    kill "$SQL_PID" 2>/dev/null; wait "$SQL_PID" 2>/dev/null
+    return $rc
+}
+
 case "${1:-test}" in
     build) install_deps; build ;;
     test)
@@ -54,5 +86,6 @@ case "${1:-test}" in
             run_tests
         fi ;;
     test-only) run_tests ;;
+    start-dbutilities) shift; start_dbutilities "$@" ;;
     *) echo "usage: $0 test|build|start|start-dbutilities" >&2; exit 2 ;;
 esac

@@ -74,8 +74,8 @@ Public Class frmSuDbUtilities
 
                 Me.BringToFront()
                 ' PASS PATH VARIABLES FROM APPLICATION SETTINGS TO FORM
-                txtShare.TextBoxText = dsSaved.GetSavedSetting(dsSavedSettings.Fields.strSharePath).ToString
-                txtLocalPath.TextBoxText = dsSaved.GetSavedSetting(dsSavedSettings.Fields.strBackupPath).ToString
+                txtShare.TextBoxText = dsSaved.GetSavedSetting(dsSavedSettings.Fields.BackupSharePath).ToString
+                txtLocalPath.TextBoxText = dsSaved.GetSavedSetting(dsSavedSettings.Fields.BackupCopyPath).ToString
                 txtDatabaseName.TextBoxText = NortaNix.SystemSettings.DatabaseName
                 ' GetServer is only consulted when no server name is known yet.
                 If NortaNix.SystemSettings.ServerName = "" Then
@@ -103,7 +103,7 @@ Public Class frmSuDbUtilities
                             tab.Enabled = False
                         End If
                     Next
-                    barMenu.Toolbars(frmMiscBase.ToolBars.Common.ToString).Visible = True
+                    barMenu.Toolbars(frmMiscBase.ToolBars.Process.ToString).Visible = True
                     ListDatabases(UpdateFile)
                     Exit Sub
                 End If
@@ -135,7 +135,7 @@ Public Class frmSuDbUtilities
 
                 ' The server name is saved only when it differs from the one in effect at startup.
                 If ServerName <> NortaNix.SystemSettings.ServerName Then
-                    dsSaved.SaveSetting(dsSavedSettings.Fields.strServerName, NortaNix.SystemSettings.ServerName)
+                    dsSaved.SaveSetting(dsSavedSettings.Fields.ServerName, NortaNix.SystemSettings.ServerName)
                 End If
 
                 If Not StartupTab Is Nothing Then
@@ -165,9 +165,9 @@ Public Class frmSuDbUtilities
 
     Protected Overrides Sub ToolBarSettings()
         ' hide these toolbars
-        barMenu.Toolbars(frmMiscBase.ToolBars.Nav.ToString).Visible = False
-        barMenu.Toolbars(frmMiscBase.ToolBars.Edit.ToString).Visible = False
-        barMenu.Toolbars(frmMiscBase.ToolBars.Common.ToString).Visible = False
+        barMenu.Toolbars(frmMiscBase.ToolBars.Search.ToString).Visible = False
+        barMenu.Toolbars(frmMiscBase.ToolBars.Record.ToString).Visible = False
+        barMenu.Toolbars(frmMiscBase.ToolBars.Process.ToString).Visible = False
 
         barMenu.Tools(frmMiscBase.Tools.mnuContactList.ToString).SharedProps.Visible = False
 
@@ -252,9 +252,9 @@ Public Class frmSuDbUtilities
             Select Case suEntry1.Name
                 Case txtLocalPath.Name
                     If txtLocalPath.TextBoxText = "" Then suEntry1.ValidationChange("", ValidationCodes.Ok)
-                    dsSaved.SaveSetting(dsSavedSettings.Fields.strBackupPath, txtLocalPath.TextBoxText)
+                    dsSaved.SaveSetting(dsSavedSettings.Fields.BackupCopyPath, txtLocalPath.TextBoxText)
                 Case txtShare.Name
-                    If txtShare.TextBoxText <> "" Then dsSaved.SaveSetting(dsSavedSettings.Fields.strSharePath, txtShare.TextBoxText)
+                    If txtShare.TextBoxText <> "" Then dsSaved.SaveSetting(dsSavedSettings.Fields.BackupSharePath, txtShare.TextBoxText)
             End Select
             dsSaved.Dispose()
 
@@ -288,7 +288,7 @@ Public Class frmSuDbUtilities
         End If
         ' The Common toolbar is shown only on the Restore and Update DBs tabs, the two tabs
         ' Execute acts on.
-        barMenu.Toolbars(frmMiscBase.ToolBars.Common.ToString).Visible = False
+        barMenu.Toolbars(frmMiscBase.ToolBars.Process.ToString).Visible = False
         Select Case e.Tab.Key
             Case tpConnections.Tab.Key
                 ShowConnections()
@@ -299,11 +299,11 @@ Public Class frmSuDbUtilities
                 ListBackups(grdBackups)
             Case tpRestore.Tab.Key
                 ListBackups(grdRestores)
-                barMenu.Toolbars(frmMiscBase.ToolBars.Common.ToString).Visible = True
+                barMenu.Toolbars(frmMiscBase.ToolBars.Process.ToString).Visible = True
                 ' Preselects the first backup so the grid shows an active row.
                 If grdRestores.Rows.Count <> 0 Then grdRestores.ActiveRow = grdRestores.Rows(0)
             Case tpUpdateDBs.Tab.Key
-                barMenu.Toolbars(frmMiscBase.ToolBars.Common.ToString).Visible = True
+                barMenu.Toolbars(frmMiscBase.ToolBars.Process.ToString).Visible = True
         End Select
 
 

@@ -82,7 +82,7 @@ Public Class frmSuUpdate
                 If _BackupPath = "" Then
                     Dim dsSettings As New dsSavedSettings
 
-                    strBackupPath = dsSettings.GetSavedSetting(dsSavedSettings.Fields.DefaultBackupPath).ToString
+                    strBackupPath = dsSettings.GetSavedSetting(dsSavedSettings.Fields.BackupSharePath).ToString
                     dsSettings.Dispose()
 
                 Else
@@ -142,9 +142,9 @@ Public Class frmSuUpdate
 
         MyBase.ToolBarSettings()
 
-        barMenu.Toolbars(ToolBars.FileToolBar.ToString).Visible = False
-        barMenu.Toolbars(ToolBars.BrowseToolBar.ToString).Visible = False
-        barMenu.Toolbars(ToolBars.EditToolBar.ToString).Visible = False
+        barMenu.Toolbars(ToolBars.mnuMain.ToString).Visible = False
+        barMenu.Toolbars(ToolBars.Search.ToString).Visible = False
+        barMenu.Toolbars(ToolBars.Record.ToString).Visible = False
 
 
     End Sub

@@ -521,7 +521,7 @@ Partial Public Class SuControlParent
 
                     ' Silver pixels in the resource images are made transparent, so the button
                     ' background shows through them.
-                    theImage.MakeTransparent(Color.Silver)
+                    If theImage IsNot Nothing Then theImage.MakeTransparent(Color.Silver)
                     cmdSearch.BackgroundImage = theImage
                     cmdSearch.BackgroundImageLayout = ImageLayout.Stretch
                     cmdSearch.Visible = True

@@ -617,6 +617,9 @@ Partial Public Class SuControlParent
                 ValidationCodes.WarningError          ' Do not revalidate on these validation codes.
                     ' Just exit and return existing status
                     Return True
+                Case ValidationCodes.InvalidRequired
+                    ' The entry's own format check refuses a required entry left blank.
+                    If Not ValidateFormat() Then Return False
                 Case ValidationCodes.Duplicate, ValidationCodes.ImportError, ValidationCodes.InvalidData, ValidationCodes.InvalidFormat
                     ' Force invalid on these error conditions.
                     If dcSuDataControl IsNot Nothing Then dcSuDataControl.DataValid(Me) = False

@@ -17,6 +17,47 @@ Partial Public Class SuGrid
     Maintenance
     Search
     [ReadOnly]
+    Binding_Navigator
+    CheckBoxSingleSelect
+    Child
+    ChildTable
+    CustomFields
+    Description
+    Detail
+    DoubleSidePanels
+    EditGridSaveSeparate
+    Edit_Add_Delete_OnlyOneLookUp
+    FieldSelect
+    Form
+    Grid
+    HRSystem
+    Header
+    HideColumns
+    Informative
+    LinkTable
+    List
+    MainTotals
+    ModifiedExcel
+    MultiLineDisplay
+    MultiRowSelect
+    [None]
+    Normal
+    PickList
+    Report
+    SearchSelectableGrid
+    SelectSearch
+    Send
+    Simple
+    SimpleSelection
+    [Single]
+    Spread9_1
+    Standard
+    StandardSelect
+    StretchToFit
+    TotalsGrid
+    UnBoundGrid
+    Variable
+    VerticalData
   End Enum
   Public Enum ColumnStyles
     DefaultStyle

@@ -27,9 +27,9 @@ Namespace My
                         NortaNix.SystemSettings.CurrentUserName = s.Substring(7).Trim
                     ElseIf s.StartsWith("/BKPSHR:") Then
                         Dim strServer As String = s.Substring(8).Trim()
-                        dsSettings.SaveSetting(dsSavedSettings.Fields.SetBackupServer, strServer)
+                        dsSettings.SaveSetting(dsSavedSettings.Fields.BackupSharePath, strServer)
                     ElseIf s.StartsWith("/BKPCOPY:") Then
-                        dsSettings.SaveSetting(dsSavedSettings.Fields.SetBackupCopyToDirectory, _
+                        dsSettings.SaveSetting(dsSavedSettings.Fields.BackupCopyPath, _
                                                s.Substring(9).Trim())
                     ElseIf s.StartsWith("/CUST:") Then
                         strCustKey = s.Substring(6).Trim()
@@ -40,7 +40,7 @@ Namespace My
                         NortaNix.SystemSettings.ServerName = s.Substring(5).Trim()
                         ' A blank /SVR: is not saved, so the earlier saved server is kept.
                         If NortaNix.SystemSettings.ServerName <> "" Then
-                            dsSettings.SaveSetting(dsSavedSettings.Fields.SetSqlServer, _
+                            dsSettings.SaveSetting(dsSavedSettings.Fields.ServerName, _
                                                    NortaNix.SystemSettings.ServerName)
                         End If
                     ElseIf s.StartsWith("/STARTUP:") Then
@@ -58,7 +58,7 @@ Namespace My
 
                 If NortaNix.SystemSettings.ServerName = "" Then
                     NortaNix.SystemSettings.ServerName = _
-                        dsSettings.GetSavedSetting(dsSavedSettings.Fields.SetSqlServer).ToString()
+                        dsSettings.GetSavedSetting(dsSavedSettings.Fields.ServerName).ToString()
                 End If
 
                 dsSettings.Dispose()
