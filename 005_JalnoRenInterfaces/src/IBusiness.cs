@@ -17,7 +17,7 @@ namespace JalnoRen.Interfaces
         /// should re-read their references after the call.
         /// </summary>
         void AddRows(ref DataTable MainDataTable, ref DataTable TableToAdd, string PrimaryKeyColumn);
-        UpdateResults AsyncExecuteStoredProcedure(string ProcedureName, IDbDataParameter[] commandParameters);
+        UpdateResults AsyncExecuteStoredProcedure(string ProcedureName, params IDbDataParameter[] commandParameters);
         UpdateResults BackupDatabase(ref string BackupPath, string SharePath, string SavePath, string Comment);
         UpdateResults DBIntegrityCheck();
         void GetDirectoryStructure(Infragistics.Win.UltraWinTree.UltraTreeNode aNode, string Path);
@@ -46,8 +46,8 @@ namespace JalnoRen.Interfaces
         /// </summary>
         string EmailMessageFooter(FontSettings MessageFont, FontSettings DisclaimerFont);
         string EmailMessageHeader(FontSettings MessageFont);
-        object ExecuteScalar(string ProcedureName, IDbDataParameter[] commandParameters);
-        UpdateResults ExecuteStoredProcedure(string ProcedureName, IDbDataParameter[] commandParameters);
+        object ExecuteScalar(string ProcedureName, params IDbDataParameter[] commandParameters);
+        UpdateResults ExecuteStoredProcedure(string ProcedureName, params IDbDataParameter[] commandParameters);
         /// <summary>
         /// Two overloads look up the same extra data either by numeric primary key or by string ID.
         /// </summary>
@@ -69,17 +69,17 @@ namespace JalnoRen.Interfaces
         /// Async variants return the same result types as their synchronous counterparts, so
         /// callers cannot tell from the signature that work runs asynchronously.
         /// </summary>
-        DataSet GetDataSetAsync(string ProcedureName, IDbDataParameter[] CommandParameters);
+        DataSet GetDataSetAsync(string ProcedureName, params IDbDataParameter[] CommandParameters);
         DataRow GetDataRow(string ProcedureName);
         DataRow GetDataRow(string ProcedureName, string ParameterName, object Parameter);
-        DataRow GetDataRow(string ProcedureName, IDbDataParameter[] CommandParameters);
+        DataRow GetDataRow(string ProcedureName, params IDbDataParameter[] CommandParameters);
         DataSet GetDataSet(string ProcedureName);
         DataSet GetDataSet(string ProcedureName, string ParameterName, object Parameter);
-        DataSet GetDataSet(string ProcedureName, IDbDataParameter[] CommandParameters);
+        DataSet GetDataSet(string ProcedureName, params IDbDataParameter[] CommandParameters);
         DataSet GetDataSet(string ProcedureName, IDbDataParameter[] CommandParameters, CommandType commandType);
         DataView GetDataView(string ProcedureName);
         DataView GetDataView(string ProcedureName, string ParameterName, object Parameter);
-        DataView GetDataView(string ProcedureName, System.Data.IDbDataParameter[] parameterValues);
+        DataView GetDataView(string ProcedureName, params System.Data.IDbDataParameter[] parameterValues);
         DataSet GetEmptyDataset(ISasForms SasBaseForm, ISasControls SuDataControl);
         DataRow LookUpValuesLookUp(string LookUpValue, string LookUpListDescription);
         DataView MainDataView(ISasForms SasBaseForm, ISasControls SuDataControl, bool FullSearch);

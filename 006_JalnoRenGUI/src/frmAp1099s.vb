@@ -51,7 +51,7 @@ Public Class frmAp1099s
             End If
             Dim sch As New Business.Search
             ' Sorted by FyEndDate descending, so the latest year is listed first.
-            Dim srch As NortaNix.SearchSelection = sch.SearchShow(SU.Procedures.Search.ToString, "1099 Search", Nothing, True, False, False, KeyFieldName, "", laparamField, Nothing, New NortaNix.ColumnSort() {New NortaNix.ColumnSort(SU.Fields.FyEndDate.ToString, Infragistics.Win.UltraWinGrid.SortIndicator.Descending)}, mBusLayer, Nothing, HelpNamespace, "", "")
+            Dim srch As NortaNix.SearchSelection = sch.SearchShow(NameOf(SU.Procedures.Search), "1099 Search", Nothing, True, False, False, KeyFieldName, "", laparamField, Nothing, New NortaNix.ColumnSort() {New NortaNix.ColumnSort(SU.Fields.FyEndDate.ToString, Infragistics.Win.UltraWinGrid.SortIndicator.Descending)}, mBusLayer, Nothing, HelpNamespace, "", "")
             Select Case srch
                 Case NortaNix.SearchSelection.Cancelled
                     FormClose(False)
@@ -127,7 +127,7 @@ Public Class frmAp1099s
                     lblnDontAsk = False
                     ' The generated row replaces the search row. It may come back Nothing, which
                     ' the check below handles.
-                    drReturned = BusLayer.GetDataRow(SU.Procedures.Process.ToString, lrdcParams)
+                    drReturned = BusLayer.GetDataRow(NameOf(SU.Procedures.Process), lrdcParams)
                 Case "No"
                     ' Declining to generate leaves no batch to open.
                     If drReturned.Item(SU.Fields.BatchKey.ToString) Is DBNull.Value Then

@@ -36,7 +36,7 @@ Partial Public Class frmAp1099s2011
                 ' BoxFlags stays empty unless combined filing is checked. It is then the state
                 ' code from the selected province row and fills the last two columns of each B and
                 ' K record.
-                PayerRow = BusLayer.GetDataRow(SU.Procedures.Select.ApStates.ToString, "@Key", txtFileStateProvinceCode.SearchDataRow(SU.Fields.ProvinceKey.ToString))
+                PayerRow = BusLayer.GetDataRow(SU.Procedures.Select.ApStates.ToString, "@Key", txtFileStateProvinceCode.SearchDataRow.Item(SU.Fields.ProvinceKey.ToString))
                 BoxFlags = EVDERELStrings.StringValue(PayerRow, SU.Fields.ProvinceCodeState.ToString)
             End If
             FileData = BusLayer.GetDataSet(SU.Procedures.Select.Ap1099sFileRecordFUsps2011.ToString, Parameters)
@@ -249,20 +249,20 @@ Partial Public Class frmAp1099s2011
             ' records that were written.
             StringBuilderAppend(RecordC, ZeroFill(ReportView.Count, 8), 2, 8)
             ' These totals follow the same box order and column layout as the B record amounts.
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box1Amount1099.ToString), 18), 16, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box3Amount1099.ToString), 18), 34, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box4Amount1099.ToString), 18), 52, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box5Amount1099.ToString), 18), 70, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box9Amount1099.ToString), 18), 88, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box13Amount1099.ToString), 18), 106, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box14Amount1099.ToString), 18), 124, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box15AmountA1099.ToString), 18), 142, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box1Amount1099.ToString), 18), 16, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box3Amount1099.ToString), 18), 34, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box4Amount1099.ToString), 18), 52, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box5Amount1099.ToString), 18), 70, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box9Amount1099.ToString), 18), 88, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box13Amount1099.ToString), 18), 106, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box14Amount1099.ToString), 18), 124, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box15AmountA1099.ToString), 18), 142, 18)
             StringBuilderAppend(RecordC, "".PadRight(18, "0"c), 160, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box6Amount1099.ToString), 18), 178, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box10Amount1099.ToString), 18), 196, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box11Amount1099.ToString), 18), 214, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box12Amount1099.ToString), 18), 232, 18)
-            StringBuilderAppend(RecordC, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box16Amount1099.ToString), 18), 250, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box6Amount1099.ToString), 18), 178, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box10Amount1099.ToString), 18), 196, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box11Amount1099.ToString), 18), 214, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box12Amount1099.ToString), 18), 232, 18)
+            StringBuilderAppend(RecordC, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box16Amount1099.ToString), 18), 250, 18)
             StringBuilderAppend(RecordC, "".PadRight(36, "0"c), 268, 36)
             RecordNumber += 1
             StringBuilderAppend(RecordC, ZeroFill(RecordNumber, 8), 500, 8)
@@ -276,7 +276,7 @@ Partial Public Class frmAp1099s2011
                 StringBuilderAppend(RecordK, "K", 1, 1)
                 RecordNumber += 1
                 StringBuilderAppend(RecordK, ZeroFill(RecordNumber, 8), 500, 8)
-                StringBuilderAppend(RecordK, ZeroFill(DataTableTotal(ReportView.Table, "", SU.Fields.Box17StateTaxWithheld1099.ToString), 18), 707, 18)
+                StringBuilderAppend(RecordK, ZeroFill(EVDERELData.DataTableTotal(ReportView.Table, "", SU.Fields.Box17StateTaxWithheld1099.ToString), 18), 707, 18)
                 StringBuilderAppend(RecordK, "".PadRight(18, "0"c), 725, 18)
                 StringBuilderAppend(RecordK, BoxFlags, 747, 2)
                 FileWrite.WriteLine(RecordK.ToString.PadRight(748))

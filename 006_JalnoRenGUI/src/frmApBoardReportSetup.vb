@@ -242,7 +242,7 @@ Public Class frmApBoardReportSetup
 #End Region
 #Region "Import and Export"
  
-    Protected Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Integer)
+    Protected Overloads Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Integer)
         Dim bolDetail As Boolean
         Dim bolSummary As Boolean
         Dim enmSummaryFunction As SummaryFunctions

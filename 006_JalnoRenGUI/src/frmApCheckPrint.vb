@@ -4,6 +4,7 @@ Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports NortaNix
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports EVDEREL
 
 Public Class frmApCheckPrint
@@ -88,7 +89,7 @@ Public Class frmApCheckPrint
             End Select
             ' The current batch key is stored as a saved setting each time a tab is edited.
             Dim savedSettings As dsSavedSettings = New dsSavedSettings
-            savedSettings.SaveSetting(dsSavedSettings.Fields.SettingsKey, dcMainDataControl.PrimaryKey)
+            savedSettings.SaveSetting(dsSavedSettings.Fields.ApCheckBatch, dcMainDataControl.PrimaryKey)
             savedSettings.Dispose()
             MyBase.EditAdditional(e)
         Catch ex As Exception

@@ -6,7 +6,6 @@ Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.UltraWinToolbars
 Imports Infragistics.Win.UltraWinGrid
 Imports JalnoRen.SasControls
-Imports EVDEREL = EVDEREL
 Imports NortaNix
 Imports NortaNix.SU.LookUpValues
 Imports DataDynamics.ActiveReports
@@ -181,23 +180,23 @@ Public Class frmApCheckSetup
             eLastSections = CType([Enum].Parse(GetType(LastSections), strWizardSectionOptions), LastSections)
 
             CheckStubSection(dsDefinition, "vglChecks.CheckNumber", "Group_01", 1, dsEditReportFields, _
-                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Header)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.Group01Footer)), _
-                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.Group01Header)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.Group01Footer)), True, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And CheckSections.GrpHdr1)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And CheckSections.GrpFtr1)), _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And CheckSections.GrpHdr1)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And CheckSections.GrpFtr1)), True, _
                              txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             CheckStubSection(dsDefinition, "vglChecks.CheckKey", "Group_02", 2, dsEditReportFields, _
-                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailHeader)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.DetailFooter)), _
-                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.DetailHeader)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.DetailFooter)), False, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And CheckSections.GrpHdr2)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And CheckSections.GrpFtr2)), _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And CheckSections.GrpHdr2)), EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And CheckSections.GrpFtr2)), False, _
                              txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             ' The first-section PageHeader bit decides whether check field tops are measured from
             ' the top margin.
-            bolAlwaysPrintSectionHeader = EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And FirstSections.PageHeader))
+            bolAlwaysPrintSectionHeader = EVDEREL.EVDERELMisc.ToBoolean(CInt(ePrintSection And CheckSections.Detail))
 
             ' Key 255 and the check height define the check section. The key it returns places the
             ' six check fields below.
             intCheckWritingSectionKey = CheckStubSection(dsDefinition, "", SectionType.PageFooter.ToString, 255, dsEditReportFields, _
-                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And VisibleSections.PageHeader)), False, bolAlwaysPrintSectionHeader, EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And LastSections.PageFooter)), False, _
+                             EVDEREL.EVDERELMisc.ToBoolean(CInt(eVisibleSections And CheckSections.Detail)), False, bolAlwaysPrintSectionHeader, EVDEREL.EVDERELMisc.ToBoolean(CInt(eLastSections And CheckSections.Detail)), False, _
                              txtCheckHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             ' Positions are stored relative to the margins. For example, a date top of 3.5 with a

@@ -210,7 +210,7 @@ Partial Class frmApCheckWritingSoftwareSetup
 #End Region
 
 #Region "Main Report Field Procedures"
-    Protected Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal CheckSection As String)
+    Protected Overloads Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal CheckSection As String)
         Try
             ' Brackets are stripped so the stored field name is the bare column name.
             FieldName = FieldName.Replace("[", "").Replace("]", "")

@@ -52,7 +52,7 @@ Public Class frmApChecksUpdate
         Try
             Dim SavedSettings As New dsSavedSettings
             ' The batch key is saved whether or not unprinted items are found.
-            SavedSettings.SaveSetting(dsSavedSettings.Fields.BatchKey, dcMainDataControl.PrimaryKey)
+            SavedSettings.SaveSetting(dsSavedSettings.Fields.ApCheckBatch, dcMainDataControl.PrimaryKey)
             SavedSettings.Dispose()
 
             'Check for unprinted checks in batch

@@ -58,7 +58,7 @@ Public Class frmApDirectDepositPrenote
             dcMainDataControl.DataFind()
 
             grdEntities.Text = "Vendors"
-            grdEntities.DataView = BusLayer.GetDataView(CType(NortaNix.SU.Procedures.Search, NortaNix.SU.Procedures).ToString)
+            grdEntities.DataView = BusLayer.GetDataView(NameOf(NortaNix.SU.Procedures.Search))
 
             grdCheckingAccounts.DataView = DebitRecords()
 

@@ -176,6 +176,18 @@ Public Class frmApInquiry
         End Select
     End Sub
    
+    Private Sub SortedColumnsInvoiceDefault()
+        InvGridSorts = New GridSorts() {New GridSorts(SU.Fields.InvoiceNumber.ToString, SortIndicator.Ascending, True), New GridSorts(SU.Fields.InvoiceDate.ToString, SortIndicator.Ascending, False)}
+    End Sub
+
+    Private Sub SortedColumnsPurchaseOrderDefault()
+        PoGridSorts = New GridSorts() {New GridSorts(SU.Fields.PurchaseOrderNumber.ToString, SortIndicator.Ascending, True), New GridSorts(SU.Fields.VendorNumber.ToString, SortIndicator.Ascending, True), New GridSorts("Status", SortIndicator.Descending, False), New GridSorts(SU.Fields.ReceivingDockReceivedDate.ToString, SortIndicator.Ascending, False)}
+    End Sub
+
+    Private Sub SortedColumnsRequisitionsDefault()
+        ReqGridSorts = New GridSorts() {New GridSorts(SU.Fields.RequisitionNo.ToString, SortIndicator.Descending, True), New GridSorts(SU.Fields.BuyerName.ToString, SortIndicator.Ascending, True), New GridSorts(SU.Fields.RequisitionDate.ToString, SortIndicator.Ascending, True)}
+    End Sub
+
     ''' <summary>
     ''' This must stay ByRef: the method assigns a new table, and with ByVal the caller would keep
     ''' its empty one.

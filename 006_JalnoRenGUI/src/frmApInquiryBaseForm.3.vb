@@ -26,7 +26,7 @@ Partial Public Class frmApInquiryBaseForm
             ' flagged Posted, there are no check rows, and Void is null. VB And evaluates every
             ' part, so a missing first row in either table throws. That exception is logged, and
             ' Finally still clears the busy state.
-            If dcInvoice.EditDataSet.Tables(SU.Tables.InvoiceDetail.ToString).Rows(0).BooleanValue(SU.Fields.Posted.ToString) = True And dcInvoice.EditDataSet.Tables(SU.Tables.Check.ToString).Rows.Count = 0 And dcInvoice.EditDataSet.Tables(SU.Tables.Invoice.ToString).Rows(0).Item(SU.Fields.Void.ToString) Is DBNull.Value Then
+            If BooleanValue(dcInvoice.EditDataSet.Tables(SU.Tables.InvoiceDetail.ToString).Rows(0), SU.Fields.Posted.ToString) = True And dcInvoice.EditDataSet.Tables(SU.Tables.Check.ToString).Rows.Count = 0 And dcInvoice.EditDataSet.Tables(SU.Tables.Invoice.ToString).Rows(0).Item(SU.Fields.Void.ToString) Is DBNull.Value Then
                 SetEditableInvoiceFields(True)
             Else
                 SetEditableInvoiceFields(False)
@@ -85,15 +85,14 @@ Partial Public Class frmApInquiryBaseForm
         Else
             txtAdjustment.Editable = True
             If chkCancelled.OriginalChecked = True Then
-                With BusLayer.GetDataRow(SU.Procedures.Select.PurchaseOrderDetailBalance.ToString, New SqlParameter("@PurchaseOrderDetailKey", dcPurchaseOrder.PrimaryKey), New SqlParameter("@InvoiceKey", DBNull.Value))
+                Dim drBalance As DataRow = BusLayer.GetDataRow(SU.Procedures.Select.PurchaseOrderDetailBalance.ToString, New SqlParameter("@PurchaseOrderDetailKey", dcPurchaseOrder.PrimaryKey), New SqlParameter("@InvoiceKey", DBNull.Value))
                     ' Unchecking a line that was saved as cancelled restores its open balance from
                     ' the database: amount minus posted invoice amount, with no invoice excluded.
                     ' If the amount is 500 and 200 is posted, the line balance becomes 300, and a
                     ' PO balance originally 1000 becomes 1300.
-                    MustBalance = .DecimalValue(SU.Fields.Amount.ToString) - .DecimalValue("Posted" & SU.Fields.InvoiceAmount.ToString)
+                    MustBalance = DecimalValue(drBalance, SU.Fields.Amount.ToString) - DecimalValue(drBalance, "Posted" & SU.Fields.InvoiceAmount.ToString)
                     txtPurchaseOrderDetailBalance.NewData(MustBalance, ValidationCodes.HasData)
                     txtPurchaseOrderBalance.ChangeData(DecimalValue(txtPurchaseOrderBalance.OriginalText) + MustBalance, ValidationCodes.HasData)
-                End With
             Else
                 ' The box was checked and then unchecked in this edit, so both balances go back to
                 ' their loaded values.
@@ -137,7 +136,7 @@ Partial Public Class frmApInquiryBaseForm
         Try
             If e.ValidateCode = ValidationCodes.HasData Then
                 If txtPurchaseOrderKey.SearchDataRow IsNot Nothing Then
-                    lngPoDetailSearching = txtPurchaseOrderKey.SearchDataRow.IntegerValue(SU.Fields.PurchaseOrderKey.ToString)
+                    lngPoDetailSearching = IntegerValue(txtPurchaseOrderKey.SearchDataRow, SU.Fields.PurchaseOrderKey.ToString)
                     ' A zero PO key in the search row means the line is looked up by its number
                     ' text. The search string is cleared for the same vendor but kept when the
                     ' vendor changes.
@@ -173,7 +172,7 @@ Partial Public Class frmApInquiryBaseForm
         Try
             ' The PO panel's editability follows the Posted flag on the first InvoiceDetail row of
             ' its dataset.
-            If dcPurchaseOrder.EditDataSet.Tables(SU.Tables.InvoiceDetail.ToString).Rows(0).BooleanValue(SU.Fields.Posted.ToString) Then
+            If BooleanValue(dcPurchaseOrder.EditDataSet.Tables(SU.Tables.InvoiceDetail.ToString).Rows(0), SU.Fields.Posted.ToString) Then
                 SetEditablePoFields(True)
             Else
                 SetEditablePoFields(False)
@@ -287,7 +286,7 @@ Partial Public Class frmApInquiryBaseForm
         Try
             If e.ValidateCode = ValidationCodes.HasData Then
                 If txtRequisitionKey.SearchDataRow IsNot Nothing Then
-                    lngReqDetailSearching = txtRequisitionKey.SearchDataRow.IntegerValue(SU.Fields.RequisitionKey.ToString)
+                    lngReqDetailSearching = IntegerValue(txtRequisitionKey.SearchDataRow, SU.Fields.RequisitionKey.ToString)
                     If txtRequisitionKey.SearchDataRow.Item(SU.Fields.VendorKey.ToString).ToString = txtVendorKey.TextBoxText Then
                         If lngReqDetailSearching = 0 Then
                             strRequisitionSearching = txtRequisitionKey.TextBoxText
@@ -383,7 +382,7 @@ Partial Public Class frmApInquiryBaseForm
                     ' code.
                     txtChartOfAccountNumber.ColumnFilterAdd(SU.Fields.AllowEntry.ToString, FilterComparisionOperator.Equals, True, True)
                     txtChartOfAccountNumber.ColumnFilterAdd(SU.Fields.ChartTypeKey.ToString, FilterComparisionOperator.Equals, "9", True)
-                    Dim strNominalCode As String = txtChartOfAccountNumber.SearchDataRow.StringValue(SU.Fields.NominalCode.ToString)
+                    Dim strNominalCode As String = StringValue(txtChartOfAccountNumber.SearchDataRow, SU.Fields.NominalCode.ToString)
                     If strNominalCode <> "" Then
                         txtChartOfAccountNumber.ColumnFilterAdd(SU.Fields.NominalCode.ToString, FilterComparisionOperator.Equals, strNominalCode, True)
                     End If

@@ -116,6 +116,23 @@ Partial Public Class frmApInquiryBaseForm
     End Sub
 
     ''' <summary>
+    ''' Keeps band 0 sorting in the array, in order, for SortedColumnsRestore.
+    ''' </summary>
+    Protected Sub SortedColumnsSave(ByRef SortedColumnArray() As GridSorts)
+        Try
+            Dim band As UltraGridBand = grdInquiry.DisplayLayout.Bands(0)
+            ReDim SortedColumnArray(band.SortedColumns.Count - 1)
+            For i As Integer = 0 To band.SortedColumns.Count - 1
+                SortedColumnArray(i) = New GridSorts(band.SortedColumns(i).Key, band.SortedColumns(i).SortIndicator, band.SortedColumns(i).IsGroupByColumn)
+            Next
+
+        Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name(), "")
+
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Rebuilds band 0 sorting from saved entries, then reactivates the saved row.
     ''' </summary>
     Protected Sub SortedColumnsRestore(ByRef SortedColumnArray() As GridSorts, _

@@ -1,5 +1,4 @@
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Data.SqlClient
 

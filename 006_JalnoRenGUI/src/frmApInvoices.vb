@@ -111,8 +111,8 @@ Partial Public Class frmApInvoices
             '
             ' Give the data control the primary field for each table
             '
-            dcMainDataControl.IdentityControl(TableOrder.One) = txtInvoiceNumber
-            dcMainDataControl.IdentityControl(TableOrder.Zero) = txtVendorKey
+            dcMainDataControl.IdentityControl(1) = txtInvoiceNumber
+            dcMainDataControl.IdentityControl(0) = txtVendorKey
 
             '
             ' Default check date to today
@@ -158,7 +158,7 @@ Partial Public Class frmApInvoices
             '
             ' Clean up button background (transparent bitmap does not show up with XP control)
             '
-            bmpNew = imgList.Images(ImageListIcons.addNew)
+            bmpNew = imgList.Images(Images.AddNew)
             ' MakeTransparent changes the bitmap itself. The same Go bitmap is used on all three
             ' button panels.
             bmpNew.MakeTransparent(System.Drawing.Color.Silver)
@@ -2073,7 +2073,7 @@ VendorValidated:
 
     End Sub
     Protected Overloads Overrides Sub RecordPrint()
-        Dim frm As SasBaseClasses.frmRwRunReport
+        Dim frm As frmRwRunReport
         Dim Defaults As NortaNix.ReportDefaults
         Dim strCheckType As String
 
@@ -2114,10 +2114,10 @@ VendorValidated:
                 '
                 ' Call form with specific report number (_ReportKey = lookup from check type and bank account
                 '
-                frm = New SasBaseClasses.frmRwRunReport
+                frm = New frmRwRunReport
                 frm.FormPermission = FormPermission
                 frm.ParentKey = _ReportKey
-                frm.RunReportOnly = SasBaseClasses.frmRwRunReport.ReportOnly.ToScreen
+                frm.RunReportOnly = frmRwRunReport.ReportOnly.ToScreen
                 frm.ReportDefaults = Defaults
                 frm.Show()
             End If

@@ -153,6 +153,15 @@ Public Class frmApInvoicesSelect
         End Try
     End Sub
 
+    Private Sub SortedColumnsSave()
+        With grdSelect.DisplayLayout.Bands(0).SortedColumns
+            ReDim SortedColumnArray(.Count - 1)
+            For i As Integer = 0 To .Count - 1
+                SortedColumnArray(i) = New GridSorts(.Item(i).Key, .Item(i).SortIndicator = SortIndicator.Descending, .Item(i).IsGroupByColumn)
+            Next
+        End With
+    End Sub
+
     Private Sub SortedColumnsRestore()
         Try
 

@@ -12,7 +12,7 @@ Public Class frmApInvoicesSelectBatch
         ' selection.
         If dcMainDataControl.EditDataRow Is Nothing = False And dcMainDataControl.DataIsNew = False And FormCanceled = False Then
             Dim UserSettings As New dsSavedSettings
-            UserSettings.SaveSetting(dsSavedSettings.Fields.CurrentAP_Batch_Key, dcMainDataControl.EditDataRow(SU.Fields.ID_Batch.ToString))
+            UserSettings.SaveSetting(dsSavedSettings.Fields.ApSelectBatch, dcMainDataControl.EditDataRow(SU.Fields.ID_Batch.ToString))
             UserSettings.Dispose()
             Dim frmApSelect As New frmApInvoicesSelect
             frmApSelect.BatchKey = EVDEREL.EVDERELNumbers.IntegerValue(dcMainDataControl.PrimaryKey)

@@ -103,7 +103,7 @@ Partial Class frmApPoClear
         Me.grdOutstanding.SearchPerform = False
         Me.grdOutstanding.SetToTop = False
         Me.grdOutstanding.Size = New System.Drawing.Size(778, 436)
-        Me.grdOutstanding.SortColumns = JalnoRen.SasControls.SortColumns.None
+        Me.grdOutstanding.SortColumns = 0
         Me.grdOutstanding.SuDataControl = Me.dcMainDataControl
         Me.grdOutstanding.TabIndex = 2
         Me.grdOutstanding.Text = "Outstanding Purchase Orders"

@@ -1,7 +1,6 @@
 Option Compare Text
 
 Imports NortaNix
-Imports EVDEREL = JalnoRen
 Imports System.Data.SqlClient
 Imports JalnoRen.SasControls
 

@@ -6,6 +6,7 @@ Imports Infragistics.Win
 Imports System.Reflection
 Imports SasBaseClasses
 Imports NortaNix
+Imports ColumnFilter = NortaNix.ColumnFilter
 Imports NortaNix.SU
 Imports EVDEREL
 Imports System.Data.SqlClient

@@ -428,7 +428,7 @@ Public Class frmApRequisitionApproval : Inherits frmApMaint
             ' A null CoaKey would produce the filter "CoaKey=", so the check is skipped.
             If row.Cells(SU.Fields.CoaKey.ToString()).Value Is DBNull.Value Then Exit Sub
             'Get the total requested for this account
-            decTotQty = DataTableTotal(grdRequisitionDetails.DataView.Table, SU.Fields.CoaKey.ToString() & "=" & row.Cells(SU.Fields.CoaKey.ToString()).Value.ToString(), SU.Fields.ReqOpenDetail_QtyRec.ToString())
+            decTotQty = EVDERELData.DataTableTotal(grdRequisitionDetails.DataView.Table, SU.Fields.CoaKey.ToString() & "=" & row.Cells(SU.Fields.CoaKey.ToString()).Value.ToString(), SU.Fields.ReqOpenDetail_QtyRec.ToString())
             'Compare the available budget with the total requested
             If decAvlblBud < decTotQty Then
               grdRequisitionDetails.ValidationChange(row.Cells(SU.Fields.ReqDetailDetail_AccntBdgtAmt.ToString()), "Over Budget", ValidationCodes.WarningInvalid)

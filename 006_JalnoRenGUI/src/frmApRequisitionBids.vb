@@ -56,12 +56,12 @@ Public Class frmApRequisitionBids
         Me.FormClose(False)
     End Sub
 
-    Protected Overrides Function SaveChangesQuestion(ByVal bolAsk As Boolean, ByVal strHeading As String, ByVal strQuestion As String, Optional ByVal MessageBoxButton As MessageBoxButtons = MessageBoxButtons.YesNoCancel) As System.Windows.Forms.DialogResult
+    Protected Overrides Function SaveChangesQuestion(ByVal bolAsk As Boolean, ByVal strHeading As String, ByVal strQuestion As String, ByVal MessageBoxButton As MessageBoxButtons) As System.Windows.Forms.DialogResult
         ' Always answers Yes without asking; saving is left to the calling screen.
         Return DialogResult.Yes
     End Function
 
-    Protected Overrides Function DataSave(Optional ByVal Clear As Boolean = True) As DialogResult
+    Protected Overrides Function DataSave(ByVal Clear As Boolean) As DialogResult
         ' Nothing is written here; the caller saves the shared bids view and can check
         ' DataIsChanged.
         Return DialogResult.Yes

@@ -201,7 +201,7 @@ Public Class frmApRequisitionEntry
             If Not txtApprovalTreeKey.GetDefaultValue Is DBNull.Value Then
                 txtApprovalTreeKey.NewData("", txtApprovalTreeKey.GetDefaultValue, SasControls.ValidationCodes.PreviousValue)
             ElseIf txtApprovalTreeKey.SearchDataView.Count = 1 Then
-                txtApprovalTreeKey.NewData("", txtApprovalTreeKey.SearchDataView(0)(SU.Fields.ApprovalTree.ToString), SasControls.ValidationCodes.PreviousValue)
+                txtApprovalTreeKey.NewData("", txtApprovalTreeKey.SearchDataView()(0)(SU.Fields.ApprovalTree.ToString), SasControls.ValidationCodes.PreviousValue)
             End If
 
             If Not mdrUserOptions(SU.Fields.EmployeeKey.ToString) Is DBNull.Value Then

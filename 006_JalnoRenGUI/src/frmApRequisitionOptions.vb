@@ -19,7 +19,7 @@ Public Class frmApRequisitionOptions
         SelectParameters = New SqlClient.SqlParameter() _
             {New SqlClient.SqlParameter("@SystemLogin", NortaNix.SystemSettings.SystemLogin), _
              New SqlClient.SqlParameter( _
-             "@SystemFieldGroupLkUpKey", SU.LookUpValues.SystemFieldGroups.RequisitionOptionSettings)}
+             "@SystemFieldGroupLkUpKey", NortaNix.SU.LookUpValues.SystemFieldGroups.RequisitionOptionSettings)}
         ' Each panel gets a business layer keyed by its tab key. The two tree data controls share
         ' the form's layer.
         SetBusinessLayer(Me.panGeneral, Me.tpGeneral.Tab.Key)

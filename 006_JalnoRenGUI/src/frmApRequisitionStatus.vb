@@ -66,7 +66,7 @@ Partial Public Class frmApRequisitionStatus
             ' passed on.
             If Not (frmMaint.ShowLoadedForm(SU.Forms.apreqt.ToString)) Then
                 Dim Frmedit As New frmApRequisitionEntry
-                Frmedit.SearchDataRow = CType(grdInquiry.ActiveRow.ListObject, Data.DataRowView).Row
+                Frmedit.SearchDataRow = CType(grdInquiry.ActiveRow.ListObject, DataRowView).Row
                 Frmedit.Show()
             End If
         Catch ex As Exception

@@ -263,7 +263,7 @@ Partial Public Class frmApVendors
 
                 _1099Vendor = EVDERELMisc.BooleanValue(dcMainDataControl.EditDataRow, NortaNix.SU.Fields.Field51Key.ToString)
 
-                dr = SqlGetDataRow(NortaNix.SU.Procedures.[Select].Select86.ToString, "@VendorKey", dcMainDataControl.PrimaryKey)
+                dr = BusLayer.GetDataRow(NortaNix.SU.Procedures.[Select].Select86.ToString, "@VendorKey", dcMainDataControl.PrimaryKey)
 
                 If Not dr Is Nothing Then
 

@@ -33,7 +33,7 @@ Public Class frmApVoucherJacketSetup
             'All Voucher System Fields
             Params(2) = New SqlClient.SqlParameter("@SystemFieldGroupLkUpKey", SU.LookUpValues.SystemFieldGroups.ApVoucherJacket)
             ' Later steps read only the first table of this result.
-            Me.dcMainDataControl.EditDataSet = Me.BusLayer.GetDataSet(SU.Procedures.Search.ToString, Params)
+            Me.dcMainDataControl.EditDataSet = Me.BusLayer.GetDataSet(NameOf(SU.Procedures.Search), Params)
 
             'SU Screen Field Edit
             Me.ScreenSaveEdit(False)

@@ -113,7 +113,7 @@ Public Class frmFaAssets
     Private Sub txtVendorKey_SearchClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles txtVendorKey.SearchClick
         Try
             ' The current asset's primary key is passed as @AssetsKey.
-            SearchScreen("Show Details", False, SU.Procedures.Search.Vendor.ToString(), New SqlClient.SqlParameter("@" & SU.Fields.AssetsKey.ToString, Me.dcMainDataControl.PrimaryKey))
+            SearchScreen("Show Details", False, SU.Procedures.Search.Vendor.ToString(), New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@" & SU.Fields.AssetsKey.ToString, Me.dcMainDataControl.PrimaryKey)})
 
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
@@ -353,7 +353,7 @@ Public Class frmFaAssets
                     dvSearch.Sort = SU.Fields.EffectiveDate.ToString & " DESC, " & SU.Fields.hremp_Key.ToString & " DESC"
                     Me.txtDepreciationAccumulated.SearchDataView = dvSearch
                     If Me.txtDepreciationAccumulated.SearchDataView.Table.Rows.Count > 0 Then
-                        dtPurchaseDate = CDate(Me.txtDepreciationAccumulated.SearchDataView(0)(SU.Fields.EffectiveDate.ToString))
+                        dtPurchaseDate = CDate(Me.txtDepreciationAccumulated.SearchDataView()(0)(SU.Fields.EffectiveDate.ToString))
                         Me.txtDepreciationCurrentYear.LabelText = "Depreciation " & EVDEREL.EVDERELDates.Format(dtPurchaseDate, "MM/yyyy")
                         ' Only non-reversing rows whose EffectiveDate is the first of the latest
                         ' row's month are summed. A latest EffectiveDate anywhere in a month
@@ -378,8 +378,8 @@ Public Class frmFaAssets
                     dvSearch.Sort = SU.Fields.EffectiveDate.ToString & " DESC, " & SU.Fields.hremp_Key.ToString & " DESC"
                     Me.txtReplacementCost.SearchDataView = dvSearch
                     If Me.txtReplacementCost.SearchDataView.Table.Rows.Count > 0 Then
-                        Me.txtReplacementCost.LabelText = "Replacement Cost " & EVDEREL.EVDERELDates.Format(Me.txtReplacementCost.SearchDataView(0)(SU.Fields.EffectiveDate.ToString), "MM/yyyy")
-                        Me.txtReplacementCost.ChangeData(Me.txtReplacementCost.SearchDataView(0)(SU.Fields.Amount.ToString).ToString, SC.ValidationCodes.ReadOnly)
+                        Me.txtReplacementCost.LabelText = "Replacement Cost " & EVDEREL.EVDERELDates.Format(Me.txtReplacementCost.SearchDataView()(0)(SU.Fields.EffectiveDate.ToString), "MM/yyyy")
+                        Me.txtReplacementCost.ChangeData(Me.txtReplacementCost.SearchDataView()(0)(SU.Fields.Amount.ToString).ToString, SC.ValidationCodes.ReadOnly)
                     Else
                         Me.txtReplacementCost.ChangeData("", SC.ValidationCodes.ReadOnly)
                         Me.txtReplacementCost.LabelText = "Replacement Cost (none)"

@@ -170,11 +170,11 @@ Public Class frmFaAssetsAdjust
             ds.Sort = Fields.ProcessMonth.ToString & " DESC, " & Fields.AdjustProcessMonth.ToString & " DESC"
             txtReplacementCost.SearchDataView = ds
             If txtReplacementCost.SearchDataView.Table.Rows.Count > 0 Then
-                txtReplacementCost.LabelText = "Replacement Cost " & EVDERELDates.Format(txtReplacementCost.SearchDataView(0)(Fields.ProcessMonth.ToString), "MM/yyyy")
-                txtReplacementCost.ChangeData(txtReplacementCost.SearchDataView(0)(Fields.NewDepreciation.ToString), ValidationCodes.DatabaseCheck)
+                txtReplacementCost.LabelText = "Replacement Cost " & EVDERELDates.Format(txtReplacementCost.SearchDataView()(0)(Fields.ProcessMonth.ToString), "MM/yyyy")
+                txtReplacementCost.ChangeData(txtReplacementCost.SearchDataView()(0)(Fields.NewDepreciation.ToString), ValidationCodes.DatabaseCheck)
                 ' A replacement cost entry later than this batch's process month locks the field
                 ' and shows a warning.
-                If CDate(txtReplacementCost.SearchDataView(0)(Fields.ProcessMonth.ToString)) > CDate(BatchDataRow(Fields.ProcessMonth.ToString)) Then
+                If CDate(txtReplacementCost.SearchDataView()(0)(Fields.ProcessMonth.ToString)) > CDate(BatchDataRow(Fields.ProcessMonth.ToString)) Then
                     Me.txtReplacementCost.TextBoxReadOnly = True
                     txtReplacementCost.ValidationMessageWarning = "There is already a replacement cost entry with a later processing month."
                 End If

@@ -681,7 +681,7 @@ Imports Infragistics.Win.UltraWinGrid
                             If EVDERELMisc.BooleanValue(dvRepeats.Item(X).Row, SU.Fields.ScreenPreferences_Repeat.ToString) Then
                                 For Each colWork As UltraGridColumn In Me.grdExpenseAccounts.DisplayLayout.Bands(0).Columns
                                     If colWork.IsVisibleInLayout Then
-                                        If colWork.Key <> SuGrid.SpecialColumnKeys.RowSelector.ToString Then
+                                        If colWork.Key <> SuGrid.SpecialColumnKeys.RowSelectorImage.ToString Then
                                             Me.grdExpenseAccounts.Repeat(colWork.Key) = True
                                         End If
                                     End If

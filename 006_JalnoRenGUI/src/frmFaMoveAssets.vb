@@ -79,7 +79,7 @@ Public Class frmFaMoveAssets
         Call FormBusy(True, "Processing...")
 
         ' All selected asset keys go to the procedure as one string.
-        strWork = grdAssets.SelectedList(SU.Fields.intAssetKey.ToString())
+        strWork = grdAssets.SelectedList(SuGrid.SpecialColumnKeys.Selected.ToString, True, False, SU.Fields.intAssetKey.ToString(), False)
         Result = BusLayer.ExecuteStoredProcedure(SU.Procedures.Process.spFaMoveAssets.ToString(), _
                                                  New System.Data.SqlClient.SqlParameter("@AssetKeys", strWork), _
                                                  New System.Data.SqlClient.SqlParameter("@RoomKey", txtRoomKey.PrimaryKeyValue), _

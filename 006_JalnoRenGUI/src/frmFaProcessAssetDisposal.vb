@@ -269,7 +269,7 @@ Partial Public Class frmFaProcessAssetDisposal
             Me.txtDepreciationAccumulated.SearchDataView.Sort = SU.Fields.BatchDate.ToString & " DESC, " & SU.Fields.AssetTransactionKey.ToString & " DESC"
 
             If Me.txtDepreciationAccumulated.SearchDataView.Table.Rows.Count > 0 Then
-                Dim bd As Date = CDate(Me.txtDepreciationAccumulated.SearchDataView(0)(SU.Fields.BatchDate.ToString))
+                Dim bd As Date = CDate(Me.txtDepreciationAccumulated.SearchDataView()(0)(SU.Fields.BatchDate.ToString))
                 Me.txtDepreciationCurrentYear.LabelText = "Depreciation " & EVDEREL.EVDERELDates.Format(bd, "MM/yyyy")
 
 

@@ -125,7 +125,7 @@ Partial Public Class frmFaProcessDepreciationBaseForm
 
     End Sub
 
-    Protected Sub Execute(ByVal ProcessProc As NortaNix.SU.Procedures.Process)
+    Protected Overloads Sub Execute(ByVal ProcessProc As NortaNix.SU.Procedures.Process)
 
         Try
             Dim sqlParams() As SqlClient.SqlParameter

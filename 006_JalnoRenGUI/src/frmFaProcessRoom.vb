@@ -44,7 +44,7 @@ Imports EVDEREL
                 ' Looks up the room inventory batch by type key and type name, with Leftover
                 ' False.
                 BatchDataRow = mBusLayer.GetDataRow( _
-                        SU.Procedures.Search.ToString, _
+                        SU.Procedures.Search.Batch.ToString, _
                         New SqlClient.SqlParameter( _
                             "@" & SU.Fields.BatchTypeKey.ToString, _
                             SU.LookUpValues.BatchTypes.RoomInventory), _
@@ -101,7 +101,7 @@ Imports EVDEREL
         If BusLayer Is Nothing Then Exit Sub
         Try
             Dim dv As DataView = BusLayer.GetDataView( _
-                SU.Procedures.Select.ToString, _
+                SU.Procedures.Select.spfaRoomInventoryVarianceFormSelect.ToString, _
                 New SqlClient.SqlParameter("@VarianceType", TabKey), _
                 New SqlClient.SqlParameter("@BatchKey", BatchKey))
             Select Case TabKey

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
+Imports EVDEREL
 
 <System.CLSCompliant(False)> _
 Partial Public Class frmGLFunds
@@ -224,7 +224,7 @@ Partial Public Class frmGLFunds
                 Dim dt As DataTable = grdRequiredAccounts.DataView.Table
                 For Each row As DataRow In dt.Rows
 
-                    Dim strCoaID As String = EVDEREL.EVDERELStrings.StringValue(row(SU.Fields.AccountID.ToString))
+                    Dim strCoaID As String = EVDEREL.EVDERELStrings.StringValue(row, SU.Fields.AccountID.ToString)
 
                     ' Rows with no account ID are left untouched.
                     If strCoaID = "" Then

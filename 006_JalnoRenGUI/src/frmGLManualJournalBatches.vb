@@ -93,7 +93,7 @@ Partial Class frmGLManualJournalBatches
                     Case NortaNix.Results.Successful
                         ' force change to false
                         dcMainDataControl.DataIsChanged = False
-                        StatusMessage(udsCopyResults.ResultMessage, CloseMessage:=False)
+                        StatusMessage(udsCopyResults.ResultMessage)
 
                         ' Reload the new batch so PrimaryKey is the copy's key and the entries
                         ' screen opened on close shows the copy, not the source.

@@ -1092,10 +1092,10 @@ Public Class frmGLManualJournalEntries
                         .ColumnSort(3)
                         .DataGroup = ""
                         .DropDownListActivation(0, Activation.Disabled)
-                        .ColumnStyle(SU.Fields.CodeDescription.ToString, ColumnStyle.Edit)
-                        .ColumnStyle(SU.Fields.InvoiceNumber.ToString, ColumnStyle.Edit)
-                        .ColumnStyle(SU.Fields.PurchaseOrderNumber.ToString, ColumnStyle.Edit)
-                        .ColumnStyle(SU.Fields.EntryDate.ToString, ColumnStyle.DateWithoutDropDown)
+                        .ColumnStyle(SU.Fields.CodeDescription.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.Edit)
+                        .ColumnStyle(SU.Fields.InvoiceNumber.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.Edit)
+                        .ColumnStyle(SU.Fields.PurchaseOrderNumber.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.Edit)
+                        .ColumnStyle(SU.Fields.EntryDate.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.DateWithoutDropDown)
 
                         splMJ.SetHeightToControls(panMainEntry)
                         splMjTop.SetWidthToControls(panMainEntry)
@@ -1126,10 +1126,10 @@ Public Class frmGLManualJournalEntries
 
                         .ColumnSort(3)
                         .DropDownListActivation(0, Activation.AllowEdit)
-                        .ColumnStyle(SU.Fields.CodeDescription.ToString, ColumnStyle.EditButton)
-                        .ColumnStyle(SU.Fields.InvoiceNumber.ToString, ColumnStyle.EditButton)
-                        .ColumnStyle(SU.Fields.PurchaseOrderNumber.ToString, ColumnStyle.EditButton)
-                        .ColumnStyle(SU.Fields.EntryDate.ToString, ColumnStyle.Date)
+                        .ColumnStyle(SU.Fields.CodeDescription.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.EditButton)
+                        .ColumnStyle(SU.Fields.InvoiceNumber.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.EditButton)
+                        .ColumnStyle(SU.Fields.PurchaseOrderNumber.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.EditButton)
+                        .ColumnStyle(SU.Fields.EntryDate.ToString, Infragistics.Win.UltraWinGrid.ColumnStyle.Date)
 
                         ' Sizes the totals area to fit its rows plus three. For example, 4 rows of
                         ' 20 pixels gives 140.

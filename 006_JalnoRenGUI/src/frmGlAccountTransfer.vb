@@ -3,7 +3,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Business
 Imports JalnoRen.Business.SuStoredProcedures
 Imports SasBaseClasses
-Imports EVDEREL = EVDEREL
+Imports EVDEREL
 
 <CLSCompliant(False)> Public Class frmGlAccountTransfer
     Inherits JalnoRen.GUI.frmGLMaint

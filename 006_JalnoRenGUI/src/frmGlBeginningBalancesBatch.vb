@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
+Imports EVDEREL
 
 <CLSCompliant(False)> _
 Public Class frmGlBeginningBalancesBatch

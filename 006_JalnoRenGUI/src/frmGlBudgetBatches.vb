@@ -42,7 +42,7 @@ Partial Public Class frmGlBudgetBatches
 
             ' The default batch date is today, set before the base call so it is already in place
             ' when the base view logic runs.
-            txtBatchDate.DefaultText = Format(DateTime.Now, "MM/dd/yyyy")
+            txtBatchDate.DefaultText = EVDEREL.EVDERELDates.Format(DateTime.Now, "MM/dd/yyyy")
 
 
             MyBase.FormLoadedDataView(FormDataIsLoaded)

@@ -122,12 +122,12 @@ Public Class frmGlBudgetTransfer
                     Case Is = TransferOptions.Batch
 
                         'Update percentages from the batch
-                        ret = mBusLayer.UpdateBatchPercentages(grdBudgetTransfer, EVDERELNumbers.IntegerValue(BatchDataRow, CType(SU.Fields.BatchKey, SU.Fields).ToString))
+                        ret = DirectCast(mBusLayer, GeneralLedger).UpdateBatchPercentages(grdBudgetTransfer, EVDERELNumbers.IntegerValue(BatchDataRow, CType(SU.Fields.BatchKey, SU.Fields).ToString))
 
                     Case Else
 
                         'Post budget entries
-                        ret = mBusLayer.PostAccountTransfer(grdBudgetTransfer, EVDERELNumbers.IntegerValue(BatchDataRow, CType(SU.Fields.BatchKey, SU.Fields).ToString), _
+                        ret = DirectCast(mBusLayer, GeneralLedger).PostAccountTransfer(grdBudgetTransfer, EVDERELNumbers.IntegerValue(BatchDataRow, CType(SU.Fields.BatchKey, SU.Fields).ToString), _
                             EVDERELDates.DateValue(BatchDataRow, CType(SU.Fields.BatchBeginEffectiveDate, SU.Fields).ToString, True, False), _
                             EVDERELDates.DateValue(txtFiscalYearEndDate.TextBoxText, True), TransOption.ToString, SU.LookUpValues.EntryTypes.BudgetEntries, _
                             EVDERELDates.DateValue(BatchDataRow, CType(SU.Fields.TransactionDate, SU.Fields).ToString, True, False), "Budget Entry")

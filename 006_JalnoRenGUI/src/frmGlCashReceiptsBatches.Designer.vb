@@ -3,7 +3,6 @@
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports JalnoRen.Business
-Imports JalnoRen.Interfaces.ISasForms
 
 #End Region
 

@@ -42,7 +42,7 @@ Public Class frmGlCashReceiptsBatches
 
 	Protected Overrides Sub FormLoadedDataView(ByVal FormDataIsLoaded As Boolean)
 
-		txtBatchDate.DefaultText = Format(Date.Now, "MM/dd/yyyy")
+		txtBatchDate.DefaultText = EVDEREL.EVDERELDates.Format(Date.Now, "MM/dd/yyyy")
 		' Both defaults are set before the base call runs, and they are recomputed each time the
 		' data view loads.
 		txtPostingTypeLkUpKey.DefaultText = mBusLayer.SystemDataRead(SystemFields.GL.DefaultGlPostingType.ToString, _

@@ -52,7 +52,7 @@ Imports NortaNix
     ''' Set before the form loads. FormLoadedDataView then starts a new record with this number and
     ''' account type.
     ''' </summary>
-    Friend WriteOnly Property AddingCoaNumber(ByVal AccountType As String) As String
+    Default Friend WriteOnly Property AddingCoaNumber(ByVal AccountType As String) As String
         Set(ByVal Value As String)
             mstrAddingCoaNumber = Value
             mstrAddingAccountType = AccountType
@@ -679,7 +679,7 @@ Imports NortaNix
         Try
             Select Case e.KeyCode
                 ' Tab or Enter forces validation, which reloads the inquiry for the typed year.
-                Case Keys.Tab, Keys.Enter
+                Case Windows.Forms.Keys.Tab, Windows.Forms.Keys.Enter
                     txtFiscalYearEnd.ValidateControl()
             End Select
 
@@ -785,7 +785,7 @@ Imports NortaNix
             If txtFiscalYearEnd.PrimaryKeyValue Is DBNull.Value Then
                 If txtFiscalYearEnd.SearchDataView IsNot Nothing Then
                     If txtFiscalYearEnd.SearchDataView.Count Then
-                        txtFiscalYearEnd.NewData(DBNull.Value, txtFiscalYearEnd.SearchDataView(0).Item(CType(txtFiscalYearEnd.DataFieldName, SU.Fields).ToString), ValidationCodes.ReferenceCodeInvalid)
+                        txtFiscalYearEnd.NewData(DBNull.Value, txtFiscalYearEnd.SearchDataView.Item(0).Item(CType(txtFiscalYearEnd.DataFieldName, SU.Fields).ToString), ValidationCodes.ReferenceCodeInvalid)
                     End If
                 End If
             End If

@@ -529,7 +529,7 @@ Public Class frmGlCheckReconciliation
 
     Private Sub txtCheckNumber_TextBoxKeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCheckKey.TextBoxKeyUp
         ' Tab validates a typed number right away, and that validation clears the check.
-        If e.KeyCode = Keys.Tab Then
+        If e.KeyCode = Windows.Forms.Keys.Tab Then
             If Me.txtCheckKey.TextBoxText <> "" Then
                 Me.txtCheckKey.ValidateControl()
             End If

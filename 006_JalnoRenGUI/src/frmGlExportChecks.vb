@@ -576,7 +576,7 @@ Partial Public Class frmGlExportChecks
                     If txtFileType.TextBoxText = LookUpValues.FileTypes.Delimited.ToString Then
                         lstrDelimiter = ","
                     Else
-                        lstrDelimiter = EVDERELStrings.Keys(Keys.Tab)
+                        lstrDelimiter = EVDERELStrings.Keys(Windows.Forms.Keys.Tab)
                     End If
 
                     Dim lostrmFile As FileStream = System.IO.File.Create(lstrFileName)

@@ -83,7 +83,7 @@ Imports JalnoRen.Interfaces.Globals
 	''' 'Business Process' object. This is called from GetMainData function
 	''' in the form after successful call to the 'Business Processes'.
 	''' </remarks>
-	Protected Overloads Overrides Sub FormLoadedDataView(ByVal Optional FormDataIsLoaded As Boolean = True)
+	Protected Overloads Overrides Sub FormLoadedDataView(ByVal FormDataIsLoaded As Boolean)
 		Try
             ' The stored selection is loaded already marked as passed, so the formula the caller
             ' supplied is not flagged on opening.

@@ -104,8 +104,8 @@ Imports Infragistics.Win
 
             'Start is one-based.
             'Convert the start value to zero-based
-            Dim intStructureSegmentStart As Integer = CInt(txtStructureSegment.SearchDataRow(SU.Fields.SegmentStart.ToString)) - 1
-            Dim intStructureSegmentSize As Integer = CInt(txtStructureSegment.SearchDataRow(SU.Fields.SegmentSize.ToString))
+            Dim intStructureSegmentStart As Integer = CInt(txtStructureSegment.SearchDataRow.Item(SU.Fields.SegmentStart.ToString)) - 1
+            Dim intStructureSegmentSize As Integer = CInt(txtStructureSegment.SearchDataRow.Item(SU.Fields.SegmentSize.ToString))
 
 
             ' Source accounts are processed in code order.

@@ -193,7 +193,7 @@ Imports NortaNix
             End If
             ' The boxes allow up to 10 digits, which can exceed the Integer range. CInt then
             ' throws, and the error is logged below.
-            DataToSave = New Data.SqlClient.SqlParameter() {New SqlClient.SqlParameter("@CheckKey", dcMainDataControl.PrimaryKey), _
+            DataToSave = New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@CheckKey", dcMainDataControl.PrimaryKey), _
                                                                         New SqlClient.SqlParameter("@CheckDate", txtCheckDate.DateValue), _
                                                                         New SqlClient.SqlParameter("@LostCheckNumber", CInt(txtCheckNumber.TextBoxValue)), _
                                                                         New SqlClient.SqlParameter("@ReplacementCheckNumber", CInt(txtCheckNumberReplace.TextBoxValue)), _
@@ -306,12 +306,12 @@ Imports NortaNix
                             If Row IsNot Nothing Then
                                 ' @CheckDate keeps the stored check date, while the date box goes
                                 ' to @ReprintDate.
-                                DataToSave = New Data.SqlClient.SqlParameter() {New SqlClient.SqlParameter("@" & SU.Fields.GlControlCheckKey.ToString, dcMainDataControl.PrimaryKey), _
-                                                                        New Data.SqlClient.SqlParameter("@" & SU.Fields.CheckDate.ToString, dcMainDataControl.EditDataRow.Item(SU.Fields.CheckDate.ToString)), _
-                                                                        New Data.SqlClient.SqlParameter("@" & SU.Fields.ReprintDate.ToString, txtCheckDate.DateValue), _
-                                                                        New Data.SqlClient.SqlParameter("@Original_" & SU.Fields.RowUpdated.ToString, Row.Item(SU.Fields.RowUpdated.ToString)), _
-                                                                        New Data.SqlClient.SqlParameter("@Original_" & SU.Fields.RowCreated.ToString, Row.Item(SU.Fields.RowCreated.ToString)), _
-                                                                          New Data.SqlClient.SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
+                                DataToSave = New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@" & SU.Fields.GlControlCheckKey.ToString, dcMainDataControl.PrimaryKey), _
+                                                                        New SqlClient.SqlParameter("@" & SU.Fields.CheckDate.ToString, dcMainDataControl.EditDataRow.Item(SU.Fields.CheckDate.ToString)), _
+                                                                        New SqlClient.SqlParameter("@" & SU.Fields.ReprintDate.ToString, txtCheckDate.DateValue), _
+                                                                        New SqlClient.SqlParameter("@Original_" & SU.Fields.RowUpdated.ToString, Row.Item(SU.Fields.RowUpdated.ToString)), _
+                                                                        New SqlClient.SqlParameter("@Original_" & SU.Fields.RowCreated.ToString, Row.Item(SU.Fields.RowCreated.ToString)), _
+                                                                          New SqlClient.SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
                                 Results = BusLayer.ExecuteStoredProcedure(SU.Procedures.Update.GlControlCheck.ToString, DataToSave)
                                 If Results.ErrorNumber <> 0 Then
                                     System.Windows.Forms.MessageBox.Show(Results.ResultMessage)

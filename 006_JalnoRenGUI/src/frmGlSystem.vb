@@ -14,7 +14,6 @@ Imports NortaNix.SU.SystemFields
 Imports NortaNix.SU.Procedures
 Imports NortaNix.SU
 Imports NortaNix.SU.Messages
-Imports NortaNix.SU.Tables
 
 
 <System.CLSCompliant(False)> _

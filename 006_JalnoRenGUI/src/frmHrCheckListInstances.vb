@@ -1,7 +1,6 @@
 Imports JalnoRen.Interfaces
 Imports JalnoRen.SasControls
 Imports NortaNix
-Imports NortaNix.SU.Tables
 Imports NortaNix.SU.Fields
 Imports NortaNix.SU.Procedures
 Imports System.Configuration.ConfigurationManager
@@ -73,7 +72,7 @@ Public Class frmHrCheckListInstances
                 Dim dsx As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.GetCheckListTasks.ToString, _
                                                              "@CheckListKey", txtCheckListKey.PrimaryKeyValue)
 
-                BusLayer.MergedDataView(BtchItem, grdCheckListTaskInstances.DataView, dsx, 84, 0D)
+                BusLayer.MergedDataView(SU.Tables.BtchItem, grdCheckListTaskInstances.DataView, dsx, 84, 0D)
             End If
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")

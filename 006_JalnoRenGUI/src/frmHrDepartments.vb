@@ -1,6 +1,5 @@
 Option Compare Text
 
-<CLSCompliant(False)>
 Public Class frmHrDepartments
 
     Private Sub frmHrDepartments_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1,7 +1,6 @@
 Imports System.Reflection.MethodInfo
 Imports System.IO
 
-<CLSCompliant(False)>
 Public Class frmHrEEO5Report
 
     Private mstrAppPath As String

@@ -78,7 +78,7 @@ Imports Infragistics.Win.UltraWinGrid
 
         Try
 
-            dvCustomField = Me.BusLayer.GetDataView(SU.Procedures.Search.ToString)
+            dvCustomField = Me.BusLayer.GetDataView(SU.Procedures.Search.spprEmployeeTransferCustomFieldsSearch.ToString)
 
             ddReference = New DataTable("Destination")
             ddReference.Columns.Add(New DataColumn("DestinationFieldName", GetType(System.String)))

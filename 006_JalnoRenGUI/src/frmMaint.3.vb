@@ -250,6 +250,14 @@ Partial Public Class frmMaint
     End Sub
 
     ''' <summary>
+    ''' Called once the form permission is read from the form information. A form that sets
+    ''' its own permission overrides this; returning False stops the rest of the form setup.
+    ''' </summary>
+    Protected Overridable Function GetFormPermissions() As Boolean
+        Return True
+    End Function
+
+    ''' <summary>
     ''' The base hides Options for read-only users; overrides that skip the base call keep
     ''' Options visible.
     ''' </summary>
@@ -400,6 +408,10 @@ Partial Public Class frmMaint
         Return dcMainDataControl.EmptyDataset
     End Function
 
+    ''' <summary>The screen's import fields, numbered from the first position.</summary>
+    Protected Sub FileImportFields(ByVal ParentControl As Control, ByVal dsImportSpecs As dsImport)
+        FileImportFields(ParentControl, dsImportSpecs, 0)
+    End Sub
     Protected Overridable Sub FileImportFields(ByVal ParentControl As Control, ByVal dsImportSpecs As dsImport, ByVal VisiblePositionOffset As Integer)
         ' Place all the importable fields in the dataset
 
@@ -572,7 +584,7 @@ Partial Public Class frmMaint
     ''' On an exception the function reaches End Function and returns the default
     ''' SearchSelection value; ReturnedDataRow may keep its incoming value.
     ''' </summary>
-    Protected Function SearchScreen(ByVal Title As String, ByVal AddIfEmpty As Boolean, ByVal SearchProc As String, ByVal Parameters() As System.Data.SqlClient.SqlParameter, ByRef ReturnedDataRow As DataRow, ByVal Filters() As ColumnFilter) As SearchSelection
+    Protected Function SearchScreen(ByVal Title As String, ByVal AddIfEmpty As Boolean, ByVal SearchProc As String, ByVal Parameters() As System.Data.SqlClient.SqlParameter, ByRef ReturnedDataRow As DataRow, ByVal Filters() As NortaNix.ColumnFilter) As SearchSelection
 
         Try
             Dim SearchForm As Search = New Search

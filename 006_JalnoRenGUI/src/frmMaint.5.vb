@@ -32,6 +32,10 @@ Partial Public Class frmMaint
 
 #Region "Screen Preferences"
 
+    ''' <summary>The screen and its grid with no column offset or row limit, as header fields.</summary>
+    Protected Function ScreenPreferencesSetupScreen(ByVal ParentControl As Control, ByVal suGrid1 As SuGrid) As Boolean
+        Return ScreenPreferencesSetupScreen(ParentControl, suGrid1, 0, 0, True)
+    End Function
     Protected Overridable Function ScreenPreferencesSetupScreen(ByVal ParentControl As Control, ByVal suGrid1 As SuGrid, ByVal ColumnOffset As Integer, ByVal MaxRows As Integer, ByVal Header As Boolean) As Boolean
         Try
             Dim bolScreenPrefsSet As Boolean = False
@@ -321,6 +325,10 @@ Partial Public Class frmMaint
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
+    End Sub
+    ''' <summary>The screen and its grid with no column offset or row limit, as header fields.</summary>
+    Protected Sub ScreenPreferencesSet(ByVal ParentControl As Control, ByVal BusLayer As IBusiness, ByVal FormText As String, ByVal suGrid1 As SuGrid)
+        ScreenPreferencesSet(ParentControl, BusLayer, FormText, suGrid1, True, 0, 0, False)
     End Sub
     Protected Sub ScreenPreferencesSet(ByVal BusLayer As IBusiness, ByVal FormText As String, ByVal suGrid1 As SuGrid, ByVal Header As Boolean)
         Try

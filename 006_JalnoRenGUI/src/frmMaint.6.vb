@@ -454,7 +454,7 @@ Partial Class frmMaint
 		PrintGrid(GridToPrint)
 	End Sub
 
-	Protected Sub PrintGrid(ByVal GridsToPrint() As SuGrid)
+	Protected Sub PrintGrid(ByVal ParamArray GridsToPrint() As SuGrid)
 		' A Nothing array means there is no grid to print, so the dialog is skipped.
 		If GridsToPrint Is Nothing Then Exit Sub
 		Dim prntForm As New frmPrintGrid

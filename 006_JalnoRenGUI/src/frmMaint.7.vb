@@ -14,7 +14,7 @@ Partial Public Class frmMaint
 #Region " Data Form Functions v3 "
 
 #Region " Navigation "
-    Protected Overridable Sub Navigation(ByVal ToolKey As String, ByVal MainGrid As SuGrid, ByVal UltraCombo As Infragistics.Win.UltraWinGrid.UltraCombo, ByVal DataControl As SuDataControl)
+    Protected Overridable Overloads Sub Navigation(ByVal ToolKey As String, ByVal MainGrid As SuGrid, ByVal UltraCombo As Infragistics.Win.UltraWinGrid.UltraCombo, ByVal DataControl As SuDataControl)
         Dim intActive As Integer
         Dim intCount As Integer
         Dim blnDataChanged As Boolean
@@ -399,6 +399,12 @@ Partial Public Class frmMaint
     End Sub
 #End Region
 #Region " Database Change Handlers "
+    ''' <summary>
+    ''' The short form: asks (unless bolAsk is False), cancels the changes on No, and clears after the save.
+    ''' </summary>
+    Protected Function MaintSave(Optional ByVal bolAsk As Boolean = True, Optional ByVal CancelChangesOnNo As Boolean = True) As DialogResult
+        Return MaintSave(bolAsk, CancelChangesOnNo, True)
+    End Function
     Protected Overridable Function MaintSave(ByVal bolAsk As Boolean, ByVal CancelChangesOnNo As Boolean, ByVal Clear As Boolean) As DialogResult
         ' Brought to front so the save question appears over this form.
         Me.BringToFront()
@@ -459,6 +465,10 @@ Partial Public Class frmMaint
     ''' A cancelled operation reports its own message with an empty tooltip. Otherwise the data
     ''' control's message is used, or a default.
     ''' </summary>
+    ''' <summary>Validates the data without handing back the messages.</summary>
+    Protected Function DataIsValid() As Boolean
+        Return DataIsValid("", "")
+    End Function
     Protected Overridable Function DataIsValid(ByRef ValidationToolTip As String, ByRef StatusMessage As String) As Boolean
         Dim strValidationToolTip As String
         If DataValidate() Then Return True

@@ -334,6 +334,11 @@ Protected Overridable Function DeleteQuestion(ByVal DataControl1 As SuDataContro
 End Function
 
 
+''' <summary>Ends the busy state.</summary>
+Public Overloads Sub FormBusy()
+   FormBusy(False)
+End Sub
+
 Protected Overridable Sub DeleteDone(ByVal e As UpdateEventArgs)
 
    If e.PrimaryKey = mlngLastSavedEntry Then mlngLastSavedEntry = 0

@@ -330,7 +330,7 @@ Partial Public Class frmMaint
 
 #Region " Control Editable "
 
-    Protected Overridable Sub ControlEditable(ByVal ctl As ISasControls, ByVal Editable As Boolean, ByVal Required As Boolean, ByVal ClearValue As Boolean)
+    Protected Overridable Sub ControlEditable(ByVal ctl As ISasControls, ByVal Editable As Boolean, ByVal Required As Boolean, Optional ByVal ClearValue As Boolean = False)
 
         ' Passes the control's current IgnoreValidate so this overload leaves that setting
         ' unchanged.
@@ -489,6 +489,17 @@ Partial Public Class frmMaint
             sbStatus.Panels.Item(0).Appearance.Image = Nothing
         End If
 
+    End Sub
+    ''' <summary>
+    ''' The form with named parts: no arguments clear the message; InError shows the error icon;
+    ''' DetailedErrorMessage becomes the tool tip; Warning shows the message as a warning.
+    ''' </summary>
+    Protected Overloads Sub StatusMessage(Optional ByVal Message As String = "", Optional ByVal InError As Boolean = False, Optional ByVal DetailedErrorMessage As String = "", Optional ByVal Warning As Boolean = False)
+        If Warning Then
+            StatusMessageWarning(Message, DetailedErrorMessage)
+        Else
+            StatusMessage(Message, InError, DetailedErrorMessage)
+        End If
     End Sub
     Protected Overridable Sub StatusMessageWarning(ByVal Message As String, ByVal ToolTip As String)
 

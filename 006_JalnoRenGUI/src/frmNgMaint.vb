@@ -57,7 +57,7 @@ Imports NortaNix
         Dim searchForm As New Search()
         Try
             Dim Columns(1) As ColumnFilter
-            Dim UserID As Integer = EVDERELNumbers.IntegerValue(BusLayer.SystemDataRead(SU.SystemFields.NG.ToString, SU.LookUpValues.Modules.Negotiations))
+            Dim UserID As Integer = EVDERELNumbers.IntegerValue(BusLayer.SystemDataRead(NameOf(SU.SystemFields.NG), SU.LookUpValues.Modules.Negotiations))
             Columns(0) = New ColumnFilter(SU.Fields.PackageDefault.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, True)
             Columns(1) = New ColumnFilter(SU.Fields.USERID.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, UserID)
             ' Rows are limited to packages flagged PackageDefault and owned by the user ID read

@@ -539,7 +539,7 @@ Partial Public Class frmNgSalarySchedules
     End Sub
 
     ' necessary because the calling method passes a datarow not a sugrid row.
-    Private Overloads Function SetStepLaneDescription(ByVal dr As System.Data.DataRow, ByVal NumericFieldName As SU.Fields, ByVal DescriptionFieldName As SU.Fields) As String
+    Private Overloads Function SetStepLaneDescription(ByVal dr As System.Data.DataRow, ByVal NumericFieldName As [Enum], ByVal DescriptionFieldName As [Enum]) As String
         Return EVDERELMisc.SetStepLaneDescription(DecimalValue(dr, NumericFieldName.ToString), StringValue(dr, DescriptionFieldName.ToString))
     End Function
 

@@ -5,7 +5,6 @@ Imports NortaNix.SU
 Imports NortaNix.SU.Validations
 Imports NortaNix.SU.Employees
 Imports NortaNix.SU.Enums
-Imports NortaNix.SU
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win
 Imports FarPoint.Win.Spread.CellType

@@ -27,7 +27,7 @@ Partial Class frmPRChangeCheckDate
         '
         Me.ClientSize = New System.Drawing.Size(506, 196)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Module = Modules.Payroll
+        Me.Module = SU.LookUpValues.Modules.Payroll
         Me.Name = "frmPRChangeCheckDate"
         Me.TopControl = Me.txtBatchDescription
         Me.ResumeLayout(False)

@@ -181,7 +181,7 @@ Public Class frmPr403bDrabeTra
             For Each drvDeduction In vuDeduction
                 ' The employee number is put into the filter unquoted, so it has to be a numeric
                 ' value.
-                vwPayrollBatchHistory.RowFilter = SU.Fields.PyrB_EMPLOYEE#.ToString & " = " & drvDeduction.Row(SU.Fields.PyrB_EMPLOYEE#.ToString).ToString
+                vwPayrollBatchHistory.RowFilter = SU.Fields.PyrB_EMPLOYEE.ToString & " = " & drvDeduction.Row(SU.Fields.PyrB_EMPLOYEE.ToString).ToString
                 ' Reset for each deduction row. The contribution row is created lazily below, so
                 ' an employee with no share amounts gets no row at all.
                 drContribution = Nothing
@@ -221,7 +221,7 @@ Public Class frmPr403bDrabeTra
                                     d = dcMainDataControl.EditDataRow.Item("Text3").ToString
                                     ' This filters the Employee table on the PyrB_EMPLOYEE# column
                                     ' name, so that table has to carry that column.
-                                    vuEmployee.RowFilter = SU.Fields.PyrB_EMPLOYEE#.ToString & " = " & .Item(SU.Fields.PyrB_EMPLOYEE#.ToString).ToString
+                                    vuEmployee.RowFilter = SU.Fields.PyrB_EMPLOYEE.ToString & " = " & .Item(SU.Fields.PyrB_EMPLOYEE.ToString).ToString
                                     If vuEmployee.Count > 0 AndAlso vuEmployee(0).Item(SU.Fields.EmckypaIM_ModeType.ToString) IsNot System.DBNull.Value Then
                                         d = ValidateReference(EVDERELStrings.StringValue(vuEmployee(0).Row, SU.Fields.EmckypaIM_ModeType.ToString), vuModeTypes)
                                     End If
@@ -639,7 +639,7 @@ Public Class frmPr403bDrabeTra
                 drAllocation = vuAllocations.Item(i).Row
                 Dim drItemized As DataRow = Nothing
 
-                vwPayrollBatchHistory.RowFilter = SU.Fields.PyrB_EMPLOYEE#.ToString & "=" & drAllocation.Item(SU.Fields.PyrB_EMPLOYEE#.ToString).ToString
+                vwPayrollBatchHistory.RowFilter = SU.Fields.PyrB_EMPLOYEE.ToString & "=" & drAllocation.Item(SU.Fields.PyrB_EMPLOYEE.ToString).ToString
                 For Each drvBatchHistory As DataRowView In vwPayrollBatchHistory
                     Dim EmployeePayAmt, EmployerPayAmt As Decimal
                     Dim DedCol As SU.Fields
@@ -666,7 +666,7 @@ Public Class frmPr403bDrabeTra
                                 ' Same fallback as the contribution report: Text3 unless the
                                 ' employee has a non-null mode type.
                                 Dim d As String = dcMainDataControl.EditDataRow.Item("Text3").ToString
-                                vuDeduction.RowFilter = SU.Fields.PyrB_EMPLOYEE#.ToString & " = " & drAllocation.Item(SU.Fields.PyrB_EMPLOYEE#.ToString).ToString
+                                vuDeduction.RowFilter = SU.Fields.PyrB_EMPLOYEE.ToString & " = " & drAllocation.Item(SU.Fields.PyrB_EMPLOYEE.ToString).ToString
                                 If vuDeduction.Count > 0 AndAlso vuDeduction(0).Item(SU.Fields.EmckypaIM_ModeType.ToString) IsNot System.DBNull.Value Then
                                     d = ValidateReference(EVDERELStrings.StringValue(vuDeduction(0).Row, SU.Fields.EmckypaIM_ModeType.ToString), vuModeTypes)
                                 End If

@@ -1,5 +1,4 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-<CLSCompliant(False)> _
 Partial Class frmPr403bForrestTJones
     Inherits JalnoRen.GUI.frmPr403b
 

@@ -123,13 +123,13 @@ Imports NortaNix.SystemSettings
             AndAlso DateCompare(drReturned.Item(Fields.ModifiedDate.ToString), drReturned.Item("LastCheckDate"), True) = -1 Then
                 ' Prompts only when both ModifiedOnDate and ModifiedDate fall before the last
                 ' check date. If either is on or after it, the report counts as current.
-                infoString = "This report was generated " & Format(drReturned.Item(Fields.ModifiedOnDate.ToString), "MM/dd/yyyy") & ". The last payroll was " & _
-                    Format(drReturned.Item("LastCheckDate"), "MM/dd/yyyy") & ". Regenerate report?"
+                infoString = "This report was generated " & EVDERELDates.Format(drReturned.Item(Fields.ModifiedOnDate.ToString), "MM/dd/yyyy") & ". The last payroll was " & _
+                    EVDERELDates.Format(drReturned.Item("LastCheckDate"), "MM/dd/yyyy") & ". Regenerate report?"
                 ''' If modified date < last void mark date, regenerate is necessary
             ElseIf DateCompare(drReturned.Item(Fields.ModifiedOnDate.ToString), drReturned.Item("LastVoidDate"), True) = -1 _
             AndAlso DateCompare(drReturned.Item(Fields.ModifiedDate.ToString), drReturned.Item("LastVoidDate"), True) = -1 Then
-                infoString = "This report was generated " & Format(drReturned.Item(Fields.ModifiedOnDate.ToString), "MM/dd/yyyy") & ". The last void check was " & _
-                    Format(drReturned.Item("LastVoidDate"), "MM/dd/yyyy") & ". Regenerate report?"
+                infoString = "This report was generated " & EVDERELDates.Format(drReturned.Item(Fields.ModifiedOnDate.ToString), "MM/dd/yyyy") & ". The last void check was " & _
+                    EVDERELDates.Format(drReturned.Item("LastVoidDate"), "MM/dd/yyyy") & ". Regenerate report?"
             End If
 
             ''' Yes, ask to update. No, have never been updated, update

@@ -141,7 +141,7 @@ Partial Public Class frmPrAdjustEmail
             Try
                 bolUpdateInProcess = True
 
-                dv = BusLayer.GetDataView(SU.Procedures.Search.ToString, "@" & SU.Fields.EmailAddressTypeLkUpKey.ToString, txtEmailAddressTypeLkUpKey.PrimaryKeyValue)
+                dv = BusLayer.GetDataView(SU.Procedures.Search.spprEmployeeEmailSelectionSearch.ToString, "@" & SU.Fields.EmailAddressTypeLkUpKey.ToString, txtEmailAddressTypeLkUpKey.PrimaryKeyValue)
 
                 Select Case EVDEREL.EVDERELNumbers.IntegerValue(txtAdjustOption.PrimaryKeyValue)
 

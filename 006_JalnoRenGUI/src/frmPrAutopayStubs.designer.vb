@@ -29,7 +29,7 @@ Partial Class frmPrAutopayStubs
         '
         Me.ClientSize = New System.Drawing.Size(578, 342)
         Me.Name = "frmPrAutopayStubs"
-        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", CType("PyrllClcltn", String)), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", CType(BatchTypes.PyrllClcltn, Object)), New System.Data.SqlClient.SqlParameter("@Posted", CType(False, Boolean))}
+        Me.SearchParameters = New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@BatchType", CType("PyrllClcltn", String)), New System.Data.SqlClient.SqlParameter("@BatchTypeLkUpKey", CType(SU.LookUpValues.BatchTypes.PyrllClcltn, Object)), New System.Data.SqlClient.SqlParameter("@Posted", CType(False, Boolean))}
         Me.Text = "Automatic Payment Stubs"
         Me.panInner.ResumeLayout(False)
         CType(Me.mdvChecks, System.ComponentModel.ISupportInitialize).EndInit()

@@ -2,7 +2,7 @@ Public Class frmPrAutopayStubs
 
     Private Sub Form_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
-        mintCheckType = CheckTypes.AutoPayStub
+        mintCheckType = SU.LookUpValues.CheckTypes.AutoPay
 
         mstrCheckTypeForReport = "Automatic Payment"
 
@@ -18,7 +18,7 @@ Public Class frmPrAutopayStubs
 
         ' Batch lookup lists only batches whose AutomaticPaymentCount is not zero, so a batch
         ' without automatic payments cannot be picked for stubs.
-        txtBatchDescription.SearchColumnFilters = New ColumnFilter() {New ColumnFilter("AutomaticPaymentCount", FilterComparisionOperator.NotEquals, 0)}
+        txtBatchDescription.SearchColumnFilters = New ColumnFilter() {New ColumnFilter("AutomaticPaymentCount", Infragistics.Win.UltraWinGrid.FilterComparisionOperator.NotEquals, 0)}
 
     End Sub
 

@@ -27,7 +27,7 @@ Partial Class frmPrBatch
         '
         Me.ClientSize = New System.Drawing.Size(615, 246)
         Me.CloseOnSave = True
-        Me.FormType = Constants.FormTypes.BatchHeader
+        Me.FormType = SU.FormTypes.Batch
         Me.HelpPrefix = "SAS"
         Me.IdFieldName = Fields.BatchKey
         Me.KeyFieldName = Fields.BatchID

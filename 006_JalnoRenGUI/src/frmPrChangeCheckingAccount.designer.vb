@@ -88,8 +88,8 @@ Partial Class frmPrChangeCheckingAccount
         '
         'txtCheckingAccountKey
         '
-        Me.txtCheckingAccountKey.DataFieldName = CType(Constants.Fields.CheckingAccountKey, System.Enum)
-        Me.txtCheckingAccountKey.DataTableName = CType(Constants.Tables.vPrCheckingAccounts, System.Enum)
+        Me.txtCheckingAccountKey.DataFieldName = CType(SU.Fields.CheckingAccountKey, System.Enum)
+        Me.txtCheckingAccountKey.DataTableName = NortaNix.SU.Tables.CheckingAccounts
         Me.txtCheckingAccountKey.LabelLocation = System.Drawing.Point.Empty
         Me.txtCheckingAccountKey.LabelText = "New Checking Account ID"
         Me.txtCheckingAccountKey.Location = New System.Drawing.Point(10, 13)
@@ -146,14 +146,14 @@ Partial Class frmPrChangeCheckingAccount
         Me.grdEmployeeSelection.AllowFiltering = True
         Me.grdEmployeeSelection.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.grdEmployeeSelection.DataTableName = CType(Constants.Tables.vPrEmployees, System.Enum)
+        Me.grdEmployeeSelection.DataTableName = NortaNix.SU.Tables.Employees
         Me.grdEmployeeSelection.DataView = Nothing
         Me.grdEmployeeSelection.DoValidate = False
         Me.grdEmployeeSelection.Editable = CType((JalnoRen.SasControls.GridEditOptions.AddItems Or JalnoRen.SasControls.GridEditOptions.DeleteItems), JalnoRen.SasControls.GridEditOptions)
         Me.grdEmployeeSelection.ImageList = Me.imgList
         Me.grdEmployeeSelection.Location = New System.Drawing.Point(0, 26)
         Me.grdEmployeeSelection.Name = "grdEmployeeSelection"
-        Me.grdEmployeeSelection.PrimaryKeyFieldName = CType(Constants.Fields.EmployeeKey, System.Enum)
+        Me.grdEmployeeSelection.PrimaryKeyFieldName = CType(SU.Fields.EmployeeKey, System.Enum)
         Me.grdEmployeeSelection.SelectAllButton = Me.tsbEmployeesSelectAll
         Me.grdEmployeeSelection.SelectedCheckBox = True
         Me.grdEmployeeSelection.Size = New System.Drawing.Size(780, 404)

@@ -35,7 +35,7 @@ Private Sub FormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handle
             ' void processing month.
             typResults = BusLayer.ExecuteStoredProcedure(CType(SU.Procedures.Process.UpdateProcessingMonths, SU.Procedures.Process).ToString, _
                                                         New SqlClient.SqlParameter("@CheckKey", dcMainDataControl.PrimaryKey), _
-                                                        New SqlClient.SqlParameter("@VoidProcessingMonth", CType(txtNewMonth, SuMonthEntry).DateValue), _
+                                                        New SqlClient.SqlParameter("@VoidProcessingMonth", txtNewMonth.DateValue), _
                                                         New SqlClient.SqlParameter("@CurrentUserKey", CType(SystemSettings.CurrentUserKey, String)))
 
 

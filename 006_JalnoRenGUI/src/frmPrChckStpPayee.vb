@@ -162,17 +162,17 @@ Partial Public Class frmPrChckStpPayee
             SectionToEnd = CType(System.Enum.Parse(GetType(LastSections), SelectedLayout), LastSections)
 
             'Print signature images in the StubHeader section (has no data, thus always appears at top).
-            CheckStubSection(objFields, "vprChecks.CheckNumber", "Group_01", 1, objOldFields, EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And VisibleSections.StubHeader), EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And VisibleSections.Stub), EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And FirstSections.StubHeader), EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And LastSections.Stub), True, txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
-            CheckStubSection(objFields, "vprChecks.CheckKey", "Group_02", 2, objOldFields, EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And VisibleSections.CheckHeader), EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And VisibleSections.Check), EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And FirstSections.CheckHeader), EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And LastSections.Check), False, txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
+            CheckStubSection(objFields, "vprChecks.CheckNumber", "Group_01", 1, objOldFields, EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And CheckSections.GrpHdr1), EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And CheckSections.GrpFtr1), EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And CheckSections.GrpHdr1), EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And CheckSections.GrpFtr1), True, txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
+            CheckStubSection(objFields, "vprChecks.CheckKey", "Group_02", 2, objOldFields, EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And CheckSections.GrpHdr2), EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And CheckSections.GrpFtr2), EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And CheckSections.GrpHdr2), EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And CheckSections.GrpFtr2), False, txtStubHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
             ' Set ColumnVisibility to detail - will turn alternate section off if false.
             ' Implemented to avoid duplicate code. 
-            ForDirectDeposit = EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And FirstSections.Detail)
+            ForDirectDeposit = EVDEREL.EVDERELMisc.ToBoolean(SectionToBegin And CheckSections.Detail)
             ' The detail section is sized by check height, not stub height. Its return value
             ' sets visibility for every check field added below.
             ColumnVisibility = CheckStubSection(objFields, "",
                                                 DataDynamics.ActiveReports.SectionType.Detail.ToString, 255, objOldFields,
-                                                EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And VisibleSections.Detail), False, ForDirectDeposit,
-                                                EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And LastSections.Detail), False, txtCheckHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
+                                                EVDEREL.EVDERELMisc.ToBoolean(SelectedSections And CheckSections.Detail), False, ForDirectDeposit,
+                                                EVDEREL.EVDERELMisc.ToBoolean(SectionToEnd And CheckSections.Detail), False, txtCheckHeight.TextBoxValue, mstrFrozenSectionName, txtStubTopMargin.TextBoxValue)
 
             ' The page top margin is taken off field tops only when the layout begins with the
             ' detail section. The left margin is always taken off. With date top 1.0 and top

@@ -1,7 +1,6 @@
 Option Compare Text
 
 Imports SU = NortaNix.SU
-Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 
@@ -31,7 +30,7 @@ Imports JalnoRen.Interfaces
     ''' Syncs the account and date sequence from the chosen check, then rebuilds the entity
     ''' filters and recounts, so the count always uses the synced values.
     ''' </summary>
-    Protected Sub ChecksEntityTextBoxValidated(ByVal EntityKeyCombo As SuComboEntry, ByVal txtCheckingAccountKey As SuComboEntry, ByVal txtDateSequence As SuComboEntry, ByVal txtStartingEntityKey As SuComboEntry, ByVal txtEndingEntityKey As SuComboEntry, ByVal txtStartingCheckNumber As SuControlParent, ByVal txtEndingCheckNumber As SuControlParent)
+    Protected Sub ChecksEntityTextBoxValidated(ByVal EntityKeyCombo As SuComboEntry, ByVal txtCheckingAccountKey As SuComboEntry, ByVal txtDateSequence As SuComboEntry, ByVal txtStartingEntityKey As SuComboEntry, ByVal txtEndingEntityKey As SuComboEntry, Optional ByVal txtStartingCheckNumber As SuControlParent = Nothing, Optional ByVal txtEndingCheckNumber As SuControlParent = Nothing)
         Try
             'no action if the form is closing
             If FormIsClosing Then Exit Sub
@@ -69,10 +68,26 @@ Imports JalnoRen.Interfaces
     End Sub
 
     ''' <summary>
+    ''' Limits both entity lists to the checks of the chosen checking account and date sequence.
+    ''' </summary>
+    Protected Sub ChecksEntityFilters(ByVal txtCheckingAccountKey As SuComboEntry, ByVal txtDateSequence As SuComboEntry, ByVal txtStartingEntityKey As SuComboEntry, ByVal txtEndingEntityKey As SuComboEntry)
+        Try
+            Dim Filters As New List(Of NortaNix.ColumnFilter)
+            If txtCheckingAccountKey.TextBoxText <> "" Then Filters.Add(New NortaNix.ColumnFilter(SU.Fields.CheckingAccountKey.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, txtCheckingAccountKey.TextBoxText))
+            If txtDateSequence.TextBoxText <> "" Then Filters.Add(New NortaNix.ColumnFilter(SU.Fields.DateSequence.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, txtDateSequence.TextBoxValue))
+            For Each EntityControl As SuComboEntry In New SuComboEntry() {txtStartingEntityKey, txtEndingEntityKey}
+                EntityControl.FilterGrid(If(Filters.Count = 0, Nothing, Filters.ToArray))
+            Next
+        Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Returns the selected count only when at least one filter is set; it returns 0 when there
     ''' is no filter, on an early exit or on an error.
     ''' </summary>
-    Protected Function ChecksCount(ByVal txtCheckingAccountKey As SuComboEntry, ByVal txtDateSequence As SuComboEntry, ByVal txtStartingEntityKey As SuComboEntry, ByVal txtEndingEntityKey As SuComboEntry, ByVal txtStartingCheckNumber As SuControlParent, ByVal txtEndingCheckNumber As SuControlParent) As Integer
+    Protected Function ChecksCount(ByVal txtCheckingAccountKey As SuComboEntry, ByVal txtDateSequence As SuComboEntry, ByVal txtStartingEntityKey As SuComboEntry, ByVal txtEndingEntityKey As SuComboEntry, Optional ByVal txtStartingCheckNumber As SuControlParent = Nothing, Optional ByVal txtEndingCheckNumber As SuControlParent = Nothing) As Integer
         Try
             'no action if the form is closing
             If FormIsClosing Then Exit Function

@@ -82,7 +82,7 @@ Imports EVDEREL
                 Case "Create", "Copy"
                     ' Increment Step becomes editable only in the Payroll module; elsewhere its
                     ' state is left untouched on Create or Copy.
-                    If Me.[Module] = NortaNix.MagicNumbers.Payroll Then
+                    If Me.[Module] = SU.LookUpValues.Modules.Payroll Then
                         ControlEditable(Me.chkIncrementStep, True, False, False)
                     End If
                     ControlEditable(Me.chkOverwrite, True, False, False)
@@ -105,12 +105,12 @@ Imports EVDEREL
             If Me.dcMainDataControl.ValidateControl() Then
                 Dim intPassed As Integer
                 Dim intFailed As Integer
-                Dim parmPass As Data.IDbDataParameter() = Nothing
+                Dim parmPass As System.Data.IDbDataParameter() = Nothing
                 Dim strRecordsDeveloped As String = "created"
                 Dim strPayGroupList As String = grdPayGroups.SelectedList( _
-                    CType(DatabaseServer.RowIsSelected, NortaNix.SU.Fields).ToString, True, False, SU.Fields.PayGroupKey.ToString, False)
+                    SuGrid.SpecialColumnKeys.Selected.ToString, True, False, SU.Fields.PayGroupKey.ToString, False)
                 Dim strPayCodeList As String = grdPayCodeSelection.SelectedList( _
-                    CType(DatabaseServer.RowIsSelected, NortaNix.SU.Fields).ToString, True, False, SU.Fields.PayCodeKey.ToString, False)
+                    SuGrid.SpecialColumnKeys.Selected.ToString, True, False, SU.Fields.PayCodeKey.ToString, False)
 
                 ' These checks exit before FormBusy(True), so there is no busy state to clear.
                 If strPayGroupList = "" Then

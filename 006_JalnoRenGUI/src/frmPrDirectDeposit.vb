@@ -78,7 +78,7 @@ Option Compare Text
             ' combine. With zero or several sequences, combining is allowed, and the row's own
             ' sequence is shown only when it has one.
             If .txtDateSequence.SearchDataView.Count = 1 Then
-                .txtDateSequence.NewData(.txtDateSequence.SearchDataView(0)(NortaNix.SU.Fields.PrDirectDepositDateSequence.ToString), SasControls.ValidationCodes.RequiredValid)
+                .txtDateSequence.NewData(.txtDateSequence.SearchDataView()(0)(NortaNix.SU.Fields.PrDirectDepositDateSequence.ToString), SasControls.ValidationCodes.RequiredValid)
                 .chkCombineDateSequences.Editable = False
             Else
                 .chkCombineDateSequences.Editable = True

@@ -41,7 +41,7 @@ Public Class frmPrDirectDepositPrenote
             txtDateSequence.DefaultText = "0"
             dcMainDataControl.DataFind()
             grdEntities.Text = "Employees and Payees"
-            grdEntities.DataView = BusLayer.GetDataView(SU.Procedures.Search.ToString)
+            grdEntities.DataView = BusLayer.GetDataView(SU.Procedures.Search.spprDirectDepositEntitiesSearch.ToString)
             grdCheckingAccounts.DataView = DebitRecords()
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name)

@@ -180,12 +180,12 @@ Public Class frmPrEmailDirectDeposit
             ChecksCount(txtCheckingAccountKey, txtDateSequence, txtStartingEntityKey, txtEndingEntityKey)
             ' A single date sequence is filled in automatically.
             If txtDateSequence.SearchDataView.Count = 1 Then
-                txtDateSequence.NewData((txtDateSequence.SearchDataView(0))(SU.Fields.DateSequence.ToString))
+                txtDateSequence.NewData((txtDateSequence.SearchDataView()(0))(SU.Fields.DateSequence.ToString))
             End If
             ' A single checking account is filled in with both its ID text and its key.
             If txtCheckingAccountKey.SearchDataView.Count = 1 Then
-                txtCheckingAccountKey.NewData((txtCheckingAccountKey.SearchDataView(0))(SU.Fields.CheckingAcctID.ToString),
-                    (txtCheckingAccountKey.SearchDataView(0))(SU.Fields.CheckingAccountKey.ToString))
+                txtCheckingAccountKey.NewData((txtCheckingAccountKey.SearchDataView()(0))(SU.Fields.CheckingAcctID.ToString),
+                    (txtCheckingAccountKey.SearchDataView()(0))(SU.Fields.CheckingAccountKey.ToString))
             End If
         Catch ex As Exception
             LogError(ex, GetCurrentMethod.Name)

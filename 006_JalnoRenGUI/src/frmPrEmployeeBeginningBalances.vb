@@ -253,3 +253,11 @@ Imports System.reflection.MethodBase
 #End Region
 
 End Class
+
+''' <summary>
+''' Starting tab for ImportEmployeeIDFields: the employee ID columns are not in the imported file
+''' (the other import forms pass the same -9).
+''' </summary>
+Public Enum ColumnDefaultBehavior
+    NotInFile = -9
+End Enum

@@ -11,6 +11,10 @@ Imports JalnoRen.Business
 
 Partial Public Class frmPrEmployees
     Inherits frmPrMaint
+    ' Pay code type lookup key of wage pay codes (the type whose wage fields are required).
+    Private Enum PayrollLookUpTableKeys
+        Wage = SU.LookUpValues.PayCodeTypes.CON
+    End Enum
 
 #Region "General Ledger"
     ''' <summary>
@@ -30,6 +34,8 @@ Partial Public Class frmPrEmployees
         ' saved before either key field is edited.
         If dcWages.DataIsNew = False Then txtPayCodeKey_TextBoxGotFocus(sender, e)
     End Sub
+    ' Set while txtPayCodeKey_TextBoxGotFocus runs.
+    Private InGotFocusEvent As Boolean
     Private Sub txtPayCodeKey_TextBoxGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPayCodeKey.TextBoxGotFocus
         ' Guards against re-entry, since MaintSave can move focus and raise this event again.
         ' These first two exits happen before the flag is set, so they leave it alone.
@@ -259,7 +265,7 @@ Partial Public Class frmPrEmployees
             LogError(ex, Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
-    Private Sub WageFieldsRequired(ByVal Required As Boolean, ByVal ValidCode As SasControls.ValidationCodes)
+    Private Sub WageFieldsRequired(ByVal Required As Boolean, Optional ByVal ValidCode As SasControls.ValidationCodes = SasControls.ValidationCodes.Sas)
         Try
             WageFieldsRequired(txtTotalContract, Required, ValidCode)
             WageFieldsRequired(txtTotalPayments, Required, ValidCode)
@@ -338,7 +344,7 @@ Partial Public Class frmPrEmployees
             chkPayRateSameAsPrimaryPayCode.Editable = True
         End If
     End Sub
-    Private Sub WagesPayRateSameAsPrimaryPayCode(ByVal ValidCode As SasControls.ValidationCodes)
+    Private Sub WagesPayRateSameAsPrimaryPayCode(Optional ByVal ValidCode As SasControls.ValidationCodes = SasControls.ValidationCodes.Sas)
         Dim datPayCode As DataRow
         ' A rate copied from the primary pay code is locked, so the splits are forced to amount
         ' entry.

@@ -33,7 +33,7 @@ Partial Public Class frmPrEmployees
                 splTaxBottom.Panel2Collapsed = False
                 Dim params() As SqlClient.SqlParameter = New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@TaxKey", TaxKey), _
                     New SqlClient.SqlParameter("@ParentName", Tables.Tax.ToString)}
-                Dim dv As DataView = BusLayer.GetDataView(Procedures.Search.ToString, params)
+                Dim dv As DataView = BusLayer.GetDataView(Procedures.Search.FieldLayout.ToString, params)
                 TaxDisplayOptions(dv, splTaxTop)
             End If
         Catch ex As Exception
@@ -239,7 +239,7 @@ Partial Public Class frmPrEmployees
     Private Sub dcDirectDeposits_ValidateDone(ByVal Sender As System.Object, ByVal e As JalnoRen.SasControls.DataEventArgs) Handles dcDirectDeposits.ValidateDone
         If dcMainDataControl.DataValid Then
             Select Case EVDEREL.EVDERELNumbers.IntegerValue(txtDirDepRateTypeLkupKey.PrimaryKeyValue)
-                Case RateTypes.Amount, RateTypes.PercentOfNet
+                Case SU.LookUpValues.RateTypes.Amount, SU.LookUpValues.RateTypes.PercentOfNet
                     ' A separate view over the table, so the grid's own filter and sort are not
                     ' disturbed.
                     Dim dv As New DataView(grdDirectDepositAmounts.DataView.Table)
@@ -306,7 +306,7 @@ Partial Public Class frmPrEmployees
             Select Case DirectDepositType
                 ' Only amount and percent-of-net deposits use the amounts grid. The deposit
                 ' sequence is required and declining balance is optional.
-                Case RateTypes.Amount, RateTypes.PercentOfNet
+                Case SU.LookUpValues.RateTypes.Amount, SU.LookUpValues.RateTypes.PercentOfNet
                     grdDirectDepositAmounts.Enabled = True
                     ControlEditable(txtDirDepSequence, True, True, False)
                     ControlEditable(chkDirDepDeclining, True, False, False)
@@ -325,7 +325,7 @@ Partial Public Class frmPrEmployees
             Select Case DistributionMethod
                 ' Only a fixed account needs bank, transaction code and account number, and all
                 ' three are required. Any other method locks the account group.
-                Case RateTypes.FixedAccount
+                Case SU.LookUpValues.RateTypes.FixedAccount
                     ControlEditable(txtDirDepBankKey, True, True, False)
                     ControlEditable(txtDirDepTranCode, True, True, False)
                     ControlEditable(txtDirDepAccountNumber, True, True, False)

@@ -16,7 +16,7 @@ Imports NortaNix
 ''' </summary>
 #End Region
 Partial Public Class frmPrEmployees
-    Inherits SasBaseClasses.frmPrMaint
+    Inherits frmPrMaint
 
     Protected WithEvents tsIllinoisEIS As System.Windows.Forms.ToolStrip
     Protected WithEvents tsbIllinoisEISCopyToPayCodes As System.Windows.Forms.ToolStripButton

@@ -38,7 +38,7 @@ Partial Public Class frmPrEmployees
             Dim bolTest As Boolean
             ' For a person not flagged as an employee, e.Cancel is always set, whatever the
             ' answer, so edit setup never goes past this block on this call.
-            If Not EntityRoles(txtEntityRoles, EntityRoles.Employee) Then
+            If Not EntityRoles(txtEntityRoles, SU.EntityRoles.Employee) Then
                 ' This person is not already flagged as an employee. Ask if they want to be.
                 bolTest = False
                 Dim ck As DialogResult = MessageBox.Show("This ID is not currently flagged as an ""Employee"".  Would you like to make it one?", _
@@ -123,8 +123,8 @@ Partial Public Class frmPrEmployees
                 Case tpDependents.Tab.Key
                     ' The dependent status column is hidden for read-only rights. With edit rights
                     ' it is shown but ActivateOnly, so it can be selected and not edited.
-                    grdDependents.ColumnHide(Fields.Dependant_Status_TLkup_Key.ToString, _SSRights = SecurityRights.Read_Only)
-                    If _SSRights = Security.SecurityRights.Edit Then
+                    grdDependents.ColumnHide(Fields.Dependant_Status_TLkup_Key.ToString, _SSRights = SU.LookUpValues.PermissionTypes.[ReadOnly])
+                    If _SSRights = SU.LookUpValues.PermissionTypes.Full Then
                         grdDependents.ColumnCellActivation(Fields.Dependant_Status_TLkup_Key.ToString, Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
                     End If
 

@@ -10,7 +10,6 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports NortaNix
 Imports EVDEREL
 Imports JalnoRen
-Imports EVDEREL
 Imports JalnoRen.Business
 Imports JalnoRen.SasControls
 

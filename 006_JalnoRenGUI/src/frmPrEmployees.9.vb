@@ -195,7 +195,7 @@ Partial Public Class frmPrEmployees
                         SetBusinessLayer(tpEmployment, tpEmployment.Tab.Key)
                         ' The race grid's extra data comes from the lookup list searched by its
                         ' description.
-                        grdRace.ExtraDataSet = BusLayer.GetDataSet(SU.Procedures.Search.ToString(), "@Description", SU.LookUpValues.LookUpListDescriptions.Race.ToString())
+                        grdRace.ExtraDataSet = BusLayer.GetDataSet(SU.Procedures.Search.LookupListDescriptions.ToString(), "@Description", SU.LookUpValues.LookUpListDescriptions.Race.ToString())
                         dcEmployment.InDataEditEvents = False
                     End If
                 Case tpEmploymentHistory.Tab.Key
@@ -225,7 +225,7 @@ Partial Public Class frmPrEmployees
                         ' built from the Human Resources first-month setting and the current
                         ' fiscal year end.
                         year = EVDEREL.EVDERELNumbers.IntegerValue(BusLayer.SystemDataRead(SU.SystemFields.FirstMonthOfFiscalYearKey.ToString(), SU.LookUpValues.Modules.HumanResources))
-                        txtLeaveStartDate.DefaultText = EVDEREL.EVDERELDates.FirstOfFiscalYear(year, mintCurrentFiscalYearEnd).ToString(DateFormat)
+                        txtLeaveStartDate.DefaultText = EVDEREL.EVDERELDates.FirstOfFiscalYear(year, mintCurrentFiscalYearEnd).ToShortDateString
                         dcLeaves.InDataEditEvents = False
                     End If
                 Case tpMilitaryService.Tab.Key
@@ -247,7 +247,7 @@ Partial Public Class frmPrEmployees
                         dcTaxes.InDataEditEvents = True
                         dcTaxes.BusLayer = BusLayer
                         SetBusinessLayer(tpTaxes, tpTaxes.Tab.Key)
-                        grdTaxFrequency.ExtraDataSet = BusLayer.GetDataSet(SU.Procedures.Search.ToString(), "@Description", SU.LookUpValues.LookUpListDescriptions.TaxFrequency.ToString())
+                        grdTaxFrequency.ExtraDataSet = BusLayer.GetDataSet(SU.Procedures.Search.LookupListDescriptions.ToString(), "@Description", SU.LookUpValues.LookUpListDescriptions.TaxFrequency.ToString())
                         dcTaxes.InDataEditEvents = False
                     End If
                 Case tpTraining.Tab.Key

@@ -35,7 +35,7 @@ Partial Public Class frmPrLabelSetup
 
             ' The group is matched by description text, so renaming it changes the key read below.
             Dim rowLookUp As DataRow = Me.BusLayer.GetDataRow( _
-                SU.Procedures.LookUp.ToString, "@Description", "PR Mailing Labels")
+                SU.Procedures.LookUp.GrpLookUpItemGetByDescription.ToString, "@Description", "PR Mailing Labels")
             Me.mintViewGroupKey = EVDERELNumbers.IntegerValue( _
                 rowLookUp, _
                 SU.Fields.LookupGroup_ID.ToString)

@@ -609,7 +609,7 @@ Partial Public Class frmPrMOSIS
                     ' fields puts fields 15 to 17, commas included, into strRow(14). Short lines
                     ' are padded to 15 entries below. The padded entries are Nothing, which
                     ' ImportField treats as empty, so those columns stay null.
-                    Dim strRow() As String = Split(str, ",", 15, CompareMethod.Text)
+                    Dim strRow() As String = Strings.Split(str, ",", 15, CompareMethod.Text)
                     If strRow.GetUpperBound(0) < 14 Then
                         ReDim Preserve strRow(14)
                     End If

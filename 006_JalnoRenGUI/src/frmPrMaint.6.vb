@@ -2,7 +2,6 @@ Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win
 Imports System.Drawing
 Imports System.Text
-Imports EVDEREL = JalnoRen
 
 Partial Public Class frmPrMaint
     Inherits frmMaint

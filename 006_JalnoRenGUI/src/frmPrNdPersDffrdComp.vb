@@ -6,7 +6,6 @@ Imports EVDEREL
 Imports NortaNix
 Imports JalnoRen.Interfaces
 
-<CLSCompliant(False)> _
  Partial Public Class frmPrNdPersDffrdComp
     Inherits frmPr403b
 
@@ -101,7 +100,7 @@ Imports JalnoRen.Interfaces
         End Try
     End Sub
 
-    Protected Overrides Function ContributionReportGenerate(ByVal AdditionalInfo As String) As Boolean
+    Protected Overrides Function ContributionReportGenerate(Optional ByVal AdditionalInfo As String = "") As Boolean
         Try
 
             Dim drPayrollBatches As DataView

@@ -352,7 +352,7 @@ Partial Public Class frmPrPayPeriodEntries
                 PayCodeSearchDataView(txtEmployeeKey, txtPayCodeKey)
 
                 EmployeeTotals()
-                LeaveBalanceMessage("", "", False, False, sbTotals, TotalsPanels.ReportedHours, TotalsPanels.ApprovedHours)
+                LeaveBalanceMessage("", "", False, False, sbTotals, TotalsPanels.LeaveBalance, TotalsPanels.MainLeaveBalance)
                 ' Setting -1 makes SaveAdditional store DBNull for the wage key unless a wage
                 ' is chosen.
                 mintEmployeeWageKey = -1

@@ -30,7 +30,7 @@ Partial Public Class frmPrPayPeriodEntries
                     txtCheckingAccountKey.SearchDataView = dv
                 Case SU.Fields.PayrollPayCodeKey.ToString
                     ' Both grids are refreshed with the same pay code search view.
-                    dv = BusLayer.GetDataView(SU.Procedures.Search.ToString)
+                    dv = BusLayer.GetDataView(SU.Procedures.Search.spprPayCodesSearch.ToString)
                     grdDetail.DropDownDataViewRefresh(SU.Fields.PayrollPayCodeKey.ToString, 0, dv)
                     grdGridEntry.DropDownDataViewRefresh(SU.Fields.PayrollPayCodeKey.ToString, 0, dv)
             End Select
@@ -422,7 +422,7 @@ Partial Public Class frmPrPayPeriodEntries
         End Try
     End Function
 
-    Protected Overridable Sub LeaveBalances()
+    Protected Overridable Overloads Sub LeaveBalances()
         ' The last date worked is the fallback. In main entry, the start date is used first, then
         ' the end date. In the grid, the active row's RecordDate is used, falling back to the same
         ' default.

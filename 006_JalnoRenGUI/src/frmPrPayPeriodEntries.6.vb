@@ -69,7 +69,7 @@ Partial Public Class frmPrPayPeriodEntries
                 ' Deleting row 0 removes it from the view, so the loop ends once the view is
                 ' empty.
                 Do While grdXref.DataView.Count > 0
-                    grdXref.DataView(0).Delete()
+                    grdXref.DataView.Delete(0)
                 Loop
                 ' A new entry has nothing saved yet, so AcceptChanges drops the deleted rows
                 ' instead of leaving them as pending deletes.
@@ -92,7 +92,7 @@ Partial Public Class frmPrPayPeriodEntries
                 SetExpenseAccounts(dsRatesXRef.Tables(SU.Tables.EmployeeWageExpenseAccounts.ToString), SU.Fields.EmployeeWageExpenseAccountKey)
                 SetIXRATRO(dsRatesXRef.Tables(SU.Tables.IXRATRO.ToString), SU.Fields.EmployeeWageIXRATROKey)
                 Do While grdXref.DataView.Count > 0
-                    grdXref.DataView(0).Delete()
+                    grdXref.DataView.Delete(0)
                 Loop
                 If dcMainDataControl.DataIsNew Then grdXref.DataView.Table.AcceptChanges()
                 Dim drFilter As System.Data.DataRowView
@@ -217,7 +217,7 @@ Partial Public Class frmPrPayPeriodEntries
 
         Try
             Do While grdExpenseAccounts.DataView.Count > 0
-                grdExpenseAccounts.DataView(0).Delete()
+                grdExpenseAccounts.DataView.Delete(0)
             Loop
             If dcMainDataControl.DataIsNew Then grdExpenseAccounts.DataView.Table.AcceptChanges()
             If EVDEREL.EVDERELStrings.StringValue(txtPayCodeKey.SearchDataRow, SU.Fields.PayCodeSpecialOption.ToString) = "Payment in Kind" Then
@@ -256,7 +256,7 @@ Partial Public Class frmPrPayPeriodEntries
         Try
             If _IXRATRO Then
                 Do While grdIllinoisEIS.DataView.Count > 0
-                    grdIllinoisEIS.DataView(0).Delete()
+                    grdIllinoisEIS.DataView.Delete(0)
                 Loop
                 If dcMainDataControl.DataIsNew Then grdIllinoisEIS.DataView.Table.AcceptChanges()
                 If EVDEREL.EVDERELStrings.StringValue(txtPayCodeKey.SearchDataRow, SU.Fields.PayCodeSpecialOption.ToString) = "Contract" Then

@@ -3,7 +3,6 @@ Option Compare Text
 Imports SU = NortaNix.SU
 Imports NortaNix
 Imports System.IO
-Imports EVDEREL = EVDEREL
 Imports System.Text
 
 <System.CLSCompliant(False)> _

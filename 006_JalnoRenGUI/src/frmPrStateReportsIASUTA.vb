@@ -86,7 +86,7 @@ Partial Public Class frmPrStateReportsIASUTA
             Dim dvwSutaData As New DataView(grdReportData.DataView.Table)
             dvwSutaData.Sort = Fields.LastName_Employee_HR_Table.ToString & "," & _
             Fields.FirstName_Employee_HR_Table.ToString
-            Dim strAcctNum As String = mBusLayer.SystemDataRead(SystemFields.EmployerAccountNumber.ToString, Modules.Taxes)
+            Dim strAcctNum As String = mBusLayer.SystemDataRead(SystemFields.EmployerAccountNumber.ToString, SU.LookUpValues.Modules.Taxes)
             Dim intReportCount As Integer = 0
             Dim intReportNumber As Integer = 1
             For Each drvRow As DataRowView In dvwSutaData
@@ -198,7 +198,7 @@ Partial Public Class frmPrStateReportsIASUTA
 	Private Function CreateReportGrid() As Boolean
 		Try
 			FormBusy(True, "Creating report file...")
-			Dim dts As DataSet = BusLayer.GetDataSet(Procedures.Select.ToString)
+			Dim dts As DataSet = BusLayer.GetDataSet(Procedures.Select.PrStateReportsIASUTA.ToString)
 			' The columns are added only once, because Dictionary.Add throws on a key that already
 			' exists when the grid is rebuilt.
 			If colReportColumns.Count = 0 Then

@@ -134,7 +134,7 @@ Public Class frmPrStateReportsILITRS
 
 
         Try
-            Dim dsExport As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.ToString)
+            Dim dsExport As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.PrStateReportsILITRS.ToString)
             If dsExport.Tables(0).Rows.Count = 0 Then
                 MessageBox.Show("There is no data to export", SystemSettings.ApplicationTitle)
                 ' Exit Try still runs Finally, which clears the busy state; no writer is open yet,
@@ -159,7 +159,7 @@ Public Class frmPrStateReportsILITRS
 
                 Dim st As New Text.StringBuilder("A")
                 ' Only digits are kept, so "12-3456789" is written as "123456789".
-                st.Append(EVDERELStrings.PadRight(Text.RegularExpressions.Regex.Replace(EVDERELStrings.StringValue(empRow.Row, "FederalID"), "[^0-9]", ""), 9))
+                st.Append(EVDERELStrings.PadRight(System.Text.RegularExpressions.Regex.Replace(EVDERELStrings.StringValue(empRow.Row, "FederalID"), "[^0-9]", ""), 9))
                 Dim TeacherName As String = EVDERELStrings.StringValue(empRow.Row, SU.Fields.LastName_PrTE.ToString) & " " & _
                     EVDERELStrings.StringValue(empRow.Row, SU.Fields.FirstName_PrTE.ToString) & " " _
                     & EVDERELStrings.StringValue(empRow.Row, "MiddleInitial")

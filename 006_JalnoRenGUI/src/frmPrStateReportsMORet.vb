@@ -79,7 +79,7 @@ Imports System.Reflection
             Dim dvData As New DataView(ds.Tables(0))
             ' Returning here leaves no file behind, because nothing has been created yet.
             If dvData.Count = 0 Then
-                MessageBox.Show("There is no data to export", ApplicationTitle)
+                MessageBox.Show("There is no data to export", SystemSettings.ApplicationTitle)
                 Return
             End If
             FormBusy(True, "Creating report file...")
@@ -158,11 +158,11 @@ Imports System.Reflection
             Next
             FormBusy(False, ReportFile & " created.")
         Catch ex As Security.SecurityException
-            MessageBox.Show("You don't have rights to create this file.", ApplicationTitle)
+            MessageBox.Show("You don't have rights to create this file.", SystemSettings.ApplicationTitle)
         Catch ex As UnauthorizedAccessException
-            MessageBox.Show("You don't have rights to create this file.", ApplicationTitle)
+            MessageBox.Show("You don't have rights to create this file.", SystemSettings.ApplicationTitle)
         Catch ex As IOException
-            MessageBox.Show(ex.Message, ApplicationTitle)
+            MessageBox.Show(ex.Message, SystemSettings.ApplicationTitle)
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally

@@ -179,7 +179,7 @@ Imports EVDERELDates = EVDEREL.EVDERELDates
             Dim intRecordNumber As Integer
             Dim def As DataColumn
 
-            dsReportData = BusLayer.GetDataSet(SU.Procedures.Select.ToString)
+            dsReportData = BusLayer.GetDataSet(SU.Procedures.Select.PrStateReportsMOSUTA.ToString)
 
             FormBusy(True, "Generating report...")
 

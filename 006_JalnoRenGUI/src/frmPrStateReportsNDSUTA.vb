@@ -153,7 +153,7 @@ Public Class frmPrStateReportsNDSUTA
         Dim drNew As DataRow
         drNew = dtblReport.NewRow
         ' Only digits are kept, so "123-45-6789" becomes "123456789".
-        drNew(SU.Fields.PaEmSsnumber.ToString) = Text.RegularExpressions.Regex.Replace(EVDEREL.EVDERELStrings.StringValue(drvRow.Row, SU.Fields.PaEmSsnumber.ToString), "[^0-9]", "")
+        drNew(SU.Fields.PaEmSsnumber.ToString) = System.Text.RegularExpressions.Regex.Replace(EVDEREL.EVDERELStrings.StringValue(drvRow.Row, SU.Fields.PaEmSsnumber.ToString), "[^0-9]", "")
         drNew(SU.Fields.PaEmFirstName.ToString) = EVDEREL.EVDERELStrings.StringValue(drvRow.Row, SU.Fields.PaEmFirstName.ToString)
         drNew(SU.Fields.PaEmFullName.ToString) = EVDEREL.EVDERELStrings.StringValue(drvRow.Row, SU.Fields.PaEmFullName.ToString)
         ' Cut to one character to fit the one-character export field.

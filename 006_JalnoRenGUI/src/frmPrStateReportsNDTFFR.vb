@@ -213,8 +213,8 @@ Imports System.IO
                     ' When unchecked, the grid shows only the ending month: on or after its first
                     ' day and before the first day of the next month. For 06/2024 that is
                     ' 06/01/2024 up to, not including, 07/01/2024.
-                    grdHoursWorked.ColumnFilterAdd(SU.Fields.work_date.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.GreaterThanOrEqualTo, Format(txtEndingMonth.TextBoxText, "MM/dd/yyyy"), True)
-                    grdHoursWorked.ColumnFilterAdd(SU.Fields.work_date.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.LessThan, Format(DateValue(txtEndingMonth.TextBoxText).AddMonths(1), "MM/dd/yyyy"), False)
+                    grdHoursWorked.ColumnFilterAdd(SU.Fields.work_date.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.GreaterThanOrEqualTo, EVDERELDates.Format(txtEndingMonth.TextBoxText, "MM/dd/yyyy"), True)
+                    grdHoursWorked.ColumnFilterAdd(SU.Fields.work_date.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.LessThan, EVDERELDates.Format(DateValue(txtEndingMonth.TextBoxText).AddMonths(1), "MM/dd/yyyy"), False)
                 End If
             Catch ex As Exception
             End Try

@@ -154,11 +154,11 @@ Public Class frmPrStateReportsNESUTA
     Private Sub SetReportColumns()
         Try
             colReportColumns.Add(SU.Fields.SocialSecurityNumber.ToString, _
-                                 New ReportColumns(ColumnLabel:="Social Security Number", ColumnRequired:=True, FieldLength:=9))
+                                 New ReportColumns("Social Security Number", GetType(String), True, True, Nothing, 9))
 
-            colReportColumns.Add(SU.Fields.LastName.ToString, New ReportColumns(ColumnRequired:=True))
-            colReportColumns.Add(SU.Fields.FirstName.ToString, New ReportColumns(ColumnRequired:=True))
-            colReportColumns.Add(SU.Fields.MiddleName.ToString, New ReportColumns(ColumnRequired:=True))
+            colReportColumns.Add(SU.Fields.LastName.ToString, New ReportColumns(GetType(String)))
+            colReportColumns.Add(SU.Fields.FirstName.ToString, New ReportColumns(GetType(String)))
+            colReportColumns.Add(SU.Fields.MiddleName.ToString, New ReportColumns(GetType(String)))
 
             colReportColumns.Add("QuarterWages", New ReportColumns(GetType(Decimal)))
 
@@ -181,7 +181,7 @@ Public Class frmPrStateReportsNESUTA
         Try
             FormBusy(True, "Creating report file...")
 
-            Dim ds As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.ToString)
+            Dim ds As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.PrStateReportsNESUTA.ToString)
 
             ' Built once only, since adding the same keys again would throw.
             If colReportColumns.Count = 0 Then SetReportColumns()

@@ -170,7 +170,7 @@ Public Class frmPrStateReportsWYSUTA
         Try
             Dim Report As DataView
             Me.FormBusy(True, "Creating report file...")
-            Report = Me.BusLayer.GetDataView(SU.Procedures.Select.ToString)
+            Report = Me.BusLayer.GetDataView(SU.Procedures.Select.PrStateReportsWYSUTA.ToString)
             Report.Sort = SU.Fields.LastName.ToString + "," + SU.Fields.FirstName.ToString
             Me.grdReportData.DataView(True) = Report
             Return True

@@ -288,6 +288,8 @@ Partial Public Class frmPrTaxes
 		End Try
 	End Sub
 
+	' Set while TaxTableKeysGotFocus runs.
+	Private mbolInSubroutine As Boolean
 	Private Sub TaxTableKeysGotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtTaxTableLkUpKey.TextBoxGotFocus, txtTaxYear.TextBoxGotFocus
 		Try
 			' Guard against re-entry, since the save prompt below can move focus and raise this

@@ -10,6 +10,16 @@ Imports EVDEREL
 
 Partial Public Class frmPrTaxes
     Inherits frmPrMaint
+    ' Positions of the identity controls of the tax table and the tax payables data controls.
+    Private Enum TBLSTTX_InternalFields
+        TaxTableLkUpKey
+        TaxYear
+    End Enum
+    Private Enum TXP_InternalFields
+        TaxKey
+        CheckingAccountKey
+        FundKey
+    End Enum
 
     Private Sub SetFieldEditable(ByVal dv As DataView, ByVal ParentControl As System.Windows.Forms.Control)
         Try
@@ -116,7 +126,7 @@ Partial Public Class frmPrTaxes
                     ' new payable and filters the grid to the TaxID showing at that moment.
                     dcPayables.SearchDataViewRefresh()
                     dcPayables.DataNew()
-                    grdPayables.ColumnFilterAdd(TXP_Fields.TaxID.ToString, _
+                    grdPayables.ColumnFilterAdd(SU.Fields.TaxID.ToString, _
                                                 0, _
                                                 Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, _
                                                 txtTaxID.TextBoxText, True)

@@ -1340,8 +1340,8 @@ Public Class frmPrTimeCards
                 dvTotalFigures.RowFilter = strDayFilter
 
                 ' Calculate leave balance
-                decRegularHours = DataTableTotal(dvTotalFigures.Table, strDayFilter, NortaNix.SU.Fields.Hours.ToString())
-                decTotalOvertimeHours = DataTableTotal(dvTotalFigures.Table, strDayFilter, NortaNix.SU.Fields.OvertimeHours.ToString())
+                decRegularHours = EVDERELData.DataTableTotal(dvTotalFigures.Table, strDayFilter, NortaNix.SU.Fields.Hours.ToString())
+                decTotalOvertimeHours = EVDERELData.DataTableTotal(dvTotalFigures.Table, strDayFilter, NortaNix.SU.Fields.OvertimeHours.ToString())
 
                 ' Calculate new week total hours
                 decTotalHours = decRegularHours - decMaximumOvertimeHours
@@ -1427,8 +1427,8 @@ Public Class frmPrTimeCards
                     strFilter = NortaNix.SU.Fields.EmployeeKey.ToString() & _
                             " = " & grdGridEntry.ActiveRow.Cells(NortaNix.SU.Fields.EmployeeKey.ToString()).Value.ToString()
 
-                    decTotalHours = DataTableTotal(Me.grdGridEntry.DataView.Table, strFilter, NortaNix.SU.Fields.Hours.ToString())
-                    decOvertimeHours = DataTableTotal(Me.grdGridEntry.DataView.Table, strFilter, NortaNix.SU.Fields.OvertimeHours.ToString())
+                    decTotalHours = EVDERELData.DataTableTotal(Me.grdGridEntry.DataView.Table, strFilter, NortaNix.SU.Fields.Hours.ToString())
+                    decOvertimeHours = EVDERELData.DataTableTotal(Me.grdGridEntry.DataView.Table, strFilter, NortaNix.SU.Fields.OvertimeHours.ToString())
 
                     EmployeeTotals(decTotalHours, decOvertimeHours)
 
@@ -1444,12 +1444,12 @@ Public Class frmPrTimeCards
                             " = " & dcMainDataControl.PrimaryKey.ToString()
 
                         decFilteredTotalHours = _
-                            DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
+                            EVDERELData.DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
                                 NortaNix.SU.Fields.Hours.ToString()) + _
                             CDec(txtHours.TextBoxValue)
 
                         decFilteredOvertimeHours = _
-                            DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
+                            EVDERELData.DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
                                 NortaNix.SU.Fields.OvertimeHours.ToString()) + _
                             CDec(txtOvertimeHours.TextBoxValue)
 
@@ -1477,11 +1477,11 @@ Public Class frmPrTimeCards
             " = " & EmployeeKey.ToString()
 
         ' Filtered Totals
-        decTotalHours = DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
+        decTotalHours = EVDERELData.DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
                 NortaNix.SU.Fields.Hours.ToString()) + _
                 CDec(txtHours.TextBoxValue)
 
-        decTotalOvertimeHours = DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
+        decTotalOvertimeHours = EVDERELData.DataTableTotal(Me.dcMainDataControl.SearchDataView.Table, strFilter, _
                 NortaNix.SU.Fields.OvertimeHours.ToString()) + _
                 CDec(txtOvertimeHours.TextBoxValue)
 
@@ -1504,7 +1504,7 @@ Public Class frmPrTimeCards
 
 #Region " Leave Balances "
 
-    Protected Sub LeaveBalances()
+    Protected Overloads Sub LeaveBalances()
 
         MyBase.LeaveBalances(DataGroups.MainEntry.ToString(), _
             Me.txtWeekEnding.DateValue(), Me.txtEmployeeKey, Me.txtPayCodeKey, _
@@ -1892,7 +1892,7 @@ Public Class frmPrTimeCards
     Private Sub WeekDaysDataView()
         ' Set week days dataview in the day of week
         Try
-            If IsNothing(txtWeekEnding.SearchDataView) OrElse IsNothing(txtWeekEnding.SearchDataView.Table) OrElse EVDEREL.EVDERELDates.DateValue(txtWeekEnding.SearchDataView(0)(NortaNix.SU.Fields.WeekEndingDefault.ToString())) <> txtWeekEnding.DateValue() Then
+            If IsNothing(txtWeekEnding.SearchDataView) OrElse IsNothing(txtWeekEnding.SearchDataView.Table) OrElse EVDEREL.EVDERELDates.DateValue(txtWeekEnding.SearchDataView()(0)(NortaNix.SU.Fields.WeekEndingDefault.ToString())) <> txtWeekEnding.DateValue() Then
                 ' Read before the list is replaced, because the new list does not yet hold the
                 ' value.
                 Dim intDayOfWeek As Integer = CInt(txtDayOfWeek.TextBoxValue)

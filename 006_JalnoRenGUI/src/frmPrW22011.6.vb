@@ -54,18 +54,18 @@ Partial Public Class frmPrW22011
 			Select Case txtFileReportType.PrimaryKeyValue.ToString
 				Case "S"
 					oParams(0).Value = txtFileStateProvinceKey.PrimaryKeyValue
-					oStateRow = GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileStateProvinceKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
+					oStateRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileStateProvinceKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
 					oStateAbbrString = StringValue(oStateRow, SU.Fields.Abbreviation.ToString)
 					oLocalW2String = StringValue(oStateRow, SU.Fields.StateAbbreviation.ToString)
 					' Hyphens are removed so the EIN fits its digit-only column.
 					oAgencyEIN = StringValue(txtFileStateProvinceKey.SearchDataRow, SU.Fields.AgencyFEIN.ToString).Replace("-", "")
 				Case "L"
 					oParams(0).Value = txtFileCityKey.PrimaryKeyValue
-					oCityRow = GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileCityKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
+					oCityRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileCityKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
 					oCityAbbrString = StringValue(oCityRow, SU.Fields.StateAbbreviation.ToString)
 					oAgencyEIN = StringValue(txtFileStateProvinceKey.SearchDataRow, SU.Fields.AgencyFEIN.ToString).Replace("-", "")
 			End Select
-			Dim oPayrollW22011DataSet As DataSet = GetDataSet(SU.Procedures.Select.PayrollW22011Detail.ToString, oParams)
+			Dim oPayrollW22011DataSet As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.PayrollW22011Detail.ToString, oParams)
 			oValueDataView = New DataView(oPayrollW22011DataSet.Tables(SU.Tables.PayrollW22011.ToString))
 			oPayrollW2DataView = New DataView(oPayrollW22011DataSet.Tables(SU.Tables.PayrollDetailState.ToString))
 			oPayrollDetailTaxDataView = New DataView(oPayrollW22011DataSet.Tables(SU.Tables.PayrollDetailState.ToString & "TAX"))
@@ -378,50 +378,50 @@ Partial Public Class frmPrW22011
 			StringBuilderAppend(oRecordRT, ZeroFill(oValueDataView.Count, 7), 3, 7)
 			' Totals are taken from the underlying tables, not the views. So the per-employee
 			' RowFilter still left on oPayrollW2DataView does not limit them.
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.Wages.ToString), 15), 10, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.WithholdingFederal.ToString), 15), 25, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityWages.ToString), 15), 40, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityTax.ToString), 15), 55, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.MedicareWages.ToString), 15), 70, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.MedicareTax.ToString), 15), 85, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityTips.ToString), 15), 100, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.TipsReported.ToString), 15), 115, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.DependentCare.ToString), 15), 130, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.Wages.ToString), 15), 10, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.WithholdingFederal.ToString), 15), 25, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityWages.ToString), 15), 40, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityTax.ToString), 15), 55, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.MedicareWages.ToString), 15), 70, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.MedicareTax.ToString), 15), 85, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.SocialSecurityTips.ToString), 15), 100, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.TipsReported.ToString), 15), 115, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.DependentCare.ToString), 15), 130, 15)
 			' Each Box 12 or Box 14 code totalled here must match the code passed to
 			' Box12Amount for the same field in the RW record, or the totals won't agree with
 			' the detail.
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='D'", SU.Fields.EarningAmount.ToString), 15), 145, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='E'", SU.Fields.EarningAmount.ToString), 15), 160, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='F'", SU.Fields.EarningAmount.ToString), 15), 175, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='G'", SU.Fields.EarningAmount.ToString), 15), 190, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='H'", SU.Fields.EarningAmount.ToString), 15), 205, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.NonQualifiedPlans.ToString), 15), 235, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='W'", SU.Fields.EarningAmount.ToString), 15), 250, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.UnemploymentCompensation.ToString), 15), 265, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Q'", SU.Fields.EarningAmount.ToString), 15), 280, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='DD'", SU.Fields.EarningAmount.ToString), 15), 295, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='C'", SU.Fields.EarningAmount.ToString), 15), 310, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='D'", SU.Fields.EarningAmount.ToString), 15), 145, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='E'", SU.Fields.EarningAmount.ToString), 15), 160, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='F'", SU.Fields.EarningAmount.ToString), 15), 175, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='G'", SU.Fields.EarningAmount.ToString), 15), 190, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='H'", SU.Fields.EarningAmount.ToString), 15), 205, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.NonQualifiedPlans.ToString), 15), 235, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='W'", SU.Fields.EarningAmount.ToString), 15), 250, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.UnemploymentCompensation.ToString), 15), 265, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Q'", SU.Fields.EarningAmount.ToString), 15), 280, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='DD'", SU.Fields.EarningAmount.ToString), 15), 295, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='C'", SU.Fields.EarningAmount.ToString), 15), 310, 15)
 			StringBuilderAppend(oRecordRT, ZeroFill(txtFile3rdPart.TextBoxValue, 15), 325, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='V'", SU.Fields.EarningAmount.ToString), 15), 340, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Y'", SU.Fields.EarningAmount.ToString), 15), 355, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='AA'", SU.Fields.EarningAmount.ToString), 15), 370, 15)
-			StringBuilderAppend(oRecordRT, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='BB'", SU.Fields.EarningAmount.ToString), 15), 385, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='V'", SU.Fields.EarningAmount.ToString), 15), 340, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Y'", SU.Fields.EarningAmount.ToString), 15), 355, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='AA'", SU.Fields.EarningAmount.ToString), 15), 370, 15)
+			StringBuilderAppend(oRecordRT, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='BB'", SU.Fields.EarningAmount.ToString), 15), 385, 15)
 			oStreamWriter.WriteLine(oRecordRT.ToString.PadRight(512))
 
 			' Put RU record
 			If oRecordsW > 0 Then
 				Dim oRecordRU As StringBuilder = New StringBuilder("RU")
 				StringBuilderAppend(oRecordRU, ZeroFill(oRecordsW, 7), 3, 7)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oValueDataView.Table, "", SU.Fields.AllocatedTips.ToString), 15), 10, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & " in ('A','B')", SU.Fields.EarningAmount.ToString), 15), 25, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='R'", SU.Fields.EarningAmount.ToString), 15), 40, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='S'", SU.Fields.EarningAmount.ToString), 15), 55, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='T'", SU.Fields.EarningAmount.ToString), 15), 70, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='M'", SU.Fields.EarningAmount.ToString), 15), 85, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='N'", SU.Fields.EarningAmount.ToString), 15), 100, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Z'", SU.Fields.EarningAmount.ToString), 15), 115, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='CC'", SU.Fields.EarningAmount.ToString), 15), 130, 15)
-				StringBuilderAppend(oRecordRU, ZeroFill(DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='EE'", SU.Fields.EarningAmount.ToString), 15), 145, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oValueDataView.Table, "", SU.Fields.AllocatedTips.ToString), 15), 10, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & " in ('A','B')", SU.Fields.EarningAmount.ToString), 15), 25, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='R'", SU.Fields.EarningAmount.ToString), 15), 40, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='S'", SU.Fields.EarningAmount.ToString), 15), 55, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='T'", SU.Fields.EarningAmount.ToString), 15), 70, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='M'", SU.Fields.EarningAmount.ToString), 15), 85, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='N'", SU.Fields.EarningAmount.ToString), 15), 100, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='Z'", SU.Fields.EarningAmount.ToString), 15), 115, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='CC'", SU.Fields.EarningAmount.ToString), 15), 130, 15)
+				StringBuilderAppend(oRecordRU, ZeroFill(EVDERELData.DataTableTotal(oPayrollW2DataView.Table, SU.Fields.AccumulationCodeKey.ToString & "='EE'", SU.Fields.EarningAmount.ToString), 15), 145, 15)
 				StringBuilderAppend(oRecordRU, "".PadRight(135, "0"c), 355, 135)
 				oStreamWriter.WriteLine(oRecordRU.ToString.PadRight(512))
 			End If
@@ -432,8 +432,8 @@ Partial Public Class frmPrW22011
 				Case "IL", "NE"
 					' Put RV Total Record for all locality W-2
 					Dim oRecordRV As StringBuilder = New StringBuilder("RV" & ZeroFill(oRecordsRV, 7))
-					StringBuilderAppend(oRecordRV, ZeroFill(DataTableTotal(oPayrollDetailTaxDataView.Table, "", SU.Fields.TaxDeducted.ToString), 15), 10, 15)
-					StringBuilderAppend(oRecordRV, ZeroFill(DataTableTotal(oPayrollDetailTaxDataView.Table, "", SU.Fields.EarningAmount.ToString), 15), 25, 15)
+					StringBuilderAppend(oRecordRV, ZeroFill(EVDERELData.DataTableTotal(oPayrollDetailTaxDataView.Table, "", SU.Fields.TaxDeducted.ToString), 15), 10, 15)
+					StringBuilderAppend(oRecordRV, ZeroFill(EVDERELData.DataTableTotal(oPayrollDetailTaxDataView.Table, "", SU.Fields.EarningAmount.ToString), 15), 25, 15)
 					oStreamWriter.WriteLine(oRecordRV.ToString.PadRight(512))
 			End Select
 

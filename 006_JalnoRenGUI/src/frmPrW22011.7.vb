@@ -5,7 +5,6 @@ Imports JalnoRen.Business
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.Interfaces
 Imports System.Data.SqlClient
-Imports EVDEREL = EVDEREL
 Imports JalnoRen.SasControls
 Imports System.Data
 

@@ -43,7 +43,7 @@ Public Class frmRwCategories
             If Not SystemSettings.GodMode Then
                 ' Read-only when the row is a user category owned by someone other than the
                 ' current user.
-                ReadOnlyRights = CBool(e.SelectedDataRow.Item(Fields.GroupUserCategory.ToString)) AndAlso SasUserInterface.EVDEREL.EVDERELNumbers.IntegerValue(e.SelectedDataRow, Fields.GroupUserKey.ToString) <> SystemSettings.CurrentUserKey
+                ReadOnlyRights = CBool(e.SelectedDataRow.Item(Fields.GroupUserCategory.ToString)) AndAlso EVDEREL.EVDERELNumbers.IntegerValue(e.SelectedDataRow, Fields.GroupUserKey.ToString) <> SystemSettings.CurrentUserKey
                 ' System categories keep description and module locked even for their owner, while
                 ' the report grid stays modifiable.
                 If CBool(e.SelectedDataRow.Item(Fields.GroupSystemFormula.ToString)) Or ReadOnlyRights Then

@@ -269,7 +269,7 @@ Partial Public Class frmRwDesigner
 
                 ' The detail must belong to the numeric category, because it holds the crosstab
                 ' cell values.
-                If _DataTypes(eDataType).DataTypeCategory <> RWDataTypeCategories.rwCategoryNumeric Then
+                If _DataTypes(eDataType).DataTypeCategory <> SU.RWDataTypeCategories.rwCategoryNumeric Then
                     strError = "Cannot use non-numeric fields for the Detail."
                     Return False
                 End If
@@ -289,7 +289,7 @@ Partial Public Class frmRwDesigner
 
                 ' Y may be non-numeric or Integer. Any other numeric type, such as a decimal, is
                 ' rejected.
-                If _DataTypes(eDataType).DataTypeCategory = RWDataTypeCategories.rwCategoryNumeric And Not (eDataType = RWDataTypes.[Integer]) Then
+                If _DataTypes(eDataType).DataTypeCategory = SU.RWDataTypeCategories.rwCategoryNumeric And Not (eDataType = RWDataTypes.[Integer]) Then
                     strError = "Cannot use numeric, non-integer fields for the Y value."
                     Return False
                 End If
@@ -448,7 +448,7 @@ Partial Public Class frmRwDesigner
             ' F5 with any modifier is ignored. An accepted F5 lifts read-only mode for this
             ' session by showing Save and hiding the read-only status panel.
             If e.Alt Or e.Control Or e.Shift Then Exit Sub
-            If e.KeyCode = Keys.F5 AndAlso F5KeyValidate() Then
+            If e.KeyCode = System.Windows.Forms.Keys.F5 AndAlso F5KeyValidate() Then
                 _F5Key = True
                 If ReadOnlyRights Then
                     ReadOnlyRights = False

@@ -133,7 +133,7 @@ Partial Public Class frmRwDesigner
                     bAutoInsertHeading = _DefaultSettings.AutoInsertHeading
                     bAutoInsertSubtotals = _DefaultSettings.AutoInsertSubtotals
                 End If
-                ProcessNewTextBox(tx, ardMain.Report, _Report.ReportName, _ViewGroupDetails, _Formulas, _Variables, _SystemFields, _SectionFonts, _btViewFieldNames.Checked, bAutoInsertHeading, bAutoInsertSubtotals, True)
+                ProcessNewTextBox(tx, ardMain.Report, _Report.ReportName, _ViewGroupDetails, _Formulas, _Variables, _SystemFields, _SectionFonts, _btViewFieldNames.Checked, bAutoInsertHeading, bAutoInsertSubtotals, True, False)
                 Dim s As Section
                 s = tx.Parent
                 ' Grow the section to fit. Example: Top 0.5 + Height 0.25 = 0.75 exceeds a

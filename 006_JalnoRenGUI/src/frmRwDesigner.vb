@@ -66,6 +66,7 @@ Partial Public Class frmRwDesigner
     Private _PurchaseOrderFormat As Boolean = False
 
     Private _SkipStatusMessage As Boolean = False
+    Private ca As Boolean = False
     ''' <summary>
     ''' Public and Nothing until a caller assigns a DataSet, so code that reads it must allow
     ''' for Nothing.

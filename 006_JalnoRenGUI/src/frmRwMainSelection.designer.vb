@@ -46,7 +46,7 @@ Partial Class frmRwMainSelection
         Me.Name = "frmRwMainSelection"
         Me.ProcedureSearch = NortaNix.SU.Procedures.Search.SEARCH_SelectionSearch
         Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].SELECT_ReportSelection
-        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.Advanced
+        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.Selection
         Me.Text = "Filter Records"
         Me.splMainSplitter.ResumeLayout(False)
         Me.ResumeLayout(False)

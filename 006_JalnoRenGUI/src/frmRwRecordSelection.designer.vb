@@ -43,7 +43,7 @@ Partial Class frmRwRecordSelection
         Me.BusLayer = busrw
         Me.ClientSize = New System.Drawing.Size(672, 501)
         Me.Name = "frmRwRecordSelection"
-        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.cdsWhere
+        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.Selection
         Me.Text = "Report Selection"
         Me.splMainSplitter.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -1390,7 +1390,7 @@ Public Class frmRwRunReport
                     If Not _Restarting Then
                         _Report.ActiveReport = _ReportClone.ActiveReportClone
                     End If
-                Case ReportPrepareResponse.NoData
+                Case ReportPrepareResponse.SuccessButNoData
                     FormBusy(False, "No data to report.", True)
                     _Report.ActiveReport = _ReportClone.ActiveReportClone
                 Case ReportPrepareResponse.Failed

@@ -158,7 +158,7 @@ Imports System.Data.SqlClient
             ' current choice.
             _UpdateOption = CType(EVDEREL.EVDERELNumbers.IntegerValue(txtUpdateOption.PrimaryKeyValue), UpdateOptions)
 
-            Dim dv As DataView = BusLayer.GetDataView(NortaNix.SU.Procedures.Search.ToString(), "@UserOption", _UpdateOption.ToString)
+            Dim dv As DataView = BusLayer.GetDataView(NameOf(NortaNix.SU.Procedures.Search), "@UserOption", _UpdateOption.ToString)
             dv.Sort = NortaNix.SU.Fields.EmployeeKey.ToString()
 
             grdEmployeeSelection.DataView = dv
@@ -170,7 +170,7 @@ Imports System.Data.SqlClient
                 splTop.Panel2Collapsed = True
             Else
                 grdUsersForms.Initialized = False
-                dcMainDataControl.DataEdit(BusLayer.GetDataSet(NortaNix.SU.Procedures.Select.ToString()))
+                dcMainDataControl.DataEdit(BusLayer.GetDataSet(NameOf(NortaNix.SU.Procedures.Select)))
 
                 splMain.Panel2Collapsed = False
                 splTop.Panel2Collapsed = False
@@ -316,7 +316,7 @@ Imports System.Data.SqlClient
 
                 Case UpdateOptions.InactivateUsers
 
-                    ur = BusLayer.ExecuteStoredProcedure(NortaNix.SU.Procedures.Process.ToString, New SqlClient.SqlParameter("@EmployeeKeys", strEmployeeKeys), _
+                    ur = BusLayer.ExecuteStoredProcedure(NameOf(NortaNix.SU.Procedures.Process), New SqlClient.SqlParameter("@EmployeeKeys", strEmployeeKeys), _
                                                          New SqlClient.SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey))
             End Select
 

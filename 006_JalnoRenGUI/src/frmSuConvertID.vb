@@ -66,7 +66,7 @@ Public Class frmSuConvertID
             sqlArguments(9) = New SqlClient.SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)
 
             'Execute the store procedure asynchronously.
-            result = mBusLayer.AsyncExecuteStoredProcedure(NortaNix.SU.Procedures.Process.ToString, sqlArguments)
+            result = mBusLayer.AsyncExecuteStoredProcedure(NameOf(NortaNix.SU.Procedures.Process), sqlArguments)
 
             If result.ErrorNumber = 0 Then
 
@@ -84,7 +84,7 @@ Public Class frmSuConvertID
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally
             ' Closes the splash if an exception left the form busy.
-            If FormIsBusy Then BusySplash.Close()
+            If FormIsBusy Then FormBusy(False)
         End Try
 
     End Sub

@@ -893,9 +893,9 @@ Public Class frmSuFileImport
         Dim strArray() As String, i As Short
         Try
             If strFileType = NortaNix.SU.LookUpValues.FileTypes.CommaDelimited.ToString Then
-                strArray = Split(strLine, ",", intLimit, CompareMethod.Text)
+                strArray = Strings.Split(strLine, ",", intLimit, CompareMethod.Text)
             Else
-                strArray = Split(strLine, EVDERELStrings.Keys(System.Windows.Forms.Keys.Tab), intLimit, CompareMethod.Text)
+                strArray = Strings.Split(strLine, EVDERELStrings.Keys(System.Windows.Forms.Keys.Tab), intLimit, CompareMethod.Text)
             End If
             For i = 0 To strArray.GetUpperBound(0)
                 dvDisplay.Table.Columns.Add((i + 1).ToString)
@@ -986,10 +986,10 @@ Public Class frmSuFileImport
                         If strLine.Contains("""") Then
                             strFields = SplitQuoted(strLine, ",", """")
                         Else
-                            strFields = Split(strLine, ",", intLimit, CompareMethod.Text)
+                            strFields = Strings.Split(strLine, ",", intLimit, CompareMethod.Text)
                         End If
                     Else
-                        strFields = Split(strLine, EVDERELStrings.Keys(System.Windows.Forms.Keys.Tab), intLimit, CompareMethod.Text)
+                        strFields = Strings.Split(strLine, EVDERELStrings.Keys(System.Windows.Forms.Keys.Tab), intLimit, CompareMethod.Text)
                     End If
                     DisplayLine(strFields, dr)
                 ' Here Sequence is the 1-based start column and Length the width. For example,

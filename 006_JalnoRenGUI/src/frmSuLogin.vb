@@ -61,7 +61,7 @@ Public Class frmSuLogin
             Dim row As DataRow = mclsSecurity.LastLogin()
 
             If row IsNot Nothing Then
-                txtCustomerNumber.TextBoxText = row(dsLogins.Fields.Customer.ToString).ToString
+                txtCustomerNumber.TextBoxText = row(dsLogins.Fields.CustomerID.ToString).ToString
                 strCustomerNumber = txtCustomerNumber.TextBoxText
                 txtUserID.TextBoxText = row(dsLogins.Fields.UserID.ToString).ToString
 

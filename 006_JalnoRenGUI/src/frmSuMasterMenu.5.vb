@@ -190,8 +190,8 @@ Partial Public Class frmSuMasterMenu
                     Dim sTitle As String = node.SelectSingleNode("title").InnerText
                     Dim sDate As String = node.SelectSingleNode("pubDate").InnerText
                     Dim sLink As String = node.SelectSingleNode("link").InnerText
-                    Dim strDate() As String = Split(sDate, ",", 2, CompareMethod.Text)
-                    strDate = Split(strDate(1), "-", 2, CompareMethod.Text)
+                    Dim strDate() As String = Strings.Split(sDate, ",", 2, CompareMethod.Text)
+                    strDate = Strings.Split(strDate(1), "-", 2, CompareMethod.Text)
                     Dim tz As TimeZone = TimeZone.CurrentTimeZone
                     Dim dt As Date = tz.ToLocalTime(CDate(strDate(0)))
                     Dim lblDate As New Label

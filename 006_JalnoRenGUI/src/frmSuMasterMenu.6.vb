@@ -222,7 +222,7 @@ Partial Public Class frmSuMasterMenu
             End If
             Updater.Dispose()
         Catch ex As System.Exception
-            Return _BusLayer.SystemExceptionMessage(ex)
+            Return _BusLayer.SystemExceptionMessage(ex, False)
         End Try
         Return rslt
     End Function

@@ -70,7 +70,7 @@
 
             Dim Result As NortaNix.UpdateResults  'go to the database and update our password
             Result = BusLayer.ExecuteStoredProcedure( _
-                   NortaNix.SU.Procedures.Update.ToString, SqlParams)
+                   NameOf(NortaNix.SU.Procedures.Update), SqlParams)
 
             If Result.ErrorNumber = 0 Then
                 ' Callers read UserID and PasswordChanged after the form closes.

@@ -9,7 +9,7 @@ Imports Infragistics.Win.UltraWinStatusBar
 Imports Infragistics.Win.UltraWinToolbars
 
 Partial Public Class frmSuPurge
-    Inherits BaseClasses.frmSuMaint
+    Inherits frmSuMaint
 
     ''' <summary>
     ''' Runs the purge in a fixed order. It validates, refuses while other users are counted as

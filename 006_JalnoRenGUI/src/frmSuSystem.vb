@@ -498,7 +498,7 @@ Public Class frmSuSystem
 
             FormBusy(True, "Backing up database...")
             With CType(BusLayer, SasBusiness)
-                Dim resResults As UpdateResults = .BackupDatabase(BusLayer.GetBackupPath, , , "Daily Backup")
+                Dim resResults As UpdateResults = .BackupDatabase(.GetBackupPath, , , "Daily Backup")
                 FormBusy(False)
                 Dim strBackupType As String = "On-Demand Backup"
                 If resResults.ErrorNumber = 0 Then

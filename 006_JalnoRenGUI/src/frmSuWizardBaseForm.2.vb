@@ -65,7 +65,7 @@ Partial Public Class frmSuWizardBaseForm
 
             ' The result of the lookup for "Text" is converted to an integer and kept in
             ' mintTextDataType.
-            mintTextDataType = EVDEREL.EVDERELNumbers.IntegerValue(BusLayer.ExecuteScalar(NortaNix.SU.Procedures.LookUp.ToString,
+            mintTextDataType = EVDEREL.EVDERELNumbers.IntegerValue(BusLayer.ExecuteScalar(NameOf(NortaNix.SU.Procedures.LookUp),
                                                                                         New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@ID", "Text")}))
 
             Dim objControls As List(Of SuControlParent)

@@ -31,7 +31,7 @@ Partial Public Class frmSuWizardBaseForm
             If strName.GetUpperBound(0) < 0 Then
                 Return NodeText
             End If
-            Return strName(0).Trim.FriendlyName
+            Return FriendlyName(strName(0).Trim)
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
             Return NodeText
@@ -51,7 +51,7 @@ Partial Public Class frmSuWizardBaseForm
             If NodeText > "" Then
                 Dim strName() As String = NodeText.Split(New String() {":", ")"}, StringSplitOptions.RemoveEmptyEntries)
                 If strName.GetUpperBound(0) >= 1 Then
-                    intLength = strName(1).IntegerValue
+                    intLength = IntegerValue(strName(1))
                     If intLength > mintMaxTextLength Then intLength = mintMaxTextLength
                 End If
             End If
@@ -61,7 +61,7 @@ Partial Public Class frmSuWizardBaseForm
         Return intLength
     End Function
 
-    Protected Overrides Function DataSave(Optional ByVal Clear As Boolean = True) As DialogResult
+    Protected Overrides Function DataSave(ByVal Clear As Boolean) As DialogResult
         Try
             'Deletes any groups which have no field objects.
             ResetGroups(dcMainFields.EditDataSet)
@@ -405,7 +405,7 @@ Partial Public Class frmSuWizardBaseForm
             Dim rowGroup As UltraGridRow
             For Each rowGroup In grdWizardReport.Rows
                 If rowGroup.Cells(Fields.SectionName.ToString).Text = SectionName Then
-                    intSectionKey = rowGroup.Cells(Fields.SectionKey.ToString).IntegerValue
+                    intSectionKey = IntegerValue(rowGroup.Cells(Fields.SectionKey.ToString).Value)
                     Dim rowField As UltraGridRow
                     For Each rowField In rowGroup.ChildBands(0).Rows
                         Dim cellDelete As UltraGridCell = rowField.Cells(SasControls.SuGrid.SpecialColumnKeys.DeleteOption.ToString)
@@ -462,7 +462,7 @@ Partial Public Class frmSuWizardBaseForm
             End If
             ' Must be set before fields are added, because NodeFieldLength caps each length at
             ' this value.
-            mintMaxTextLength = e.EditDataSet.IntegerValue(Tables.ReportDefinition.ToString, Fields.MaxTextLength.ToString)
+            mintMaxTextLength = IntegerValue(e.EditDataSet, Tables.ReportDefinition.ToString, Fields.MaxTextLength.ToString)
             GetDefaultFonts(e.EditDataSet)
             ' Cleared after the margins and fonts are loaded, so those defaults do not count as
             ' user edits.

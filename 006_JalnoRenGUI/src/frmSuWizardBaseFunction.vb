@@ -721,9 +721,9 @@ Partial Public Class frmSuWizardBaseFunction
 
     Protected Function DisplayDollarSign(ByVal DisplayDollarSignChecked As Boolean) As Business.ReportWizard.DisplayDollarSignOptions
         If DisplayDollarSignChecked Then
-            Return Business.ReportWizard.DisplayDollarSignOptions.Show
+            Return Business.ReportWizard.DisplayDollarSignOptions.Yes
         Else
-            Return Business.ReportWizard.DisplayDollarSignOptions.dontshow
+            Return Business.ReportWizard.DisplayDollarSignOptions.No
         End If
     End Function
 

@@ -86,7 +86,7 @@ Partial Public Class SasBusiness
             End If
         End Try
     End Function
-    Private Function IBusiness_GetDataView(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As System.Data.DataView Implements Interfaces.IBusiness.GetDataView
+    Private Function IBusiness_GetDataView(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As System.Data.DataView Implements Interfaces.IBusiness.GetDataView
         Return GetDataView(ProcedureName, CommandParameters)
     End Function
 #End Region
@@ -132,7 +132,7 @@ Partial Public Class SasBusiness
             End If
         End Try
     End Function
-    Private Function IBusiness_GetDataRow(ProcedureName As String, CommandParameters() As IDbDataParameter) As DataRow Implements Interfaces.IBusiness.GetDataRow
+    Private Function IBusiness_GetDataRow(ProcedureName As String, ByVal ParamArray CommandParameters() As IDbDataParameter) As DataRow Implements Interfaces.IBusiness.GetDataRow
         Return GetDataRow(ProcedureName, CommandParameters)
     End Function
 

@@ -384,11 +384,11 @@ Partial Public Class SasBusiness
     End Function
 
     ' The interface takes the parameters as an array; the calls here pass them one by one.
-    Private Function IBusiness_ExecuteScalar(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As Object Implements IBusiness.ExecuteScalar
+    Private Function IBusiness_ExecuteScalar(ByVal ProcedureName As String, ByVal ParamArray commandParameters As IDbDataParameter()) As Object Implements IBusiness.ExecuteScalar
         Return ExecuteScalar(ProcedureName, commandParameters)
     End Function
 
-    Private Function IBusiness_ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.ExecuteStoredProcedure
+    Private Function IBusiness_ExecuteStoredProcedure(ByVal ProcedureName As String, ByVal ParamArray commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.ExecuteStoredProcedure
         Return ExecuteStoredProcedure(ProcedureName, commandParameters)
     End Function
 
@@ -435,7 +435,7 @@ Partial Public Class SasBusiness
         Return updateresults
     End Function
 
-    Public Function AsyncExecuteStoredProcedure(ByVal ProcedureName As String, ByVal commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.AsyncExecuteStoredProcedure
+    Public Function AsyncExecuteStoredProcedure(ByVal ProcedureName As String, ByVal ParamArray commandParameters As IDbDataParameter()) As NortaNix.UpdateResults Implements IBusiness.AsyncExecuteStoredProcedure
         Dim updateresults As New NortaNix.UpdateResults(0, "")
 
         Try

@@ -224,7 +224,7 @@ Partial Public Class SasBusiness
     ''' "". So Nothing, "", "_none" and "_NONE" all return Nothing without reaching the
     ''' database.
     ''' </summary>
-    Public Overloads Function GetDataSetAsync(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSetAsync
+    Public Overloads Function GetDataSetAsync(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSetAsync
         Try
             If ProcedureName = "" Or ProcedureName = "_none" Then
                 Return Nothing
@@ -294,7 +294,7 @@ Partial Public Class SasBusiness
         Return Nothing
     End Function
 
-    Private Function IBusiness_GetDataSet(ByVal ProcedureName As String, ByVal CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSet
+    Private Function IBusiness_GetDataSet(ByVal ProcedureName As String, ByVal ParamArray CommandParameters As IDbDataParameter()) As DataSet Implements Interfaces.IBusiness.GetDataSet
         Return GetDataSet(ProcedureName, CommandParameters)
     End Function
 

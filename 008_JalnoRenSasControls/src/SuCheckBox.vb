@@ -531,6 +531,10 @@ Imports NortaNix
     ''' Loads a value as the new baseline. OriginalChecked keeps it for cancelling, and the check
     ''' state is set under the system flag so no user edit is reported.
     ''' </summary>
+    Public Sub NewData(ByVal Value As Boolean)
+        NewData(Value, ValidationCodes.NoValidation)
+    End Sub
+
     Public Sub NewData(ByVal Value As Boolean, ByVal Validation As ValidationCodes)
         Try
             ' The flag is a plain Boolean, not a counter. Each NewData overload clears it in

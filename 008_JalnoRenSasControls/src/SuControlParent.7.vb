@@ -474,6 +474,14 @@ Partial Public Class SuControlParent
         Me.RepeatReset()
     End Sub
 
+    Public Sub NewData(ByVal TextValue As Object)
+        NewData(TextValue, ValidationCodes.NoValidation)
+    End Sub
+
+    Public Sub NewData(ByVal dr As System.Data.DataRow)
+        NewData(dr, ValidationCodes.NoValidation)
+    End Sub
+
     Public Overridable Sub NewData(ByVal TextValue As Object, ByVal Validation As ValidationCodes)
         Try
             Me.OriginalText = EVDERELStrings.ToString(TextValue)

@@ -104,6 +104,20 @@ Partial Public Class SuGrid
     LabelFieldKey
     AuditID
     AddAll
+    ActionColumn
+    Check
+    Checked
+    ColumnCheckName
+    [Delete]
+    DeleteOption
+    DeleteRow
+    DetailFields
+    Details
+    HiddenKey
+    NewButton
+    NewButtons
+    PhantomDelete
+    SuControl
   End Enum
 
 #End Region
