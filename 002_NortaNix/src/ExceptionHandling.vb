@@ -72,7 +72,7 @@ Public Class ExceptionHandling
     Shared Sub UpdateSystemLog(ByVal Subroutine As String,
                                ByVal ErrorNumber As Integer,
                                ByVal Description As String,
-                               ByVal Source As String)
+                               Optional ByVal Source As String = "")
 
         ' log an error to the system exceptions table
 

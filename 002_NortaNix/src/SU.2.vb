@@ -12199,6 +12199,10 @@ Partial Public Structure SU
 		AdjustmentRate
 		AdjustmentTaxable
 		DeductionTaxAdjustmentType
+		sttsc_user_nr
+		sttsc_user_id
+		sttsc_user_nm
+		btch_item_rvsn_dt
 		' Some callers write None for _none; it is the same value.
 		None = _none
 	End Enum

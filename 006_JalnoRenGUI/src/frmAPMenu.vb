@@ -122,8 +122,8 @@ Partial Public Class frmAPMenu
                 ' Pre- and post-check tools both load both the saved batch and the saved check
                 ' defaults. Whichever one ReportList stored most recently is what the report
                 ' receives.
-                ReportParametersSet(ReportDefaults, SU.RwParameterTypes.BatchSearch, Business.dsSavedSettings.Fields.BatchNumber)
-                ReportParametersSet(ReportDefaults, SU.RwParameterTypes.CheckSearch, Business.dsSavedSettings.Fields.CheckNumber)
+                ReportParametersSet(ReportDefaults, SU.RwParameterTypes.BatchSearch, Business.dsSavedSettings.Fields.ApSelectBatch)
+                ReportParametersSet(ReportDefaults, SU.RwParameterTypes.CheckSearch, Business.dsSavedSettings.Fields.ApCheckBatch)
 
                 ' This literal has to match the caption of a radio option in the report's
                 ' parameter set.
@@ -732,7 +732,7 @@ Partial Public Class frmAPMenu
 
                 SearchCaption = "Select Invoice to Pay Batch Search"
                 ErrorMessage = "You must create a ""Select Invoice to Pay"" batch before continuing."
-                ParameterDefaultField = Business.dsSavedSettings.Fields.BatchNumber
+                ParameterDefaultField = Business.dsSavedSettings.Fields.ApSelectBatch
                 ParameterType = SU.RwParameterTypes.BatchSearch
             Else
                 ReDim paramsSearch(2)
@@ -742,7 +742,7 @@ Partial Public Class frmAPMenu
 
                 ErrorMessage = "You must create an ""Accounts Payable Check"" batch before continuing."
                 SearchCaption = "Accounts Payable Check Batch Search"
-                ParameterDefaultField = Business.dsSavedSettings.Fields.CheckNumber
+                ParameterDefaultField = Business.dsSavedSettings.Fields.ApCheckBatch
                 ParameterType = SU.RwParameterTypes.CheckSearch
             End If
 
@@ -755,8 +755,8 @@ Partial Public Class frmAPMenu
 
                     ' Save current batch key to default setting
                     dsSavedSetting = New Business.dsSavedSettings
-                    ' The chosen batch key is stored under BatchNumber for pre-check or
-                    ' CheckNumber for post-check. ReportParametersSet later reads these same
+                    ' The chosen batch key is stored under ApSelectBatch for pre-check or
+                    ' ApCheckBatch for post-check. ReportParametersSet later reads these same
                     ' fields back as report defaults, so these field choices must stay paired.
                     dsSavedSetting.SaveSetting(ParameterDefaultField, drSearch(SU.Fields.BatchKey.ToString))
                     ' The saved settings object is disposed right away because it is only needed

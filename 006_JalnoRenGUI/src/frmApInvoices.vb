@@ -373,7 +373,7 @@ Partial Public Class frmApInvoices
 
             ' The steps above set control values in code. Clearing the changed flag last means a
             ' freshly loaded record does not count as edited.
-            dcMainDataControl.DataIsChanged(False) = False
+            dcMainDataControl.Item(False) = False
 
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")

@@ -807,7 +807,7 @@ Public Class frmApPurchaseOrders
                         dsSearchNew.Tables(0).Rows.Add(dr)
                         RequisitionAdd(CInt(rowRequisition(Fields.RequisitionKey.ToString)), True)
                         txtPurchaseOrderAmount.ChangeData(grdDetail.ColumnTotal(Fields.ChartOfAccountAmount.ToString, Fields.Detail.ToString, True, 2))
-                        dcMainDataControl.DataIsChanged(False) = True
+                        dcMainDataControl.Item(False) = True
                         grdDetail.Validate(SearchSelection.Edit)
                         ' A Yes counts as saved. Any other result counts as failed, and the
                         ' requisition number is listed. Example message: "2 completed 1 failed:
@@ -839,7 +839,7 @@ Public Class frmApPurchaseOrders
                         bolFirst = False
                     Next
                     txtPurchaseOrderAmount.ChangeData(grdDetail.ColumnTotal(Fields.ChartOfAccountAmount.ToString, Fields.Detail.ToString, True, 2))
-                    dcMainDataControl.DataIsChanged(False) = True
+                    dcMainDataControl.Item(False) = True
                     grdDetail.Validate(SearchSelection.Edit)
                     If mbolGridPreferencesSet Then
                         ScreenPreferencesSetupScreen(grdDetail, False, 1)

@@ -119,7 +119,7 @@ Public Class frmApRequisitionOptions
     Protected Overrides Sub FormLoadedDataView(ByVal FormDataIsLoaded As Boolean)
         Try
             dcMainDataControl.DataFind()
-            dcMainDataControl.SearchDataView(False) = dcMainDataControl.EditDataSet.Tables(0).DefaultView
+            dcMainDataControl.SearchDataView = dcMainDataControl.EditDataSet.Tables(0).DefaultView
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod().Name)
         Finally

@@ -147,7 +147,7 @@ Partial Public Class frmApVendors
                         ' The changed flag is cleared before RecordSave is called from inside
                         ' the edit handler.
                         dcMainDataControl.SetDataIsChangedStatus(False)
-                        RecordSave()
+                        RecordSave(False)
                     Case Windows.Forms.DialogResult.No
                         RecordNew(frmMaint.Tools.New.ToString)
                 End Select

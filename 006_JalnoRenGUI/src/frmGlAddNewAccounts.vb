@@ -183,7 +183,7 @@ Public Class frmGlAddNewAccounts
             dcMainDataControl.DataNew()
 
         Catch ex As Exception
-            Me.LogError(ex)
+            Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
             ' The empty-result path has already cleared the busy state with its own message, so it
             ' is cleared here only if still set.
@@ -215,7 +215,7 @@ Public Class frmGlAddNewAccounts
             End If
 
         Catch ex As Exception
-            Me.LogError(ex)
+            Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
             FormBusy(False)
         End Try

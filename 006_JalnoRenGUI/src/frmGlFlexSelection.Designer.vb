@@ -36,7 +36,7 @@ Partial Class frmGlFlexSelection
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Module = NortaNix.SU.LookUpValues.Modules.mdlGlFlex
         Me.Name = "frmGlFlexSelection"
-        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.WhereClause
+        Me.SQLClauseType = JalnoRen.Business.SQLClauseType.Selection
         Me.Text = "Filter Records"
         Me.splMainSplitter.ResumeLayout(False)
         Me.ResumeLayout(False)

@@ -330,7 +330,7 @@ Partial Public Class frmMaint
 
 #Region " Control Editable "
 
-    Protected Overridable Sub ControlEditable(ByVal ctl As ISasControls, ByVal Editable As Boolean, ByVal Required As Boolean, Optional ByVal ClearValue As Boolean = False)
+    Protected Overridable Sub ControlEditable(ByVal ctl As ISasControls, ByVal Editable As Boolean, Optional ByVal Required As Boolean = False, Optional ByVal ClearValue As Boolean = False)
 
         ' Passes the control's current IgnoreValidate so this overload leaves that setting
         ' unchanged.

@@ -24,7 +24,7 @@ Imports NortaNix
 
             Dim settings As New dsSavedSettings
             ' Restores the last package used, or 0 when none was saved.
-            _PackageKey = EVDERELNumbers.LongValue(settings.GetSavedSetting(dsSavedSettings.Fields.DefaultPackageKey))
+            _PackageKey = EVDERELNumbers.LongValue(settings.GetSavedSetting(dsSavedSettings.Fields.NgPackage))
             settings.Dispose()
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod().Name)
@@ -39,7 +39,7 @@ Imports NortaNix
             If Not _PackageKey = PackageKey And PackageKey > 0 Then
                 _PackageKey = PackageKey
                 Dim settings As New dsSavedSettings
-                settings.SaveSetting(dsSavedSettings.Fields.DefaultPackageKey, _PackageKey)
+                settings.SaveSetting(dsSavedSettings.Fields.NgPackage, _PackageKey)
                 settings.Dispose()
                 Return True
             End If

@@ -74,7 +74,7 @@ Imports EVDEREL
 		'------------------------------------------------------------------------------------------------------------
 		Try
 			' Report lists accept any calculated batch, whatever its errors, test flag or batch
-			' type. The choice is still saved as CurrentPayroll.
+			' type. The choice is still saved as PrCheckBatch.
 			drChecks = ChecksSearch(False, False, True)
 			If drChecks IsNot Nothing Then
 				' The category is looked up by the tool's Tag, which the designer sets to
@@ -106,8 +106,8 @@ Imports EVDEREL
 			Case Tools.PreCheckReports.ToString, Tools.PostCheckReports.ToString
 				' Both the Report On and payroll batch parameters default to the batch saved by
 				' ChecksSearch.
-				ReportParametersSet(ReportDefaults, RwParameterTypes.Report_On, JalnoRen.Business.dsSavedSettings.Fields.CurrentPayroll)
-				ReportParametersSet(ReportDefaults, RwParameterTypes.Batch_Payroll, JalnoRen.Business.dsSavedSettings.Fields.CurrentPayroll)
+				ReportParametersSet(ReportDefaults, RwParameterTypes.Report_On, JalnoRen.Business.dsSavedSettings.Fields.PrCheckBatch)
+				ReportParametersSet(ReportDefaults, RwParameterTypes.Batch_Payroll, JalnoRen.Business.dsSavedSettings.Fields.PrCheckBatch)
 				ReportDefaults.SetValues(RwParameterTypes.Payee_Location, "Primary Address")
 				' The first list is quoted for use in SQL and the second is the display text. Both
 				' name the same six batch types in the same order.
@@ -667,7 +667,7 @@ Imports EVDEREL
 						drChecks = ChecksSearch(True, True, False)
 						If Not drChecks Is Nothing Then
 							' A zero count shows a message and opens nothing. The selected batch
-							' has still been saved as CurrentPayroll.
+							' has still been saved as PrCheckBatch.
 							If EVDERELNumbers.IntegerValue(drChecks, "CheckCount") = 0 Then
 								System.Windows.Forms.MessageBox.Show("This payroll has no checks to print.", _
 																			SystemSettings.ApplicationTitle, _
@@ -852,11 +852,11 @@ Imports EVDEREL
 			End Select
 			'------------------------------------------------------------------------------------------------------------
 			If Not drBatch Is Nothing Then
-				' Only an accepted batch is saved as CurrentPayroll. ReportParametersSet uses that
+				' Only an accepted batch is saved as PrCheckBatch. ReportParametersSet uses that
 				' value as the default batch for pre- and post-check reports, so choosing a batch
 				' here changes those defaults.
 				dsSavedSetting = New dsSavedSettings
-				dsSavedSetting.SaveSetting(Business.dsSavedSettings.Fields.CurrentPayroll, drBatch(Fields.BatchKey.ToString))
+				dsSavedSetting.SaveSetting(Business.dsSavedSettings.Fields.PrCheckBatch, drBatch(Fields.BatchKey.ToString))
 				dsSavedSetting.Dispose()
 			End If
 		Catch ex As Exception

@@ -54,7 +54,7 @@ Option Compare Text
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         Finally
-            dcMainDataControl.DataIsChanged(False) = False
+            dcMainDataControl.Item(False) = False
             bolFormDataIsLoaded = FormDataIsLoaded
             FormBusy(False, "")
         End Try

@@ -293,7 +293,7 @@ Partial Public Class frmSuMasterMenu
         Try
             Dim SuBusiness As New Business.SasBusiness
             Dim savedSetting As New Business.dsSavedSettings
-            Dim Path As String = savedSetting.GetSavedSetting(Business.dsSavedSettings.Fields.DatabaseBackupsPath).ToString
+            Dim Path As String = savedSetting.GetSavedSetting(Business.dsSavedSettings.Fields.BackupSharePath).ToString
             savedSetting.Dispose()
             ' With no backup path saved, nothing is cleared.
             If Path <> "" Then

@@ -1,4 +1,4 @@
-Partial Class frmSuWebLinkOptions
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmSuWebLinkOptions
     Inherits JalnoRen.GUI.frmSuMaint
 
     'Form overrides dispose to clean up the component list.

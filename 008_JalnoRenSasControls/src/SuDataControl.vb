@@ -172,6 +172,31 @@ Public Class SuDataControl
     End Property
 
     ''' <summary>
+    ''' DataIsChanged through Item: with True, the data control's own edit and save events are ignored.
+    ''' </summary>
+    <Browsable(False)> Public Property DataIsChanged(ByVal IgnoreInDataEvents As Boolean) As Boolean
+        Get
+            Return Item(IgnoreInDataEvents)
+        End Get
+        Set(ByVal Value As Boolean)
+            Item(IgnoreInDataEvents) = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The search view; setting it with True also tells the bound controls (DataViewRefresh).
+    ''' </summary>
+    <Browsable(False)> Public Property SearchDataView(ByVal RaiseEvents As Boolean) As DataView
+        Get
+            Return SearchDataView
+        End Get
+        Set(ByVal Value As DataView)
+            SearchDataView = Value
+            If RaiseEvents Then RaiseEvent DataViewRefresh(Me, NewArgs(SearchSelection.Edit))
+        End Set
+    End Property
+
+    ''' <summary>
     ''' The batch key; setting it tells the bound grids (SetBatchKey).
     ''' </summary>
     <Browsable(False), DefaultValue(0)> _
@@ -398,7 +423,7 @@ Public Class SuDataControl
             Case Navigation.MoveNext, Navigation.Forward : SearchDataViewIndex = Math.Min(SearchDataViewIndex + 1, SearchDataView.Count - 1)
             Case Navigation.MoveLast, Navigation.Last : SearchDataViewIndex = SearchDataView.Count - 1
         End Select
-        SearchDataRow = SearchDataView(SearchDataViewIndex).Row
+        SearchDataRow = SearchDataView()(SearchDataViewIndex).Row
         If PrimaryKeyName <> 0 AndAlso SearchDataRow.Table.Columns.Contains(PrimaryKeyName.ToString) Then
             DataFind(CLng(EVDERELNumbers.IntegerValue(SearchDataRow, PrimaryKeyName.ToString)))
         Else

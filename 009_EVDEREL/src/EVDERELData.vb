@@ -311,7 +311,7 @@ Public Class EVDERELData
     'Calling CopyDataRow is the same as calling
     'RefreshDataRow(OldRow, NewRow, PrimaryKeyColumnName, False)
     '
-    Public Shared Sub CopyDataRow(ByVal OldRow As DataRow, ByRef NewRow As DataRow, ByVal PrimaryKeyColumnName As String)
+    Public Shared Sub CopyDataRow(ByVal OldRow As DataRow, ByRef NewRow As DataRow, Optional ByVal PrimaryKeyColumnName As String = "")
         Dim col As DataColumn
         Try
             For Each col In OldRow.Table.Columns

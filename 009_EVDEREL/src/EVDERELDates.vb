@@ -69,7 +69,7 @@ Public Class EVDERELDates
     End Try
     Return Date.Today
   End Function
-  Public Shared Function DateValue(ByVal dr As System.Data.DataRow, ByVal FieldName As String, ByVal ReturnToday As Boolean, ByVal RemoveDefaultDates As Boolean) As Date
+  Public Shared Function DateValue(ByVal dr As System.Data.DataRow, ByVal FieldName As String, Optional ByVal ReturnToday As Boolean = False, Optional ByVal RemoveDefaultDates As Boolean = False) As Date
     Try
       If dr Is Nothing Then Exit Try
       If dr.Table.Columns.IndexOf(FieldName) < 0 Then Exit Try

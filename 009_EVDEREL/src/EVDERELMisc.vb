@@ -313,7 +313,7 @@ QuitFunction:
         End Try
         Return 0
     End Function
-    Public Shared Function SetStepLaneDescription(ByVal decNumber As Decimal, ByVal strDesc As String) As String
+    Public Shared Function SetStepLaneDescription(ByVal decNumber As Decimal, Optional ByVal strDesc As String = "") As String
         ' The format keeps up to four decimals and drops trailing zeros, so 2.50 becomes "2.5" and
         ' then "{  2.5}".
         Dim strNumDesc As String = NumericDescription(decNumber.ToString("#0.####"))

@@ -1,0 +1,124 @@
+Imports JalnoRen.Business
+Imports JalnoRen.Data
+Imports NortaNix
+
+' The business layer against the SQL Server stand-in, whose database holds no procedures, and the
+' state's XML-RPC payment stand-in.
+Public Class BusinessTests
+    Implements IClassFixture(Of SqlStandIn)
+
+    Private ReadOnly mServer As SqlStandIn
+
+    Public Sub New(server As SqlStandIn)
+        mServer = server
+        SystemSettings.connectionString = server.ConnectionString
+    End Sub
+
+    Private Function LastRequest(prefix As String) As String
+        Return mServer.Requests().Last(Function(l) l.StartsWith(prefix))
+    End Function
+
+    <Fact>
+    Public Sub SqlHelperSendsTheProcedureWithItsParametersAndRaisesTheServersError()
+        Dim ex = Assert.Throws(Of SqlException)(Sub() SqlHelper.ExecuteNonQuery(mServer.ConnectionString, CommandType.StoredProcedure, "spTestSave",
+            New SqlParameter("@Key", 7), New SqlParameter("@Name", "Ann")))
+        Assert.Equal(2812, ex.Number)
+        Assert.Equal("RPC spTestSave @Key=7 @Name='Ann'", LastRequest("RPC "))
+    End Sub
+
+    <Fact>
+    Public Sub SqlHelperRunsInTheCallersTransactionAndLeavesTheRollbackToIt()
+        Using cn = SqlHelper.GetConnection(mServer.ConnectionString)
+            Dim tx = cn.BeginTransaction()
+            Assert.Throws(Of SqlException)(Sub() SqlHelper.ExecuteDataset(tx, CommandType.StoredProcedure, "spTestRead", New SqlParameter("@Key", 3)))
+            tx.Rollback()
+        End Using
+        Dim log = mServer.Requests()
+        Dim begin = Array.LastIndexOf(log, "TM begin")
+        Assert.True(begin >= 0)
+        Assert.Equal({"RPC spTestRead @Key=3", "TM rollback"}, log.Skip(begin + 1).Where(Function(l) l.StartsWith("RPC ") OrElse l.StartsWith("TM ")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub GetDataSetCallsTheNamedProcedureAndAnswersNothingWhenTheServerRefuses()
+        Using bus As New SasBusiness, closer As New ErrorFormCloser
+            Assert.Null(bus.GetDataSet("spTestSelect", "@Key", 5))
+            ' The refusal is logged to the database and shown once.
+            Assert.Single(closer.Shown)
+        End Using
+        Dim log = mServer.Requests().Where(Function(l) l.StartsWith("RPC ")).ToArray()
+        Assert.Equal("RPC spTestSelect @Key=5", log(log.Length - 2))
+        Assert.StartsWith("RPC spsuSystemLogInsert", log.Last())
+    End Sub
+
+    <Fact>
+    Public Sub CustomerAndUserValidationRefuseAServerThatCannotBeReachedOrHasNoProcedures()
+        Dim f As New Functions
+        SystemSettings.ServerName = "127.0.0.1,1"
+        SystemSettings.DatabaseName = "SASTest"
+        Assert.Equal(Functions.LoginValidation.BadDatabase, f.ValidateCustomer("1001", True))
+        SystemSettings.connectionString = "Data Source=127.0.0.1,1;Initial Catalog=SASTest;User ID=AppUser;Password=test;Connect Timeout=2"
+        Assert.Equal(Functions.LoginValidation.NotConnected, f.ValidateLogin("ann", "secret"))
+
+        SystemSettings.ServerName = "127.0.0.1," & mServer.Port
+        Assert.Equal(Functions.LoginValidation.LicDatabase, f.ValidateCustomer("1001", True))
+        Assert.Equal(Functions.LoginValidation.NotConnected, f.ValidateLogin("ann", "secret"))
+        Assert.StartsWith("RPC " & SU.Procedures.Select.UserValidate.ToString & " @ID='ann'", LastRequest("RPC "))
+        Assert.Equal(0, SystemSettings.CurrentUserKey)
+    End Sub
+
+    <Fact>
+    Public Sub WyomingUploadSendsEachOpenPaymentToTheStateService()
+        Dim logFile = IO.Path.GetTempFileName()
+        Dim exe = IO.Path.Combine(SqlStandIn.RepositoryRoot, "stubs", "XmlRpcServer", "bin", "Debug", "XmlRpcStandIn.exe")
+        Using p = Process.Start(New ProcessStartInfo("mono", $"""{exe}"" --port 0 --log ""{logFile}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Try
+                Dim line = p.StandardOutput.ReadLine()
+                JalnoRen.Business.My.MySettings.Default("ParrascopeUrl") = "http://127.0.0.1:" & line.Substring(line.LastIndexOf(" "c) + 1) & "/"
+                Dim dt As New DataTable
+                dt.Columns.Add(SU.Fields.Void.ToString, GetType(Boolean))
+                dt.Columns.Add(SU.Fields.Uploaded_To_Parrascope_Time.ToString, GetType(Date))
+                dt.Columns.Add("TransactionKey", GetType(Integer))
+                dt.Columns.Add("Vendor_Name", GetType(String))
+                dt.Columns.Add("Payment_Date", GetType(Date))
+                dt.Columns.Add("Amount", GetType(Decimal))
+                dt.Rows.Add(False, DBNull.Value, 41, "Acme Supply", #3/4/2020#, 12.5D)
+                dt.Rows.Add(True, DBNull.Value, 42, "Voided Co", #3/5/2020#, 99D)
+                Using gl As New GeneralLedger
+                    gl.WyomingParrascopeTransactions(dt.DefaultView, "WY-17", "clerk", "pw", True)
+                End Using
+                Dim sent = IO.File.ReadAllLines(logFile)
+                Assert.Equal("method=payment_add", sent(0))
+                Assert.Equal({"amount=12.5", "member_id=WY-17", "password=pw", "payment_date=2020-03-04", "payment_type=project_expend",
+                              "user_name=clerk", "vendor_name=Acme Supply"}, sent.Skip(1).OrderBy(Function(l) l).ToArray())
+            Finally
+                JalnoRen.Business.My.MySettings.Default("ParrascopeUrl") = ""
+                p.Kill()
+                IO.File.Delete(logFile)
+            End Try
+        End Using
+    End Sub
+End Class
+
+' Closes the error form the business layer shows after it logs a failure, and counts them.
+Friend NotInheritable Class ErrorFormCloser
+    Implements IDisposable
+
+    Private WithEvents mTimer As New Windows.Forms.Timer With {.Interval = 100}
+    Public ReadOnly Shown As New List(Of String)
+
+    Public Sub New()
+        mTimer.Start()
+    End Sub
+
+    Private Sub CloseErrorForms(sender As Object, e As EventArgs) Handles mTimer.Tick
+        For Each f In Windows.Forms.Application.OpenForms.OfType(Of frmError)().ToArray()
+            Shown.Add(f.Text)
+            f.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,220 @@
+Imports System.Reflection
+Imports JalnoRen.GUI
+Imports NortaNix
+
+' Fixed Assets and Report Writer jobs against the SQL Server stand-in, whose database exists but
+' holds no procedures: each job's form is opened the way frmFaMenu / frmRwMainScreen (or the batch
+' form before it) opens it, and what reached the host is read from the stand-in's log. Then the
+' rules the jobs rest on. The module licences are not touched: the tests start behind them.
+Public Class FaRwJobsTests
+    Implements IClassFixture(Of SqlStandIn), IDisposable
+
+    Private ReadOnly mServer As SqlStandIn
+    Private ReadOnly mWebLogin As Boolean = SystemSettings.WebLogin
+    Private ReadOnly mErrors As New List(Of Exception)
+
+    Public Sub New(server As SqlStandIn)
+        mServer = server
+        SystemSettings.connectionString = server.ConnectionString
+        SystemSettings.ServerName = "127.0.0.1," & server.Port
+        SystemSettings.DatabaseName = "SASTest"
+        SystemSettings.CurrentUserKey = 1
+        SystemSettings.CurrentUserID = "tester"
+        ' LogException throws instead of showing its modal error form.
+        SystemSettings.WebLogin = True
+        AddHandler Application.ThreadException, AddressOf OnThreadException
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        RemoveHandler Application.ThreadException, AddressOf OnThreadException
+        SystemSettings.WebLogin = mWebLogin
+    End Sub
+
+    Private Sub OnThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        mErrors.Add(e.Exception)
+    End Sub
+
+    ''' <summary>Runs the action (errors from the empty database are kept, not thrown), lets the
+    ''' forms' Load and Shown run, and returns the procedure calls that reached the host.</summary>
+    Private Function Calls(action As Action) As String()
+        Dim before = mServer.Requests().Length
+        Try
+            action()
+        Catch ex As Exception
+            mErrors.Add(ex)
+        End Try
+        For i = 1 To 5
+            Application.DoEvents()
+        Next
+        Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ")).ToArray()
+    End Function
+
+    Private Shared Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
+        Dim t = target.GetType()
+        Do
+            Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
+                FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+            If m IsNot Nothing Then Return m.Invoke(target, args)
+            t = t.BaseType
+        Loop
+    End Function
+
+    <Theory>
+    <InlineData("AssetOpts", "AssetFileMaintenance", "RPC ")>
+    <InlineData("AssetOpts", "AddNewAssets", "RPC ")>
+    <InlineData("AssetOpts", "AdjustAssets", "RPC ")>
+    <InlineData("Options", "ImportFAI", "RPC ")>
+    <InlineData("Options", "Move", "RPC ")>
+    <InlineData("Options", "ProcessAssetDisposal", "RPC ")>
+    <InlineData("Options", "ProcessDepreciation", "RPC ")>
+    <InlineData("Options", "ProcessCatchUpDepreciation", "RPC ")>
+    <InlineData("Options", "ProcessReplacementCost", "RPC ")>
+    <InlineData("Options", "ProcessScannerData", "RPC ")>
+    <InlineData("Options", "ViewRoomInventory", "RPC ")>
+    <InlineData("Options", "ProcessRoom", "RPC ")>
+    <InlineData("MaintenanceOpts", "Buildings", "RPC ")>
+    <InlineData("MaintenanceOpts", "Classes", "RPC ")>
+    <InlineData("MaintenanceOpts", "Conditions", "RPC ")>
+    <InlineData("MaintenanceOpts", "CustomFields", "RPC ")>
+    <InlineData("MaintenanceOpts", "Departments", "RPC ")>
+    <InlineData("MaintenanceOpts", "DisposalTypes", "RPC ")>
+    <InlineData("MaintenanceOpts", "Owners", "RPC ")>
+    <InlineData("MaintenanceOpts", "Rooms", "RPC ")>
+    <InlineData("MaintenanceOpts", "Sites", "RPC ")>
+    <InlineData("MaintenanceOpts", "SubClasses", "RPC ")>
+    Public Sub FixedAssetMenuToolReachesTheHost(handler As String, toolKey As String, expected As String)
+        Using menu As New frmFaMenu
+            Dim rpc = Calls(Sub() Invoke(menu, handler, toolKey))
+            Assert.Contains(rpc, Function(l) l.StartsWith(expected))
+        End Using
+    End Sub
+
+    ' The second step of each batch job: the batch form, once closed on a saved batch, opens its
+    ' entry form with the batch key.
+    <Theory>
+    <InlineData(GetType(frmFaAssetsNew), "RPC ")>
+    <InlineData(GetType(frmFaAssetsAdjust), "RPC ")>
+    <InlineData(GetType(frmFaProcessAssetDisposal), "RPC ")>
+    <InlineData(GetType(frmFaProcessDepreciation), "RPC ")>
+    <InlineData(GetType(frmFaProcessDepreciationGASB), "RPC ")>
+    <InlineData(GetType(frmFaProcessReplacementCost), "RPC ")>
+    Public Sub BatchEntryFormReadsItsBatch(formType As Type, expected As String)
+        Dim form As Object = Activator.CreateInstance(formType)
+        form.BatchKey = 7
+        Dim rpc = Calls(Sub() form.Show())
+        Assert.Contains(rpc, Function(l) l.StartsWith(expected))
+    End Sub
+
+    <Theory>
+    <InlineData("Export", "RPC ")>
+    <InlineData("ReportCategories", "RPC ")>
+    <InlineData("ReportWriterDefaults", "RPC ")>
+    Public Sub ReportWriterToolReachesTheHost(toolKey As String, expected As String)
+        Using screen As New frmRwMainScreen
+            Dim e As New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(New Infragistics.Win.UltraWinToolbars.ButtonTool(toolKey))
+            Dim rpc = Calls(Sub() Invoke(screen, "ModuleSpecificOptions", e))
+            Assert.Contains(rpc, Function(l) l.StartsWith(expected))
+        End Using
+    End Sub
+
+    ' Execute, Edit, New and Wizard need a report group row, which the empty database does not
+    ' give: their forms are built with the values frmRwMainScreen hands them.
+    <Fact>
+    Public Sub RunReportLoadsTheReportItIsKeyedBy()
+        Dim run As New frmRwRunReport
+        run.ParentKey = 12
+        run.ReportDefaults = New ReportDefaults(0)
+        Dim rpc = Calls(Sub() run.Show())
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC "))
+    End Sub
+
+    <Fact>
+    Public Sub DesignerOpensANewReportOfTheViewGroup()
+        Dim design As New frmRwDesigner
+        design.ViewGroupKey = 3
+        Dim rpc = Calls(Sub() design.Show())
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC "))
+    End Sub
+
+    ' Total cost is quantity times unit cost and book value is total cost less the depreciation
+    ' taken; a negative book value flags the field that causes it.
+    <Fact>
+    Public Sub AssetBookValueIsTotalCostLessDepreciationAndANegativeOneIsFlagged()
+        Using form As New frmFaAssets
+            Dim check = Function(quantity As Decimal, cost As Decimal, taken As Decimal) As Boolean
+                            form.txtQuantity.NewData(quantity, JalnoRen.SasControls.ValidationCodes.InfoValidated)
+                            form.txtPurchaseCost.NewData(cost, JalnoRen.SasControls.ValidationCodes.InfoValidated)
+                            form.txtDepreciationAccumulated.NewData(taken, JalnoRen.SasControls.ValidationCodes.InfoValidated)
+                            Return CBool(Invoke(form, "ValidateBookValue"))
+                        End Function
+
+            Assert.True(check(2D, 1500D, 1000D))
+            Assert.Equal(3000D, CDec(form.txtTotalCost.TextBoxValue))
+            Assert.Equal(2000D, CDec(form.txtBookValue.TextBoxValue))
+
+            Assert.False(check(2D, 1500D, 3500D))
+            Assert.Equal(-500D, CDec(form.txtBookValue.TextBoxValue))
+            Assert.Equal(JalnoRen.SasControls.ValidationCodes.ValidationConflict, form.txtDepreciationAccumulated.ValidCode)
+
+            Assert.False(check(-1D, 1500D, 0D))
+            Assert.Equal(JalnoRen.SasControls.ValidationCodes.ValidationConflict, form.txtQuantity.ValidCode)
+        End Using
+    End Sub
+
+    ' An asset may be adjusted only when no other batch holds unposted entries for it.
+    <Fact>
+    Public Sub AnAssetWithUnpostedEntriesInAnotherBatchCannotBeAdjusted()
+        Using form As New frmFaAssetsAdjust
+            form.BatchKey = 5
+            Dim entries As New DataTable
+            entries.Columns.Add(SU.Fields.Posted.ToString, GetType(Boolean))
+            entries.Columns.Add(SU.Fields.BatchKey.ToString, GetType(Integer))
+            entries.Columns.Add(SU.Fields.BatchName.ToString, GetType(String))
+            entries.Rows.Add(True, 4, "Posted")
+            entries.Rows.Add(False, 5, "This batch")
+            Assert.False(CBool(Invoke(form, "FindUnposted", entries)))
+
+            entries.Rows.Add(False, 6, "June adjustments")
+            Assert.True(CBool(Invoke(form, "FindUnposted", entries)))
+            Assert.Contains("June adjustments", form.txtAssetKey.ValidationMessageError)
+        End Using
+    End Sub
+
+    ' A run-time selection row becomes one condition of the report's WHERE clause.
+    <Fact>
+    Public Sub ReportSelectionRowBecomesAWhereCondition()
+        Dim rows As New DataTable
+        For Each name In {SU.Fields.ReportParameterName, SU.Fields.UserDescription, SU.Fields.SqlSelection,
+                          SU.Fields.UserFrom, SU.Fields.UserTo, SU.Fields.DefaultValue}
+            rows.Columns.Add(name.ToString, GetType(String))
+        Next
+        rows.Columns.Add(SU.Fields.ReportedFieldNumber.ToString, GetType(Integer))
+        rows.Columns.Add(SU.Fields.Brackets.ToString, GetType(Boolean))
+        rows.Rows.Add("vEmployees.Key", "", "3,5", "", "", "", 1, False)
+        rows.Rows.Add("vEmployees.Key", "", "9", "", "", "", 1, False)
+        rows.Rows.Add("vEmployees.Name", "", "", "A", "M", "Text", 1, False)
+        rows.Rows.Add("vEmployees.Name", "", "", "S%", "", "Text", 1, False)
+        rows.Rows.Add("vEmployees.Name", "", "", "O'Brien", "O'Brien", "Text", 1, False)
+        rows.Rows.Add("vPay.Amount", "", "", "1,000", "", "Number", 1, True)
+        rows.Rows.Add("vPay.Amount", "", "", "", "", "Number", 1, False)
+        rows.Rows.Add("vPay.Amount", "All Records Selected", "", "", "", "Number", 1, False)
+
+        Using run As New frmRwRunReport, grid As New JalnoRen.SasControls.SuGrid
+            grid.DataView = rows.DefaultView
+            Dim where = Function(i As Integer, orGroup As Boolean) CStr(Invoke(run, "RowWhereClause", grid.Rows(i), orGroup))
+
+            Assert.Equal("[vEmployees].[Key] in (3,5)", where(0, False))
+            Assert.Equal("[vEmployees].[Key] = 9", where(1, False))
+            Assert.Equal("[vEmployees].[Name] Between 'A' And 'M'", where(2, False))
+            Assert.Equal("[vEmployees].[Name] Like 'S%'", where(3, False))
+            Assert.Equal("[vEmployees].[Name]='O''Brien'", where(4, False))
+            Assert.Equal("SUM([vPay].[Amount])>=1000", where(5, False))
+            Assert.Equal("", where(6, False))
+            Assert.Equal("", where(7, False))
+            Assert.Equal("[vPay].[Amount] Like '%' ", where(7, True))
+        End Using
+    End Sub
+End Class

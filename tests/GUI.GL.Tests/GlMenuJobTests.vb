@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+
+''' <summary>
+''' The General Ledger jobs as the GL menu starts them: its own tool handler opens the form, and the form's
+''' data control reads the record from the host (the SQL Server stand-in records the procedure and key).
+''' </summary>
+Public Class GlMenuJobTests
+    Implements IDisposable
+
+    Private ReadOnly fx As New GlFixture
+
+    Private Shared Function DataControl(form As Form) As JalnoRen.SasControls.SuDataControl
+        Return CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+    End Function
+
+    Private Function OpenAndFind(menu As frmGlMenu, handler As String, tool As Object, formName As String) As Form
+        GlFixture.MenuTool(menu, handler, tool)
+        Dim form As Form = Nothing
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = formName Then form = f
+        Next
+        Assert.NotNull(form)
+        Try
+            DataControl(form).DataFind(41L)
+        Catch ex As Exception
+            ' The empty database answers that the procedure is missing.
+            Assert.Contains("Could not find stored procedure", ex.GetBaseException().Message)
+        End Try
+        Return form
+    End Function
+
+    <Theory>
+    <InlineData("DataEntryOpts", "Budgets", "frmGlBudgetBatches", "Select_GLBudgetBatches")>
+    <InlineData("DataEntryOpts", "CashReceipts", "frmGlCashReceiptsBatches", "p_Batch_SL_GL_CR")>
+    <InlineData("DataEntryOpts", "ManualJournalEntries", "frmGLManualJournalBatches", "GLMJEBatches")>
+    <InlineData("CheckOptions", "CheckReconciliation", "frmGlCheckReconciliation", "CheckReconciliation")>
+    <InlineData("CheckOptions", "ChecksFileMaintenance", "frmGlChecks", "spSelectCheckMaint")>
+    <InlineData("CheckOptions", "RenumberChecks", "frmGlRenumberChecks", "lkuGetOriginalCheckInfo")>
+    <InlineData("CheckOptions", "ReplaceReprintChecks", "frmGlReprintCheck", "CheckForReplacement")>
+    <InlineData("CheckOptions", "VoidChecks", "frmGlVoidChecks", "GLChecksVoid")>
+    <InlineData("MaintenanceOpts", "AccountGroups", "frmGLAccountGroups", "SELECT_ACCT_GROUP")>
+    <InlineData("MaintenanceOpts", "CheckingAccounts", "frmGLCheckingAccounts", "SEL_Checks_Account_ById")>
+    <InlineData("MaintenanceOpts", "ChartofAccounts", "frmGlChartOfAccounts", "SelectGlChartOfAccounts")>
+    <InlineData("MaintenanceOpts", "DirectDepositBanks", "frmGlDirectDepositBanks", "Select_Distinct_GL_Bank")>
+    <InlineData("MaintenanceOpts", "DirectDepositDebitRecords", "frmGlDirectDepositDebitRecords", "spglDirectDepositDebitRecordsSelect")>
+    <InlineData("MaintenanceOpts", "FlexibleFinancialsSetup", "frmGlFlexWizard", "vglReportDefinitions_MAINTENANCE")>
+    <InlineData("MaintenanceOpts", "ReceivedFrom", "frmGlReceivedFrom", "ReceiptSelect")>
+    <InlineData("MaintenanceOpts", "SystemFile", "frmGlSystem", "pedSystem_get")>
+    Public Sub MenuToolOpensItsFormWhichReadsItsRecordFromTheHost(handler As String, key As String, formName As String, procedure As String)
+        Using menu As New frmGlMenu
+            OpenAndFind(menu, handler, key, formName)
+            Assert.NotNull(fx.Called(procedure & " @Key=41"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FundAndReferenceButtonsOpenTheirFormsForTheirReferenceKey()
+        Using menu As New frmGlMenu
+            Dim fund = OpenAndFind(menu, "ReferenceOpts", New ButtonTool("Fund12"), "frmGLFunds")
+            Assert.Equal(12, CType(fund, frmMaint).BatchKey)
+            Dim reference As New ButtonTool("Reference7")
+            reference.SharedProps.Caption = "Categories..."
+            Dim refForm = CType(OpenAndFind(menu, "ReferenceOpts", reference, "frmGlReferences"), frmMaint)
+            Assert.Equal(7, refForm.BatchKey)
+            Assert.Equal("Categories", refForm.FormText)
+            Assert.NotNull(fx.Called("Funds @Key=41"))
+            Assert.NotNull(fx.Called("DMDRF_SELECT @Key=41"))
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        fx.Dispose()
+    End Sub
+End Class
