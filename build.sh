@@ -2,6 +2,7 @@
 # Builds, tests and starts the programs. See README.md.
 #   ./build.sh test                        install what a fresh machine lacks, build, run every test
 #   ./build.sh build                       build the solution only
+#   ./build.sh start                       start the main program against the SQL Server and update stand-ins
 #   ./build.sh start-dbutilities [switch]  start the Database Utilities program against the SQL Server stand-in
 set -uo pipefail
 cd "$(dirname "$0")"
@@ -75,6 +76,33 @@ start_dbutilities() {
     return $rc
 }
 
+# Starts the main program against the SQL Server and update stand-ins. The login takes a
+# customer's server and database from the logins file in the user's application data (the
+# program's saved setting); customer 1 is pointed there at the SQL Server stand-in.
+start_main() {
+    local exe="$ROOT/006_JalnoRenGUI/src/bin/Debug/SAS.exe" run updpid rc
+    [ -f "$exe" ] || { install_deps; build || return 1; }
+    start_sqlserver || return 1
+    run=$(mktemp -d)
+    mkdir -p "$run/updates"
+    mono "$ROOT/stubs/UpdateService/bin/Debug/UpdateServiceStandIn.exe" --port 8081 --root "$run/updates" >"$run/update.out" 2>&1 &
+    updpid=$!
+    export XDG_DATA_HOME="$run/data"
+    mkdir -p "$XDG_DATA_HOME/JalnoRen/School Accounting System SQL"
+    cat >"$XDG_DATA_HOME/JalnoRen/School Accounting System SQL/AllLogins.xml" <<XML
+<?xml version="1.0" standalone="yes"?>
+<dsLogins xmlns="http://tempuri.org/Logins.xsd">
+  <Login><CustomerID>1</CustomerID><DatabaseName>SAS</DatabaseName><ServerName>127.0.0.1,$SQL_PORT</ServerName></Login>
+  <LastLogin><CustomerID>1</CustomerID><UserID /></LastLogin>
+</dsLogins>
+XML
+    echo "update stand-in on 127.0.0.1:8081"
+    (cd "$(dirname "$exe")" && run_program SAS.exe "$@")
+    rc=$?
+    kill "$SQL_PID" "$updpid" 2>/dev/null; wait "$SQL_PID" "$updpid" 2>/dev/null
+    return $rc
+}
+
 case "${1:-test}" in
     build) install_deps; build ;;
     test)
@@ -86,6 +114,7 @@ case "${1:-test}" in
             run_tests
         fi ;;
     test-only) run_tests ;;
+    start) shift; start_main "$@" ;;
     start-dbutilities) shift; start_dbutilities "$@" ;;
     *) echo "usage: $0 test|build|start|start-dbutilities" >&2; exit 2 ;;
 esac
