@@ -2410,6 +2410,7 @@ Partial Public Structure SU
       SystemUtility = 688
       Task = 689
       Tasks = 690
+      Taxes = 695
       TaxFunctions = 691
       WE = 692
       WebLink = 693
@@ -2616,6 +2617,7 @@ Partial Public Structure SU
       PercentageByShare = 1063
       PercentSchedule = 1064
       Rate = 1065
+      FixedAccount = 1066
     End Enum
 
     Public Enum ReceivedInFullStatuss

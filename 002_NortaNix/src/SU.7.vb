@@ -2099,6 +2099,11 @@ Partial Public Structure SU
             spG_Rc_Salary_Schedule_FTE_Hours_Get
             spG_Rc_Salary_Schedule_Percents_Get
             spG_Rc_Salary_Schedule_Salary_Totals_Get
+            PrStateReportsIASUTA
+            PrStateReportsILITRS
+            PrStateReportsMOSUTA
+            PrStateReportsNESUTA
+            PrStateReportsWYSUTA
             ' Some callers write None for _none; it is the same value.
             None = _none
         End Enum

@@ -1704,6 +1704,21 @@ Partial Public Structure SU
     Year = 127
   End Enum
 
+  ''' <summary>
+  ''' Column names of single tables, for the forms that import SU.Columns.
+  ''' </summary>
+  Public Structure Columns
+    ''' <summary>
+    ''' The as_AssetBatch columns.
+    ''' </summary>
+    Public Enum suAssetBatch
+      PostedToGeneralLedger
+      KeyFieldPost
+    End Enum
+
+    Private x As Boolean
+  End Structure
+
   Partial Public Structure SystemFields
     ''' <summary>
     ''' Visual Basic requires a Structure to declare at least one instance member variable or event.

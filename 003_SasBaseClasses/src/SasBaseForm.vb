@@ -971,7 +971,7 @@ Public Class SasBaseForm
         End Try
     End Sub
 
-    Public Sub FormClose(ByVal DoCancelClosing As Boolean)
+    Public Sub FormClose(Optional ByVal DoCancelClosing As Boolean = False)
         '**********************************************************************************************************************
         ' Description: Closes the form.
         '

@@ -18,7 +18,7 @@ namespace JalnoRen.Interfaces
         /// </summary>
         void AddRows(ref DataTable MainDataTable, ref DataTable TableToAdd, string PrimaryKeyColumn);
         UpdateResults AsyncExecuteStoredProcedure(string ProcedureName, params IDbDataParameter[] commandParameters);
-        UpdateResults BackupDatabase(ref string BackupPath, string SharePath, string SavePath, string Comment);
+        UpdateResults BackupDatabase(ref string BackupPath, string SharePath = "", string SavePath = "", string Comment = "");
         UpdateResults DBIntegrityCheck();
         void GetDirectoryStructure(Infragistics.Win.UltraWinTree.UltraTreeNode aNode, string Path);
         UpdateResults RwReportsSave(DataSet ds);
@@ -96,8 +96,8 @@ namespace JalnoRen.Interfaces
         /// <summary>
         /// Two overloads differ only in naming the table by SU.Tables or by string.
         /// </summary>
-        DataView MergedDataView(SU.Tables TableName, ref DataView MainDataView, DataSet MergeDataSet, long BatchKey, decimal Amount);
-        DataView MergedDataView(string TableName, ref DataView MainDataView, DataSet MergeDataSet, long BatchKey, decimal Amount);
+        DataView MergedDataView(SU.Tables TableName, [System.Runtime.InteropServices.Optional] ref DataView MainDataView, DataSet MergeDataSet = null, long BatchKey = 0, decimal Amount = 0);
+        DataView MergedDataView(string TableName, [System.Runtime.InteropServices.Optional] ref DataView MainDataView, DataSet MergeDataSet = null, long BatchKey = 0, decimal Amount = 0);
         DataView MergedDataView(ISasControls GridControl);
         bool OptionalField(ISasControls GridControl, Infragistics.Win.UltraWinGrid.UltraGridColumn GridColumn);
         bool RequiredField(ISasControls GridControl, Infragistics.Win.UltraWinGrid.UltraGridColumn GridColumn);
@@ -110,7 +110,7 @@ namespace JalnoRen.Interfaces
         UpdateResults SaveDataset(ref DataSet ds);
         UpdateResults SaveDataset(ISasForms SasBaseForm, ISasControls SuDataControl);
         UpdateResults SaveDataset(string ProcedureName, ref DataSet ds);
-        UpdateResults SaveDataset(ISasControls GridControl, DataRow dr);
+        UpdateResults SaveDataset(ISasControls GridControl, DataRow dr = null);
         /// <summary>
         /// Control and cell are by ref so the search may change which cell is current.
         /// </summary>

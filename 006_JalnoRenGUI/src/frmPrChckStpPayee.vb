@@ -282,7 +282,7 @@ Partial Public Class frmPrChckStpPayee
         End Try
     End Sub
 
-    Protected Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal DataType As String, ByVal CheckSection As String)
+    Protected Overloads Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal DataType As String, ByVal CheckSection As String)
         Try
             Dim AllowGrouping, SuppressReptions As Boolean
             Dim DefaultSummaryFunction As SU.LookUpValues.SummaryFunctions

@@ -294,7 +294,7 @@ Public Class frmPrChkStpEmpl
         End Try
     End Sub
 
-    Protected Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal DataType As String, ByVal CheckSection As String)
+    Protected Overloads Sub AddField(ByVal FieldName As String, ByVal FieldAlias As String, ByVal FieldWidth As Decimal, ByVal DataType As String, ByVal CheckSection As String)
         Try
             Dim bolAllowMultiLines As Boolean
             Dim bolLineFeedAfterRow As Boolean

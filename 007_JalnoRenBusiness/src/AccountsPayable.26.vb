@@ -104,7 +104,7 @@ Partial Public Class AccountsPayable
     End Function
 
     '  Handle special cases where the corresponding table records should be included.
-    Public Overrides Function MergedDataView(ByVal TableName As NortaNix.SU.Tables, ByRef MainDataView As System.Data.DataView, ByVal MergeDataSet As System.Data.DataSet, ByVal BatchKey As Long, ByVal Amount As Decimal) As System.Data.DataView
+    Public Overrides Function MergedDataView(ByVal TableName As NortaNix.SU.Tables, Optional ByRef MainDataView As System.Data.DataView = Nothing, Optional ByVal MergeDataSet As System.Data.DataSet = Nothing, Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As System.Data.DataView
         Dim dr, drMerge As DataRow
         Try
             ' With nothing to merge, the view comes back unchanged.

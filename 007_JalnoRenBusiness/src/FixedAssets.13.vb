@@ -497,7 +497,7 @@ Partial Public Class FixedAssets
    ''' <param name="Key"></param>
    ''' <returns></returns>
    ''' <remarks></remarks>
-   Public Function AssetCount(ByVal TypeName As String, ByVal Key As Integer) As Integer
+   Public Function AssetCount(Optional ByVal TypeName As String = "", Optional ByVal Key As Integer = 0) As Integer
       Try
          Dim params() As SqlClient.SqlParameter = Nothing
          ' With an empty TypeName the count procedure is called with no parameters at all.

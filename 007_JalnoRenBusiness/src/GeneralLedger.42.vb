@@ -79,7 +79,7 @@ Partial Public Class GeneralLedger
 
 #Region "MergeDataView"
 
-    Public Overrides Function MergedDataView(ByVal TableName As String, ByRef MainDataView As DataView, ByVal MergeDataSet As DataSet, ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView
+    Public Overrides Function MergedDataView(ByVal TableName As String, Optional ByRef MainDataView As DataView = Nothing, Optional ByVal MergeDataSet As DataSet = Nothing, Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As DataView
 
         Try
 
@@ -141,7 +141,7 @@ Partial Public Class GeneralLedger
     ''' MainDataView must be set for the PostedBatch and Search cases; otherwise the exception
     ''' is logged and Nothing is returned.
     ''' </summary>
-    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, ByRef MainDataView As DataView, ByVal MergeDataSet As DataSet, ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView
+    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, Optional ByRef MainDataView As DataView = Nothing, Optional ByVal MergeDataSet As DataSet = Nothing, Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As DataView
 
         Try
 

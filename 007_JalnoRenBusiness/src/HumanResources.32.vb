@@ -309,4 +309,122 @@ Partial Public Class HumanResources
 
     End Function
 #End Region
+#Region "UpdateBenefits, CopyBenefits"
+    ''' <summary>
+    ''' Updates each selected employee's enrollment in the benefit with these details; the
+    ''' relationship lists are applied as AddBenefits applies them.
+    ''' </summary>
+    Public Function UpdateBenefits(ByVal SelectedEmployees As DataView, _
+                            ByVal BenefitDetails As DataRow, _
+                            ByVal RelationshipList As String, _
+                            ByVal UseAgeLimitList As String) As UpdateResults
+        Return BenefitsToEmployees(SU.Procedures.Update.hrBenefitsEmployeesUpdate.ToString, SelectedEmployees, BenefitDetails, New SqlParameter() {}, RelationshipList, UseAgeLimitList)
+    End Function
+
+    ''' <summary>
+    ''' Adds the benefit to each selected employee as a copy of the employee's enrollment in
+    ''' BenefitToCopyKey, with its dependents when WithDependents is set.
+    ''' </summary>
+    Public Function CopyBenefits(ByVal SelectedEmployees As DataView, _
+                            ByVal BenefitDetails As DataRow, _
+                            ByVal BenefitToCopyKey As Integer, _
+                            ByVal WithDependents As Boolean, _
+                            ByVal RelationshipList As String, _
+                            ByVal UseAgeLimitList As String) As UpdateResults
+        Return BenefitsToEmployees(SU.Procedures.Process.sphrBenefitsEmployeesCopyProcess.ToString, SelectedEmployees, BenefitDetails, _
+                                   New SqlParameter() {New SqlParameter("@BenefitToCopyKey", BenefitToCopyKey), New SqlParameter("@WithDependents", WithDependents)}, _
+                                   RelationshipList, UseAgeLimitList)
+    End Function
+
+    ''' <summary>
+    ''' One transaction: for each selected employee the procedure with the benefit details (and
+    ''' the extra parameters), then the relationship rows for the plan row it returns.
+    ''' </summary>
+    Private Function BenefitsToEmployees(ByVal ProcedureName As String, ByVal SelectedEmployees As DataView, ByVal BenefitDetails As DataRow, _
+                            ByVal ExtraParameters() As SqlParameter, ByVal RelationshipList As String, ByVal UseAgeLimitList As String) As UpdateResults
+        Dim myConnection As New SqlConnection(ConnectionString)
+        Dim myTransaction As SqlTransaction = Nothing
+        Dim ResultObject As New UpdateResults(0, "")
+        Try
+            myConnection.Open()
+            myTransaction = myConnection.BeginTransaction
+            For Each dr As DataRowView In SelectedEmployees
+                Dim Parameters As New List(Of SqlParameter)
+                Parameters.Add(New SqlParameter("@" & SU.Fields.EmployeeKey.ToString, dr(SU.Fields.EmployeeKey.ToString)))
+                For Each Field As SU.Fields In New SU.Fields() {SU.Fields.BenefitTypeKey, SU.Fields.BenefitDescriptionKey, SU.Fields.PercentBasedOnTypeKey, SU.Fields.StartDate, SU.Fields.Percentage, _
+                                                                SU.Fields.EndDate, SU.Fields.IRas_ErasKey, SU.Fields.DecimalValue, SU.Fields.ReferenceIDNumber}
+                    Parameters.Add(New SqlParameter("@" & Field.ToString, BenefitDetails(Field.ToString)))
+                Next
+                For Each Parameter As SqlParameter In ExtraParameters
+                    Parameters.Add(New SqlParameter(Parameter.ParameterName, Parameter.Value))
+                Next
+                Parameters.Add(New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey))
+                Dim ResultsRow As DataRow = GetDataRow(ProcedureName, Parameters.ToArray, myTransaction)
+
+                If RelationshipList <> "" Or UseAgeLimitList <> "" Then
+                    SqlHelper.ExecuteNonQuery(myTransaction, CommandType.StoredProcedure, SU.Procedures.Insert.Relationships_Employees_UsedInBenefitPlan.ToString, _
+                        New SqlParameter("@" & SU.Fields.EmployeeToBenefitPlanKey.ToString, ResultsRow(SU.Fields.EmployeeToBenefitPlanKey.ToString)), _
+                        New SqlParameter("@" & SU.Fields.BenefitTypeKey.ToString, ResultsRow(SU.Fields.BenefitTypeKey.ToString)), _
+                        New SqlParameter("@" & SU.Fields.EmployeeKey.ToString, ResultsRow(SU.Fields.EmployeeKey.ToString)), _
+                        New SqlParameter("@RelationshipLkUpKeys", RelationshipList), _
+                        New SqlParameter("@AgeLimitRelationshipLkUpKeys", UseAgeLimitList), _
+                        New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey))
+                End If
+            Next
+            myTransaction.Commit()
+        Catch ex As Exception
+            If myTransaction IsNot Nothing AndAlso myTransaction.Connection IsNot Nothing Then myTransaction.Rollback()
+            ResultObject = SystemExceptionMessage(ex)
+        Finally
+            If myConnection.State <> ConnectionState.Closed Then myConnection.Close()
+            myConnection.Dispose()
+        End Try
+        Return ResultObject
+    End Function
+#End Region
+
+#Region "SickBankDeposits"
+    ''' <summary>
+    ''' Posts a sick bank deposit for each selected employee in one transaction: the employee's
+    ''' leave for the sick bank is looked up (and added when there is none), then the time entry
+    ''' is added. Each parameter set is completed with the row's @EmployeeKey.
+    ''' </summary>
+    Public Function SickBankDeposits(ByVal LeaveParameters() As SqlParameter, ByVal LeaveLookupParameters() As SqlParameter, _
+                                     ByVal TimeParameters() As SqlParameter, ByVal SelectedEmployees As DataView) As UpdateResults
+        Dim myConnection As New SqlConnection(ConnectionString)
+        Dim myTransaction As SqlTransaction = Nothing
+        Dim ResultObject As New UpdateResults(0, "")
+        Try
+            myConnection.Open()
+            myTransaction = myConnection.BeginTransaction
+            For Each drv As DataRowView In SelectedEmployees
+                Dim EmployeeKey As Object = drv(SU.Fields.EmployeeKey.ToString)
+                If GetDataRow(SU.Procedures.LookUp.spprEmployeeLeavesLookUp.ToString, EmployeeParameters(LeaveLookupParameters, EmployeeKey), myTransaction) Is Nothing Then
+                    SqlHelper.ExecuteNonQuery(myTransaction, CommandType.StoredProcedure, SU.Procedures.Insert.spprEmployeeLeavesInsert.ToString, EmployeeParameters(LeaveParameters, EmployeeKey))
+                End If
+                SqlHelper.ExecuteNonQuery(myTransaction, CommandType.StoredProcedure, SU.Procedures.Insert.spprTimeCardsInsert.ToString, EmployeeParameters(TimeParameters, EmployeeKey))
+            Next
+            myTransaction.Commit()
+        Catch ex As Exception
+            If myTransaction IsNot Nothing AndAlso myTransaction.Connection IsNot Nothing Then myTransaction.Rollback()
+            ResultObject = SystemExceptionMessage(ex)
+        Finally
+            If myConnection.State <> ConnectionState.Closed Then myConnection.Close()
+            myConnection.Dispose()
+        End Try
+        Return ResultObject
+    End Function
+
+    ''' <summary>
+    ''' A copy of the parameters with @EmployeeKey added.
+    ''' </summary>
+    Private Shared Function EmployeeParameters(ByVal Parameters() As SqlParameter, ByVal EmployeeKey As Object) As SqlParameter()
+        Dim Copy As New List(Of SqlParameter)
+        For Each Parameter As SqlParameter In Parameters
+            Copy.Add(New SqlParameter(Parameter.ParameterName, Parameter.Value))
+        Next
+        Copy.Add(New SqlParameter("@" & SU.Fields.EmployeeKey.ToString, EmployeeKey))
+        Return Copy.ToArray
+    End Function
+#End Region
 End Class

@@ -411,5 +411,55 @@ Partial Public Class HumanResources
 
     End Function
 
+#Region "Transfer Personnel Field"
+    ''' <summary>
+    ''' Fills the reference grid with the custom field's values (FieldValue) beside the
+    ''' destination field, whose cells drop down the destination's reference values.
+    ''' </summary>
+    Public Sub TransferCustomFieldReferences(ByVal CustomFieldKey As Integer, ByVal CustomFieldText As String, ByVal DestinationField As String, _
+                                             ByVal DestinationFieldName As String, ByVal ReferenceGrid As SasControls.SuGrid)
+        Try
+            Dim ds As DataSet = GetDataSet(SU.Procedures.Select.SasCustomFieldsReferencedFieldsSelect.ToString, _
+                                           New SqlParameter("@CustomFieldKey", CustomFieldKey), New SqlParameter("@DestinationFieldName", DestinationField))
+            If ds Is Nothing OrElse ds.Tables.Count = 0 Then
+                ReferenceGrid.DataView = Nothing
+                Exit Sub
+            End If
+            ReferenceGrid.DataView = ds.Tables(0).DefaultView
+            If ReferenceGrid.ColumnExists(SU.Fields.FieldValue.ToString, 0) Then ReferenceGrid.DisplayLayout.Bands(0).Columns(SU.Fields.FieldValue.ToString).Header.Caption = CustomFieldText
+            If ds.Tables.Count > 1 Then
+                ReferenceGrid.DropDownList(0, DestinationField, DestinationField, DestinationFieldName, "", "", DestinationFieldName, SasControls.EditTypes.DropDownList, 0, False, ds.Tables(1).DefaultView, False)
+            End If
+        Catch ex As Exception
+            LogSystemException(ex, MethodBase.GetCurrentMethod().Name, "")
+        End Try
+    End Sub
 
+    ''' <summary>
+    ''' Fills the employee grid with each employee's custom field value beside the destination's
+    ''' current value, for choosing whom the transfer applies to.
+    ''' </summary>
+    Public Sub TransferPersonnelFieldEmployees(ByVal FieldType As String, ByVal CustomFieldKey As Integer, ByVal FieldLength As Integer, _
+                                               ByVal CustomFieldText As String, ByVal DestinationText As String, ByVal DestinationField As String, _
+                                               ByVal DestinationTable As String, ByVal SubtractInternal As Boolean, ByVal SubtractExternal As Boolean, _
+                                               ByVal EmployeeGrid As SasControls.SuGrid)
+        Try
+            Dim ds As DataSet = GetDataSet(SU.Procedures.Select.PersonnelConversion.ToString, _
+                                           New SqlParameter("@FieldType", FieldType), New SqlParameter("@CustomFieldKey", CustomFieldKey), _
+                                           New SqlParameter("@FieldLength", FieldLength), New SqlParameter("@DestinationFieldName", DestinationField), _
+                                           New SqlParameter("@DestinationTableName", DestinationTable), New SqlParameter("@SubtractInternal", SubtractInternal), _
+                                           New SqlParameter("@SubtractExternal", SubtractExternal))
+            If ds Is Nothing OrElse ds.Tables.Count = 0 Then
+                EmployeeGrid.DataView = Nothing
+                Exit Sub
+            End If
+            Dim dt As DataTable = If(ds.Tables.Contains(SU.Tables.Personnel.ToString), ds.Tables(SU.Tables.Personnel.ToString), ds.Tables(0))
+            EmployeeGrid.DataView = dt.DefaultView
+            If EmployeeGrid.ColumnExists(SU.Fields.FieldValue.ToString, 0) Then EmployeeGrid.DisplayLayout.Bands(0).Columns(SU.Fields.FieldValue.ToString).Header.Caption = CustomFieldText
+            If EmployeeGrid.ColumnExists(DestinationField, 0) Then EmployeeGrid.DisplayLayout.Bands(0).Columns(DestinationField).Header.Caption = DestinationText
+        Catch ex As Exception
+            LogSystemException(ex, MethodBase.GetCurrentMethod().Name, "")
+        End Try
+    End Sub
+#End Region
 End Class

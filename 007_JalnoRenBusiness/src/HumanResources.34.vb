@@ -14,7 +14,7 @@ Partial Public Class HumanResources
     ''' Returns MainDataView unchanged when there is nothing to merge. Tables not handled here go to
     ''' the base class. On any error the view is returned, possibly with part of the merge applied.
     ''' </summary>
-    Public Overrides Function MergedDataView(ByVal TableName As NortaNix.SU.Tables, ByRef MainDataView As System.Data.DataView, ByVal MergeDataSet As System.Data.DataSet, ByVal BatchKey As Long, ByVal Amount As Decimal) As System.Data.DataView
+    Public Overrides Function MergedDataView(ByVal TableName As NortaNix.SU.Tables, Optional ByRef MainDataView As System.Data.DataView = Nothing, Optional ByVal MergeDataSet As System.Data.DataSet = Nothing, Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As System.Data.DataView
         Try
             If MergeDataSet Is Nothing Then
                 Return MainDataView

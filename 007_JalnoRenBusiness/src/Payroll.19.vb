@@ -11,6 +11,13 @@ Imports System.Data.SqlClient
 Partial Public Class Payroll
     Inherits SasBusiness
 
+    ''' <summary>
+    ''' Pay code type lookup keys (SU.LookUpValues.PayCodeTypes) that the pay code forms compare with.
+    ''' </summary>
+    Public Enum PayCodeType
+        Contract = SU.LookUpValues.PayCodeTypes.Contract
+    End Enum
+
     Protected Overrides Function MergedDataView(ByVal GridControl As SuGrid) As DataView
         Try
             With GridControl
@@ -200,7 +207,7 @@ Partial Public Class Payroll
         Return Nothing
     End Function
 
-    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, ByRef MainDataView As System.Data.DataView, ByVal MergeDataSet As System.Data.DataSet, ByVal BatchKey As Long, ByVal Amount As Decimal) As System.Data.DataView
+    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, Optional ByRef MainDataView As System.Data.DataView = Nothing, Optional ByVal MergeDataSet As System.Data.DataSet = Nothing, Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As System.Data.DataView
         Try
             ' With no merge data, the main view is returned unchanged.
             If MergeDataSet Is Nothing OrElse MergeDataSet.Tables Is Nothing OrElse MergeDataSet.Tables.Count = 0 Then

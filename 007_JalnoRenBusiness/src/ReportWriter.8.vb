@@ -214,9 +214,9 @@ Partial Public Class ReportWriter
     ''' Adds rows from the first table of MergeDataSet to MainDataView's table, skipping any already
     ''' present. The view passed in is always returned, even after an error.
     ''' </summary>
-    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, ByRef MainDataView As System.Data.DataView,
-                                                      ByVal MergeDataSet As System.Data.DataSet,
-                                                      ByVal BatchKey As Long, ByVal Amount As Decimal) As System.Data.DataView
+    Public Overrides Function MergedDataView(ByVal TableName As SU.Tables, Optional ByRef MainDataView As System.Data.DataView = Nothing,
+                                                      Optional ByVal MergeDataSet As System.Data.DataSet = Nothing,
+                                                      Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As System.Data.DataView
         Try
             ' A missing merge set leaves the view unchanged.
             If MergeDataSet Is Nothing Then Return MainDataView

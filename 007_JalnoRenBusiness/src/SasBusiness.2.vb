@@ -269,9 +269,9 @@ Partial Public Class SasBusiness
     End Function
 
     Public Function BackupDatabase(ByRef BackupPath As String, _
-                                  ByVal SharePath As String, _
-                                  ByVal SavePath As String, _
-                                  ByVal Comment As String) As UpdateResults Implements IBusiness.BackupDatabase
+                                  Optional ByVal SharePath As String = "", _
+                                  Optional ByVal SavePath As String = "", _
+                                  Optional ByVal Comment As String = "") As UpdateResults Implements IBusiness.BackupDatabase
 
         Dim Results As New UpdateResults
         Try

@@ -349,9 +349,9 @@ Partial Public Class SasBusiness
     ''' Every table name is passed on to the string overload. A Nothing MergeDataSet returns the
     ''' main view unchanged.
     ''' </summary>
-    Public Overridable Function MergedDataView(ByVal TableName As SU.Tables, ByRef MainDataView As DataView, _
-                    ByVal MergeDataSet As DataSet, _
-                    ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView Implements IBusiness.MergedDataView
+    Public Overridable Function MergedDataView(ByVal TableName As SU.Tables, Optional ByRef MainDataView As DataView = Nothing, _
+                    Optional ByVal MergeDataSet As DataSet = Nothing, _
+                    Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As DataView Implements IBusiness.MergedDataView
 
         Try
             If MergeDataSet Is Nothing Then Return MainDataView
@@ -369,9 +369,9 @@ Partial Public Class SasBusiness
     ''' Only INSchoolYear is merged. Any other table name, or a Nothing MergeDataSet, returns
     ''' MainDataView untouched.
     ''' </summary>
-    Public Overridable Function MergedDataView(ByVal TableName As String, ByRef MainDataView As DataView, _
-                ByVal MergeDataSet As DataSet, _
-                ByVal BatchKey As Long, ByVal Amount As Decimal) As DataView Implements IBusiness.MergedDataView
+    Public Overridable Function MergedDataView(ByVal TableName As String, Optional ByRef MainDataView As DataView = Nothing, _
+                Optional ByVal MergeDataSet As DataSet = Nothing, _
+                Optional ByVal BatchKey As Long = 0, Optional ByVal Amount As Decimal = 0) As DataView Implements IBusiness.MergedDataView
         Dim drMainDataRow As DataRow
         Try
             If MergeDataSet Is Nothing Then Return MainDataView
@@ -536,7 +536,7 @@ Partial Public Class SasBusiness
     ''' <summary>
     ''' Only SuGrid is handled; any other control returns -100.
     ''' </summary>
-    Public Overloads Function SaveDataset(objGrid As ISasControls, dr As DataRow) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
+    Public Overloads Function SaveDataset(objGrid As ISasControls, Optional dr As DataRow = Nothing) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         If TypeOf objGrid Is SuGrid Then Return SaveDataset(CType(objGrid, SuGrid), dr)
         Return New NortaNix.UpdateResults(-100, "Unknown SaveDataset controls")
     End Function

@@ -135,7 +135,7 @@ Imports NortaNix
     Public Function SearchShow(ByVal ProcedureName As String, ByVal Title As String,
                                ByVal SearchDataView As DataView, ByVal AddIfEmpty As Boolean,
                                ByVal EditButton As Boolean, ByVal AddNewButton As Boolean,
-                               ByVal SearchField As NortaNix.SU.Fields,
+                               Optional ByVal SearchField As NortaNix.SU.Fields = 0,
                                Optional ByVal SortFields As String = "", Optional ByVal commandParameters() As IDbDataParameter = Nothing,
                                Optional ByVal columnFilters() As ColumnFilter = Nothing, Optional ByVal columnSorts() As ColumnSort = Nothing,
                                Optional ByVal BusinessLayer As Interfaces.IBusiness = Nothing, Optional ByVal SearchControl As Interfaces.ISasControls = Nothing,

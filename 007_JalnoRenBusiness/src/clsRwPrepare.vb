@@ -98,7 +98,7 @@ Imports EVDEREL
     ''' <param name="bSubreport">is this a preparation for a subreport?</param>
     ''' <returns>If the return value is Failed, many settings have been changed in the original report object. It should be discarded and re-created by clsRwReport if additional executions are needed.</returns>
     ''' <remarks>AlterReport should only be run once per clsRwReport object</remarks>
-    Public Function AlterReport(ByVal strWhereParamInput As String, bSubreport As Boolean, bVoidReport As Boolean, NewSQL As Boolean, ViewSwap As Dictionary(Of String, String)) As ReportPrepareResponse
+    Public Function AlterReport(ByVal strWhereParamInput As String, Optional bSubreport As Boolean = False, Optional bVoidReport As Boolean = False, Optional NewSQL As Boolean = False, Optional ViewSwap As Dictionary(Of String, String) = Nothing) As ReportPrepareResponse
         ' Every early exit and every caught exception returns Failed.
         AlterReport = ReportPrepareResponse.Failed 'default value
         ' Reset on each call. It holds the names of text boxes added by this class, which the text

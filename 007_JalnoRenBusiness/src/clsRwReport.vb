@@ -132,7 +132,7 @@ Public Class clsRwReport
 
     Public Function DB_Insert(ByVal iViewGroupKey As Integer, _
                               ByVal strReportName As String, ByVal vReportType As NortaNix.SU.RWReportTypes, _
-                              ByVal oActiveReport As ActiveReport, ByVal bInsertCategoryAndForms As Boolean, ByVal StandardReport As Boolean, ByVal SuppressDuplicateDetailLines As Boolean, ByVal FederalForm As Boolean, ByVal trans As SqlTransaction, ByVal conn As SqlConnection) _
+                              ByVal oActiveReport As ActiveReport, ByVal bInsertCategoryAndForms As Boolean, ByVal StandardReport As Boolean, ByVal SuppressDuplicateDetailLines As Boolean, ByVal FederalForm As Boolean, Optional ByVal trans As SqlTransaction = Nothing, Optional ByVal conn As SqlConnection = Nothing) _
           As NortaNix.UpdateResults
 
         ' Always saves as not converted, under the current user, with no report key or

@@ -73,7 +73,13 @@ Partial Public Class dsImport
         Return ImportSpecificationFieldsAddRow(Required, ctl.DataTableName.ToString, ctl.DataFieldName.ToString, ctl.TextFieldName.ToString, ctl.LabelText, ctl.Name, ctl.EditType, ctl.TabIndex + VisiblePositionOffset, ctl.MaxLength, "", False)
     End Function
 
-    Public Function ImportSpecificationFieldsAddRow(ByVal Required As Boolean, ByVal TableName As String, ByVal FieldName As String, ByVal TextFieldName As String, ByVal DisplayName As String, ByVal ControlName As String, ByVal EditType As Integer, ByVal TabIndex As Integer, ByVal MaxLength As Integer, ByVal OverrideValue As String, ByVal DisplayOnly As Boolean) As ImportSpecificationFieldsRow
+    ' The field of a grid column: the grid's table, the column's key, caption and edit type, placed
+    ' by the column's position after VisiblePositionOffset.
+    Public Function ImportSpecificationFieldsAddRow(ByVal Required As Boolean, ByVal grd As SasControls.SuGrid, ByVal col As Infragistics.Win.UltraWinGrid.UltraGridColumn, ByVal VisiblePositionOffset As Integer) As ImportSpecificationFieldsRow
+        Return ImportSpecificationFieldsAddRow(Required, grd.DataTableName.ToString, col.Key, "", col.Header.Caption, grd.Name, grd.ColumnEditTypeGet(col.Key), col.Header.VisiblePosition + VisiblePositionOffset, col.MaxLength)
+    End Function
+
+    Public Function ImportSpecificationFieldsAddRow(ByVal Required As Boolean, ByVal TableName As String, ByVal FieldName As String, ByVal TextFieldName As String, ByVal DisplayName As String, ByVal ControlName As String, ByVal EditType As Integer, ByVal TabIndex As Integer, ByVal MaxLength As Integer, Optional ByVal OverrideValue As String = "", Optional ByVal DisplayOnly As Boolean = False) As ImportSpecificationFieldsRow
         Return ImportSpecificationFields.AddRow(Nothing, Required, TableName, FieldName, TextFieldName, DisplayName, ControlName, EditType, TabIndex, MaxLength, OverrideValue, DisplayOnly)
     End Function
 

@@ -67,17 +67,17 @@ Partial Class dsPrinterSettings
             Dim dr As ReportTypeRow
 
             dr = dt.NewRow
-            dr.ReportType = NortaNix.SU.RWReportTypes.Select.ToString
+            dr.ReportType = NortaNix.SU.RWReportTypes.S.ToString
             dr.ReportTypeDescription = "Select"
             Me.AddRow(dt, dr)
 
             dr = dt.NewRow
-            dr.ReportType = NortaNix.SU.RWReportTypes.Crosstab.ToString
+            dr.ReportType = NortaNix.SU.RWReportTypes.C.ToString
             dr.ReportTypeDescription = "Crosstab"
             Me.AddRow(dt, dr)
 
             dr = dt.NewRow
-            dr.ReportType = NortaNix.SU.RWReportTypes.GroupBy.ToString
+            dr.ReportType = NortaNix.SU.RWReportTypes.G.ToString
             dr.ReportTypeDescription = "Group By"
             Me.AddRow(dt, dr)
 

@@ -285,6 +285,16 @@ Partial Public Class dsSavedSettings
         
         Private columnServerName As Global.System.Data.DataColumn
         
+        Private columnLastBatchKey As Global.System.Data.DataColumn
+        
+        Private columnReportKey As Global.System.Data.DataColumn
+        
+        Private columnPrevious_Deduction_Plan_Key As Global.System.Data.DataColumn
+        
+        Private columnPayCalcBatchNumber As Global.System.Data.DataColumn
+        
+        Private columnDirectDepositStubSavePath As Global.System.Data.DataColumn
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Public Sub New()
@@ -445,6 +455,11 @@ Partial Public Class dsSavedSettings
             Me.columnBackupSharePath = MyBase.Columns("BackupSharePath")
             Me.columnBackupCopyPath = MyBase.Columns("BackupCopyPath")
             Me.columnServerName = MyBase.Columns("ServerName")
+            Me.columnLastBatchKey = MyBase.Columns("LastBatchKey")
+            Me.columnReportKey = MyBase.Columns("ReportKey")
+            Me.columnPrevious_Deduction_Plan_Key = MyBase.Columns("Previous_Deduction_Plan_Key")
+            Me.columnPayCalcBatchNumber = MyBase.Columns("PayCalcBatchNumber")
+            Me.columnDirectDepositStubSavePath = MyBase.Columns("DirectDepositStubSavePath")
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -464,6 +479,16 @@ Partial Public Class dsSavedSettings
             MyBase.Columns.Add(Me.columnBackupCopyPath)
             Me.columnServerName = New Global.System.Data.DataColumn("ServerName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnServerName)
+            Me.columnLastBatchKey = New Global.System.Data.DataColumn("LastBatchKey", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnLastBatchKey)
+            Me.columnReportKey = New Global.System.Data.DataColumn("ReportKey", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnReportKey)
+            Me.columnPrevious_Deduction_Plan_Key = New Global.System.Data.DataColumn("Previous_Deduction_Plan_Key", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnPrevious_Deduction_Plan_Key)
+            Me.columnPayCalcBatchNumber = New Global.System.Data.DataColumn("PayCalcBatchNumber", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnPayCalcBatchNumber)
+            Me.columnDirectDepositStubSavePath = New Global.System.Data.DataColumn("DirectDepositStubSavePath", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDirectDepositStubSavePath)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

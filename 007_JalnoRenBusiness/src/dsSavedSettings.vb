@@ -10,6 +10,11 @@ Partial Public Class dsSavedSettings
         NgPackage
         PrCheckBatch
         ServerName
+        LastBatchKey
+        ReportKey
+        Previous_Deduction_Plan_Key
+        PayCalcBatchNumber
+        DirectDepositStubSavePath
     End Enum
 
     Public Function GetSavedSetting(ByVal FieldName As Fields) As Object

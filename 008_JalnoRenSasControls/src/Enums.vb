@@ -1129,3 +1129,17 @@ Public Enum ButtonPressed As Byte
     [Select]
     Undo
 End Enum
+
+''' <summary>
+''' Values for a grid's SortColumns (an Integer: the number of leading columns sorted).
+''' </summary>
+Public Enum GridSortColumns As Integer
+    NONE = 0
+End Enum
+
+''' <summary>
+''' The same values under the name the fixed assets forms use.
+''' </summary>
+Public Enum SortColumnOptions As Integer
+    None = 0
+End Enum

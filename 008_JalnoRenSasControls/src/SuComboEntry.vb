@@ -278,7 +278,7 @@ DefaultValue(True)>
         End If
     End Sub
 
-    Public Overrides Sub NewData(TextValue As Object, PrimaryKeyValue As Object, Validation As ValidationCodes)
+    Public Overrides Sub NewData(TextValue As Object, PrimaryKeyValue As Object, Optional Validation As ValidationCodes = ValidationCodes.FromTable)
         Try
             If ParentFormIsClosing() Then Exit Sub
             ' Raised for the whole load so handlers can tell data loading from user edits. The
@@ -688,7 +688,7 @@ DefaultValue(True)>
     ''' screen the list is reloaded first so a newly added record can be found. A row whose search
     ''' key is DBNull is loaded as new data, and any other row as a change.
     ''' </summary>
-    Public Overrides Sub SearchDataRowReturned(ByVal dr As DataRow, ByVal FromMaintenanceScreen As Boolean)
+    Public Overrides Sub SearchDataRowReturned(Optional ByVal dr As DataRow = Nothing, Optional ByVal FromMaintenanceScreen As Boolean = False)
         Try
             If FromMaintenanceScreen Then
                 'Maintenance Screen

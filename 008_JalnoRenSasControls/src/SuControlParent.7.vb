@@ -115,7 +115,7 @@ Partial Public Class SuControlParent
         RaiseEvent SearchDataViewRefresh(Me, New System.EventArgs)
     End Sub
 
-    Public Overridable Sub SearchDataRowReturned(ByVal dr As System.Data.DataRow, ByVal FromMaintenanceScreen As Boolean)
+    Public Overridable Sub SearchDataRowReturned(Optional ByVal dr As System.Data.DataRow = Nothing, Optional ByVal FromMaintenanceScreen As Boolean = False)
         'Should be set in the Child Usercontrol
         If FromMaintenanceScreen = True Then
             ' Called with False, as the setter does, the base does nothing. With True, the row
@@ -212,13 +212,13 @@ Partial Public Class SuControlParent
         End Set
     End Property
 
-    Public ReadOnly Property SearchDataRowField(ByVal FieldName As SU.Fields, ByVal GetOriginalValue As Boolean) As Object
+    Public ReadOnly Property SearchDataRowField(ByVal FieldName As SU.Fields, Optional ByVal GetOriginalValue As Boolean = False) As Object
         Get
             SearchDataRowField = SearchDataRowField([Enum].GetName(GetType(SU.Fields), FieldName), GetOriginalValue)
         End Get
     End Property
 
-    Public ReadOnly Property SearchDataRowField(ByVal FieldName As String, ByVal GetOriginalValue As Boolean) As Object
+    Public ReadOnly Property SearchDataRowField(ByVal FieldName As String, Optional ByVal GetOriginalValue As Boolean = False) As Object
         Get
             Try
                 If Me.SearchDataRow Is Nothing Then
@@ -545,7 +545,7 @@ Partial Public Class SuControlParent
         End Try
     End Sub
 
-    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, ByVal Validation As ValidationCodes)
+    Public Overridable Sub NewData(ByVal TextValue As Object, ByVal PrimaryKeyValue As Object, Optional ByVal Validation As ValidationCodes = ValidationCodes.FromTable)
         Try
             Me.NewData(TextValue, Validation)
             Me.PrimaryKeyValue = PrimaryKeyValue

@@ -262,6 +262,20 @@ Public Class SuDataControl
         Return DataFind(Params, PrimaryKey)
     End Function
 
+    ''' <summary>
+    ''' With RefreshGrid False the record is read into EditDataSet only: the Edit event is not
+    ''' raised, so the bound controls and grids keep what they show.
+    ''' </summary>
+    Public Function DataFind(ByVal Key As Long, ByVal RefreshGrid As Boolean) As Boolean
+        If RefreshGrid Then Return DataFind(Key)
+        Dim Proc As String = SelectProcedure()
+        If mBusLayer Is Nothing OrElse Proc = "" Then Return False
+        Dim ds As DataSet = mBusLayer.GetDataSet(Proc, mBusLayer.MainSelectParameters(mParentForm, Key))
+        If ds Is Nothing OrElse ds.Tables.Count = 0 Then Return False
+        EditDataSet = ds
+        Return True
+    End Function
+
     Public Function DataFind(ByVal Key As Long) As Boolean
         Dim Params As IDbDataParameter() = Nothing
         If mBusLayer IsNot Nothing Then Params = mBusLayer.MainSelectParameters(mParentForm, Key)
@@ -544,12 +558,32 @@ Public Class SuDataControl
         End Try
     End Function
 
+    ''' <summary>
+    ''' Validates the data group, and answers for the controls on the tab page with that key only.
+    ''' </summary>
+    Public Function DataValidate(ByVal Selection As SearchSelection, ByVal TabKey As String) As Boolean
+        If DataValidate(Selection) Then Return True
+        For Each Ctl As Object In lstInvalidControls
+            Dim Parent As Control = TryCast(Ctl, Control)
+            Do While Parent IsNot Nothing
+                Dim Page As Infragistics.Win.UltraWinTabControl.UltraTabPageControl = TryCast(Parent, Infragistics.Win.UltraWinTabControl.UltraTabPageControl)
+                If Page IsNot Nothing AndAlso Page.Tab IsNot Nothing AndAlso Page.Tab.Key = TabKey Then Return False
+                Parent = Parent.Parent
+            Loop
+        Next
+        Return True
+    End Function
+
     Public Function ValidateControl() As Boolean Implements ISasControls.ValidateControl
         Return DataValidate()
     End Function
 
-    Public Function GetInvalidControlArray() As Object()
-        Return lstInvalidControls.ToArray
+    Public Function GetInvalidControlArray() As Dictionary(Of String, ISasControls)
+        Dim Controls As New Dictionary(Of String, ISasControls)
+        For Each Ctl As Object In lstInvalidControls
+            If TypeOf Ctl Is ISasControls AndAlso Not Controls.ContainsKey(CType(Ctl, ISasControls).ControlName) Then Controls.Add(CType(Ctl, ISasControls).ControlName, CType(Ctl, ISasControls))
+        Next
+        Return Controls
     End Function
 
     ''' <summary>
@@ -697,6 +731,17 @@ Public Class SuDataControl
                 dr.Delete()
             Next
         End If
+        Dim Results As UpdateResults = mBusLayer.SaveDataset(mParentForm, Me)
+        If Results.ErrorNumber = 0 Then DeleteFinished(Results) Else EditDataSet.RejectChanges()
+        Return Results
+    End Function
+
+    ''' <summary>
+    ''' Deletes that row of EditDataSet without asking (the caller has asked).
+    ''' </summary>
+    Public Function DataDelete(ByVal dr As DataRow) As UpdateResults
+        If dr Is Nothing OrElse mBusLayer Is Nothing Then Return New UpdateResults(-100, "")
+        dr.Delete()
         Dim Results As UpdateResults = mBusLayer.SaveDataset(mParentForm, Me)
         If Results.ErrorNumber = 0 Then DeleteFinished(Results) Else EditDataSet.RejectChanges()
         Return Results

@@ -200,13 +200,13 @@ ByVal cell As UltraGridCell, ByVal ReturnedDataRow As DataRow)
         Return foundRow
     End Function
 
-    Public Function SearchGrid(ByVal ColumnKey As String, ByVal SkipRow As Integer, ByVal Search As Integer) As UltraGridRow
+    Public Function SearchGrid(ByVal ColumnKey As String, Optional ByVal SkipRow As Integer = -1, Optional ByVal Search As Integer = 0) As UltraGridRow
         ' The Integer value is widened to Long so both numeric overloads share one search.
         Return SearchGrid(Me.ColumnIndex(ColumnKey) _
             , SkipRow, CLng(Search))
     End Function
 
-    Public Function SearchGrid(ByVal ColumnKey As String, ByVal SkipRow As Integer, ByVal Search As Long) As UltraGridRow
+    Public Function SearchGrid(ByVal ColumnKey As String, Optional ByVal SkipRow As Integer = -1, Optional ByVal Search As Long = 0) As UltraGridRow
         Return SearchGrid(Me.ColumnIndex(ColumnKey) _
             , SkipRow, Search)
     End Function
@@ -300,6 +300,10 @@ ByVal cell As UltraGridCell, ByVal ReturnedDataRow As DataRow)
         Catch ex As Exception
         End Try
         Return Nothing
+    End Function
+
+    Public Function SearchGrid(ByVal ColumnKey As String) As UltraGridRow
+        Return SearchGrid(ColumnKey, -1, True)
     End Function
 
     Public Function SearchGrid(ByVal ColumnKey As String, ByVal SkipRow As Integer, ByVal Search As Boolean) As UltraGridRow
@@ -452,7 +456,7 @@ ByVal cell As UltraGridCell, ByVal ReturnedDataRow As DataRow)
         Return Nothing
     End Function
 
-    Public Sub SearchGridPartial(ByVal strChar As String)
+    Public Sub SearchGridPartial(Optional ByVal strChar As String = "")
         SearchGridPartial(strChar, False)
     End Sub
 

@@ -190,8 +190,8 @@ Partial Public Class SuGrid
     ''' <returns>The message to display</returns>
     ''' <remarks>You may want to turn off select all so it don't give you the same message every time the user selects all records</remarks>
     Public Function SelectedList(ByVal SelectedColumnKey As String, ByVal Selected As Boolean, _
-                                ByVal IgnoreFilteredOut As Boolean, ByVal KeyColumn As String, _
-                                ByRef SelectAll As Boolean) As String
+                                Optional ByVal IgnoreFilteredOut As Boolean = False, Optional ByVal KeyColumn As String = "", _
+                                Optional ByRef SelectAll As Boolean = False) As String
         Dim strReturn As String = ""
         ' SelectAll starts True and becomes False on any row that is skipped or not matched.
         ' An empty grid gives "" with SelectAll True.

@@ -319,6 +319,9 @@ Partial Public Class SuGrid
             Return Nothing
         End Try
     End Function
+    Public Function DropDownList(ByVal BandIndex As Integer, ByVal ColumnKey As String, ByVal ValueMemberKey As String, ByVal DisplayMemberKey As String, ByVal HideColumnKey As String, ByVal DisplayOnlyColumnKey As String, ByVal HeaderCaption As String, ByVal EditType As EditTypes, ByVal MinWidth As Integer, ByVal Required As Boolean, ByVal dv As DataView, ByVal ValidateCellErrors As Boolean) As suGridDropDown
+        Return DropDownList(BandIndex, ColumnKey, ValueMemberKey, DisplayMemberKey, HideColumnKey, DisplayOnlyColumnKey, HeaderCaption, EditType, MinWidth, Required, dv, ValidateCellErrors, New String() {""})
+    End Function
     Public Function DropDownList(ByVal BandIndex As Integer, ByVal ColumnKey As String, ByVal ValueMemberKey As String, ByVal DisplayMemberKey As String, ByVal HideColumnKey As String, ByVal DisplayOnlyColumnKey As String, ByVal HeaderCaption As String, ByVal EditType As EditTypes, ByVal MinWidth As Integer, ByVal Required As Boolean, ByVal dv As DataView, ByVal ValidateCellErrors As Boolean, ByVal ReferenceMemberKey As String) As suGridDropDown
         Return DropDownList(BandIndex, ColumnKey, ValueMemberKey, DisplayMemberKey, HideColumnKey, DisplayOnlyColumnKey, HeaderCaption, EditType, MinWidth, Required, dv, ValidateCellErrors, New String() {ReferenceMemberKey})
     End Function

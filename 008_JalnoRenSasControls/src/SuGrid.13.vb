@@ -565,7 +565,7 @@ Partial Public Class SuGrid
 #Region "           Sort"
 
     '   Sort columns
-    Public Sub ColumnSort(ColumnSorts() As NortaNix.ColumnSort)
+    Public Sub ColumnSort(ParamArray ColumnSorts() As NortaNix.ColumnSort)
         Try
             ' Only band 0 is affected. Keys without a matching column are skipped silently.
             For Each cs As NortaNix.ColumnSort In ColumnSorts

@@ -389,7 +389,7 @@ Partial Public Class SuGrid
 
 #End Region
 
-    Public Sub ColumnFilterAdd(ByVal ColumnKey As String, ByVal BandIndex As Integer, ByVal FilterComparisionOperator As Global.Infragistics.Win.UltraWinGrid.FilterComparisionOperator, ByVal CompareValue As Object, ByVal ClearPreviousFilter As Boolean)
+    Public Sub ColumnFilterAdd(ByVal ColumnKey As String, Optional ByVal BandIndex As Integer = 0, Optional ByVal FilterComparisionOperator As Global.Infragistics.Win.UltraWinGrid.FilterComparisionOperator = Global.Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, Optional ByVal CompareValue As Object = Nothing, Optional ByVal ClearPreviousFilter As Boolean = True)
         Try
 
             If Not ColumnExists(ColumnKey, BandIndex) Then Exit Sub

@@ -214,7 +214,7 @@ Partial Public Class SuGrid
   End Sub
 
   Sub ColumnCellClear(ByVal ColumnKey As String, _
-      ByVal ValidationCode As ValidationCodes, ByVal BandIndex As Integer)
+      Optional ByVal ValidationCode As ValidationCodes = ValidationCodes.NoValidationCode, Optional ByVal BandIndex As Integer = 0)
     Dim gridEnum As RowEnumerator
     Dim tmpRow As UltraGridRow
     Try

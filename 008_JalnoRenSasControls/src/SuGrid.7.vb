@@ -47,7 +47,7 @@ Partial Public Class SuGrid
   ''' </summary>
   ''' <returns>boolean</returns>
   ''' <remarks></remarks>
-  Public Function Validate(ByVal SearchSelection As SearchSelection) As Boolean
+  Public Function Validate(Optional ByVal SearchSelection As SearchSelection = SearchSelection.Validate) As Boolean
     If Not DoValidate Then Return True
     Dim bolTemp As Boolean
     ' DoValidate is turned off for the whole run so nested validation returns True at once and

@@ -124,9 +124,9 @@ Partial Public Class SuRadioGroup
     ''' </summary>
     ''' <param name="ValidationMessage">Error message equal to critical.</param>
     ''' <param name="WarningMessage">Warning message</param>
-    Public Overloads Sub ValidationChange(ByVal ValidationMessage As String, _
-        ByVal WarningMessage As String, _
-        ByVal ValidationCode As ValidationCodes)
+    Public Overloads Sub ValidationChange(Optional ByVal ValidationMessage As String = "", _
+        Optional ByVal WarningMessage As String = "", _
+        Optional ByVal ValidationCode As ValidationCodes = ValidationCodes.ValidValue)
 
         ' The messages are set through the properties so the error providers update, and then
         ' the code is stored. DataValid is only ever set to False here, never back to True.

@@ -245,6 +245,17 @@ Public Property DoValidate() As Boolean
         End If
         Return True
     End Function
+    ''' <summary>
+    ''' Prints the sheet at SheetIndex of the given spread; a failed print is logged, not thrown.
+    ''' </summary>
+    Public Sub SafePrint(ByVal Spread As SuSpread, ByVal SheetIndex As Integer)
+        Try
+            Spread.PrintSheet(Spread.Sheets(SheetIndex))
+        Catch ex As Exception
+            LogSystemException(ex)
+        End Try
+    End Sub
+
     Public Function Validate() As Boolean
         If Not DoValidate Then Return True
         ' This is always True here, because the line above returns otherwise. Finally restores it

@@ -229,7 +229,7 @@ Public Class suGridCheckBoxOnGroupBy
   ''' <summary>
   ''' A Nothing array throws here. Duplicate keys are kept but do not change matching.
   ''' </summary>
-  Public Sub New(ByVal ColumnKey() As String)
+  Public Sub New(ByVal ParamArray ColumnKey() As String)
     _ColumnKeys = New Collections.Specialized.StringCollection
     For Each aColumnKey As String In ColumnKey
       _ColumnKeys.Add(aColumnKey)

@@ -245,6 +245,7 @@ namespace Infragistics.Win.UltraWinGrid
             }
         }
         internal SortIndicator PendingSort => pendingSort;
+        public bool IsGroupByColumn { get { if (band == null) return false; int i = band.SortedColumns.IndexOf(this); return i >= 0 && band.SortedColumns.GroupBy[i]; } }
         internal bool SortDisabled => pendingSort == SortIndicator.Disabled;
 
         public void PerformAutoResize() => PerformAutoResize(PerformAutoSizeType.VisibleRows, true);
