@@ -69,6 +69,19 @@ Public Class GlMenuJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AdjustPostedEntriesPostsNothingUntilACheckIsLoaded()
+        Using menu As New frmGlMenu
+            GlFixture.MenuTool(menu, "Options", "AdjustPostedEntries")
+            Dim form = GlFixture.OpenForm(Of frmGlAdjustPostedEntries)()
+            Assert.NotNull(form)
+            Dim before = fx.Sql.Requests().Length
+            GlFixture.Invoke(form, "Execute")
+            Assert.Equal(before, fx.Sql.Requests().Length)
+            Assert.NotEqual("Adjustment is posted.", form.sbStatus.Panels(0).Text)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub

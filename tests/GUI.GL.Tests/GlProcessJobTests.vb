@@ -1,47 +1,57 @@
+Imports System.Reflection
+
 ''' <summary>
-''' General Ledger process screens that other GL screens open: their Execute checks what it needs before
-''' anything is sent to the host.
+''' General Ledger process screens that other GL screens open: Execute names the missing required field and
+''' sends nothing to the host.
 ''' </summary>
 Public Class GlProcessJobTests
     Implements IDisposable
 
     Private ReadOnly fx As New GlFixture
 
-    Private Shared Function Open(Of T As {frmMaint, New})() As T
-        Dim form As New T
-        Try
-            form.Show()
-        Catch ex As Exception
-            ' The empty database has no screen settings for the form.
-            Assert.Contains("Could not find stored procedure", ex.GetBaseException().Message)
-        End Try
-        Application.DoEvents()
-        Return form
-    End Function
-
-    Private Shared Function Execute(form As frmMaint) As String
-        GlFixture.Invoke(form, "Execute")
-        Return form.sbStatus.Panels(0).Text
-    End Function
+    <Theory>
+    <InlineData(GetType(frmGlFundsCopy), "Old Fund Number", "CopyGlAccountsToNewFund")>
+    <InlineData(GetType(frmGlChangeCheckDate), "Batch Description", "pGl_Change_Chk_Dat")>
+    <InlineData(GetType(frmGlChangePostAccount), "Old Yearly Post Account", "dppGlChangeYearlyPostAccount")>
+    Public Sub ExecuteStopsAtTheMissingRequiredField(formType As Type, missing As String, procedure As String)
+        Using form = CType(Activator.CreateInstance(formType), frmMaint)
+            Try
+                form.Show()
+            Catch ex As Exception
+                ' The empty database has no screen settings for the form.
+                Assert.Contains("Could not find stored procedure", ex.GetBaseException().Message)
+            End Try
+            GlFixture.Invoke(form, "Execute")
+            Dim dc = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Assert.Equal(missing, dc.GetInvalidControls())
+            Assert.Null(fx.Called(procedure))
+        End Using
+    End Sub
 
     <Fact>
-    Public Sub Explore()
-        For Each f As frmMaint In {CType(Open(Of frmGlStartNewFiscalYear)(), frmMaint), Open(Of frmGlFundsCopy)(), Open(Of frmGlChangeCheckDate)(), Open(Of frmGlCrosswalk)(), Open(Of frmGlAddNewAccounts)()}
-            Dim before = fx.Sql.Requests().Length
-            Dim st = ""
+    Public Sub StartNewFiscalYearNeedsAFundSelected()
+        Using form As New frmGlStartNewFiscalYear
             Try
-                st = Execute(f)
+                form.Show()
             Catch ex As Exception
-                st = "EXC " & ex.GetBaseException().Message
+                ' The empty database has no screen settings and no fiscal years for the form.
+                Assert.Contains("Could not find stored procedure", ex.GetBaseException().Message)
             End Try
-            Console.WriteLine("== " & f.GetType().Name & " : " & st)
-            Dim r = fx.Sql.Requests()
-            For i = before To r.Length - 1
-                If r(i).StartsWith("RPC") AndAlso Not r(i).Contains("spsuSystemLogInsert") Then Console.WriteLine("   " & r(i))
-            Next
-            f.Dispose()
-        Next
+            form.grdFiscalYears.DataView = FiscalYears().DefaultView
+            Dim before = fx.Sql.Requests().Length
+            GlFixture.Invoke(form, "Execute")
+            Assert.Equal("Nothing selected.", form.sbStatus.Panels(0).Text)
+            Assert.Equal(before, fx.Sql.Requests().Length)
+        End Using
     End Sub
+
+    Private Shared Function FiscalYears() As DataTable
+        Dim t As New DataTable("FiscalYears")
+        t.Columns.Add("Selected", GetType(Boolean))
+        t.Columns.Add("FundNumber")
+        t.Rows.Add(False, "10")
+        Return t
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()

@@ -68,6 +68,50 @@ Public Class GlRuleTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WelcomeAlertsNameTheFundsOutOfBalanceAndDropTheUnusedPlaceholders()
+        Using menu As New frmGlMenu, spread As New FarPoint.Win.Spread.FpSpread
+            Try
+                menu.Show()
+            Catch ex As Exception
+                ' The empty database has no state report list for the menu to load.
+            End Try
+            Dim worker = GetType(frmGlMenu).GetMethod("BackgroundWorker1DoWork", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim work As New ComponentModel.DoWorkEventArgs(Nothing)
+            ' The empty database has no fund balance report; the worker logs that.
+            Assert.ThrowsAny(Of Exception)(Function() worker.Invoke(menu, {menu, work}))
+            Assert.NotNull(fx.Called("Fund_Balance_Report"))
+
+            If spread.Sheets.Count = 0 Then spread.Sheets.Add(New FarPoint.Win.Spread.SheetView)
+            spread.ActiveSheet.RowCount = 5
+            spread.ActiveSheet.ColumnCount = 1
+            For r = 1 To 3
+                spread.ActiveSheet.Cells(r, 0).Text = "ALERT:"
+            Next
+            spread.ActiveSheet.Cells(4, 0).Text = "Reports"
+            Dim outOfBalance As New DataTable
+            outOfBalance.Columns.Add("Fund_No")
+            outOfBalance.Columns.Add("Batch_Date", GetType(Date))
+            outOfBalance.Rows.Add("20", #3/31/2020#)
+            outOfBalance.Rows.Add("10", #4/30/2020#)
+            ' The placeholders are claimed as AlertsLoad does; the query itself runs on the worker above.
+            For Each f In {"_LinksSpreadSheet", "_Row", "_Column"}
+                GetType(frmMenuParent).GetField(f, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(menu, If(f = "_LinksSpreadSheet", CObj(spread), If(f = "_Row", CObj(1), CObj(0))))
+            Next
+            GetType(frmGlMenu).GetField("_LastAlertRow", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(menu, 3)
+            For r = 1 To 3
+                spread.ActiveSheet.Cells(r, 0).Text = "."
+                spread.ActiveSheet.Cells(r, 0).Tag = "ALERT:"
+            Next
+            Dim completed = GetType(frmGlMenu).GetMethod("BackgroundWorker1RunWorkerCompleted", BindingFlags.Instance Or BindingFlags.NonPublic)
+            completed.Invoke(menu, {menu, New ComponentModel.RunWorkerCompletedEventArgs(New DataView() {outOfBalance.DefaultView, Nothing}, Nothing, False)})
+            Assert.Equal("Fund 10 is out of balance for 04/2020", spread.ActiveSheet.Cells(1, 0).Text)
+            Assert.Equal("Fund 20 is out of balance for 03/2020", spread.ActiveSheet.Cells(2, 0).Text)
+            Assert.Equal("Reports", spread.ActiveSheet.Cells(3, 0).Text)
+            Assert.Equal(4, spread.ActiveSheet.RowCount)
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub
