@@ -1,6 +1,10 @@
 Option Compare Text
 Imports JalnoRen.SasControls
 <CLSCompliant(False)> Public Class frmHrAddBenefitsToEmployees
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
 #Region "Enums"
     ''' <summary>
     ''' These values are the UpdateOptionKey integers held by the combo, and they are compared as

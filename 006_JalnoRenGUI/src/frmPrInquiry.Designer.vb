@@ -2,6 +2,7 @@ Imports JalnoRen.SasControls
 Imports JalnoRen.Interfaces
 Imports JalnoRen.Business
 Imports EVDEREL
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPrInquiry
     Inherits frmPrMaint
 

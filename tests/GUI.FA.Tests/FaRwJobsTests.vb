@@ -63,30 +63,32 @@ Public Class FaRwJobsTests
     End Function
 
     <Theory>
-    <InlineData("AssetOpts", "AssetFileMaintenance", "RPC ")>
-    <InlineData("AssetOpts", "AddNewAssets", "RPC ")>
-    <InlineData("AssetOpts", "AdjustAssets", "RPC ")>
-    <InlineData("Options", "ImportFAI", "RPC ")>
-    <InlineData("Options", "Move", "RPC ")>
-    <InlineData("Options", "ProcessAssetDisposal", "RPC ")>
-    <InlineData("Options", "ProcessDepreciation", "RPC ")>
-    <InlineData("Options", "ProcessCatchUpDepreciation", "RPC ")>
-    <InlineData("Options", "ProcessReplacementCost", "RPC ")>
-    <InlineData("Options", "ProcessScannerData", "RPC ")>
-    <InlineData("Options", "ViewRoomInventory", "RPC ")>
-    <InlineData("Options", "ProcessRoom", "RPC ")>
-    <InlineData("MaintenanceOpts", "Buildings", "RPC ")>
-    <InlineData("MaintenanceOpts", "Classes", "RPC ")>
-    <InlineData("MaintenanceOpts", "Conditions", "RPC ")>
-    <InlineData("MaintenanceOpts", "CustomFields", "RPC ")>
-    <InlineData("MaintenanceOpts", "Departments", "RPC ")>
-    <InlineData("MaintenanceOpts", "DisposalTypes", "RPC ")>
-    <InlineData("MaintenanceOpts", "Owners", "RPC ")>
-    <InlineData("MaintenanceOpts", "Rooms", "RPC ")>
-    <InlineData("MaintenanceOpts", "Sites", "RPC ")>
-    <InlineData("MaintenanceOpts", "SubClasses", "RPC ")>
-    Public Sub FixedAssetMenuToolReachesTheHost(handler As String, toolKey As String, expected As String)
+    <InlineData("AssetOpts", "AssetFileMaintenance", "RPC AssetsCustomFieldsSelect")>
+    <InlineData("AssetOpts", "AddNewAssets", "RPC spFormInformation @ID='frmFaBatchAddNewAssets'")>
+    <InlineData("AssetOpts", "AdjustAssets", "RPC spFormInformation @ID='frmFaBatchAdjustAssets'")>
+    <InlineData("Options", "ImportFAI", "RPC spFormInformation @ID='frmFaImport'")>
+    <InlineData("Options", "Move", "RPC spFormInformation @ID='frmFaMoveAssets'")>
+    <InlineData("Options", "ProcessAssetDisposal", "RPC spFormInformation @ID='frmFaBatchDisposal'")>
+    <InlineData("Options", "ProcessDepreciation", "RPC Batches @BatchTypeLkUpkey=599 @BatchType='AdjustAssets' @Posted=0")>
+    <InlineData("Options", "ProcessCatchUpDepreciation", "RPC Batches @BatchTypeLkUpkey=599 @BatchType='AdjustAssets' @Posted=0")>
+    <InlineData("Options", "ProcessReplacementCost", "RPC Batches @BatchTypeLkUpkey=599 @BatchType='AdjustAssets' @Posted=0")>
+    <InlineData("Options", "ProcessScannerData", "RPC SystemSelectSystemData @ModuleKey=624 @SystemFieldName='LastAssetScan'")>
+    <InlineData("Options", "ViewRoomInventory", "RPC spFormInformation @ID='frmFaViewRoomInventory'")>
+    <InlineData("Options", "ProcessRoom", "RPC spFormInformation @ID='frmFaProcessRoom'")>
+    <InlineData("MaintenanceOpts", "Buildings", "RPC spFormInformation @ID='frmFaBuilding'")>
+    <InlineData("MaintenanceOpts", "Classes", "RPC spFormInformation @ID='frmFaClasses'")>
+    <InlineData("MaintenanceOpts", "Conditions", "RPC spFormInformation @ID='frmFaConditions'")>
+    <InlineData("MaintenanceOpts", "CustomFields", "RPC spFormInformation @ID='frmFaCustomFields'")>
+    <InlineData("MaintenanceOpts", "Departments", "RPC spFormInformation @ID='frmFaDepartments'")>
+    <InlineData("MaintenanceOpts", "DisposalTypes", "RPC spFormInformation @ID='frmFaDisposalTypes'")>
+    <InlineData("MaintenanceOpts", "Owners", "RPC spFormInformation @ID='frmFaOwners'")>
+    <InlineData("MaintenanceOpts", "Rooms", "RPC spFormInformation @ID='frmFaRooms'")>
+    <InlineData("MaintenanceOpts", "Sites", "RPC spFormInformation @ID='frmFaSites'")>
+    <InlineData("MaintenanceOpts", "SubClasses", "RPC spFormInformation @ID='frmFaSubClasses'")>
+    Public Sub FixedAssetMenuToolOpensItsFormAndReachesTheHost(handler As String, toolKey As String, expected As String)
         Using menu As New frmFaMenu
+            ' The master menu shows the module menu; its Load gives it the business layer.
+            Calls(Sub() menu.Show())
             Dim rpc = Calls(Sub() Invoke(menu, handler, toolKey))
             Assert.Contains(rpc, Function(l) l.StartsWith(expected))
         End Using
@@ -95,23 +97,23 @@ Public Class FaRwJobsTests
     ' The second step of each batch job: the batch form, once closed on a saved batch, opens its
     ' entry form with the batch key.
     <Theory>
-    <InlineData(GetType(frmFaAssetsNew), "RPC ")>
-    <InlineData(GetType(frmFaAssetsAdjust), "RPC ")>
-    <InlineData(GetType(frmFaProcessAssetDisposal), "RPC ")>
-    <InlineData(GetType(frmFaProcessDepreciation), "RPC ")>
-    <InlineData(GetType(frmFaProcessDepreciationGASB), "RPC ")>
-    <InlineData(GetType(frmFaProcessReplacementCost), "RPC ")>
-    Public Sub BatchEntryFormReadsItsBatch(formType As Type, expected As String)
+    <InlineData(GetType(frmFaAssetsNew))>
+    <InlineData(GetType(frmFaAssetsAdjust))>
+    <InlineData(GetType(frmFaProcessAssetDisposal))>
+    <InlineData(GetType(frmFaProcessDepreciation))>
+    <InlineData(GetType(frmFaProcessDepreciationGASB))>
+    <InlineData(GetType(frmFaProcessReplacementCost))>
+    Public Sub BatchEntryFormOpensForItsBatch(formType As Type)
         Dim form As Object = Activator.CreateInstance(formType)
         form.BatchKey = 7
         Dim rpc = Calls(Sub() form.Show())
-        Assert.Contains(rpc, Function(l) l.StartsWith(expected))
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC spFormInformation @ID='" & formType.Name & "'"))
     End Sub
 
     <Theory>
-    <InlineData("Export", "RPC ")>
-    <InlineData("ReportCategories", "RPC ")>
-    <InlineData("ReportWriterDefaults", "RPC ")>
+    <InlineData("Export", "RPC spFormInformation @ID='frmRwReportExport'")>
+    <InlineData("ReportCategories", "RPC SearchReportViewer")>
+    <InlineData("ReportWriterDefaults", "RPC spFormInformation @ID='frmRwDefaultSettings'")>
     Public Sub ReportWriterToolReachesTheHost(toolKey As String, expected As String)
         Using screen As New frmRwMainScreen
             Dim e As New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(New Infragistics.Win.UltraWinToolbars.ButtonTool(toolKey))
@@ -120,23 +122,68 @@ Public Class FaRwJobsTests
         End Using
     End Sub
 
-    ' Execute, Edit, New and Wizard need a report group row, which the empty database does not
-    ' give: their forms are built with the values frmRwMainScreen hands them.
+    ' Execute, New, Directory, Wizard and Import need a report row or open modally: their forms
+    ' are built with the values frmRwMainScreen hands them.
     <Fact>
-    Public Sub RunReportLoadsTheReportItIsKeyedBy()
+    Public Sub ReportWriterFormsOpenWithWhatTheMainScreenHandsThem()
+        Dim design As New frmRwDesigner
+        design.ViewGroupKey = 3
+        Dim designCalls = Calls(Sub() design.Show())
+
+        Dim fields As frmRwFields = Nothing
+        Dim fieldsCalls = Calls(Sub()
+                                    fields = New frmRwFields
+                                    fields.ViewGroupDetailsClass = New JalnoRen.Business.clsRwViewGroupDetails(3)
+                                    fields.FormulasClass = New JalnoRen.Business.clsRwFormulas(3)
+                                    fields.Show()
+                                End Sub)
+
+        Dim wizard As New frmRwWizard
+        wizard.BusLayer = New JalnoRen.Business.ReportWriter
+        wizard.ViewGroupKey = 3
+        Dim wizardCalls = Calls(Sub() wizard.Show())
+
+        Dim import As New frmRwReportImport
+        Dim importCalls = Calls(Sub() import.Show())
+
         Dim run As New frmRwRunReport
         run.ParentKey = 12
         run.ReportDefaults = New ReportDefaults(0)
-        Dim rpc = Calls(Sub() run.Show())
-        Assert.Contains(rpc, Function(l) l.StartsWith("RPC "))
+        Dim runCalls = Calls(Sub() run.Show())
+
+        Assert.Contains(designCalls, Function(l) l.StartsWith("RPC spFormInformation @ID='frmRwDesigner'"))
+        Assert.Contains(fieldsCalls, Function(l) l.StartsWith("RPC spRWViewGroupDetailsSelect @Key=3"))
+        Assert.Contains(wizardCalls, Function(l) l.StartsWith("RPC LookUp @ID='Text'"))
+        Assert.Contains(importCalls, Function(l) l.StartsWith("RPC spFormInformation @ID='frmRwReportImport'"))
+        Assert.Contains(runCalls, Function(l) l.StartsWith("RPC SystemSelectSystemData @ModuleKey=615 @SystemFieldName='EmailServer'"))
     End Sub
 
+    ' Forms started inside another form (the designer's menus, a batch's Post Entries, Rooms >
+    ' Combine), which their callers show modally: shown here without the modal loop.
+    <Theory>
+    <InlineData(GetType(frmRwSettings))>
+    <InlineData(GetType(frmRwMainSelection))>
+    <InlineData(GetType(frmRwReportSelection))>
+    <InlineData(GetType(frmRwFormulaEditor))>
+    <InlineData(GetType(frmRwMenusCategories))>
+    <InlineData(GetType(frmRwReportParameters))>
+    <InlineData(GetType(frmFaBatchPost))>
+    <InlineData(GetType(frmFaRoomsCombine))>
+    Public Sub SubFormOpensAndReachesTheHost(formType As Type)
+        Dim form As Form = CType(Activator.CreateInstance(formType), Form)
+        Dim rpc = Calls(Sub() form.Show())
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC spFormInformation @ID='" & formType.Name & "'"))
+    End Sub
+
+    ' After a sub class is saved, the chosen options update every asset of that sub class.
     <Fact>
-    Public Sub DesignerOpensANewReportOfTheViewGroup()
-        Dim design As New frmRwDesigner
-        design.ViewGroupKey = 3
-        Dim rpc = Calls(Sub() design.Show())
-        Assert.Contains(rpc, Function(l) l.StartsWith("RPC "))
+    Public Sub SubClassReplacementOptionsUpdateTheAssetsOfTheSavedSubClass()
+        Dim options As New frmFaSubClassReplacementOptions
+        options.SubClassKey = 5
+        Calls(Sub() options.Show())
+        options.chkUsefulLife.Checked = True
+        Dim rpc = Calls(Sub() Invoke(options, "Execute"))
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC FixedAssetsUpdateSubClassFloor @Subclasskey=5") AndAlso l.Contains("@UpdateUsefulLife=1"))
     End Sub
 
     ' Total cost is quantity times unit cost and book value is total cost less the depreciation

@@ -60,6 +60,29 @@ Public Class PayrollMTests
         Loop
     End Function
 
+    ''' <summary>Opens a job's form through the menu's tool handler.</summary>
+    Private Function OpenFromMenu(menu As frmPrMenu, handler As String, toolKey As String, formName As String) As Form
+        CallsDuring(Sub() MenuTool(menu, handler, toolKey))
+        Dim form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = formName)
+        Assert.NotNull(form)
+        Return form
+    End Function
+
+    ''' <summary>Answers each modal window (message box or error form) that opens while the timer runs;
+    ''' returns the message boxes' texts.</summary>
+    Private Shared Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
+        Dim shown As New List(Of String)
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If Not f.Modal Then Continue For
+                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
+                                       f.DialogResult = answer
+                                   Next
+                               End Sub
+        timer.Start()
+        Return shown
+    End Function
+
     ''' <summary>Calls one of frmPrMenu's tool handlers the way its toolbar does.</summary>
     Private Shared Sub MenuTool(menu As frmPrMenu, handler As String, toolKey As String)
         If handler = "GovernmentReportingOpts" Then
@@ -70,87 +93,149 @@ Public Class PayrollMTests
         End If
     End Sub
 
+    ' Each job's form reads its record through its data control: the host records the procedure and key.
     <Theory>
-    <InlineData("DataEntryOpts", "PayPeriodEntries", "frmPrPayPeriodEntriesBatch")>
-    <InlineData("DataEntryOpts", "TimeCards", "frmPrTimeCardBatch")>
-    <InlineData("DataEntryOpts", "DeductionAdjustments", "frmPrDeductionAdjustmentsBatch")>
-    <InlineData("DataEntryOpts", "EmployeeAbsences", "frmPrEmployeeAbsenceBatch")>
-    <InlineData("CheckOptions", "ChecksFileMaintenance", "frmPrChecks")>
-    <InlineData("CheckOptions", "RenumberChecks", "frmPrRenumberchecks")>
-    <InlineData("CheckOptions", "ReplaceReprintChecks", "frmPrReprintCheck")>
-    <InlineData("CheckOptions", "VoidChecks", "frmPrVoidChecks")>
-    <InlineData("MaintenanceOpts", "CheckSetup", "frmPrChkStpEmpl")>
-    <InlineData("MaintenanceOpts", "CheckSetup2", "frmPrChckStpPayee")>
-    <InlineData("MaintenanceOpts", "CustomFields", "frmPrCustomFields")>
-    <InlineData("MaintenanceOpts", "Deductions", "frmPrDeductions")>
-    <InlineData("MaintenanceOpts", "Employees", "frmPrEmployees")>
-    <InlineData("MaintenanceOpts", "SortGroups", "frmPrEmployeeSortGroups")>
-    <InlineData("MaintenanceOpts", "LabelSetup", "frmPrLabelSetup")>
-    <InlineData("MaintenanceOpts", "LeaveTypes", "frmPrLeaveType")>
-    <InlineData("MaintenanceOpts", "PayCodes", "frmPrPayCodes")>
-    <InlineData("MaintenanceOpts", "PayGroups", "frmPrPayGroups")>
-    <InlineData("MaintenanceOpts", "Payees", "frmPrPayees")>
-    <InlineData("MaintenanceOpts", "SystemFile", "frmPrSystem")>
-    <InlineData("MaintenanceOpts", "Taxes", "frmPrTaxes")>
-    <InlineData("MaintenanceOpts", "WorkersCompClasses", "frmPrWorkersComp")>
-    <InlineData("DirectDepositOptions", "CheckingAccounts", "frmPrCheckingAccounts")>
-    <InlineData("DirectDepositOptions", "DirectDepositBanks", "frmPrDirectDepositBanks")>
-    <InlineData("DirectDepositOptions", "DirectDepositDebitRecords", "frmPrDirectDepositDebitRecords")>
-    <InlineData("DirectDepositOptions", "DirectDepositPrenotification", "frmPrDirectDepositPrenote")>
-    <InlineData("DirectDepositOptions", "RecreateDirectDeposit", "frmPrDirectDeposit")>
-    <InlineData("Options", "AccumulatePayrollTotals", "frmPrAccumulatePayrollTotals")>
-    <InlineData("Options", "EmployeeCheckCalc", "frmPrCheckCalc")>
-    <InlineData("Options", "EmployeePayeeInquiry", "frmPrInquiry")>
-    <InlineData("Options", "Test", "frmPrTestTaxableWages")>
-    <InlineData("GovernmentReportingOpts", "EmployeeW2s", "frmPrW2")>
-    <InlineData("GovernmentReportingOpts", "Quarterly941s", "frmPr941")>
-    <InlineData("GovernmentReportingOpts", "Reporting403b", "frmPrSelectVendor")>
-    <InlineData("GovernmentReportingOpts", "SSNVerificationSystem", "frmPrSSNVS")>
-    <InlineData("GovernmentReportingOpts", "IowaBEDSReport", "frmPrIaBEDS")>
-    <InlineData("GovernmentReportingOpts", "IllinoisEmploymentInformationSystem", "frmPrIxraTro")>
-    <InlineData("GovernmentReportingOpts", "IowaMonthlyRetirementReport", "frmPrStateReportsIAMTD")>
-    <InlineData("GovernmentReportingOpts", "IowaUnemploymentReport", "frmPrStateReportsIASUTA")>
-    <InlineData("GovernmentReportingOpts", "IllinoisMunicipalRetirementFundReport", "frmPrStateReportsILIMRF")>
-    <InlineData("GovernmentReportingOpts", "IllinoisTeachersRetirementReport", "frmPrStateReportsILITRS")>
-    <InlineData("GovernmentReportingOpts", "IllinoisUnemploymentReport", "frmPrStateReportsILSUTA")>
-    <InlineData("GovernmentReportingOpts", "KansasCityRetirementReport", "frmPrStateReportsKCRet")>
-    <InlineData("GovernmentReportingOpts", "KansasAnnualRetirementReport", "frmPrStateReportsKSRet")>
-    <InlineData("GovernmentReportingOpts", "KansasUnemploymentReport", "frmPrStateReportsKSSUTA")>
-    <InlineData("GovernmentReportingOpts", "MissouriRetirementReport", "frmPrStateReportsMORet")>
-    <InlineData("GovernmentReportingOpts", "MissouriRetirementReport2", "frmPrStateReportsMORet2")>
-    <InlineData("GovernmentReportingOpts", "MissouriUnemploymentReport", "frmPrStateReportsMOSUTA")>
-    <InlineData("GovernmentReportingOpts", "MOSIS", "frmPrMOSIS")>
-    <InlineData("GovernmentReportingOpts", "NorthDakotaEmployeeCompensationReport", "frmPrNDEmployeeComp")>
-    <InlineData("GovernmentReportingOpts", "NdPERSDfrrdComp", "frmPrNdPersDffrdComp")>
-    <InlineData("GovernmentReportingOpts", "NorthDakotaPublicEmployeesRetirementReport", "frmPrStateReportsNDPERS")>
-    <InlineData("GovernmentReportingOpts", "NorthDakotaUnemploymentReport", "frmPrStateReportsNDSUTA")>
-    <InlineData("GovernmentReportingOpts", "NorthDakotaTeachersRetirementReport", "frmPrStateReportsNDTFFR")>
-    <InlineData("GovernmentReportingOpts", "NebraskaStaffReporting", "frmPrNEStaffTemplate")>
-    <InlineData("GovernmentReportingOpts", "NebraskaMonthlyRetirementReport", "frmPrStateReportsNERet")>
-    <InlineData("GovernmentReportingOpts", "NebraskaUnemploymentReport", "frmPrStateReportsNESUTA")>
-    <InlineData("GovernmentReportingOpts", "SouthDakotaMonthlyRetirementReport", "frmPrStateReportsSDRet")>
-    <InlineData("GovernmentReportingOpts", "SouthDakotaUnemploymentReport", "frmPrStateReportsSDSUTA")>
-    <InlineData("GovernmentReportingOpts", "WorkCompRptByClass", "frmPrStateReportsWorkCompByClass")>
-    <InlineData("GovernmentReportingOpts", "WyomingMonthlyRetirementReport", "frmPrStateReportsWYRet")>
-    <InlineData("GovernmentReportingOpts", "WyomingUnemploymentReport", "frmPrStateReportsWYSUTA")>
-    <InlineData("GovernmentReportingOpts", "WyomingWorkersCompensationReport", "frmPrStateReportsWYWC")>
-    Public Sub MenuToolOpensItsFormAndReachesTheHost(handler As String, toolKey As String, formName As String)
-        Dim calls As String()
+    <InlineData("DataEntryOpts", "PayPeriodEntries", "frmPrPayPeriodEntriesBatch", "BatchesSelectForKey")>
+    <InlineData("DataEntryOpts", "TimeCards", "frmPrTimeCardBatch", "PR_UP_SelectPRTimeCardBatchesControl")>
+    <InlineData("DataEntryOpts", "DeductionAdjustments", "frmPrDeductionAdjustmentsBatch", "AR_100")>
+    <InlineData("DataEntryOpts", "EmployeeAbsences", "frmPrEmployeeAbsenceBatch", "BatchesSelectForKey")>
+    <InlineData("CheckOptions", "ChecksFileMaintenance", "frmPrChecks", "spSelectCheckMaint")>
+    <InlineData("CheckOptions", "RenumberChecks", "frmPrRenumberchecks", "lkuGetOriginalCheckInfo")>
+    <InlineData("CheckOptions", "ReplaceReprintChecks", "frmPrReprintCheck", "CheckForReplacement")>
+    <InlineData("CheckOptions", "VoidChecks", "frmPrVoidChecks", "GLChecksVoid")>
+    <InlineData("MaintenanceOpts", "CheckSetup", "frmPrChkStpEmpl", "prChecksSelect")>
+    <InlineData("MaintenanceOpts", "CheckSetup2", "frmPrChckStpPayee", "vReportWizardReportGroupingDistinctSP")>
+    <InlineData("MaintenanceOpts", "CustomFields", "frmPrCustomFields", "EmployeeCustomFieldsSelect")>
+    <InlineData("MaintenanceOpts", "Deductions", "frmPrDeductions", "Deductions")>
+    <InlineData("MaintenanceOpts", "Employees", "frmPrEmployees", "PrEmployeeSelect")>
+    <InlineData("MaintenanceOpts", "SortGroups", "frmPrEmployeeSortGroups", "prSortDetail")>
+    <InlineData("MaintenanceOpts", "LabelSetup", "frmPrLabelSetup", "RptLabelWizard_Select")>
+    <InlineData("MaintenanceOpts", "LeaveTypes", "frmPrLeaveType", "LeaveSelect")>
+    <InlineData("MaintenanceOpts", "PayCodes", "frmPrPayCodes", "spprPayCodesFormSelect")>
+    <InlineData("MaintenanceOpts", "PayGroups", "frmPrPayGroups", "GetPayGroupListItem1")>
+    <InlineData("MaintenanceOpts", "Payees", "frmPrPayees", "spprPayeesFormSelect")>
+    <InlineData("MaintenanceOpts", "SystemFile", "frmPrSystem", "PROVEPA")>
+    <InlineData("MaintenanceOpts", "Taxes", "frmPrTaxes", "PrTaxesSelect")>
+    <InlineData("MaintenanceOpts", "WorkersCompClasses", "frmPrWorkersComp", "PrWorkersCompensation_Select")>
+    <InlineData("DirectDepositOptions", "CheckingAccounts", "frmPrCheckingAccounts", "SEL_Checks_Account_ById")>
+    <InlineData("DirectDepositOptions", "DirectDepositBanks", "frmPrDirectDepositBanks", "Select_Distinct_GL_Bank")>
+    <InlineData("DirectDepositOptions", "DirectDepositDebitRecords", "frmPrDirectDepositDebitRecords", "spglDirectDepositDebitRecordsSelect")>
+    <InlineData("DirectDepositOptions", "DirectDepositPrenotification", "frmPrDirectDepositPrenote", "Select_DirectDepositFromParemeterKey")>
+    <InlineData("DirectDepositOptions", "RecreateDirectDeposit", "frmPrDirectDeposit", "PrDirectDepositSelect")>
+    <InlineData("Options", "AccumulatePayrollTotals", "frmPrAccumulatePayrollTotals", "PayrollMasterSelect")>
+    <InlineData("Options", "EmployeeCheckCalc", "frmPrCheckCalc", "prPrPayrollBatch_sp_PRCheckCalc")>
+    <InlineData("Options", "Test", "frmPrTestTaxableWages", "spprStateReportsFormSelect")>
+    <InlineData("GovernmentReportingOpts", "Reporting403b", "frmPrSelectVendor", "frmPrSelectVendor_Select")>
+    <InlineData("GovernmentReportingOpts", "IowaBEDSReport", "frmPrIaBEDS", "IaBEDS")>
+    <InlineData("GovernmentReportingOpts", "IllinoisEmploymentInformationSystem", "frmPrIxraTro", "PayrollReportsIEIS_Select")>
+    <InlineData("GovernmentReportingOpts", "IowaMonthlyRetirementReport", "frmPrStateReportsIAMTD", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "IowaUnemploymentReport", "frmPrStateReportsIASUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "IllinoisMunicipalRetirementFundReport", "frmPrStateReportsILIMRF", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "IllinoisTeachersRetirementReport", "frmPrStateReportsILITRS", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "IllinoisUnemploymentReport", "frmPrStateReportsILSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "KansasCityRetirementReport", "frmPrStateReportsKCRet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "KansasAnnualRetirementReport", "frmPrStateReportsKSRet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "KansasUnemploymentReport", "frmPrStateReportsKSSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "MissouriRetirementReport", "frmPrStateReportsMORet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "MissouriRetirementReport2", "frmPrStateReportsMORet2", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "MissouriUnemploymentReport", "frmPrStateReportsMOSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "MOSIS", "frmPrMOSIS", "tr_MO_Employee")>
+    <InlineData("GovernmentReportingOpts", "NorthDakotaEmployeeCompensationReport", "frmPrNDEmployeeComp", "PrNDEmployeeCompSelect")>
+    <InlineData("GovernmentReportingOpts", "NdPERSDfrrdComp", "frmPrNdPersDffrdComp", "sppr403bSelect")>
+    <InlineData("GovernmentReportingOpts", "NorthDakotaPublicEmployeesRetirementReport", "frmPrStateReportsNDPERS", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "NorthDakotaUnemploymentReport", "frmPrStateReportsNDSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "NorthDakotaTeachersRetirementReport", "frmPrStateReportsNDTFFR", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "NebraskaStaffReporting", "frmPrNEStaffTemplate", "DistrictSelect")>
+    <InlineData("GovernmentReportingOpts", "NebraskaMonthlyRetirementReport", "frmPrStateReportsNERet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "NebraskaUnemploymentReport", "frmPrStateReportsNESUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "SouthDakotaMonthlyRetirementReport", "frmPrStateReportsSDRet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "SouthDakotaUnemploymentReport", "frmPrStateReportsSDSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "WorkCompRptByClass", "frmPrStateReportsWorkCompByClass", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "WyomingMonthlyRetirementReport", "frmPrStateReportsWYRet", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "WyomingUnemploymentReport", "frmPrStateReportsWYSUTA", "PRBatches_SearchStateReports")>
+    <InlineData("GovernmentReportingOpts", "WyomingWorkersCompensationReport", "frmPrStateReportsWYWC", "PRBatches_SearchStateReports")>
+    Public Sub MenuToolOpensItsFormWhichReadsItsRecordFromTheHost(handler As String, toolKey As String, formName As String, procedure As String)
         Using menu As New frmPrMenu
-            calls = CallsDuring(Sub() MenuTool(menu, handler, toolKey))
+            Dim form = OpenFromMenu(menu, handler, toolKey, formName)
+            Dim dc = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Assert.Contains("RPC " & procedure & " @Key=41", CallsDuring(Sub() dc.DataFind(41L)))
         End Using
-
-        Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) f.GetType().Name = formName)
-        Assert.NotEmpty(calls)
     End Sub
 
-    ' Every check cycle tool first asks the host whether a payroll batch is still calculating.
+    ' Without the system's Federal ID (W-2s read the default account) the year search never runs:
+    ' after the error form for the missing setting, the form says so.
+    <Theory>
+    <InlineData("Quarterly941s", "frmPr941", "Cannot edit 941s without a valid Federal ID.", "Pr941Search")>
+    <InlineData("EmployeeW2s", "frmPrW2", "Cannot edit W2s without a valid Federal ID.", "Year")>
+    Public Sub TaxFormsNeedTheFederalIdBeforeTheirSearch(toolKey As String, formName As String, message As String, search As String)
+        Using menu As New frmPrMenu, closer As New Timer With {.Interval = 100}
+            Dim form = OpenFromMenu(menu, "GovernmentReportingOpts", toolKey, formName)
+            Dim shown = AnswerModals(closer, DialogResult.OK)
+            ' The program's own error path: the missing procedure shows the error form, which is answered above.
+            SystemSettings.WebLogin = False
+            Dim calls = CallsDuring(Sub() Invoke(form, "FormLoadedDataView", True))
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC SystemSelectSystemData"))
+            Assert.DoesNotContain(calls, Function(l) l.StartsWith("RPC " & search))
+            Assert.Contains(message, shown)
+        End Using
+    End Sub
+
     <Fact>
-    Public Sub CheckCycleToolsAskTheHostForACalculatingBatchFirst()
+    Public Sub SsnVerificationUpdateNeedsAnEmployeeSelected()
+        Using menu As New frmPrMenu
+            Dim form = CType(OpenFromMenu(menu, "GovernmentReportingOpts", "SSNVerificationSystem", "frmPrSSNVS"), frmPrSSNVS)
+            Dim tool As New Infragistics.Win.UltraWinToolbars.ButtonTool(frmMaint.Tools.Update.ToString)
+            Dim calls = CallsDuring(Sub() Invoke(form, "ModuleSpecificOptions", New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(tool)))
+            Assert.Equal("There are no employees selected.", form.sbStatus.Panels(0).Text)
+            Assert.DoesNotContain(calls, Function(l) l.StartsWith("RPC VerificationSent"))
+        End Using
+    End Sub
+
+    ' Activating an employee's check asks the host for its wage and deduction detail.
+    <Fact>
+    Public Sub InquiryReadsTheActivatedChecksDetailFromTheHost()
+        Using menu As New frmPrMenu
+            Dim form = CType(OpenFromMenu(menu, "Options", "EmployeePayeeInquiry", "frmPrInquiry"), frmPrInquiry)
+            Dim checks As New DataTable
+            checks.Columns.Add("dPrHeaderId", GetType(Integer))
+            checks.Columns.Add("PayeeType", GetType(Integer))
+            checks.Rows.Add(5, SU.LookUpValues.PayeeTypes.Employee)
+            form.grdChecks.DataView = checks.DefaultView
+            Dim calls = CallsDuring(Sub() form.grdChecks.ActiveRow = form.grdChecks.Rows(0))
+            Assert.Contains("RPC PrDetailSelect @dPrHeaderId=5 @sPayeeType='Employee'", calls)
+        End Using
+    End Sub
+
+    ' Every check cycle tool first asks the host whether a payroll batch is still calculating; the printing,
+    ' direct deposit and update tools then search the cleared, unposted batches.
+    <Theory>
+    <InlineData("Checks")>
+    <InlineData("DirectDepositStubs")>
+    <InlineData("EmailDirectDepositStubs")>
+    <InlineData("AutoPayStubs")>
+    <InlineData("CreateDirectDeposit")>
+    <InlineData("UpdateChecks")>
+    Public Sub CheckCycleToolsAskForACalculatingBatchThenSearchTheBatches(toolKey As String)
         Using menu As New frmPrMenu
             CallsDuring(Sub() menu.Show())
-            Dim calls = CallsDuring(Sub() MenuTool(menu, "CheckCycle", "CalculatePayroll"))
-            Assert.Equal("RPC PrBatchCalculating", calls.FirstOrDefault())
+            Dim calls = CallsDuring(Sub() MenuTool(menu, "CheckCycle", toolKey)).Where(Function(l) Not l.StartsWith("RPC spsuSystemLogInsert"))
+            Assert.Equal({"RPC PrBatchCalculating", "RPC PrCheckCycleBatches @BatchType='Cleared' @BatchTypeLkUpKey=623 @Posted=0 @ChecksOnly=0 @AllowTestPayroll=1 @ExcludeErrors=0"}, calls)
+        End Using
+    End Sub
+
+    ' After the calculating-batch check the run form opens; its Execute asks to go on and, on Yes, hands the
+    ' batch to the process form.
+    <Fact>
+    Public Sub CalculatePayrollHandsTheBatchToTheProcessFormOnConfirmation()
+        Using menu As New frmPrMenu, confirm As New Timer With {.Interval = 100}
+            CallsDuring(Sub() menu.Show())
+            Assert.Equal("RPC PrBatchCalculating", CallsDuring(Sub() MenuTool(menu, "CheckCycle", "CalculatePayroll")).FirstOrDefault())
+            Dim run = Application.OpenForms.OfType(Of frmPrRun)().Single()
+            Dim asked = AnswerModals(confirm, DialogResult.Yes)
+            Dim calls = CallsDuring(Sub() Invoke(run, "Execute"))
+            Assert.Equal({"Do you want to continue calculating the payroll?"}, asked)
+            Assert.Contains("RPC SUFormsChildPermission @ParentFormKey=0 @ChildFormName='frmPrRunProcess' @UserKey=1", calls)
+            Assert.Contains(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is frmPrRunProcess)
         End Using
     End Sub
 
