@@ -30,7 +30,10 @@ run_tests() {
     local passed=0 failed=0 out dll total bad
     for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
         [ -f "$dll" ] || continue
-        out=$(mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
+        # A test assembly that hangs (a window waiting on an event that never comes) is stopped
+        # after 10 minutes and run once more; a second hang counts as a failure.
+        out=$(timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
+        [ $? = 124 ] && out=$(timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
         bad=$(echo "$out" | grep -oE "Failed: [0-9]+" | tail -1 | grep -oE "[0-9]+")

@@ -19,6 +19,11 @@ Partial Class frmSearch
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSearch))
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("tlbrBottom")
+        Dim ButtonTool1 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("btnAdd")
+        Dim ButtonTool2 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("btnEdit")
+        Dim ButtonTool3 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("btnAdd")
+        Dim ButtonTool4 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("btnEdit")
         Me.grdSearch = New JalnoRen.SasControls.SuGrid()
         Me.dlgSave = New System.Windows.Forms.SaveFileDialog()
         Me.panInner = New System.Windows.Forms.Panel()
@@ -32,6 +37,15 @@ Partial Class frmSearch
         '
         Me.barMenu.MenuSettings.ForceSerialization = True
         Me.barMenu.ToolbarSettings.ForceSerialization = True
+        UltraToolbar1.DockedColumn = 0
+        UltraToolbar1.DockedPosition = Infragistics.Win.UltraWinToolbars.DockedPosition.Bottom
+        UltraToolbar1.DockedRow = 2
+        UltraToolbar1.NonInheritedTools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool1, ButtonTool2})
+        UltraToolbar1.Text = "tlbrBottom"
+        Me.barMenu.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1})
+        ButtonTool3.SharedPropsInternal.Caption = "&Add"
+        ButtonTool4.SharedPropsInternal.Caption = "&Edit"
+        Me.barMenu.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool3, ButtonTool4})
         '
         'SasBaseForm_Fill_Panel
         '

@@ -115,7 +115,7 @@ namespace Infragistics.Win.UltraWinEditors
             }
         }
 
-        // The value the editor holds (Nothing when empty); setting it shows its text and raises ValueChanged.
+        // The value the editor holds (Nothing when empty); setting it shows its text and raises ValueChanged (not while the Designer code initializes it).
         public virtual object Value
         {
             get => value;
@@ -125,7 +125,7 @@ namespace Infragistics.Win.UltraWinEditors
                 bool changed = !Equals(v, this.value);
                 this.value = v;
                 RefreshText();
-                if (changed) OnValueChanged(EventArgs.Empty);
+                if (changed && !Initializing) OnValueChanged(EventArgs.Empty);
             }
         }
 
