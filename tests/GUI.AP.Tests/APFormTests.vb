@@ -51,16 +51,6 @@ Public Class APFormTests
         Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ") AndAlso Not l.StartsWith("RPC spsuSystemLogInsert")).ToArray()
     End Function
 
-    Private Shared Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
-        Dim t = target.GetType()
-        Do Until t Is Nothing
-            Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
-                FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
-            If m IsNot Nothing Then Return m.Invoke(target, args)
-            t = t.BaseType
-        Loop
-        Throw New MissingMethodException(name)
-    End Function
 
     Private Shared Function Member(target As Object, name As String) As Object
         Dim t = target.GetType()

@@ -52,15 +52,6 @@ Public Class FaRwJobsTests
         Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ")).ToArray()
     End Function
 
-    Private Shared Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
-        Dim t = target.GetType()
-        Do
-            Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
-                FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
-            If m IsNot Nothing Then Return m.Invoke(target, args)
-            t = t.BaseType
-        Loop
-    End Function
 
     <Theory>
     <InlineData("AssetOpts", "AssetFileMaintenance", "RPC AssetsCustomFieldsSelect")>

@@ -50,15 +50,6 @@ Public Class PayrollMTests
         Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ")).ToArray()
     End Function
 
-    Private Shared Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
-        Dim t = target.GetType()
-        Do
-            Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
-                FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
-            If m IsNot Nothing Then Return m.Invoke(target, args)
-            t = t.BaseType
-        Loop
-    End Function
 
     ''' <summary>Opens a job's form through the menu's tool handler.</summary>
     Private Function OpenFromMenu(menu As frmPrMenu, handler As String, toolKey As String, formName As String) As Form
