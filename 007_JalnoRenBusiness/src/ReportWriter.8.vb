@@ -349,7 +349,7 @@ Partial Public Class ReportWriter
                     ' Report rights are saved by RwSettingsSave, which takes the control's
                     ' BatchKey.
                     Return RwSettingsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                Case SU.Procedures.Select.rw_Reports.ToString, SU.Procedures.Search.rw_Reports.ToString
+                Case SU.Procedures.Select.rw_Reports.ToString, SU.Procedures.Search.rw_Reports.ToString, SU.Procedures.Search.SearchReportDetails.ToString
                     Return RwReportsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.vFile_Reports.ToString
                     ' The vFile_Reports screen has nothing to save, so it returns an empty

@@ -42,9 +42,9 @@ Partial Public Class SuGrid
                 Cell.Row.Selected = False
             ElseIf Cell.Column.Key = SpecialColumnKeys.DeleteButton.ToString Then
                 ' With bolDeleteExecute False the grid removes nothing; the handler receives
-                ' RowDelete and must do the delete itself.
+                ' Delete and must do the delete itself.
                 If bolDeleteExecute = False Then
-                    Dim evRowDelete As New GridEventArgs(Cell.Row, Cell, DataGroup, ButtonPressed.RowDelete)
+                    Dim evRowDelete As New GridEventArgs(Cell.Row, Cell, DataGroup, ButtonPressed.Delete)
                     RaiseEvent ButtonClicked(Me, evRowDelete)
                     Exit Sub
                 Else

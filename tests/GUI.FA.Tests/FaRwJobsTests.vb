@@ -105,6 +105,7 @@ Public Class FaRwJobsTests
     <InlineData("Export", "RPC spFormInformation @ID='frmRwReportExport'")>
     <InlineData("ReportCategories", "RPC SearchReportViewer")>
     <InlineData("ReportWriterDefaults", "RPC spFormInformation @ID='frmRwDefaultSettings'")>
+    <InlineData("View", "RPC SearchReportDetailsForGroup")>
     Public Sub ReportWriterToolReachesTheHost(toolKey As String, expected As String)
         Using screen As New frmRwMainScreen
             Dim e As New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(New Infragistics.Win.UltraWinToolbars.ButtonTool(toolKey))
@@ -112,6 +113,47 @@ Public Class FaRwJobsTests
             Assert.Contains(rpc, Function(l) l.StartsWith(expected))
         End Using
     End Sub
+
+    ' The reports grid's delete button asks before it deletes the report at the host; a system
+    ' report is refused without asking.
+    <Fact>
+    Public Sub DeletingAReportAsksAndReachesTheHostButASystemReportIsRefused()
+        Using screen As New frmRwMainScreen, answerer As New Timer With {.Interval = 100}
+            Calls(Sub() screen.Show())
+            ' The rows as the grid's search loads them: a table named after its procedure.
+            Dim reports = New DataSet().Tables.Add(SU.Procedures.Search.SearchReportDetails.ToString)
+            reports.Columns.Add("ReportKey", GetType(Integer))
+            reports.Columns.Add("ReportName")
+            reports.Columns.Add("PredefinedReport", GetType(Boolean))
+            reports.Columns.Add("WizardCreated", GetType(Boolean))
+            reports.Columns.Add("CheckSum", GetType(Integer))
+            reports.Columns.Add("LastUpdate", GetType(Date))
+            reports.Rows.Add(9, "Trial balance", True, False, 3, #1/2/2020#)
+            reports.Rows.Add(42, "Vendor list", False, False, 7, #1/2/2020#)
+            reports.AcceptChanges()
+            screen.grdReports.DataView = reports.DefaultView
+            Dim asked = AnswerModals(answerer, DialogResult.Yes)
+            Dim delete = Function(row As Integer) Calls(Sub() Invoke(screen.grdReports, "SearchScreen",
+                screen.grdReports.Rows(row).Cells(JalnoRen.SasControls.SuGrid.SpecialColumnKeys.DeleteButton.ToString)))
+
+            Assert.Empty(delete(0))
+            Assert.Contains(delete(1), Function(l) l.StartsWith("RPC Report @ReportKey=42 @Original_CheckSum=7"))
+            Assert.Equal({"System Reports cannot be deleted.", "Do you want to delete this report?"}, asked)
+        End Using
+    End Sub
+
+    ' Answers each modal window that opens while the timer runs; returns the message boxes' texts.
+    Private Shared Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
+        Dim shown As New List(Of String)
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray
+                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
+                                       f.DialogResult = answer
+                                   Next
+                               End Sub
+        timer.Start()
+        Return shown
+    End Function
 
     ' Execute, New, Directory, Wizard and Import need a report row or open modally: their forms
     ' are built with the values frmRwMainScreen hands them.
