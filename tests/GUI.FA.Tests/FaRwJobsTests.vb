@@ -208,6 +208,18 @@ Public Class FaRwJobsTests
         Assert.Contains(rpc, Function(l) l.StartsWith("RPC spFormInformation @ID='" & formType.Name & "'"))
     End Sub
 
+    ' The designer's subreport properties, opened as its property editor opens them for a subreport
+    ' already on the report; without a parent report the dialog closes as cancelled.
+    <Fact>
+    Public Sub SubreportPropertiesReadTheParentReportAndNeedOne()
+        Dim subreports As New JalnoRen.Business.frmRwSubreports With {.ParentKey = 5, .SubReportKey = 9, .AllowLinks = True}
+        Dim rpc = Calls(Sub() subreports.Show())
+        Assert.Contains(rpc, Function(l) l.StartsWith("RPC Prc_Sel_CfgReport @Key=5"))
+        Dim orphan As New JalnoRen.Business.frmRwSubreports With {.SubReportKey = 9}
+        Calls(Sub() orphan.Show())
+        Assert.True(orphan.Canceled)
+    End Sub
+
     ' After a sub class is saved, the chosen options update every asset of that sub class.
     <Fact>
     Public Sub SubClassReplacementOptionsUpdateTheAssetsOfTheSavedSubClass()
