@@ -1,6 +1,4 @@
-Imports System.Reflection
 Imports JalnoRen.GUI
-Imports JalnoRen.SasControls
 Imports NortaNix
 
 ' Payroll forms A to L: leave balance adjustment (Employees > Adjust Leave Balances).
@@ -22,27 +20,7 @@ Public Class PayrollATests
         mStandIn.Dispose()
     End Sub
 
-    ' Opened the way frmPrEmployees' AdjustLeaveBalances tool opens it.
-    Private Shared Function OpenAdjustLeaves() As frmPrAdjustLeaves
-        Dim frm As New frmPrAdjustLeaves
-        frm.Module = SU.LookUpValues.Modules.Payroll
-        Try
-            frm.Show()
-        Catch ex As Exception
-            ' The stand-in has no form information; LogError throws here instead of showing it.
-        End Try
-        Return frm
-    End Function
-
-    Private Shared Sub Execute(frm As frmPrAdjustLeaves)
-        Try
-            GetType(frmPrAdjustLeaves).GetMethod("Execute", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Nothing)
-        Catch ex As TargetInvocationException
-            ' A missing procedure ends in a logged error; the call has reached the host by then.
-        End Try
-    End Sub
-
-    Private Shared Function EmployeeLeaves(ParamArray earnedTaken As Decimal()) As DataTable
+    Friend Shared Function EmployeeLeaves(ParamArray earnedTaken As Decimal()) As DataTable
         Dim ds As New DataSet
         Dim dt As DataTable = ds.Tables.Add(SU.Procedures.Select.PrAdjustLeavesEmployeeLeaves.ToString)
         For Each col As String In {"LeaveTypeKey", "FrequencyKey", "EmployeeKey", "FiscalYearEndKey", "TransactionCode"}
@@ -56,18 +34,6 @@ Public Class PayrollATests
         dt.AcceptChanges()
         Return dt
     End Function
-
-    <Fact>
-    Public Sub AdjustLeaves_PostsEarnedAndTakenInANewBatch()
-        Using frm = OpenAdjustLeaves()
-            frm.txtEmployeeKey.NewData("E7", 7, ValidationCodes.ValidNoHistory)
-            frm.grdLeaves.DataView = EmployeeLeaves(8D, 3D).DefaultView
-            Execute(frm)
-        End Using
-        Dim batch = mStandIn.Requests().FirstOrDefault(Function(l) l.Contains("BatchesIns"))
-        Assert.NotNull(batch)
-        Assert.Contains("@BatchType=", batch)
-    End Sub
 
     ' Only rows with leave earned or taken are posted; a second run replaces the earlier set.
     <Fact>

@@ -1,0 +1,217 @@
+Imports System.Reflection
+Imports JalnoRen.GUI
+Imports JalnoRen.SasControls
+Imports NortaNix
+Imports Infragistics.Win.UltraWinToolbars
+
+' The jobs inside the Employees form, the check cycle's report list and the menu's alerts, against the
+' SQL Server stand-in. The Employees form's tools first start a new employee record, which asks the
+' empty database for the record's shape: as in the program, that error shows the error form, which
+' is answered here, and the tool then opens its form.
+Public Class PayrollEmployeeJobTests
+    Implements IClassFixture(Of SqlStandIn), IDisposable
+
+    Private ReadOnly mServer As SqlStandIn
+    Private ReadOnly mWebLogin As Boolean = SystemSettings.WebLogin
+    Private ReadOnly mAnswerer As New Timer With {.Interval = 100}
+    ' The modal windows answered meanwhile: the form's type, then a message box's text.
+    Private ReadOnly mShown As New List(Of String)
+    Private mAnswer As DialogResult = DialogResult.OK
+
+    Public Sub New(server As SqlStandIn)
+        mServer = server
+        SystemSettings.connectionString = server.ConnectionString
+        SystemSettings.ServerName = "127.0.0.1," & server.Port
+        SystemSettings.DatabaseName = "SASTest"
+        SystemSettings.CurrentUserKey = 1
+        SystemSettings.CurrentUserID = "ann"
+        SystemSettings.WebLogin = False
+        AddHandler Application.ThreadException, AddressOf Unhandled
+        AddHandler mAnswerer.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                           If Not f.Modal Then Continue For
+                                           mShown.Add(f.GetType().Name & ":" & CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
+                                           f.DialogResult = If(TypeOf f Is frmError, DialogResult.OK, mAnswer)
+                                       Next
+                                   End Sub
+        mAnswerer.Start()
+    End Sub
+
+    Private Sub Unhandled(sender As Object, e As Threading.ThreadExceptionEventArgs)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mAnswerer.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        RemoveHandler Application.ThreadException, AddressOf Unhandled
+        SystemSettings.WebLogin = mWebLogin
+    End Sub
+
+    ''' <summary>Runs the action and returns the procedure calls (error log aside) that reached the host meanwhile.</summary>
+    Private Function CallsDuring(action As Action) As String()
+        Dim before = mServer.Requests().Length
+        mShown.Clear()
+        action()
+        For i = 1 To 3
+            Application.DoEvents()
+        Next
+        Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ") AndAlso Not l.StartsWith("RPC spsuSystemLogInsert")).ToArray()
+    End Function
+
+    ''' <summary>Opens the Employees form from the menu and clicks one of its tools; returns the form it opened.</summary>
+    Private Function EmployeeTool(Of T As Form)(menu As frmPrMenu, tool As String) As T
+        CallsDuring(Sub() GetType(frmPrMenu).GetMethod("MaintenanceOpts", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(menu, {"Employees"}))
+        Dim employees = Application.OpenForms.OfType(Of frmPrEmployees)().Single()
+        CallsDuring(Sub() Invoke(employees, "ModuleSpecificOptions", New ToolClickEventArgs(New ButtonTool(tool))))
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault()
+    End Function
+
+    ''' <summary>A selection grid's rows: a positive key is ticked, a negative one is not.</summary>
+    Private Shared Function Selection(keyColumn As String, ParamArray keys As Integer()) As DataView
+        Dim dt As New DataTable
+        dt.Columns.Add("Selected", GetType(Boolean))
+        dt.Columns.Add(keyColumn, GetType(Integer))
+        For Each key In keys
+            dt.Rows.Add(key > 0, Math.Abs(key))
+        Next
+        dt.AcceptChanges()
+        Return dt.DefaultView
+    End Function
+
+    <Fact>
+    Public Sub AdjustLeaveBalancesPostsTheEmployeesLeavesInANewBatch()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmPrAdjustLeaves)(menu, "AdjustLeaveBalances")
+            form.txtEmployeeKey.NewData("E7", 7, ValidationCodes.ValidNoHistory)
+            form.grdLeaves.DataView = PayrollATests.EmployeeLeaves(8D, 3D).DefaultView
+            Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC BatchesIns") AndAlso l.Contains("@BatchType="))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddBenefitsToEmployeesNeedsTheBenefit()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmHrAddBenefitsToEmployees)(menu, "AddBenefitsToEmployees")
+            Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            Dim dc = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), SuDataControl)
+            Assert.Equal({"txtBenefitKey"}, dc.GetInvalidControlArray().Keys)
+            Assert.Empty(calls)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddDeductionsToEmployeesNeedsItsRequiredEntries()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmPrAddDeductToEmployee)(menu, "AddDeductionsToEmployees")
+            CallsDuring(Sub() Invoke(form, "Execute"))
+            Assert.Equal("Data failed validation.", form.sbStatus.Panels(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdjustDeductionBalancesUpdatesTheSelectedEmployeesOnConfirmation()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmPrAdjustDeductionBalance)(menu, "AdjustDeductionBalances")
+            form.grdEmployeeSelection.DataView = Selection("EmployeeKey", 4, -5, 6)
+            mAnswer = DialogResult.Yes
+            Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            Assert.Contains("MessageBoxForm:Do you want to adjust these employees?", mShown)
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC EmployeeDeductionsAdjustment @EmployeeKeys='4,6'"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncrementYearsOfServiceUpdatesTheSelectedEmployees()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmPrIncrementYearsOfService)(menu, "Increment")
+            Dim employees As New DataTable
+            employees.Columns.Add("EmplID", GetType(Integer))
+            For Each key In {12, 0, 14}
+                employees.Rows.Add(key)
+            Next
+            form.grdEmployees.DataView = employees.DefaultView
+            Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            Assert.Contains("RPC sprIncrementYearsOfServiceUpdate @CurrentUserKey=1 @EmployeeKeys='12,14'", calls)
+        End Using
+    End Sub
+
+    ' Without an adjust option chosen, Display lists no employees.
+    <Theory>
+    <InlineData("AdjustCustomFields", GetType(frmPrAdjustCustomFields))>
+    <InlineData("AdjustEmailAddresses", GetType(frmPrAdjustEmail))>
+    Public Sub MassAdjustmentsNeedTheirOptionBeforeListingEmployees(tool As String, formType As Type)
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of Form)(menu, tool)
+            Assert.IsType(formType, form)
+            Assert.Empty(CallsDuring(Sub() Invoke(form, "Display")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TransferPersonnelFieldListsTheCustomFieldsFromTheHost()
+        Using menu As New frmPrMenu
+            Dim before = mServer.Requests().Length
+            Assert.NotNull(EmployeeTool(Of frmHrTransferPersonnelField)(menu, "Transfer"))
+            Assert.Contains("RPC spprEmployeeTransferCustomFieldsSearch", mServer.Requests().Skip(before))
+        End Using
+    End Sub
+
+    ' The new-year wage form is modal: while it is open, its Execute is run, then it is closed.
+    <Fact>
+    Public Sub CreateWagesForNewYearNeedsAPayGroupSelected()
+        Using menu As New frmPrMenu, driver As New Timer With {.Interval = 50}
+            Dim asked As New List(Of String)
+            AddHandler driver.Tick, Sub()
+                                        Dim wages = Application.OpenForms.OfType(Of frmPrCreateNewWages)().FirstOrDefault()
+                                        If wages Is Nothing OrElse Not wages.Visible Then Return
+                                        driver.Stop()
+                                        Invoke(wages, "Execute")
+                                        asked.AddRange(mShown)
+                                        ' Its close is refused until its data has loaded.
+                                        Invoke(wages, "FormLoadedDataView", True)
+                                        wages.DialogResult = DialogResult.Cancel
+                                    End Sub
+            driver.Start()
+            EmployeeTool(Of Form)(menu, "CreatePayrollWagesForNewYear")
+            Assert.Contains("MessageBoxForm:There are no pay groups selected.", asked)
+        End Using
+    End Sub
+
+    ' Report List first asks for the calculated batch to report on: with none, nothing opens.
+    <Fact>
+    Public Sub CheckCycleReportListSearchesTheCalculatedBatches()
+        Using menu As New frmPrMenu
+            Dim tool As New ButtonTool("ReportList")
+            tool.InstanceProps.Tag = "Pre-Check Reports (PR)"
+            CallsDuring(Sub() menu.Show())
+            Dim calls = CallsDuring(Sub() Invoke(menu, "PrintReport", tool))
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC PrCheckCycleBatches @BatchType='Cleared'"))
+            Assert.Empty(Application.OpenForms.OfType(Of frmSuReportList)())
+        End Using
+    End Sub
+
+    ' The welcome screen's alert rows are filled from the host in the background; with no answer, the
+    ' placeholder rows are removed.
+    <Fact>
+    Public Sub WelcomeAlertsAskTheHostAndClearTheirPlaceholders()
+        Using menu As New frmPrMenu, spread As New FarPoint.Win.Spread.FpSpread
+            CallsDuring(Sub() menu.Show())
+            SystemSettings.WebLogin = True
+            spread.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = 4, .ColumnCount = 1})
+            spread.ActiveSheet.Cells(1, 0).Text = "ALERT:"
+            spread.ActiveSheet.Cells(2, 0).Text = "ALERT:"
+            Dim calls = CallsDuring(Sub()
+                                        Invoke(menu, "AlertsLoad", spread, 1, 0)
+                                        Dim until = Now.AddSeconds(10)
+                                        Do While menu.BackgroundWorker1.IsBusy AndAlso Now < until
+                                            Application.DoEvents()
+                                        Loop
+                                    End Sub)
+            Assert.Contains("RPC PrMenuAlerts", calls)
+            Assert.Equal(2, spread.ActiveSheet.RowCount)
+        End Using
+    End Sub
+End Class
