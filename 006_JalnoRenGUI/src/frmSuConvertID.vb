@@ -98,17 +98,17 @@ Public Class frmSuConvertID
             Select Case Owner.Name
 
                 'Check the appropriate box depending on the screen from which this form is called.
-                Case NortaNix.SU.Forms.Vendors.ToString
+                Case NortaNix.SU.Forms.frmApVendors.ToString
                     chkVendors.Checked = True
-                Case NortaNix.SU.Forms.ShipToAddress.ToString
+                Case NortaNix.SU.Forms.frmApShipTo.ToString
                     chkShipTo.Checked = True
-                Case NortaNix.SU.Forms.ReceivedFrom.ToString
+                Case NortaNix.SU.Forms.frmGlReceivedFrom.ToString
                     chkReceivedFrom.Checked = True
-                Case NortaNix.SU.Forms.Employees.ToString, NortaNix.SU.Forms.EmployeeExtraction.ToString
+                Case NortaNix.SU.Forms.frmPrEmployees.ToString, NortaNix.SU.Forms.EmployeeExtraction.ToString
                     chkEmployees.Checked = True
-                Case NortaNix.SU.Forms.Payees.ToString
+                Case NortaNix.SU.Forms.frmPrPayees.ToString
                     chkPayees.Checked = True
-                Case NortaNix.SU.Forms.EmployerHistory.ToString
+                Case NortaNix.SU.Forms.frmHrEmployerHistory.ToString
                     chkEmployerHistory.Checked = True
             End Select
 

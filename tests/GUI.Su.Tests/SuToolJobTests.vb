@@ -1,0 +1,129 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+
+' The system forms that maintenance forms open from their tools: convert IDs, file import, batch
+' post and the wizards, each opened by its caller and driven until its call reaches the host.
+Public Class SuToolJobTests
+    Implements IDisposable
+
+    Private ReadOnly fx As New SuFixture
+    Private mCloser As Timer
+    Private mDriver As Timer
+    Private Shared ReadOnly mLoaded As FieldInfo = GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mDriver?.Dispose()
+        mCloser?.Dispose()
+        fx.Dispose()
+    End Sub
+
+    ''' <summary>Answers each modal window but the dialog of type T; once its caller shows T and T has
+    ''' loaded, runs the step on it and closes it.</summary>
+    Private Sub WhenShown(Of T As Form)(answer As DialogResult, stepOnDialog As Action(Of T))
+        Dim modals = Function() Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.IsDisposed AndAlso f.Modal AndAlso f.Visible).ToArray
+        mCloser = New Timer With {.Interval = 100}
+        AddHandler mCloser.Tick, Sub()
+                                     For Each f In modals().Where(Function(m) Not TypeOf m Is T)
+                                         f.DialogResult = answer
+                                     Next
+                                 End Sub
+        mDriver = New Timer With {.Interval = 100}
+        AddHandler mDriver.Tick, Sub()
+                                     Dim open = modals()
+                                     If open.Length <> 1 OrElse Not TypeOf open(0) Is T OrElse Not CBool(mLoaded.GetValue(open(0))) Then Return
+                                     mDriver.Stop()
+                                     stepOnDialog(CType(open(0), T))
+                                     If Not open(0).IsDisposed Then open(0).Close()
+                                 End Sub
+        mCloser.Start()
+        mDriver.Start()
+        ' The program's own error path: the empty database's errors show the error form, answered above.
+        SystemSettings.WebLogin = False
+    End Sub
+
+    ''' <summary>A control that the form keeps protected.</summary>
+    Private Shared Function Part(Of T)(form As Form, name As String) As T
+        Dim type = form.GetType()
+        Do Until type.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) IsNot Nothing
+            type = type.BaseType
+        Loop
+        Return CType(type.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).GetValue(form), T)
+    End Function
+
+    Private Shared Function Tool(key As String) As ToolClickEventArgs
+        Return New ToolClickEventArgs(New ButtonTool(key))
+    End Function
+
+    <Fact>
+    Public Sub ConvertFromShipTosConvertsTheirIDsThroughTheProcessProcedure()
+        Dim shipTo As New frmApShipTo
+        SuFixture.Run(shipTo, "Show")
+        Dim checkedShipTo As Boolean
+        WhenShown(Of frmSuConvertID)(DialogResult.Yes, Sub(convert)
+                                                           checkedShipTo = convert.chkShipTo.Checked
+                                                           SuFixture.Run(convert, "Execute")
+                                                       End Sub)
+        SuFixture.Run(shipTo, "ModuleSpecificOptions", Tool("Convert"))
+        ' The caller's own record type is checked, and the confirmed conversion reaches the host.
+        Assert.True(checkedShipTo)
+        fx.Expect("Process @Vendor=0 @Employee=0 @Payee=0 @ShipToAddresses=1 @ReceivedFrom=0 @EmployerHistory=0 @LastNameDigits=5 @FirstNameDigits=4")
+    End Sub
+
+    <Fact>
+    Public Sub ConvertIDsWithNothingCheckedShowsWhyAndSendsNothing()
+        Dim form As New frmSuConvertID With {.FormPermission = NortaNix.SU.LookUpValues.PermissionTypes.Allow}
+        SuFixture.Run(form, "Show", New Form With {.Name = "frmApShipTo"})
+        form.chkShipTo.Checked = False
+        SuFixture.Run(form, "Execute")
+        Assert.Equal("Nothing selected.", form.epChangeWhat.GetError(form.grpChange))
+        Assert.DoesNotContain(fx.Sql.Requests(), Function(l) l.StartsWith("RPC Process"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportOnAMaintenanceFormOpensTheImportScreenOnTheFormsImportSpecification()
+        ' Options > Import, which every maintenance form handles alike, on a form whose load the empty database does not stop.
+        Dim shipTo As New frmApShipTo
+        SuFixture.Run(shipTo, "Show")
+        WhenShown(Of frmSuFileImport)(DialogResult.OK, Sub(import)
+                                                       End Sub)
+        SuFixture.Run(shipTo, "Options", New ToolClickEventArgs(shipTo.barMenu.Tools("Import")))
+        fx.Expect("spFormInformation @ID='frmSuFileImport'")
+        fx.Expect("SelImportSpecificationDetails")
+    End Sub
+
+    <Fact>
+    Public Sub PostEntriesOfAnAssetBatchAsksForTheOptionsThenPostsThroughTheBusinessLayer()
+        Dim batch As New frmFaBatchDisposal With {.BatchKey = 12}
+        SuFixture.Run(batch, "Show")
+        Dim header As New DataTable
+        header.Columns.Add("RecurringBatch", GetType(Boolean))
+        header.Columns.Add("PostToGL", GetType(Boolean))
+        header.Rows.Add(False, True)
+        batch.BatchDataRow = header.Rows(0)
+        Part(Of JalnoRen.SasControls.SuDataControl)(batch, "dcMainDataControl").SearchDataView = header.DefaultView
+        Dim posted As Boolean
+        WhenShown(Of frmFaBatchPost)(DialogResult.OK, Sub(post)
+                                                          SuFixture.Run(post, "Execute")
+                                                          posted = Not post.CancelPost
+                                                      End Sub)
+        SuFixture.Run(batch, "PostEntries")
+        Assert.True(posted)
+        ' The shared business layer has no posting of its own and says so.
+        Assert.Equal("Error posting batch.", batch.sbStatus.Panels(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub CheckSetupWizardShowsTheLayoutGridAndMoveToolsOnlyOnItsFieldTab()
+        Dim wizard As New frmApCheckSetup
+        SuFixture.Run(wizard, "Show")
+        Dim tabs = Part(Of Infragistics.Win.UltraWinTabControl.UltraTabControl)(wizard, "tcWizard")
+        tabs.SelectedTab = wizard.tpFieldSelection.Tab
+        Application.DoEvents()
+        Assert.True(wizard.splMainReport.Visible)
+        Assert.True(wizard.barMenu.Toolbars("mnuMove").Visible)
+        tabs.SelectedTab = wizard.tpGeneral.Tab
+        Application.DoEvents()
+        Assert.False(wizard.splMainReport.Visible)
+        Assert.False(wizard.barMenu.Toolbars("mnuMove").Visible)
+    End Sub
+End Class
