@@ -661,6 +661,8 @@ Public Class SuDataControl
     ''' </summary>
     Private Function DataSaveExecute(ByVal Clear As Boolean, ByVal SaveAsCopy As Boolean) As DialogResult
         If IgnoreSave Then Return DialogResult.No
+        ' A bound grid's Save handler saves through this control again: that save is the one running.
+        If InDataSaveEvents Then Return DialogResult.None
         If Not SaveEvents(If(DataIsNew, UpdateOptions.AddNew, UpdateOptions.Update)) Then Return DialogResult.Cancel
         Dim bolWasSaving As Boolean = InDataSaveEvents
         Try
