@@ -2505,8 +2505,6 @@ Public Enum SearchSelection As Byte
     All
     Cancel
     Cancelled
-    CellValeSelected
-    Change
     Changed
     Clear
     Clears
@@ -2521,7 +2519,6 @@ Public Enum SearchSelection As Byte
     Find
     FormCancel
     FoundOne
-    FoundSelected
     ImportedData
     MaintEdit
     Maintenance
@@ -2545,14 +2542,11 @@ Public Enum SearchSelection As Byte
     NoResultSelection
     NoSearchNeeded
     NoSearchRecordSelected
-    OK
     Payroll_Group_Division
     Preview
     Quit
     RecentlyImported
-    RecordSelected
     ResultsCanceled
-    Retrieve
     Row
     RowAdded
     RowChanged
@@ -2562,20 +2556,28 @@ Public Enum SearchSelection As Byte
     SearchContinued
     searchNew
     SearchValidate
-    [Select]
     Selected_Default
     Selected_None
     SelectedRowEdit
     Selection
     SelectIsNew
     SelectNew
-    SelectSelected
     ssSelect
     TopLevel
     Valid
     ValidationTooltip
     View
     Visible
+    ' A row picked on the search screen is reported as Select; its callers read it under each of
+    ' these names, one value.
+    CellValeSelected = Selected
+    Change = Selected
+    FoundSelected = Selected
+    OK = Selected
+    RecordSelected = Selected
+    Retrieve = Selected
+    [Select] = Selected
+    SelectSelected = Selected
 End Enum
 
 ''' <summary>

@@ -238,7 +238,7 @@ Public Class frmGlAddNewAccounts
             ' The mask always comes from the chosen account type. Clearing the type also clears
             ' and disables the mask.
             If Not txtAccountType.SearchDataRow Is Nothing And txtAccountType.TextBoxText <> "" Then
-                txtAccountTypeMask.TextBoxText = txtAccountType.SearchDataRow(SU.Fields.AccountTypeMask.ToString).ToString
+                txtAccountTypeMask.TextBoxText = txtAccountType.SearchDataRow()(SU.Fields.AccountTypeMask.ToString).ToString
                 txtAccountTypeMask.Enabled = True
             Else
                 txtAccountTypeMask.TextBoxText = ""

@@ -149,7 +149,7 @@ Partial Public Class frmPrAdjustCustomFields
                 End If
 
                 'Filter the adjust options
-                txtAdjustOption.ColumnFilterAdd(txtCustomFieldKey.SearchDataRow(SU.Fields.F_1294_PRX_FieldDescription.ToString).ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, True)
+                txtAdjustOption.ColumnFilterAdd(txtCustomFieldKey.SearchDataRow()(SU.Fields.F_1294_PRX_FieldDescription.ToString).ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, True)
             End If
 
             ' The allowed option depends on the field type, so a chosen option is checked again

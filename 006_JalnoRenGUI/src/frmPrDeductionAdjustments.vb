@@ -120,7 +120,7 @@ Imports EVDEREL
             Me.EmployeeSearchDataView(Me.txtTaxKey, Global.NortaNix.SU.Procedures.Search.Taxes)
             If e.SelectedDataRow(SU.Fields.DeductionKey.ToString) IsNot DBNull.Value Then
                 Me.txtDeductionKey.NewData(e.SelectedDataRow, CType(4, SasControls.ValidationCodes))
-                Me.EnableControls((Me.txtDeductionKey.SearchDataRow("EmployeeRateType") IsNot DBNull.Value), (Me.txtDeductionKey.SearchDataRow("EmployerRateType") IsNot DBNull.Value))
+                Me.EnableControls((Me.txtDeductionKey.SearchDataRow()("EmployeeRateType") IsNot DBNull.Value), (Me.txtDeductionKey.SearchDataRow()("EmployerRateType") IsNot DBNull.Value))
             ElseIf e.SelectedDataRow(SU.Fields.TaxKey.ToString) IsNot DBNull.Value Then
                 Me.txtTaxKey.NewData(e.SelectedDataRow, CType(4, SasControls.ValidationCodes))
                 Me.EnableTaxControls()
@@ -306,8 +306,8 @@ Imports EVDEREL
                 Me.EnableControls(False, False, False)
             ElseIf txtDeductionKey.PrimaryKeyValue IsNot DBNull.Value Then
                 Me.txtTaxKey.NewData()
-                Me.EnableControls((txtDeductionKey.SearchDataRow("EmployeeRateType") IsNot DBNull.Value), _
-                    (txtDeductionKey.SearchDataRow("EmployerRateType") IsNot DBNull.Value))
+                Me.EnableControls((txtDeductionKey.SearchDataRow()("EmployeeRateType") IsNot DBNull.Value), _
+                    (txtDeductionKey.SearchDataRow()("EmployerRateType") IsNot DBNull.Value))
             End If
             Me.DeductionTaxReference()
         Catch ex As System.Exception

@@ -54,14 +54,14 @@ Partial Public Class frmPrW22011
 			Select Case txtFileReportType.PrimaryKeyValue.ToString
 				Case "S"
 					oParams(0).Value = txtFileStateProvinceKey.PrimaryKeyValue
-					oStateRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileStateProvinceKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
+					oStateRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileStateProvinceKey.SearchDataRow()(SU.Fields.StateProvinceKey.ToString))
 					oStateAbbrString = StringValue(oStateRow, SU.Fields.Abbreviation.ToString)
 					oLocalW2String = StringValue(oStateRow, SU.Fields.StateAbbreviation.ToString)
 					' Hyphens are removed so the EIN fits its digit-only column.
 					oAgencyEIN = StringValue(txtFileStateProvinceKey.SearchDataRow, SU.Fields.AgencyFEIN.ToString).Replace("-", "")
 				Case "L"
 					oParams(0).Value = txtFileCityKey.PrimaryKeyValue
-					oCityRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileCityKey.SearchDataRow(SU.Fields.StateProvinceKey.ToString))
+					oCityRow = BusLayer.GetDataRow(SU.Procedures.Select.State.ToString, "@Key", txtFileCityKey.SearchDataRow()(SU.Fields.StateProvinceKey.ToString))
 					oCityAbbrString = StringValue(oCityRow, SU.Fields.StateAbbreviation.ToString)
 					oAgencyEIN = StringValue(txtFileStateProvinceKey.SearchDataRow, SU.Fields.AgencyFEIN.ToString).Replace("-", "")
 			End Select

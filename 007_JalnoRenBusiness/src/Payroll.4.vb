@@ -52,28 +52,28 @@ Partial Public Class Payroll
             Dim FieldUpdateProc As SU.Procedures.Update = 0
             Dim FieldReferenceKeyField As SU.Fields = 0
             Select Case CustomFieldLkupKey
-                Case SU.LookUpValues.CustomFields.Text
+                Case SU.LookUpValues.CustomFields.EmplText
                     FieldDeleteProc = SU.Procedures.Delete.DeleteCustomStringValue
                     FieldInsertProc = SU.Procedures.Insert.InsertCustomStringValue
                     FieldUpdateProc = SU.Procedures.Update.UpdateCustomStringValue
                     FieldReferenceKeyField = SU.Fields.CustomStringValueKey
 
-                Case SU.LookUpValues.CustomFields.Numeric
+                Case SU.LookUpValues.CustomFields.EmplDec
                     FieldDeleteProc = SU.Procedures.Delete.DeleteCustomNumericValue
                     FieldInsertProc = SU.Procedures.Insert.InsertCustomNumericValue
                     FieldUpdateProc = SU.Procedures.Update.UpdateCustomNumericValue
                     FieldReferenceKeyField = SU.Fields.CustomNumericValueKey
 
-                Case SU.LookUpValues.CustomFields.Referenced
+                Case SU.LookUpValues.CustomFields.EmplRef
                     FieldDeleteProc = SU.Procedures.Delete.DeleteCustomReferencedValue
                     FieldInsertProc = SU.Procedures.Insert.InsertCustomReferencedValue
                     FieldUpdateProc = SU.Procedures.Update.UpdateCustomReferencedValue
                     FieldReferenceKeyField = SU.Fields.CustomReferencedValueKey
 
-                ' Checkbox values are deleted and updated through the date-value procedures.
+                ' Date values are deleted and updated through the date-value procedures.
                 ' Inserts use the target type's procedure, or the date procedure when neither
                 ' conversion flag is set.
-                Case SU.LookUpValues.CustomFields.Checkbox
+                Case SU.LookUpValues.CustomFields.EmplDate
                     If ConvertToNumeric = True Then
                         FieldInsertProc = SU.Procedures.Insert.InsertCustomNumericValue
                     ElseIf ConvertToReferenced = True Then
@@ -101,7 +101,7 @@ Partial Public Class Payroll
                 Dim dr As DataRow = GetDataRow(SU.Procedures.Select.CustomFieldBySelect.ToString, "@Key", CustomFieldKey)
                 ReDim p(6)
                 p(0) = New SqlParameter("@" & SU.Fields.CustomFieldKey.ToString, dr(SU.Fields.CustomFieldKey.ToString))
-                p(1) = New SqlParameter("@" & SU.Fields.DataTypeLkupKey.ToString, SU.LookUpValues.CustomFields.Numeric)
+                p(1) = New SqlParameter("@" & SU.Fields.DataTypeLkupKey.ToString, SU.LookUpValues.CustomFields.EmplDec)
                 p(2) = New SqlParameter("@NewType", SU.LookUpValues.CustomFields.Numeric.ToString)
                 p(3) = New SqlParameter("@" & SU.Fields.Number.ToString, dr(SU.Fields.Number.ToString))
                 ' The ID and RowVersionNumber just read are passed as the original values, so the
@@ -115,7 +115,7 @@ Partial Public Class Payroll
                 Dim dr As DataRow = GetDataRow(SU.Procedures.Select.CustomFieldBySelect.ToString, "@Key", CustomFieldKey)
                 ReDim p(6)
                 p(0) = New SqlParameter("@" & SU.Fields.CustomFieldKey.ToString, dr(SU.Fields.CustomFieldKey.ToString))
-                p(1) = New SqlParameter("@" & SU.Fields.DataTypeLkupKey.ToString, SU.LookUpValues.CustomFields.Referenced)
+                p(1) = New SqlParameter("@" & SU.Fields.DataTypeLkupKey.ToString, SU.LookUpValues.CustomFields.EmplRef)
                 p(2) = New SqlParameter("@NewType", SU.LookUpValues.CustomFields.Referenced.ToString)
                 p(3) = New SqlParameter("@" & SU.Fields.Number.ToString, dr(SU.Fields.Number.ToString))
                 p(4) = New SqlParameter("@Original_" & SU.Fields.ID.ToString, dr(SU.Fields.ID.ToString))
@@ -146,7 +146,7 @@ Partial Public Class Payroll
                             SqlHelper.ExecuteNonQuery(trans, CommandType.StoredProcedure, FieldDeleteProc.ToString, p)
                         End If
                     ElseIf drv.Row(FieldReferenceKeyField.ToString) Is DBNull.Value Then 'New row
-                        If CustomFieldLkupKey = SU.LookUpValues.CustomFields.Referenced Then
+                        If CustomFieldLkupKey = SU.LookUpValues.CustomFields.EmplRef Then
                             ReDim p(2)
                             ' Referenced values store NewValue as the ReferencedID, with no field
                             ' key or value parameter.
@@ -162,7 +162,7 @@ Partial Public Class Payroll
                         End If
                         SqlHelper.ExecuteNonQuery(trans, CommandType.StoredProcedure, FieldInsertProc.ToString, p)
                     Else    'Existing row
-                        If CustomFieldLkupKey = SU.LookUpValues.CustomFields.Referenced Then
+                        If CustomFieldLkupKey = SU.LookUpValues.CustomFields.EmplRef Then
                             ReDim p(5)
                             p(0) = New SqlParameter("@" & FieldReferenceKeyField.ToString, drv.Row(FieldReferenceKeyField.ToString))
                             p(1) = New SqlParameter("@" & SU.Fields.CustomFieldReferencedValueKey.ToString, drv.Row(SU.Fields.CustomFieldReferencedValueKey.ToString))

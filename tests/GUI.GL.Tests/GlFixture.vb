@@ -44,6 +44,39 @@ Public NotInheritable Class GlFixture
         Throw New MissingMethodException(target.GetType().Name, name)
     End Function
 
+    ''' <summary>
+    ''' Runs an action that opens modal windows and answers each as it shows: the program's error form and a
+    ''' message box with OK, a search or other dialog with Cancel; gives the message texts and form names seen.
+    ''' The action runs with the program's own error form instead of the fixture's throwing LogException: an
+    ''' exception that leaves a dialog's Load or Shown (a search whose list the empty database refuses) ends
+    ''' Mono's modal loop without its clean-up, which leaves the thread's application context on the disposed
+    ''' dialog and the other forms disabled, so every later toolbar fails with ObjectDisposedException.
+    ''' A search whose list fails stays open under Mono (it closes itself while busy), so it is cancelled here.
+    ''' </summary>
+    Public Shared Function AnswerModals(action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms
+                                           If f.IsDisposed OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+                                           Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                           shown.Add(If(text Is Nothing, f.GetType().Name, CStr(text.GetValue(f))))
+                                           f.DialogResult = If(text IsNot Nothing OrElse TypeOf f Is frmError, DialogResult.OK, DialogResult.Cancel)
+                                           Exit For
+                                       Next
+                                   End Sub
+            timer.Start()
+            SystemSettings.WebLogin = False
+            Try
+                action()
+                Application.DoEvents()
+            Finally
+                SystemSettings.WebLogin = True
+            End Try
+        End Using
+        Return shown
+    End Function
+
     Public Function Called(procedure As String) As String
         Return Array.Find(Sql.Requests(), Function(l) l.StartsWith("RPC " & procedure & " ") OrElse l = "RPC " & procedure)
     End Function

@@ -138,15 +138,70 @@ Public Class PayrollEmployeeJobTests
         End Using
     End Sub
 
-    ' Without an adjust option chosen, Display lists no employees.
-    <Theory>
-    <InlineData("AdjustCustomFields", GetType(frmPrAdjustCustomFields))>
-    <InlineData("AdjustEmailAddresses", GetType(frmPrAdjustEmail))>
-    Public Sub MassAdjustmentsNeedTheirOptionBeforeListingEmployees(tool As String, formType As Type)
+    ''' <summary>A combo's list as its lookup would load it: one row of key and description.</summary>
+    Private Shared Sub ComboList(combo As SuComboEntry, keyColumn As String, key As Integer, text As String, ParamArray more As Object())
+        Dim dt As New DataTable
+        dt.Columns.Add(keyColumn, GetType(Integer))
+        dt.Columns.Add("Description", GetType(String))
+        For i = 0 To more.Length - 1 Step 2
+            dt.Columns.Add(CStr(more(i)), more(i + 1).GetType())
+        Next
+        dt.Rows.Add({key, text}.Concat(more.Where(Function(v, i) i Mod 2 = 1)).ToArray())
+        combo.ValueMember = keyColumn
+        combo.DisplayMember = "Description"
+        combo.SearchDataView = dt.DefaultView
+        combo.TextBoxText = text
+        combo.ValidateControl()
+    End Sub
+
+    ' Replace on a text field asks the host for that field's employees; Execute then needs someone ticked.
+    <Fact>
+    Public Sub AdjustCustomFieldsListsTheEmployeesForTheNewValue()
         Using menu As New frmPrMenu
-            Dim form = EmployeeTool(Of Form)(menu, tool)
-            Assert.IsType(formType, form)
-            Assert.Empty(CallsDuring(Sub() Invoke(form, "Display")))
+            Dim form = EmployeeTool(Of frmPrAdjustCustomFields)(menu, "AdjustCustomFields")
+            ComboList(form.txtCustomFieldKey, "CustomFieldKey", 3, "Locker", "CustomFieldLkUpKey", 14703)
+            form.txtAdjustOption.TextBoxText = "Replace"
+            form.txtAdjustOption.ValidateControl()
+            form.txtTextFieldValue.TextBoxText = "B12"
+            Dim calls = CallsDuring(Sub() Invoke(form, "Display"))
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC PRX_GetEmployeesForCustomFieldAdjust @CustomFieldKey=3 "))
+            ' The empty database lists no one, so no one is selected.
+            form.grdEmployeeSelection.DataView = Selection("F_834_PRX_FieldKey", -8)
+            Assert.Empty(CallsDuring(Sub() Invoke(form, "Execute")))
+            Assert.Equal("No employees are selected.", form.sbStatus.Panels(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdjustEmailAddressesUpdatesTheTickedListedEmployees()
+        Using menu As New frmPrMenu
+            Dim form = EmployeeTool(Of frmPrAdjustEmail)(menu, "AdjustEmailAddresses")
+            form.txtAdjustOption.TextBoxText = "Add"
+            form.txtUsage.TextBoxText = "Tax Forms"
+            ComboList(form.txtEmailAddressTypeLkUpKey, "EmailAddressTypeLkUpKey", 5, "Work")
+            Assert.Contains("RPC spprEmployeeEmailSelectionSearch @EmailAddressTypeLkUpKey=5", CallsDuring(Sub() Invoke(form, "Display")))
+            ' The empty database lists no one: the rows are given as the search returns them, filtered as Display filters them.
+            Dim emails As New DataTable
+            For Each column In {"Selected", "PrimaryEmail", "PayrollEmail", "ReportEmail", "DirectDeposit", "TaxForms", "OtherCommunication"}
+                emails.Columns.Add(column, GetType(Boolean))
+            Next
+            For Each column In {"EmployeeKey", "PersonnelKey", "EmailTypeLkupKey", "ID", "RowVersionNumber"}
+                emails.Columns.Add(column, GetType(Integer))
+            Next
+            emails.Columns.Add("StartDate", GetType(Date))
+            emails.Columns.Add("EmailAddress", GetType(String))
+            emails.Rows.Add(True, True, False, False, False, False, False, 21, 21, 5, 1, 1, #1/1/2024#, "a@x.org")
+            emails.Rows.Add(False, True, False, False, False, False, False, 22, 22, 5, 2, 1, #1/1/2024#, "b@x.org")
+            emails.Rows.Add(True, True, False, False, False, True, False, 23, 23, 5, 3, 1, #1/1/2024#, "c@x.org")
+            emails.AcceptChanges()
+            Dim listed = emails.DefaultView
+            listed.RowFilter = "TaxForms= False"
+            form.grdEmployeeSelection.DataView = listed
+            form.splMain.Panel2Collapsed = False
+            Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            ' Only the ticked, listed employee is written; the host's refusal is reported.
+            Assert.Equal({"RPC EmployeeEmailUpdate @PersonnelKey=21 "}, calls.Select(Function(l) l.Substring(0, l.IndexOf("@StartDate"))))
+            Assert.Equal("Error updating custom fields.", form.sbStatus.Panels(0).Text)
         End Using
     End Sub
 
