@@ -27,13 +27,17 @@ build() {
 
 run_tests() {
     local runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-    local passed=0 failed=0 out dll total bad
+    local passed=0 failed=0 out dll total bad log
+    log=$(mktemp)
     for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
         [ -f "$dll" ] || continue
         # A test assembly that hangs (a window waiting on an event that never comes) is stopped
         # after 10 minutes and run once more; a second hang counts as a failure.
-        out=$(timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
-        [ $? = 124 ] && out=$(timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none 2>&1)
+        # The output goes through a file: a stand-in left behind by a stopped run keeps its
+        # inherited stderr open, and a command substitution would wait for it.
+        timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        [ $? = 124 ] && timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
         bad=$(echo "$out" | grep -oE "Failed: [0-9]+" | tail -1 | grep -oE "[0-9]+")
@@ -42,6 +46,7 @@ run_tests() {
         failed=$((failed + bad + errs))
         passed=$((passed + total - bad))
     done
+    rm -f "$log"
     echo "$passed passed, $failed failed"
     [ "$failed" = 0 ] && [ "$passed" -gt 0 ]
 }
