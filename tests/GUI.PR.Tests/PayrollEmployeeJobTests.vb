@@ -14,9 +14,12 @@ Public Class PayrollEmployeeJobTests
     Private ReadOnly mServer As SqlStandIn
     Private ReadOnly mWebLogin As Boolean = SystemSettings.WebLogin
     Private ReadOnly mAnswerer As New Timer With {.Interval = 100}
+    Private Shared ReadOnly mLoaded As FieldInfo = GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic)
     ' The modal windows answered meanwhile: the form's type, then a message box's text.
     Private ReadOnly mShown As New List(Of String)
     Private mAnswer As DialogResult = DialogResult.OK
+    ' A dialog the test itself drives and closes, left unanswered.
+    Private mDriven As Type
 
     Public Sub New(server As SqlStandIn)
         mServer = server
@@ -29,7 +32,7 @@ Public Class PayrollEmployeeJobTests
         AddHandler Application.ThreadException, AddressOf Unhandled
         AddHandler mAnswerer.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                           If Not f.Modal Then Continue For
+                                           If Not f.Modal OrElse f.GetType() Is mDriven Then Continue For
                                            mShown.Add(f.GetType().Name & ":" & CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
                                            f.DialogResult = If(TypeOf f Is frmError, DialogResult.OK, mAnswer)
                                        Next
@@ -60,13 +63,31 @@ Public Class PayrollEmployeeJobTests
         Return mServer.Requests().Skip(before).Where(Function(l) l.StartsWith("RPC ") AndAlso Not l.StartsWith("RPC spsuSystemLogInsert")).ToArray()
     End Function
 
+    ''' <summary>Opens the Employees form from the menu.</summary>
+    Private Function Employees(menu As frmPrMenu) As frmPrEmployees
+        CallsDuring(Sub() GetType(frmPrMenu).GetMethod("MaintenanceOpts", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(menu, {"Employees"}))
+        Return Application.OpenForms.OfType(Of frmPrEmployees)().Single()
+    End Function
+
     ''' <summary>Opens the Employees form from the menu and clicks one of its tools; returns the form it opened.</summary>
     Private Function EmployeeTool(Of T As Form)(menu As frmPrMenu, tool As String) As T
-        CallsDuring(Sub() GetType(frmPrMenu).GetMethod("MaintenanceOpts", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(menu, {"Employees"}))
-        Dim employees = Application.OpenForms.OfType(Of frmPrEmployees)().Single()
+        Dim employees = Me.Employees(menu)
         CallsDuring(Sub() Invoke(employees, "ModuleSpecificOptions", New ToolClickEventArgs(New ButtonTool(tool))))
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
+
+    ''' <summary>Once the modal dialog T has loaded and is the only one open, runs the step on it and closes it.</summary>
+    Private Sub DriveWhenLoaded(Of T As Form)(driver As Timer, stepOnDialog As Action(Of T))
+        mDriven = GetType(T)
+        AddHandler driver.Tick, Sub()
+                                    Dim open = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToArray
+                                    If open.Length <> 1 OrElse Not TypeOf open(0) Is T OrElse Not CBool(mLoaded.GetValue(open(0))) Then Return
+                                    driver.Stop()
+                                    stepOnDialog(CType(open(0), T))
+                                    open(0).Close()
+                                End Sub
+        driver.Start()
+    End Sub
 
     ''' <summary>A selection grid's rows: a positive key is ticked, a negative one is not.</summary>
     Private Shared Function Selection(keyColumn As String, ParamArray keys As Integer()) As DataView
@@ -154,21 +175,33 @@ Public Class PayrollEmployeeJobTests
         combo.ValidateControl()
     End Sub
 
-    ' Replace on a text field asks the host for that field's employees; Execute then needs someone ticked.
+    ' Replace on a text field asks the host for that field's employees; Execute writes the ticked ones' new values.
     <Fact>
-    Public Sub AdjustCustomFieldsListsTheEmployeesForTheNewValue()
+    Public Sub AdjustCustomFieldsReplacesTheTickedEmployeesValues()
         Using menu As New frmPrMenu
             Dim form = EmployeeTool(Of frmPrAdjustCustomFields)(menu, "AdjustCustomFields")
-            ComboList(form.txtCustomFieldKey, "CustomFieldKey", 3, "Locker", "CustomFieldLkUpKey", 14703)
+            ComboList(form.txtCustomFieldKey, "CustomFieldKey", 3, "Locker", "F_595_CustomFieldLkUpKey", 14703, "F_1294_PRX_FieldDescription", "EmplText")
             form.txtAdjustOption.TextBoxText = "Replace"
             form.txtAdjustOption.ValidateControl()
             form.txtTextFieldValue.TextBoxText = "B12"
             Dim calls = CallsDuring(Sub() Invoke(form, "Display"))
-            Assert.Contains(calls, Function(l) l.StartsWith("RPC PRX_GetEmployeesForCustomFieldAdjust @CustomFieldKey=3 "))
-            ' The empty database lists no one, so no one is selected.
-            form.grdEmployeeSelection.DataView = Selection("F_834_PRX_FieldKey", -8)
-            Assert.Empty(CallsDuring(Sub() Invoke(form, "Execute")))
-            Assert.Equal("No employees are selected.", form.sbStatus.Panels(0).Text)
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC PRX_GetEmployeesForCustomFieldAdjust @CustomFieldKey=3 ") AndAlso l.EndsWith("@NewTextValue='B12'"))
+            ' The empty database lists no one: one ticked employee is given as the list returns it.
+            Dim listed As New DataTable
+            For Each column In {"Selected", "BooleanCustomValue"}
+                listed.Columns.Add(column, GetType(Boolean))
+            Next
+            For Each column In {"F_834_PRX_FieldKey", "CustomStringValueKey", "CustomFieldReferencedValueKey", "ID", "RowVersionNumber"}
+                listed.Columns.Add(column, GetType(Integer))
+            Next
+            listed.Columns.Add("CurrentValue", GetType(String))
+            listed.Columns.Add("NewValue", GetType(String))
+            listed.Rows.Add(True, True, 8, 31, 41, 1, 1, "A7", "B12")
+            listed.AcceptChanges()
+            form.grdEmployeeSelection.DataView = listed.DefaultView
+            calls = CallsDuring(Sub() Invoke(form, "Execute"))
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC UpdateCustomStringValue @CustomStringValueKey=31 "))
+            Assert.Equal("Error updating custom fields.", form.sbStatus.Panels(0).Text)
         End Using
     End Sub
 
@@ -211,6 +244,39 @@ Public Class PayrollEmployeeJobTests
             Dim before = mServer.Requests().Length
             Assert.NotNull(EmployeeTool(Of frmHrTransferPersonnelField)(menu, "Transfer"))
             Assert.Contains("RPC spprEmployeeTransferCustomFieldsSearch", mServer.Requests().Skip(before))
+        End Using
+    End Sub
+
+    ' The import dialog is modal: it opens on the import the Employees form describes, and is closed.
+    <Fact>
+    Public Sub ImportDemographicsOpensTheImportWithTheEmployeesFields()
+        Using menu As New frmPrMenu, driver As New Timer With {.Interval = 50}
+            Dim form = Employees(menu)
+            Dim opened As Boolean
+            DriveWhenLoaded(Of frmSuFileImport)(driver, Sub(import) opened = True)
+            Dim calls = CallsDuring(Sub() Invoke(form, "ModuleSpecificOptions", New ToolClickEventArgs(New ButtonTool("ImportDemographics"))))
+            Assert.True(opened)
+            Assert.Contains(calls, Function(l) l.StartsWith("RPC rhspPrEmployeesDemographicsImport"))
+            Assert.Contains(calls, Function(l) l.Contains("@TableName='EmployeesDemographicsDemographics'"))
+        End Using
+    End Sub
+
+    ' A saved certificate's New endorsement opens the modal endorsements form; a new entry's save needs the certificate type.
+    <Fact>
+    Public Sub CertificateEndorsementsNeedTheCertificateType()
+        Using menu As New frmPrMenu, driver As New Timer With {.Interval = 50}
+            Dim form = Employees(menu)
+            form.dcCertificates.DataIsNew = False
+            Dim status As String = Nothing
+            DriveWhenLoaded(Of frmHrCertificateTypesEndorsements)(driver, Sub(endorsements)
+                                                                              Invoke(endorsements, "RecordNew", "New")
+                                                                              endorsements.chkRenewable.Checked = True
+                                                                              Invoke(endorsements, "RecordSave", False)
+                                                                              Dim dc = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(endorsements), SuDataControl)
+                                                                              status = endorsements.sbStatus.Panels(0).Text & " " & String.Join(",", dc.GetInvalidControlArray().Keys)
+                                                                          End Sub)
+            CallsDuring(Sub() Invoke(form, "tsbAddNew_Click", Nothing, EventArgs.Empty))
+            Assert.Equal("Data failed validation. txtCertificateTypeKey", status)
         End Using
     End Sub
 
