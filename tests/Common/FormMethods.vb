@@ -1,6 +1,7 @@
 Imports System.Reflection
 
-' Calls a form's method by name and argument count, whether it is private or inherited.
+' Calls a form's method by name and argument count, whether it is private or inherited, and answers
+' the modal windows that a job opens.
 Public Module FormMethods
     Public Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
         Dim t = target.GetType()
@@ -11,5 +12,19 @@ Public Module FormMethods
             t = t.BaseType
         Loop
         Throw New MissingMethodException(name)
+    End Function
+
+    ''' <summary>Answers each modal window (message box or dialog) that opens while the timer runs;
+    ''' returns the message boxes' texts.</summary>
+    Public Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
+        Dim shown As New List(Of String)
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray
+                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
+                                       f.DialogResult = answer
+                                   Next
+                               End Sub
+        timer.Start()
+        Return shown
     End Function
 End Module

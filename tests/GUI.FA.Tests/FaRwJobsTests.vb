@@ -142,19 +142,6 @@ Public Class FaRwJobsTests
         End Using
     End Sub
 
-    ' Answers each modal window that opens while the timer runs; returns the message boxes' texts.
-    Private Shared Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
-        Dim shown As New List(Of String)
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray
-                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
-                                       f.DialogResult = answer
-                                   Next
-                               End Sub
-        timer.Start()
-        Return shown
-    End Function
-
     ' Execute, New, Directory, Wizard and Import need a report row or open modally: their forms
     ' are built with the values frmRwMainScreen hands them.
     <Fact>

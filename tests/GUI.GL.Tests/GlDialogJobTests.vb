@@ -28,6 +28,27 @@ Public Class GlDialogJobTests
     End Sub
 
     <Fact>
+    Public Sub UnpostBudgetUnpostsTheBatchPickedInItsSearch()
+        Using menu As New frmGlMenu
+            GlFixture.MenuTool(menu, "DataEntryOpts", "Budgets")
+            Dim form = GlFixture.OpenForm(Of frmGlBudgetBatches)()
+            ' The search is given the posted batch that its list load would read, and the pick is raised through its own handler.
+            Dim shown = GlFixture.AnswerModals(Sub() Click(form, "UnpostBatch"),
+                                               Sub(search)
+                                                   Dim batches As New DataTable
+                                                   batches.Columns.Add("BatchKey", GetType(Integer))
+                                                   batches.Rows.Add(23)
+                                                   Dim grid = CType(search.GetType().GetProperty("grdSearch", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(search), JalnoRen.SasControls.SuGrid)
+                                                   grid.DataView = batches.DefaultView
+                                                   GlFixture.Invoke(search, "grdSearch_SearchSelected", grid, New JalnoRen.SasControls.GridEventArgs(grid.Rows(0), Nothing, "", Nothing))
+                                               End Sub)
+            Assert.Contains("frmSearch", shown)
+            Assert.NotNull(fx.Called("UnPostBudget @BatchKey=23"))
+            Assert.Equal("Error unposting batch.", form.sbStatus.Panels(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopyBatchSearchesTheJournalBatchesAndCancelledCopiesNothing()
         Using menu As New frmGlMenu
             GlFixture.MenuTool(menu, "DataEntryOpts", "ManualJournalEntries")
@@ -63,6 +84,96 @@ Public Class GlDialogJobTests
             form.grdPercents.DataView = percents.DefaultView
             Dim shown = GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "Display"))
             Assert.NotNull(fx.Called("spSelectSearch @BatchKey=0"))
+        End Using
+    End Sub
+
+    ''' <summary>A cash receipts batch form with one entry, on the batch row that its batch screen hands it.</summary>
+    Private Shared Function CashReceiptsBatch(month As Date, recurring As Boolean) As frmGLCashReceipts
+        Dim form As New frmGLCashReceipts
+        Try
+            form.Show()
+        Catch ex As Exception
+            ' The empty database has no screen settings for the form.
+        End Try
+        Dim entries As New DataTable("Entries")
+        entries.Columns.Add("Amount", GetType(Decimal))
+        entries.Rows.Add(10D)
+        CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl).SearchDataView = entries.DefaultView
+        Dim batches As New DataSet
+        batches.Tables.Add("Batch").Columns.Add("BatchMonth", GetType(Date))
+        batches.Tables(0).Columns.Add("RecurringBatch", GetType(Boolean))
+        batches.Tables(0).Columns.Add("pkey", GetType(Integer))
+        form.BatchDataRow = batches.Tables(0).Rows.Add(month, recurring, 41)
+        form.BatchKey = 41
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub PostEntriesConfirmedInItsDialogHandsTheBatchToTheLedger()
+        Using form = CashReceiptsBatch(#7/1/2024#, False)
+            Dim shown = GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "BatchOptions", New ToolClickEventArgs(form.barMenu.Tools("PostEntries"))),
+                                               Sub(dialog) GlFixture.Invoke(dialog, "Execute"))
+            Assert.Contains("frmGlBatchPost", shown)
+            ' The ledger posts transfer, memo, check and ECP batches; a cash receipts batch gets the base answer.
+            Assert.Equal("Error posting batch.", form.sbStatus.Panels(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PostOfARecurringDecemberBatchOffersJanuaryOfTheNextYear()
+        Dim month = Date.MinValue
+        Using form = CashReceiptsBatch(#12/1/2024#, True)
+            GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "BatchOptions", New ToolClickEventArgs(form.barMenu.Tools("PostEntries"))),
+                                   Sub(dialog)
+                                       month = CType(dialog, frmGlBatchPost).NewProcessingMonth
+                                       dialog.Close()
+                                   End Sub)
+            Assert.Equal(#1/1/2025#, month)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CrosswalkPostBacksUpFirstAndWithoutABackupPostsNothing()
+        Dim backupStatus = ""
+        Using form As New frmGlCrosswalk
+            Dim shown = GlFixture.AnswerModals(Sub()
+                                                   form.Show()
+                                                   GlFixture.Invoke(form, "BatchOptions", New ToolClickEventArgs(form.barMenu.Tools("PostEntries")))
+                                               End Sub,
+                                               Sub(dialog)
+                                                   GlFixture.Invoke(dialog, "Execute")
+                                                   backupStatus = CType(dialog, frmMaint).sbStatus.Panels(0).Text
+                                                   ' Closed as the user closes the window: Mono ignores the close of the
+                                                   ' disabled window that FormClose (ProcessCancel) makes.
+                                                   dialog.Close()
+                                               End Sub)
+            Assert.Contains("frmSuBackup", shown)
+            Assert.Equal("Error backing up database.", backupStatus)
+            Assert.NotNull(fx.Called("spBackup"))
+            Assert.Equal("You must have a successful backup to continue.", shown.Last())
+            Assert.Null(fx.Called("GLCrosswalk"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlexSelectionValidatesTheFormulaOnSaveAndCancelledKeepsTheWizardsSelection()
+        Dim selectionStatus = ""
+        Using form As New frmGlFlexWizard
+            Dim shown = GlFixture.AnswerModals(Sub()
+                                                   form.Show()
+                                                   GlFixture.Invoke(form, "RecordSelection")
+                                               End Sub,
+                                               Sub(dialog)
+                                                   CType(dialog, frmGlFlexSelection).txtFormulaCode.TextBoxText = "{Fund Number} = '10'"
+                                                   GlFixture.Invoke(dialog, "Record", "Save")
+                                                   selectionStatus = CType(dialog, frmMaint).sbStatus.Panels(0).Text
+                                                   GlFixture.Invoke(dialog, "RecordCancel")
+                                               End Sub)
+            Assert.Contains("frmGlFlexSelection", shown)
+            ' The formula is checked against the report view's joins, which the empty database lacks.
+            Assert.NotNull(fx.Called("ViewGroupJoins"))
+            Assert.Equal("Data failed validation.", selectionStatus)
+            Assert.Equal("", GetType(frmGlFlexWizard).GetField("mstrRecordSelection", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form))
         End Using
     End Sub
 

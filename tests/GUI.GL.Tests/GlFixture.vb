@@ -10,6 +10,7 @@ Public NotInheritable Class GlFixture
 
     Public Sub New()
         SystemSettings.connectionString = Sql.ConnectionString
+        SystemSettings.connectionMaster = Sql.ConnectionString
         SystemSettings.ServerName = "127.0.0.1," & Sql.Port
         SystemSettings.DatabaseName = "SASTest"
         SystemSettings.CurrentUserKey = 7
@@ -52,14 +53,25 @@ Public NotInheritable Class GlFixture
     ''' Mono's modal loop without its clean-up, which leaves the thread's application context on the disposed
     ''' dialog and the other forms disabled, so every later toolbar fails with ObjectDisposedException.
     ''' A search whose list fails stays open under Mono (it closes itself while busy), so it is cancelled here.
+    ''' The newest window is answered first (an error form that a dialog's load opens comes before the dialog).
+    ''' Given a dialog action, each other dialog gets that action once instead, when it is ready (not busy).
     ''' </summary>
-    Public Shared Function AnswerModals(action As Action) As List(Of String)
+    Public Shared Function AnswerModals(action As Action, Optional dialog As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String)
+        Dim acted As New HashSet(Of Form)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms
-                                           If f.IsDisposed OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+                                       For i = Application.OpenForms.Count - 1 To 0 Step -1
+                                           Dim f = Application.OpenForms(i)
+                                           If f.IsDisposed OrElse Not f.Visible OrElse Not f.Modal OrElse acted.Contains(f) Then Continue For
                                            Dim text = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                           If dialog IsNot Nothing AndAlso text Is Nothing AndAlso Not TypeOf f Is frmError Then
+                                               If Not f.Enabled Then Continue For
+                                               shown.Add(f.GetType().Name)
+                                               acted.Add(f)
+                                               f.BeginInvoke(dialog, f)
+                                               Exit For
+                                           End If
                                            shown.Add(If(text Is Nothing, f.GetType().Name, CStr(text.GetValue(f))))
                                            f.DialogResult = If(text IsNot Nothing OrElse TypeOf f Is frmError, DialogResult.OK, DialogResult.Cancel)
                                            Exit For

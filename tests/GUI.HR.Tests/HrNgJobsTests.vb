@@ -99,21 +99,6 @@ Public Class HrNgJobsTests
         End Using
     End Sub
 
-    ' Answers each modal window (message box or dialog) that opens while the timer runs and returns
-    ' the message boxes' texts.
-    Private Shared Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
-        Dim shown As New List(Of String)
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If Not f.Modal Then Continue For
-                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
-                                       f.DialogResult = answer
-                                   Next
-                               End Sub
-        timer.Start()
-        Return shown
-    End Function
-
     ' Process screens: Execute with nothing picked stops at its message (status bar | message box)
     ' and sends nothing to the host.
     <Theory>

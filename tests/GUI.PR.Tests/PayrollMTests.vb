@@ -59,21 +59,6 @@ Public Class PayrollMTests
         Return form
     End Function
 
-    ''' <summary>Answers each modal window (message box or error form) that opens while the timer runs;
-    ''' returns the message boxes' texts.</summary>
-    Private Shared Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
-        Dim shown As New List(Of String)
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If Not f.Modal Then Continue For
-                                       shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f)))
-                                       f.DialogResult = answer
-                                   Next
-                               End Sub
-        timer.Start()
-        Return shown
-    End Function
-
     ''' <summary>Calls one of frmPrMenu's tool handlers the way its toolbar does.</summary>
     Private Shared Sub MenuTool(menu As frmPrMenu, handler As String, toolKey As String)
         If handler = "GovernmentReportingOpts" Then
