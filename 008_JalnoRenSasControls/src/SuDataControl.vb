@@ -664,7 +664,6 @@ Public Class SuDataControl
         ' A bound grid's Save handler saves through this control again: that save is the one running.
         If InDataSaveEvents Then Return DialogResult.None
         If Not SaveEvents(If(DataIsNew, UpdateOptions.AddNew, UpdateOptions.Update)) Then Return DialogResult.Cancel
-        Dim bolWasSaving As Boolean = InDataSaveEvents
         Try
             InDataSaveEvents = True
             If SaveAsCopy Then
@@ -707,7 +706,7 @@ Public Class SuDataControl
             SharedFunctions.LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
             Return DialogResult.No
         Finally
-            InDataSaveEvents = bolWasSaving
+            InDataSaveEvents = False
         End Try
     End Function
 
