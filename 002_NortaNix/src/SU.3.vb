@@ -513,7 +513,6 @@ Partial Public Structure SU
     APHold = 456
     ApImportW9s = 457
     APInquiry = 458
-    ApInvoiceBatch = 459
     ApInvoiceExpenseSelection = 460
     ApInvoiceSelection = 461
     APInvoicesVoid = 462
@@ -524,7 +523,6 @@ Partial Public Structure SU
     APPORenumber = 467
     APPostEntries = 468
     ApprovePayments = 469
-    ApPurchaseOrderBatch = 470
     APPurchaseOrderFormat = 471
     APRenumberChecks = 472
     APReprintCheck = 473
@@ -590,7 +588,6 @@ Partial Public Structure SU
     Calculation = 533
     Calculations = 534
     Canadian = 535
-    Cash_Receipts = 536
     Cash_Receipts_Batches = 537
     CashiersReceiptsJournal = 538
     CashReceiptDetailEntry = 539
@@ -937,13 +934,6 @@ Partial Public Structure SU
     frmMedClaimsEnquiry = 880
     frmMedicalClaims = 881
     frmMedRxClaims = 882
-    frmMenuAP = 883
-    frmMenuFa = 884
-    frmMenuGL = 885
-    frmMenuHR = 886
-    frmMenuNg = 887
-    frmMenuPR = 888
-    frmMenuRW = 889
     frmMerchantFeePayments = 890
     frmMerchantFeeSet = 891
     frmMessage = 892
@@ -1284,7 +1274,6 @@ Partial Public Structure SU
     MaintenanceSystemUsersApprovalList = 1227
     Mandate = 1228
     Manual_Journal_Batches = 1229
-    Manual_Journal_Entries = 1230
     ManualChecks = 1231
     MdiArSelect = 1232
     MdiPjTemplateItem = 1233
@@ -1341,11 +1330,9 @@ Partial Public Structure SU
     PositionTypeMaint = 1284
     PostEntries = 1285
     Pr_Pr_Run_Process_bit = 1286
-    PrCheckingAccountChange = 1287
     prCustFieldEdit = 1288
     prCustFields = 1289
     PrDeductionCrossRef = 1290
-    PrDeductionXref = 1291
     PrEmployeeBeginningBalances = 1292
     PrEmployees = 1293
     PrEmplSorts = 1294
@@ -1390,7 +1377,6 @@ Partial Public Structure SU
     ReportFirst = 1333
     ReportHeaderMain = 1334
     ReportLast = 1335
-    ReportList = 1336
     ReportSelectionPayrollData = 1337
     ReportSequences = 1338
     Reprint_Check = 1339
@@ -1402,14 +1388,9 @@ Partial Public Structure SU
     Rooms = 1345
     RoomsMaint = 1346
     RunReportDialog = 1347
-    rwCategories = 1348
-    rwDefaults = 1349
-    rwDesigner = 1350
     RwFormulas = 1351
     RwMain = 1352
     rwReportCategories = 1353
-    rwReportExport = 1354
-    rwReportImport = 1355
     rwReportRadios = 1356
     rwReportScheduling = 1357
     rwReportSections = 1358
@@ -1420,7 +1401,6 @@ Partial Public Structure SU
     RwSystemFields = 1363
     rwVariableSorts = 1364
     RwViewGroups = 1365
-    rwWizard = 1366
     Sales = 1367
     SasInteractive = 1368
     ScAbsenceAddEdit = 1369
@@ -1467,11 +1447,7 @@ Partial Public Structure SU
     StubInvoice = 1410
     SuAskType = 1411
     SubClasses = 1412
-    SuProcessingMonthFix = 1413
     SuPurge = 1414
-    SuUserOptions = 1415
-    SuUserSecurity = 1416
-    SuWebLink = 1417
     System_File = 1418
     SystemDesign = 1419
     SystemFile = 1420
@@ -1540,7 +1516,6 @@ Partial Public Structure SU
     WebLink = 1483
     WorkCenter = 1484
     WorkflowForm = 1485
-    WorkingThreads = 1486
     wps_employers_name_maint = 1487
     wps_submission_maint = 1488
   End Enum

@@ -321,12 +321,12 @@ Partial Public Class frmAPMenu
 
             Select Case ToolKey
                 Case Tools.Invoices.ToString
-                    If Not ShowLoadedForm(SU.Forms.ApInvoiceBatch.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmApInvoiceBatch.ToString) Then
                         frmData = New frmApInvoiceBatch
                         frmData.FormPermission = GetFormPermission(SU.Forms.Invoices, SU.LookUpValues.Modules.AP, SU.FormTypes.DataEntry)
                     End If
                 Case Tools.PurchaseOrders.ToString
-                    If Not ShowLoadedForm(SU.Forms.ApPurchaseOrderBatch.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmApPurchaseOrderBatch.ToString) Then
                         frmData = New frmApPurchaseOrderBatch
                         frmData.FormPermission = GetFormPermission(SU.Forms.PurchaseOrders, SU.LookUpValues.Modules.AP, SU.FormTypes.DataEntry)
                     End If
@@ -771,7 +771,7 @@ Partial Public Class frmAPMenu
                     ' If a report list is already open, it is only brought forward. It keeps its
                     ' earlier ParameterValue and search parameters, although the saved setting
                     ' above has already been updated to the new batch.
-                    If Not ShowLoadedForm(SU.Forms.ReportList.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmSuReportList.ToString) Then
                         frmReportList = New frmSuReportList
 
                         frmReportList.ParameterValue = drSearch(SU.Fields.BatchId.ToString)

@@ -184,12 +184,12 @@ Public Class frmGlMenu
                         End If
                     End If
                 Case Tools.CashReceipts.ToString
-                    If Not ShowLoadedForm(Forms.Cash_Receipts.ToString) Then
+                    If Not ShowLoadedForm(Forms.frmGlCashReceiptsBatches.ToString) Then
                         frmMaint = New frmGlCashReceiptsBatches
                         frmMaint.FormPermission = GetFormPermission(Forms.Cash_Receipts_Batches, LookUpValues.Modules.General_Ledger, FormTypes.LimitkeysCashAcct)
                     End If
                 Case Tools.ManualJournalEntries.ToString
-                    If Not ShowLoadedForm(Forms.Manual_Journal_Entries.ToString) Then
+                    If Not ShowLoadedForm(Forms.frmGlManualJournalBatches.ToString) Then
                         frmMaint = New frmGLManualJournalBatches
                         frmMaint.FormPermission = GetFormPermission(Forms.Manual_Journal_Batches, LookUpValues.Modules.General_Ledger, FormTypes.LimitkeysCashAcct)
                     End If

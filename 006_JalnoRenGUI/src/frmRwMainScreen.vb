@@ -28,7 +28,7 @@ Public Class frmRwMainScreen
             Dim fImport As frmRwReportImport = Nothing
             ' If the import form is already loaded, fImport stays Nothing and no second instance
             ' is shown.
-            If Not ShowLoadedForm(SU.Forms.rwReportImport.ToString) Then
+            If Not ShowLoadedForm(SU.Forms.frmRwReportImport.ToString) Then
                 fImport = New frmRwReportImport
             End If
             If Not fImport Is Nothing Then
@@ -53,7 +53,7 @@ Public Class frmRwMainScreen
                 ReportEdit(False)
             ElseIf ClickedTool = Tools.Export.ToString Then
                 Dim fExport As frmRwReportExport = Nothing
-                If Not ShowLoadedForm(SU.Forms.rwReportExport.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmRwReportExport.ToString) Then
                     fExport = New frmRwReportExport
                 End If
                 If Not fExport Is Nothing Then
@@ -75,7 +75,7 @@ Public Class frmRwMainScreen
                 End If
             ElseIf ClickedTool = Tools.ReportCategories.ToString Then
                 Dim frmReportProperties As frmRwCategories = Nothing
-                If Not ShowLoadedForm(SU.Forms.rwCategories.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmRwCategories.ToString) Then
                     frmReportProperties = New frmRwCategories
                 End If
                 If Not frmReportProperties Is Nothing Then
@@ -84,7 +84,7 @@ Public Class frmRwMainScreen
                 End If
             ElseIf ClickedTool = Tools.ReportWriterDefaults.ToString Then
                 Dim fDefaults As frmRwDefaultSettings = Nothing
-                If Not ShowLoadedForm(SU.Forms.rwDefaults.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmRwDefaultSettings.ToString) Then
                     fDefaults = New frmRwDefaultSettings
                 End If
                 If Not fDefaults Is Nothing Then
@@ -119,7 +119,7 @@ Public Class frmRwMainScreen
         Try
             ' When a designer is already loaded, this call opens nothing. The requested report or
             ' new report is not loaded into it.
-            If Not ShowLoadedForm(SU.Forms.rwDesigner.ToString) Then
+            If Not ShowLoadedForm(SU.Forms.frmRwDesigner.ToString) Then
                 Dim fDesign As New frmRwDesigner
                 fDesign.FormPermission = FormPermission
                 If NewReport Then
@@ -144,7 +144,7 @@ Public Class frmRwMainScreen
     Private Sub ReportWizard()
         Try
             If grdReportGroups.ActiveRow Is Nothing Then Exit Sub
-            If Not ShowLoadedForm(SU.Forms.rwWizard.ToString) Then
+            If Not ShowLoadedForm(SU.Forms.frmRwWizard.ToString) Then
                 Dim fDesign As New frmRwWizard
                 fDesign.FormPermission = FormPermission
                 fDesign.BusLayer = BusLayer

@@ -231,21 +231,21 @@ Partial Public Class frmSuMasterMenu
             Dim Frm As Form = Nothing
             Select Case ToolKey
                 Case Tools.GL.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.SuAskType.ToString) = False Then Frm = New frmGlMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmGlMenu.ToString) = False Then Frm = New frmGlMenu
                 Case Tools.AP.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.VendorsScreen.ToString) = False Then Frm = New frmAPMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmApMenu.ToString) = False Then Frm = New frmAPMenu
                 Case Tools.PR.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.Payroll.ToString) = False Then Frm = New frmPrMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmPrMenu.ToString) = False Then Frm = New frmPrMenu
                 Case Tools.HR.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.HR.ToString) = False Then Frm = New frmHrMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmHrMenu.ToString) = False Then Frm = New frmHrMenu
                 Case Tools.NG.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.AuditTrail.ToString) = False Then Frm = New frmNgMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmNgMenu.ToString) = False Then Frm = New frmNgMenu
                 Case Tools.FA.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.COAWindow.ToString) = False Then Frm = New frmFaMenu
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmFaMenu.ToString) = False Then Frm = New frmFaMenu
                 Case Tools.RW.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.Report.ToString) = False Then Frm = New frmRwMainScreen
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmRwMainScreen.ToString) = False Then Frm = New frmRwMainScreen
                 Case Tools.Queue.ToString
-                    If ShowLoadedForm(NortaNix.SU.Forms.WorkingThreads.ToString) = False Then
+                    If ShowLoadedForm(NortaNix.SU.Forms.frmSuQueue.ToString) = False Then
                         Dim frmQue As New frmSuQueue
                         ' The queue always opens with execute permission.
                         frmQue.FormPermission = NortaNix.SU.LookUpValues.PermissionTypes.Execute

@@ -67,7 +67,7 @@ Partial Public Class frmSuMasterMenu
                         f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                     End If
                 Case Tools.CheckingAccountChange.ToString
-                    If Not ShowLoadedForm(SU.Forms.PrCheckingAccountChange.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmPrChangeCheckingAccount.ToString) Then
                         f = New frmPrChangeCheckingAccount
                         f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                     End If
@@ -76,7 +76,7 @@ Partial Public Class frmSuMasterMenu
                 Case Tools.ChangeProcessingMonth.ToString
                     ' An already open month-fix form is only brought forward. A new one gets its
                     ' Module from the tool tag.
-                    If Not ShowLoadedForm(SU.Forms.SuProcessingMonthFix.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmSuBatchChangeMonth.ToString) Then
                         f = New frmSuBatchChangeMonth
                         f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                         Dim tag As String = EVDEREL.EVDERELStrings.ToString(Tool.InstanceProps.Tag)
@@ -103,7 +103,7 @@ Partial Public Class frmSuMasterMenu
                     If CloseAllFormsCancel() Then Exit Sub
                     DatabaseUtilities("utilities")
                 Case Tools.DeductionCrossRef.ToString
-                    If Not ShowLoadedForm(SU.Forms.PrDeductionXref.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmPrXref.ToString) Then
                         f = New frmPrXref()
                         f.FormPermission = GetFormPermission(SU.Forms.PrDeductionCrossRef, SU.LookUpValues.Modules.Pr, SU.FormTypes.Form)
                     End If
@@ -190,7 +190,7 @@ Partial Public Class frmSuMasterMenu
                     End If
                 Case Tools.ImportReports.ToString
                     Try
-                        If Not ShowLoadedForm(SU.Forms.RWReportImport.ToString) Then
+                        If Not ShowLoadedForm(SU.Forms.frmRwReportImport.ToString) Then
                             ' Import is shown modally here.
                             f = New frmRwReportImport()
                         End If
@@ -211,7 +211,7 @@ Partial Public Class frmSuMasterMenu
                         If SystemSettings.CustomerHasModule(SU.LookUpValues.Modules.WL.ToString, False) AndAlso Not EVDEREL.EVDERELMisc.ToBoolean(_BusLayer.SystemDataRead(SU.SystemFields.WL.PreventNewLogins.ToString, SU.LookUpValues.Modules.WL)) Then
                             Dim result As DialogResult = MessageBox.Show("Prevent New Web Link Logins in the Web Link Setup Options must be selected before you can continue.", SystemSettings.ApplicationTitle, MessageBoxButtons.OKCancel, MessageBoxIcon.Error)
                             If result = DialogResult.OK Then
-                                If Not ShowLoadedForm(SU.Forms.SuWebLink.ToString) Then
+                                If Not ShowLoadedForm(SU.Forms.frmSuWebLinkOptions.ToString) Then
                                     f = New frmSuWebLinkOptions
                                     f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                                     ' The options form is shown directly, because Exit Sub below
@@ -343,13 +343,13 @@ Partial Public Class frmSuMasterMenu
                 Case Tools.UserOptions.ToString
                     ' User options open only for a signed-in user with a key greater than zero.
                     If SystemSettings.CurrentUserKey > 0 Then
-                        If Not ShowLoadedForm(SU.Forms.SuUserOptions.ToString) Then
+                        If Not ShowLoadedForm(SU.Forms.frmSuUserOptions.ToString) Then
                             f = New frmSuUserOptions
                             f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                         End If
                     End If
                 Case Tools.UserSecurity.ToString
-                    If Not ShowLoadedForm(SU.Forms.SuUserSecurity.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmSuUserSecurity.ToString) Then
                         ' No permission is set here for the security form.
                         f = New frmSuUserSecurity
                     End If
@@ -367,7 +367,7 @@ Partial Public Class frmSuMasterMenu
                     ' Web Link options open only for a supervisor or a database administrator.
                     ' Anyone else gets nothing and no message.
                     If (SystemSettings.Supervisor Or SystemSettings.DatabaseAdministrator) Then
-                        If Not ShowLoadedForm(SU.Forms.SuWebLink.ToString) Then
+                        If Not ShowLoadedForm(SU.Forms.frmSuWebLinkOptions.ToString) Then
                             f = New frmSuWebLinkOptions()
                             f.FormPermission = SU.LookUpValues.PermissionTypes.Allow
                         End If

@@ -21,19 +21,19 @@ Partial Public Class frmSuMasterMenu
                 Dim Form As SasBaseClasses.SasBaseForm = Nothing
                 Select Case CType(obj, Control).Tag.ToString
                     Case Tools.GL.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuGL.ToString) = False Then Form = New frmGlMenu()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmGlMenu.ToString) = False Then Form = New frmGlMenu()
                     Case Tools.AP.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuAP.ToString) = False Then Form = New frmAPMenu
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmApMenu.ToString) = False Then Form = New frmAPMenu
                     Case Tools.PR.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuPR.ToString) = False Then Form = New frmPrMenu()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmPrMenu.ToString) = False Then Form = New frmPrMenu()
                     Case Tools.HR.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuHR.ToString) = False Then Form = New frmHrMenu()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmHrMenu.ToString) = False Then Form = New frmHrMenu()
                     Case Tools.NG.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuNg.ToString) = False Then Form = New frmNgMenu()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmNgMenu.ToString) = False Then Form = New frmNgMenu()
                     Case Tools.FA.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuFa.ToString) = False Then Form = New frmFaMenu()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmFaMenu.ToString) = False Then Form = New frmFaMenu()
                     Case Tools.RW.ToString
-                        If ShowLoadedForm(NortaNix.SU.Forms.frmMenuRW.ToString) = False Then Form = New frmRwMainScreen()
+                        If ShowLoadedForm(NortaNix.SU.Forms.frmRwMainScreen.ToString) = False Then Form = New frmRwMainScreen()
                     Case Tools.Queue.ToString
                         If ShowLoadedForm(NortaNix.SU.Forms.frmSuQueue.ToString) = False Then
                             Form = New frmSuQueue()
