@@ -26,6 +26,14 @@ Public Class MasterMenuJobTests
     End Sub
 
     <Fact>
+    Public Sub SecondClickOnAModuleBringsItsOpenMenuForward()
+        SuFixture.Run(mMaster, "MenusOpts", "GL")
+        Dim menu = SuFixture.Opened(Of frmGlMenu)()
+        SuFixture.Run(mMaster, "MenusOpts", "GL")
+        Assert.Same(menu, Application.OpenForms.OfType(Of frmGlMenu)().Single())
+    End Sub
+
+    <Fact>
     Public Sub AuditInfoOpensFromItsButtonAndReadsItsFormFromTheHost()
         SuFixture.Run(mMaster, "btnReportWriter_Click", mMaster, EventArgs.Empty)
         Assert.True(SuFixture.Opened(Of frmSuAuditInfo)().Visible)
