@@ -853,7 +853,6 @@ Partial Public Structure SU
             ap_requisition_header
             ap_requisition_options
             ap_requisitions
-            ap_ship_to
             ap_vendor_groups
             ap_vendor_inquiry
             ap_vendors

@@ -218,7 +218,7 @@ Partial Public Class AccountsPayable
                         Return ApRequisitionsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ap_requisition_options
                         Return ApRequisitionOptionsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                    Case SU.Procedures.Select.ap_ship_to
+                    Case SU.Procedures.Select.usp_ShipToAddress_SelectOne
                         Return APShipToSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ap_vendors
                         Return APVendorsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)

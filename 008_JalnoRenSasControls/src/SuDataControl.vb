@@ -711,17 +711,15 @@ Public Class SuDataControl
     End Function
 
     ''' <summary>
-    ''' The business layer asks whether to delete (and deletes); DeleteDone follows a delete.
+    ''' The business layer asks whether to delete (0 = Yes); the callers then delete with DataDelete.
     ''' </summary>
     Public Function DeleteQuestion() As UpdateResults
         If mBusLayer Is Nothing Then Return New UpdateResults(-100, "")
-        Dim Results As UpdateResults = mBusLayer.DeleteQuestion(mParentForm, Me, EditDataRow)
-        If Results.ErrorNumber = 0 Then DeleteFinished(Results)
-        Return Results
+        Return mBusLayer.DeleteQuestion(mParentForm, Me, EditDataRow)
     End Function
 
-    Public Function DataDelete(Optional ByVal AskQuestion As Boolean = True, Optional ByVal TableName As String = "") As UpdateResults
-        If AskQuestion Then Return DeleteQuestion()
+    Public Function DataDelete(Optional ByVal AskQuestion As Boolean = False, Optional ByVal TableName As String = "") As UpdateResults
+        If AskQuestion AndAlso DeleteQuestion().ErrorNumber <> 0 Then Return New UpdateResults(-999, "")
         If EditDataSet Is Nothing OrElse mBusLayer Is Nothing Then Return New UpdateResults(-100, "")
         Dim dt As DataTable = If(TableName = "", EditDataSet.Tables(0), EditDataSet.Tables(TableName))
         If dt Is Nothing Then Return New UpdateResults(-100, "")
