@@ -2,7 +2,8 @@ Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
 
 ' The system forms that maintenance forms open from their tools: convert IDs, file import, batch
-' post and the wizards, each opened by its caller and driven until its call reaches the host.
+' post, the wizards, print and export of a grid and the jump from a looked-up ID to its own screen,
+' each opened by its caller and driven until its call reaches the host.
 Public Class SuToolJobTests
     Implements IDisposable
 
@@ -20,20 +21,26 @@ Public Class SuToolJobTests
     ''' <summary>Answers each modal window but the dialog of type T; once its caller shows T and T has
     ''' loaded, runs the step on it and closes it.</summary>
     Private Sub WhenShown(Of T As Form)(answer As DialogResult, stepOnDialog As Action(Of T))
+        WhenShown(Function(f) TypeOf f Is T, answer, Sub(f) stepOnDialog(CType(f, T)), Function(f) CBool(mLoaded.GetValue(f)))
+    End Sub
+
+    ''' <summary>Answers each modal window but the one that the test picks; once its caller shows that
+    ''' one alone (and it is ready), runs the step on it and closes it.</summary>
+    Private Sub WhenShown(pick As Func(Of Form, Boolean), answer As DialogResult, stepOnDialog As Action(Of Form), Optional ready As Func(Of Form, Boolean) = Nothing)
         Dim modals = Function() Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.IsDisposed AndAlso f.Modal AndAlso f.Visible).ToArray
         mCloser = New Timer With {.Interval = 100}
         AddHandler mCloser.Tick, Sub()
-                                     For Each f In modals().Where(Function(m) Not TypeOf m Is T)
+                                     For Each f In modals().Where(Function(m) Not pick(m))
                                          f.DialogResult = answer
                                      Next
                                  End Sub
         mDriver = New Timer With {.Interval = 100}
         AddHandler mDriver.Tick, Sub()
                                      Dim open = modals()
-                                     If open.Length <> 1 OrElse Not TypeOf open(0) Is T OrElse Not CBool(mLoaded.GetValue(open(0))) Then Return
+                                     If open.Length <> 1 OrElse Not pick(open(0)) OrElse (ready IsNot Nothing AndAlso Not ready(open(0))) Then Return
                                      mDriver.Stop()
-                                     stepOnDialog(CType(open(0), T))
-                                     If Not open(0).IsDisposed Then open(0).Close()
+                                     stepOnDialog(open(0))
+                                     If Not open(0).IsDisposed Then open(0).DialogResult = DialogResult.Cancel
                                  End Sub
         mCloser.Start()
         mDriver.Start()
@@ -161,5 +168,69 @@ Public Class SuToolJobTests
         ' A later form still opens.
         SuFixture.Run(New frmSuAuditInfo, "Show")
         Assert.Equal(2, Application.OpenForms.OfType(Of frmSuAuditInfo).Count)
+    End Sub
+
+    ''' <summary>The system log, opened as the master menu's Utilities > View Log File opens it, with the
+    ''' current users that its load would read.</summary>
+    Private Function SystemLog() As frmSuSystemLog
+        Using master As New frmSuMasterMenu
+            SuFixture.Run(master, "UtilitiesOpts", CType(New ButtonTool("ViewLogFile"), ToolBase))
+        End Using
+        Dim log = SuFixture.Opened(Of frmSuSystemLog)()
+        Dim users As New DataTable
+        users.Columns.Add("UserID")
+        users.Rows.Add("ann")
+        users.Rows.Add("bob")
+        log.grdCurrentUsers.DataView = users.DefaultView
+        Return log
+    End Function
+
+    <Fact>
+    Public Sub PrintGridOffersTheGridOfTheOpenTab()
+        Dim log = SystemLog()
+        Dim offered As String = Nothing
+        WhenShown(Of JalnoRen.Business.frmPrintGrid)(DialogResult.OK, Sub(print) offered = CStr(CallByName(print.Controls.Find("txtGrid", True)(0), "TextBoxText", CallType.Get)))
+        SuFixture.Run(log, "FileOpts", New ToolClickEventArgs(log.barMenu.Tools("PrintGrid")))
+        Assert.Equal("Current Users", offered)
+    End Sub
+
+    <Fact>
+    Public Sub ExportGridWritesTheRowsOfTheOpenTabToTheChosenFile()
+        Dim log = SystemLog()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "CurrentUsers" & Guid.NewGuid.ToString("N") & ".csv")
+        Dim save = log.dlgSave
+        Dim suggested As String = Nothing
+        ' The save dialog is answered as its OK button does: the chosen name, then the form's own FileOk handler.
+        WhenShown(Function(f) f.GetType().FullName.StartsWith("System.Windows.Forms."), DialogResult.OK,
+                  Sub(dialog)
+                      suggested = save.FileName
+                      save.FileName = file
+                      SuFixture.Run(log, "dlgSave_FileOk", save, New ComponentModel.CancelEventArgs)
+                  End Sub)
+        Try
+            SuFixture.Run(log, "Options", New ToolClickEventArgs(log.barMenu.Tools("ExportGrid")))
+            Assert.Equal("CurrentUsers", suggested)
+            Assert.Equal({"User ID", "ann", "bob"}, IO.File.ReadAllLines(file))
+            Assert.Equal("Export complete.", log.sbStatus.Panels(0).Text)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SearchOnAVendorIdOpensTheVendorScreen()
+        Dim void As New frmApInvoicesVoid
+        SuFixture.Run(void, "Show")
+        Dim shown As Form = Nothing
+        ' The screen refuses to close until its data has loaded, which the empty database never lets it.
+        WhenShown(Function(f) TypeOf f Is frmApVendors, DialogResult.OK, Sub(vendors)
+                                                             shown = vendors
+                                                             mLoaded.SetValue(vendors, True)
+                                                         End Sub)
+        ' What a field's search asks of its data control.
+        Dim data = Part(Of JalnoRen.SasControls.SuDataControl)(void, "dcMainDataControl")
+        data.SearchField(NortaNix.SearchSelection.TopLevel, Nothing, void.txtVendorKey)
+        Assert.NotNull(shown)
+        fx.Expect("spFormInformation @ID='frmApVendors'")
     End Sub
 End Class
