@@ -473,7 +473,6 @@ Partial Public Structure SU
     AccountsPayableDistribution = 416
     AccountsPayableInvoiceSelect = 417
     AccountsPayableManageChecks = 418
-    AccountsPayableVendorInquiry = 419
     AccountsReceivable = 420
     AccountsReceivableEntry = 421
     AccountTransfer = 422
@@ -490,9 +489,6 @@ Partial Public Structure SU
     AEARetirementEdit = 433
     AgencyLocations = 434
     AllocationTable = 435
-    ap1099Adjust = 436
-    AP_PurchaseOrderInquiry = 437
-    AP_VendorAndInvoiceInquiry = 438
     Apartment = 439
     APAutoPayStubs = 440
     APBoardReportSetup = 441
@@ -536,7 +532,6 @@ Partial Public Structure SU
     APShipTo = 481
     APSystem = 482
     APVendorGroups = 483
-    ApVendorInquiry = 484
     APVendors = 485
     APVoidChecks = 486
     APVoucherJacketSetup = 487
@@ -716,7 +711,6 @@ Partial Public Structure SU
     EmployeeExtraction = 662
     EmployeeHistory = 663
     EmployeeHistoryDetails = 664
-    EmployeeInquiry = 665
     EmployeeLeavesMaint = 666
     EmployeeMaint = 667
     Employees = 668
@@ -756,7 +750,6 @@ Partial Public Structure SU
     frmAccountsPayableCash = 702
     frmAccountsPayableOrders = 703
     frmACHEnquiry = 704
-    frmAddNewAccounts = 705
     frmAddressGroup = 706
     frmAP = 707
     frmAP1099Print = 708
@@ -851,7 +844,6 @@ Partial Public Structure SU
     frmConference = 797
     frmConfide = 798
     frmConvert = 799
-    frmCopyFund = 800
     frmCreateField = 801
     frmCrGrading = 802
     frmCritcardsList = 803
@@ -937,7 +929,6 @@ Partial Public Structure SU
     frmMerchantFeePayments = 890
     frmMerchantFeeSet = 891
     frmMessage = 892
-    frmNewFiscalYear = 893
     frmNgEditBudget = 894
     frmNgProcessOffers = 895
     frmNgProcessOffersQuery = 896
@@ -1077,7 +1068,6 @@ Partial Public Structure SU
     frmPrUpdateBatch = 1030
     frmPrW2V2 = 1031
     frmReceiptByCheckLines = 1032
-    frmReportDesigner = 1033
     frmReports = 1034
     frmReportVariables = 1035
     frmRun_Report = 1036
@@ -1155,7 +1145,6 @@ Partial Public Structure SU
     GL_Note = 1108
     GLAccountSearch = 1109
     GLAR = 1110
-    GLARF = 1111
     GLBalance = 1112
     GLBatchHeader = 1113
     GLBatchHeaderCOACopy = 1114

@@ -823,39 +823,25 @@ Partial Public Structure SU
             Ap1099File
             Ap1099sFileRecordFUsps2011
             ap1099Vendors
-            ap_1099_adjust
-            ap_approval_tree
-            ap_approval_tree_users
             ap_batches
             ap_batches2
             ap_board_wizard
             ap_check_wizard
-            ap_cost_centers
             ap_custom_fields_form
             ap_custom_fields_form_constants
             ap_custom_fields_form_values_constants
             ap_form_1099_fields
             ap_forms_1099
             ap_invoice_sequence
-            ap_invoices
             ap_invoices_import
-            ap_invoices_selected_to_pay
-            ap_outstanding_payables
             ap_po_inquiry
-            ap_purchase_order
             ap_purchase_order_import
             ap_purchase_orders_header
             Ap_Req_Auto_UN
             Ap_Req_Status_Info
-            ap_requisition_approval_details
-            ap_requisition_approvals
-            ap_requisition_approvals_copy
             ap_requisition_header
-            ap_requisition_options
             ap_requisitions
-            ap_vendor_groups
             ap_vendor_inquiry
-            ap_vendors
             ApAddressDefaults
             ApBatches
             APCheckRegister
@@ -1211,7 +1197,6 @@ Partial Public Structure SU
             GL_State_Report_MO_SDAC_Missing
             GL_Transactionsbyentity
             GlAccountGroupAccounts
-            GLAccountGroups
             GlAccountsAccountSelect
             GLAccountsDetail
             GlAccountTypes
@@ -1223,29 +1208,19 @@ Partial Public Structure SU
             GLBatchSelect
             GlBeginningBalancesBatch
             GLCashReceipts
-            GLChartOfAccoounts
             GLChartOfAccoounts_AccountGroups
             GLChartOfAccoounts_Entity
             GlChartOfAccounts
-            GLCheckingAccounts
-            GLCheckReconciliation
             GLCheckReconciliationTransactions
             GLChecks
             GLChecksVoid
-            GLCrosswalk
-            GLDirectDepositBanks
-            GLDirectDepositDebitRecords
             GLDistributions
             GlFlexWizard
-            GLFunds
             GLMJEBatches
             GLMonthList
             GLReasonsListNOTASReasons
-            GLReceivedFroms
-            GLReferences
             GLSDF_SELECT
             glStateReportMissing
-            GLStateReports
             GLStateReportsAmountsSelect
             GLStateReportsRevenueEstimates
             GlStateReportsRevenueSelect
@@ -1273,7 +1248,6 @@ Partial Public Structure SU
             HrBenefitsEmployeesSave
             HrBenefitsModifiedSave
             HrBenefitTypeSave
-            HrBuildingDetailSave
             HrBuildingSave
             HrCertificateCertificateTypesSave
             HrCertificates
@@ -1282,13 +1256,10 @@ Partial Public Structure SU
             HrCertificateTypeSave
             hrCertificateTypesDisplayOptions
             HrCheckLines
-            HrChecklistDetailSave
             HrChecklistInstanceDetailSave
-            HrChecklistInstanceSave
             HrChecklistSave
             HrChecklistTaskInstanceSave
             HrChecklistTaskSave
-            HrCourseCoursesTypesSave
             HrCourseSave
             HrCourseSelect
             HrCoursesTypesSave
@@ -1297,11 +1268,9 @@ Partial Public Structure SU
             HrDependentsSave
             HrEmployees
             HrEmployerHistoryImportSave
-            HrEmployerHistorySave
             HrEmploymentHistoryEmploymentHistorySave
             HrEndorsementSave
             HrEndorsementSelect
-            HrEndorsementsEndorsementTypesSave
             HrEndorsementTypesSave
             HrEvaluationRatingSave
             HrEvaluationRatingSelect
@@ -1314,8 +1283,6 @@ Partial Public Structure SU
             HRP_BenefitTypes
             HRP_BenefitTypeSeq
             HRP_BTS_ImportSample
-            HrPositionSave
-            HrPositionsPositionTypesSave
             HrPositionsSave
             HrPositionTitleSave
             HrPositionTitleSelect
@@ -1325,16 +1292,12 @@ Partial Public Structure SU
             HrRoomSelect
             hrs_rate_Select
             HrSchoolSave
-            HrSchoolsSchoolTypesSave
             HrSchoolTypesSave
             HrSecurityAccessLevel
-            HrSickBankSave
             HrSiteSave
             HrTrainingEventEmployeeSave
-            HrTrainingEventSave
             HrTrainingSave
             HrTrainingTypeSave
-            HrTrainningTrainingsTypesSave
             HrWorkersCompInjuriesSave
             HrWorkersCompInjurySave
             HumanResources_Buildings
@@ -1400,10 +1363,7 @@ Partial Public Structure SU
             NewcomerDateList
             NewcomerStatusList
             NextCheckNumber
-            Ng_CALCULATEBUDGET
             Ng_DOLLARCALCULATIONS
-            Ng_EMPLOYEENEGOTIATIONRATES
-            Ng_NEGO_DEDUCTIONSPACKAGE
             Ng_NEGOTIATIONPACKAGES
             Ng_NegotiationPackagesFormSelect
             Ng_NEGOTIATIONPACKAGESFORMUPDATE
@@ -1486,7 +1446,6 @@ Partial Public Structure SU
             Positions
             PositionSearch
             PositionTypeUsage
-            Pr941
             Pr_BatchesFPP
             PR_SELECT_PR_EMPLOYEES
             PR_UP_SelectPRTimeCardBatchesControl
@@ -1528,10 +1487,8 @@ Partial Public Structure SU
             PrCustomNumericValuesForImport
             PrCustomReferenceValuesForImport
             PrCustomTextValuesForImport
-            PrDeductionAdjustments
             PrDeductionAdjustmentsGrid
             PrDeductionDetailsWizard
-            PrDeductions
             PrDetailSelect
             PrDirectDeposit
             PrDirectDepositSelect
@@ -1544,7 +1501,6 @@ Partial Public Structure SU
             PrEmplHistorySummary
             PrEmployeeAbsence
             PrEmployeeAddresses
-            PrEmployeeBeginningBalances
             PrEmployeeChecks
             PrEmployeeCustomDates
             PrEmployeeCustomNumeric
@@ -1580,7 +1536,6 @@ Partial Public Structure SU
             PrKPERS
             PrKPERSByQuarter
             PrKSUnemploymentRpt
-            PrLeaves
             PrListGLDistributions
             PrLock
             PrMESSettings
@@ -1598,10 +1553,7 @@ Partial Public Structure SU
             Products
             ProjectDetail
             PROVEPA
-            PrPayCodes
             PrPayeeChecks
-            PrPayees
-            PrPayGroups
             PrPayPeriodEntries
             PrPayPeriodEntriesBlank
             PrPayPeriodEntriesChildTables
@@ -1621,7 +1573,6 @@ Partial Public Structure SU
             PrStateReportsWorkCompByClass
             PrStateReportWYRet
             PrSystemFile
-            PrTaxes
             PrTaxesSelect
             PrTaxTableMaster
             PrTaxTables
@@ -1632,8 +1583,6 @@ Partial Public Structure SU
             PrTimeCardsLabor
             PrTransactionAllocations
             PrTransactionCodesSearch
-            PrW2s
-            PrWorkersComp
             PrWorkersCompensation_Select
             PrYTDUpdate
             PurchaseOrder
@@ -1696,12 +1645,8 @@ Partial Public Structure SU
             RptLabelWizard_Select
             rptMapPrState
             rptPrendingW2s
-            rw_Categories
-            rw_Default_Settings
-            rw_Formulas
             rw_Parameter_Types
             rw_Report_Definition
-            rw_Report_Parameters
             rw_Report_Rights
             rw_Report_Titles
             rw_Reports
@@ -1764,23 +1709,17 @@ Partial Public Structure SU
             Select_HumanResources_EvaluationRatingTypes_ByBatchKey_ForImport
             Select_HumanResources_EvaluationRatingTypes_ByEvaluationTypeId_ForImport
             Select_HumanResources_EvaluationTypes
-            Select_IDsForIDsParameter
             Select_Invoices_To_Pay_Batch
             select_NDPERS_Report
             SELECT_ReportSelection
             Select_suCustomFields
             Select_suFederalFormPrintOptions
-            Select_suFileImports
             Select_suSystemFiles
             Select_suUserOptions
             Select_suUserOptionsList
-            Select_suUsersSecurity
-            Select_suUsersSecurityModules
-            Select_suUsersSecurityReports
             Select_suWizards
             Select_suWizardSections
             Select_UserWizards
-            Select_WebLinkOptions
             Select_Wizards
             SelectAccountReportKey
             SelectAPCheck
@@ -2084,7 +2023,6 @@ Partial Public Structure SU
             WorkersCompReport
             WorkstationsIn
             WriterDefaultsDataSelect
-            WY_Parrascope_ParrascopeOptions
             XmlRpcServerUserUser
             YearList
             BatchesSelectForKey

@@ -1386,7 +1386,6 @@ Partial Public Structure SU
 			Search_HumanResources_EvaluationTypes
 			Search_rwReportLists
 			SEARCH_SelectionSearch
-			Search_suScreenPreferencesList
 			Search_suSystemFiles
 			Search_SystemFields
 			SearchAccounts

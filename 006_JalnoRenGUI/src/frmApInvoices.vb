@@ -1605,7 +1605,7 @@ VendorValidated:
                 dcMainDataControl.SearchDataViewRefresh()
 
             Case frmMaint.Tools.PurchaseOrderInquiry.ToString
-                If Not ShowLoadedForm(SU.Forms.AP_PurchaseOrderInquiry.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmApPoInquiry.ToString) Then
                     formPoInquiry = New frmApPoInquiry
                     ' mintPoKey is 0 when no PO is loaded. An inquiry form that is already open is
                     ' shown instead of a new one.
@@ -1625,7 +1625,7 @@ VendorValidated:
                 mbolGridPreferencesSet = grdDetail.PreferencesSet
                 grdDetail.PreferencesSet = False
             Case frmMaint.Tools.VendorInquiry.ToString
-                If Not ShowLoadedForm(SU.Forms.AP_VendorAndInvoiceInquiry.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmApInquiry.ToString) Then
 
                     formApInquiry = New JalnoRen.GUI.frmApInquiry
                     formApInquiry.VendorKey = EVDERELNumbers.IntegerValue(txtVendorKey.PrimaryKeyValue)

@@ -198,7 +198,7 @@ Imports EVDEREL
         Try
             ' Only one designer is open at a time. If one is already loaded, nothing else is done
             ' here.
-            If ShowLoadedForm(SU.Forms.frmReportDesigner.ToString()) Then
+            If ShowLoadedForm(SU.Forms.frmRwDesigner.ToString()) Then
                 Return
             End If
 

@@ -620,7 +620,7 @@ Public Class frmApPurchaseOrders
                 RequisitionsFind(e.Tool.Key)
             Case frmMaint.Tools.VendorInquiry.ToString
                 ' An open vendor inquiry form is reused instead of opening a second one.
-                If Not frmMaint.ShowLoadedForm(SU.Forms.ApVendorInquiry.ToString) Then
+                If Not frmMaint.ShowLoadedForm(SU.Forms.frmApInquiry.ToString) Then
                     Dim frmINQ As New frmApInquiry
                     frmINQ.VendorKey = EVDERELNumbers.IntegerValue(txtVendorKey.PrimaryKeyValue)
                     frmINQ.Show()

@@ -910,7 +910,7 @@ Public Class frmApRequisitionEntry
                 Submit()
             Case Tools.VendorInquiry.ToString
                 ' Vendor Inquiry
-                If Not ShowLoadedForm(SU.Forms.AccountsPayableVendorInquiry.ToString) Then
+                If Not ShowLoadedForm(SU.Forms.frmApInquiry.ToString) Then
                     ' An open vendor inquiry is reused instead of opening a second one.
                     frmAp = New frmApInquiry
                     frmAp.VendorKey = EVDEREL.EVDERELNumbers.IntegerValue(txtVendorKey.PrimaryKeyValue)

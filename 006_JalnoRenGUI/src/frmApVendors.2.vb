@@ -199,7 +199,7 @@ Partial Public Class frmApVendors
             Case frmMaint.Tools.Adjust1099Amounts.ToString
 
                 'Shows the adjust 1099 form.  Will not show the same form twice
-                If Not frmMaint.ShowLoadedForm(NortaNix.SU.Forms.ap1099Adjust.ToString) Then
+                If Not frmMaint.ShowLoadedForm(NortaNix.SU.Forms.frmAp1099Adjust.ToString) Then
                     Dim frmAp1099 As New frmAp1099Adjust
                     ' The adjust form gets the current edit row so it opens on this vendor.
                     frmAp1099.SearchDataRow = dcMainDataControl.EditDataRow()
@@ -213,7 +213,7 @@ Partial Public Class frmApVendors
             Case frmMaint.Tools.Export.ToString
             Case frmMaint.Tools.VendorInquiry.ToString
 
-                If Not frmMaint.ShowLoadedForm(NortaNix.SU.Forms.apInquiry.ToString) Then
+                If Not frmMaint.ShowLoadedForm(NortaNix.SU.Forms.frmApInquiry.ToString) Then
                     Dim frmInquiry As New frmApInquiry()
 
                     ' A new record without a positive primary key opens the inquiry with no

@@ -125,7 +125,7 @@ Partial Public Class frmGLFunds
             Select Case e.Tool.Key
                 Case frmMaint.Tools.AddNewAccounts.ToString
                     ' A new form is created only when ShowLoadedForm finds none already open.
-                    If Not ShowLoadedForm(SU.Forms.frmAddNewAccounts.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmGlAddNewAccounts.ToString) Then
                         Dim frmNewAccounts As New frmGlAddNewAccounts
                         frmNewAccounts.Fund = True
                         frmNewAccounts.BatchKey = BatchKey
@@ -134,14 +134,14 @@ Partial Public Class frmGLFunds
                     End If
 
                 Case frmMaint.Tools.CopyAccountsToNewFund.ToString
-                    If Not ShowLoadedForm(SU.Forms.frmCopyFund.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmGlFundsCopy.ToString) Then
                         Dim frmCopyFund As New frmGlFundsCopy
                         SubFormPermission(frmCopyFund)
                         frmCopyFund.Show()
                     End If
 
                 Case frmMaint.Tools.StartNewFiscalYear.ToString
-                    If Not ShowLoadedForm(SU.Forms.frmNewFiscalYear.ToString) Then
+                    If Not ShowLoadedForm(SU.Forms.frmGlStartNewFiscalYear.ToString) Then
                         Dim frmNewYear As New frmGlStartNewFiscalYear
                         frmNewYear.Show()
                     End If

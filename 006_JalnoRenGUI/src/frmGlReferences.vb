@@ -73,7 +73,7 @@ Imports NortaNix
             Select Case e.Tool.Key
                 Case frmMaint.Tools.AddNewAccounts.ToString
                     ' An already open new-accounts form is shown instead of opening a second one.
-                    If frmMaint.ShowLoadedForm(SU.Forms.GLARF.ToString) = False Then
+                    If frmMaint.ShowLoadedForm(SU.Forms.frmGlAddNewAccounts.ToString) = False Then
                         Dim xForm As New frmGlAddNewAccounts
                         xForm.BatchKey = BatchKey
                         SubFormPermission(xForm)

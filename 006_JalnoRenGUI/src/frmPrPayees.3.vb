@@ -87,7 +87,7 @@ Protected Overrides Sub ModuleSpecificOptions(ByVal e As ToolClickEventArgs)
         Case frmMaint.Tools.EmployeePayeeInquiry.ToString
             ' An inquiry form that is already open is reused. Only a new one is given this
             ' record's key.
-            If Not frmMaint.ShowLoadedForm(Forms.EmployeeInquiry.ToString) Then
+            If Not frmMaint.ShowLoadedForm(Forms.frmPrInquiry.ToString) Then
                 Dim frmPrInquiry As New frmPrInquiry
                 frmPrInquiry.Module = [Module]
                 frmPrInquiry.Icon = Icon

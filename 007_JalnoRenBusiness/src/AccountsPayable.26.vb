@@ -165,15 +165,15 @@ Partial Public Class AccountsPayable
             ' the form's ProcedureSelect does.
             If SasBaseForm1 Is Nothing Then
                 Select Case suDataControl1.ProcedureSelect
-                    Case SU.Procedures.Select.ap_approval_tree
+                    Case SU.Procedures.Select.ApprovalTree
                         Return ApApprovalTreeSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.ap_approval_tree_users
+                    Case SU.Procedures.Select.ApprovalTreeUsers
                         Return ApApprovalTreeUsersSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                     Case SU.Procedures.Select.ap_vendor_inquiry
                         Return ApVendorInquirySave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ap_po_inquiry
                         Return ApPoInquirySave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.ap_requisition_approval_details
+                    Case SU.Procedures.Select.suReqOpenDetailSrvSelect
                         Return ApRequisitionApprovalDetailsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.custom
                         ' A custom select is routed by the edit dataset's name; other names fall
@@ -191,38 +191,38 @@ Partial Public Class AccountsPayable
                     ' which always passes the AP batch type.
                     Case SU.Procedures.Select.ap_batches, SU.Procedures.Select.ap_batches2
                         Return ApBatchesSave(suDataControl1.EditDataSet, SasBaseForm1.BatchType)
-                    Case SU.Procedures.Select.ap_1099_adjust
+                    Case SU.Procedures.Select.spa_ap_1099_Transaction_select
                         Return Ap1099AdjustSave(suDataControl1.EditDataSet, suDataControl1.PrimaryKey)
                     Case SU.Procedures.Select.ap_board_wizard
                         ' Both wizard saves pass Nothing for their last two arguments.
                         Return APBoardReportWizardSave(suDataControl1.EditDataSet, Nothing, Nothing)
                     Case SU.Procedures.Select.ap_check_wizard
                         Return APCheckWizardSave(suDataControl1.EditDataSet, Nothing, Nothing)
-                    Case SU.Procedures.Select.ap_cost_centers
+                    Case SU.Procedures.Select.spSuSELECTCostCenters
                         Return APCostCentersSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ap_forms_1099
                         Return ApForm1099Save(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.ap_invoices
+                    Case SU.Procedures.Select.ApInvoiceSelect
                         Return ApInvoicesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.ap_invoices_selected_to_pay
+                    Case SU.Procedures.Select.OutstandingInvoices
                         Return ApInvoicesSelectedToPaySave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.ap_outstanding_payables
+                    Case SU.Procedures.Select.usp_SelectOutstandingPayables
                         Return APOutstandingPayablesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.ap_purchase_order
+                    Case SU.Procedures.Select.PurchaseOrderSelect
                         Return ApPurchaseOrderSave(suDataControl1.EditDataSet, suDataControl1.ExtraDataSet)
-                    Case SU.Procedures.Select.ap_requisition_approvals, SU.Procedures.Select.ap_requisition_approvals_copy
+                    Case SU.Procedures.Select.suReqOpenSrvSelect, SU.Procedures.Select.suReqOpenAlternateSrvSelect
                         ' Both requisition approval selects pass the form's SelectParameters along
                         ' with the edits.
                         Return ApRequisitionApprovalsSave(suDataControl1.EditDataSet, SasBaseForm1.SelectParameters)
                     Case SU.Procedures.Select.ap_requisitions
                         Return ApRequisitionsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.ap_requisition_options
+                    Case SU.Procedures.Select.RequisitionOptions
                         Return ApRequisitionOptionsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
                     Case SU.Procedures.Select.usp_ShipToAddress_SelectOne
                         Return APShipToSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.ap_vendors
+                    Case SU.Procedures.Select.sprVendor_Select
                         Return APVendorsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                    Case SU.Procedures.Select.ap_vendor_groups
+                    Case SU.Procedures.Select.AcctPayableSelectVendorGroup
                         Return APVendorGroupsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ap_form_1099_fields
                         Return suCustomFieldSave(suDataControl1.EditDataSet, SU.Tables.ap_form_1099_fields)

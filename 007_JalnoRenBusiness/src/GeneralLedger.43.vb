@@ -124,46 +124,46 @@ Partial Public Class GeneralLedger
                         ' The -100 result signals that.
                         Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
 
-                    Case SU.Procedures.Select.GLAccountGroups
+                    Case SU.Procedures.Select.SELECT_ACCT_GROUP
                         Return GLAccountGroupsSave(suDataControl1.EditDataSet, suDataControl1.UpdateOpt)
                     Case SU.Procedures.Select.GLTransactions
                         Return GlTransactionsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.GL_Transactionsbyentity
                         Return GlTransactionsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLCheckingAccounts
+                    Case SU.Procedures.Select.SEL_Checks_Account_ById
                         Return GlCheckingAccountsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLCheckReconciliation
+                    Case SU.Procedures.Select.CheckReconciliation
                         Return GLCheckReconciliationSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                    Case SU.Procedures.Select.GLBatches
+                    Case SU.Procedures.Select.GLMJEBatches, SU.Procedures.Select.GlBeginningBalancesBatch, SU.Procedures.Select.Select_GLBudgetBatches, SU.Procedures.Select.p_Batch_SL_GL_CR, SU.Procedures.Select.BatchSelect
                         Return GlBatchesSave(suDataControl1.EditDataSet, SasBaseForm1.BatchType)
-                    Case SU.Procedures.Select.GLCashReceipts
+                    Case SU.Procedures.Select.CashReceiptsDetail
                         Return GLCashReceiptsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.GLChartOfAccoounts_AccountGroups
                         Return GLChartOfAccountsAccountGroupsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLChartOfAccoounts
+                    Case SU.Procedures.Select.SelectGlChartOfAccounts
                         Return GlChartOfAccountsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup, suDataControl1.UpdateOpt)
-                    Case SU.Procedures.Select.GLChecks
+                    Case SU.Procedures.Select.spSelectCheckMaint
                         Return GLChecksSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLCrosswalk
+                    Case SU.Procedures.Select.ChartOfAccountXwalk
                         Return GlCrosswalkSave(suDataControl1.EditDataSet, False)
-                    Case SU.Procedures.Select.GLDirectDepositBanks
+                    Case SU.Procedures.Select.Select_Distinct_GL_Bank
                         Return GlDirectDepositBanksSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLDirectDepositDebitRecords
+                    Case SU.Procedures.Select.spglDirectDepositDebitRecordsSelect
                         Return GLDirectDepositDebitRecordsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.GlFlexWizard
                         Return GlFlexWizardSave(suDataControl1.EditDataSet, Nothing, Nothing, 0)
-                    Case SU.Procedures.Select.GLFunds
+                    Case SU.Procedures.Select.Funds
                         Return GlFundsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLTransactionsDirect
+                    Case SU.Procedures.Select.TransactionMJSelect
                         Return GlManualJournalSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLReceivedFroms
+                    Case SU.Procedures.Select.ReceiptSelect
                         Return GLReceivedFromsSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLReferences
+                    Case SU.Procedures.Select.DMDRF_SELECT
                         Return GlReferencesSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.GLStateReports
+                    Case SU.Procedures.Select.StateReports
                         Return GLStateReportsSave(suDataControl1.EditDataSet, SasBaseForm1.FormKey)
 
-                    Case SU.Procedures.Select.WY_Parrascope_ParrascopeOptions
+                    Case SU.Procedures.Select.spCSF_GLWyomingParrascope
                         Return WyomingParrascopeParrascopeOptionsSave(suDataControl1.EditDataSet)
 
                 End Select

@@ -27,29 +27,29 @@ Partial Public Class HumanResources
                     Return HrBenefitsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrBenefitLevelSave.ToString
                     Return HrBenefitLevelsSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrBenefitTypeSave.ToString
+                Case SU.Procedures.[Select].Benefit_Types_SEL.ToString
                     Return HrBenefitsTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrBuildingSave.ToString, SU.Procedures.[Select].HrBuildingDetailSave.ToString
+                Case SU.Procedures.[Select].HrBuildingSave.ToString, SU.Procedures.[Select].HumanResources_Buildings.ToString
                     Return HrBuildingsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrCertificateSave.ToString
                     Return HrCertificatesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                 Case SU.Procedures.[Select].HrCertificatesCertificateTypesSave.ToString, SU.Procedures.[Select].HrCertificateCertificateTypesSave.ToString
                     Return HrCertificatesCertificateTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrCertificateTypeSave.ToString
+                Case SU.Procedures.[Select].SelectCertificateType.ToString
                     Return HrCertificateTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrChecklistSave.ToString, SU.Procedures.[Select].HrChecklistDetailSave.ToString
+                Case SU.Procedures.[Select].HrChecklistSave.ToString, SU.Procedures.[Select].sphrChecklistsFormSelect.ToString
                     Return HrCheckListsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrChecklistTaskSave.ToString
                     Return HrCheckListTasksSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrChecklistInstanceSave.ToString, SU.Procedures.[Select].HrChecklistInstanceDetailSave.ToString()
+                Case SU.Procedures.[Select].GetCheckListInstance.ToString, SU.Procedures.[Select].HrChecklistInstanceDetailSave.ToString()
                     Return HrCheckListInstancesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrChecklistTaskInstanceSave.ToString
                     Return HrCheckListTaskInstancesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrCourseSave.ToString
                     Return HrCoursesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrCoursesTypesSave.ToString, SU.Procedures.[Select].HrCourseCoursesTypesSave.ToString
+                Case SU.Procedures.[Select].HrCoursesTypesSave.ToString, SU.Procedures.[Select].CourseTypes.ToString
                     Return HrCourseTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrDepartmentSave.ToString
+                Case SU.Procedures.[Select].usp_select_Department.ToString
                     Return HrDepartmentsSave(suDataControl1.EditDataSet)
                 ' This case and the next few match on table names rather than save-procedure
                 ' names, so the edit table must carry that table name.
@@ -61,24 +61,24 @@ Partial Public Class HumanResources
                     Return HrEmploymentHistorySave(suDataControl1.EditDataSet)
                 ' A table loaded by the employer search is saved through the employer history
                 ' routine, so edits made in that search grid are saved too.
-                Case SU.Procedures.[Select].HrEmployerHistorySave.ToString, SU.Procedures.Search.HrEmployerSearch.ToString
+                Case SU.Procedures.[Select].usp_Company_Select.ToString, SU.Procedures.Search.HrEmployerSearch.ToString
                     Return HrEmployerHistorySave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrEndorsementSave.ToString
                     Return HrEndorsementsSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrEndorsementTypesSave.ToString, SU.Procedures.[Select].HrEndorsementsEndorsementTypesSave.ToString
+                Case SU.Procedures.[Select].HrEndorsementTypesSave.ToString, SU.Procedures.[Select].GetEndorsementTypesSelectData.ToString
                     Return HrEndorsementTypesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrEvaluationRatingSave.ToString
                     Return HrEvaluationRatingsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrEvaluationRatingTypeSave.ToString, SU.Procedures.[Select].HrEvaluationsEvaluationTypesSave.ToString
                     Return HrEvaluationRatingTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrEvaluationTypeSave.ToString
+                Case SU.Procedures.[Select].Select_HumanResources_EvaluationTypes.ToString
                     Return HrEvaluationTypesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrFMLALeaveSave.ToString
 
                     Return HrFMLALeavesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrGradeLevelSave.ToString
+                Case SU.Procedures.[Select].frmHrGradeLevelsSelect01.ToString
                     Return HrGradeLevelsSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].NgLaneSave.ToString
+                Case SU.Procedures.[Select].NegotiationLanes_Select.ToString
                     Return NgLanesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Search.HrMilitaryServiceDfas214Save.ToString, SU.Procedures.[Select].HrMilitaryServiceSave.ToString()
                     Return HrMilitaryServiceSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
@@ -89,29 +89,29 @@ Partial Public Class HumanResources
                     Return pyroll.PrBatchesSave(suDataControl1.EditDataSet)
                 Case SU.Tables.EmployeePositions.ToString
                     Return HrEmployeePositionsSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrPositionSave.ToString, SU.Procedures.[Select].HrPositionsSave.ToString
+                Case SU.Procedures.[Select].Positions.ToString, SU.Procedures.[Select].HrPositionsSave.ToString
                     Return HrPositionsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrPositionTitleSave.ToString
                     Return HrPositionTitlesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrPositionTypeSave.ToString, SU.Procedures.[Select].HrPositionsPositionTypesSave.ToString
+                Case SU.Procedures.[Select].HrPositionTypeSave.ToString, SU.Procedures.[Select].hr_position_types_Select.ToString
                     Return HrPositionTypesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrRoomSave.ToString
                     Return HrRoomsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrSchoolSave.ToString
                     Return HrSchoolsSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrSchoolTypesSave.ToString, SU.Procedures.[Select].HrSchoolsSchoolTypesSave.ToString
+                Case SU.Procedures.[Select].HrSchoolTypesSave.ToString, SU.Procedures.[Select].selectschool_treport.ToString
                     Return HrSchoolTypesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrSickBankSave.ToString
+                Case SU.Procedures.[Select].SickBanks.ToString
                     Return HrSickBanksSave(suDataControl1.EditDataSet, suDataControl1.Tag)
-                Case SU.Procedures.[Select].HrSiteSave.ToString
+                Case SU.Procedures.[Select].Sites.ToString
                     Return HrSitesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrTrainingEventEmployeeSave.ToString
                     Return HrTrainingEventsEmployeesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrTrainingEventSave.ToString
+                Case SU.Procedures.[Select].sas_spHrTrainingEvent_select.ToString
                     Return HrTrainingEventsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrTrainingSave.ToString
                     Return HrTrainingSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.[Select].HrTrainningTrainingsTypesSave.ToString, SU.Procedures.[Select].HrTrainingTypeSave.ToString
+                Case SU.Procedures.[Select].GetTrainingByTrainingType.ToString, SU.Procedures.[Select].HrTrainingTypeSave.ToString
                     Return HrTrainingTypesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.[Select].HrWorkersCompInjurySave.ToString, SU.Procedures.[Select].HrWorkersCompInjuriesSave.ToString()
                     Return HrWorkersCompInjuriesSave(suDataControl1.EditDataSet)

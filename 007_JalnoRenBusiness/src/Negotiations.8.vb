@@ -325,13 +325,13 @@ Partial Public Class Negotiations
                         Dim o As New Business.Payroll
                         Return o.PrBatchesSave(suDataControl1.EditDataSet)
 
-                    Case SU.Procedures.Select.Ng_CALCULATEBUDGET
+                    Case SU.Procedures.Select.spr_SelectCalculateBudgetBatchMaint
                         Return NgCalculateBudget(suDataControl1.EditDataSet)
 
-                    Case SU.Procedures.Select.Ng_EMPLOYEENEGOTIATIONRATES
+                    Case SU.Procedures.Select.ngEmployeeNegotiationRatesSelect
                         Return NgEmployeeNegotiationRatesSave(suDataControl1.EditDataSet)
 
-                    Case SU.Procedures.Select.Ng_NEGO_DEDUCTIONSPACKAGE
+                    Case SU.Procedures.Select.dms_sp_NgDedRatesSelect
                         Return NgPackageDeductionRatesSave(suDataControl1.EditDataSet)
 
                     Case SU.Procedures.Select.Ng_NegotiationPackagesFormSelect

@@ -97,13 +97,13 @@ Partial Public Class Payroll
                 Case SU.Procedures.Select.None
                     ' None is answered here so it never falls through to the base class.
                     Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
-                Case SU.Procedures.Select.PrEmployeeBeginningBalances
+                Case SU.Procedures.Select.Employee_BeginningBalances_Main
                     Return PrEmployeeBeginningBalances(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.PrCalculate
                     Return PrCalculateSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                Case SU.Procedures.Select.PrDeductions
+                Case SU.Procedures.Select.Deductions
                     Return PrDeductionsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup, suDataControl1.UpdateOpt)
-                Case SU.Procedures.Select.PrDeductionAdjustments
+                Case SU.Procedures.Select.DeductionTaxAdjustments
                     Return PrDeductionAdjustmentsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                 Case SU.Procedures.Select.PrEmployeeChecks
                     ' The wizard saves take two more arguments, which are Nothing when called from
@@ -111,41 +111,41 @@ Partial Public Class Payroll
                     Return WizardEmployeeChecksSave(suDataControl1.EditDataSet, Nothing, Nothing)
                 Case SU.Procedures.Select.PrEmployeeForm
                     Return PrEmployeeFormSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.Pr941
+                Case SU.Procedures.Select.PrintPaycheckReportsSelect
                     Return Pr941Save(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.PrW2s
+                Case SU.Procedures.Select.SAS_PR_Function_EY_W2_Values_S
                     ' This case takes its batch key from the form, while most other cases use the
                     ' data control's BatchKey.
                     Return PrW2sSave(suDataControl1.EditDataSet, SasBaseForm1.BatchKey)
-                Case SU.Procedures.Select.PrPayPeriodEntries
+                Case SU.Procedures.Select.BatchEntry_Search
                     ' The third argument is True only when the control is editing its main data
                     ' group. Compare the grid path, which always passes False there and True for
                     ' the sixth argument.
                     Return PrPayPeriodEntriesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey, _
                                                   suDataControl1.DataGroup = suDataControl1.MainDataGroup, _
                                                   SasBaseForm1.HelpNameSpace, 0, False, Nothing)
-                Case SU.Procedures.Select.PrLeaves
+                Case SU.Procedures.Select.LeaveSelect
                     Return PrLeavesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.PrPayCodes
+                Case SU.Procedures.Select.spprPayCodesFormSelect
                     Return PrPayCodesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.PrPayeeChecks
                     Return WizardPayeeChecksSave(suDataControl1.EditDataSet, Nothing, Nothing)
-                Case SU.Procedures.Select.PrPayees
+                Case SU.Procedures.Select.spprPayeesFormSelect
                     Return PrPayeesSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                Case SU.Procedures.Select.PrPayGroups
+                Case SU.Procedures.Select.GetPayGroupListItem1
                     Return PrPayGroupsSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.PrStateReportsECS
                     Return PrStateReportsSave(suDataControl1.EditDataSet, CInt(suDataControl1.PrimaryKey), suDataControl1.DataGroup, SasBaseForm1.Name)
                 Case SU.Procedures.Select.PrStateReportsQWEC
                     Return PrStateReportsSave(suDataControl1.EditDataSet, CInt(suDataControl1.PrimaryKey), suDataControl1.DataGroup, SasBaseForm1.Name)
-                Case SU.Procedures.Select.PrTaxes
+                Case SU.Procedures.Select.PrTaxesSelect
                     Return PrTaxesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.PrTaxTableMaster
+                Case SU.Procedures.Select.PrTaxTableSelect
                     Return PrTaxTableMasterSave(suDataControl1.EditDataSet)
-                ' Both time-card procedures share one save, matching the grid overload.
-                Case SU.Procedures.Select.PrTimeCardsLabor, SU.Procedures.Select.PrTimeCards
+                ' The labor and the time-card form's procedures share one save, as in the grid overload.
+                Case SU.Procedures.Select.PrTimeCardsLabor, SU.Procedures.Select.spprTimeCardsSelect
                     Return PrTimeCardsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                Case SU.Procedures.Select.PrWorkersComp
+                Case SU.Procedures.Select.PrWorkersCompensation_Select
                     Return PrWorkersCompSave(suDataControl1.EditDataSet)
                 Case Else
                     Return MyBase.SaveDataset(SasBaseForm1, suDataControl1)

@@ -286,14 +286,14 @@ Partial Public Class ReportWriter
     ''' </summary>
     Friend Overrides Function NameDataTables(ByVal ProcedureName As String, ByVal ds As DataSet) As DataSet
         Select Case ProcedureName
-            Case SU.Procedures.Select.rw_Categories.ToString
+            Case SU.Procedures.Select.SelectReportCategories.ToString
                 ds.Tables(1).TableName = SU.Tables.rw_Report_Selection_x_Section.ToString
                 ds.Tables(2).TableName = SU.Tables.rw_Report_Sections.ToString
 
-            Case SU.Procedures.Select.rw_Default_Settings.ToString
+            Case SU.Procedures.Select.WriterDefaultsDataSelect.ToString
                 ds.Tables(1).TableName = SU.Tables.rw_Report_Settings.ToString
                 ds.Tables(2).TableName = SU.Tables.rp_running_Setting_Prompts.ToString
-            Case SU.Procedures.Select.rw_Formulas.ToString
+            Case SU.Procedures.Select.SelectFormulas.ToString
                 ds.Tables(1).TableName = SU.Tables.rw_Formulas.ToString
             Case SU.Procedures.Select.rw_Report_Rights.ToString
                 ds.Tables(1).TableName = SU.Tables.rw_Report_Category_Rights.ToString
@@ -308,7 +308,7 @@ Partial Public Class ReportWriter
                 ds.Tables(4).TableName = SU.Tables.rw_Batch_x_Report.ToString
                 ds.Tables(5).TableName = SU.Tables.rw_Report_Category_Rights.ToString
                 ds.Tables(6).TableName = SU.Tables.rw_Report_Selection_x_Section.ToString
-            Case SU.Procedures.Select.rw_Report_Parameters.ToString
+            Case SU.Procedures.Select.SelectVWRWREPORTPARAMETERS.ToString
                 ds.Tables(1).TableName = SU.Tables.rw_Batch_Sections.ToString
                 ds.Tables(2).TableName = SU.Tables.rw_Batch_x_Report.ToString
             Case SU.Procedures.Select.rw_Run_Report.ToString
@@ -334,13 +334,13 @@ Partial Public Class ReportWriter
     Friend Overrides Function SaveDataset(ByVal SasBaseForm1 As Interfaces.ISasForms, ByVal suDataControl1 As SasControls.SuDataControl) As UpdateResults
         Try
             Select Case suDataControl1.EditDataSet.Tables(0).TableName
-                Case SU.Procedures.Select.rw_Categories.ToString
+                Case SU.Procedures.Select.SelectReportCategories.ToString
                     Return RwCategoriesSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.rw_Default_Settings.ToString
+                Case SU.Procedures.Select.WriterDefaultsDataSelect.ToString
                     Return RwDefaultSettingsSave(suDataControl1.EditDataSet, suDataControl1.DataGroup)
-                Case SU.Procedures.Select.rw_Formulas.ToString
+                Case SU.Procedures.Select.SelectFormulas.ToString
                     Return RwFormulasSave(suDataControl1.EditDataSet)
-                Case SU.Procedures.Select.rw_Report_Parameters.ToString
+                Case SU.Procedures.Select.SelectVWRWREPORTPARAMETERS.ToString
                     Return RwReportParametersSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.rw_Report_Titles.ToString
                     ' The report titles screen saves through the report selection routine.

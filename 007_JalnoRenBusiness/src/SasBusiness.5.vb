@@ -29,13 +29,13 @@ Partial Public Class SasBusiness
                     Return suCustomFieldSave(suDataControl1.EditDataSet, EVDERELNumbers.IntegerValue(suDataControl1.Tag))
                 Case Procedures.[Select].Select_DirectDepositHeaders.ToString, Procedures.[Select].Select_DirectDepositHeadersAddressBook.ToString
                     Return DirectDepositHeadersSave(suDataControl1.EditDataSet)
-                Case Procedures.[Select].Select_suFileImports.ToString
+                Case Procedures.[Select].SelImportSpecificationDetails.ToString
                     Return SuFileImportSave(suDataControl1.EditDataSet)
                 Case Procedures.[Select].Select_suFederalFormPrintOptions.ToString
                     Return FederalFormPrintOptionsSave(suDataControl1.EditDataSet)
                 Case Procedures.Search.Search_rwReportLists.ToString
                     Return RwReportListsSave(suDataControl1.EditDataSet)
-                Case Procedures.Search.Search_suScreenPreferencesList.ToString
+                Case Procedures.Search.ScreenPreferencesByTableName.ToString
                     Return SuScreenPreferencesSave(suDataControl1.EditDataSet)
                 Case Procedures.[Select].Select_suSystemFiles.ToString, Procedures.Search.Search_suSystemFiles.ToString
                     ' The first table's name is passed along so one routine can serve both the
@@ -43,13 +43,13 @@ Partial Public Class SasBusiness
                     Return suSystemFileSave(suDataControl1.EditDataSet, suDataControl1.EditDataSet.Tables(0).TableName)
                 Case Procedures.[Select].Select_suUserOptions.ToString
                     Return suUserOptionsSave(suDataControl1.EditDataSet, False)
-                Case Procedures.[Select].Select_suUsersSecurityModules.ToString
+                Case Procedures.[Select].PermissionsByUserProcedure.ToString
                     Return suUsersSecurityModuleSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                Case Procedures.[Select].Select_suUsersSecurity.ToString
+                Case Procedures.[Select].UserSecurityProcedure.ToString
                     Return suUsersSecuritySave(suDataControl1.EditDataSet, suDataControl1.DataGroup, suDataControl1.UpdateOpt)
-                Case Procedures.[Select].Select_suUsersSecurityReports.ToString
+                Case Procedures.[Select].ReportPermissionsByUserProcedure.ToString
                     Return suUsersSecurityReportsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                Case Procedures.[Select].Select_WebLinkOptions.ToString
+                Case Procedures.[Select].ItemTypesSelect.ToString
                     Return WebLinkOptionsSave(suDataControl1.EditDataSet)
                 Case Procedures.[Select].Select_Wizards.ToString, Procedures.[Select].Select_UserWizards.ToString, Procedures.[Select].Select_suWizards.ToString
                     ' The two trailing Nothing arguments leave the optional inputs of the wizard
@@ -88,7 +88,7 @@ Partial Public Class SasBusiness
                 Return New UpdateResults(-100, "Nothing to update!")
             End If
             Select Case SuGrid1.DataView.Table.TableName
-                Case Procedures.[Select].Select_IDsForIDsParameter.ToString
+                Case Procedures.[Select].EPROCEDURE_IDS_NAMES_ALL_SELECT.ToString
                     ' The grid's DataTableName picks which table's IDs are combined.
                     Return CombineIDs(SuGrid1.DataView.Table.DataSet, SuGrid1.DataTableName.ToString)
                 Case Else

@@ -27,4 +27,13 @@ Public Module FormMethods
         timer.Start()
         Return shown
     End Function
+
+    ''' <summary>Lets the shown form run its load (up to five seconds) until it has its data.</summary>
+    Public Sub WaitLoaded(form As Form)
+        Dim loaded = GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim until = Date.Now.AddSeconds(5)
+        Do Until CBool(loaded.GetValue(form)) OrElse Date.Now > until
+            Application.DoEvents()
+        Loop
+    End Sub
 End Module

@@ -85,4 +85,33 @@ Public Class GlMenuJobTests
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub SaveOnTheDirectDepositBanksFormHandsTheChangedBankToTheHost()
+        Using menu As New frmGlMenu
+            ' As on the desktop: the empty database's errors on opening show the error form, answered here.
+            Dim form As frmGlDirectDepositBanks = Nothing
+            GlFixture.AnswerModals(Sub()
+                                       GlFixture.MenuTool(menu, "MaintenanceOpts", "DirectDepositBanks")
+                                       form = GlFixture.OpenForm(Of frmGlDirectDepositBanks)()
+                                       WaitLoaded(form)
+                                   End Sub)
+            ' A bank as the form's select reads it from the host, then edited.
+            Dim ds As New DataSet(NortaNix.SU.Procedures.Select.Select_Distinct_GL_Bank.ToString)
+            With ds.Tables.Add("Bank").Columns
+                For Each name In {"BankKey", "BankAcctID", "BankAcctDescription", "BankName", "EmployerAccountNumber", "DBKey", "DateModified"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(5, "B1", "First", "Bank", 12, 5, #1/3/2020#)
+            ds.AcceptChanges()
+            ds.Tables(0).Rows(0)("BankAcctDescription") = "Second"
+            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            data.EditDataSet = ds
+            data.EditDataRow = ds.Tables(0).Rows(0)
+            data.DataIsChanged = True
+            GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "mainMenuBar_ToolClick", form.barMenu, New ToolClickEventArgs(form.barMenu.Tools("Save"))))
+            Assert.NotNull(fx.Called("GlDirectDepositBanks @BankKey=5"))
+        End Using
+    End Sub
 End Class

@@ -59,6 +59,30 @@ Public Class HrNgJobsTests
         GetType(frmMaint).GetMethod("Execute", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
     End Sub
 
+    ' Save on a record screen: the business layer finds the form's save routine under the name of the
+    ' select that read the record, and the changed record reaches the host.
+    <Fact>
+    Public Sub SaveHandsTheChangedSiteToTheHost()
+        Using menu As New frmHrMenu
+            Dim form = OpenFromMenu(menu, "MaintenanceOpts", "Sites", "frmHrSites")
+            Dim ds As New DataSet(SU.Procedures.Select.Sites.ToString)
+            With ds.Tables.Add(SU.Procedures.Select.Sites.ToString).Columns
+                For Each name In {"SitesKey", "PaycodeDescription", "Sites", "BenefitPaycodeKey", "BenefitBeginDate"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(3, "", "North", 0, #1/3/2020#)
+            ds.AcceptChanges()
+            ds.Tables(0).Rows(0)("Sites") = "South"
+            DataControl(form).EditDataSet = ds
+            DataControl(form).EditDataRow = ds.Tables(0).Rows(0)
+            DataControl(form).DataIsChanged = True
+            ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
+            Assert.Contains(CallsDuring(Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})),
+                            Function(l) l.StartsWith("RPC hrSitesUpdate @SitesKey=3 "))
+        End Using
+    End Sub
+
     ' Record screens: the form's data control reads the found record from the host by its key.
     <Theory>
     <InlineData("frmHrMenu", "MaintenanceOpts", "BenefitTypes", "frmHrBenefitTypes", "Benefit_Types_SEL")>

@@ -76,15 +76,21 @@ Public Class PayrollEmployeeJobTests
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
 
-    ''' <summary>Once the modal dialog T has loaded and is the only one open, runs the step on it and closes it.</summary>
+    ''' <summary>Once the modal dialog T has loaded and is the only one open, runs the step on it and closes it
+    ''' (again on later ticks: a dialog still busy ignores Close under Mono).</summary>
     Private Sub DriveWhenLoaded(Of T As Form)(driver As Timer, stepOnDialog As Action(Of T))
         mDriven = GetType(T)
+        Dim stepping, stepped As Boolean
         AddHandler driver.Tick, Sub()
                                     Dim open = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToArray
-                                    If open.Length <> 1 OrElse Not TypeOf open(0) Is T OrElse Not CBool(mLoaded.GetValue(open(0))) Then Return
-                                    driver.Stop()
-                                    stepOnDialog(CType(open(0), T))
-                                    open(0).Close()
+                                    If stepping OrElse open.Length <> 1 OrElse Not TypeOf open(0) Is T OrElse Not CBool(mLoaded.GetValue(open(0))) Then Return
+                                    If Not stepped Then
+                                        stepping = True
+                                        stepOnDialog(CType(open(0), T))
+                                        stepping = False
+                                        stepped = True
+                                    End If
+                                    If Not open(0).IsDisposed Then open(0).Close()
                                 End Sub
         driver.Start()
     End Sub

@@ -16,11 +16,7 @@ Public Class RecordToolsJobTests
         SystemSettings.WebLogin = False
         mShown = SuFixture.AnswerModals(DialogResult.Yes, mCloser)
         SuFixture.Run(mForm, "Show")
-        Dim loaded = GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Dim until = Date.Now.AddSeconds(5)
-        Do Until CBool(loaded.GetValue(mForm)) OrElse Date.Now > until
-            Application.DoEvents()
-        Loop
+        WaitLoaded(mForm)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

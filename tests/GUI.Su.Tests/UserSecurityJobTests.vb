@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+
 ' The jobs inside User Security, on the forms that its tools open.
 Public Class UserSecurityJobTests
     Implements IDisposable
@@ -33,5 +36,41 @@ Public Class UserSecurityJobTests
         form.txtUpdateOption.TextBoxText = "Add"
         SuFixture.Run(form, "Execute")
         Assert.Equal("There are no employees selected.", form.sbStatus.Panels(0).Text)
+    End Sub
+
+    ' Save finds the form's save routine under the select procedure that its designer names.
+    <Fact>
+    Public Sub SaveHandsTheChangedUserToTheHost()
+        Dim form As New frmSuUserSecurity
+        ' As on the desktop: the empty database's errors show the error form, answered here.
+        SystemSettings.WebLogin = False
+        SuFixture.AnswerModals(DialogResult.Yes, mCloser)
+        SuFixture.Run(form, "Show")
+        WaitLoaded(form)
+        ' A user as the form's select leaves it: the data set and its first table named after the procedure.
+        Dim proc = NortaNix.SU.Procedures.Select.UserSecurityProcedure.ToString
+        Dim ds As New DataSet(proc)
+        Dim t = ds.Tables.Add(proc)
+        For Each f In {"UserKey", "UserID", "AD_UserID", "DefaultViewKey", "UserGroups", "UsersHistoryKey", "RowKey"}
+            t.Columns.Add(f, GetType(Integer))
+        Next
+        For Each f In {"Active", "ContactsLocked", "ShowCosts", "IsManager", "IsAdmin", "ReadOnlySettings", "ViewOnly", "ShowReadOnlyWarning", "AutoRefresh", "Grouping", "ExpandGroups", "ExpandOnLogin"}
+            t.Columns.Add(f, GetType(Boolean))
+        Next
+        For Each f In {"DisplayName", "EmployeeID", "DomainLogin", "WorkPhone", "WorkExt"}
+            t.Columns.Add(f, GetType(String))
+        Next
+        t.Columns.Add("DateCreated", GetType(Date))
+        t.Columns.Add("DateUpdated", GetType(Date))
+        Dim row = t.Rows.Add()
+        row("UserKey") = 4 : row("UserID") = 4 : row("DisplayName") = "J Doe"
+        ds.AcceptChanges()
+        row("DisplayName") = "Jane Doe"
+        Dim data = CType(GetType(frmMaint).GetProperty("dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+        data.EditDataSet = ds
+        data.EditDataRow = row
+        data.DataIsChanged = True
+        SuFixture.Run(form, "mainMenuBar_ToolClick", form.barMenu, New ToolClickEventArgs(form.barMenu.Tools("Save")))
+        fx.Expect("Users @UsersHistoryKey=NULL @UserKey=4 @UserID=4 @AD_UserID=NULL @DisplayName='Jane Doe'")
     End Sub
 End Class
