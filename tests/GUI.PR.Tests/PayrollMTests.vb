@@ -69,6 +69,32 @@ Public Class PayrollMTests
         End If
     End Sub
 
+    ' Save on a record screen: the business layer finds the form's save routine under the select procedure
+    ' that its designer names, and the changed record reaches the host.
+    <Fact>
+    Public Sub SaveHandsTheChangedWorkersCompClassToTheHost()
+        Using menu As New frmPrMenu
+            Dim form = OpenFromMenu(menu, "MaintenanceOpts", "WorkersCompClasses", "frmPrWorkersComp")
+            ' A class as the host's select would read it (the save routine's own field names).
+            Dim ds As New DataSet(SU.Procedures.Select.PrWorkersCompensation_Select.ToString)
+            With ds.Tables.Add("WorkersCompensation").Columns
+                For Each name In {"WorkersCompKey", "WorkersCompCode", "WorkersCompDescription", "WorkersCompRate", "CreateBy", "CreateDate"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(6, "CLER", "Clerical", 1.5, 1, #1/3/2020#)
+            ds.AcceptChanges()
+            ds.Tables(0).Rows(0)("WorkersCompRate") = 1.75
+            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            data.EditDataSet = ds
+            data.EditDataRow = ds.Tables(0).Rows(0)
+            data.DataIsChanged = True
+            ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
+            Assert.Contains(CallsDuring(Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})),
+                            Function(l) l.StartsWith("RPC PrWorkersCompUpdate @WorkersCompKey=6 "))
+        End Using
+    End Sub
+
     ' Each job's form reads its record through its data control: the host records the procedure and key.
     <Theory>
     <InlineData("DataEntryOpts", "PayPeriodEntries", "frmPrPayPeriodEntriesBatch", "BatchesSelectForKey")>
