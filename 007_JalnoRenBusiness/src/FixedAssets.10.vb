@@ -84,6 +84,48 @@ Partial Public Class FixedAssets
             Return SystemExceptionMessage(Ex)
         End Try
     End Function
+    ''' <summary>
+    ''' A fixed-asset form's save routine, chosen by the select procedure that the form's designer
+    ''' names; other forms and data controls without a form fall back to the base class.
+    ''' </summary>
+    Friend Overrides Function SaveDataset(ByVal SasBaseForm1 As JalnoRen.Interfaces.ISasForms, ByVal suDataControl1 As SuDataControl) As NortaNix.UpdateResults
+        Try
+            If SasBaseForm1 IsNot Nothing Then
+                Dim ds As DataSet = suDataControl1.EditDataSet
+                Select Case SasBaseForm1.ProcedureSelect
+                    Case SU.Procedures.Select.Asset
+                        Return FaAssetsSave(ds, suDataControl1.DataGroup, SasBaseForm1.Name, suDataControl1.UpdateOpt)
+                    Case SU.Procedures.Select.FaAssetsAdjustSelect
+                        Return FaAssetsAdjustSave(ds)
+                    Case SU.Procedures.Select.Batch, SU.Procedures.Select.faBatchSelect
+                        Return FaBatchesSave(ds, SasBaseForm1.BatchType.ToString)
+                    Case SU.Procedures.Select.faBuildingSelect
+                        Return FaBuildingSave(ds)
+                    Case SU.Procedures.Select.fa_classes
+                        Return FaClassesSave(ds)
+                    Case SU.Procedures.Select.FaConditionsSelect
+                        Return FaConditionsSave(ds)
+                    Case SU.Procedures.Select.FaDepartments_Select
+                        Return FaDepartmentsSave(ds)
+                    Case SU.Procedures.Select.FA_DISPOSAL_TYPES_SELECT
+                        Return FaDisposalReasonsSave(ds)
+                    Case SU.Procedures.Select.ImportFixedAssets
+                        Return FaImportSave(ds, SasBaseForm1.ProcedureSelect.ToString)
+                    Case SU.Procedures.FaOwnersSelectList
+                        Return FaOwnersSave(ds)
+                    Case SU.Procedures.Select.FA_ROOMS
+                        Return FaRoomsSave(ds)
+                    Case SU.Procedures.Select.Site
+                        Return FaSitesSave(ds)
+                    Case SU.Procedures.Select.spfaSubClassesFormSelect
+                        Return FaSubClassesSave(ds)
+                End Select
+            End If
+            Return MyBase.SaveDataset(SasBaseForm1, suDataControl1)
+        Catch ex As Exception
+            Return SystemExceptionMessage(ex)
+        End Try
+    End Function
     Friend Overrides Function MonthVerify(suEntry1 As SuControlParent) As Boolean
         Try
             If suEntry1.DataTableName = SU.Tables.ControlTable Then

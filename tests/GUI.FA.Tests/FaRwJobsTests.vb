@@ -85,6 +85,34 @@ Public Class FaRwJobsTests
         End Using
     End Sub
 
+    ' Save on a maintenance form: the business layer hands the form's record to the save routine that
+    ' the form's select procedure names, and the changed record reaches the host.
+    <Fact>
+    Public Sub SaveHandsTheChangedClassToTheHost()
+        Using menu As New frmFaMenu
+            Calls(Sub() menu.Show())
+            Calls(Sub() Invoke(menu, "MaintenanceOpts", "Classes"))
+            Dim form = Application.OpenForms.OfType(Of frmFaClasses)().Single()
+            ' A class as the host's select would read it (the save routine's own field names).
+            Dim ds As New DataSet(SU.Procedures.Select.fa_classes.ToString)
+            With ds.Tables.Add(SU.Procedures.Select.fa_classes.ToString).Columns
+                For Each name In {"FaClassKey", "ClassId", "Description", "SubsidiaryKey", "UpdateCount"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(8, "VEH", "Vehicles", 1, #1/3/2020#)
+            ds.AcceptChanges()
+            ds.Tables(0).Rows(0)("Description") = "Vehicles and trailers"
+            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            data.EditDataSet = ds
+            data.EditDataRow = ds.Tables(0).Rows(0)
+            data.DataIsChanged = True
+            ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
+            Dim save = Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})
+            Assert.Contains(Calls(save), Function(l) l.StartsWith("RPC FaClass @FaClassKey=8 "))
+        End Using
+    End Sub
+
     ' The second step of each batch job: the batch form, once closed on a saved batch, opens its
     ' entry form with the batch key.
     <Theory>
