@@ -824,7 +824,6 @@ Partial Public Structure SU
             Ap1099sFileRecordFUsps2011
             ap1099Vendors
             ap_batches
-            ap_batches2
             ap_board_wizard
             ap_check_wizard
             ap_custom_fields_form

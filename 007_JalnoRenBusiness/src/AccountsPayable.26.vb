@@ -189,7 +189,7 @@ Partial Public Class AccountsPayable
                 Select Case SasBaseForm1.ProcedureSelect
                     ' Both batch selects use the form's BatchType, unlike the name-based overload,
                     ' which always passes the AP batch type.
-                    Case SU.Procedures.Select.ap_batches, SU.Procedures.Select.ap_batches2
+                    Case SU.Procedures.Select.Batches, SU.Procedures.Select.uspBatchSelect
                         Return ApBatchesSave(suDataControl1.EditDataSet, SasBaseForm1.BatchType)
                     Case SU.Procedures.Select.spa_ap_1099_Transaction_select
                         Return Ap1099AdjustSave(suDataControl1.EditDataSet, suDataControl1.PrimaryKey)
