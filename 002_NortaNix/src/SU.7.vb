@@ -1560,7 +1560,6 @@ Partial Public Structure SU
             PrPayTypesForImport
             prPrEmployeeTax_spPRCheckCalc
             prPrPayrollBatch_sp_PRCheckCalc
-            PrSateReportsFederal
             prSortDetail
             PrStateFederalReport
             PrStateReportControl

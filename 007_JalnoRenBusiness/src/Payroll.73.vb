@@ -87,7 +87,7 @@ Partial Public Class Payroll
             ' With a form, the form's ProcedureSelect decides, not the dataset name. Values not
             ' listed fall to the base class, except None, which returns -100.
             Select Case SasBaseForm1.ProcedureSelect
-                Case SU.Procedures.Select.PrSateReportsFederal
+                Case SU.Procedures.Select.PRBatches_SearchStateReports
                     ' CInt throws if PrimaryKey is not numeric. The Catch then turns that into an
                     ' exception result. The federal, ECS and QWEC reports share this call, and the
                     ' form name is passed along.
