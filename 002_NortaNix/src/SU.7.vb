@@ -1025,20 +1025,16 @@ Partial Public Structure SU
             EmployeeBenefits
             EmployeeByKey
             EmployeeCertificationsLine
-            EmployeeCustomFields
             EmployeeCustomFieldsSelect
             EmployeeCustomRefFieldsSelect
             EmployeeDeduction
             EmployeeDeductionOverride
-            EmployeeDeductions
             EmployeeDeductionsXReference
             EmployeeDirectDeposit
             EmployeeDirectDepositSummary
             EmployeeEmail
-            EmployeeEmployment
             EmployeeKey
             EmployeeLeave
-            EmployeeLeaves
             EmployeeLeaveSearchNotActive
             EmployeeNameNumber
             EmployeeNote
@@ -1055,7 +1051,6 @@ Partial Public Structure SU
             EmployeesNameAndAddress
             EmployeesOutOfRange
             EmployeeTax
-            EmployeeTaxes
             EmployeeTaxesXAssignedSelect
             EmployeeTaxesXReference
             EmployeeTaxOverride
@@ -1064,7 +1059,6 @@ Partial Public Structure SU
             EmployeeVerificationSSN
             EmployeeW2Form
             EmployeeWagePayCode
-            EmployeeWages
             EmployeeWagesImportGrid
             EmployeeWageXReferences
             EmployerTypes

@@ -165,13 +165,13 @@ Partial Public Class HumanResources
                     Return HrBenefitLevelsSave(ds)
                 Case SU.Procedures.[Select].HrBenefitTypeSave.ToString
                     Return HrBenefitsTypesSave(ds)
-                Case SU.Procedures.[Select].HrBuildingSave.ToString
+                Case SU.Procedures.[Select].HumanResources_BuildingsNew.ToString
                     Return HrBuildingsSave(ds)
                 Case SU.Procedures.[Select].HrCertificateTypeSave.ToString
                     Return HrCertificateTypesSave(ds)
-                Case SU.Procedures.[Select].HrChecklistSave.ToString
+                Case SU.Procedures.[Select].spHrChecklistBlank.ToString
                     Return HrCheckListsSave(ds)
-                Case SU.Procedures.[Select].HrChecklistTaskSave.ToString
+                Case SU.Procedures.[Select].spHrChecklistTaskBlank.ToString
                     Return HrCheckListTasksSave(ds)
                 Case SU.Procedures.[Select].HrCourseSave.ToString
                     Return HrCoursesSave(ds)
@@ -194,11 +194,11 @@ Partial Public Class HumanResources
                 Case SU.Procedures.[Select].HrGradeLevelSave.ToString
                     Return HrGradeLevelsSave(ds)
                 Case SU.Procedures.[Select].NgLaneSave.ToString
-                Case SU.Procedures.[Select].HrPositionTitleSave.ToString
+                Case SU.Procedures.[Select].hr_position_titles_EmptySelect.ToString
                     Return HrPositionTitlesSave(ds)
-                Case SU.Procedures.[Select].HrPositionTypeSave.ToString
+                Case SU.Procedures.[Select].hr_position_types_EmptySelect.ToString
                     Return HrPositionTypesSave(ds)
-                Case SU.Procedures.[Select].HrRoomSave.ToString
+                Case SU.Procedures.[Select].HumanResources_BuildingsRoomsNew.ToString
                     Return HrRoomsSave(ds)
                 Case SU.Procedures.[Select].HrSchoolSave.ToString
                     Return HrSchoolsSave(ds)

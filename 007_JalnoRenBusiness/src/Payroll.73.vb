@@ -26,21 +26,21 @@ Partial Public Class Payroll
                     ' routine means splitting this Case.
                     Case SU.Procedures.Select.Deductions.ToString, SU.Procedures.Select.DeductionsPayables.ToString
                         Return PrDeductionPayablesSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.EmployeeCustomFields.ToString
+                    Case SU.Procedures.Select.spprEmployeeCustomFieldsFormSelect.ToString
                         Return suCustomCodesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.EmployeeDeductions.ToString
+                    Case SU.Procedures.Select.spprEmployeeDeductionsFormSelect.ToString
                         Return PrEmployeeDeductionsSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.EmployeeDirectDeposit.ToString
+                    Case SU.Procedures.Select.EmployeeDirectDeposit.ToString, SU.Procedures.Select.GetPrBankInfo.ToString
                         Return PrEmployeeDirectDepositSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.EmployeeEmployment.ToString
+                    Case SU.Procedures.Select.GetPrEmployments.ToString
                         Return PrEmployeeEmploymentSave(suDataControl1.EditDataSet)
-                    Case SU.Procedures.Select.EmployeeLeaves.ToString
+                    Case SU.Procedures.Select.HR_EMP_LEAVES_SELECT.ToString
                         Return PrEmployeeLeavesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                     Case SU.Procedures.Select.EmployeesNameAndAddress.ToString
                         Return PrEmployeesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.EmployeeWages.ToString
+                    Case SU.Procedures.Select.Pr_WagesSel.ToString
                         Return PrEmployeeWagesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
-                    Case SU.Procedures.Select.EmployeeTaxes.ToString
+                    Case SU.Procedures.Select.dboSelect_tpr_TAXES.ToString
                         Return PrEmployeeTaxesSave(suDataControl1.EditDataSet, suDataControl1.BatchKey)
                     Case SU.Procedures.Select.RefStates.ToString
                         Return suSystemFileSave(suDataControl1.EditDataSet, SU.Tables.RefStates.ToString)
@@ -92,6 +92,9 @@ Partial Public Class Payroll
                     ' exception result. The federal, ECS and QWEC reports share this call, and the
                     ' form name is passed along.
                     Return PrStateReportsSave(suDataControl1.EditDataSet, CInt(suDataControl1.PrimaryKey), suDataControl1.DataGroup, SasBaseForm1.Name)
+                ' The employee form's tabs save through their data controls, keyed by dataset name as above.
+                Case SU.Procedures.Select.PrEmployeeSelect
+                    Return SaveDataset(Nothing, suDataControl1)
                 Case SU.Procedures.Select.PrBatches
                     Return PrBatchesSave(suDataControl1.EditDataSet)
                 Case SU.Procedures.Select.None

@@ -83,6 +83,27 @@ Public Class HrNgJobsTests
         End Using
     End Sub
 
+    ' Import on a list screen: the import grid holds rows read by the form's import select, and the
+    ' grid save finds the save routine under that select's name, so the imported rows reach the host.
+    <Fact>
+    Public Sub ImportHandsThePositionTitlesToTheHost()
+        Using menu As New frmHrMenu
+            Dim form = OpenFromMenu(menu, "MaintenanceOpts", "PositionTitles", "frmHrPositionTypes")
+            Dim ds As New DataSet(SU.Procedures.Select.hr_position_titles_EmptySelect.ToString)
+            With ds.Tables.Add(SU.Procedures.Select.hr_position_titles_EmptySelect.ToString).Columns
+                For Each name In {"PositionTypeKey", "PositionKey", "PositionCode", "PositionDescription", "EmployeeKey"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(7, 0, "T1", "Teacher", 0)
+            ' The import screen's grid, as frmSuFileImport sets it up for the form's Import tool.
+            Dim grid As New JalnoRen.SasControls.SuGrid With {.DataTableName = SU.Tables.hr_position_titles}
+            grid.DataView = ds.Tables(0).DefaultView
+            Assert.Contains(CallsDuring(Sub() form.BusLayer.SaveDataset(DirectCast(grid, JalnoRen.Interfaces.ISasControls), Nothing)),
+                            Function(l) l.StartsWith("RPC HrPositionTitleInsert "))
+        End Using
+    End Sub
+
     ' Record screens: the form's data control reads the found record from the host by its key.
     <Theory>
     <InlineData("frmHrMenu", "MaintenanceOpts", "BenefitTypes", "frmHrBenefitTypes", "Benefit_Types_SEL")>

@@ -95,6 +95,34 @@ Public Class PayrollMTests
         End Using
     End Sub
 
+    ' Save on an employee's tab: the tab's data control hands its changed row to that tab's save routine.
+    <Fact>
+    Public Sub SaveHandsTheChangedEmployeeLeaveToTheHost()
+        Using menu As New frmPrMenu
+            Dim form = CType(OpenFromMenu(menu, "MaintenanceOpts", "Employees", "frmPrEmployees"), frmPrEmployees)
+            Dim main = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            main.DataGroup = form.tpLeaves.Tab.Key
+            main.DataIsNew = True
+            ' A leave as the tab's select would read it (the save routine's own field names).
+            Dim ds As New DataSet(SU.Procedures.Select.HR_EMP_LEAVES_SELECT.ToString)
+            With ds.Tables.Add("EmployeeLeaves").Columns
+                For Each name In {"EmployeeLeaveKey", "EmployeeKey", "LeaveTypeKey", "Active", "EffectiveDate", "AccrualDate", "AccrualDaysPerYear", "AccrualDaysYTD", "AccrualDaysForward", "AccruedHoursYTD", "Carryover", "AccrualRecalc", "LastMaintDate", "RecordKey"}
+                    .Add(name)
+                Next
+            End With
+            ds.Tables(0).Rows.Add(4, 7, 2, True, #1/1/2020#, #1/1/2020#, 10, 1, 0, 8, False, False, #1/2/2020#, 4)
+            ds.AcceptChanges()
+            ds.Tables(0).Rows(0)("AccrualDaysPerYear") = 12
+            form.dcLeaves.BusLayer = form.BusLayer
+            form.dcLeaves.EditDataSet = ds
+            form.dcLeaves.EditDataRow = ds.Tables(0).Rows(0)
+            form.dcLeaves.DataIsChanged = True
+            ' The form's own save, which MaintSave runs once the whole employee record validates.
+            Assert.Contains(CallsDuring(Sub() GetType(frmPrEmployees).GetMethod("DataSave", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Boolean)}, Nothing).Invoke(form, {False})),
+                            Function(l) l.StartsWith("RPC PrEmployeeLeaves @"))
+        End Using
+    End Sub
+
     ' Each job's form reads its record through its data control: the host records the procedure and key.
     <Theory>
     <InlineData("DataEntryOpts", "PayPeriodEntries", "frmPrPayPeriodEntriesBatch", "BatchesSelectForKey")>
