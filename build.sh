@@ -31,12 +31,13 @@ run_tests() {
     log=$(mktemp)
     for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
         [ -f "$dll" ] || continue
-        # A test assembly that hangs (a window waiting on an event that never comes) is stopped
-        # after 10 minutes and run once more; a second hang counts as a failure.
+        # A test assembly that hangs (a window waiting on an event that never comes, or Mono unloading
+        # the test domain after the run) is stopped after 5 minutes and run once more; a second hang
+        # counts as a failure.
         # The output goes through a file: a stand-in left behind by a stopped run keeps its
         # inherited stderr open, and a command substitution would wait for it.
-        timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
-        [ $? = 124 ] && timeout 600 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        [ $? = 124 ] && timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
         out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
