@@ -1,17 +1,24 @@
 Imports System.Reflection
 
-' Calls a form's method by name and argument count, whether it is private or inherited, and answers
-' the modal windows that a job opens.
+' Calls a form's method by name and argument count (among overloads, the one whose parameters take the
+' arguments), whether it is private or inherited, and answers the modal windows that a job opens.
 Public Module FormMethods
     Public Function Invoke(target As Object, name As String, ParamArray args As Object()) As Object
         Dim t = target.GetType()
         Do Until t Is Nothing
-            Dim m = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
-                FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+            Dim candidates = t.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly).
+                Where(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length).ToArray
+            Dim m = If(candidates.FirstOrDefault(Function(x) x.GetParameters().Select(Function(p, i) args(i) Is Nothing OrElse p.ParameterType.IsInstanceOfType(args(i))).All(Function(ok) ok)),
+                       candidates.FirstOrDefault())
             If m IsNot Nothing Then Return m.Invoke(target, args)
             t = t.BaseType
         Loop
         Throw New MissingMethodException(name)
+    End Function
+
+    ''' <summary>The maintenance form's own data control, which the form keeps protected.</summary>
+    Public Function MainDataControl(form As Form) As JalnoRen.SasControls.SuDataControl
+        Return CType(GetType(JalnoRen.GUI.frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
     End Function
 
     ''' <summary>Answers each modal window (message box or dialog) that opens while the timer runs;

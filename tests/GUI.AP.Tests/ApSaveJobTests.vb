@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
 Imports JalnoRen.GUI
 Imports NortaNix
@@ -30,10 +29,6 @@ Public Class ApSaveJobTests
         mServer.Dispose()
     End Sub
 
-    Private Shared Function MainData(f As Object) As JalnoRen.SasControls.SuDataControl
-        Return CType(GetType(frmMaint).GetProperty("dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), JalnoRen.SasControls.SuDataControl)
-    End Function
-
     <Fact>
     Public Sub SavingAChangedCostCenterHandsItToTheHost()
         Using form As New frmApCostCenters
@@ -50,7 +45,7 @@ Public Class ApSaveJobTests
             End With
             ds.Tables(0).Rows.Add(4, "KITCH", "Kitchen", 1, #1/3/2020#)
             ds.AcceptChanges()
-            Dim data = MainData(form)
+            Dim data = MainDataControl(form)
             data.EditDataSet = ds
             data.EditDataRow = ds.Tables(0).Rows(0)
             form.txtCostCenterDescription.TextBoxText = "Main kitchen"

@@ -103,13 +103,12 @@ Public Class FaRwJobsTests
             ds.Tables(0).Rows.Add(8, "VEH", "Vehicles", 1, #1/3/2020#)
             ds.AcceptChanges()
             ds.Tables(0).Rows(0)("Description") = "Vehicles and trailers"
-            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Dim data = MainDataControl(form)
             data.EditDataSet = ds
             data.EditDataRow = ds.Tables(0).Rows(0)
             data.DataIsChanged = True
             ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
-            Dim save = Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})
-            Assert.Contains(Calls(save), Function(l) l.StartsWith("RPC FaClass @FaClassKey=8 "))
+            Assert.Contains(Calls(Sub() Invoke(form, "Record", "Save")), Function(l) l.StartsWith("RPC FaClass @FaClassKey=8 "))
         End Using
     End Sub
 

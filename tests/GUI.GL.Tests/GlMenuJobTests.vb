@@ -106,7 +106,7 @@ Public Class GlMenuJobTests
             ds.Tables(0).Rows.Add(5, "B1", "First", "Bank", 12, 5, #1/3/2020#)
             ds.AcceptChanges()
             ds.Tables(0).Rows(0)("BankAcctDescription") = "Second"
-            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Dim data = DataControl(form)
             data.EditDataSet = ds
             data.EditDataRow = ds.Tables(0).Rows(0)
             data.DataIsChanged = True

@@ -78,7 +78,7 @@ Public Class HrNgJobsTests
             DataControl(form).EditDataRow = ds.Tables(0).Rows(0)
             DataControl(form).DataIsChanged = True
             ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
-            Assert.Contains(CallsDuring(Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})),
+            Assert.Contains(CallsDuring(Sub() Invoke(form, "Record", "Save")),
                             Function(l) l.StartsWith("RPC hrSitesUpdate @SitesKey=3 "))
         End Using
     End Sub

@@ -85,12 +85,12 @@ Public Class PayrollMTests
             ds.Tables(0).Rows.Add(6, "CLER", "Clerical", 1.5, 1, #1/3/2020#)
             ds.AcceptChanges()
             ds.Tables(0).Rows(0)("WorkersCompRate") = 1.75
-            Dim data = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Dim data = MainDataControl(form)
             data.EditDataSet = ds
             data.EditDataRow = ds.Tables(0).Rows(0)
             data.DataIsChanged = True
             ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
-            Assert.Contains(CallsDuring(Sub() GetType(frmMaint).GetMethod("Record", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(String)}, Nothing).Invoke(form, {"Save"})),
+            Assert.Contains(CallsDuring(Sub() Invoke(form, "Record", "Save")),
                             Function(l) l.StartsWith("RPC PrWorkersCompUpdate @WorkersCompKey=6 "))
         End Using
     End Sub
@@ -100,7 +100,7 @@ Public Class PayrollMTests
     Public Sub SaveHandsTheChangedEmployeeLeaveToTheHost()
         Using menu As New frmPrMenu
             Dim form = CType(OpenFromMenu(menu, "MaintenanceOpts", "Employees", "frmPrEmployees"), frmPrEmployees)
-            Dim main = CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+            Dim main = MainDataControl(form)
             main.DataGroup = form.tpLeaves.Tab.Key
             main.DataIsNew = True
             ' A leave as the tab's select would read it (the save routine's own field names).
@@ -118,7 +118,7 @@ Public Class PayrollMTests
             form.dcLeaves.EditDataRow = ds.Tables(0).Rows(0)
             form.dcLeaves.DataIsChanged = True
             ' The form's own save, which MaintSave runs once the whole employee record validates.
-            Assert.Contains(CallsDuring(Sub() GetType(frmPrEmployees).GetMethod("DataSave", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Boolean)}, Nothing).Invoke(form, {False})),
+            Assert.Contains(CallsDuring(Sub() Invoke(form, "DataSave", False)),
                             Function(l) l.StartsWith("RPC PrEmployeeLeaves @"))
         End Using
     End Sub

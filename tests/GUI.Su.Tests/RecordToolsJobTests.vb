@@ -57,7 +57,7 @@ Public Class RecordToolsJobTests
         End With
         ds.Tables(1).Rows.Add(5, #1/2/2020#, #1/3/2020#)
         ds.AcceptChanges()
-        Dim data = CType(GetType(frmMaint).GetProperty("dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(mForm), JalnoRen.SasControls.SuDataControl)
+        Dim data = MainDataControl(mForm)
         data.EditDataSet = ds
         data.EditDataRow = ds.Tables(0).Rows(0)
         Click("Delete")

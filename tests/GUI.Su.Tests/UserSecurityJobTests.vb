@@ -66,7 +66,7 @@ Public Class UserSecurityJobTests
         row("UserKey") = 4 : row("UserID") = 4 : row("DisplayName") = "J Doe"
         ds.AcceptChanges()
         row("DisplayName") = "Jane Doe"
-        Dim data = CType(GetType(frmMaint).GetProperty("dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
+        Dim data = MainDataControl(form)
         data.EditDataSet = ds
         data.EditDataRow = row
         data.DataIsChanged = True
