@@ -10,10 +10,6 @@ Public Class GlMenuJobTests
 
     Private ReadOnly fx As New GlFixture
 
-    Private Shared Function DataControl(form As Form) As JalnoRen.SasControls.SuDataControl
-        Return CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
-    End Function
-
     Private Function OpenAndFind(menu As frmGlMenu, handler As String, tool As Object, formName As String) As Form
         GlFixture.MenuTool(menu, handler, tool)
         Dim form As Form = Nothing
@@ -22,7 +18,7 @@ Public Class GlMenuJobTests
         Next
         Assert.NotNull(form)
         Try
-            DataControl(form).DataFind(41L)
+            MainDataControl(form).DataFind(41L)
         Catch ex As Exception
             ' The empty database answers that the procedure is missing.
             Assert.Contains("Could not find stored procedure", ex.GetBaseException().Message)
@@ -106,7 +102,7 @@ Public Class GlMenuJobTests
             ds.Tables(0).Rows.Add(5, "B1", "First", "Bank", 12, 5, #1/3/2020#)
             ds.AcceptChanges()
             ds.Tables(0).Rows(0)("BankAcctDescription") = "Second"
-            Dim data = DataControl(form)
+            Dim data = MainDataControl(form)
             data.EditDataSet = ds
             data.EditDataRow = ds.Tables(0).Rows(0)
             data.DataIsChanged = True

@@ -51,10 +51,6 @@ Public Class HrNgJobsTests
         Return form
     End Function
 
-    Private Shared Function DataControl(form As Form) As JalnoRen.SasControls.SuDataControl
-        Return CType(GetType(frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
-    End Function
-
     Private Shared Sub Execute(form As frmMaint)
         GetType(frmMaint).GetMethod("Execute", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
     End Sub
@@ -74,9 +70,9 @@ Public Class HrNgJobsTests
             ds.Tables(0).Rows.Add(3, "", "North", 0, #1/3/2020#)
             ds.AcceptChanges()
             ds.Tables(0).Rows(0)("Sites") = "South"
-            DataControl(form).EditDataSet = ds
-            DataControl(form).EditDataRow = ds.Tables(0).Rows(0)
-            DataControl(form).DataIsChanged = True
+            MainDataControl(form).EditDataSet = ds
+            MainDataControl(form).EditDataRow = ds.Tables(0).Rows(0)
+            MainDataControl(form).DataIsChanged = True
             ' The Record toolbar's Save (the toolbar itself waits for a load that the empty database never lets finish).
             Assert.Contains(CallsDuring(Sub() Invoke(form, "Record", "Save")),
                             Function(l) l.StartsWith("RPC hrSitesUpdate @SitesKey=3 "))
@@ -140,7 +136,7 @@ Public Class HrNgJobsTests
     Public Sub MenuToolOpensItsFormWhichReadsItsRecordFromTheHost(menuName As String, handler As String, toolKey As String, formName As String, procedure As String)
         Using menu = CType(Activator.CreateInstance(GetType(frmHrMenu).Assembly.GetType("JalnoRen.GUI." & menuName)), Form)
             Dim form = OpenFromMenu(menu, handler, toolKey, formName)
-            Assert.Contains("RPC " & procedure & " @Key=41", CallsDuring(Sub() DataControl(form).DataFind(41L)))
+            Assert.Contains("RPC " & procedure & " @Key=41", CallsDuring(Sub() MainDataControl(form).DataFind(41L)))
         End Using
     End Sub
 
