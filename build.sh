@@ -27,8 +27,10 @@ build() {
 
 run_tests() {
     local runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-    local passed=0 failed=0 out dll total bad log
+    local passed=0 failed=0 out dll total bad log display=()
     log=$(mktemp)
+    # Each assembly runs under its own X display, so that a display lost in one costs no other.
+    [ -z "${DISPLAY:-}" ] && display=(with_display)
     for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
         [ -f "$dll" ] || continue
         # A test assembly that hangs (a window waiting on an event that never comes, or Mono unloading
@@ -36,8 +38,8 @@ run_tests() {
         # counts as a failure.
         # The output goes through a file: a stand-in left behind by a stopped run keeps its
         # inherited stderr open, and a command substitution would wait for it.
-        timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
-        [ $? = 124 ] && timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        "${display[@]}" timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        [ $? = 124 ] && "${display[@]}" timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
         out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
@@ -65,10 +67,25 @@ start_sqlserver() {
     echo "SQL Server stand-in on 127.0.0.1,$SQL_PORT; requests in $SQL_LOG"
 }
 
+# Runs a command under an X server of its own, on a display number that the server picks itself
+# (two runs at once cannot take the same one).
+with_display() {
+    local num xpid rc
+    num=$(mktemp)
+    Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$num" 2>/dev/null &
+    xpid=$!
+    for _ in $(seq 100); do [ -s "$num" ] && break; sleep 0.1; done
+    DISPLAY=":$(cat "$num")" "$@"
+    rc=$?
+    kill "$xpid" 2>/dev/null; wait "$xpid" 2>/dev/null
+    rm -f "$num"
+    return $rc
+}
+
 # Runs a Windows Forms program under Mono, in Xvfb when there is no display.
 run_program() {
     if [ -z "${DISPLAY:-}" ]; then
-        xvfb-run -a -s "-screen 0 1280x1024x24" mono "$@"
+        with_display mono "$@"
     else
         mono "$@"
     fi
@@ -117,11 +134,7 @@ case "${1:-test}" in
     test)
         install_deps
         if ! build; then echo "0 passed, 1 failed"; exit 1; fi
-        if [ -z "${DISPLAY:-}" ]; then
-            xvfb-run -a -s "-screen 0 1280x1024x24" "$0" test-only
-        else
-            run_tests
-        fi ;;
+        run_tests ;;
     test-only) run_tests ;;
     start) shift; start_main "$@" ;;
     start-dbutilities) shift; start_dbutilities "$@" ;;
