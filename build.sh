@@ -74,9 +74,10 @@ run_program() {
     fi
 }
 
-# Starts the Database Utilities program against the SQL Server stand-in; extra arguments are its switches.
+# Starts the Database Utilities program (built beside SAS.exe) against the SQL Server stand-in; extra
+# arguments are its switches.
 start_dbutilities() {
-    local exe="$ROOT/004_DatabaseUtilities/src/bin/Debug/DatabaseUtilities.exe" rc
+    local exe="$ROOT/006_JalnoRenGUI/src/bin/Debug/DatabaseUtilities.exe" rc
     [ -f "$exe" ] || { install_deps; build || return 1; }
     start_sqlserver || return 1
     run_program "$exe" "/SVR:127.0.0.1,$SQL_PORT" "$@"

@@ -97,6 +97,7 @@ Partial Class frmMiscBase
         Dim Appearance16 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim PopupMenuTool8 As Infragistics.Win.UltraWinToolbars.PopupMenuTool = New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Options")
         Dim ButtonTool38 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("Export")
+        Dim ButtonTool39 As Infragistics.Win.UltraWinToolbars.ButtonTool = New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuContactList")
         Me.SasBaseForm_Fill_Panel = New System.Windows.Forms.Panel
         Me.sbStatus = New Infragistics.Win.UltraWinStatusBar.UltraStatusBar
         Me.lblSuToolTip = New Infragistics.Win.Misc.UltraLabel
@@ -344,7 +345,8 @@ Partial Class frmMiscBase
         PopupMenuTool8.SharedPropsInternal.Category = "Options"
         PopupMenuTool8.SharedPropsInternal.Visible = False
         PopupMenuTool8.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool38})
-        Me.barMenu.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {PopupMenuTool5, PopupMenuTool6, ButtonTool18, ButtonTool19, ButtonTool20, StateButtonTool1, StateButtonTool2, ButtonTool21, ButtonTool22, PopupMenuTool7, ButtonTool24, ButtonTool25, ButtonTool26, ButtonTool27, ButtonTool28, ButtonTool29, ButtonTool30, ButtonTool31, ButtonTool32, ButtonTool33, ButtonTool34, ButtonTool35, ButtonTool36, ButtonTool37, PopupMenuTool8})
+        ButtonTool39.SharedPropsInternal.Caption = "Contact List"
+        Me.barMenu.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {PopupMenuTool5, PopupMenuTool6, ButtonTool18, ButtonTool19, ButtonTool20, StateButtonTool1, StateButtonTool2, ButtonTool21, ButtonTool22, PopupMenuTool7, ButtonTool24, ButtonTool25, ButtonTool26, ButtonTool27, ButtonTool28, ButtonTool29, ButtonTool30, ButtonTool31, ButtonTool32, ButtonTool33, ButtonTool34, ButtonTool35, ButtonTool36, ButtonTool37, PopupMenuTool8, ButtonTool39})
         '
         '_SasBaseForm_Toolbars_Dock_Area_Right
         '

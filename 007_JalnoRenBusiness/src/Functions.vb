@@ -66,13 +66,14 @@ Public Class Functions
     End Sub
 
     ''' <summary>
-    ''' Points the master connection at the functions database of the server; a customer or
-    ''' database name, when given, becomes the current one.
+    ''' Points the master and the current connection at the functions database of the server; a
+    ''' customer or database name, when given, becomes the current one.
     ''' </summary>
     Public Sub Evderel_Functions(ByVal CustomerID As String, ByVal DatabaseName As String, ByVal ConnectionString As String)
         If CustomerID <> "" Then SystemSettings.CustomerID = CustomerID
         If DatabaseName <> "" Then SystemSettings.DatabaseName = DatabaseName
         SystemSettings.connectionMaster = ConnectionString
+        SystemSettings.connectionString = ConnectionString
     End Sub
 
     ''' <summary>The databases of the server (column "name"), all of them for 0 and "".</summary>
@@ -274,10 +275,20 @@ Public Class Functions
 
 #Region "Commands"
 
+    ''' <summary>
+    ''' The current connection pointed at the current database (SystemSettings.DatabaseName), which
+    ''' the callers set before they run a command.
+    ''' </summary>
+    Private Function CurrentDatabase() As String
+        Dim builder As New SqlConnectionStringBuilder(SystemSettings.connectionString)
+        builder.InitialCatalog = SystemSettings.DatabaseName
+        Return builder.ConnectionString
+    End Function
+
     ''' <summary>Runs a command on the current database.</summary>
     Public Function ExecuteCommand(ByVal CommandText As String, ByVal CommandType As CommandType) As UpdateResults
         Try
-            SqlHelper.ExecuteNonQuery(SystemSettings.connectionString, CommandType, CommandText)
+            SqlHelper.ExecuteNonQuery(CurrentDatabase(), CommandType, CommandText)
             Return New UpdateResults(0, "")
         Catch ex As SqlException
             Return New UpdateResults(ex.Number, ex.Message)
@@ -300,7 +311,7 @@ Public Class Functions
     Public Function SelectCommandWithRetry(ByVal CommandText As String, ByVal CommandType As CommandType) As DataSet
         For attempt As Integer = 1 To RetryCount
             Try
-                Return SqlHelper.ExecuteDataset(SystemSettings.connectionString, CommandType, CommandText)
+                Return SqlHelper.ExecuteDataset(CurrentDatabase(), CommandType, CommandText)
             Catch ex As Exception
             End Try
         Next

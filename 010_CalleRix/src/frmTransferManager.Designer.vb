@@ -21,6 +21,9 @@ Partial Class frmTransferManager
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTransferManager))
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("SortToolbar")
+        Dim UltraToolbar2 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("ItemListToolBar")
+        Dim UltraToolbar3 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("SearchToolbar")
         Me.splMain = New JalnoRen.SasControls.suSplitter
         Me.btnViewDoc = New System.Windows.Forms.Button
         Me.lblNoUpdatesAvailable = New System.Windows.Forms.Label
@@ -42,6 +45,7 @@ Partial Class frmTransferManager
         '
         Me.barMenu.MenuSettings.ForceSerialization = True
         Me.barMenu.ToolbarSettings.ForceSerialization = True
+        Me.barMenu.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1, UltraToolbar2, UltraToolbar3})
         '
         'SasBaseForm_Fill_Panel
         '

@@ -72,6 +72,28 @@ Public Class TransferTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UpdatesWindowLoadsAndListsTheUpdates()
+        mService.AddUpdate("SAS SQL", "12.03.00.00", "SASSetup.exe", RandomBytes(1000))
+        Using updater As New Global.CalleRix.Updater(Nothing, New Version(12, 1, 0, 0), 0), form As New Global.CalleRix.frmTransferManager
+            updater.CustomerID = "999"
+            ' As the master menu's GetUpdate opens it. A logged error is thrown (WebLogin) to the window's thread handler.
+            Dim errors As New List(Of Exception)
+            Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) errors.Add(e.Exception)
+            AddHandler Windows.Forms.Application.ThreadException, onError
+            form.CallingProgram = "SAS SQL"
+            form.Updater = updater
+            form.SaveLocation = mWork
+            form.Show()
+            For i = 1 To 50
+                Windows.Forms.Application.DoEvents()
+            Next
+            RemoveHandler Windows.Forms.Application.ThreadException, onError
+            Assert.Empty(errors)
+            Assert.Contains("12.03.00.00", form.grdUpdates.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().Select(Function(r) r.Cells("Version").Text))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(mWork, True)
     End Sub

@@ -17,8 +17,9 @@ Public Class DatabaseUtilitiesTests
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", mSettingsHome)
         SystemSettings.ServerName = "127.0.0.1," & sql.Port
         SystemSettings.DatabaseName = "SASTest"
-        SystemSettings.connectionString = sql.ConnectionString & ";"
-        SystemSettings.connectionMaster = sql.ConnectionString & ";"
+        ' The connections are the program's own to set; each test begins as a start does, without them.
+        SystemSettings.connectionString = ""
+        SystemSettings.connectionMaster = ""
         SystemSettings.OverrideConnectionString = ""
         SystemSettings.Developer = False
         SystemSettings.F5Key = False
@@ -42,6 +43,23 @@ Public Class DatabaseUtilitiesTests
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Next
+    End Sub
+
+    ''' <summary>Reads the switches as the program's start does (MyApplication's Startup), before its main form opens.</summary>
+    Private Shared Sub Start(ParamArray args As String())
+        SystemSettings.ServerName = ""
+        SystemSettings.StartupSwitch = ""
+        GetType(WindowsFormsApplicationBase).GetMethod("OnStartup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(New DatabaseUtilities.My.MyApplication, {New StartupEventArgs(New ReadOnlyCollection(Of String)(args))})
+    End Sub
+
+    ''' <summary>
+    ''' The utilities' load points the connections at the server's functions database (this same call) before
+    ''' its tabs work; bulk-update mode skips it, and the stand-in refuses the backup search that ends the load.
+    ''' </summary>
+    Private Shared Sub ConnectAsTheUtilitiesLoadDoes()
+        Dim functions As New JalnoRen.Business.Functions
+        functions.Evderel_Functions("", "", "Data Source=" & SystemSettings.ServerName & ";Initial Catalog=EVDEREL_FUNCTIONS;" & functions.FileNameGenerator("AppUser"))
     End Sub
 
     ''' <summary>Opens the utilities screen in bulk-update mode, which loads without the server's backup list.</summary>
@@ -99,16 +117,23 @@ Public Class DatabaseUtilitiesTests
     End Sub
 
     <Fact>
-    Public Sub StartupSwitchesSetTheSessionAndKeepTheSavedServer()
-        Dim app As New DatabaseUtilities.My.MyApplication
-        Dim startup = GetType(WindowsFormsApplicationBase).GetMethod("OnStartup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        Dim run = Sub(args As String())
-                      SystemSettings.ServerName = ""
-                      SystemSettings.StartupSwitch = ""
-                      startup.Invoke(app, {New StartupEventArgs(New ReadOnlyCollection(Of String)(args))})
-                  End Sub
+    Public Sub UtilitiesStartSearchesTheServersBackupsBeforeItsRefusal()
+        ' The README's start; the server refuses the search (no procedure), so its name is asked again: a blank answer ends.
+        Start("/SVR:127.0.0.1," & mSql.Port, "/STARTUP:utilities", "/USER:1", "/CUST:1", "/DB:SAS")
+        Dim before = mSql.Requests().Length
+        Call New frmSuStartup().Show()
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until mDialogs.Seen.Any(Function(d) d.Contains("Enter server name:")) OrElse Date.Now > until
+            Pump()
+        Loop
+        Assert.Contains("RPC spBackupsSearch", RequestsAfter(before))
+        Assert.DoesNotContain(mDialogs.Seen, Function(d) d.StartsWith("Application Error"))
+        Assert.Contains(mDialogs.Seen, Function(d) d.Contains("Enter server name:"))
+    End Sub
 
-        run({"/SVR:sql01", "/CUST:12", "/DB:SU_12_North", "/STARTUP:BulkUpdate", "/FILENAME:list.xml"})
+    <Fact>
+    Public Sub StartupSwitchesSetTheSessionAndKeepTheSavedServer()
+        Start({"/SVR:sql01", "/CUST:12", "/DB:SU_12_North", "/STARTUP:BulkUpdate", "/FILENAME:list.xml"})
         Assert.Equal("sql01", SystemSettings.ServerName)
         Assert.Equal("SU_12_North", SystemSettings.DatabaseName)
         Assert.Equal(12L, SystemSettings.CustomerKey)
@@ -116,7 +141,7 @@ Public Class DatabaseUtilitiesTests
         Assert.Equal("BulkUpdate:list.xml", SystemSettings.StartupSwitch)
 
         ' A blank /SVR: takes the server saved by the last start; /FILENAME: before /STARTUP: is ignored.
-        run({"/SVR:", "/FILENAME:list.xml", "/STARTUP:BulkUpdate"})
+        Start({"/SVR:", "/FILENAME:list.xml", "/STARTUP:BulkUpdate"})
         Assert.Equal("sql01", SystemSettings.ServerName)
         Assert.Equal("BulkUpdate", SystemSettings.StartupSwitch)
     End Sub
@@ -124,6 +149,7 @@ Public Class DatabaseUtilitiesTests
     <Fact>
     Public Sub BulkUpdateListsTheFileAndTheTabsReachTheServer()
         Dim frm = OpenBulkUpdate()
+        ConnectAsTheUtilitiesLoadDoes()
         Assert.Same(frm.tpUpdateDBs.Tab, frm.tcMain.SelectedTab)
         Assert.Equal({"SU_12_North", "SU_7_South"}, frm.grdDatabases.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)().Select(Function(r) r.Cells("DatabaseName").Text))
         Assert.All(frm.grdDatabases.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)(), Sub(r) Assert.False(CBool(r.Cells("Selected").Value)))
@@ -139,13 +165,15 @@ Public Class DatabaseUtilitiesTests
         Assert.Contains(calls, Function(r) r.StartsWith("RPC spConnections"))
         Assert.Contains(calls, Function(r) r.StartsWith("RPC spRestoresSearch"))
         Assert.Equal(2, calls.Where(Function(r) r.StartsWith("RPC spBackupsSearch")).Count())
-        Assert.Contains(calls, Function(r) r.StartsWith("RPC spsuDBReindexProcess"))
+        ' The reindex runs in the database that the user names.
+        Assert.Equal("RPC spsuDBReindexProcess", calls.SkipWhile(Function(r) r <> "LOGIN user=AppUser database=SASTest").ElementAtOrDefault(1))
         Assert.Contains(mDialogs.Seen, Function(d) d.Contains("Do you want to reindex the database?"))
     End Sub
 
     <Fact>
     Public Sub RestoreNeedsACommentBeforeItAsksTheServer()
         Dim frm = OpenBulkUpdate()
+        ConnectAsTheUtilitiesLoadDoes()
         Dim backup = IO.Path.Combine(mSettingsHome, "SU_12_North.bak")
         IO.File.WriteAllText(backup, "backup")
         frm.tcMain.SelectedTab = frm.tpRestore.Tab
