@@ -171,6 +171,24 @@ Public Class DatabaseUtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub BulkUpdateRunsTheTickedDatabaseOnItsOwnConnection()
+        Dim frm = OpenBulkUpdate()
+        frm.grdDatabases.Rows(0).Cells("Selected").Value = True ' the user ticks the first database
+        ' The update window stays open after the server's refusal until the user closes it.
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    If Application.OpenForms.OfType(Of frmError)().Any() Then Return
+                                    Application.OpenForms.OfType(Of frmSuUpdate)().FirstOrDefault()?.Close()
+                                End Sub
+        closer.Start()
+        Dim before = mSql.Requests().Length
+        Assert.True(ClickTool(frm, "Execute"))
+        closer.Dispose()
+        Dim calls = RequestsAfter(before)
+        Assert.Equal("RPC spConnections @DatabaseName='SU_12_North'", calls.SkipWhile(Function(r) r <> "LOGIN user=AppUser database=EVDEREL_Functions").ElementAtOrDefault(1))
+    End Sub
+
+    <Fact>
     Public Sub RestoreNeedsACommentBeforeItAsksTheServer()
         Dim frm = OpenBulkUpdate()
         ConnectAsTheUtilitiesLoadDoes()
