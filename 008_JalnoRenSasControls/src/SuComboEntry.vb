@@ -503,7 +503,9 @@ DefaultValue(True)>
                 intRow = dvSearch.Find(value)
             End If
             If intRow >= 0 Then
-                SearchDataRow = dvSearch.Item(intRow).Row
+                ' Stored without SearchDataRowReturned, which would set the key again; the text
+                ' and the key are set just below.
+                Me.SearchDataRow(False, False) = dvSearch.Item(intRow).Row
                 If DisplayMember <> "" AndAlso dvSearch.Table.Columns.IndexOf(DisplayMember) >= 0 Then
                     TextFormat(dvSearch(intRow).Item(DisplayMember), False)
                 End If

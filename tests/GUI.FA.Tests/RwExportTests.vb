@@ -1,0 +1,76 @@
+Imports System.IO
+Imports System.Reflection
+Imports DataDynamics.ActiveReports
+Imports JalnoRen.GUI
+Imports JalnoRen.SasControls
+Imports NortaNix
+
+' Export Options, opened as a report run opens it: its file-type list combo gets its key in code.
+Public Class RwExportTests
+    Implements IClassFixture(Of SqlStandIn), IDisposable
+
+    Private ReadOnly mWebLogin As Boolean = SystemSettings.WebLogin
+
+    Public Sub New(server As SqlStandIn)
+        SystemSettings.connectionString = server.ConnectionString
+        SystemSettings.CurrentUserKey = 1
+        ' LogException throws instead of showing its modal error form.
+        SystemSettings.WebLogin = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SystemSettings.WebLogin = mWebLogin
+    End Sub
+
+    ''' <summary>Clicks the toolbar button of the tool with this key, as the user does.</summary>
+    Private Shared Function ClickTool(parent As Control, key As String) As Boolean
+        For Each c As Control In parent.Controls
+            Dim item = If(TryCast(c, ToolStrip)?.Items.Cast(Of ToolStripItem)().FirstOrDefault(
+                Function(i) i.Visible AndAlso TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key), Nothing)
+            If item IsNot Nothing Then item.PerformClick()
+            If item IsNot Nothing OrElse ClickTool(c, key) Then Return True
+        Next
+        Return False
+    End Function
+
+    ' The key "pdf" is set in code on a list that holds it: the combo shows its text at once (no
+    ' endless round between the row and the key), and Execute writes the report's text to the file.
+    <Fact>
+    Public Sub ExportOptionsOpenWithPdfChosenAndExecuteWritesTheReportsText()
+        Dim data As New DataTable
+        data.Columns.Add("Name")
+        data.Rows.Add("Acme Supply")
+        Dim report As New ActiveReport With {.DataSource = data}
+        report.Sections("Detail").Controls.Add(New DataDynamics.ActiveReports.TextBox With {.DataField = "Name"})
+        Dim file = Path.Combine(Path.GetTempPath(), "RwExport" & Guid.NewGuid().ToString("N") & ".pdf")
+
+        Using owner As New Form, answerer As New Timer With {.Interval = 100}
+            ' The report run's window, which owns the dialog, is the active one.
+            owner.Show()
+            owner.Activate()
+            Dim export As New frmRwExport
+            ' As frmRwRunReport's Export tool hands them (Friend members).
+            GetType(frmRwExport).GetProperty("ActiveReport", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, report)
+            GetType(frmRwExport).GetProperty("ReportName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, "Vendor list")
+            Dim watch = Stopwatch.StartNew()
+            export.Show(owner)
+            WaitLoaded(export)
+            Assert.InRange(watch.Elapsed.TotalSeconds, 0, 5)
+            Dim fileType = CType(export.Controls.Find("txtFileType", True).Single(), SuComboEntry)
+            Assert.Equal("pdf", fileType.PrimaryKeyValue)
+            Assert.Equal("Portable Document Format", fileType.TextBoxText)
+
+            CType(export.Controls.Find("txtFileName", True).Single(), SUEntry).TextBoxText = file
+            CType(export.Controls.Find("chkOpenAfterSave", True).Single(), SuCheckBox).Checked = False
+            Dim shown = AnswerModals(answerer, DialogResult.OK)
+            Assert.True(ClickTool(export, "Execute"))
+            Try
+                Assert.Equal({"Report has been exported."}, shown)
+                Assert.Equal({"Acme Supply"}, IO.File.ReadAllLines(file))
+            Finally
+                IO.File.Delete(file)
+                export.Dispose()
+            End Try
+        End Using
+    End Sub
+End Class
