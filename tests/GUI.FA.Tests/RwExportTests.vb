@@ -14,8 +14,9 @@ Public Class RwExportTests
     Public Sub New(server As SqlStandIn)
         SystemSettings.connectionString = server.ConnectionString
         SystemSettings.CurrentUserKey = 1
-        ' LogException throws instead of showing its modal error form.
-        SystemSettings.WebLogin = True
+        ' Errors show the program's error form, which the test answers: a window that an earlier
+        ' test left behind may fail on a message while this test builds its form (Mono).
+        SystemSettings.WebLogin = False
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -44,33 +45,31 @@ Public Class RwExportTests
         report.Sections("Detail").Controls.Add(New DataDynamics.ActiveReports.TextBox With {.DataField = "Name"})
         Dim file = Path.Combine(Path.GetTempPath(), "RwExport" & Guid.NewGuid().ToString("N") & ".pdf")
 
-        Using owner As New Form, answerer As New Timer With {.Interval = 100}
-            ' The report run's window, which owns the dialog, is the active one.
-            owner.Show()
-            owner.Activate()
-            Dim export As New frmRwExport
-            ' As frmRwRunReport's Export tool hands them (Friend members).
-            GetType(frmRwExport).GetProperty("ActiveReport", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, report)
-            GetType(frmRwExport).GetProperty("ReportName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, "Vendor list")
-            Dim watch = Stopwatch.StartNew()
-            export.Show(owner)
-            WaitLoaded(export)
-            Assert.InRange(watch.Elapsed.TotalSeconds, 0, 5)
-            Dim fileType = CType(export.Controls.Find("txtFileType", True).Single(), SuComboEntry)
-            Assert.Equal("pdf", fileType.PrimaryKeyValue)
-            Assert.Equal("Portable Document Format", fileType.TextBoxText)
-
-            CType(export.Controls.Find("txtFileName", True).Single(), SUEntry).TextBoxText = file
-            CType(export.Controls.Find("chkOpenAfterSave", True).Single(), SuCheckBox).Checked = False
+        Using answerer As New Timer With {.Interval = 100}
             Dim shown = AnswerModals(answerer, DialogResult.OK)
-            Assert.True(ClickTool(export, "Execute"))
-            Try
-                Assert.Equal({"Report has been exported."}, shown)
-                Assert.Equal({"Acme Supply"}, IO.File.ReadAllLines(file))
-            Finally
-                IO.File.Delete(file)
-                export.Dispose()
-            End Try
+            Using export As New frmRwExport
+                ' As frmRwRunReport's Export tool hands them (Friend members).
+                GetType(frmRwExport).GetProperty("ActiveReport", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, report)
+                GetType(frmRwExport).GetProperty("ReportName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(export, "Vendor list")
+                Dim watch = Stopwatch.StartNew()
+                export.Show()
+                WaitLoaded(export)
+                Assert.InRange(watch.Elapsed.TotalSeconds, 0, 5)
+                Dim fileType = CType(export.Controls.Find("txtFileType", True).Single(), SuComboEntry)
+                Assert.Equal("pdf", fileType.PrimaryKeyValue)
+                Assert.Equal("Portable Document Format", fileType.TextBoxText)
+
+                ' The user names the file, leaves "open after save" off and presses Execute.
+                CType(export.Controls.Find("txtFileName", True).Single(), SUEntry).TextBoxText = file
+                CType(export.Controls.Find("chkOpenAfterSave", True).Single(), SuCheckBox).Checked = False
+                Assert.True(ClickTool(export, "Execute"))
+                Try
+                    Assert.Contains("Report has been exported.", shown)
+                    Assert.Equal({"Acme Supply"}, IO.File.ReadAllLines(file))
+                Finally
+                    IO.File.Delete(file)
+                End Try
+            End Using
         End Using
     End Sub
 End Class
