@@ -244,6 +244,8 @@ Public Class Functions
         If has(SU.Fields.PrintNegativeNumbersInRed) Then SystemSettings.PrintNegativeNumbersInRed = CBool(row(SU.Fields.PrintNegativeNumbersInRed.ToString))
         If has(SU.Fields.UseScrollWheel) Then SystemSettings.UseScrollWheel = CBool(row(SU.Fields.UseScrollWheel.ToString))
         If has(SU.Fields.DefaultSearchScreenColumnFocus) Then SystemSettings.DefaultSearchScreenColumnFocus = CInt(row(SU.Fields.DefaultSearchScreenColumnFocus.ToString))
+        ' A user with no vendor group (an empty key) sees every vendor.
+        If row.Table.Columns.Contains(SU.Fields.VendorGroupKey.ToString) Then SystemSettings.VendorGroupKey = EVDERELNumbers.IntegerValue(ds, SU.Fields.VendorGroupKey.ToString)
     End Sub
 
 #End Region

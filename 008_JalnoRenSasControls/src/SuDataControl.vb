@@ -144,7 +144,19 @@ Public Class SuDataControl
     <Browsable(False)> Public Property EditSelection() As Object
     <Browsable(False)> Public Property SaveEventArgs() As DataEventArgs
     <Browsable(False)> Public Property CurrentControl() As ISasControls
+    ''' <summary>
+    ''' The control that the focus goes back to after a refused save: the one the focus left for
+    ''' the current one, or the current one while the focus has been in no other.
+    ''' </summary>
     <Browsable(False)> Public Property PreviousControl() As ISasControls
+        Get
+            Return If(mPreviousControl, CurrentControl)
+        End Get
+        Set(ByVal Value As ISasControls)
+            mPreviousControl = Value
+        End Set
+    End Property
+    Private mPreviousControl As ISasControls
     <Browsable(False)> Public Property ChildInDataEditEvents() As Boolean
     <Browsable(False)> Public Property ChildInDataSaveEvents() As Boolean
     <Browsable(False)> Public Property InValidationEvents() As Boolean
