@@ -47,7 +47,7 @@ Public Class frmHrEEO5Report
     Private Sub SpreadLoad()
         Try
             ' Opens the file named 2010, with no extension, from that folder.
-            sprReport.OpenExcel(mstrAppPath & "\2010")
+            sprReport.OpenExcel(Path.Combine(mstrAppPath, "2010"))
             sprReport.ActiveSheetIndex = 0
             sprReport.SpreadFormat(sprReport.ActiveSheet, False)
         Catch ex As Exception

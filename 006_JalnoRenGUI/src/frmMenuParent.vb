@@ -1009,7 +1009,7 @@ Public Class frmMenuParent
     End Sub
     Private Sub LoadWelcomeScreen(ByVal LinksSpreadSheet As FpSpread, ByVal ActiveSheetIndex As Integer)
         Try
-            LinksSpreadSheet.OpenExcel(Application.StartupPath + "\WelcomeScreen.ar")
+            LinksSpreadSheet.OpenExcel(IO.Path.Combine(Application.StartupPath, "WelcomeScreen.ar"))
             SpreadSettings(LinksSpreadSheet, ActiveSheetIndex)
 
             With LinksSpreadSheet.ActiveSheet
@@ -1090,7 +1090,7 @@ Public Class frmMenuParent
     End Sub
     Protected Sub SpreadSettings(ByVal LinksSpreadSheet As FpSpread, ByVal ActiveSheetIndex As Integer)
         With LinksSpreadSheet
-            .OpenExcel(Application.StartupPath + "\WelcomeScreen.ar")
+            .OpenExcel(IO.Path.Combine(Application.StartupPath, "WelcomeScreen.ar"))
             .ActiveSheetIndex = ActiveSheetIndex
             .SetViewportLeftColumn(0, 0)
             .SetViewportTopRow(0, 0)

@@ -347,7 +347,7 @@ Imports Infragistics.Win
             FormBusy(True, "Importing Permitted Values...")
             ' Permitted values are always read from IA_BEDS.AR in the application's startup
             ' folder.
-            result = CType(BusLayer, JalnoRen.Business.Payroll).BEDSImportPermittedValues(Application.StartupPath & "\IA_BEDS.AR")
+            result = CType(BusLayer, JalnoRen.Business.Payroll).BEDSImportPermittedValues(IO.Path.Combine(Application.StartupPath, "IA_BEDS.AR"))
             FormBusy(False, "")
             If result.ErrorNumber = 0 Then
                 StatusMessage("Data was imported successfully.")

@@ -271,7 +271,7 @@ Public Class frmPrIxraTro
 
             FormBusy(True, "Importing Data Elements...")
             ' The data elements file, IL_EIS.AR, is read from the application's startup folder.
-            Dim result As NortaNix.UpdateResults = DirectCast(Me.BusLayer, JalnoRen.Business.Payroll).EISImportDataElements(String.Concat(Application.StartupPath, "\IL_EIS.AR"))
+            Dim result As NortaNix.UpdateResults = DirectCast(Me.BusLayer, JalnoRen.Business.Payroll).EISImportDataElements(IO.Path.Combine(Application.StartupPath, "IL_EIS.AR"))
             FormBusy(False, "")
             If result.ErrorNumber = 0 Then
                 StatusMessage("Data was imported successfully.")

@@ -1027,7 +1027,7 @@ Public Class frmPrNEStaffTemplate
             Me.FormBusy(True, "Importing Assignment Codes...")
 
             '' return values
-            urspResults = CType(Me.BusLayer, Business.Payroll).ImportNEPermittedValues(Application.StartupPath & "\NSSRSCodes.AR")
+            urspResults = CType(Me.BusLayer, Business.Payroll).ImportNEPermittedValues(IO.Path.Combine(Application.StartupPath, "NSSRSCodes.AR"))
             Me.FormBusy(False, "")
 
             ' display save status.

@@ -72,7 +72,7 @@ Imports System.Text.RegularExpressions
 
             FormBusy(True, "Creating report file...")
             fpReport = New SasControls.SuSpread
-            fpReport.OpenExcel(Application.StartupPath & "\IMRF.ar")
+            fpReport.OpenExcel(IO.Path.Combine(Application.StartupPath, "IMRF.ar"))
             fpReport.ActiveSheetIndex = 0
             ' Empty filter keeps every current row; rows are ordered by last name, then first
             ' name.

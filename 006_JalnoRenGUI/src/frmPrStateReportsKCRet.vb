@@ -117,7 +117,7 @@ Partial Public Class frmPrStateReportsKCRet
             Dim ctTextType As FarPoint.Win.Spread.CellType.TextCellType
 
             ' The template is read from the application's startup folder.
-            fss1.OpenExcel(Application.StartupPath & "\KansasCityRet.ar")
+            fss1.OpenExcel(IO.Path.Combine(Application.StartupPath, "KansasCityRet.ar"))
 
             fss1.ActiveSheetIndex = 0
             sheetView = fss1.ActiveSheet

@@ -61,7 +61,7 @@ Public Class frmPrStateReportsWYRet
             Dim ssReport As New SasControls.SuSpread
             ' The template is read from the application's startup folder and provides the layout
             ' the fixed column indexes below rely on.
-            ssReport.OpenExcel(System.Windows.Forms.Application.StartupPath & "\WyRet.ar")
+            ssReport.OpenExcel(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "WyRet.ar"))
             ssReport.ActiveSheetIndex = 0
             ' Rows are written in last-name, then first-name order, and the row index follows this
             ' view.

@@ -111,7 +111,7 @@ Public Class frmPrStateReportsWYSUTA
             Me.FormBusy(True, "Creating report file...")
 
             fpSheet = New SuSpread
-            fpSheet.OpenExcel(Application.StartupPath & "\WySuta.ar")
+            fpSheet.OpenExcel(IO.Path.Combine(Application.StartupPath, "WySuta.ar"))
             fpSheet.ActiveSheetIndex = 0
             Sheet = fpSheet.ActiveSheet
             Dim fpTextType As New FarPoint.Win.Spread.CellType.TextCellType

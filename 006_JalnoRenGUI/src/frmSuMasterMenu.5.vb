@@ -284,7 +284,7 @@ Partial Public Class frmSuMasterMenu
 
     Private Sub RSSFooter()
         Try
-            Me.sprRSS.OpenExcel(Application.StartupPath + "\WelcomeScreen.ar")
+            Me.sprRSS.OpenExcel(IO.Path.Combine(Application.StartupPath, "WelcomeScreen.ar"))
             SpreadSettings(sprRSS, 2)
             Dim sheet As SheetView = Me.sprRSS.ActiveSheet
             Dim iColumnCount As Integer = sheet.GetLastNonEmptyColumn(NonEmptyItemFlag.Data)

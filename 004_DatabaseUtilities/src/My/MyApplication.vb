@@ -10,6 +10,7 @@ Namespace My
          ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) _
          Handles Me.Startup
             Try
+                NortaNix.SystemSettings.ErrorLogFile = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "ErrorLog.txt")
                 My.Application.DoEvents()
                 Dim strCustKey As String = ""
                 Dim dsSettings As dsSavedSettings = New dsSavedSettings

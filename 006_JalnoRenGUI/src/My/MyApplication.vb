@@ -27,6 +27,8 @@ Partial Friend Class MyApplication
 
 		Try
 
+			' The error log, and the EEO-5 report's template beside it, are in the program's folder.
+			NortaNix.SystemSettings.ErrorLogFile = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "ErrorLog.txt")
 			For Each Item As String In e.CommandLine
 				If Item.StartsWith("/STARTUP:") Then
 					' 9 is the length of "/STARTUP:", so "/STARTUP:SettingsOnly" yields
