@@ -213,7 +213,7 @@ Partial Public Class AccountsPayable
                     Case SU.Procedures.Select.suReqOpenSrvSelect, SU.Procedures.Select.suReqOpenAlternateSrvSelect
                         ' Both requisition approval selects pass the form's SelectParameters along
                         ' with the edits.
-                        Return ApRequisitionApprovalsSave(suDataControl1.EditDataSet, SasBaseForm1.SelectParameters)
+                        Return ApRequisitionApprovalsSave(suDataControl1.EditDataSet, AsSqlParameters(SasBaseForm1.SelectParameters))
                     Case SU.Procedures.Select.ap_requisitions
                         Return ApRequisitionsSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.RequisitionOptions

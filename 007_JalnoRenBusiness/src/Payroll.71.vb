@@ -89,7 +89,7 @@ Partial Public Class Payroll
     Public Overrides Function MainSelectParameters(ByVal SasBaseForm As Interfaces.ISasForms, ByVal lngPrimaryKey As Long) As System.Data.IDbDataParameter()
         Select Case SasBaseForm.Name
             Case SU.Forms.Payroll.ToString
-                Dim prmDefault() As SqlParameter = CType(SasBaseForm.SelectParameters, SqlParameter())
+                Dim prmDefault() As SqlParameter = AsSqlParameters(SasBaseForm.SelectParameters)
                 ' This writes the key into the form's own SelectParameters array and returns
                 ' that same array, so the first parameter must be the key.
                 prmDefault(0).Value = lngPrimaryKey

@@ -233,7 +233,7 @@ Partial Public Class SasBusiness
     Protected Overridable Function MainSearchProcedure(ByVal SasBaseForm As ISasForms, ByRef Parameters() As SqlClient.SqlParameter, ByVal FullSearch As Boolean) As String
         ' The ByRef array is always replaced with the form's SearchParameters, whichever
         ' procedure is chosen.
-        Parameters = CType(SasBaseForm.SearchParameters, SqlClient.SqlParameter())
+        Parameters = AsSqlParameters(SasBaseForm.SearchParameters)
         ' Both operands are evaluated. The combo procedure is used only for a non-full search
         ' when one is set.
         If FullSearch Or SasBaseForm.ProcedureComboSearch = Nothing Then
@@ -242,6 +242,14 @@ Partial Public Class SasBusiness
             Return SasBaseForm.ProcedureComboSearch.ToString
         End If
 
+    End Function
+    ''' <summary>
+    ''' A form's parameters as a SqlParameter array holding the same parameter objects, whether the
+    ''' form built them as SqlParameter() or as IDbDataParameter().
+    ''' </summary>
+    Protected Shared Function AsSqlParameters(ByVal Parameters() As IDbDataParameter) As SqlParameter()
+        If Parameters Is Nothing Then Return Nothing
+        Return Array.ConvertAll(Parameters, Function(p) CType(p, SqlParameter))
     End Function
     Protected Overridable Function MainSearchParameters(ByVal Parameters() As System.Data.SqlClient.SqlParameter _
                                                         , ByVal lngBatchKey As Long, ByVal BatchKeyName As SU.Fields) As SqlClient.SqlParameter()

@@ -376,8 +376,7 @@ Partial Public Class SasBusiness
     End Function
     ''' <summary>
     ''' Without a form, only a SuDataControl can supply the select procedure, and it runs with
-    ''' no parameters. With a form, the form's SelectParameters must be a SqlParameter array.
-    ''' Otherwise the cast throws, which is logged, and Nothing is returned.
+    ''' no parameters. With a form, the select runs with the form's SelectParameters.
     ''' </summary>
     Public Overridable Function GetEmptyDataset(ByVal SasBaseForm As ISasForms, ByVal SuDataControl As ISasControls) As DataSet Implements Interfaces.IBusiness.GetEmptyDataset
         Try
@@ -387,7 +386,7 @@ Partial Public Class SasBusiness
                 Return GetDataSet(SelectProc)
             Else
                 If SasBaseForm Is Nothing = False Then
-                    Dim Parameters As SqlParameter() = CType(SasBaseForm.SelectParameters, SqlParameter())
+                    Dim Parameters As SqlParameter() = AsSqlParameters(SasBaseForm.SelectParameters)
                     Dim Proc As String = MainSelectProcedure(SasBaseForm)
                     Return GetDataSet(Proc, CType(Parameters, IDbDataParameter()))
                 End If

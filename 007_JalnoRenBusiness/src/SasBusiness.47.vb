@@ -175,7 +175,7 @@ Partial Public Class SasBusiness
                         If dsDataSet.Tables(0).Rows.Count > 1 Then
                             clsSearch.SearchDataView = dsDataSet.Tables(0).DefaultView
                             clsSearch.ProcedureName = MainSelectProcedure(SasBaseForm1)
-                            clsSearch.CommandParameters = CType(MainSelectParameters(SasBaseForm1, lngKey), SqlClient.SqlParameter())
+                            clsSearch.CommandParameters = AsSqlParameters(MainSelectParameters(SasBaseForm1, lngKey))
                             Return MainSearchScreen(SuDataControl1, clsSearch)
                         Else
                             SuDataControl1.EditDataSet = dsDataSet

@@ -21,6 +21,13 @@ Public Module FormMethods
         Return CType(GetType(JalnoRen.GUI.frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
     End Function
 
+    ''' <summary>Clicks a maintenance form's toolbar tool through its toolbars manager, as a user's click raises ToolClick.</summary>
+    Public Sub PressTool(form As Form, key As String)
+        Dim bar As Object = GetType(JalnoRen.GUI.frmMaint).GetProperty("mainMenuBar", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+        bar.GetType().GetMethod("RaiseToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {bar.Tools(key)})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Answers each modal window (message box or dialog) that opens while the timer runs;
     ''' returns the message boxes' texts.</summary>
     Public Function AnswerModals(timer As Timer, answer As DialogResult) As List(Of String)
