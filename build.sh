@@ -38,8 +38,9 @@ run_tests() {
         # counts as a failure.
         # The output goes through a file: a stand-in left behind by a stopped run keeps its
         # inherited stderr open, and a command substitution would wait for it.
-        "${display[@]}" timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
-        [ $? = 124 ] && "${display[@]}" timeout 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        "${display[@]}" timeout -k 10 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        # (124: stopped; 137: killed 10 s later, when Mono ignored the stop)
+        case $? in 124|137) "${display[@]}" timeout -k 10 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1 ;; esac
         out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
