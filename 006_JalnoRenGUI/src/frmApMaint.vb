@@ -89,9 +89,15 @@ Partial Public Class frmApMaint
 					Me.barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
 					Me.barMenu.Tools(Tools.PrinterSetup.ToString).SharedProps.Visible = True
 
-				Case SU.Forms.frmApCheckProcessing.ToString
+				Case SU.Forms.frmApCheckProcessing.ToString, SU.Forms.frmApCafeInv.ToString, SU.Forms.frmApCancelReqs.ToString, _
+				  SU.Forms.frmApChecksUpdate.ToString, SU.Forms.frmApInvoiceCopy.ToString, SU.Forms.frmApInvoicesVoid.ToString, _
+				  SU.Forms.frmApInvoiceTransfer.ToString, SU.Forms.frmApPoClear.ToString, SU.Forms.frmApPoRenumber.ToString, _
+				  SU.Forms.frmApPurchaseOrderCopy.ToString, SU.Forms.frmApRequisitionRenumber.ToString
 					Me.barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
 					Me.barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
+					Me.barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
+
+				Case SU.Forms.frmApPurchaseOrderFormat.ToString
 					Me.barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
 
 				Case SU.Forms.frmApCostCenterMaint.ToString

@@ -101,7 +101,9 @@ Public Class frmFaMaint
                         barMenu.Tools(Tools.Find.ToString).SharedProps.Visible = False
                     End With
 
-                Case SU.Forms.frmFADepreciation.ToString, SU.Forms.frmFAReverseJournal.ToString
+                Case SU.Forms.frmFADepreciation.ToString, SU.Forms.frmFAReverseJournal.ToString, SU.Forms.frmFaImport.ToString, _
+                     SU.Forms.frmFaMoveAssets.ToString, SU.Forms.frmFaProcessReplacementCost.ToString, _
+                     SU.Forms.frmFaProcessDepreciation.ToString, SU.Forms.frmFaProcessDepreciationGASB.ToString
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
@@ -130,7 +132,7 @@ Public Class frmFaMaint
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
 
-                Case SU.Forms.frmFixedAssetsRoom.ToString
+                Case SU.Forms.frmFaProcessRoom.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
 
@@ -153,9 +155,10 @@ Public Class frmFaMaint
                 Case SU.Forms.frmFaBatchSearch.ToString
                     ' Nothing yet.  We will leave the existing toolbars on their defaults
 
-                Case SU.Forms.frmFAImport.ToString
+                Case SU.Forms.frmFaScanner.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
+                    barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
 
                     ' The caption gains an ellipsis here because on this screen Import opens a
                     ' further step.

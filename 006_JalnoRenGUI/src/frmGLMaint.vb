@@ -56,12 +56,22 @@ Public Class frmGLMaint
                     barMenu.Tools(Tools.ProcessFind.ToString).SharedProps.Visible = True
 
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
-                Case SU.Forms.InterfundTransfers.ToString, SU.Forms.BudgetTransfer.ToString
+                Case SU.Forms.InterfundTransfers.ToString, SU.Forms.BudgetTransfer.ToString, _
+                     SU.Forms.frmGlAccountTransfer.ToString, SU.Forms.frmGlAddNewAccounts.ToString, SU.Forms.frmGlAdjustPostedEntries.ToString, _
+                     SU.Forms.frmGlBudgetTransfer.ToString, SU.Forms.frmGlChangeAccountStructure.ToString, SU.Forms.frmGlChangePostAccount.ToString, _
+                     SU.Forms.frmGlChangeCheckDate.ToString, SU.Forms.frmApChangeCheckDate.ToString, SU.Forms.frmPrChangeCheckDate.ToString, _
+                     SU.Forms.frmApChangeVoidCheckMonth.ToString, SU.Forms.frmPrChangeVoidCheckMonth.ToString, SU.Forms.frmGlFundsCopy.ToString, _
+                     SU.Forms.frmGlReallocate.ToString, SU.Forms.frmGlRenumberChecks.ToString, SU.Forms.frmApRenumberChecks.ToString, _
+                     SU.Forms.frmPrRenumberChecks.ToString, SU.Forms.frmGlStartNewFiscalYear.ToString, SU.Forms.frmGlVoidChecks.ToString, _
+                     SU.Forms.frmApVoidChecks.ToString, SU.Forms.frmPrVoidChecks.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
 
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
+                ' The state reports open on their Generate tab, which shows Process and Record.
+                Case SU.Forms.frmGlStateReportsIA.ToString To SU.Forms.frmGlStateReportsWYGASB.ToString
+                    barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                 Case SU.Forms.GLBatchHeader.ToString
                     barMenu.Tools(Tools.ChangeBatchOptions.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.DeleteBatch.ToString).SharedProps.Visible = True

@@ -100,11 +100,14 @@ Imports NortaNix
                 ' The designer hides mnuProcess, so forms that use it must show it here.
                 barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                 barMenu.Tools(Tools.DeleteBatch.ToString).SharedProps.Visible = True
-            Case SU.Forms.ngPackage.ToString
+            Case SU.Forms.ngPackage.ToString, SU.Forms.frmNgCopyPackage.ToString, SU.Forms.frmNgExportContract.ToString, SU.Forms.frmNgUpdatePayroll.ToString
                 barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                 barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                 barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                 barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
+            ' The budget calculation also saves its record, so Record stays with Process.
+            Case SU.Forms.frmNgCalculateBudget.ToString
+                barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
             Case SU.Forms.gpProcessEnrollments.ToString
                 barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
                 barMenu.Tools(Tools.Delete.ToString).SharedProps.Visible = False

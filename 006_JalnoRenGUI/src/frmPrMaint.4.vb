@@ -58,7 +58,12 @@ Partial Public Class frmPrMaint
                 ' This is the process-style layout repeated by many Cases below: the
                 ' navigation and record toolbars are hidden, mnuProcess is shown, and Options
                 ' is hidden. Options can still reappear through the ShowExportGrid block.
-                Case SU.Forms.frmPrPayPeriodMaint.ToString
+                Case SU.Forms.frmPrPayPeriodMaint.ToString, SU.Forms.frmPrAccumulatePayrollTotals.ToString, SU.Forms.frmPrAddDeductToEmployee.ToString, _
+                     SU.Forms.frmPrAdjustCustomFields.ToString, SU.Forms.frmPrAdjustDeductionBalance.ToString, SU.Forms.frmPrAdjustEmail.ToString, _
+                     SU.Forms.frmPrAdjustLeaves.ToString, SU.Forms.frmPrChangeCheckingAccount.ToString, SU.Forms.frmPrChangeWeekEndingDate.ToString, _
+                     SU.Forms.frmPrChecksUpdate.ToString, SU.Forms.frmPrCreateNewWages.ToString, SU.Forms.frmNgCreateNewWages.ToString, _
+                     SU.Forms.frmPrEmployeeBeginningBalancesPost.ToString, SU.Forms.frmPrIaBedsTransfer.ToString, SU.Forms.frmPrIncrementYearsOfService.ToString, _
+                     SU.Forms.frmPrUpdateContractPayments.ToString, SU.Forms.frmPrXref.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
@@ -129,6 +134,9 @@ Partial Public Class frmPrMaint
                     barMenu.Tools(Tools.StartCheckRegisterOver.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.PrinterSetup.ToString).SharedProps.Visible = True
+                ' These forms also save a record, so Record stays with Process.
+                Case SU.Forms.frmPrMOSIS.ToString, SU.Forms.frmPrRun.ToString, SU.Forms.frmPrTestTaxableWages.ToString
+                    barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                 Case SU.Forms.frmPrOCDPayrollRunReportProcessGrid.ToString
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False

@@ -122,11 +122,11 @@ Partial Public Class frmRwMaint
             ' SharedProps apply to every instance of a tool key, so the caption changes in each
             ' menu that holds Export or Import.
             Select Case FormName
-                Case SU.Forms.ExportReportLayout.ToString
+                Case SU.Forms.frmRwReportExport.ToString
                     barMenu.Tools(Tools.Export.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Export.ToString).SharedProps.Caption = "Export Reports..."
 
-                Case SU.Forms.ImportReportLayout.ToString
+                Case SU.Forms.frmRwReportImport.ToString
                     barMenu.Tools(Tools.Import.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Import.ToString).SharedProps.Caption = "Import Reports..."
             End Select
@@ -178,7 +178,7 @@ Partial Public Class frmRwMaint
 
 
                 ' The Writer toolbar starts hidden in the designer, so only this screen shows it.
-                Case SU.Forms.RwMain.ToString
+                Case SU.Forms.frmRwMainScreen.ToString
                     barMenu.Toolbars(Toolbars.mnuWriter.ToString).Visible = True
                     barMenu.Toolbars(Toolbars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(Toolbars.mnuRecord.ToString).Visible = False
@@ -203,8 +203,8 @@ Partial Public Class frmRwMaint
                     barMenu.Tools(Tools.SaveAndClear.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.CheckFormula.ToString).SharedProps.Visible = True
 
-                Case SU.Forms.ExportReportLayout.ToString, _
-                     SU.Forms.ImportReportLayout.ToString
+                Case SU.Forms.frmRwReportExport.ToString, _
+                     SU.Forms.frmRwReportImport.ToString
                     barMenu.Toolbars(Toolbars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(Toolbars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(Toolbars.mnuProcess.ToString).Visible = True

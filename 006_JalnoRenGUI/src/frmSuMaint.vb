@@ -49,7 +49,7 @@ Public Class frmSuMaint
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
-                Case NortaNix.SU.Forms.frmSuMain.ToString
+                Case NortaNix.SU.Forms.frmSuBackup.ToString
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.EditPath.ToString).SharedProps.Visible = True
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
@@ -62,7 +62,13 @@ Public Class frmSuMaint
                      NortaNix.SU.Forms.frmSuReportMaint.ToString, _
                      NortaNix.SU.Forms.frmSuProcess.ToString, _
                      NortaNix.SU.Forms.frmAsProcess.ToString, _
-                     NortaNix.SU.Forms.frmAsProgress.ToString
+                     NortaNix.SU.Forms.frmAsProgress.ToString, _
+                     NortaNix.SU.Forms.frmApBatchPost.ToString, NortaNix.SU.Forms.frmFaBatchPost.ToString, NortaNix.SU.Forms.frmGlBatchPost.ToString, _
+                     NortaNix.SU.Forms.frmPrBatchPost.ToString, NortaNix.SU.Forms.frmSuBatchChangeMonth.ToString, NortaNix.SU.Forms.frmSuCombineIDs.ToString, _
+                     NortaNix.SU.Forms.frmApCostCentersCombine.ToString, NortaNix.SU.Forms.frmFaRoomsCombine.ToString, NortaNix.SU.Forms.frmGlCoaCombine.ToString, _
+                     NortaNix.SU.Forms.frmSuConvertID.ToString, NortaNix.SU.Forms.frmApDirectDeposit.ToString, NortaNix.SU.Forms.frmApDirectDepositPrenote.ToString, _
+                     NortaNix.SU.Forms.frmPrDirectDeposit.ToString, NortaNix.SU.Forms.frmPrDirectDepositPrenote.ToString, NortaNix.SU.Forms.frmSuEmail.ToString, _
+                     NortaNix.SU.Forms.frmSuEmailSelection.ToString, NortaNix.SU.Forms.frmSuNewPassword.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
@@ -85,7 +91,7 @@ Public Class frmSuMaint
                     barMenu.Tools(Tools.Export.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
 
-                Case NortaNix.SU.Forms.frmSuNewUserFromEmployee.ToString
+                Case NortaNix.SU.Forms.frmSuAddEmployeeUsers.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuRecord.ToString).Visible = False
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
@@ -145,7 +151,11 @@ Public Class frmSuMaint
                     barMenu.Tools(Tools.Export.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
                 Case NortaNix.SU.Forms.frmCrGrading.ToString, _
-                        NortaNix.SU.Forms.frmCrStudentTestScores.ToString
+                        NortaNix.SU.Forms.frmCrStudentTestScores.ToString, _
+                        NortaNix.SU.Forms.frmSuFileImport.ToString, NortaNix.SU.Forms.frmGlExportChecks.ToString, _
+                        NortaNix.SU.Forms.frmApLabelSetup.ToString, NortaNix.SU.Forms.frmPrLabelSetup.ToString, _
+                        NortaNix.SU.Forms.frmApCheckSetup.ToString, NortaNix.SU.Forms.frmPrChckStpPayee.ToString, NortaNix.SU.Forms.frmPrChkStpEmpl.ToString, _
+                        NortaNix.SU.Forms.frmApCheckWritingSoftwareSetup.ToString, NortaNix.SU.Forms.frmPrCheckWritingSoftwareSetup.ToString
                     barMenu.Toolbars(ToolBars.mnuProcess.ToString).Visible = True
                     barMenu.Tools(Tools.ProcessCancel.ToString).SharedProps.Visible = False
                 Case NortaNix.SU.Forms.frmConvert.ToString
@@ -263,12 +273,12 @@ Public Class frmSuMaint
                 Case NortaNix.SU.Forms.frmApImportARules.ToString, _
                         NortaNix.SU.Forms.frmFaImportFileLayout.ToString
                     barMenu.Tools(Tools.CheckWritingSoftware.ToString).SharedProps.Visible = OptionVisible
-                Case NortaNix.SU.Forms.frmSuNewUserFromEmployee.ToString
+                Case NortaNix.SU.Forms.frmSuAddEmployeeUsers.ToString
                     OptionVisible = True
                     barMenu.Tools(Tools.ChangePassword.ToString).SharedProps.Visible = OptionVisible
             End Select
             ' A False flag never hides Options here; it only leaves the menu as it was. For
-            ' frmSuNewUserFromEmployee the flag is forced True, so Options is always shown for
+            ' frmSuAddEmployeeUsers the flag is forced True, so Options is always shown for
             ' that form.
             If OptionVisible Then
                 barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True

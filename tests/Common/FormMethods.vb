@@ -43,4 +43,15 @@ Public Module FormMethods
             Application.DoEvents()
         Loop
     End Sub
+    ''' <summary>The button of the tool with this key on a toolbar that the form shows, as the user sees
+    ''' it; Nothing when no shown toolbar holds it.</summary>
+    Public Function ShownTool(parent As Control, key As String) As ToolStripItem
+        For Each c As Control In parent.Controls
+            Dim strip = TryCast(c, ToolStrip)
+            Dim item = If(strip IsNot Nothing AndAlso strip.Visible, strip.Items.Cast(Of ToolStripItem)().FirstOrDefault(
+                Function(i) i.Available AndAlso TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key), ShownTool(c, key))
+            If item IsNot Nothing Then Return item
+        Next
+        Return Nothing
+    End Function
 End Module
