@@ -726,7 +726,6 @@ Partial Public Structure SU
     Estimate = 678
     EvaluationRatingIDMove = 679
     EvaluationRatingTypesMaint = 680
-    ExportReportLayout = 681
     FaScannerProcess = 682
     FinanceBranchCodes = 683
     FinanceItemPrinting = 684
@@ -883,7 +882,6 @@ Partial Public Structure SU
     frmFAMonthEnd = 837
     frmFANewAssets = 838
     frmFAReverseJournal = 839
-    frmFixedAssetsRoom = 840
     frmFundInterest = 841
     frmGLBank = 842
     frmGlBudget = 843
@@ -1091,8 +1089,6 @@ Partial Public Structure SU
     frmSuDatabase = 1054
     frmSuEmailOptions = 1055
     frmSuLetterExport = 1056
-    frmSuMain = 1057
-    frmSuNewUserFromEmployee = 1058
     frmSuNgStatus = 1059
     frmSuProcess = 1060
     frmSuProcessFind = 1061
@@ -1220,7 +1216,6 @@ Partial Public Structure SU
     IABudgetSummary = 1184
     ImportFAI = 1185
     ImportPenn = 1186
-    ImportReportLayout = 1187
     ImportTimecards = 1188
     ImportTimecards2 = 1189
     IncrementMaint = 1190
@@ -1378,7 +1373,6 @@ Partial Public Structure SU
     RoomsMaint = 1346
     RunReportDialog = 1347
     RwFormulas = 1351
-    RwMain = 1352
     rwReportCategories = 1353
     rwReportRadios = 1356
     rwReportScheduling = 1357

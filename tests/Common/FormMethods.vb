@@ -55,3 +55,43 @@ Public Module FormMethods
         Return Nothing
     End Function
 End Module
+
+''' <summary>Base of the tests that open a process form as on the desktop, against the SQL Server stand-in
+''' (the empty database's errors show the error form, answered here), and click its Execute tool where
+''' the form shows it.</summary>
+Public MustInherit Class ProcessFormTest
+    Implements IDisposable
+
+    Private ReadOnly mSql As New SqlStandIn
+    Private ReadOnly mCloser As New Timer With {.Interval = 100}
+    ''' <summary>The message box texts shown so far.</summary>
+    Protected ReadOnly Shown As List(Of String)
+
+    Protected Sub New()
+        NortaNix.SystemSettings.connectionString = mSql.ConnectionString
+        NortaNix.SystemSettings.connectionMaster = mSql.ConnectionString
+        NortaNix.SystemSettings.ServerName = "127.0.0.1," & mSql.Port
+        NortaNix.SystemSettings.DatabaseName = "SASTest"
+        NortaNix.SystemSettings.CurrentUserKey = 1
+        NortaNix.SystemSettings.WebLogin = False
+        Shown = AnswerModals(mCloser, DialogResult.No)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            f.Dispose()
+        Next
+        mCloser.Dispose()
+        mSql.Dispose()
+    End Sub
+
+    ''' <summary>Shows the form as its caller does, then clicks Execute on the toolbar where the form shows it.</summary>
+    Protected Shared Sub ClickExecute(form As Form)
+        form.Show()
+        WaitLoaded(form)
+        Dim execute = ShownTool(form, "Execute")
+        Assert.NotNull(execute)
+        execute.PerformClick()
+        Application.DoEvents()
+    End Sub
+End Class
