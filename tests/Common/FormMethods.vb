@@ -21,10 +21,11 @@ Public Module FormMethods
         Return CType(GetType(JalnoRen.GUI.frmMaint).GetField("_dcMainDataControl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), JalnoRen.SasControls.SuDataControl)
     End Function
 
-    ''' <summary>Clicks a maintenance form's toolbar tool through its toolbars manager, as a user's click raises ToolClick.</summary>
-    Public Sub PressTool(form As Form, key As String)
-        Dim bar As Object = GetType(JalnoRen.GUI.frmMaint).GetProperty("mainMenuBar", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
-        bar.GetType().GetMethod("RaiseToolClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {bar.Tools(key)})
+    ''' <summary>Clicks the tool with this key where the form shows it, as the user does.</summary>
+    Public Sub PressTool(form As Control, key As String)
+        Dim tool = ShownTool(form, key)
+        Assert.NotNull(tool)
+        tool.PerformClick()
         Application.DoEvents()
     End Sub
 
@@ -96,9 +97,6 @@ Public MustInherit Class ProcessFormTest
     Protected Shared Sub ClickExecute(form As Form)
         form.Show()
         WaitLoaded(form)
-        Dim execute = ShownTool(form, "Execute")
-        Assert.NotNull(execute)
-        execute.PerformClick()
-        Application.DoEvents()
+        PressTool(form, "Execute")
     End Sub
 End Class

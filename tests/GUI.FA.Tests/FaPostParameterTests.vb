@@ -26,7 +26,11 @@ Public Class FaPostParameterTests
             Using form As New frmFaProcessDepreciation With {.BatchKey = 7}
                 form.Show()
                 WaitLoaded(form)
-                PressTool(form, "PostEntries")
+                ' The Post tool shows for a user whose rights (from the database) allow the batch post,
+                ' which the empty database gives no one: it is clicked through the toolbars manager.
+                Dim bar As Object = GetType(frmMaint).GetProperty("mainMenuBar", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form)
+                bar.GetType().GetMethod("RaiseToolClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(bar, {bar.Tools("PostEntries")})
+                Application.DoEvents()
             End Using
         End Using
         Assert.Contains("RPC FaBatch @BatchType='ProcessDepreciation' @Posted=0", mServer.Requests())

@@ -23,17 +23,6 @@ Public Class RwExportTests
         SystemSettings.WebLogin = mWebLogin
     End Sub
 
-    ''' <summary>Clicks the toolbar button of the tool with this key, as the user does.</summary>
-    Private Shared Function ClickTool(parent As Control, key As String) As Boolean
-        For Each c As Control In parent.Controls
-            Dim item = If(TryCast(c, ToolStrip)?.Items.Cast(Of ToolStripItem)().FirstOrDefault(
-                Function(i) i.Visible AndAlso TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key), Nothing)
-            If item IsNot Nothing Then item.PerformClick()
-            If item IsNot Nothing OrElse ClickTool(c, key) Then Return True
-        Next
-        Return False
-    End Function
-
     ' The key "pdf" is set in code on a list that holds it: the combo shows its text at once (no
     ' endless round between the row and the key), and Execute writes the report's text to the file.
     <Fact>
@@ -62,7 +51,7 @@ Public Class RwExportTests
                 ' The user names the file, leaves "open after save" off and presses Execute.
                 CType(export.Controls.Find("txtFileName", True).Single(), SUEntry).TextBoxText = file
                 CType(export.Controls.Find("chkOpenAfterSave", True).Single(), SuCheckBox).Checked = False
-                Assert.True(ClickTool(export, "Execute"))
+                PressTool(export, "Execute")
                 Try
                     Assert.Contains("Report has been exported.", shown)
                     Assert.Equal({"Acme Supply"}, IO.File.ReadAllLines(file))
