@@ -27,10 +27,8 @@ build() {
 
 run_tests() {
     local runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-    local passed=0 failed=0 out dll total bad log display=()
+    local passed=0 failed=0 out dll total bad log run
     log=$(mktemp)
-    # Each assembly runs under its own X display, so that a display lost in one costs no other.
-    [ -z "${DISPLAY:-}" ] && display=(with_display)
     for dll in "$ROOT"/tests/*/bin/Debug/*.Tests.dll; do
         [ -f "$dll" ] || continue
         # A test assembly that hangs (a window waiting on an event that never comes, or Mono unloading
@@ -38,9 +36,11 @@ run_tests() {
         # counts as a failure.
         # The output goes through a file: a stand-in left behind by a stopped run keeps its
         # inherited stderr open, and a command substitution would wait for it.
-        "${display[@]}" timeout -k 10 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1
+        # Each assembly runs under its own X display, so that a display lost in one costs no other.
+        run=(with_display timeout -k 10 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none)
+        "${run[@]}" >"$log" 2>&1
         # (124: stopped; 137: killed 10 s later, when Mono ignored the stop)
-        case $? in 124|137) "${display[@]}" timeout -k 10 300 mono "$runner" "$dll" -noshadow -nocolor -parallel none >"$log" 2>&1 ;; esac
+        case $? in 124|137) "${run[@]}" >"$log" 2>&1 ;; esac
         out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")
@@ -68,10 +68,11 @@ start_sqlserver() {
     echo "SQL Server stand-in on 127.0.0.1,$SQL_PORT; requests in $SQL_LOG"
 }
 
-# Runs a command under an X server of its own, on a display number that the server picks itself
-# (two runs at once cannot take the same one).
+# Runs a command on the display there is or, when there is none, under an X server of its own, on a
+# display number that the server picks itself (two runs at once cannot take the same one).
 with_display() {
     local num xpid rc
+    [ -n "${DISPLAY:-}" ] && { "$@"; return; }
     num=$(mktemp)
     Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$num" 2>/dev/null &
     xpid=$!
@@ -85,11 +86,7 @@ with_display() {
 
 # Runs a Windows Forms program under Mono, in Xvfb when there is no display.
 run_program() {
-    if [ -z "${DISPLAY:-}" ]; then
-        with_display mono "$@"
-    else
-        mono "$@"
-    fi
+    with_display mono "$@"
 }
 
 # Starts the Database Utilities program (built beside SAS.exe) against the SQL Server stand-in; extra
