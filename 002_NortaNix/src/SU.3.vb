@@ -2035,15 +2035,10 @@ Partial Public Structure SU
       PJ = 546
       PR = 545
       SJ = 543
-      Accounts_Payable_Checks = 553
       Cash = 554
-      Disbursement = 555
       EmployeeLeaveAdjustment = 556
-      GeneralJournal = 557
       NoJournalCode = 558
-      Payroll_Checks = 559
       PY = 560
-      Receipt = 561
     End Enum
 
     ''' <summary>

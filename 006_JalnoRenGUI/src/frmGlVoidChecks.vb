@@ -99,7 +99,7 @@ Public Class frmGlVoidChecks
                 ' Execute calls. mintCheckModule also drives the payroll-only rules in
                 ' CompareYears.
                 Select Case CStr(txtJournalCode.TextBoxText)
-                    Case SU.LookUpValues.JournalCodes.Accounts_Payable_Checks.ToString
+                    Case SU.LookUpValues.JournalCodes.CD.ToString
                         DisableCheckBox(chkReverseLeaves)
                         EnableCheckBox(chkRestorePurchaseOrder, SU.Tables.PurchaseOrders.ToString)
                         mintCheckModule = SU.LookUpValues.Modules.GLChecks
@@ -107,7 +107,7 @@ Public Class frmGlVoidChecks
                         ' it.
                         txtVoidDate.RequiresAdditionalValidation = False
 
-                    Case SU.LookUpValues.JournalCodes.Payroll_Checks.ToString
+                    Case SU.LookUpValues.JournalCodes.PR.ToString
                         DisableCheckBox(chkRestorePurchaseOrder)
                         EnableCheckBox(chkReverseLeaves, SU.Tables.Receipt.ToString)
                         mintCheckModule = SU.LookUpValues.Modules.GLPayroll

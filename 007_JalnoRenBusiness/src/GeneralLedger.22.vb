@@ -83,15 +83,15 @@ Partial public Class GeneralLedger
         Dim trans As SqlTransaction = Nothing
         Dim JournalCode As NortaNix.SU.LookUpValues.JournalCodes
 
-        ' For example, a Disbursement batch saves its lines under the Disbursement journal code.
-        ' Any type other than Transaction or Disbursement falls to General Journal.
+        ' For example, a Disbursement batch saves its lines under the CD journal code.
+        ' Any type other than Transaction or Disbursement falls to GJ.
         Select Case BatchType
             Case NortaNix.SU.LookUpValues.BatchTypes.Transaction
-                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.Receipt
+                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.CR
             Case NortaNix.SU.LookUpValues.BatchTypes.Disbursement
-                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.Disbursement
+                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.CD
             Case Else
-                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.GeneralJournal
+                JournalCode = NortaNix.SU.LookUpValues.JournalCodes.GJ
         End Select
 
         Try
