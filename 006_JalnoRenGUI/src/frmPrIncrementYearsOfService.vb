@@ -33,7 +33,7 @@ Public Class frmPrIncrementYearsOfService
             Try
                 FormBusy(False, "Processing...")
                 ' Empty when no rows are ticked; the update is then not called.
-                Dim ReturnString As String = grdEmployees.SelectedList(SU.Fields.EmplID.ToString(), True, , grdEmployees.PrimaryKeyFieldName.ToString)
+                Dim ReturnString As String = grdEmployees.SelectedList(SuGrid.SpecialColumnKeys.Selected.ToString, True, , grdEmployees.PrimaryKeyFieldName.ToString)
                 If ReturnString = "" Then
                     MessageBox.Show("There are no employees selected", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub

@@ -31,6 +31,7 @@ Partial Public Class frmPrStateReportsIASUTA
 			' Only this report shows the Create Report File menu item, which leads to the CSV
 			' export.
 			barMenu.Tools(frmMaint.Tools.CreateReportFile.ToString).SharedProps.Visible = True
+			barMenu.Tools(frmMaint.Tools.Options.ToString).SharedProps.Visible = True
             MyBase.FormLoadedDataView(FormDataIsLoaded)
             ReportDate(Me.txtEndingQuarter, SU.Fields.ProcessDate_TSheets)
 		Catch ex As Exception

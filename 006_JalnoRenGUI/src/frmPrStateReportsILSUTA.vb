@@ -22,6 +22,7 @@ Partial Public Class frmPrStateReportsILSUTA
 
         Try
             barMenu.Tools(frmMaint.Tools.CreateReportFile.ToString).SharedProps.Visible = True
+            barMenu.Tools(frmMaint.Tools.Options.ToString).SharedProps.Visible = True
             MyBase.FormLoadedDataView(FormDataIsLoaded)
 
             Call ReportDate(txtEndingMonth, SU.Fields.PayControl_EndingDate)

@@ -37,6 +37,7 @@ Partial Public Class frmPrStateReportsKCRet
     Protected Overrides Sub FormLoadedDataView(ByVal FormDataIsLoaded As Boolean)
         Try
             barMenu.Tools(frmMaint.Tools.CreateReportFile.ToString).SharedProps.Visible = True
+            barMenu.Tools(frmMaint.Tools.Options.ToString).SharedProps.Visible = True
             MyBase.FormLoadedDataView(FormDataIsLoaded)
 
             ReportDate(txtEndingMonth, SU.Fields.PrState_Quarter_End)

@@ -36,6 +36,7 @@ Public Class frmPrStateReportsWYSUTA
         Try
             'Show report file button
             barMenu.Tools(frmMaint.Tools.CreateReportFile.ToString).SharedProps.Visible = True
+            barMenu.Tools(frmMaint.Tools.Options.ToString).SharedProps.Visible = True
             MyBase.FormLoadedDataView(FormDataIsLoaded)
             Me.ReportDate(Me.txtEndingQuarter, SU.Fields.QuarterEndDate)
         Catch ex As Exception
