@@ -154,12 +154,7 @@ Public Class PayrollEmployeeJobTests
     Public Sub IncrementYearsOfServiceUpdatesTheSelectedEmployees()
         Using menu As New frmPrMenu
             Dim form = EmployeeTool(Of frmPrIncrementYearsOfService)(menu, "Increment")
-            Dim employees As New DataTable
-            employees.Columns.Add("EmplID", GetType(Integer))
-            For Each key In {12, 0, 14}
-                employees.Rows.Add(key)
-            Next
-            form.grdEmployees.DataView = employees.DefaultView
+            form.grdEmployees.DataView = Selection("EmplID", 12, -13, 14)
             Dim calls = CallsDuring(Sub() Invoke(form, "Execute"))
             Assert.Contains("RPC sprIncrementYearsOfServiceUpdate @CurrentUserKey=1 @EmployeeKeys='12,14'", calls)
         End Using
