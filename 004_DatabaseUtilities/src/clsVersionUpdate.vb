@@ -418,9 +418,7 @@ Public Class clsVersionUpdate
             strSteps = EVDERELStrings.SplitMultiCharDelimiter(UpdateScript, DELIMITER, False)
 
             'define sql connection
-            cnMain.ConnectionString = SystemSettings.connectionString & "Asynchronous Processing=true;"
-            ' The keyword appended above only parses if SystemSettings.connectionString ends in a
-            ' semicolon.
+            cnMain.ConnectionString = SystemSettings.connectionString
             AddHandler cnMain.InfoMessage, AddressOf InfoMessageHandler
             cnMain.Open()
 

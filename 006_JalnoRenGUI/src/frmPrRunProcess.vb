@@ -24,7 +24,7 @@ Public Class frmPrRunProcess
 
     Private Sub ProcessPayroll()
 
-        Dim cn As New System.Data.SqlClient.SqlConnection(SystemSettings.connectionString & "Asynchronous Processing=true;")
+        Dim cn As New System.Data.SqlClient.SqlConnection(SystemSettings.connectionString)
         Dim cmd As System.Data.SqlClient.SqlCommand
         Dim ar As IAsyncResult
         Dim intStatus As Integer

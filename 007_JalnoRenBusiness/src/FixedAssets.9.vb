@@ -356,18 +356,14 @@ Partial Public Class FixedAssets
             ' the DataSet keeps its pending rows, even though some of them may already be in
             ' the database.
             ds.AcceptChanges()
-            ' The refresh below opens its own connection with Asynchronous Processing added.
+            ' The refresh below opens its own connection.
             ' This one is finished once all inserts are done.
             sqlConn.Close()
 
             ' One parameter object carries the current user's key to the procedures that take
             ' it. Its SQL type is inferred from the value of SystemSettings.CurrentUserKey.
             Dim userKeyParam As New SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
-            ' The keyword is appended by plain concatenation, so ConnectionString must already
-            ' end with a semicolon. For "Server=S;Database=D" the result would read
-            ' "Database=DAsynchronous Processing=true;", which fuses the keyword into the
-            ' database value instead of adding a new setting.
-            sqlConn = New SqlClient.SqlConnection(ConnectionString & "Asynchronous Processing=true;")
+            sqlConn = New SqlClient.SqlConnection(ConnectionString)
             sqlConn.Open()
 
             ' Both procedure calls of the chosen case share this transaction, so they commit

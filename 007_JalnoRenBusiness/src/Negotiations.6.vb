@@ -27,9 +27,8 @@ Partial Public Class Negotiations
                                      ByVal BatchKey As Integer) As UpdateResults
 
         Dim ur As New UpdateResults(0, "")
-        ' Asynchronous Processing is switched on for this connection, which every SqlHelper Async
-        ' call below uses through sqlTran.
-        Dim cn As New SqlConnection(ConnectionString() & "Asynchronous Processing=true;")
+        ' Every SqlHelper Async call below runs on this connection through sqlTran.
+        Dim cn As New SqlConnection(ConnectionString())
         Dim sqlTran As SqlTransaction = Nothing
 
         ' The package is read before the connection opens. A missing package returns -999 without

@@ -57,9 +57,7 @@ Partial Public Class Payroll
     ''' rolled back and the error comes back in the returned UpdateResults.
     ''' </summary>
     Public Function PrStateReportsSave(ByVal ds As DataSet, ByVal StateReportKey As Integer, ByVal DataGroup As String, ByVal FormName As String) As NortaNix.UpdateResults
-        ' ConnectionString must end with ";" or be empty; otherwise the appended keyword joins its
-        ' last value.
-        Dim GroupConnection As New SqlConnection(ConnectionString & "Asynchronous Processing=true;")
+        Dim GroupConnection As New SqlConnection(ConnectionString)
         Dim myTX As SqlTransaction = Nothing
 
         Dim sqlInsert As SqlCommand = New SqlCommand

@@ -218,7 +218,7 @@ Partial Public Class Payroll
         Dim dvEmployeeWages As DataView
         Dim drEmployeeEntry As DataRowView
         Dim br As New UpdateResults(-999, "Process failed.")
-        Using cn As New SqlConnection(ConnectionString & "Asynchronous Processing=true;")
+        Using cn As New SqlConnection(ConnectionString)
             Dim transaction As SqlTransaction = Nothing
             Try
                 cn.Open()

@@ -70,19 +70,20 @@ End Module
 Public MustInherit Class ProcessFormTest
     Implements IDisposable
 
-    Private ReadOnly mSql As New SqlStandIn
+    Protected ReadOnly mSql As New SqlStandIn
     Private ReadOnly mCloser As New Timer With {.Interval = 100}
     ''' <summary>The message box texts shown so far.</summary>
     Protected ReadOnly Shown As List(Of String)
 
-    Protected Sub New()
+    ''' <summary>Each modal window is answered with the given answer (No unless said).</summary>
+    Protected Sub New(Optional answer As DialogResult = DialogResult.No)
         NortaNix.SystemSettings.connectionString = mSql.ConnectionString
         NortaNix.SystemSettings.connectionMaster = mSql.ConnectionString
         NortaNix.SystemSettings.ServerName = "127.0.0.1," & mSql.Port
         NortaNix.SystemSettings.DatabaseName = "SASTest"
         NortaNix.SystemSettings.CurrentUserKey = 1
         NortaNix.SystemSettings.WebLogin = False
-        Shown = AnswerModals(mCloser, DialogResult.No)
+        Shown = AnswerModals(mCloser, answer)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

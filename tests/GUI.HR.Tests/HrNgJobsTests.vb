@@ -161,14 +161,7 @@ Public Class HrNgJobsTests
         Using menu As New frmNgMenu, answerer As New Timer With {.Interval = 100}
             Dim form = OpenFromMenu(menu, "Options", "UpdatePayrollWithNegotiationPackages", "frmNgUpdatePayroll")
             Dim asked = AnswerModals(answerer, DialogResult.Yes)
-            ' Mono's SqlClient refuses the update's "Asynchronous Processing" connection keyword
-            ' (NotSupportedException, asked of the business layer); the count comes before it.
-            Dim calls = CallsDuring(Sub()
-                                        Try
-                                            Execute(form)
-                                        Catch ex As Exception When TypeOf ex.GetBaseException() Is NotSupportedException
-                                        End Try
-                                    End Sub)
+            Dim calls = CallsDuring(Sub() Execute(form))
             Assert.Equal({"Do you want to update payroll with this package?"}, asked)
             Assert.Contains(calls, Function(c) c.StartsWith("RPC NgPackageExistingWages @PackageKey="))
         End Using
