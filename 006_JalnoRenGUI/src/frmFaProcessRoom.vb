@@ -240,7 +240,7 @@ Imports EVDEREL
                     ' If either form is already loaded, no new form is opened. OrElse skips the
                     ' second check when the first returns True.
                     If frmMaint.ShowLoadedForm(SU.Forms.frmFABatchAddNewAssets.ToString) OrElse _
-                            frmMaint.ShowLoadedForm(SU.Forms.frmFaMenu.ToString) Then
+                            frmMaint.ShowLoadedForm(SU.Forms.BatchAddNewAssets.ToString) Then
                         Exit Sub
                     End If
                     Dim frm As New frmFaBatchAddNewAssets

@@ -73,6 +73,8 @@ Partial Public Class FixedAssets
                     Else
                         Results = New NortaNix.UpdateResults(-100, "Nothing to Update.")
                     End If
+                Case SU.Tables.AssetTrack_Scanner
+                    Results = faAssetsScannedSave(SuGrid1.DataView.Table.DataSet)
                 Case SU.Tables.FaAssetTransaction
                     ' The key of the given row picks which asset transaction is processed.
                     Results = spfaAssetTransactionsProcess(SuGrid1.DataView.Table.DataSet, dr(SU.Fields.FaAssetTransactionKey.ToString))

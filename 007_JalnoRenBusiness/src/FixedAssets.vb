@@ -475,4 +475,49 @@ Partial Public Class FixedAssets
 
 #End Region
 
+#Region " BatchPost "
+
+	''' <summary>
+	''' Posts the fixed-asset batches through their post procedures with the same parameter set:
+	''' depreciation, catch-up depreciation and replacement cost each through their own, asset
+	''' additions, adjustments and disposals through the batch post; every other batch type is left
+	''' to the base class.
+	''' </summary>
+	Public Overrides Function BatchPost(ByVal BatchKey As Long, _
+										ByVal BatchType As SU.LookUpValues.BatchTypes, _
+										ByVal DeleteZeros As Boolean, _
+										ByVal RecurringMonth As Date) As UpdateResults
+
+		Dim PostProcedure As SU.Procedures.Process
+		Try
+			Select Case BatchType
+				Case SU.LookUpValues.BatchTypes.ProcessDepreciation
+					PostProcedure = SU.Procedures.Process.spfaDepreciationPostProcess
+				Case SU.LookUpValues.BatchTypes.ProcessCatchupDepreciation
+					PostProcedure = SU.Procedures.Process.spfaCatchUpPostProcess
+				Case SU.LookUpValues.BatchTypes.FaProcessReplacementCost
+					PostProcedure = SU.Procedures.Process.spfaReplacementCostPostProcess
+				Case SU.LookUpValues.BatchTypes.AddNewAssets, SU.LookUpValues.BatchTypes.FixedAssets
+					PostProcedure = SU.Procedures.Process.spfaBatchPostProcess
+				Case Else
+					Return MyBase.BatchPost(BatchKey, BatchType, DeleteZeros, RecurringMonth)
+			End Select
+
+			' For a Date, Nothing is Date.MinValue: with no month given no @RecurringMonth is sent.
+			Dim Params As New List(Of SqlParameter)
+			Params.Add(New SqlParameter("@BatchKey", BatchKey))
+			Params.Add(New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey))
+			Params.Add(New SqlParameter("@DeleteZeroes", DeleteZeros))
+			If RecurringMonth <> Nothing Then Params.Add(New SqlParameter("@RecurringMonth", RecurringMonth))
+			SqlHelper.ExecuteNonQuery(SystemSettings.connectionString, CommandType.StoredProcedure, PostProcedure.ToString, Params.ToArray)
+			Return New UpdateResults(0, "", NortaNix.Results.Successful)
+
+		Catch ex As Exception
+			Return SystemExceptionMessage(ex)
+		End Try
+
+	End Function
+
+#End Region
+
 End Class
