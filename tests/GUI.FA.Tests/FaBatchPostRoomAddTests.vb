@@ -35,8 +35,16 @@ Public Class FaBatchPostRoomAddTests
         Invoke(menu, "Options", "ProcessRoom")
         Dim room = Application.OpenForms.OfType(Of frmFaProcessRoom)().Single()
         WaitLoaded(room)
-        Invoke(room, "ModuleSpecificOptions", New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(room.barMenu.Tools("AddAssets")))
-        Application.DoEvents()
-        Assert.Contains(Requests(), Function(l) l.StartsWith("RPC spFormInformation @ID='frmFaBatchAddNewAssets'"))
+        Try
+            Invoke(room, "ModuleSpecificOptions", New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(room.barMenu.Tools("AddAssets")))
+            Application.DoEvents()
+            Assert.Contains(Requests(), Function(l) l.StartsWith("RPC spFormInformation @ID='frmFaBatchAddNewAssets'"))
+        Finally
+            ' Looking for an open form by name starts My.Application, whose unhandled-exception handler
+            ' would then take the errors of every later window in this test process: it is unhooked.
+            Dim app As Object = GetType(frmMaint).Assembly.GetType("JalnoRen.GUI.My.MyProject").GetProperty("Application", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+            Dim whenThreadFails = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetMethod("WhenThreadFails", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            RemoveHandler Application.ThreadException, CType([Delegate].CreateDelegate(GetType(Threading.ThreadExceptionEventHandler), app, whenThreadFails), Threading.ThreadExceptionEventHandler)
+        End Try
     End Sub
 End Class
