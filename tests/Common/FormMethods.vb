@@ -74,10 +74,6 @@ Public MustInherit Class ProcessFormTest
     Private ReadOnly mCloser As New Timer With {.Interval = 100}
     ''' <summary>The message box texts shown so far.</summary>
     Protected ReadOnly Shown As List(Of String)
-    ''' <summary>The requests that reached the stand-in so far.</summary>
-    Protected Function Requests() As String()
-        Return mSql.Requests()
-    End Function
 
     ''' <summary>Each modal window is answered with the given answer (No unless said).</summary>
     Protected Sub New(Optional answer As DialogResult = DialogResult.No)

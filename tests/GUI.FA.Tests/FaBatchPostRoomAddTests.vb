@@ -17,7 +17,7 @@ Public Class FaBatchPostRoomAddTests
         Dim fixedAssets As New JalnoRen.Business.FixedAssets
         fixedAssets.BatchPost(7, SU.LookUpValues.BatchTypes.ProcessDepreciation, True, #1/31/2024#)
         fixedAssets.BatchPost(12, SU.LookUpValues.BatchTypes.ProcessCatchupDepreciation, False, Nothing)
-        Dim rpc = Requests().Where(Function(l) l.StartsWith("RPC spfa")).ToArray()
+        Dim rpc = mSql.Requests().Where(Function(l) l.StartsWith("RPC spfa")).ToArray()
         Assert.Equal(2, rpc.Length)
         Assert.StartsWith("RPC spfaDepreciationPostProcess @BatchKey=7 @CurrentUserKey=1 @DeleteZeroes=1 @RecurringMonth=", rpc(0))
         Assert.Equal("RPC spfaCatchUpPostProcess @BatchKey=12 @CurrentUserKey=1 @DeleteZeroes=0", rpc(1))
@@ -38,7 +38,7 @@ Public Class FaBatchPostRoomAddTests
         Try
             Invoke(room, "ModuleSpecificOptions", New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(room.barMenu.Tools("AddAssets")))
             Application.DoEvents()
-            Assert.Contains(Requests(), Function(l) l.StartsWith("RPC spFormInformation @ID='frmFaBatchAddNewAssets'"))
+            Assert.Contains(mSql.Requests(), Function(l) l.StartsWith("RPC spFormInformation @ID='frmFaBatchAddNewAssets'"))
         Finally
             ' Looking for an open form by name starts My.Application, whose unhandled-exception handler
             ' would then take the errors of every later window in this test process: it is unhooked.
