@@ -986,7 +986,8 @@ Public Class SasBaseForm
             If SystemSettings.LoadingForm Is Me Then SystemSettings.LoadingForm = Nothing
             Me.DoCancelClosing = DoCancelClosing
             Me.FormIsClosing = True
-            Me.Enabled = False
+            ' Enabled, as Mono drops the close of a disabled (busy) form; the closing events run as on .NET.
+            Me.Enabled = True
             Me.Close()
         Catch ex As Exception
 
