@@ -51,14 +51,23 @@ Public Module FormMethods
             Application.DoEvents()
         Loop
     End Sub
-    ''' <summary>The button of the tool with this key on a toolbar that the form shows, as the user sees
-    ''' it; Nothing when no shown toolbar holds it.</summary>
+    ''' <summary>The button of the tool with this key on a toolbar that the form shows, or in one of
+    ''' its shown menus, as the user sees it; Nothing when no shown toolbar holds it.</summary>
     Public Function ShownTool(parent As Control, key As String) As ToolStripItem
         For Each c As Control In parent.Controls
             Dim strip = TryCast(c, ToolStrip)
-            Dim item = If(strip IsNot Nothing AndAlso strip.Visible, strip.Items.Cast(Of ToolStripItem)().FirstOrDefault(
-                Function(i) i.Available AndAlso TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key), ShownTool(c, key))
+            Dim item = If(strip IsNot Nothing AndAlso strip.Visible, ShownItem(strip.Items, key), ShownTool(c, key))
             If item IsNot Nothing Then Return item
+        Next
+        Return Nothing
+    End Function
+
+    Private Function ShownItem(items As ToolStripItemCollection, key As String) As ToolStripItem
+        For Each i In items.Cast(Of ToolStripItem)().Where(Function(x) x.Available)
+            If TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key Then Return i
+            Dim menu = TryCast(i, ToolStripDropDownItem)
+            Dim inner = If(menu IsNot Nothing, ShownItem(menu.DropDownItems, key), Nothing)
+            If inner IsNot Nothing Then Return inner
         Next
         Return Nothing
     End Function
@@ -75,14 +84,15 @@ Public MustInherit Class ProcessFormTest
     ''' <summary>The message box texts shown so far.</summary>
     Protected ReadOnly Shown As List(Of String)
 
-    Protected Sub New()
+    ''' <summary>Each modal window that opens is answered with the answer given (No unless told).</summary>
+    Protected Sub New(Optional answer As DialogResult = DialogResult.No)
         NortaNix.SystemSettings.connectionString = mSql.ConnectionString
         NortaNix.SystemSettings.connectionMaster = mSql.ConnectionString
         NortaNix.SystemSettings.ServerName = "127.0.0.1," & mSql.Port
         NortaNix.SystemSettings.DatabaseName = "SASTest"
         NortaNix.SystemSettings.CurrentUserKey = 1
         NortaNix.SystemSettings.WebLogin = False
-        Shown = AnswerModals(mCloser, DialogResult.No)
+        Shown = AnswerModals(mCloser, answer)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -94,9 +94,11 @@ Public Class DatabaseUtilitiesTests
                            ("Maintenance", GetType(frmSuDbUtilities), "maintenance"),
                            ("BulkUpdate:/data/list.xml", GetType(frmSuDbUtilities), "")}
             SystemSettings.StartupSwitch = route.Item1
+            mDialogs.Opened.Clear()
             Dim startup As New frmSuStartup
             startup.Show()
-            Dim opened = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is route.Item2)
+            ' The utilities screen closes itself once its server prompt is answered blank: it is among the windows open then.
+            Dim opened = Application.OpenForms.Cast(Of Form)().Union(mDialogs.Opened).Single(Function(f) f.GetType() Is route.Item2)
             Assert.True(startup.IsDisposed)
             If TypeOf opened Is frmSuDbUtilities Then
                 Assert.Equal(route.Item3, CType(opened, frmSuDbUtilities).StartupTab)
@@ -129,6 +131,8 @@ Public Class DatabaseUtilitiesTests
         Assert.Contains("RPC spBackupsSearch", RequestsAfter(before))
         Assert.DoesNotContain(mDialogs.Seen, Function(d) d.StartsWith("Application Error"))
         Assert.Contains(mDialogs.Seen, Function(d) d.Contains("Enter server name:"))
+        Pump()
+        Assert.Empty(Application.OpenForms.OfType(Of frmSuDbUtilities)())
     End Sub
 
     <Fact>
@@ -231,12 +235,15 @@ Friend NotInheritable Class DialogAnswerer
     Private WithEvents mTimer As New Timer With {.Interval = 100}
     Public ReadOnly Seen As New List(Of String)
     Public ReadOnly InputAnswers As New Queue(Of String)
+    ''' <summary>The windows that were open when a window was answered.</summary>
+    Public ReadOnly Opened As New HashSet(Of Form)
 
     Public Sub New()
         mTimer.Start()
     End Sub
 
     Private Sub Answer(sender As Object, e As EventArgs) Handles mTimer.Tick
+        Opened.UnionWith(Application.OpenForms.Cast(Of Form)())
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Modal AndAlso w.Visible).ToArray()
             If Not (f.GetType() Is GetType(Form) OrElse f.GetType().Name = "MessageBoxForm" OrElse TypeOf f Is frmError) Then Continue For
             ' Mono's message box draws its text itself (field msgbox_text); the other windows show it in controls.

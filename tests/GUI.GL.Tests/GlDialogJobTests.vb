@@ -126,7 +126,7 @@ Public Class GlDialogJobTests
             GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "BatchOptions", New ToolClickEventArgs(form.barMenu.Tools("PostEntries"))),
                                    Sub(dialog)
                                        month = CType(dialog, frmGlBatchPost).NewProcessingMonth
-                                       dialog.Close()
+                                       PressTool(dialog, "ProcessCancel")
                                    End Sub)
             Assert.Equal(#1/1/2025#, month)
         End Using
@@ -143,9 +143,7 @@ Public Class GlDialogJobTests
                                                Sub(dialog)
                                                    GlFixture.Invoke(dialog, "Execute")
                                                    backupStatus = CType(dialog, frmMaint).sbStatus.Panels(0).Text
-                                                   ' Closed as the user closes the window: Mono ignores the close of the
-                                                   ' disabled window that FormClose (ProcessCancel) makes.
-                                                   dialog.Close()
+                                                   PressTool(dialog, "ProcessCancel")
                                                End Sub)
             Assert.Contains("frmSuBackup", shown)
             Assert.Equal("Error backing up database.", backupStatus)

@@ -77,7 +77,7 @@ Public Class PayrollEmployeeJobTests
     End Function
 
     ''' <summary>Once the modal dialog T has loaded and is the only one open, runs the step on it and closes it
-    ''' (again on later ticks: a dialog still busy ignores Close under Mono).</summary>
+    ''' with its File > Close (again on later ticks, until the dialog is no longer busy).</summary>
     Private Sub DriveWhenLoaded(Of T As Form)(driver As Timer, stepOnDialog As Action(Of T))
         mDriven = GetType(T)
         Dim stepping, stepped As Boolean
@@ -90,7 +90,7 @@ Public Class PayrollEmployeeJobTests
                                         stepping = False
                                         stepped = True
                                     End If
-                                    If Not open(0).IsDisposed Then open(0).Close()
+                                    If Not open(0).IsDisposed Then PressTool(open(0), "Close")
                                 End Sub
         driver.Start()
     End Sub

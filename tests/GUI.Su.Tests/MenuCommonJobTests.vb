@@ -85,8 +85,7 @@ Public Class MenuCommonJobTests
     <Fact>
     Public Sub RefreshOpensANewMenuInPlaceOfTheOld()
         SuFixture.Run(mMenu, "picRefresh_Click", mMenu.picRefresh, EventArgs.Empty)
-        ' The old menu is told to close; Mono's WinForms leaves a disabled form open, so its closing flag is what is seen.
-        Assert.True(mMenu.FormIsClosing)
+        Assert.True(mMenu.IsDisposed)
         Assert.True(Application.OpenForms.OfType(Of frmAPMenu).Single(Function(m) m IsNot mMenu).Visible)
     End Sub
 
