@@ -66,7 +66,7 @@ Public Module FormMethods
         For Each i In items.Cast(Of ToolStripItem)().Where(Function(x) x.Available)
             If TypeOf i.Tag Is Infragistics.Win.UltraWinToolbars.ToolBase AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = key Then Return i
             Dim menu = TryCast(i, ToolStripDropDownItem)
-            Dim inner = If(menu IsNot Nothing, ShownItem(menu.DropDownItems, key), Nothing)
+            Dim inner = If(menu IsNot Nothing AndAlso menu.HasDropDownItems, ShownItem(menu.DropDownItems, key), Nothing)
             If inner IsNot Nothing Then Return inner
         Next
         Return Nothing
