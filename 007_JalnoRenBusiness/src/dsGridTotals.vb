@@ -76,6 +76,8 @@ Partial Public Class dsGridTotals
         Public Sub New()
             MyBase.New("TransactionTotals", "RowName", GetType(String), "TotalName", GetType(String), "Debits", GetType(Decimal), "Credits", GetType(Decimal))
             PrimaryKey = New DataColumn() {Columns("RowName")}
+            ' The entry forms hide RowName and find their rows by "RowKey = '...'"; the grid hides RowKey by its name.
+            Columns.Add("RowKey", GetType(String), "RowName")
         End Sub
     End Class
 
