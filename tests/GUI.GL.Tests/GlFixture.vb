@@ -52,7 +52,6 @@ Public NotInheritable Class GlFixture
     ''' exception that leaves a dialog's Load or Shown (a search whose list the empty database refuses) ends
     ''' Mono's modal loop without its clean-up, which leaves the thread's application context on the disposed
     ''' dialog and the other forms disabled, so every later toolbar fails with ObjectDisposedException.
-    ''' A search whose list fails stays open under Mono (it closes itself while busy), so it is cancelled here.
     ''' The newest window is answered first (an error form that a dialog's load opens comes before the dialog).
     ''' Given a dialog action, each other dialog gets that action once instead, when it is ready (not busy).
     ''' </summary>

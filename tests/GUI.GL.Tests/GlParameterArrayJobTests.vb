@@ -37,7 +37,8 @@ Public Class GlParameterArrayJobTests
         Dim shown = PressAfterLoad(Of frmGlCheckReconciliation)("CheckOptions", "CheckReconciliation", "Find", search, atLoad)
         Assert.True(atLoad > 0)
         Assert.True(Sent(search) > atLoad)
-        Assert.Contains("frmSearch", shown)
+        ' Each search, its list refused by the empty database, closes itself: no answer closed it.
+        Assert.DoesNotContain("frmSearch", shown)
     End Sub
 
     <Fact>

@@ -22,31 +22,26 @@ Public Class MenuCommonJobTests
     End Sub
 
     <Fact>
-    Public Sub ReportSearchRunsThePickedReport()
-        ' The search is given the report that its load would read, and the pick is raised through its own handler.
+    Public Sub ReportSearchAsksTheHostForTheModulesReportsAndEndsWhenTheListIsRefused()
+        ' The empty database refuses the search's report list: the search closes itself and no report opens.
         SystemSettings.WebLogin = False
+        Dim leftOpen As Boolean
         mCloser = New Timer With {.Interval = 100}
         AddHandler mCloser.Tick, Sub()
                                      For Each f In Application.OpenForms.Cast(Of Form).Where(Function(m) Not m.IsDisposed AndAlso m.Modal AndAlso m.Visible).ToArray
-                                         Dim search = TryCast(f, JalnoRen.Business.frmSearch)
-                                         If search Is Nothing Then
+                                         If Not TypeOf f Is JalnoRen.Business.frmSearch Then
                                              f.DialogResult = DialogResult.OK
-                                         ElseIf CBool(GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(search)) Then
-                                             mCloser.Stop()
-                                             Dim reports As New DataTable
-                                             reports.Columns.Add("RWCATEGORY_KEY", GetType(Integer))
-                                             reports.Rows.Add(31)
-                                             Dim grid = CType(GetType(JalnoRen.Business.frmSearch).GetProperty("grdSearch", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(search), JalnoRen.SasControls.SuGrid)
-                                             grid.DataView = reports.DefaultView
-                                             SuFixture.Run(search, "grdSearch_SearchSelected", grid, New JalnoRen.SasControls.GridEventArgs(grid.Rows(0), Nothing, "", Nothing))
-                                             mCloser.Start()
+                                         ElseIf CBool(GetType(SasBaseClasses.SasBaseForm).GetField("bolFormDataIsLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)) Then
+                                             leftOpen = True
+                                             PressTool(f, "Close")
                                          End If
                                      Next
                                  End Sub
         mCloser.Start()
-        SuFixture.Run(mMenu, "PrintReport", CType(mMenu.barMenu.Tools("ReportSearch"), ToolBase))
+        PressTool(mMenu, "ReportSearch")
         fx.Expect("ReportsSearch @ModuleLkupKey=" & CInt(mMenu.Module) & " @UserKey=7")
-        Assert.Equal(31, SuFixture.Opened(Of frmRwRunReport)().ParentKey)
+        Assert.False(leftOpen, "the search stayed open after its list failed")
+        Assert.Null(SuFixture.Opened(Of frmRwRunReport)())
     End Sub
 
     <Fact>

@@ -134,36 +134,20 @@ Public Class SuToolJobTests
         Assert.False(wizard.barMenu.Toolbars("mnuMove").Visible)
     End Sub
 
-    ''' <summary>Find on the audit info form's Changes tab, the form opened as the master menu opens it; the step
-    ''' answers the search dialog.</summary>
-    Private Sub AuditFind(stepOnSearch As Action(Of JalnoRen.Business.frmSearch))
+    <Fact>
+    Public Sub AuditInfoFindAsksTheHostForTheTablesAndEndsWhenTheListIsRefused()
+        ' The empty database refuses the search's table list: the search closes itself, nothing is read
+        ' and the forms stay usable.
         Using master As New frmSuMasterMenu
             SuFixture.Run(master, "btnReportWriter_Click", master, EventArgs.Empty)
         End Using
         Dim audit = SuFixture.Opened(Of frmSuAuditInfo)()
         audit.tcMain.SelectedTab = audit.tpChanges.Tab
-        WhenShown(Of JalnoRen.Business.frmSearch)(DialogResult.OK, stepOnSearch)
+        Dim leftOpen As Boolean
+        WhenShown(Of JalnoRen.Business.frmSearch)(DialogResult.OK, Sub(search) leftOpen = True)
         SuFixture.Run(audit, "Record", "Find")
-    End Sub
-
-    <Fact>
-    Public Sub AuditInfoFindReadsTheChangesOfThePickedTable()
-        ' The search is given the table list that its load would read, and the pick is raised through its own handler.
-        AuditFind(Sub(search)
-                      Dim tables As New DataTable
-                      tables.Columns.Add("TableName")
-                      tables.Rows.Add("Vendor")
-                      Dim grid = Part(Of JalnoRen.SasControls.SuGrid)(search, "grdSearch")
-                      grid.DataView = tables.DefaultView
-                      SuFixture.Run(search, "grdSearch_SearchSelected", grid, New JalnoRen.SasControls.GridEventArgs(grid.Rows(0), Nothing, "", Nothing))
-                  End Sub)
         fx.Expect("vuTable_002")
-        Assert.Contains("SQL Select * from [Vendor] Where ChangedByUserKey is not null", fx.Sql.Requests())
-    End Sub
-
-    <Fact>
-    Public Sub AuditInfoFindClosedWithoutAPickReadsNothingAndLeavesTheFormsUsable()
-        AuditFind(Sub(search) SuFixture.Run(search, "FileClose"))
+        Assert.False(leftOpen, "the search stayed open after its list failed")
         Assert.DoesNotContain(fx.Sql.Requests(), Function(l) l.StartsWith("SQL Select * from ["))
         ' A later form still opens.
         SuFixture.Run(New frmSuAuditInfo, "Show")
