@@ -13,11 +13,7 @@ Public Class StateReportFileJobTests
             Invoke(menu, "GovernmentReportingOpts", New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(New Infragistics.Win.UltraWinToolbars.ButtonTool("WyomingUnemploymentReport")))
             Dim form = Application.OpenForms.OfType(Of frmPrStateReportsWYSUTA)().Single()
             WaitLoaded(form)
-            Dim options = TryCast(ShownTool(form, "Options"), ToolStripDropDownItem)
-            Assert.NotNull(options)
-            Dim item = options.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Available AndAlso CType(i.Tag, Infragistics.Win.UltraWinToolbars.ToolBase).Key = "CreateReportFile")
-            item.PerformClick()
-            Application.DoEvents()
+            PressTool(form, "CreateReportFile")
             Dim dialog = CType(GetType(frmPrStateReports).GetProperty("dlgReportToDisk", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), SaveFileDialog)
             Assert.Equal("WySuta.xls", dialog.FileName)
         End Using
