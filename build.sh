@@ -41,6 +41,8 @@ run_tests() {
         "${run[@]}" >"$log" 2>&1
         # (124: stopped; 137: killed 10 s later, when Mono ignored the stop)
         case $? in 124|137) "${run[@]}" >"$log" 2>&1 ;; esac
+        # An assembly whose X display did not come up fails at its first window: it runs once more too.
+        grep -q "Could not open display" "$log" && "${run[@]}" >"$log" 2>&1
         out=$(cat "$log")
         echo "$out" | grep -vE "^\s*$" | grep -vE "^\s+(Discover|Start|Finish)" 
         total=$(echo "$out" | grep -oE "Total: [0-9]+" | tail -1 | grep -oE "[0-9]+")

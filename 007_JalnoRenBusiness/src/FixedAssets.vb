@@ -491,13 +491,14 @@ Partial Public Class FixedAssets
 		Dim PostProcedure As SU.Procedures.Process
 		Try
 			Select Case BatchType
-				Case SU.LookUpValues.BatchTypes.ProcessDepreciation
+				Case SU.LookUpValues.BatchTypes.ProcessDepreciation, SU.LookUpValues.BatchTypes.Depreciation
 					PostProcedure = SU.Procedures.Process.spfaDepreciationPostProcess
-				Case SU.LookUpValues.BatchTypes.ProcessCatchupDepreciation
+				Case SU.LookUpValues.BatchTypes.ProcessCatchupDepreciation, SU.LookUpValues.BatchTypes.AssetDepreciation
 					PostProcedure = SU.Procedures.Process.spfaCatchUpPostProcess
-				Case SU.LookUpValues.BatchTypes.FaProcessReplacementCost
+				Case SU.LookUpValues.BatchTypes.FaProcessReplacementCost, SU.LookUpValues.BatchTypes.liReplacementCostBatchType
 					PostProcedure = SU.Procedures.Process.spfaReplacementCostPostProcess
-				Case SU.LookUpValues.BatchTypes.AddNewAssets, SU.LookUpValues.BatchTypes.FixedAssets
+				Case SU.LookUpValues.BatchTypes.AddNewAssets, SU.LookUpValues.BatchTypes.FixedAssets, _
+					 SU.LookUpValues.BatchTypes.AddNew, SU.LookUpValues.BatchTypes.Adjust, SU.LookUpValues.BatchTypes.AssetDisposal
 					PostProcedure = SU.Procedures.Process.spfaBatchPostProcess
 				Case Else
 					Return MyBase.BatchPost(BatchKey, BatchType, DeleteZeros, RecurringMonth)
