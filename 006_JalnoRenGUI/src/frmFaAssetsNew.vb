@@ -106,6 +106,8 @@ Imports Infragistics.Win.UltraWinGrid
             ' Without the batch row nothing on the form can work, so any failure here closes the
             ' form.
             Me.FormIsClosing = True
+            Me.bolFormDataIsLoaded = True
+            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         End Try
 

@@ -499,7 +499,7 @@ Public Class frmRwViewer
       End If
       ' This is set before Close so that FormClosing and LogError see it.
       _Closing = True
-      Me.Enabled = False
+      ' Left enabled: Mono drops the close of a disabled form.
       Me.Close()
     Catch ex1 As Exception
     End Try
