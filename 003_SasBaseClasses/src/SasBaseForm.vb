@@ -971,6 +971,15 @@ Public Class SasBaseForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Closes the form, enabled first: Mono drops the close of a disabled (busy) form, which .NET
+    ''' closes, so the program's own closes of its forms run their closing events as on .NET.
+    ''' </summary>
+    Public Shadows Sub Close()
+        Me.Enabled = True
+        MyBase.Close()
+    End Sub
+
     Public Sub FormClose(Optional ByVal DoCancelClosing As Boolean = False)
         '**********************************************************************************************************************
         ' Description: Closes the form.
@@ -986,8 +995,7 @@ Public Class SasBaseForm
             If SystemSettings.LoadingForm Is Me Then SystemSettings.LoadingForm = Nothing
             Me.DoCancelClosing = DoCancelClosing
             Me.FormIsClosing = True
-            ' Enabled, as Mono drops the close of a disabled (busy) form; the closing events run as on .NET.
-            Me.Enabled = True
+            Me.Enabled = False
             Me.Close()
         Catch ex As Exception
 

@@ -129,7 +129,6 @@ Public Class frmSuUpdate
                 End If
             End If
             objFunction = Nothing
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
 
         Catch ex As Exception

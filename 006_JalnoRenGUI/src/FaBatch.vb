@@ -152,7 +152,6 @@ Public Class frmFaBatchAdjustAssets
                      SearchSelection.NoResultSelection
 
                     FormIsClosing() = True
-                    Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                     Me.Close()
                     Exit Sub
 

@@ -204,7 +204,6 @@ Public Class frmApCheckPrint
         ' closes.
         If dcMainDataControl.PrimaryKey = 0 Then
             FormIsClosing = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         End If
     End Sub

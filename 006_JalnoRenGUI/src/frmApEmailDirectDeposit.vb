@@ -68,7 +68,6 @@ Public Class frmApEmailDirectDeposit
         ' batch.
         If Me.dcMainDataControl.PrimaryKey = 0 Then
             Me.FormIsClosing = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         End If
     End Sub

@@ -30,7 +30,6 @@ Public Class frmApEmailPurchaseOrders
                 MessageBox.Show("Can't find Purchase Order view group.")
                 FormIsClosing = True
                 bolFormDataIsLoaded = True
-                Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                 Me.Close()
             End If
             LoadReports(intReportKey)

@@ -120,7 +120,6 @@ Public Class frmApInvoiceCopy
                 ' the form stays open and InvoiceKey keeps its earlier value.
                 mintInvoiceKey = EVDERELNumbers.IntegerValue(BusLayer.ExecuteScalar(SU.Procedures.Process.CopyInvoice.ToString, params))
                 MyBase.FormIsClosing = True
-                Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                 Me.Close()
             Catch ex As Exception
                 Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")

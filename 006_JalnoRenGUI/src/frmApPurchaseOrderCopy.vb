@@ -108,7 +108,6 @@ Public Class frmApPurchaseOrderCopy
             Me.mintPurchaseOrderKey = EVDEREL.EVDERELNumbers.IntegerValue(Me.BusLayer.ExecuteScalar(SU.Procedures.Process.POCopy.ToString, sqlParameters))
 
             Me.FormIsClosing = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
 
         Catch ex As Exception

@@ -38,7 +38,6 @@ Imports EVDEREL
                 MessageBox.Show("Can't find Purchase Order view group.")
                 FormIsClosing = True
                 bolFormDataIsLoaded = True
-                Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                 Me.Close()
             End If
             LoadReports()

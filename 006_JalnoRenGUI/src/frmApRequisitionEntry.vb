@@ -148,7 +148,6 @@ Public Class frmApRequisitionEntry
                         ' closing.
                         Me.FormIsClosing = True
                         Me.bolFormDataIsLoaded = True
-                        Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                         Me.Close()
                         Exit Sub
                     Case 1

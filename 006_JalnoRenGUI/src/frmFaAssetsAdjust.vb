@@ -100,7 +100,7 @@ Public Class frmFaAssetsAdjust
         ' before Close.
         If Me.Modal And CloseIfModal Then
             MyBase.FormIsClosing = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
+            Me.Enabled = False
             Me.Close()
         End If
 

@@ -107,7 +107,6 @@ Imports Infragistics.Win.UltraWinGrid
             ' form.
             Me.FormIsClosing = True
             Me.bolFormDataIsLoaded = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         End Try
 

@@ -325,10 +325,9 @@ Partial Public Class frmFaProcessAssetDisposal
         If Me.dcMainDataControl.EditDataSet.Tables(SU.Tables.FaAssetDisposal.ToString).Rows.Count = 1 Then
             Me.dcMainDataControl.DataDelete(False, SU.Tables.FaAssetDisposal.ToString)
             If Me.Modal And CloseIfModal Then
-                ' FormIsClosing is set and the form enabled before Close (Mono drops the close of a
-                ' disabled form).
+                ' FormIsClosing is set and the form disabled before Close.
                 FormIsClosing = True
-                Me.Enabled = True
+                Me.Enabled = False
                 Me.Close()
             End If
         End If

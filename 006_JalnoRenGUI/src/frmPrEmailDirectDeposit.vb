@@ -84,7 +84,6 @@ Public Class frmPrEmailDirectDeposit
         ' FormIsClosing is set before Close, so RefreshScreen does nothing while the form shuts
         ' down.
         FormIsClosing = True
-        Me.Enabled = True ' Mono drops the close of a disabled (busy) form
         Me.Close()
     End Sub
 

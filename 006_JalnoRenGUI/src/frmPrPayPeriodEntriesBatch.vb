@@ -72,7 +72,6 @@ Imports EVDEREL
 						StatusMessage(udtUpdate.ResultMessage, False)
 						dcMainDataControl.DataFind(udtUpdate.Key)
 						Me.FormIsClosing = True
-						Me.Enabled = True ' Mono drops the close of a disabled (busy) form
 						Me.Close()
 					Case Else
 						' On failure, start a fresh record and clear the copy state so the next

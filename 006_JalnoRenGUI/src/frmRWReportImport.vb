@@ -60,7 +60,6 @@ Public Class frmRwReportImport
             ' bolFileOK is set only in the FileOk handler, which runs before ShowDialog returns.
             ' Cancelling the dialog closes the form.
             If Not bolFileOK Then
-                Enabled = True ' Mono drops the close of a disabled (busy) form
                 Close()
             End If
 

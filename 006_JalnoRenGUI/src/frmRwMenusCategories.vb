@@ -20,7 +20,6 @@ Public Class frmRwMenusCategories
         If Me.ParentKey <= 0 Then
             MessageBox.Show("You must have a report saved to access this screen.", SystemSettings.ApplicationTitle)
             Me.bolFormDataIsLoaded = True
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         Else
             Me.dcMainDataControl.DataFind(Me.ParentKey)

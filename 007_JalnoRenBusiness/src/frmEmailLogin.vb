@@ -18,7 +18,6 @@ Public Class frmEmailLogin
             chkRememberCredentials.Checked = True
             If Not mbolShowIfFound Then
                 DialogResult = Windows.Forms.DialogResult.OK
-                Enabled = True ' Mono drops the close of a disabled (busy) form
                 Close()
             End If
         Else

@@ -22,7 +22,6 @@ Public Class frmPrintGrid
             ' GridsToPrint must be set before the form loads; without it the dialog closes at
             ' once.
             If grdGridsToPrint Is Nothing Then
-                Me.Enabled = True ' Mono drops the close of a disabled (busy) form
                 Me.Close()
             Else
                 '===> Load the combos
@@ -95,7 +94,6 @@ Public Class frmPrintGrid
         ' Only visible grids are listed, so if none is visible there is nothing to choose and the
         ' dialog closes.
         If dvGridList.Count() = 0 Then
-            Me.Enabled = True ' Mono drops the close of a disabled (busy) form
             Me.Close()
         Else
             With txtGrid

@@ -97,7 +97,6 @@ Imports Infragistics.Win
             If strDataType Is Nothing Then
                 MessageBox.Show("Multiple datatypes are selected.", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 bolCanceled = True
-                Enabled = True ' Mono drops the close of a disabled (busy) form
                 Close()
                 Return
             End If

@@ -51,7 +51,6 @@ Public Class frmRwSubreports
         ' ParentKey must be set before the form loads; without it the dialog closes as canceled.
         If ParentKey <= 0 Then
           bolCanceled = True
-          Me.Enabled = True ' Mono drops the close of a disabled (busy) form
           Me.Close()
           Return
         End If

@@ -145,7 +145,6 @@ Partial Public Class frmSearch
 				' provided, so go get the data and sort the records.
 				'==================================================================================
 				If Not RefreshData() Then
-					Me.Enabled = True ' Mono drops the close of a disabled (busy) form
 					Me.Close()
 					Exit Sub
 				End If
