@@ -84,6 +84,7 @@ Public Class ExceptionHandling
 
             ' Description is cut to 200 characters and source to 50 before the insert.
             If Description.Length > 200 Then Description = Description.Substring(0, 200)
+            If Source Is Nothing Then Source = ""
             If Source.Length > 50 Then Source = Source.Substring(0, 50)
 
             ' insert system log record
