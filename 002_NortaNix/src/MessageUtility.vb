@@ -207,12 +207,15 @@ Public Class frmError
             End While
 
         Catch ex As Exception
+            Throw
 
         Finally
             ' Runs even when a write above fails, so the root element and the document are still
-            ' closed before the file is closed.
-            xoutput.WriteEndElement()
-            xoutput.WriteEndDocument()
+            ' closed before the file is closed, unless the writer itself is in an error state.
+            If xoutput.WriteState <> WriteState.Error Then
+                xoutput.WriteEndElement()
+                xoutput.WriteEndDocument()
+            End If
             xoutput.Close()
         End Try
     End Sub
@@ -292,7 +295,7 @@ Public Class frmError
                 ' application title. For example, "EVDEREL:Order is locked" shows "Order is locked".
                 If exSqlException.Message.StartsWith("EVDEREL:") Then
                     Me.Text = SystemSettings.ApplicationTitle
-                    txtError.Text = exSqlException.Message.Substring(4)
+                    txtError.Text = exSqlException.Message.Substring(8)
 
                 ElseIf exSqlException.Message.Contains("ConnectionString") Then ' MsSql internal error.
                     txtError.Text = _
