@@ -37,8 +37,8 @@
 
     Public Sub SetMonthParameter(ByVal RwParameterType As SU.RwParameterTypes, ByVal DateValue As Date)
         ' The SQL text is quoted and pinned to day 01. The display text omits the day. The
-        ' stored value is the same first-of-month date reparsed.
-        SetValues(RwParameterType, "'" + DateValue.ToString("MM/01/yyyy") + "'", DateValue.ToString("MM/yyyy"), CDate(DateValue.ToString("MM/01/yyyy")))
+        ' stored value is the same first-of-month date.
+        SetValues(RwParameterType, "'" + DateValue.ToString("MM/01/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "'", DateValue.ToString("MM/yyyy"), New Date(DateValue.Year, DateValue.Month, 1))
     End Sub
     ''' <summary>
     ''' This overload stores a from/to range only. SqlString and DisplayString stay empty.
@@ -115,18 +115,18 @@
                 ' The display rounds only when there are at most two decimals. For example,
                 ' 1234.5 becomes "1,234.50", while 1234.5678 becomes "1,234.5678" so no digits
                 ' are lost. SQL always gets the unformatted text.
-                DisplayString = ParameterValue.ToString
+                DisplayString = Convert.ToString(ParameterValue, System.Globalization.CultureInfo.InvariantCulture)
                 Dim strParts() As String = DisplayString.Split(".")
                 If strParts.GetUpperBound(0) = 0 OrElse strParts(1).Length <= 2 Then
                     DisplayString = CDec(ParameterValue).ToString("#,##0.00")
                 Else
-                    DisplayString = CDec(strParts(0)).ToString("N0") + "." + strParts(1)
+                    DisplayString = If(strParts(0).StartsWith("-"), "-", "") + CDec(strParts(0).TrimStart("-"c)).ToString("N0") + System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator + strParts(1)
                 End If
-                SqlString = ParameterValue.ToString
+                SqlString = Convert.ToString(ParameterValue, System.Globalization.CultureInfo.InvariantCulture)
 
             ElseIf TypeOf ParameterValue Is Char Then
                 DisplayString = ParameterValue.ToString
-                SqlString = "'" + DisplayString + "'"
+                SqlString = "'" + DisplayString.Replace("'", "''") + "'"
             ElseIf TypeOf ParameterValue Is Date Then
                 ' Dates are sent as quoted month/day/year text, the same as the display.
                 DisplayString = CDate(ParameterValue).ToString("MM/dd/yyyy")
