@@ -99,9 +99,9 @@
 
                 If Supervisor And Not ModulePermissions Is Nothing Then
                     ModulePermissions.RowFilter = SU.Fields.Module.ToString & "='" & ModuleID & "'"
-                    ' A supervisor gets F only when exactly one row exists for the module.
-                    ' Zero or duplicate rows deny.
-                    If ModulePermissions.Count <> 1 Then
+                    ' A supervisor gets F when at least one row exists for the module.
+                    ' Zero rows deny.
+                    If ModulePermissions.Count = 0 Then
                         Return SU.LookUpValues.PermissionTypes.N
                     End If
                     Return SU.LookUpValues.PermissionTypes.F
