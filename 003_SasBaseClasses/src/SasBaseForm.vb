@@ -1078,6 +1078,7 @@ Public Class SasBaseForm
                                         "Reports", _
                                         blnMakeMenus)
                 blnIsFirstInGroup = False
+                intRptToolNum = intRptToolNum + 1
             Next
 
             Return intRptToolNum
@@ -1197,8 +1198,8 @@ Public Class SasBaseForm
 
         Try
             Me.SizeMe(Nothing, FormWindowState.Normal)
-            Me.Left = (Screen.GetWorkingArea(Me).Width - Me.Width) / 2
-            Me.Top = (Screen.GetWorkingArea(Me).Height - Me.Height) / 2
+            Me.Left = Screen.GetWorkingArea(Me).Left + (Screen.GetWorkingArea(Me).Width - Me.Width) / 2
+            Me.Top = Screen.GetWorkingArea(Me).Top + (Screen.GetWorkingArea(Me).Height - Me.Height) / 2
         Catch sex As SystemException
 
         End Try
@@ -1676,6 +1677,7 @@ Public Class SasBaseForm
                 Else
                     IdentityControl.ControlFocus()
                 End If
+                Return True
             End If
         End If
     End Function
@@ -1745,6 +1747,7 @@ Public Class SasBaseForm
             ' some printers by-pass the preview screen so the Focus() is done twice. Don’t remove it.
             Me.Focus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
