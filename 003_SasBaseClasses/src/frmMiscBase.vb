@@ -602,6 +602,7 @@ Public Class frmMiscBase
             End Select
 
         Catch ex As Exception
+            LogError(ex, Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
 
     End Sub
@@ -652,6 +653,7 @@ Public Class frmMiscBase
             End Select
 
         Catch ex As Exception
+            LogError(ex, Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
 
     End Sub
