@@ -122,7 +122,9 @@ Public NotInheritable Class frmSuStartup
             TopMostTimerDone()
             Me.Close()
         Catch ex As Exception
-
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            MessageBox.Show(ex.Message, SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
