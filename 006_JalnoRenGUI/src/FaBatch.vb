@@ -97,7 +97,8 @@ Public Class frmFaBatchAdjustAssets
 
         ' user modified record; display a new form for this record
         If Not dcMainDataControl.EditDataRow Is Nothing And _
-            Not dcMainDataControl.DataIsNew Then
+            Not dcMainDataControl.DataIsNew And _
+            Not FormCanceled Then
 
             Dim frmFaAddNewAssets As New frmFaAssetsAdjust
 
