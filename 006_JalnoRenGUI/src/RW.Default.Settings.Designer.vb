@@ -403,7 +403,7 @@ Partial Public Class frmRwDefaultSettings
     Me.txtGridRows.LabelText = "Grid Rows"
     Me.txtGridRows.Location = New System.Drawing.Point(20, 83)
     Me.txtGridRows.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
-    Me.txtGridRows.MaxLength = 2
+    Me.txtGridRows.MaxLength = 3
     Me.txtGridRows.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
     Me.txtGridRows.Name = "txtGridRows"
     Me.txtGridRows.SasForm = Me
@@ -427,7 +427,7 @@ Partial Public Class frmRwDefaultSettings
     Me.txtGridColumns.LabelText = "Grid Columns"
     Me.txtGridColumns.Location = New System.Drawing.Point(20, 61)
     Me.txtGridColumns.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
-    Me.txtGridColumns.MaxLength = 2
+    Me.txtGridColumns.MaxLength = 3
     Me.txtGridColumns.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
     Me.txtGridColumns.Name = "txtGridColumns"
     Me.txtGridColumns.SasForm = Me
