@@ -115,7 +115,7 @@ Public Class frmRwDefaultSettings
   Private Sub grdDefaultDataTypes_ButtonClicked(ByVal sender As Object, ByVal e As GridEventArgs) Handles grdDefaultDataTypes.ButtonClicked
     Try
       If e.Operation = ButtonPressed.Browse And e.Row Is Nothing = False Then
-        Dim frmRwFormats As New JalnoRen.Business.frmRwFormats
+        Using frmRwFormats As New JalnoRen.Business.frmRwFormats
 
         ' The cell's current format text is passed in, so the dialog opens on the existing value.
         frmRwFormats.UserFormat = e.Cell.Text
@@ -127,6 +127,7 @@ Public Class frmRwDefaultSettings
           e.Cell.Value = frmRwFormats.UserFormat
           grdDefaultDataTypes.RowUpdate(e.Row)
         End If
+        End Using
       End If
     Catch ex As Exception
       LogError(ex, MethodBase.GetCurrentMethod.Name, "")
