@@ -268,6 +268,10 @@ Partial Public Class frmAp1099s2011
       End Select
     Catch ex As Exception
       LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+    Finally
+      If Me.FormIsBusy Then
+        Me.FormBusy(False, "")
+      End If
     End Try
   End Sub
 
@@ -311,10 +315,11 @@ Partial Public Class frmAp1099s2011
         State.EntryLabelText = "Box 17 Description"
         State.ShowDialog()
         DialogResults = State.OptionSelected
+        strResponse = State.EntryTextBoxText
+        State.Dispose()
         If DialogResults = "Cancel" Then
           Exit Sub
         End If
-        strResponse = State.EntryTextBoxText
       End While
 
       ' The current record is cleared before the stored procedure runs.
