@@ -237,7 +237,7 @@ Partial Public Class frmAp1099s2011
                     ' The PDF password comes from the federal ID on the vendor's entity record.
                     fmRun.PdfPassword = EVDERELStrings.Substring(EVDERELStrings.StringValue(drE, SU.Fields.FederalID.ToString), 3)
                     If blnRestarting Then
-                        fmRun.RestartReport("[vapVendors].[VendorID]", "'" & drv(SU.Fields.VendorName.ToString).ToString & "'")
+                        fmRun.RestartReport("[vapVendors].[VendorID]", "'" & drv(SU.Fields.VendorID.ToString).ToString & "'")
                     Else
                         blnRestarting = True
                         fmRun.Checks = True
