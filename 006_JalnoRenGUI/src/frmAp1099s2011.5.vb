@@ -207,7 +207,7 @@ Partial Public Class frmAp1099s2011
                         StringBuilderAppend(RecordB, StringValue(Cell.Row, SU.Fields.City.ToString) & " " & _
                                                      StringValue(Cell.Row, SU.Fields.ProvinceName.ToString) & " " & _
                                                      StringValue(Cell.Row, SU.Fields.PostalCode.ToString).Replace("-", "") & " " & _
-                                                     StringValue(Cell.Row, SU.Fields.ProvinceName.ToString), 448, 51)
+                                                     StringValue(Cell.Row, SU.Fields.CountryCode.ToString), 448, 51)
                 End Select
                 RecordNumber += 1
                 StringBuilderAppend(RecordB, ZeroFill(RecordNumber, 8), 500, 8)
@@ -222,7 +222,7 @@ Partial Public Class frmAp1099s2011
                 If (chkFileCombined.Checked And txtFileStateProvinceCode.TextBoxText = "NE") Then
                     Dim Box2Amount As Decimal
                     Box2Amount = DecimalValue(Cell.Row, SU.Fields.Box1Amount1099.ToString) + DecimalValue(Cell.Row, SU.Fields.Box3Amount1099.ToString) + _
-                                 DecimalValue(Cell.Row, SU.Fields.Box4Amount1099.ToString) + _
+                                 DecimalValue(Cell.Row, SU.Fields.Box4Amount1099.ToString) + DecimalValue(Cell.Row, SU.Fields.Box5Amount1099.ToString) + _
                                  DecimalValue(Cell.Row, SU.Fields.Box9Amount1099.ToString) + DecimalValue(Cell.Row, SU.Fields.Box13Amount1099.ToString) + _
                                  DecimalValue(Cell.Row, SU.Fields.Box14Amount1099.ToString) + DecimalValue(Cell.Row, SU.Fields.Box15AmountA1099.ToString) + _
                                  DecimalValue(Cell.Row, SU.Fields.Box6Amount1099.ToString) + DecimalValue(Cell.Row, SU.Fields.Box10Amount1099.ToString) + _
