@@ -52,6 +52,7 @@ Imports NortaNix
                 FormClose(False)
             End If
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name)
         Finally
             ' Runs even if loading throws, so the loaded flag is set and the busy state always
             ' clears.
