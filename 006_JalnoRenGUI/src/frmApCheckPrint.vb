@@ -286,8 +286,8 @@ Public Class frmApCheckPrint
             _CompilingChecks = True
             FormBusy(True, "Compiling all invoices for this batch...")
             Dim result As UpdateResults = CType(BusLayer, AccountsPayable).AssignChecksProcess(CInt(dcMainDataControl.PrimaryKey), chkDirectDeposit.Checked)
-            MyBase.SaveDone(result)
             If result.ErrorNumber = 0 Then
+                MyBase.SaveDone(result)
                 CompileChecks = True
                 System.Windows.Forms.Application.DoEvents()
                 tpChecks.Tab.Selected = True
