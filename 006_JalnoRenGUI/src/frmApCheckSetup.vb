@@ -277,7 +277,7 @@ Public Class frmApCheckSetup
                 End If
                 ' After the descending sort, item 0 is the invoice group with the highest
                 ' sequence.
-                oGroupViewDataView.RowFilter = SU.Fields.SequenceOrder.ToString & " > " & _
+                If oGroupViewDataView.Count > 0 Then oGroupViewDataView.RowFilter = SU.Fields.SequenceOrder.ToString & " > " & _
                      oGroupViewDataView(0).Item(SU.Fields.SequenceOrder.ToString).ToString & " And " & _
                      SU.Fields.SectionType.ToString & "<> '" & SectionType.PageFooter.ToString & "'"
 
