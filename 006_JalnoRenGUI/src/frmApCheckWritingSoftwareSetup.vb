@@ -227,9 +227,9 @@ Partial Class frmApCheckWritingSoftwareSetup
             ' at 510 and 615 are the same.
             blnInHeaderFooter = (rowMainReportGridActiveRow.Cells(SU.Fields.Section.ToString).Text = SectionType.PageHeader.ToString)
 
-            ' Fields whose source table is "Detail" are refused in every section except the page
-            ' header.
-            If Not blnInHeaderFooter And CheckSection = SectionType.Detail.ToString Then
+            ' Fields whose source table is "Detail" are refused in every section except the Detail
+            ' section.
+            If rowMainReportGridActiveRow.Cells(SU.Fields.Section.ToString).Text <> SectionType.Detail.ToString And CheckSection = SectionType.Detail.ToString Then
                 MessageBox.Show("This field is only valid in the ""Detail"" section.", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
@@ -346,8 +346,11 @@ Partial Class frmApCheckWritingSoftwareSetup
     Protected Sub CheckWritingSoftware(ByVal FileName As String)
         Dim UpdateResults As UpdateResults
 
-        ' The returned results are not examined here.
+        ' A non-zero error number in the returned results means the file was not written.
         UpdateResults = CType(BusLayer, AccountsPayable).CreateCheckFile(FileName, -1, -1, -1, -1, LookUpValues.TranCodes.APCheck, mintReportKey)
+        If UpdateResults.ErrorNumber <> 0 Then
+            MessageBox.Show("Error Creating Checks File", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
 
     End Sub
 #End Region
