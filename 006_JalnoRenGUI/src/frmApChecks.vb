@@ -38,6 +38,7 @@ Public Class frmApChecks
                     frm.BusLayer = New Business.AccountsPayable
                     SubFormPermission(frm)
                     frm.ShowDialog(Me)
+                    frm.Dispose()
                     ' bugfix 11/17/2005
                     ' changing the date after posting didn't change it
                     '   and a subsequent post showed an error
