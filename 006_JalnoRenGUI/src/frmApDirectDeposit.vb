@@ -89,7 +89,7 @@ Imports System.IO
             With e.SelectedDataRow
                 .Item(SU.Fields.TotalDebitRecords.ToString) = 0
                 .Item(SU.Fields.Module.ToString) = Me.Module
-                .Item(SU.Fields.BatchTypeLkUpKey.ToString) = 0
+                .Item(SU.Fields.BatchTypeLkUpKey.ToString) = SU.LookUpValues.BatchTypes.DirectDeposit
             End With
 
         Catch ex As Exception
@@ -144,8 +144,8 @@ Imports System.IO
 
             'need to split out the entries, PPD's & CCD's
             CreateBatch(twDirDep, dvEntities, "PPD", BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
-            ' Exceptions inside CreateBatch are logged and not rethrown, so a failed batch
-            ' still reaches the footer and the function returns True.
+            ' Exceptions inside CreateBatch are logged and rethrown, so a failed batch
+            ' skips the footer and the function returns False.
             CreateBatch(twDirDep, dvEntities, "CCD", BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
             DDFooter(twDirDep, BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
 
@@ -352,7 +352,8 @@ Imports System.IO
                 DDBatchFooter(twDirDep, bolSimCredit, bolDebitsPresent, CurrentLineNumber, BatchNumber, BatchHashTotal, DebitTotal, BatchCreditTotal)
             End If
         Catch ex As Exception
-            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ' The caller logs the error and skips the footer.
+            Throw
         End Try
 
     End Sub
