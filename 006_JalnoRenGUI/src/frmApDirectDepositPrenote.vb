@@ -223,7 +223,7 @@ Public Class frmApDirectDepositPrenote
                 intTotalDebitRecords += 1
                 decPreHashTotal += EVDEREL.EVDERELNumbers.DecimalValue(drvCreditRecord.Item(CType(SU.Fields.RoutingNumber, SU.Fields).ToString).ToString.Substring(0, 8))
 
-                strPreviousCreditEntity = drvCreditRecord.Item(CType(SU.Fields.EntityKey, SU.Fields).ToString).ToString
+                strPreviousCreditEntity = drvCreditRecord.Item(CType(SU.Fields.CustomerCode, SU.Fields).ToString).ToString
                 strPreviousCreditAccount = drvCreditRecord.Item(CType(SU.Fields.RoutingNumber, SU.Fields).ToString).ToString
                 strPreviousCreditBank = drvCreditRecord.Item(CType(SU.Fields.BankAccountNumber, SU.Fields).ToString).ToString
                 strPreviousCreditAccountName = drvCreditRecord.Item(CType(SU.Fields.BankAccountName, SU.Fields).ToString).ToString
