@@ -217,10 +217,10 @@ Public Class frmApEmailDirectDeposit
             mdvChecks.Sort = SU.Fields.CheckNumber.ToString
             For Each drcvCheck As DataRowView In mdvChecks
                 ' Each stub goes to LocalApplicationData\JalnoRen\School Accounting System SQL\Stub
-                ' plus the vendor key; vendor key 1234 gives Stub1234.txt or Stub1234.pdf. Two
-                ' stubs with the same vendor key map to the same path.
+                ' plus the vendor key and check number; vendor key 1234 with check 5678 gives
+                ' Stub1234_5678.txt or Stub1234_5678.pdf.
                 strFile = Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), _
-             "JalnoRen\School Accounting System SQL"), "Stub" & drcvCheck(SU.Fields.VendorKey.ToString).ToString)
+             "JalnoRen\School Accounting System SQL"), "Stub" & drcvCheck(SU.Fields.VendorKey.ToString).ToString & "_" & drcvCheck(SU.Fields.CheckNumber.ToString).ToString)
 
                 ' When the checking account is marked for direct deposit, a text file is written;
                 ' otherwise the stub is exported as a PDF report.
@@ -249,6 +249,7 @@ Public Class frmApEmailDirectDeposit
                     ' Canceling one report ends the whole run. Stubs already made are not mailed,
                     ' and the Finally block still clears TopMost.
                     If frmReport.FormCanceled Then
+                        Me.FormBusy(False)
                         Exit Sub
                     End If
                 End If
