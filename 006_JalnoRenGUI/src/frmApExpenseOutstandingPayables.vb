@@ -107,6 +107,7 @@ Public Class frmApExpenseOutstandingPayables
                     Me.Close()
                 End If
             End If
+            frm.Dispose()
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod().Name, "")
         Finally
