@@ -319,6 +319,7 @@ Partial Public Class frmApInquiryBaseForm
             End If
 
         Catch ex As Exception
+            Call Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
 
