@@ -152,7 +152,7 @@ Partial Public Class frmApInquiryBaseForm
                     band.SortedColumns.Add(SortedColumnArray(i).ColumnKey, False, SortedColumnArray(i).IsGroupByColumn)
                     ' Added ascending, then set to the saved indicator so descending sorts come
                     ' back as they were.
-                    band.SortedColumns(i).SortIndicator = SortedColumnArray(i).SortIndicator
+                    band.SortedColumns(SortedColumnArray(i).ColumnKey).SortIndicator = SortedColumnArray(i).SortIndicator
                 End If
             Next
             band = Nothing
