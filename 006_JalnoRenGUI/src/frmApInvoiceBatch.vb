@@ -127,7 +127,7 @@ Public Class frmApInvoiceBatch
             ' A number is suggested only for PrepaidCredit with an account chosen and an empty
             ' field, so a typed number is never overwritten.
             If EVDEREL.EVDERELNumbers.IntegerValue(txtCheckTypeLkUpKey.PrimaryKeyValue) = SU.LookUpValues.CheckTypes.PrepaidCredit And _
-             txtCheckingAccountKey.PrimaryKeyValue IsNot Nothing And _
+             txtCheckingAccountKey.PrimaryKeyValue IsNot DBNull.Value And _
              txtCheckNumber.TextBoxText = "" Then
                 Dim parameters(0 To 4) As SqlClient.SqlParameter
                 Dim CheckNumber As Integer
@@ -208,6 +208,7 @@ Public Class frmApInvoiceBatch
                 End If
             End If
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
 End Class
