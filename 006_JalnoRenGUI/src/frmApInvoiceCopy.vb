@@ -108,7 +108,7 @@ Public Class frmApInvoiceCopy
                     StatusMessage("Data failed validation.", True)
                     Exit Sub
                 End If
-                params = {New SqlParameter("@InvoiceKey", row(SU.Fields.INVOICE_NUM.ToString)),
+                params = {New SqlParameter("@InvoiceKey", row(SU.Fields.INVOICE_KEY.ToString)),
                           New SqlParameter("@InvoiceBatchKey", Me.BatchKey),
                           New SqlParameter("@InvoiceNumber", DBNull.Value),
                           New SqlParameter("@CopyPurchaseOrder", 0),
