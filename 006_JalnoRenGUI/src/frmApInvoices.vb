@@ -96,6 +96,10 @@ Partial Public Class frmApInvoices
     Private _CheckWritingSoftware As Boolean = False
     Private _CheckType As SU.LookUpValues.CheckTypes
     Private _CheckFormat As String = "check"
+    ''' <summary>
+    ''' Target rows of the percent split, taken before any row is rewritten or added.
+    ''' </summary>
+    Private mdrSplitTargets() As DataRow
 
 #End Region
 
@@ -551,6 +555,10 @@ Partial Public Class frmApInvoices
             ' The target count is fixed here, before any row is added, so rows created during the
             ' split do not extend the loop in SplitPercents.
             intRowCount = dvPercentLines.Count
+            ReDim mdrSplitTargets(intRowCount - 1)
+            For intTarget As Integer = 0 To intRowCount - 1
+                mdrSplitTargets(intTarget) = dvPercentLines(intTarget).Row
+            Next
             If intRowCount > 0 Then
                 decLinesTotal = 0
 
@@ -610,13 +618,16 @@ Partial Public Class frmApInvoices
                     'Last line should have the left over total
                     decSplitAmount = decTotalBalance
                 Else
-                    ' decTotal must not be zero. A zero total makes this division throw, and the
-                    ' exception is only logged.
-                    decSplitAmount = Math.Round(decSplitTotal * EVDERELNumbers.DecimalValue(dvGrid.Item(x).Item(SU.Fields.Amount.ToString)) / decTotal, 2, MidpointRounding.AwayFromZero)
+                    ' When decTotal is zero, the amount is shared equally among the targets.
+                    If decTotal = 0 Then
+                        decSplitAmount = Math.Round(decSplitTotal / intRowCount, 2, MidpointRounding.AwayFromZero)
+                    Else
+                        decSplitAmount = Math.Round(decSplitTotal * EVDERELNumbers.DecimalValue(mdrSplitTargets(x).Item(SU.Fields.Amount.ToString)) / decTotal, 2, MidpointRounding.AwayFromZero)
+                    End If
                 End If
                 decTotalBalance -= decSplitAmount
 
-                With dvGrid.Item(x)
+                With mdrSplitTargets(x)
                     drNew.Item(SU.Fields.ChartOfAccountKey.ToString) = .Item(SU.Fields.ChartOfAccountKey.ToString)
                     drNew.Item(SU.Fields.SubCodeKey.ToString) = .Item(SU.Fields.SubCodeKey.ToString)
                     drNew.Item(SU.Fields.ChartOfAccountDescription.ToString) = .Item(SU.Fields.ChartOfAccountDescription.ToString)
@@ -1320,11 +1331,11 @@ VendorValidated:
     Private Sub CoaBalances(ByVal Row As UltraGridRow)
         If dcMainDataControl.InDataSaveEvents Then Exit Sub
 
-        ' The balance lookups run on a thread-pool thread through BeginInvoke, so the database
-        ' calls do not hold the UI thread. All panel changes go back through GLPanelsUpdate.
+        ' The balance lookups run on the UI thread through the delegate, so the grid is not
+        ' changed while they read it. All panel changes go through GLPanelsUpdate.
         ' Nothing is looked up while the data control is in its save events.
         Dim bgThread As New CoaBalancesBackgroundDelegate(AddressOf CoaBalancesBackground)
-        bgThread.BeginInvoke(Row, Nothing, Nothing)
+        bgThread.Invoke(Row)
     End Sub
     Public Delegate Sub CoaBalancesBackgroundDelegate(ByVal Row As UltraGridRow)
     Private Sub CoaBalancesBackground(ByVal Row As UltraGridRow)
@@ -1409,7 +1420,7 @@ VendorValidated:
     End Sub
     Private Delegate Sub GLPanelsUpdateDelegate(ByVal PanelKey As Integer, ByVal Visible As Boolean, ByVal PanelText As String)
     Private Sub GLPanelsUpdate(ByVal PanelKey As Integer, ByVal Visible As Boolean, ByVal PanelText As String)
-        ' Called from the background thread in CoaBalancesBackground. Invoke waits for the UI
+        ' Called from CoaBalancesBackground. Off the UI thread, Invoke waits for the UI
         ' thread, so updates land in call order. A negative PanelKey sets the visibility of the
         ' whole bar instead of one panel.
         If sbGL.InvokeRequired Then
@@ -1453,7 +1464,7 @@ VendorValidated:
     ''' <summary>
     ''' Sums Amount over distributed lines whose cell text in CoaColumnKey equals CoaText. Under
     ''' Option Compare Text the match ignores case. A row that throws while being read adds nothing.
-    ''' This also runs on the background thread from CoaBalancesBackground.
+    ''' This is also called from CoaBalancesBackground.
     ''' </summary>
     Private Function GridTotal(ByVal CoaColumnKey As String, ByVal CoaText As String) As Decimal
         Dim dcTotal As Decimal
