@@ -101,7 +101,7 @@ Partial Class frmApInvoicesSelectBatch
         'txtFromDate
         '
         Me.txtFromDate.DataFieldName = NortaNix.SU.Fields.Date_From
-        Me.txtFromDate.DataTableName = NortaNix.SU.Tables.AP_Aging
+        Me.txtFromDate.DataTableName = NortaNix.SU.Tables.AP_Batch
         Me.txtFromDate.DoDefault = False
         Me.txtFromDate.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtFromDate.LabelText = "From Date"
