@@ -99,8 +99,9 @@ Public Class frmApInvoicesVoid
                     surResult = BusLayer.ExecuteStoredProcedure(SU.Procedures.Process.APInvoicesVoid.ToString, cParam)
 
                     ' Runs a second void with @ReversingGAAP set to 1 and the same other values,
-                    ' only when the GAAP expensed amount is nonzero (negative amounts included).
-                    If dGaapExpenseAmount <> 0 Then
+                    ' only when the GAAP expensed amount is nonzero (negative amounts included) and the
+                    ' regular void succeeded.
+                    If dGaapExpenseAmount <> 0 AndAlso surResult.ErrorNumber = 0 Then
                         cParam = {
                                 New SqlClient.SqlParameter("@InvoiceKey", dcMainDataControl.PrimaryKey),
                                 New SqlClient.SqlParameter("@VoidDate", txtVoidDate.DateValue),
