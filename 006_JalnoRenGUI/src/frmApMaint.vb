@@ -335,11 +335,11 @@ Partial Public Class frmApMaint
 					Me.barMenu.Tools(Tools.Convert.ToString).SharedProps.Visible = OptionVisible
 
 				Case SU.Forms.frmApPrint1099s.ToString
-					Me.barMenu.Toolbars(ToolBars.mnuRunReport.ToString).Visible = True
+					Me.barMenu.Toolbars(ToolBars.mnuRunReport.ToString).Visible = OptionVisible
 					Me.barMenu.Tools(Tools.ToPrinter.ToString).SharedProps.Visible = False
 					Me.barMenu.Tools(Tools.ToScreen.ToString).SharedProps.Visible = False
 
-					Me.barMenu.Tools(Tools.Email.ToString).SharedProps.Visible = True
+					Me.barMenu.Tools(Tools.Email.ToString).SharedProps.Visible = OptionVisible
 					' Print 1099s uses the Run Report toolbar instead of an Options entry, so
 					' OptionVisible is cleared here to keep the check below from forcing the
 					' Options menu on.
@@ -427,6 +427,7 @@ Partial Public Class frmApMaint
 			End If
 
 		Catch ex As Exception
+			LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 		End Try
 	End Sub
 
