@@ -39,6 +39,7 @@ Partial Public Class frmApPoClear
                 FormClose(False)
             End If
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name)
         Finally
             ' This runs on success and on error, so the busy state is always cleared.
             Me.bolFormDataIsLoaded = FormDataIsLoaded
