@@ -231,19 +231,25 @@ Public Class frmApPurchaseOrders
                 For Each rowDistributed As DataRowView In dvSplit
                     decTotalSplit += EVDERELNumbers.DecimalValue(rowDistributed(Fields.ChartOfAccountAmount.ToString))
                 Next
+                ' The target rows are taken before any change, because the reused rows and the
+                ' added rows can enter the live view and shift its positions.
+                Dim rowsTarget(intNumberOfSplits - 1) As DataRow
+                For intCount As Integer = 0 To intNumberOfSplits - 1
+                    rowsTarget(intCount) = dvSplit(intCount).Row
+                Next
                 For Each row As DataRowView In dvDistributed
-                    SplitPercents(row, dvSplit, intNumberOfSplits, decTotalSplit)
+                    SplitPercents(row, rowsTarget, intNumberOfSplits, decTotalSplit)
                 Next
             End If
         End If
     End Sub
     ''' <summary>
-    ''' Spreads one '%' line over the lines in GridDataView, weighted by each line's own amount. The
+    ''' Spreads one '%' line over the target rows, weighted by each line's own amount. The
     ''' last target takes whatever is left so the pieces add up exactly. Example: 100.00 over three
     ''' lines of 1.00 each gives 33.33, 33.33 and then 33.34. If Total is 0 and there are two or
     ''' more targets, the decimal division throws, and the error is logged by the Catch.
     ''' </summary>
-    Private Sub SplitPercents(ByVal SplitItemDataRowView As DataRowView, ByVal GridDataView As DataView, ByVal RowCount As Integer, ByVal Total As Decimal)
+    Private Sub SplitPercents(ByVal SplitItemDataRowView As DataRowView, ByVal rowsTarget() As DataRow, ByVal RowCount As Integer, ByVal Total As Decimal)
         Try
             Dim decSplitAmount As Decimal = EVDERELNumbers.DecimalValue(SplitItemDataRowView(Fields.ChartOfAccountAmount.ToString))
             Dim decAmountSplit As Decimal = 0
@@ -257,7 +263,7 @@ Public Class frmApPurchaseOrders
                     ' descriptive columns from it.
                     rowNew = SplitItemDataRowView.Row
                 Else
-                    rowNew = GridDataView.Table.NewRow
+                    rowNew = SplitItemDataRowView.Row.Table.NewRow
                     With SplitItemDataRowView
                         rowNew(Fields.AccountingRowKey.ToString) = .Item(Fields.AccountingRowKey.ToString)
                         rowNew(Fields.CheckNumber.ToString) = .Item(Fields.CheckNumber.ToString)
@@ -276,10 +282,10 @@ Public Class frmApPurchaseOrders
                 If intCount = RowCount - 1 Then
                     decAmountSplit = decBalanceAmount
                 Else
-                    decAmountSplit = Round(((decSplitAmount * EVDERELNumbers.DecimalValue(GridDataView(intCount).Item(Fields.ChartOfAccountAmount.ToString))) / Total), 2, MidpointRounding.AwayFromZero)
+                    decAmountSplit = Round(((decSplitAmount * EVDERELNumbers.DecimalValue(rowsTarget(intCount).Item(Fields.ChartOfAccountAmount.ToString))) / Total), 2, MidpointRounding.AwayFromZero)
                 End If
                 decBalanceAmount -= decAmountSplit
-                With GridDataView(intCount)
+                With rowsTarget(intCount)
                     rowNew(Fields.ChartOfAccountKey.ToString) = .Item(Fields.ChartOfAccountKey.ToString)
                     rowNew(Fields.ChartOfAccountNumber.ToString) = .Item(Fields.ChartOfAccountNumber.ToString)
                     rowNew(Fields.ChartOfAccountDescription.ToString) = .Item(Fields.ChartOfAccountDescription.ToString)
@@ -291,7 +297,7 @@ Public Class frmApPurchaseOrders
                 rowNew(Fields.SplitPercent.ToString) = String.Empty
                 rowNew(Fields.ChartOfAccountAmount.ToString) = decAmountSplit
                 If intCount <> 0 Then
-                    GridDataView.Table.Rows.Add(rowNew)
+                    SplitItemDataRowView.Row.Table.Rows.Add(rowNew)
                 End If
             Next
         Catch ex As Exception
@@ -382,12 +388,15 @@ Public Class frmApPurchaseOrders
             Dim params() As SqlParameter = New SqlParameter() {New SqlParameter("@Key", txtVendorKey.PrimaryKeyValue), _
                                                                New SqlParameter("@AddressType", "PO")}
             Dim dr As DataRow = mBusLayer.GetDataRow(Procedures.[Select].VendorAddressSearch.ToString, params)
-            ' When no PO address row is found, the label keeps its previous text. Lookup errors
-            ' are ignored.
+            ' When no PO address row is found, the label is cleared. Lookup errors are logged.
             If Not dr Is Nothing Then
                 lblVendorAddress.Text = dr(Fields.AddressText.ToString).ToString
+            Else
+                lblVendorAddress.Text = String.Empty
             End If
         Catch Ex As Exception
+            lblVendorAddress.Text = String.Empty
+            LogError(Ex, MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
     Private Sub grdDetail_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDetail.AfterRowActivate
