@@ -387,7 +387,8 @@ Public Class frmApRequisitionApproval : Inherits frmApMaint
         ' mark the comment. For example, "Ok" becomes "Ok Account Number(s) Changed", and the
         ' Contains check stops the note from being added twice.
         strOrigAcctVal = StringValue(row, SU.Fields.ReqOpenDetail_AcctNum.ToString(), DataRowVersion.Original)
-        If strOrigAcctVal <> "" Then
+        If e.Cell.Column.Key = SU.Fields.ReqOpenDetail_AcctNum.ToString() AndAlso strOrigAcctVal <> "" AndAlso _
+           strOrigAcctVal <> Convert.ToString(e.Cell.Value) Then
           'If the account value is not empty, then note in the comment in the maintenance grid
           'that account numbers were changed
           strComment = grdRequisitions.ActiveRow.Cells(SU.Fields.ReqOpenApprovals_Comments.ToString()).Text
