@@ -31,8 +31,9 @@ Public Class frmApVendorGroups
             Me.mBusLayer.AddRows(dcMainDataControl.EditDataSet.Tables(SU.Tables.Vendors.ToString), dataView, SU.Fields.VendorID.ToString)
             dataView.Dispose()
         Catch ex As Exception
-            ' Errors are logged and not rethrown, so a failed save never reaches the caller.
-            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ' Errors are rethrown, so a failed save reaches the data control, which logs it and
+            ' stops the save.
+            Throw
         End Try
     End Sub
 
