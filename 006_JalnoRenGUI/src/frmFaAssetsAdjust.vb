@@ -177,6 +177,9 @@ Public Class frmFaAssetsAdjust
                 If CDate(txtReplacementCost.SearchDataView()(0)(Fields.ProcessMonth.ToString)) > CDate(BatchDataRow(Fields.ProcessMonth.ToString)) Then
                     Me.txtReplacementCost.TextBoxReadOnly = True
                     txtReplacementCost.ValidationMessageWarning = "There is already a replacement cost entry with a later processing month."
+                Else
+                    Me.txtReplacementCost.TextBoxReadOnly = False
+                    txtReplacementCost.ValidationMessageWarning = ""
                 End If
             Else
                 txtReplacementCost.TextBoxText = ""
