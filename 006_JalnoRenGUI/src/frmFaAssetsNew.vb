@@ -353,7 +353,7 @@ Imports Infragistics.Win.UltraWinGrid
                                                              New SqlParameter("@" & SU.Fields.Batches_Description.ToString, SU.LookUpValues.BatchTypes.RoomInventoryImport.ToString),
                                                              New SqlParameter("@" & SU.Fields.Batches_IsMainBatchDescription.ToString, False)
                                                          })
-                        If EVDERELNumbers.IntegerValue(drRoomInventory, SU.Fields.ViewBatches_Name.ToString) = 17903 Then
+                        If drRoomInventory IsNot Nothing Then
                             RoomInventoryBatchKey = EVDERELNumbers.IntegerValue(drRoomInventory, SU.Fields.Batches_Key.ToString)
                         Else
                             RoomInventoryBatchKey = -1  ' no batch found
@@ -596,7 +596,7 @@ Imports Infragistics.Win.UltraWinGrid
                     Else
                         _PurchaseDate = Nothing
                     End If
-                    _WebLinkQuantity = EVDERELNumbers.IntegerValue(SU.Fields.Assets_WebLinkQuantity.ToString)
+                    _WebLinkQuantity = EVDERELNumbers.IntegerValue(wrkDataRow, SU.Fields.Assets_WebLinkQuantity.ToString)
             End Select
 
         Catch ex As Exception
@@ -644,6 +644,7 @@ Imports Infragistics.Win.UltraWinGrid
             setScreenpreferences.PreferenceType = frmSuSetScreenPreferences.PreferenceTypes.RepeatOnly
             SubFormPermission(setScreenpreferences)
             setScreenpreferences.ShowDialog(Me)
+            setScreenpreferences.Dispose()
             ' Set repeats
             ScreenPreferencesSetRepeats(Me.tcAssets, True)
 
