@@ -106,7 +106,7 @@ Public Class frmFaCustomFields
     ''' </summary>
     Private Sub ScreenPreferences()
         Try
-            Dim frmSuSetScreenPreferences2 As New frmSuSetScreenPreferences
+            Using frmSuSetScreenPreferences2 As New frmSuSetScreenPreferences
             frmSuSetScreenPreferences2.BusLayer = Me.BusLayer
             frmSuSetScreenPreferences2.Module = Me.Module
             frmSuSetScreenPreferences2.FormText = Me.FormText
@@ -125,6 +125,7 @@ Public Class frmFaCustomFields
             'End of SubForm Permissions code
 
             frmSuSetScreenPreferences2.ShowDialog(Me)
+            End Using
 
         Catch err As Exception
             LogError(err, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
