@@ -83,8 +83,8 @@ Option Explicit On
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the file opens. Any failure, including GetConnection returning
-    ''' Nothing, flags the entry with the message and returns False.
+    ''' Returns True only when the file opens. Any failure, including one raised by
+    ''' GetConnection, flags the entry with the message and returns False.
     ''' </summary>
     Private Function TestConnection() As Boolean
         Try
@@ -114,7 +114,7 @@ Option Explicit On
             con = New System.Data.OleDb.OleDbConnection(ConnectionString)
             GetConnection = con
         Catch ex As Exception
-            GetConnection = Nothing
+            Throw
         End Try
     End Function
 
