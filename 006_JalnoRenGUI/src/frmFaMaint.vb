@@ -276,7 +276,7 @@ Public Class frmFaMaint
 
     Protected Overrides Sub PostEntries()
 
-        Dim frmView As frmFaBatchPost
+        Dim frmView As frmFaBatchPost = Nothing
 
         Try
 
@@ -339,6 +339,7 @@ Public Class frmFaMaint
             ' The busy state is cleared here as well, so it is reset even when BatchPost
             ' throws.
             FormBusy(False)
+            If frmView IsNot Nothing Then frmView.Dispose()
 
         End Try
 
