@@ -148,7 +148,7 @@ Partial Public Class frmFaProcessAssetDisposal
                                                                                                              New SqlClient.SqlParameter("@" & SU.Fields.BatchKey.ToString, Me.RoomInventoryBatchKey))
             End Select
         Catch ex As Exception
-            'DEBUG PURPOSES
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
