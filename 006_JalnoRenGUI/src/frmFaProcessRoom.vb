@@ -61,6 +61,7 @@ Imports EVDEREL
                 ' A key of 0 means no matching room inventory batch was found.
                 If BatchKey = 0 Then
                     FormClose(False)
+                    Exit Sub
                 End If
                 DisplayTabData(tpLocation.Tab.Key)
 
