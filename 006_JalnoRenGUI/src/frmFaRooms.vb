@@ -41,7 +41,7 @@ Public Class frmFaRooms
             Select Case e.Tool.Key
                 Case Tools.Combine.ToString
 
-                    Dim frmFaRoomsCombine As New frmFaRoomsCombine
+                    Using frmFaRoomsCombine As New frmFaRoomsCombine
 
                     frmFaRoomsCombine.BusLayer = Me.BusLayer
                     frmFaRoomsCombine.TableName = Me.txtRoomID.DataTableName
@@ -51,6 +51,7 @@ Public Class frmFaRooms
                     Me.SubFormPermission(frmFaRoomsCombine)
 
                     frmFaRoomsCombine.ShowDialog(Me)
+                    End Using
 
                     ' Clear the cached search results so later searches reflect the combined IDs.
                     Me.dcMainDataControl.SearchDataView = Nothing
