@@ -91,10 +91,10 @@ Public Class frmFaScanner
                 dvAssetsScanned.Table = Me.grdAssetsScanned.DataView.Table
                 dvAssetsScanned.RowFilter = SU.Fields.AssetsScanned_Selected.ToString & "=True And " & SU.Fields.AssetsScanned_VarianceType.ToString & "='" & _
                     Me.grdAssetsScanned.Tag.ToString & "' And " & SU.Fields.AssetsScanned_IsValid.ToString & "=False And " & SU.Fields.AssetsScanned_FoundAtIsNot.ToString & " = True "
+                dvAssetsScanned.Sort = SU.Fields.AssetsScanned_AssetTrackId.ToString
                 Dim lastAssetTrackId As Integer = 0
-                ' Only the previous row is compared, so equal AssetTrackIds are caught when the
-                ' view lists them next to each other. Updating one asset track from two scan rows
-                ' is refused.
+                ' The view is sorted by AssetTrackId, so comparing each row with the previous one
+                ' catches every repeat. Updating one asset track from two scan rows is refused.
                 For Each drv As DataRowView In dvAssetsScanned
                     If lastAssetTrackId = CType(drv.Item(SU.Fields.AssetsScanned_AssetTrackId.ToString), Integer) Then
                         'We are operating on the Previous Asset Track Id so inform the user
@@ -208,13 +208,13 @@ Public Class frmFaScanner
                 Dim dsDataSet As DataSet = dcMainDataControl.SearchDataView.Table.DataSet.Clone
                 dcMainDataControl.SearchDataView = dsDataSet.Tables(0).DefaultView
 
-                Dim sr As New System.IO.StreamReader(FileName)
+                Using sr As New System.IO.StreamReader(FileName)
                 Dim line As String
                 line = sr.ReadLine
                 While Not line Is Nothing
-                    Building = sr.ReadLine
-                    Room = sr.ReadLine
-                    AssetTagNumber = sr.ReadLine
+                    Building = sr.ReadLine & ""
+                    Room = sr.ReadLine & ""
+                    AssetTagNumber = sr.ReadLine & ""
 
                     ' Each record is four lines: site, building, room, tag. Site, building and
                     ' room must be 1 to 10 characters and the tag 1 to 20; anything else is
@@ -246,7 +246,7 @@ Public Class frmFaScanner
 
                     line = sr.ReadLine
                 End While
-                sr.Close()
+                End Using
 
                 If ImportCancel Then
                     FormLoadedDataView(True)
