@@ -40,7 +40,7 @@ Public Class frmFaSubClasses
             txtFirstYearDepreciationTypeLkUpKey.ValidCode = SasControls.ValidationCodes.NotValidated
 
         Else
-            txtDepreciationTypeLkupKey.TextBoxText = "None"
+            txtFirstYearDepreciationTypeLkUpKey.TextBoxText = "None"
             txtFirstYearDepreciationTypeLkUpKey.NewData(DBNull.Value, SU.LookUpValues.FirstYearDepreciationTypes.NotSet, SasControls.ValidationCodes.Valid)
         End If
 
@@ -109,9 +109,10 @@ Public Class frmFaSubClasses
             ' The options dialog opens modally only after an error-free save. A null sub-class key
             ' makes CInt throw, which is logged.
             If errorNumber = 0 Then
-                Dim r As New frmFaSubClassReplacementOptions
-                r.SubClassKey = CInt(dcMainDataControl.EditDataRow(SU.Fields.SubClassKey.ToString))
-                r.ShowDialog(Me)
+                Using r As New frmFaSubClassReplacementOptions
+                    r.SubClassKey = CInt(dcMainDataControl.EditDataRow(SU.Fields.SubClassKey.ToString))
+                    r.ShowDialog(Me)
+                End Using
             End If
 
         Catch ex As Exception
