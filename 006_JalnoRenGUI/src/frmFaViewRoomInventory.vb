@@ -42,6 +42,7 @@ Public Class frmFaViewRoomInventory
             ' A batch key of 0 is taken to mean that no open batch exists.
             If intBatchKey = 0 Then
                 FormClose(False)
+                Exit Sub
             End If
 
             'Display search data in the grid.
@@ -193,7 +194,7 @@ Public Class frmFaViewRoomInventory
             frmEmail.EmailOptionsDataSet = dsEmailOptions
             frmEmail.DeleteAttachments = False
             frmEmail.EmailSubject = "Room Inventory in Web Link"
-            SubFormPermission(frmSelection)
+            SubFormPermission(frmEmail)
             frmEmail.Module = [Module]
             frmEmail.AttachmentType = frmSuEmail.AttachmentTypes.UserDefined
             frmEmail.EmailFromUser = True
