@@ -205,7 +205,6 @@ Partial Class frmGLBudgets
         '
         Me.txtNetEntry.DataFieldName = NortaNix.SU.Fields.Adjustment1
         Me.txtNetEntry.DataTableName = NortaNix.SU.Tables.GlBudgets
-        Me.txtNetEntry.EditType = JalnoRen.SasControls.EditTypes.OutputOnly
         Me.txtNetEntry.FieldSequence = CType(1, Short)
         Me.txtNetEntry.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtNetEntry.LabelText = "Budget Amount"
