@@ -84,6 +84,7 @@ Public Class frmGLBudgets
 
                     SubFormPermission(frmNew)
                     frmNew.ShowDialog(Me)
+                    frmNew.Dispose()
                     FileImportComplete()
 
                 Case Tools.RoundUpBudget.ToString
@@ -461,7 +462,7 @@ Public Class frmGLBudgets
                     If Me.txtNetEntry.TextBoxValue <> 0 Then
                         TextBoxTotals()
                     End If
-                    grRow = Me.grdDetail.SearchGrid(SU.Fields.FundId.ToString, -1, Me.txtChartOfAccountKey.TextBoxText)
+                    grRow = Me.grdDetail.SearchGrid(SU.Fields.ChartOfAccountKey.ToString, -1, EVDEREL.EVDERELNumbers.IntegerValue(Me.txtChartOfAccountKey.PrimaryKeyValue))
                     ' When a grid row matches, that saved entry is loaded into the main entry
                     ' fields instead of only refreshing the totals.
                     If grRow IsNot Nothing Then
