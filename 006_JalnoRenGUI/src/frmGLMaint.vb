@@ -390,7 +390,7 @@ Public Class frmGLMaint
             If dcMainDataControl.SearchDataView.Count = 0 Then
                 MessageBox.Show("There are no entries in this batch.", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Else
-                Dim objBatchPost As New frmGlBatchPost
+                Using objBatchPost As New frmGlBatchPost
                 objBatchPost.SearchDataRow = BatchDataRow
                 objBatchPost.BatchType = BatchType
                 ' set the new budget based on the value in the data row -- this allows us to handle either the spectrum or original
@@ -418,6 +418,7 @@ Public Class frmGLMaint
                         FormClose(False)
                     End If
                 End If
+                End Using
             End If
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")        'Log Error with original method name
