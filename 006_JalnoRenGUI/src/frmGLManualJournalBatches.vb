@@ -101,9 +101,11 @@ Partial Class frmGLManualJournalBatches
 
                         FormIsClosing = True
                         Me.Close()
+                        Return System.Windows.Forms.DialogResult.Yes
 
                     Case Else
                         StatusMessage("Error copying batch.", True, udsCopyResults.ResultMessage)
+                        Return System.Windows.Forms.DialogResult.No
                 End Select
             Else
                 Return MyBase.DataSave(Clear)
