@@ -195,7 +195,10 @@ Public Class frmGlAddNewAccounts
     Protected Overrides Sub Execute()
         'send up data set
         Try
-            If grdChartOfAccounts.Rows.Count = 0 Then StatusMessage("Nothing to post.")
+            If grdChartOfAccounts.Rows.Count = 0 Then
+                StatusMessage("Nothing to post.")
+                Return
+            End If
             If grdChartOfAccounts.Validate(SearchSelection.AdditionalSelectInfo) Then
                 If MessageBox.Show("Do you want to add these accounts to the Chart of Accounts?", SystemSettings.ApplicationTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     FormBusy(True, "Posting...")
