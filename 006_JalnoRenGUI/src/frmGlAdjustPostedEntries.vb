@@ -26,8 +26,8 @@ Imports Infragistics.Win.UltraWinTabControl
             SetBusinessLayer(grdAPDetail, "AP")
             SetBusinessLayer(tpPR, "PR")
 
-            CashAccrualOptions()
             TopControl = Me.txtApCheckTypeLkUpKey
+            CashAccrualOptions()
             Dim validationInformation As New Dictionary(Of SU.Fields, SasControls.SuControlParent)
             validationInformation.Add(SU.Fields.aptr_CheckingAccountKey, txtApCheckingAccountKey)
             validationInformation.Add(SU.Fields.aptr_CheckTypeLkUpKey, txtApCheckTypeLkUpKey)
