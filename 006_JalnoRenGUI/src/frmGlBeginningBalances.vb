@@ -119,6 +119,7 @@ Public Class frmGlBeginningBalances
                 frmTransfer.ProcedureSearch = ProcedureSearch
                 SubFormPermission(frmTransfer)
                 frmTransfer.ShowDialog(Me)
+                frmTransfer.Dispose()
                 ' The refresh after an import is reused here to reload the entries and totals
                 ' after a transfer.
                 FileImportComplete()
@@ -818,7 +819,7 @@ Public Class frmGlBeginningBalances
                         Case Windows.Forms.DialogResult.Cancel
                             e.Cancel = True
                     End Select
-                    intPrevTab = e.Tab.Index
+                    If Not e.Cancel Then intPrevTab = e.Tab.Index
             End Select
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
