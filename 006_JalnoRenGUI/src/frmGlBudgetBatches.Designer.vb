@@ -90,7 +90,7 @@ Partial Class frmGlBudgetBatches
         Appearance6.TextVAlignAsString = "Middle"
         Me.chkNewBudget.Appearance = Appearance6
         Me.chkNewBudget.DataFieldName = NortaNix.SU.Fields.GLBUDGETBATCHES_NEW
-        Me.chkNewBudget.DataTableName = NortaNix.SU.Tables.GLBUDGETS
+        Me.chkNewBudget.DataTableName = NortaNix.SU.Tables.GLBUDGETBATCHES
         Me.chkNewBudget.Location = New System.Drawing.Point(16, 134)
         Me.chkNewBudget.Name = "chkNewBudget"
         Me.chkNewBudget.Size = New System.Drawing.Size(120, 20)
