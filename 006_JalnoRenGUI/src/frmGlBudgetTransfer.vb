@@ -109,7 +109,7 @@ Public Class frmGlBudgetTransfer
                 Try
                     ' If no amount is chosen or it fails to parse, the routine exits without a
                     ' message. The outer Finally still clears the busy state.
-                    TransOption = [Enum].Parse(GetType(TransferOptions), EVDERELNumbers.IntegerValue(txtAmountToUse.PrimaryKeyValue).ToString())
+                    TransOption = [Enum].Parse(GetType(TransferOptions), Convert.ToString(txtAmountToUse.PrimaryKeyValue).Trim())
                 Catch ex As Exception
                     Exit Sub
                 End Try
