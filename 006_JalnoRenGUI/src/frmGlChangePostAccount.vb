@@ -45,12 +45,12 @@ Public Class frmGlChangePostAccount
 
     Protected Overrides Sub EditAdditional(ByVal e As DataEventArgs)
         ' The new account's validation gets the fund of the selected old account. The filter and
-        ' NewData then reset its entry before the account grid is shown.
+        ' NewData then reset its entry before the account grid is shown for a chosen old account.
         Me.txtNewYearlyPostAccount.ValidationInformation = CType(e.SelectedDataRow(NortaNix.SU.Fields.fundmast.ToString), Integer)
         NewYearlyPostAccountFilter()
         Me.txtFiscalYearEnd.SearchDataView = e.EditDataSet.Tables(NortaNix.SU.Tables.masterdepts.ToString).DefaultView
         Me.txtNewYearlyPostAccount.NewData()
-        Me.splMain.Panel2Collapsed = False
+        Me.splMain.Panel2Collapsed = (Me.txtOldYearlyPostAccount.PrimaryKeyValue Is DBNull.Value)
     End Sub
 
     Protected Overrides Function EntryIdTextBoxGotFocusSkip() As Boolean
