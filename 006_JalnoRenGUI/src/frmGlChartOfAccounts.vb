@@ -326,7 +326,7 @@ Imports NortaNix
                         End If
                         Me.FormIsClosing = True
                         Me.Close()
-                        frmChangeAccountStructure.BringToFront()
+                        If frmChangeAccountStructure IsNot Nothing Then frmChangeAccountStructure.BringToFront()
                     End If
 
                 Case frmMaint.Tools.ChangePostAccount.ToString
@@ -485,6 +485,7 @@ Imports NortaNix
                 Dim dr As DataRow = txtYearlyPostChartOfAccountKey.SearchDataRow
                 If dr Is Nothing Then
                     txtYearlyPostChartOfAccountKey.ValidationChange("This is a required field.", "", ValidationCodes.Invalid, True)
+                    bolValid = False
                 Else
                     ' A row from the combo search table is read again by account number before its
                     ' FundKey is compared.
