@@ -329,6 +329,7 @@ Public Class frmGlCheckReconciliation
             frmSuFileImport.EmptyDataSet = Me.BusLayer.GetDataSet(SU.Procedures.Select.GeneralLedgerToolbarButtonClick.ToString)
             SubFormPermission(frmSuFileImport)
             frmSuFileImport.ShowDialog(Me)
+            frmSuFileImport.Dispose()
             ' Runs however the dialog was closed.
             FileImportComplete()
 
@@ -358,10 +359,13 @@ Public Class frmGlCheckReconciliation
                 dcMainDataControl.DataGroup = dcMainDataControl.MainDataGroup
                 ' BatchPosted is set on the main row. The form is cleared and closed only if that
                 ' save returns Yes.
+                Dim objPosted As Object = dcMainDataControl.EditDataRow(SU.Fields.BatchPosted.ToString)
                 dcMainDataControl.EditDataRow(SU.Fields.BatchPosted.ToString) = True
                 If DataSave(False) = DialogResult.Yes Then
                     RecordNew(e.Tool.Key)
                     FormClose(False)
+                Else
+                    dcMainDataControl.EditDataRow(SU.Fields.BatchPosted.ToString) = objPosted
                 End If
         End Select
 
@@ -495,6 +499,8 @@ Public Class frmGlCheckReconciliation
                     mdecTransactionsCleared -= decAmount
                     mdecTransactionsUncleared += decAmount
                 End If
+                sbGlTotals.Panels("Cleared").Text = "Cleared: " & mdecTransactionsCleared.ToString("#,##0.00")
+                sbGlTotals.Panels("Uncleared").Text = "Uncleared: " & mdecTransactionsUncleared.ToString("#,##0.00")
                 BalanceTotals()
             End If
         Catch ex As Exception
