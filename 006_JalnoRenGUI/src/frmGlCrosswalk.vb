@@ -89,19 +89,23 @@ Imports Infragistics.Win.UltraWinGrid
                     DisplayCrosswalk()
                     Me.grdReferences.DataView = Nothing
                     StatusMessage("Data updated.")
+                    DataSave = Windows.Forms.DialogResult.Yes
                 Else
                     StatusMessage("Error updating data", True, Results.ResultMessage)
+                    DataSave = Windows.Forms.DialogResult.No
                 End If
                 ' Resets the loaded-key marker so that the next old-segment validation reloads the
                 ' accounts.
                 Me.grdReferences.Tag = 0
             Else
                 FormBusy(True, "Updating crosswalk")
-                If MyBase.DataSave(Clear) = Windows.Forms.DialogResult.Yes Then
+                DataSave = MyBase.DataSave(Clear)
+                If DataSave = Windows.Forms.DialogResult.Yes Then
                     DisplayCrosswalk()
                 End If
             End If
         Catch Exp As Exception
+            DataSave = Windows.Forms.DialogResult.No
             LogError(Exp, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         Finally
             FormBusy(False)
@@ -195,8 +199,10 @@ Imports Infragistics.Win.UltraWinGrid
         frmBackup.FormPermission = SU.LookUpValues.PermissionTypes.Delete
         frmBackup.BackupComment = "Crosswalk Account Numbers"
         frmBackup.ShowDialog(Me)
+        Dim BackupOk As Boolean = frmBackup.BackupSucessfull
+        frmBackup.Dispose()
         ' Posting stops unless the backup dialog reports success.
-        If Not frmBackup.BackupSucessfull Then
+        If Not BackupOk Then
             MessageBox.Show("You must have a successful backup to continue.", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Exit Sub
         End If
