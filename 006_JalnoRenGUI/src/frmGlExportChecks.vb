@@ -224,12 +224,16 @@ Partial Public Class frmGlExportChecks
                     End If
 
                     ' Sorted by start position descending, so row 0 holds the field that starts
-                    ' last; the line end is its start plus length minus one, e.g. start 40, length
-                    ' 10 gives 49.
+                    ' last; the line end is the furthest field end, start plus length minus one,
+                    ' e.g. start 40, length 10 gives 49.
                     dvSpecs.Sort = SU.Fields.StartPosition.ToString & " Desc"
 
                     Dim llngMaxPosition As Integer = IntegerValue(dvSpecs(0).Row, SU.Fields.StartPosition.ToString) + _
                                                     IntegerValue(dvSpecs(0).Row, SU.Fields.FieldLength.ToString) - 1
+                    For Each linSpecRow As DataRowView In dvSpecs
+                        llngMaxPosition = Math.Max(llngMaxPosition, IntegerValue(linSpecRow.Row, SU.Fields.StartPosition.ToString) + _
+                                                    IntegerValue(linSpecRow.Row, SU.Fields.FieldLength.ToString) - 1)
+                    Next
                     ' A positional line is exactly as long as the last field's end; a flat line
                     ' may be longer but never shorter.
                     If lstrFileType = LookUpValues.FileTypes.Positional.ToString Then
@@ -497,8 +501,12 @@ Partial Public Class frmGlExportChecks
                             grdDisplay.DisplayLayout.Bands(0).Columns(lintIndex).Header.Caption = larrayTitles(lintIndex)
                         End If
                     Next
-                    grdDisplay.DisplayLayout.Bands(0).Columns(SU.Fields.CheckNumber.ToString).CellAppearance.TextHAlign = HAlign.Right
-                    grdDisplay.DisplayLayout.Bands(0).Columns(SU.Fields.Amount.ToString).CellAppearance.TextHAlign = HAlign.Right
+                    If grdDisplay.DisplayLayout.Bands(0).Columns.Exists(SU.Fields.CheckNumber.ToString) Then
+                        grdDisplay.DisplayLayout.Bands(0).Columns(SU.Fields.CheckNumber.ToString).CellAppearance.TextHAlign = HAlign.Right
+                    End If
+                    If grdDisplay.DisplayLayout.Bands(0).Columns.Exists(SU.Fields.Amount.ToString) Then
+                        grdDisplay.DisplayLayout.Bands(0).Columns(SU.Fields.Amount.ToString).CellAppearance.TextHAlign = HAlign.Right
+                    End If
             End Select
 
 
@@ -668,12 +676,14 @@ Partial Public Class frmGlExportChecks
                     grdDisplay.DisplayLayout.Bands(0).ColHeadersVisible = chkExportHeader.Checked
                     Dim lexcelExporter As New UltraGridExcelExporter()
 
-                    lexcelExporter.Export(grdDisplay, lstrFileName)
+                    Try
+                        lexcelExporter.Export(grdDisplay, lstrFileName)
+                    Finally
+                        grdDisplay.DisplayLayout.Bands(0).ColHeadersVisible = True
 
-                    grdDisplay.DisplayLayout.Bands(0).ColHeadersVisible = True
-
-                    grdDisplay.ColumnHide(SuGrid.SpecialColumnKeys.Check.ToString, False)
-                    grdDisplay.ColumnHide(XtraFields.LineNumber.ToString, False)
+                        grdDisplay.ColumnHide(SuGrid.SpecialColumnKeys.Check.ToString, False)
+                        grdDisplay.ColumnHide(XtraFields.LineNumber.ToString, False)
+                    End Try
 
                 Case Else
                     MessageBox.Show("Not enough information to export.", SystemSettings.ApplicationTitle,
