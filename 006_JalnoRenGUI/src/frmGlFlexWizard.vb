@@ -482,7 +482,7 @@ Partial Public Class frmGlFlexWizard
     End Sub
     Protected Overrides Sub RecordSelection()
         Try
-            Dim frm As New frmGlFlexSelection
+            Using frm As New frmGlFlexSelection
             frm.ViewGroupKey = Me.ViewGroupKey
             frm.RecordSelection = Me.mstrRecordSelection
             frm.ViewGroupDetailsClass = New Business.clsRwViewGroupDetails(Me.ViewGroupKey)
@@ -497,6 +497,7 @@ Partial Public Class frmGlFlexWizard
                 Me.mstrRecordSelection = frm.RecordSelection
                 Me.dcMainDataControl.DataIsChanged = True
             End If
+            End Using
         Catch ex As Exception
             Me.LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
