@@ -381,6 +381,7 @@ Public Class frmGlMenu
 
             BackgroundWorker1.RunWorkerAsync()
         Catch ex As Exception
+            LogError(ex, (System.Reflection.MethodBase.GetCurrentMethod.Name), "")
         End Try
 
     End Sub
