@@ -58,7 +58,7 @@ Imports Infragistics.Win
             End If
 
             intStructureSegmentKey = CInt(RowsNegativePercentRowsExist(0)(SU.Fields.RevenueStructureSegmentKey.ToString))
-            decrPercent = CDec(RowsNegativePercentRowsExist(0)(SU.Fields.Jan.ToString))
+            decrPercent = CDec(RowsNegativePercentRowsExist(0)("Percent"))
             ' A source line can move at most all of its balance.
             If decrPercent < -100 Then
                 MessageBox.Show("Negative percent cannot be below -100.", SystemSettings.ApplicationTitle)
