@@ -68,7 +68,7 @@ Public Class frmGlRenumberChecks
 
         ControlsEditable(False)
         Me.dcMainDataControl.SearchSettingsSaved = False
-        Me.txtStartingCheckNumber.SearchSettingsSaved = False
+        Me.txtEndingCheckNumber.SearchSettingsSaved = False
 
     End Sub
 
