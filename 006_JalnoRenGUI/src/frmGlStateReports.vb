@@ -560,7 +560,7 @@ Public Class frmGlStateReports
                     FormBusy(False)
                     StatusMessage("Error loading report.", True, General.ResultMessage)
                 Else
-                    If _Pages.GetUpperBound(0) > 0 Then SetPages(_Pages)
+                    SetPages(_Pages)
                     splEdit.Panel2Collapsed = False
                     If sprAR.Visible Then sprAR.Focus()
                 End If
@@ -651,11 +651,11 @@ Public Class frmGlStateReports
     Protected Overrides Sub PrintGrid()
         Select Case dcMainDataControl.DataGroup
             Case tpGenerate.Tab.Key
-                ' With either panel collapsed, only the funds grid prints.
+                ' With either panel collapsed, only the visible grid prints.
                 If splGenerate.Panel1Collapsed Then
                     PrintGrid(New SuGrid() {grdFunds})
                 ElseIf splGenerate.Panel2Collapsed Then
-                    PrintGrid(New SuGrid() {grdFunds})
+                    PrintGrid(New SuGrid() {grdReports})
                 Else
                     PrintGrid(New SuGrid() {grdReports, grdFunds})
                 End If
@@ -1013,7 +1013,7 @@ Public Class frmGlStateReports
                 If dlgSave.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ExportGrid(dlgSave.FileName, grdEdit)
             Else
                 dlgSave.FileName = "ReportSpreadsheet"
-                dlgSave.Filter = "spreadsheet|*.xls"
+                dlgSave.Filter = "spreadsheet|*.xlsx"
                 If dlgSave.ShowDialog() = System.Windows.Forms.DialogResult.OK Then ExportReport(dlgSave.FileName)
             End If
         Catch ex As Exception
@@ -1032,7 +1032,6 @@ Public Class frmGlStateReports
                 ProtectSheet = sprAR.ActiveSheet.Protect
                 sprAR.ActiveSheet.Protect = False
                 sprAR.SaveExcel(FileName, FarPoint.Excel.ExcelSaveFlags.SaveAsViewed Or FarPoint.Excel.ExcelSaveFlags.UseOOXMLFormat)
-                If ProtectSheet Then sprAR.ActiveSheet.Protect = True
                 FormBusy(False)
                 StatusMessage("Export complete.")
             End If
@@ -1045,6 +1044,7 @@ Public Class frmGlStateReports
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
+            If ProtectSheet Then sprAR.ActiveSheet.Protect = True
             If FormIsBusy Then FormBusy(False)
         End Try
     End Sub
