@@ -44,7 +44,7 @@ Public Class frmGlStateReportsIL
                     .FilterIndex = 1
                     ' Takes the last two digits of a four-digit year, so 2015 gives
                     ' afr15_form.xls. Year text shorter than four characters throws here, and the
-                    ' error is only logged.
+                    ' error is logged and passed on to the caller.
                     .FileName = "afr" & txtFiscalYear.TextBoxText.Substring(2, 2) & "_form.xls"
                     If .ShowDialog() = DialogResult.OK Then
                         strFileName = .FileName
@@ -60,6 +60,7 @@ Public Class frmGlStateReportsIL
                 End With
             Catch ex As Exception
                 LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+                rsResults = New NortaNix.UpdateResults(ex)
             End Try
         Finally
             ' Clears the busy state left on when IL_ArGenerate throws before the FormBusy(False)
