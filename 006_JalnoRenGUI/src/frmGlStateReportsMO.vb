@@ -243,12 +243,20 @@ Public Class frmGlStateReportsMO
             ' makes these tests case-insensitive.
             If Not txtAmountToEdit.TextBoxText = "Budget" Then
                 udrResults = DirectCast(Me.BusLayer, JalnoRen.Business.GeneralLedger).MO_AREdit(Me.sprAR, strFiscalYear, strReportName, False, intReportKey, intFiscalYearKey, _Pages)
+                If udrResults.ErrorNumber <> 0 Then
+                    StatusMessage("Error loading report.", True, udrResults.ResultMessage)
+                    Exit Sub
+                End If
                 PrintPages(EVDEREL.EVDERELStrings.StringValue(ReportDataRow, SU.Fields.StateReportTitle.ToString))
             End If
 
 
             If Not txtAmountToEdit.TextBoxText = "Actual" Then
                 udrResults = DirectCast(Me.BusLayer, JalnoRen.Business.GeneralLedger).MO_AREdit(Me.sprAR, strFiscalYear, strReportName, True, intReportKey, intFiscalYearKey, _Pages)
+                If udrResults.ErrorNumber <> 0 Then
+                    StatusMessage("Error loading report.", True, udrResults.ResultMessage)
+                    Exit Sub
+                End If
                 PrintPages(EVDEREL.EVDERELStrings.StringValue(ReportDataRow, SU.Fields.StateReportTitle.ToString))
             End If
         Catch ex As Exception
@@ -291,11 +299,11 @@ Public Class frmGlStateReportsMO
             If Not ReportsSelected("CreateReportFile", dvReports) Then Exit Sub
             ' The view is sorted by report type before the default file name is taken from it.
             dvReports.Sort = SU.Fields.StateReportType.ToString
-            Dim bolBudget As Boolean = txtAmountToEdit.TextBoxText = "Budget"
+            Dim bolBudget As Boolean = txtText1.TextBoxText = "Budget"
 
             ' With "Both", one run writes only one amount set, so the user is asked which. Closing
             ' the dialog without a choice leaves no option and cancels.
-            If txtAmountToEdit.TextBoxText = "Both" Then
+            If txtText1.TextBoxText = "Both" Then
                 Dim dlgBudget As New SasControls.suCustomDialog2
                 dlgBudget.FormMessage = "Select amounts to report."
                 Dim Labels() As String = {"Actual", "Budget"}
