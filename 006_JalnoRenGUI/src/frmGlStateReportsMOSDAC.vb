@@ -162,9 +162,11 @@ Partial Public Class frmGlStateReportsMOSDAC
                 Dim results As NortaNix.UpdateResults = DirectCast(BusLayer, GeneralLedger).MO_SDACSave(Me.sprAR, Me._StateReportKey, IntegerValue(Me.grdReports.DataView, [Enum].GetName(GetType(Fields), Fields.Report_Number)), IntegerValue(Me.txtFiscalYearEndDate.SearchDataRow, [Enum].GetName(GetType(Fields), Fields.StateReportYearKey)))
                 If results.ErrorNumber <> 0 Then
                     SaveDone(results.ErrorNumber, "Error saving report.", results.ResultMessage)
+                    Return DialogResult.Cancel
                 Else
                     StatusMessage("Report is saved.")
                     Me.dcMainDataControl.DataIsChanged = False
+                    Return DialogResult.OK
                 End If
             Case Else
                 Return MyBase.DataSave(Clear)
