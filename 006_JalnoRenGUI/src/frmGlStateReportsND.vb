@@ -110,6 +110,7 @@ Public Class frmGlStateReportsND
                 ' Cancel returns -999 before anything is generated.
                 If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
                     'User selected Cancel
+                    sfdReportDialog.Dispose()
                     Return New NortaNix.UpdateResults(-999, "Process canceled by user.")
                 End If
                 strReportFile = sfdReportDialog.FileName
@@ -138,12 +139,17 @@ Public Class frmGlStateReportsND
                         ' Cancelling here also skips every non-levy report.
                         If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
                             'User selected Cancel
+                            sfdReportDialog.Dispose()
                             Return New NortaNix.UpdateResults(-999, "Process canceled by user.")
                         End If
                         strExcelFileName = sfdReportDialog.FileName
                     End With
                 End If
-                Dim strResults As NortaNix.UpdateResults = CType(Me.BusLayer, Business.GeneralLedger).ND_ARCertOfLevyGenerate(Me.dcMainDataControl.EditDataSet, txtFiscalYear.SearchDataRow, dvReports, strExcelFileName, EVDERELNumbers.IntegerValue(txtLevyColumn.PrimaryKeyValue))
+                Dim intLevyColumn As Integer = EVDERELNumbers.IntegerValue(txtLevyColumn.PrimaryKeyValue)
+                If intLevyColumn = 0 Then
+                    intLevyColumn = 2 'Default to Requested Column.
+                End If
+                Dim strResults As NortaNix.UpdateResults = CType(Me.BusLayer, Business.GeneralLedger).ND_ARCertOfLevyGenerate(Me.dcMainDataControl.EditDataSet, txtFiscalYear.SearchDataRow, dvReports, strExcelFileName, intLevyColumn)
 
                 'Set up to Generate other reports.
                 dvReports.RowFilter = SU.Fields.SR_Selected.ToString & "=True and " & SU.Fields.SR_AnnualType.ToString & " <>'L'"
@@ -151,7 +157,10 @@ Public Class frmGlStateReportsND
                 ' the other reports are never generated after a levy error. This filter only
                 ' decides whether other reports remain, because ND_ARGenerate below is given the
                 ' whole table, not this view.
-                If dvReports.Count = 0 OrElse strResults.ErrorNumber <> 0 Then Return strResults
+                If dvReports.Count = 0 OrElse strResults.ErrorNumber <> 0 Then
+                    sfdReportDialog.Dispose()
+                    Return strResults
+                End If
 
             End If
         End If
