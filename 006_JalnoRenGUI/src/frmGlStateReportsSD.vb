@@ -154,10 +154,12 @@ Imports NortaNix
                     Application.DoEvents()
                     MyBase.StatusMessage("Report is saved.")
                     dcMainDataControl.DataIsChanged = False
+                    udtSaveDone = DialogResult.OK
                 End If
             Case Else
                 Return MyBase.DataSave(Clear)
         End Select
+        Return udtSaveDone
     End Function
 #End Region
 
