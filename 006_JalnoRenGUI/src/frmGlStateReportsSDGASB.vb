@@ -59,6 +59,7 @@ Public Class frmGlStateReportsSDGASB
                 Me.FormBusy(False, "")
                 Me.StatusMessage(errResults.ResultMessage, True)
                 Me.FormClose(False)
+                Return False
             End If
             Dim dvImport As New DataView(dtImport, "", "District", DataViewRowState.CurrentRows)
             Me.txtDistrictNumber.TextFieldName = SU.Fields.GASB4201
