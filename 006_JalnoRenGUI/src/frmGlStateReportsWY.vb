@@ -130,6 +130,7 @@ Public Class frmGlStateReportsWY
                 FormBusy(False, "")
                 Me.StatusMessage(result.ResultMessage, True)
                 FormClose(False)
+                Return False
             End If
 
             ' Sorted by District for the lookup list.
@@ -177,6 +178,7 @@ Public Class frmGlStateReportsWY
     Protected Overrides Function GenerateStateReport() As UpdateResults
         ' get state values into datatable
         Dim readResult As UpdateResults = ReadCodes()
+        If readResult.ErrorNumber <> 0 Then Return readResult
 
         Return CType(BusLayer, GeneralLedger).WY_ARGenerate( _
             dtProjects, dtFunctions, dtObjects, dtRevenues, dtEntities, _
