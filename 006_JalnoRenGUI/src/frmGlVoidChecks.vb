@@ -385,6 +385,8 @@ Public Class frmGlVoidChecks
                 Return False
             End If
 
+            Return True
+
         Catch
         End Try
     End Function
