@@ -237,7 +237,7 @@ Partial Class frmGlVoidChecksBatches
         Me.txtBatchDescription.DataFieldName = NortaNix.SU.Fields.SUGLBADESCRIPTION
         Me.txtBatchDescription.DataGroup = ""
         Me.txtBatchDescription.DataTableName = NortaNix.SU.Tables.SUGLBATCHES
-        Me.txtBatchDescription.DefaultText = "Budget Entries"
+        Me.txtBatchDescription.DefaultText = "Void Checks"
         Me.txtBatchDescription.DisplayMember = ""
         Me.txtBatchDescription.FieldSequence = CType(0, Short)
         Me.txtBatchDescription.IDColumn = True
