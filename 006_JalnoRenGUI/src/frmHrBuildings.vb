@@ -57,9 +57,10 @@ Public Class frmHrBuildings
             If Me.MaintSave(True, True, False) = System.Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            Dim frmChangeInstrStatus As New frmHrMoveRoomID
-            Me.SubFormPermission(frmChangeInstrStatus)
-            frmChangeInstrStatus.ShowDialog(Me)
+            Using frmChangeInstrStatus As New frmHrMoveRoomID
+                Me.SubFormPermission(frmChangeInstrStatus)
+                frmChangeInstrStatus.ShowDialog(Me)
+            End Using
             ' A key of zero or less means no building is loaded. Otherwise the building is
             ' reloaded to show rooms the dialog may have moved.
             If Me.dcMainDataControl.PrimaryKey > 0 Then
