@@ -66,12 +66,14 @@ Public Class frmHrCourseTypes
             ' Pending edits are saved first; cancelling that save leaves the move tool unopened.
             If MaintSave(True, True, False) = Windows.Forms.DialogResult.Cancel Then Return
 
-            Dim MoveCourseID As New frmHrMoveCourseID
+            Using MoveCourseID As New frmHrMoveCourseID
 
-            SubFormPermission(MoveCourseID)
-            ' ShowDialog blocks, so the reload below runs only after the tool closes, and only for
-            ' a positive key.
-            MoveCourseID.ShowDialog(Me)
+                SubFormPermission(MoveCourseID)
+                ' ShowDialog blocks, so the reload below runs only after the tool closes, and only for
+                ' a positive key.
+                MoveCourseID.ShowDialog(Me)
+
+            End Using
 
             'Reload the current course type
             If dcMainDataControl.PrimaryKey > 0 Then dcMainDataControl.DataFind(dcMainDataControl.PrimaryKey)
