@@ -93,9 +93,10 @@ Public Class frmHrEndorsementTypes
             If result = Windows.Forms.DialogResult.Cancel Then
                 Return
             End If
-            Dim frmMoveID As New frmHrMoveEndorsementID
-            SubFormPermission(frmMoveID)
-            frmMoveID.ShowDialog(Me)
+            Using frmMoveID As New frmHrMoveEndorsementID
+                SubFormPermission(frmMoveID)
+                frmMoveID.ShowDialog(Me)
+            End Using
             ' Reloads the current type after the dialog so moved endorsement IDs show in the grid;
             ' a key of zero or less is not reloaded.
             If dcMainDataControl.PrimaryKey > 0 Then
