@@ -86,6 +86,7 @@ ByVal ToolKey As String)
 
             'Display the form.
             HrMoveEvaluationRatingID.ShowDialog(Me)
+            HrMoveEvaluationRatingID.Dispose()
 
             'Refresh the record, if necessary.
             If dcMainDataControl.PrimaryKey > 0 Then
