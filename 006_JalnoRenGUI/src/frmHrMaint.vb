@@ -145,11 +145,13 @@ Public Class frmHrMaint
                     barMenu.Tools(Tools.Import2.ToString).SharedProps.Visible = True
                     Exit Sub
 
-                ' Under Option Compare Text this range matches any form name that sorts
-                ' alphabetically between the two names, ignoring case, not the enum positions
-                ' between them. Earlier cases win, so a new form name inside that span needs its
-                ' own case placed above this one.
-                Case SU.Forms.CourseIDMove.ToString To SU.Forms.TrainingIDMove.ToString
+                ' The ID-move forms and the process forms are listed by form name, so record forms
+                ' keep their Record toolbar. A new such form needs its name added here.
+                Case SU.Forms.frmHrMoveCourseID.ToString, SU.Forms.frmHrMoveEndorsementID.ToString, _
+                    SU.Forms.frmHrMoveEvaluationRatingID.ToString, SU.Forms.frmHrMovePositionTitleID.ToString, _
+                    SU.Forms.frmHrMoveRoomID.ToString, SU.Forms.frmHrMoveSchoolID.ToString, _
+                    SU.Forms.frmHrMoveTrainingID.ToString, SU.Forms.frmHrAddBenefitsToEmployees.ToString, _
+                    SU.Forms.frmHrEmployeeSelection.ToString, SU.Forms.frmHrTransferPersonnelField.ToString
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.Import.ToString).SharedProps.Visible = False
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
