@@ -447,10 +447,10 @@ Imports EVDEREL
         Try
             Dim srchMessage As New JalnoRen.Business.Search
             Dim selection As NortaNix.SearchSelection
-            ' Filters are Complete equal to True, plus CurrentUser equal to this user's ID or
+            ' Filters are Complete equal to False, plus CurrentUser equal to this user's ID or
             ' null. The two user filters are joined with Or, so unassigned tasks also show.
             Dim colFilters() As NortaNix.ColumnFilter = {New NortaNix.ColumnFilter(SU.Fields.Complete.ToString, _
-                            Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, True), _
+                            Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, False), _
                             New NortaNix.ColumnFilter(SU.Fields.CurrentUser.ToString, _
                             Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, _
                             SystemSettings.CurrentUserID, _
