@@ -43,9 +43,9 @@ Public Class frmHrPositionTypes
     End Function
 
     Protected Overrides Sub FileImportAdditionalValues(ByVal dsImportSpecs As JalnoRen.Business.dsImport, ByVal ToolKey As String)
-        ' Only the Import2 import adds a specification row tying txtPositionTypeID to
+        ' Only the Import import adds a specification row tying txtPositionTypeID to
         ' hr_position_type_key.
-        If ToolKey = frmMaint.Tools.Import2.ToString Then
+        If ToolKey = frmMaint.Tools.Import.ToString Then
             dsImportSpecs.ImportSpecificationFieldsAddRow(True, txtPositionTypeID, _
                 NortaNix.SU.Fields.hr_position_type_key.ToString)
         End If
@@ -83,6 +83,7 @@ Public Class frmHrPositionTypes
             Dim frm As New frmHrMovePositionTitleID()
             SubFormPermission(frm)
             frm.ShowDialog(Me)
+            frm.Dispose()
 
             ' Reload the current record so the grid shows any moved title IDs. A key of zero or
             ' less means no record is loaded, so nothing is fetched.
