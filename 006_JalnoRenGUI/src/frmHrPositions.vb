@@ -55,8 +55,8 @@ Partial Public Class frmHrPositions
     Protected Overrides Sub SaveDone(ByVal e As UpdateEventArgs)
         Dim row As Infragistics.Win.UltraWinGrid.UltraGridRow
         MyBase.SaveDone(e)
-        ' Refresh only when there is no search view to refresh from.
-        If dcMainDataControl.SearchDataView Is Nothing Then
+        ' Refresh only when there is a search view to refresh.
+        If Not dcMainDataControl.SearchDataView Is Nothing Then
             'Since we are doing save on the server, we have to refresh the search grid
             dcMainDataControl.SearchDataViewRefresh()
         End If
