@@ -281,12 +281,12 @@ Public Class frmHrSelect
             End If
         End While
 
-        ' MonthOfBirth is shown only when the chosen column is BirthDay.
-        Me.grdEmployees.ColumnHide("MonthOfBirth", strDateColumn <> Fields.BirthDay.ToString)
+        ' MonthOfBirth is shown only when the chosen column is BirthDate.
+        Me.grdEmployees.ColumnHide("MonthOfBirth", strDateColumn <> SelectOptions.BirthDate.ToString)
 
         Me.ColumnSequence(strDateColumn)
 
-        If strDateColumn = Fields.BirthDay.ToString Then Me.ColumnSequence("MonthOfBirth")
+        If strDateColumn = SelectOptions.BirthDate.ToString Then Me.ColumnSequence("MonthOfBirth")
 
     End Sub
     Private Sub ColumnSequence(ByVal strColumnKey As String)
