@@ -88,6 +88,7 @@ Partial Public Class frmHrSickBankDeposits
                 If Not drSickBanks Is Nothing Then
 
                     txtDepositDate.ValidationInformation = drSickBanks
+                    txtUnits.ValidationInformation = drSickBanks
 
                     ' These checks depend on the bank row just loaded, so fields that already
                     ' passed are validated again against it.
@@ -164,6 +165,8 @@ Partial Public Class frmHrSickBankDeposits
     ''' </summary>
     Private Sub txtDepositDate_TextBoxValidated(ByVal sender As System.Object, ByVal e As JalnoRen.SasControls.DataValidationArgs) Handles txtDepositDate.TextBoxValidated
         DisplayGrid()
+        txtNewBalance.NewData(txtCurrentBalance.TextBoxValue, ValidationCodes.MissingInformation)
+        NewBalanceValidate()
     End Sub
 
     Private Sub txtUnits_TextBoxValidated(ByVal sender As System.Object, ByVal e As JalnoRen.SasControls.DataValidationArgs) Handles txtUnits.TextBoxValidated
