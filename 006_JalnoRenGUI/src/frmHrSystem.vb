@@ -78,6 +78,7 @@ Public Class frmHrSystem
             dcMainDataControl.DataIsChanged = False
 
         Catch ex As Exception
+            If bolSave Then Throw
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
