@@ -132,7 +132,7 @@ Partial Class frmHrTrainingEvents
         Me.txtComments.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.txtComments.DataFieldName = Global.NortaNix.SU.Fields.comments
-        Me.txtComments.DataTableName = Global.NortaNix.SU.Tables.sas_Salary
+        Me.txtComments.DataTableName = Global.NortaNix.SU.Tables.sas_TrainingEvent
         Me.txtComments.FieldSequence = CType(12, Short)
         Me.txtComments.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtComments.LabelPosition = Global.JalnoRen.SasControls.LabelPositions.Above
