@@ -64,7 +64,10 @@ Public Class frmHrTrainingEvents
     End Sub
     Protected Overrides Sub DeleteDone(ByVal e As UpdateEventArgs)
         ' set data view control to be a new data view so it will refresh from the server
-        If dcMainDataControl.SearchDataView Is Nothing Then dcMainDataControl.SearchDataViewRefresh()
+        If dcMainDataControl.SearchDataView Is Nothing Then
+            dcMainDataControl.SearchDataViewRefresh()
+            grdTrainingEvents.ColumnFilterAdd(SU.Fields.EventStatus.ToString, 0, Global.Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, "Scheduled", True)
+        End If
     End Sub
     Protected Overrides Sub SaveDone(ByVal e As UpdateEventArgs)
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -239,7 +242,7 @@ Public Class frmHrTrainingEvents
             dsSend.EmployeeSelections.Rows.Add(0, "Did Not Attend")
 
             ' initialize form and populate dropdown
-            Dim frmEmail As New frmSuEmailSelection
+            Using frmEmail As New frmSuEmailSelection
             frmEmail.SendOptionsText = "Send to which employees?"
             frmEmail.EmailSelections = dsSend
 
@@ -254,6 +257,7 @@ Public Class frmHrTrainingEvents
                 ' call to send email with grid and datafield index
                 SendEmail(dsSend, grdClassRoster, SU.Fields.Attended)
             End If
+            End Using
 
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
