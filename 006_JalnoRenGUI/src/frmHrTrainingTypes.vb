@@ -56,9 +56,10 @@ Imports NortaNix
             If Me.MaintSave(True, True, False) = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            Dim childForm As New frmHrMoveTrainingID
-            Me.SubFormPermission(childForm)
-            childForm.ShowDialog(Me)
+            Using childForm As New frmHrMoveTrainingID
+                Me.SubFormPermission(childForm)
+                childForm.ShowDialog(Me)
+            End Using
             ' Reload the current type because the move may have changed its trainings. A key of
             ' zero or less means no record is loaded, so nothing is reloaded.
             If dcMainDataControl.PrimaryKey > 0 Then dcMainDataControl.DataFind(dcMainDataControl.PrimaryKey)
