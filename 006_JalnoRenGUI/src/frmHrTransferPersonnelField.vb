@@ -400,6 +400,7 @@ Imports Infragistics.Win.UltraWinGrid
                     dvReferenceValues.RowFilter = StringValue(Me.txtDestination.SearchDataRow, "DestinationField") + " Is not Null"
                     If dvReferenceValues.Count = 0 Then
                         MessageBox.Show("There are no referenced values selected.", SystemSettings.ApplicationTitle)
+                        Exit Sub
                     Else
                         'Execute
                         udResult = CType(Me.BusLayer, HumanResources).TransferCustomFieldExecute( _
