@@ -240,7 +240,7 @@ Partial Public Class frmMaint : Inherits SasBaseForm
                             Tab.Tag = Nothing
                         Catch ex As Exception
                         End Try
-                        Tab.Tag = Rights.ToString
+                        Tab.Tag = "R"
                         Tab = Nothing
                     ElseIf ctl.HasChildren Then
                         ControlRightsReadOnly(ctl)
