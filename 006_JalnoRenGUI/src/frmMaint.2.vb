@@ -406,6 +406,7 @@ Partial Public Class frmMaint
             End If
 
         Catch exMC As Exception
+            LogError(exMC, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
@@ -678,6 +679,7 @@ Partial Public Class frmMaint
             End If
 
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally
             ' Clears busy state set by the actions above, unless the form was busy before this
             ' handler started.
