@@ -389,6 +389,7 @@ Partial Public Class frmMaint
             SubFormPermission(frmImportPreview)
             ' Modal; FileImportComplete runs only after the import screen closes.
             frmImportPreview.ShowDialog(Me)
+            frmImportPreview.Dispose()
 
             ' Some forms required more work than many one transaction
             FileImportComplete()
