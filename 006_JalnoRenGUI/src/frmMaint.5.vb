@@ -461,7 +461,7 @@ Partial Public Class frmMaint
         ToolBarVisible_Save = (ToolBarExists_mnuRecord AndAlso mainMenuBar.Tools(frmMaint.Tools.Save.ToString).SharedProps.Visible)
         ToolBarVisible_SaveAndClear = (ToolBarExists_mnuRecord AndAlso mainMenuBar.Tools(frmMaint.Tools.SaveAndClear.ToString).SharedProps.Visible)
         ToolBarVisible_Delete = (ToolBarExists_mnuRecord AndAlso mainMenuBar.Tools(frmMaint.Tools.Delete.ToString).SharedProps.Visible)
-        ToolBarVisible_Execute = (ToolBarExists_mnuProcess AndAlso mainMenuBar.Tools(frmMaint.Tools.Execute.ToString).SharedProps.Visible = Visible)
+        ToolBarVisible_Execute = (ToolBarExists_mnuProcess AndAlso mainMenuBar.Tools(frmMaint.Tools.Execute.ToString).SharedProps.Visible)
     End Sub
 
     Protected Sub ValidateControl(ByVal ctl As Windows.Forms.Control, ByVal TestDataChanged As Boolean)
