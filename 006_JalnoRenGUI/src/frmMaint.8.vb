@@ -457,7 +457,7 @@ Protected Sub GridSelectAll(ByVal Row As UltraGridRow, ByVal Selected As Boolean
       For Each rowChildBand As UltraGridChildBand In Row.ChildBands
          For intRow As Integer = 0 To rowChildBand.Rows.Count - 1
             If rowChildBand.Rows(intRow).IsGroupByRow Then
-               GridSelectAll(rowChildBand.Rows(intRow), Selected)
+               GridSelectAll(rowChildBand.Rows(intRow), Selected, ColumnKey)
             Else
                If Not rowChildBand.Rows(intRow).IsFilteredOut Then
                   If EVDERELMisc.ToBoolean(rowChildBand.Rows(intRow).Cells(ColumnKey).Value) <> Selected Then
@@ -642,8 +642,8 @@ Protected Overridable Sub EntryIDTextBoxGotFocus(ByVal sender As Object)
    ' this event again.
    Static bolInGotFocus As Boolean
 
+   If bolInGotFocus Then Exit Sub
    Try
-      If bolInGotFocus Then Exit Sub
       bolInGotFocus = True
 
       If EntryIdTextBoxGotFocusSkip() Then Exit Sub
