@@ -877,7 +877,7 @@ Public Class frmMenuParent
         ' columnFilters and columnSorts are fields passed ByRef, so the filters and sorts chosen
         ' in one search are offered again next time.
         If SearchScreen(SU.Procedures.Search.ReportsSearch.ToString(), "Report Search", False, SU.Fields.RWCATEGORY_KEY, parameters, columnFilters, columnSorts, ReturnedDataRow) = SearchSelection.Selected Then
-            RunReport(EVDEREL.EVDERELNumbers.IntegerValue(ReturnedDataRow, SU.Fields.RWCATEGORY_KEY.ToString()), 0, "ReportSearch")
+            RunReport(EVDEREL.EVDERELNumbers.IntegerValue(ReturnedDataRow, SU.Fields.REPORT_KEY.ToString()), 0, "ReportSearch")
         End If
     End Sub
     Private Sub RunReport(ByVal ReportKey As Integer, ByVal CategoryKey As Integer, ByVal MenuToolKey As String)
