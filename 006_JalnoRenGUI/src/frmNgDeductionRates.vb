@@ -156,7 +156,7 @@ Option Strict On
         ' A null rate key marks a new rate set. Only new sets get the package and deduction keys
         ' here, so existing sets keep their stored keys.
         If .Item(NortaNix.SU.Fields.NgDedRate_DedRateKey.ToString) Is DBNull.Value Then
-          .Item(NortaNix.SU.Fields.NgDedRate_BatchKey.ToString) = _PackageKey
+          .Item(NortaNix.SU.Fields.NgDedRate_BatchKey.ToString) = txtPackageKey.PrimaryKeyValue
           .Item(NortaNix.SU.Fields.NgDedRate_DeductKey.ToString) = txtDeductionKey.PrimaryKeyValue
         End If
       End With
