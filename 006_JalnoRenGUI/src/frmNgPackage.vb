@@ -220,7 +220,7 @@ Public Class frmNgPackage
         'This Sub is very similar to the code in the Package Change Group
         'Any changes made here, should be reviewed for PCG
 
-        Dim frmCopy As frmNgCopyPackage
+        Dim frmCopy As frmNgCopyPackage = Nothing
 
         Try
 
@@ -257,6 +257,7 @@ Public Class frmNgPackage
         Finally
             ' The busy state is cleared even when the copy fails.
             If FormIsBusy() Then FormBusy(False, "")
+            If frmCopy IsNot Nothing Then frmCopy.Dispose()
         End Try
 
     End Sub
