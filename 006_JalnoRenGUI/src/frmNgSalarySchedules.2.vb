@@ -431,28 +431,35 @@ Partial Public Class frmNgSalarySchedules
 
             FormBusy(True, "Updating Lock...")
 
+            Dim strLockField As String = e.Tool.Key
+
             Select Case e.Tool.Key
 
                 Case frmMaint.Tools.LockAmounts.ToString
                     LockChecked(bolLocked, tpAmounts)
+                    strLockField = SU.Fields.lock_amounts.ToString
 
                 Case frmMaint.Tools.LockBenefits.ToString
                     LockChecked(bolLocked, tpBenefitTotals)
+                    strLockField = SU.Fields.lock_benefit_pools.ToString
 
                 Case frmMaint.Tools.LockFTE.ToString
                     LockChecked(bolLocked, tpFTEHours)
+                    strLockField = SU.Fields.lock_fte.ToString
 
                 Case frmMaint.Tools.LockPercents.ToString
                     LockChecked(bolLocked, tpPercents)
+                    strLockField = SU.Fields.lock_percents.ToString
 
                 Case frmMaint.Tools.LockTotals.ToString
                     LockChecked(bolLocked, tpSalaryTotals)
+                    strLockField = SU.Fields.lock_totals.ToString
 
             End Select
 
-            ' The tool key is used as the column name here and again in UpdateChangedBy, so each
-            ' lock tool's key must name a column of the edit row.
-            dcMainDataControl.EditDataRow(e.Tool.Key) = bolLocked
+            ' The lock field matching the tool is used as the column name here and again in
+            ' UpdateChangedBy.
+            dcMainDataControl.EditDataRow(strLockField) = bolLocked
 
             Dim suResults As UpdateResults = BusLayer.SaveDataset(Me, dcMainDataControl)
 
@@ -463,8 +470,8 @@ Partial Public Class frmNgSalarySchedules
 
                 ' Runs only after a successful save. It copies the main row's audit fields and
                 ' lock value into the import and FTE rows so those views match the saved record.
-                UpdateChangedBy(dcImport.EditDataRow, e.Tool.Key, bolLocked)
-                UpdateChangedBy(dcRecalcFTE.EditDataRow, e.Tool.Key, bolLocked)
+                UpdateChangedBy(dcImport.EditDataRow, strLockField, bolLocked)
+                UpdateChangedBy(dcRecalcFTE.EditDataRow, strLockField, bolLocked)
 
             Else
                 StatusMessage("Error updating lock.", True, suResults.ResultMessage)
