@@ -124,7 +124,7 @@ Partial Public Class frmNgSalarySchedules
                         ElseIf txtPercent <> 0 Then
                             sprSalarySchedules_Percents.Cells(StepLaneKey).Value = txtPercent.ToString("#0.00####") & "%"
                         ElseIf txtMonthlyAmt <> 0 Then
-                            sprSalarySchedules_Percents.Cells(StepLaneKey).Value = "$" & txtMonthlyAmt.ToString("###,##0.####")
+                            sprSalarySchedules_Percents.Cells(StepLaneKey).Value = "$" & txtMonthlyAmt.ToString("###,##0.00##")
                         End If
                     End If
                 End If
@@ -369,9 +369,9 @@ Partial Public Class frmNgSalarySchedules
 #Region " Steps and Lanes "
     Private InGotFocus As Boolean
     Private Sub StepLane_TextBoxGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLane.TextBoxGotFocus, txtStep.TextBoxGotFocus
+        ' This flag stops a nested call while a save started from this handler is under way.
+        If InGotFocus Then Exit Sub
         Try
-            ' This flag stops a nested call while a save started from this handler is under way.
-            If InGotFocus Then Exit Sub
             InGotFocus = True
 
             If Not Me.DesignMode Then
