@@ -319,6 +319,7 @@ Partial Public Class frmNgSalarySchedules
             f.ShowDialog(Me)
             Dim worksheetnumber As Integer = f.WorksheetNumber
             Dim searchresult As String = f.SelectedCell
+            f.Dispose()
             ' A picked cell always writes the worksheet number back. With no cell picked, the
             ' number is written only in worksheet mode and only when it is above 0.
             If searchresult <> "" Then
