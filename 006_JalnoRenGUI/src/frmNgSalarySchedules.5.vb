@@ -254,9 +254,9 @@ Partial Public Class frmNgSalarySchedules
             ' Rows with a lane salary type of 15001 or 0 are never locked here.
             If Not (LaneType = 15001 OrElse LaneType = 0) Then   ' lanes changed; steps always editable
                 If Not (row.Cells(Fields.SalaryBasisPercent.ToString).Value Is DBNull.Value) Then ' Entering a percent on the grid
-                    ' Both sides go through IntegerValue, so only a change in that integer result
-                    ' locks the row.
-                    If EVDEREL.EVDERELNumbers.IntegerValue(row.Cells(Fields.SalaryBasisPercent.ToString).Value) <> EVDEREL.EVDERELNumbers.IntegerValue(grdRecalcAmts.Tag) Then ' Has the Percent changed from when loaded, if not leave step editable
+                    ' Both sides go through DecimalValue, so any change in the percent, including
+                    ' its fractional part, locks the row.
+                    If EVDEREL.EVDERELNumbers.DecimalValue(row.Cells(Fields.SalaryBasisPercent.ToString).Value) <> EVDEREL.EVDERELNumbers.DecimalValue(grdRecalcAmts.Tag) Then ' Has the Percent changed from when loaded, if not leave step editable
                         ItemLocked = Activation.Disabled
                     End If
                 End If
@@ -456,7 +456,7 @@ Partial Public Class frmNgSalarySchedules
     ''' the spread on screen.
     ''' </summary>
     Private Sub ExportSalarySchedule(ByVal FileName As String)
-        Dim sprCopy As FpSpread
+        Dim sprCopy As FpSpread = Nothing
         Dim i, r, c As Integer
         Dim ct As NumberCellType
         Dim val As Decimal
@@ -528,6 +528,7 @@ Partial Public Class frmNgSalarySchedules
         Catch ex As Exception
             LogError(ex, MethodBase.GetCurrentMethod.Name, "")
         Finally
+            If sprCopy IsNot Nothing Then sprCopy.Dispose()
             If FormIsBusy Then FormBusy(False)
         End Try
 
