@@ -141,6 +141,7 @@ Public Class frmNgUpdatePayroll
                     frmBatches.FormPermission = FormPermission
                     frmBatches.ShowDialog(Me)
                     drBatchInfo = frmBatches.SelectedDataRow
+                    frmBatches.Dispose()
                     ' Closing the batch list without choosing a batch abandons the whole update,
                     ' and nothing has been written at that point.
                     If drBatchInfo Is Nothing Then
@@ -186,8 +187,8 @@ Public Class frmNgUpdatePayroll
             evderelNgDialog.Dispose()
         Catch ex As Exception
             LogError(ex, MethodInfo.GetCurrentMethod.Name, "")
-            ' On error an empty string is returned, which matches none of the DialogOptions names.
-            CustomDialog = ""
+            ' On error Cancel is returned, so no existing wages are overwritten without a choice.
+            CustomDialog = DialogOptions.Cancel.ToString
         End Try
     End Function
 End Class
