@@ -536,7 +536,7 @@ Public Class frmPr403b
                 Dim uultExporter As New Infragistics.Win.UltraWinGrid.ExcelExport.UltraGridExcelExporter
                 uultExporter.Export(ReportGrid, FileName)
                 If Not bolGridsReset Then
-                    ReportGrid.ColumnHide(SuGrid.SpecialColumnKeys.PhantomDelete.ToString, True)
+                    ReportGrid.ColumnHide(SuGrid.SpecialColumnKeys.PhantomDelete.ToString, False)
                 End If
             ElseIf FileName > "" Then
                 FormBusy(True, "Creating report file...")
