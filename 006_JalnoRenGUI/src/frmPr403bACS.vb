@@ -108,7 +108,7 @@ Public Class frmPr403bACS
             colContributionColumns.Add(SU.Fields.PayrollHistory_CheckNumber.ToString, _
                                        New ReportColumns(GetType(String)))
             colContributionColumns.Add(SU.Fields.PayrollHistory_RecordHash.ToString, _
-                                       New ReportColumns(GetType(DateTime)))
+                                       New ReportColumns(GetType(String)))
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
