@@ -194,7 +194,7 @@ Public Class frmPr403bADMinSolutions
 
   ''' <summary>
   ''' Builds one participant row and adds it to dtReport last. If any step throws, the error is
-  ''' logged and the row is returned without being added to the table.
+  ''' logged and rethrown, so the row is not added to the table.
   ''' </summary>
   Private Function EmployeeReportNewRow(ByVal dtReport As DataTable, ByVal drEmployee As DataRow, _
                                         ByVal dvCustomFields As DataView, _
@@ -293,6 +293,7 @@ Public Class frmPr403bADMinSolutions
 
     Catch ex As Exception
       LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+      Throw
     End Try
     Return drUnderlying
   End Function
