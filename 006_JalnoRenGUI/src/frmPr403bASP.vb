@@ -114,7 +114,7 @@ Public Class frmPr403bASP
 
                     ' Matches the pay history rows of the current employee; only the first match
                     ' is read below.
-                    dvPayHist.RowFilter = Fields.TPENSN_EMPLNO_C10.ToString & " = " & Row.Item(Fields.TPENSN_EMPLNO_C10.ToString).ToString
+                    dvPayHist.RowFilter = Fields.TPENSN_EMPLNO_C10.ToString & " = " & FormatSQL(Row.Item(Fields.TPENSN_EMPLNO_C10.ToString).ToString)
                     If dvPayHist.Count > 0 Then
                         For col As Integer = 0 To 5
                             If colList(col) = "" Then Continue For
@@ -426,7 +426,7 @@ Public Class frmPr403bASP
             .FilterIndex = 1
             .FileName = "403bEmployeeReport.xls"
             If .ShowDialog() = DialogResult.OK Then
-                ExportReport(grdEmployees, colEmployeeColumns, dlgReportToDisk.FileName, ",", "", "", "mm/dd/yyyy", "#######0.00", "######0", "", "")
+                ExportReport(grdEmployees, colEmployeeColumns, dlgReportToDisk.FileName, ",", "", "", "MM/dd/yyyy", "#######0.00", "######0", "", "")
             End If
         End With
     End Sub
