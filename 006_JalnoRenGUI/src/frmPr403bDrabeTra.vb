@@ -302,7 +302,7 @@ Public Class frmPr403bDrabeTra
             Dim drContribution As dsDrabeTra.ContributionRow = Nothing
             For Each drv As DataRowView In dvContribution
                 dsReport.EmployeeRowAdd(drEmployees.EmployeesKey, drv.Row)
-                drContribution = dsReport.ContributionRowAdd(drContributions.BatchKey, drv.Row)
+                drContribution = dsReport.ContributionRowAdd(drContributions.ContributionsKey, drv.Row)
 
                 ' "Total" resolves to the TOTAL expression column, because DataTable column lookup
                 ' falls back to a case-insensitive match.
@@ -368,10 +368,10 @@ Public Class frmPr403bDrabeTra
     ''' parent rows are absent writes nothing.
     ''' </summary>
     Private Sub WriteXmlFile(ByVal FileName As String)
+        Dim textWriter As System.Xml.XmlTextWriter = Nothing
         Try
             FormBusy(True, "Creating report file...")
             Dim drBatch As dsDrabeTra.BatchRow
-            Dim textWriter As System.Xml.XmlTextWriter
             'grab a row from the batch table and write it as XML
 
             dsReport.AcceptChanges()
@@ -492,6 +492,7 @@ Public Class frmPr403bDrabeTra
         Catch err As Exception
             LogError(err, System.Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
+            If textWriter IsNot Nothing Then textWriter.Close()
             FormBusy(False)
         End Try
     End Sub
@@ -655,7 +656,7 @@ Public Class frmPr403bDrabeTra
                             ' one code therefore produce separate rows.
                             If drItemized Is Nothing OrElse _
                                     (EVDERELStrings.StringValue(drItemized, "ID") <> EVDERELStrings.StringValue(drvBatchHistory.Row, SU.Fields.PyrB_CODE.ToString) OrElse _
-                                    EVDERELStrings.StringValue(drItemized, "ACCT") <> EVDERELStrings.StringValue(drvBatchHistory.Row, SU.Fields.Pyrd_Account.ToString)) Then
+                                    EVDERELStrings.StringValue(drItemized, "ACCT") <> EVDERELStrings.StringValue(drvBatchHistory.Row, SU.Fields.PyrB_Account.ToString)) Then
                                 drItemized = dtItemized.NewRow
                                 drItemized.Item("EMPID") = EVDERELStrings.StringValue(drAllocation, SU.Fields.Empl_EMPID.ToString)
                                 drItemized.Item(SU.Fields.Empl_LName.ToString) = drAllocation.Item(SU.Fields.Empl_LName.ToString)
