@@ -166,7 +166,7 @@ Public Class frmPr403bForrestTJones
                     rowContributions.Item(SU.Fields.PREMP_FirstName.ToString) = TruncateField(row.Item(SU.Fields.PREMP_FirstName.ToString()), 15)
                     rowContributions.Item(SU.Fields.PREMP_LastName.ToString) = TruncateField(row.Item(SU.Fields.PREMP_LastName.ToString()), 20)
                     rowContributions.Item(SU.Fields.PREMP_MI.ToString) = TruncateField(row.Item(SU.Fields.PREMP_MI.ToString()), 1)
-                    rowContributions.Item(SU.Fields.PREMP_Title.ToString) = TruncateField(row.Item(SU.Fields.PREMP_Title.ToString), 15)
+                    rowContributions.Item(SU.Fields.PREMP_Title.ToString) = TruncateField(row.Item(SU.Fields.PREMP_Title.ToString), 4)
                     rowContributions.Item(SU.Fields.PREMP_ADDR1.ToString()) = TruncateField(row.Item(SU.Fields.PREMP_ADDR1.ToString()), 30)
                     rowContributions.Item(SU.Fields.PREMP_ADDR2.ToString()) = TruncateField(row.Item(SU.Fields.PREMP_ADDR2.ToString()), 30)
                     rowContributions.Item(SU.Fields.PREMP_City.ToString()) = TruncateField(row.Item(SU.Fields.PREMP_City.ToString()), 20)
