@@ -91,7 +91,7 @@ Partial Public Class frmPr403bHartfordLife
             drReport = Nothing
             ' Rows for one employee stay adjacent in this order, so each loop below only compares
             ' against the previous row to decide when to start a new report row.
-            dvDeducts.Sort = "EmployeeKey,LastWorkedDate,DeductionShareLkUpKey1 desc,DeductionShareLkUpKey2 desc,DeductionShareLkUpKey3 desc,MemberNumber"
+            dvDeducts.Sort = "EmployeeKey," & NortaNix.SU.Fields.PayrollEndDate.ToString & ",LastWorkedDate,DeductionShareLkUpKey1 desc,DeductionShareLkUpKey2 desc,DeductionShareLkUpKey3 desc,MemberNumber"
             If dvDeducts.Count > 0 Then
                 'Filter to only deductions that were made on the 403(b)
                 dvDeducts.RowFilter = "Not (" & NortaNix.SU.Fields.ClassDeductCDKey.ToString & " Is Null And " & NortaNix.SU.Fields.ClassDeductCDKey3.ToString & " Is Null)"
