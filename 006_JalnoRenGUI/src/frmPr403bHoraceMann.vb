@@ -105,10 +105,10 @@ Public Class frmPr403bHoraceMann
 
             ' These expressions embed the values as literals when the report is generated. Later
             ' edits to the DMC field or the company settings do not change a report already built.
-            dtReport.Columns("DMC").Expression = "'" & txtDMCNumber.TextBoxText & "'"
+            dtReport.Columns("DMC").Expression = "'" & txtDMCNumber.TextBoxText.Replace("'", "''") & "'"
             ' The name is cut to 30 characters to match the width given to ErName.
-            dtReport.Columns("ErName").Expression = "'" & EVDEREL.EVDERELStrings.Left(BusLayer.SystemDataRead(SU.SystemFields.SU.CompanyName.ToString, SU.LookUpValues.Modules.Payroll), 30) & "'"
-            dtReport.Columns("ErEIN").Expression = "'" & BusLayer.SystemDataRead(SU.SystemFields.SU.FedID_EmployerCode.ToString, SU.LookUpValues.Modules.Payroll) & "'"
+            dtReport.Columns("ErName").Expression = "'" & EVDEREL.EVDERELStrings.Left(BusLayer.SystemDataRead(SU.SystemFields.SU.CompanyName.ToString, SU.LookUpValues.Modules.Payroll), 30).Replace("'", "''") & "'"
+            dtReport.Columns("ErEIN").Expression = "'" & BusLayer.SystemDataRead(SU.SystemFields.SU.FedID_EmployerCode.ToString, SU.LookUpValues.Modules.Payroll).Replace("'", "''") & "'"
 
             For Each Master As DataRowView In dtDeductions
                 ' The link value is inserted without quotes, so EmployeeIDLink must be numeric for
