@@ -292,10 +292,10 @@ Public Class frmPr403bING
                 ' Drop-down choices come from the reference tables built in SetReferenceTables,
                 ' which must run before this.
                 grdEmployees.DropDownList(0, "PlanStatus", "Code", "", "", "", "Plan Status", EditTypes.DropDownList, 1, True, dtPlanStatus.DefaultView, False, "")
-                grdEmployees.DropDownList(0, "PlanSubType", "Code", "", "", "", "Plan Sub Type", EditTypes.DropDownList, 1, True, dtPlanSubType.DefaultView, False, "")
+                grdEmployees.DropDownList(0, "PlanStatusSubType", "Code", "", "", "", "Plan Sub Type", EditTypes.DropDownList, 1, True, dtPlanSubType.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "EmploymentStatus", "Code", "", "", "", "Employment Status", EditTypes.DropDownList, 1, True, dtEmplmtStatus.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "EmploymentStatusSubType", "Code", "", "", "", "Employment Sub Type", EditTypes.DropDownList, 1, True, dtEmplmtSubType.DefaultView, False, "")
-                grdEmployees.DropDownList(0, "Gender", "Code", "", "", "", "Gender", EditTypes.DropDownList, 1, True, dtGenderID.DefaultView, False, "")
+                grdEmployees.DropDownList(0, SU.Fields.GenderID.ToString, "Code", "", "", "", "Gender", EditTypes.DropDownList, 1, True, dtGenderID.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "CurrentlyContributing", "Code", "", "", "", "Currently Contributing", EditTypes.DropDownList, 1, True, dtYN.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "Vested", "Code", "", "", "", "Vested", EditTypes.DropDownList, 1, True, dtYN.DefaultView, False, "")
                 Return True
