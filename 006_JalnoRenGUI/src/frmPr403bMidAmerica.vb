@@ -58,9 +58,9 @@ Partial Class frmPr403bMidAmerica
 							drReportRow.Item(NortaNix.SU.Fields.SocialSecurityNumber.ToString) = .Item(NortaNix.SU.Fields.SocialSecurityNumber.ToString)
 							drReportRow.Item(NortaNix.SU.Fields.LastName.ToString) = .Item(NortaNix.SU.Fields.LastName.ToString)
 							drReportRow.Item(NortaNix.SU.Fields.FirstName.ToString) = .Item(NortaNix.SU.Fields.FirstName.ToString)
-							' The Street Address column, keyed Adr1, joins Adr2 and Adr3. "12 Oak
-							' St" with an empty Adr3 gives "12 Oak St" after Trim.
-							drReportRow.Item(NortaNix.SU.Fields.Adr1.ToString) = (.Item(NortaNix.SU.Fields.Adr2.ToString).ToString & " " & .Item(NortaNix.SU.Fields.Adr3.ToString).ToString).Trim
+							' The Street Address column, keyed Adr1, joins Adr1, Adr2 and Adr3. "12 Oak
+							' St" with an empty Adr2 and Adr3 gives "12 Oak St" after Trim.
+							drReportRow.Item(NortaNix.SU.Fields.Adr1.ToString) = (.Item(NortaNix.SU.Fields.Adr1.ToString).ToString & " " & .Item(NortaNix.SU.Fields.Adr2.ToString).ToString & " " & .Item(NortaNix.SU.Fields.Adr3.ToString).ToString).Trim
 							drReportRow.Item(NortaNix.SU.Fields.City.ToString) = .Item(NortaNix.SU.Fields.City.ToString)
 							drReportRow.Item(NortaNix.SU.Fields.State.ToString) = .Item(NortaNix.SU.Fields.State.ToString)
 							drReportRow.Item(NortaNix.SU.Fields.PostalCode.ToString) = .Item(NortaNix.SU.Fields.PostalCode.ToString)
