@@ -307,8 +307,8 @@ Public Class frmPr403bTSA
                     If (drvDeduct(Fields.EmplDed401K.ToString) IsNot DBNull.Value) Then
                         DeductionShareAmount(drvDeduct.Row, Fields.EmplDed401K, sngContribution, sngErContribution)
                         drNew("VendorName401k") = drvDeduct(Fields.D_PlNm.ToString)
-                        drNew("PerPayPeriod401k") = DecimalValue(drNew, "PerPayPeriod401k") + DeductionAmount(drvDeduct.Row)
-                        drNew("PerPayPeriod401kER") = DecimalValue(drNew, "PerPayPeriod401kER") + DeductionAmount(drvDeduct.Row)
+                        drNew("PerPayPeriod401k") = DecimalValue(drNew, "PerPayPeriod401k") + sngContribution
+                        drNew("PerPayPeriod401kER") = DecimalValue(drNew, "PerPayPeriod401kER") + sngErContribution
 
                     End If
 
