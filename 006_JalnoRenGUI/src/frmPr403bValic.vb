@@ -357,7 +357,7 @@ Public Class frmPr403bValic
             ResetGridColumns(grdContributions, colContributionColumns, ResetGridColumnsOption.Display)
 
             'Add dropdowns to marital status and participant status
-            grdContributions.DropDownList(0, "MaritalStatus", "Code", "Code", "", "", "Marital Status", SasControls.EditTypes.Standard, 10, True, New DataView(dtMaritalStatus), False, "Description")
+            grdContributions.DropDownList(0, SU.Fields.MaritalStat.ToString, "Code", "Code", "", "", "Marital Status", SasControls.EditTypes.Standard, 10, True, New DataView(dtMaritalStatus), False, "Description")
             grdContributions.DropDownList(0, "ParticipantStatus", "Code", "Code", "", "", "Participant Status", SasControls.EditTypes.Standard, 10, True, New DataView(dtParticipantStatus), False, "Description")
             Return (True)
         Catch ex As Exception
@@ -552,6 +552,7 @@ Public Class frmPr403bValic
                 Dim strAmount As String = Math.Round((Math.Abs(decAmount) * 100), 0, MidpointRounding.AwayFromZero).ToString("###").PadLeft(Length, "0"c)
                 If strAmount.Length > Length Then
                     MessageBox.Show("Contribution Amount is out of range: " & decAmount.ToString)
+                    strAmount = "".PadRight(Length, "0"c)
                 ElseIf decAmount < 0 Then
                     If strAmount.Substring(0, 1) = "0" Then
                         strAmount = "-" & strAmount.Substring(1)
