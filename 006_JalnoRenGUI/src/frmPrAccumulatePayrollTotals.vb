@@ -92,6 +92,7 @@ Public Class frmPrAccumulatePayrollTotals
 
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
+            Return Windows.Forms.DialogResult.Cancel
         End Try
 
         Return MyBase.DataSave(False)
