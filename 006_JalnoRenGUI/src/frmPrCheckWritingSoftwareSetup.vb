@@ -90,6 +90,9 @@ Imports NortaNix
     Protected Sub CheckWritingSoftware(ByVal FileName As String)
         Dim stuResults As NortaNix.UpdateResults
         stuResults = CType(BusLayer, JalnoRen.Business.Payroll).CreateEmployeeCheckFile(FileName, -1, -1, -1, -1, SU.LookUpValues.DirectoryPath.PrintReports, mintReportKey)
+        If stuResults.ErrorNumber <> 0 Then
+            MessageBox.Show("Error Creating Checks File", SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Sub
 
     Protected Overrides Function DataSave(ByVal Clear As Boolean) As DialogResult
