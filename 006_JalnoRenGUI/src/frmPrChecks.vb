@@ -45,6 +45,7 @@ Imports JalnoRen.Interfaces
                     fmt.BusLayer = New JalnoRen.Business.Payroll
                     SubFormPermission(fmt)
                     fmt.ShowDialog(Me)
+                    fmt.Dispose()
                     ' Clears the cached search lists so they reload with the new check dates.
                     dcMainDataControl.SearchDataView = Nothing
                     Me.txtCheckNumber.SearchDataView = Nothing
