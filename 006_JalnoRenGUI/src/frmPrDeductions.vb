@@ -629,8 +629,8 @@ Imports Infragistics.Win.UltraWinGrid
     Private Sub DeductionPayablesTextBoxGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDeductionKey.TextBoxGotFocus, txtCheckingAccountKey.TextBoxGotFocus, txtFundKey.TextBoxGotFocus
         Static Lock As Boolean
 
+        If Lock Then Exit Sub
         Try
-            If Lock Then Exit Sub
             Lock = True
 
             ' A new payable row with any part of its three-part key blank is not offered for
