@@ -281,12 +281,17 @@ Option Compare Text
                             decFirstReversal += EVDEREL.EVDERELNumbers.DecimalValue(row("DebitTotal"))
                         Else
                             ' A group is written when the key changes. Its offset is counted as a
-                            ' debit, and its routing number joins the hash.
+                            ' debit, or as a credit when negative, and its routing number joins the hash.
                             If decFirstReversal <> 0 Then
                                 DDDetail(twDirDep, strEntryHash, strRoutingNumber, strAccountNumber, decFirstReversal, strBankName, NortaNix.SystemSettings.CustomerName, "", Entries)
-                                DebitAmount += decFirstReversal
+                                If decFirstReversal < 0 Then
+                                    CreditAmount -= decFirstReversal
+                                    NumCredits += 1
+                                Else
+                                    DebitAmount += decFirstReversal
+                                    NumReversals += 1
+                                End If
                                 BatchHash += EVDEREL.EVDERELNumbers.DecimalValue(strRoutingNumber.Substring(0, 8))
-                                NumReversals += 1
                             End If
                             strEntryHash = row(NortaNix.SU.Fields.EntryHash.ToString).ToString
                             strRoutingNumber = row(NortaNix.SU.Fields.AchRoutingNumber.ToString).ToString
