@@ -106,6 +106,8 @@ Public Class frmPrDirectDepositStubs
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name)
         Finally
             FormBusy(False)
+            ' Put back the filter that was in place before printing.
+            If strExistingFilter IsNot Nothing Then mdvChecks.RowFilter = strExistingFilter
         End Try
 
     End Sub
