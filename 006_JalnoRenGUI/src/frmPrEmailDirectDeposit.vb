@@ -278,7 +278,7 @@ Public Class frmPrEmailDirectDeposit
                 If Not bolCheckWritingSoftware Then
                     iReportDefaultKey = IntegerValue(dcMainDataControl.EditDataSet, SU.Tables.Options.ToString, mintPayWizardField.ToString)
                     drReportDefaults = BusLayer.GetDataRow(SU.Procedures.Select.spRwSelectDefaults.ToString, "@Key", iReportDefaultKey)
-                    _MaximumTextWidth = IntegerValue(drReportDefaults, SU.Fields.DefaultValue.ToString)
+                    intMaximumTextWidth = IntegerValue(drReportDefaults, SU.Fields.DefaultValue.ToString)
                 End If
                 EmailStubs("Payee", dsEmail, intMaximumTextWidth, bolCheckWritingSoftware, iReportDefaultKey)
             End If
@@ -362,7 +362,7 @@ Public Class frmPrEmailDirectDeposit
                 End If
                 ' Cancelling stops all remaining checks. Recipients added so far stay in dsEmail.
                 If rwRunReport.FormCanceled Then
-                    Exit Sub
+                    Exit For
                 End If
             End If
             ' One recipient row is added per entity returned. The address always comes from the
