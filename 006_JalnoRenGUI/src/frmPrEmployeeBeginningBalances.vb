@@ -120,6 +120,7 @@ Imports System.reflection.MethodBase
             .ShowDialog(Me)
 
         End With
+        sf.Dispose()
 
         ' This runs after the dialog closes whatever its result, even if nothing was imported.
         FileImportComplete()
