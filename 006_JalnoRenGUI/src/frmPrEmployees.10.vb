@@ -458,6 +458,7 @@ Partial Public Class frmPrEmployees
 		Catch ex As Exception
 			LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 		Finally
+			If frmChild Is Nothing = False Then frmChild.Dispose()
 			FormBusy(False, "")
 		End Try
 	End Sub
