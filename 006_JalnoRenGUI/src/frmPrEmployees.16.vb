@@ -50,16 +50,16 @@ Partial Public Class frmPrEmployees
                     Dim oRow As DataRow
                     oRow = BusLayer.GetDataRow(SU.Procedures.Count.PayPeriodEntries.ToString, _
                                    New SqlClient.SqlParameter("@EmployeeWageKey", _
-                                    oEditRow(SU.Fields.DeductionCodeKey.ToString)))
+                                    oEditRow(SU.Fields.EmployeeWageKey.ToString)))
 
                     If EVDEREL.EVDERELNumbers.IntegerValue(oRow, 0) > 0 Then
                         strMessage = "these cross reference changes for this deduction"
-                        ' Each matching row is keyed by its DeductionCodeKey, and the
+                        ' Each matching row is keyed by its EmployeeWageKey, and the
                         ' one-element array holds its BilledAtGrossRate. If two rows share a
                         ' key, Add throws, the Catch logs it, and the prompt is skipped with
                         ' Yes returned.
                         _EmployeeXrefKeys.Add( _
-                             EVDEREL.EVDERELNumbers.IntegerValue(oEditRow.Row, SU.Fields.DeductionCodeKey.ToString), _
+                             EVDEREL.EVDERELNumbers.IntegerValue(oEditRow.Row, SU.Fields.EmployeeWageKey.ToString), _
                              New Boolean() {EVDEREL.EVDERELMisc.BooleanValue(oEditRow.Row, SU.Fields.BilledAtGrossRate.ToString)})
 
                     End If
@@ -164,6 +164,7 @@ Partial Public Class frmPrEmployees
                         txtCheckingAccountKey.NewData(txtCheckingAccountKey.BeforeEdit)
                     Case Else
                 End Select
+                txtCheckingAccountKey.BeforeEdit = txtCheckingAccountKey.TextBoxText
             End If
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
