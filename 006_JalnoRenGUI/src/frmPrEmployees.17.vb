@@ -285,7 +285,7 @@ Partial Public Class frmPrEmployees
                     Else
 
                         'Set the control rights to the form's permission type or sU.LookUpValues.PermissionTypes.Node
-                        ControlRights(GetControl(dr.Item(SU.Fields.ControlName.ToString).ToString), enumThisFormPermissionType)
+                        ControlRights(GetControl(dr.Item(SU.Fields.ControlName.ToString).ToString), enumFormPermissionType)
                     End If
                 End If
 
