@@ -272,7 +272,7 @@ Partial Class frmPrEmployees
         'txtResidentStatusLkUpKey
         '
         Me.txtResidentStatusLkUpKey.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.None
-        Me.txtResidentStatusLkUpKey.DataFieldName = NortaNix.SU.Fields.AssessmentAreaKey
+        Me.txtResidentStatusLkUpKey.DataFieldName = NortaNix.SU.Fields.ResidentStatusLkUpKey
         Me.txtResidentStatusLkUpKey.DataTableName = NortaNix.SU.Tables.[Set]
         Me.txtResidentStatusLkUpKey.FieldSequence = CType(3, Short)
         Me.txtResidentStatusLkUpKey.LabelLocation = New System.Drawing.Point(0, 0)
