@@ -241,6 +241,9 @@ Partial Public Class frmPrEmployees
             Case tpEmployment.Tab.Key
                 dcEmployment.DataCancelChanges()
 
+            Case tpEmploymentHistory.Tab.Key
+                dcEmploymentHistory.DataCancelChanges()
+
             Case tpFMLA.Tab.Key
                 dcFMLA.DataCancelChanges()
 
@@ -427,6 +430,9 @@ Partial Public Class frmPrEmployees
 
             Case tpFMLA.Tab.Key
                 ur = dcFMLA.DeleteQuestion()
+
+            Case tpLeaves.Tab.Key
+                ur = dcLeaves.DeleteQuestion()
 
             Case tpTaxes.Tab.Key
                 ur = dcTaxes.DeleteQuestion()
