@@ -116,6 +116,7 @@ Partial Public Class frmPrEmployees
                     Dim lFrmPrCreateNewWages As New frmPrCreateNewWages
                     SubFormPermission(lFrmPrCreateNewWages)
                     lFrmPrCreateNewWages.ShowDialog(Me)
+                    lFrmPrCreateNewWages.Dispose()
 
                 Case Tools.EmployeePayeeInquiry.ToString
                     If Not ShowLoadedForm(SU.Forms.frmPrInquiry.ToString) Then
