@@ -206,7 +206,7 @@ Partial Public Class frmPrEmployees
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally
             FormBusy(False, "")
-            If dcMainDataControl.DataGroup = tpDependents.Tab.Key Then
+            If dcMainDataControl.DataGroup = tpDeductions.Tab.Key Then
                 RecordCancel()
             End If
         End Try
