@@ -314,10 +314,12 @@ Partial Public Class frmPrEmployees
                 End Select
             End If
 
-            Select Case e.Tab.Key
-                Case tpDeductions.Tab.Key
-                    txtDeductionComments.FixPosition()
-            End Select
+            If e.Tab IsNot Nothing Then
+                Select Case e.Tab.Key
+                    Case tpDeductions.Tab.Key
+                        txtDeductionComments.FixPosition()
+                End Select
+            End If
 
             ' The shared label and images are brought above the controls of the newly shown tab.
             lblSharedAppliesTo.BringToFront()
@@ -336,6 +338,7 @@ Partial Public Class frmPrEmployees
             System.Windows.Forms.Application.DoEvents()
             dcMainDataControl.DataIsChanged = False
         Catch exp As Exception
+            LogError(exp, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
 
