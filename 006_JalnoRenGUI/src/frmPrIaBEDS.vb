@@ -370,8 +370,8 @@ Imports Infragistics.Win
         ' This guard stops re-entry while MaintSave runs, in case focus returns to this box and
         ' raises the event again. It is cleared in Finally, so an error does not leave it stuck.
         Static bolFilter As Boolean
+        If bolFilter Then Return
         Try
-            If bolFilter Then Return
             bolFilter = True
             If EntryIdTextBoxGotFocusSkip() Then
                 Return
@@ -526,7 +526,7 @@ Imports Infragistics.Win
                 ' gives 2 + 1 + 1 + 2 = 6.
                 intTotalLines = 2
                 sbData = New StringBuilder("TH")
-                sbData.Append(strDelimitter & Date.Today.ToString("MM/dd/yyyy") & strDelimitter & Date.Now.ToString("hh:mm:ss"))
+                sbData.Append(strDelimitter & Date.Today.ToString("MM/dd/yyyy") & strDelimitter & Date.Now.ToString("HH:mm:ss"))
                 sbData.Append(strDelimitter & strReleaseYear)
                 swWriter.WriteLine(sbData.ToString)
 
@@ -687,6 +687,7 @@ Imports Infragistics.Win
                 ' another tab is active. DoEvents lets pending messages run before the rows are
                 ' read.
                 If dcMainDataControl.DataGroup <> tpEdit.Tab.Key Then
+                    SetTabBusinessLayer(tpEdit.Tab.Key)
                     dcEdit.DataFind()
                     Application.DoEvents()
                 End If
