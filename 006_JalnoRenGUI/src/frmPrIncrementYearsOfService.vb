@@ -31,7 +31,7 @@ Public Class frmPrIncrementYearsOfService
     Protected Overrides Sub Execute()
         Try
             Try
-                FormBusy(False, "Processing...")
+                FormBusy(True, "Processing...")
                 ' Empty when no rows are ticked; the update is then not called.
                 Dim ReturnString As String = grdEmployees.SelectedList(SuGrid.SpecialColumnKeys.Selected.ToString, True, , grdEmployees.PrimaryKeyFieldName.ToString)
                 If ReturnString = "" Then
