@@ -300,13 +300,12 @@ Public Class frmPrIxraTro
         ' A Static local in an instance method is kept per form. It blocks re-entry while
         ' MaintSave runs.
         Static Running As Boolean
+        If Running Then
+            Exit Sub
+        End If
         Try
 
-            If Running Then
-                Exit Sub
-            Else
-                Running = True
-            End If
+            Running = True
 
             If Me.EntryIdTextBoxGotFocusSkip Then
 
@@ -1039,9 +1038,16 @@ Public Class frmPrIxraTro
 
             ' Open file and write the First Header record.
             Dim MyFileInfo As New IO.FileInfo(FileName)
-            ' The header line reads: Employment, the detail row count, the file name without path,
-            ' today as MM/dd/yyyy, and the RCDTS.
-            sw.WriteLine(String.Concat("Employment,", grdIXRATRODetails.Rows.Count.ToString, ",", MyFileInfo.Name, ",", DateTime.Today.ToString("MM/dd/yyyy"), ",", rcdtsNumber))
+            ' The header line reads: Employment, the number of detail rows written, the file name
+            ' without path, today as MM/dd/yyyy, and the RCDTS.
+            Dim intRecordCount As Integer = 0
+            For Each countRow As Infragistics.Win.UltraWinGrid.UltraGridRow In grdIXRATRODetails.Rows
+                If (grdIXRATRO.SearchGrid(SU.Fields.IEISRef.ToString, -1, EVDEREL.EVDERELNumbers.IntegerValue(countRow.Cells(SU.Fields.IEISRef.ToString).Value)) IsNot Nothing) AndAlso _
+                    Not (countRow.Cells(SU.Fields.TotalHoursYear.ToString).Value Is DBNull.Value) Then
+                    intRecordCount += 1
+                End If
+            Next
+            sw.WriteLine(String.Concat("Employment,", intRecordCount.ToString, ",", MyFileInfo.Name, ",", DateTime.Today.ToString("MM/dd/yyyy"), ",", rcdtsNumber))
 
             MyFileInfo = Nothing
 
@@ -1166,6 +1172,7 @@ Public Class frmPrIxraTro
 
 #Region "Import EIS"
     Private Sub ImportEIS()
+        Dim ExistingFile As System.IO.StreamReader = Nothing
         Try
             If txtIEIN.TextBoxText = "" Then
                 StatusMessage("Cannot import without IEIN field set.", True)
@@ -1181,7 +1188,6 @@ Public Class frmPrIxraTro
             FormBusy(True, "Importing IEIN...")
 
 
-            Dim ExistingFile As System.IO.StreamReader
             ExistingFile = New IO.StreamReader(dlgOpen.FileName)
             Dim sdata As String = ExistingFile.ReadLine
             ' The first line must start with "Employment", the same header written by
@@ -1288,6 +1294,9 @@ Public Class frmPrIxraTro
             If Me.FormIsBusy Then
                 FormBusy(False)
 
+            End If
+            If ExistingFile IsNot Nothing Then
+                ExistingFile.Close()
             End If
         End Try
     End Sub
