@@ -172,8 +172,8 @@ Partial Public Class frmPrMaint
                     barMenu.Tools(Tools.ToPrinter.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.ToScreen.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.Email.ToString).SharedProps.Visible = True
-                ' Both forms get this layout.
-                Case SU.Forms.frmPrEmployeePayeeMaint.ToString, SU.Forms.frmPrStaffMaint.ToString
+                ' The employee/payee form gets this layout.
+                Case SU.Forms.frmPrEmployeePayeeMaint.ToString
                     barMenu.Tools(Tools.Combine.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Convert.ToString).SharedProps.Visible = True
                     barMenu.Tools(Tools.Convert2.ToString).SharedProps.Visible = True
@@ -402,7 +402,7 @@ Partial Public Class frmPrMaint
                 ' This range runs between two different form names. Under text comparison it
                 ' matches every form name that sorts between them, not just these two, so a
                 ' new form whose name sorts inside the range gets this layout.
-                Case SU.Forms.frmPrOCDERUpdateGridToolbar.ToString To SU.Forms.frmPrOCDEREmployeeGridToolbar.ToString
+                Case SU.Forms.frmPrOCDEREmployeeGridToolbar.ToString To SU.Forms.frmPrOCDERUpdateGridToolbar.ToString
                     barMenu.Toolbars(ToolBars.mnuNavigation.ToString).Visible = False
                     barMenu.Tools(Tools.Find.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.Delete.ToString).SharedProps.Visible = False
