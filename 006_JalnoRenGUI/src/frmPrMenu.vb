@@ -81,8 +81,9 @@ Imports EVDEREL
 				' "Pre-Check Reports (PR)" or "Post-Check Reports (PR)". A ReportList tool with no
 				' Tag throws here and the error is logged.
 				intCategory = EVDERELNumbers.IntegerValue(_BusLayer.ExecuteScalar(Procedures.LookUp.RwCategories.ToString, New System.Data.SqlClient.SqlParameter("@Description", Tool.InstanceProps.Tag.ToString)))
-				' When a report list is already loaded, no new one is built, so the batch just
-				' selected is not passed to it.
+				' A report list that is already loaded is closed first, so a new one is built
+				' with the batch just selected.
+				CloseLoadedForm(Forms.frmSuReportList.ToString)
 				If Not ShowLoadedForm(Forms.frmSuReportList.ToString) Then
 					frmReportList = New frmSuReportList
 					frmReportList.ParameterValue = drChecks(Fields.BatchId.ToString)
@@ -152,6 +153,7 @@ Imports EVDEREL
 				End If
 			End If
 		Catch ex As Exception
+			LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 		End Try
 	End Sub
 	'------------------------------------------------------------------------------------------------------------------
