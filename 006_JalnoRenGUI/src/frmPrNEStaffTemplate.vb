@@ -247,7 +247,7 @@ Public Class frmPrNEStaffTemplate
             Select Case Me.dcMainDataControl.DataGroup
                 Case Me.tpAssignments.Tab.Key
                     ' The grid stays hidden while the save runs. dcAssignments_SaveDone shows it
-                    ' again when the save reports error number 0.
+                    ' again when the save is done.
                     Me.grdAssignments.Visible = False
                     Me.dcAssignments.DataSaveAll()
                     ' Leaving through Exit Function returns the default DialogResult.None, not the
@@ -440,6 +440,9 @@ Public Class frmPrNEStaffTemplate
             Case Me.tpUpdateDates.Tab.Key
                 Me.PrintGrid(grdUpdateDates)
 
+            Case Me.tpPermittedValues.Tab.Key
+                Me.PrintGrid(grdPermittedValues)
+
         End Select
     End Sub
 
@@ -581,15 +584,15 @@ Public Class frmPrNEStaffTemplate
 
     '' Handles saves done.
     Private Sub dcAssignments_SaveDone(ByVal Sender As Object, ByVal e As JalnoRen.SasControls.UpdateEventArgs) Handles dcAssignments.SaveDone
-        ' Dirty flags are cleared and the grid is shown again only after a clean save. The base
+        ' Dirty flags are cleared only after a clean save. The grid is shown again and the base
         ' SaveDone always runs.
         If e.ErrorNumber = 0 Then
             Me.dcAssignments.DataIsChanged = False
             Me.dcMainDataControl.DataIsChanged = False
             Me.BusLayer.SetControlProperties(Me.grdAssignments)
-            Me.grdAssignments.Visible = True
 
         End If
+        Me.grdAssignments.Visible = True
 
         MyBase.SaveDone(e)
     End Sub
@@ -993,7 +996,9 @@ Public Class frmPrNEStaffTemplate
             ' The data is reloaded so the grid shows the imported rows.
             Me.dcAssignments.DataFind()
         Catch ex As Exception
-
+            MyBase.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            If ufsiSpecifications IsNot Nothing Then ufsiSpecifications.Dispose()
+            If dcdImport IsNot Nothing Then dcdImport.Dispose()
         End Try
     End Sub
 
