@@ -192,7 +192,7 @@ Imports JalnoRen.Interfaces
                         If intIndex = 7 Then
                             drReportRow = ContributionReportGenerateNewRecord(dtReport, drviTeam.Row, strLastProduct, datCheckDate)
                             drReportRow.Item("Provider1") = EVDERELStrings.StringValue(drviTeam.Row, SU.Fields.VendorID.ToString)
-                            drReportRow.Item("ContributionAmount1") = -(EVDERELNumbers.DecimalValue(drviTeam.Row, "ContributionAmount"))
+                            drReportRow.Item("ContributionAmount1") = EVDERELNumbers.DecimalValue(drviTeam.Row, "ContributionAmount")
                         End If
 
                     End If
@@ -236,7 +236,7 @@ Imports JalnoRen.Interfaces
                 .ColumnCellActivation("ORGCodeID", Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
                 .ColumnCellActivation(SU.Fields.SocialSecurityNumber.ToString, Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
                 .ColumnCellActivation(SU.Fields.LastName.ToString, Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
-                .ColumnCellActivation(SU.Fields.LastName.ToString, Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
+                .ColumnCellActivation(SU.Fields.FirstName.ToString, Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
                 .ColumnCellActivation("PayBeginDate", Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
                 .ColumnCellActivation("PayEndDate", Infragistics.Win.UltraWinGrid.Activation.ActivateOnly, 0)
 
