@@ -259,6 +259,7 @@ Partial Public Class frmPrPayPeriodEntries
             SubFormPermission(frmFileImport)
 
             frmFileImport.ShowDialog(Me)
+            frmFileImport.Dispose()
 
             ' This runs after the dialog closes, whatever result the dialog returned.
             FileImportComplete()
