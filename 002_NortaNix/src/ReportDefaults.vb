@@ -130,7 +130,7 @@
             ElseIf TypeOf ParameterValue Is Date Then
                 ' Dates are sent as quoted month/day/year text, the same as the display.
                 DisplayString = CDate(ParameterValue).ToString("MM/dd/yyyy")
-                SqlString = "'" + DisplayString + "'"
+                SqlString = "'" + CDate(ParameterValue).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "'"
             ElseIf TypeOf ParameterValue Is String Then
                 DisplayString = ParameterValue.ToString
                 ' Embedded single quotes are doubled so the value stays one SQL literal, e.g.
