@@ -91,11 +91,11 @@ Public Class frmPrRunProcess
             cmd.Parameters.Clear()
 
         Catch ex As Exception
-            ' Messages prefixed "EVDEREL:" are shown to the user without the four-character prefix.
+            ' Messages prefixed "EVDEREL:" are shown to the user without the prefix.
             ' All others are logged.
             If ex.Message.StartsWith("EVDEREL:") Then
-                Me.StatusMessage("Payroll calculation is cancelled.", True, ex.Message.Substring(4))
-                MessageBox.Show(ex.Message.Substring(4), SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                Me.StatusMessage("Payroll calculation is cancelled.", True, ex.Message.Substring(8))
+                MessageBox.Show(ex.Message.Substring(8), SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Else
                 Me.LogError(ex, Reflection.MethodBase.GetCurrentMethod().Name, "")
             End If
