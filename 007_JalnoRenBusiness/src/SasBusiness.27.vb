@@ -380,7 +380,7 @@ Partial Public Class SasBusiness
                     ' Drops the "EVDEREL:" prefix so the procedure's own text reaches the user. Only
                     ' the first matching marker is cut, and "Warning: " is checked before
                     ' "Transaction count".
-                    Dim message As String = exSqlException.Message.Substring(4)
+                    Dim message As String = exSqlException.Message.Substring(8)
                     If message.Contains("Warning: ") Then
                         message = message.Substring(0, message.IndexOf("Warning: "))
                     ElseIf message.Contains("Transaction count") Then
