@@ -1250,16 +1250,16 @@ Public Class SasBaseForm
             Me.FormMoved = False
             If Me.WindowState <> FormWindowState.Maximized Then
                 ' verify that the size is still acceptable
-                If Me.Left < 0 Then Me.Left = 0
-                If Me.Top < 0 Then Me.Top = 0
+                If Me.Left < Screen.GetWorkingArea(Me).Left Then Me.Left = Screen.GetWorkingArea(Me).Left
+                If Me.Top < Screen.GetWorkingArea(Me).Top Then Me.Top = Screen.GetWorkingArea(Me).Top
 
                 ' we cannot have the window bigger than the available space
                 If Me.Width > Screen.GetWorkingArea(Me).Width Then Me.Width = Screen.GetWorkingArea(Me).Width
                 If Me.Height > Screen.GetWorkingArea(Me).Height Then Me.Height = Screen.GetWorkingArea(Me).Height
 
                 ' the form cannot run off the edges of the screen.
-                If Me.Width + Me.Left > Screen.GetWorkingArea(Me).Width Then Me.Left = 0
-                If Me.Height + Me.Top > Screen.GetWorkingArea(Me).Height Then Me.Top = 0
+                If Me.Width + Me.Left > Screen.GetWorkingArea(Me).Right Then Me.Left = Screen.GetWorkingArea(Me).Left
+                If Me.Height + Me.Top > Screen.GetWorkingArea(Me).Bottom Then Me.Top = Screen.GetWorkingArea(Me).Top
             End If
 
         Catch ex As Exception
