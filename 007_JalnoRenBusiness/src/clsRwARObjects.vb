@@ -392,7 +392,7 @@ Friend Class OutputFormatEditor
     End Function
 
     Public Overrides Function EditValue(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal provider As System.IServiceProvider, ByVal value As Object) As Object
-        Dim frm As New frmRwFormats()
+        Using frm As New frmRwFormats()
         Dim txt As _clsRwARTextBox
 
         If context.Instance.GetType Is GetType(Object()) Then
@@ -429,6 +429,7 @@ Friend Class OutputFormatEditor
             ' On cancel, the base editor's result is returned so the property keeps its value.
             Return MyBase.EditValue(context, provider, value)
         End If
+        End Using
     End Function
 
     ''' <summary>
