@@ -37,6 +37,10 @@ Public Class NortaNixTests
             Assert.Equal(SU.LookUpValues.PermissionTypes.N, SystemSettings.ModulePermission("PR", "Mntnnc"))
             Assert.True(SystemSettings.CustomerHasModule("AP", True))
             Assert.False(SystemSettings.CustomerHasModule("PR", True))
+            ' A supervisor has full rights to a module that has rows, however many.
+            SystemSettings.Supervisor = True
+            Assert.Equal(SU.LookUpValues.PermissionTypes.F, SystemSettings.ModulePermission("GL", "Mntnnc"))
+            Assert.Equal(SU.LookUpValues.PermissionTypes.N, SystemSettings.ModulePermission("PR", "Mntnnc"))
         Finally
             SystemSettings.GodMode = saved.Item1
             SystemSettings.Supervisor = saved.Item2
@@ -65,6 +69,14 @@ Public Class NortaNixTests
             SystemSettings.CurrentUserID = saved.Item2
             IO.File.Delete(file)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReportDefaultKeepsTheSignOfAnAmountUnderOne()
+        Dim defaults As New ReportDefaults(0)
+        defaults.SetValues(SU.RwParameterTypes.Year, -0.125D)
+        Assert.StartsWith("-0", defaults.DisplayString(SU.RwParameterTypes.Year))
+        Assert.Equal("-0.125", defaults.SqlString(SU.RwParameterTypes.Year))
     End Sub
 
 End Class
