@@ -49,6 +49,8 @@ Public Class MasterMenuJobTests
 
     <Fact>
     Public Sub PrintScreenPrintsTheMenuUnderItsCaption()
+        ' A print that fails (no printer here) is reported in a message box.
+        SuFixture.AnswerModals(DialogResult.OK, mCloser)
         SuFixture.Run(mMaster, "FileOpts", "PrintScreen")
         Dim printer = CType(GetType(SasBaseClasses.SasBaseForm).GetField("_PrintForm1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(mMaster), Microsoft.VisualBasic.PowerPacks.Printing.PrintForm)
         Assert.Same(mMaster, printer.Form)
