@@ -246,8 +246,8 @@ Public Class frmApPurchaseOrders
     ''' <summary>
     ''' Spreads one '%' line over the target rows, weighted by each line's own amount. The
     ''' last target takes whatever is left so the pieces add up exactly. Example: 100.00 over three
-    ''' lines of 1.00 each gives 33.33, 33.33 and then 33.34. If Total is 0 and there are two or
-    ''' more targets, the decimal division throws, and the error is logged by the Catch.
+    ''' lines of 1.00 each gives 33.33, 33.33 and then 33.34. If Total is 0, the amount is shared
+    ''' equally among the targets.
     ''' </summary>
     Private Sub SplitPercents(ByVal SplitItemDataRowView As DataRowView, ByVal rowsTarget() As DataRow, ByVal RowCount As Integer, ByVal Total As Decimal)
         Try
@@ -281,6 +281,8 @@ Public Class frmApPurchaseOrders
                 ' rounding never leaves a cent unassigned.
                 If intCount = RowCount - 1 Then
                     decAmountSplit = decBalanceAmount
+                ElseIf Total = 0 Then
+                    decAmountSplit = Round(decSplitAmount / RowCount, 2, MidpointRounding.AwayFromZero)
                 Else
                     decAmountSplit = Round(((decSplitAmount * EVDERELNumbers.DecimalValue(rowsTarget(intCount).Item(Fields.ChartOfAccountAmount.ToString))) / Total), 2, MidpointRounding.AwayFromZero)
                 End If
