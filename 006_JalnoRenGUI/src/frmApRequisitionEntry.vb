@@ -398,8 +398,14 @@ Public Class frmApRequisitionEntry
                     intReqDetailKey = -100000
                 End If
 
+                ' The target rows are taken before any change, because the reused rows and the
+                ' added rows can enter the live view and shift its positions.
+                Dim rowsTarget(intRowCount - 1) As DataRow
+                For iTarget As Integer = 0 To intRowCount - 1
+                    rowsTarget(iTarget) = dvDetail(iTarget).Row
+                Next
                 For Each drvSplitItem As DataRowView In dvSplit
-                    SplitPercents(drvSplitItem, dvDetail, intRowCount, decReqTotal, intReqDetailKey)
+                    SplitPercents(drvSplitItem, rowsTarget, intRowCount, decReqTotal, intReqDetailKey)
                 Next
             End If
         End If
@@ -407,10 +413,10 @@ Public Class frmApRequisitionEntry
 
     ''' <summary>
     ''' Spreads one "%" line over the target lines in proportion to the target amounts. Item fields
-    ''' come from the "%" line and account fields from each target. With more than one target and a
-    ''' target total of zero, the division throws and the catch logs it.
+    ''' come from the "%" line and account fields from each target. With a target total of zero,
+    ''' the amount is shared equally among the targets.
     ''' </summary>
-    Private Sub SplitPercents(ByVal drvSplitItem As DataRowView, ByVal dvGrid As DataView, _
+    Private Sub SplitPercents(ByVal drvSplitItem As DataRowView, ByVal rowsTarget() As DataRow, _
     ByVal intRowCount As Integer, ByVal decReqTotal As Decimal, ByRef intReqDetailKey As Integer)
         Dim decAmount As Decimal
         Dim decAccumulateAmount As Decimal
@@ -428,7 +434,7 @@ Public Class frmApRequisitionEntry
                 If iIterate = 0 Then
                     drNew = drvSplitItem.Row
                 Else
-                    drNew = dvGrid.Table.NewRow
+                    drNew = drvSplitItem.Row.Table.NewRow
                     With drvSplitItem
                         drNew(SU.Fields.ApVendorKey.ToString) = .Item(SU.Fields.ApVendorKey.ToString)
                         drNew(SU.Fields.Description.ToString) = .Item(SU.Fields.Description.ToString)
@@ -453,16 +459,18 @@ Public Class frmApRequisitionEntry
                 ' 66.66 = 33.34.
                 If iIterate = intRowCount - 1 Then
                     decNewAmount = decAccumulateAmount
+                ElseIf decReqTotal = 0 Then
+                    decNewAmount = Math.Round(decAmount / intRowCount, 2, MidpointRounding.AwayFromZero)
                 Else
                     ' Each piece is the split amount times this target's share of decReqTotal,
                     ' rounded to cents. Example: splitting 100.00 over three targets of 10 each
                     ' gives 33.33 for each of the first two.
                     decNewAmount = Math.Round( _
-                        decAmount * EVDEREL.EVDERELNumbers.DecimalValue(dvGrid.Item(iIterate)(SU.Fields.Amount.ToString)) / _
+                        decAmount * EVDEREL.EVDERELNumbers.DecimalValue(rowsTarget(iIterate)(SU.Fields.Amount.ToString)) / _
                         decReqTotal, 2, MidpointRounding.AwayFromZero)
                 End If
                 decAccumulateAmount = decAccumulateAmount - decNewAmount
-                With dvGrid.Item(iIterate)
+                With rowsTarget(iIterate)
                     drNew(SU.Fields.ChartOfAccountKey.ToString) = .Item(SU.Fields.ChartOfAccountKey.ToString)
                     drNew(SU.Fields.ChartOfAccountNumber.ToString) = .Item(SU.Fields.ChartOfAccountNumber.ToString)
                     drNew(SU.Fields.ChartOfAccountDescription.ToString) = .Item(SU.Fields.ChartOfAccountDescription.ToString)
@@ -472,7 +480,7 @@ Public Class frmApRequisitionEntry
                 ' Clearing the "%" marker keeps the pieces out of the split filter on later saves.
                 drNew(SU.Fields.SplitPercent.ToString) = ""
                 drNew(SU.Fields.Amount.ToString) = decNewAmount
-                If iIterate <> 0 Then dvGrid.Table.Rows.Add(drNew)
+                If iIterate <> 0 Then drvSplitItem.Row.Table.Rows.Add(drNew)
             Next
 
         Catch ex As Exception
