@@ -203,4 +203,28 @@ Public Class APFormTests
         End Using
     End Sub
 
+    ' At save, an invoice's '%' line is spread over the lines that have an account, in proportion to
+    ' their amounts, or equally when those amounts total zero.
+    <Fact>
+    Public Sub APercentLineIsSpreadOverTheAccountLinesByTheirAmounts()
+        ' A '%' line of 100.00 ahead of lines on accounts 11 and 12; gives each account's total after the split.
+        Dim split = Function(amount11 As Decimal, amount12 As Decimal) As Decimal()
+                        Dim table As New DataTable
+                        For Each name In {"SplitPercent", "SubCodeKey", "ChartOfAccountDescription", "AccountType", "StatementRep", "FundKey", "DistributeLineType", "AssetTag", "AssetFlag"}
+                            table.Columns.Add(name)
+                        Next
+                        table.Columns.Add("ChartOfAccountKey", GetType(Integer))
+                        table.Columns.Add("Amount", GetType(Decimal))
+                        table.Rows.Add("%", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, DBNull.Value, 100D)
+                        table.Rows.Add("", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 11, amount11)
+                        table.Rows.Add("", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 12, amount12)
+                        Using form As New frmApInvoices
+                            Invoke(form, "SplitDataEntryDetail", table)
+                        End Using
+                        Return {CDec(table.Compute("Sum(Amount)", "ChartOfAccountKey = 11")), CDec(table.Compute("Sum(Amount)", "ChartOfAccountKey = 12"))}
+                    End Function
+        Assert.Equal({240D, 360D}, split(200D, 300D))
+        Assert.Equal({50D, 50D}, split(0D, 0D))
+    End Sub
+
 End Class
