@@ -101,7 +101,6 @@ Public Class GlMoreJobTests
     End Sub
 
     <Theory>
-    <InlineData(GetType(frmGlAddNewAccounts), "Do you want to add these accounts to the Chart of Accounts?")>
     <InlineData(GetType(frmGlCoaCombine), "Do you want to combine these IDs?")>
     Public Sub ExecuteAsksFirstAndNoSendsNothing(formType As Type, question As String)
         Using form = Open(formType), answer As New DialogAnswer(DialogResult.No)
@@ -110,6 +109,18 @@ Public Class GlMoreJobTests
             Application.DoEvents()
             Assert.Equal({question}, answer.Shown.ToArray())
             Assert.Empty(SentSince(before))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddNewAccountsWithNoRowsStopsAtNothingToPost()
+        Using form = Open(GetType(frmGlAddNewAccounts)), answer As New DialogAnswer(DialogResult.Yes)
+            Dim before = fx.Sql.Requests().Length
+            GlFixture.Invoke(form, "Execute")
+            Application.DoEvents()
+            Assert.Empty(answer.Shown)
+            Assert.Empty(SentSince(before))
+            Assert.Equal("Nothing to post.", CType(form, frmMaint).sbStatus.Panels(0).Text)
         End Using
     End Sub
 
