@@ -236,6 +236,7 @@ Public Class frmGLManualJournalEntries
                 AccountTransferForm.ProcedureSearch = ProcedureSearch
                 SubFormPermission(AccountTransferForm)
                 AccountTransferForm.ShowDialog(Me)
+                AccountTransferForm.Dispose()
                 FileImportComplete()
             Case frmMaint.Tools.ReallocateCOABalances.ToString
                 Dim ReallocateForm As New frmGlReallocate
@@ -244,6 +245,7 @@ Public Class frmGLManualJournalEntries
                 ReallocateForm.EntryTypeLkUpKey = CInt(EntryType())
                 SubFormPermission(ReallocateForm)
                 ReallocateForm.ShowDialog(Me)
+                ReallocateForm.Dispose()
                 FileImportComplete()
             Case frmMaint.Tools.SetScreenPreferences.ToString
                 ScreenPreferencesSet(panMainEntry, mBusLayer, e.Tool.CaptionResolved, grdDetail, True, 0, 0, False)
