@@ -110,6 +110,7 @@ Public Class frmGlChecks
                     Dim frmChangeCheckDate As New frmGlChangeCheckDate
                     SubFormPermission(frmChangeCheckDate)
                     frmChangeCheckDate.ShowDialog(Me)
+                    frmChangeCheckDate.Dispose()
                     ' Both cached search views are dropped, because the batch may have changed
                     ' dates in earlier results.
                     dcMainDataControl.SearchDataView = Nothing
@@ -150,6 +151,7 @@ Public Class frmGlChecks
             frmFileImport.ImportIdFieldName = IdFieldName
             SubFormPermission(frmFileImport)
             frmFileImport.ShowDialog(Me)
+            frmFileImport.Dispose()
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
