@@ -76,6 +76,7 @@ Partial Public Class frmGlStateReportsNE
 
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ur = New NortaNix.UpdateResults(ex)
         Finally
             ' Clears the busy state if an exception skipped the FormBusy(False) after generation.
             If FormIsBusy() Then FormBusy(False)
