@@ -147,9 +147,8 @@ Public Class frmGlStateReportsMO
                         FormBusy(False)
                         StatusMessage("Error loading report.", True, .ResultMessage)
                     Else
-                        ' Pages are set up only when the upper bound is above zero, i.e. two or
-                        ' more entries.
-                        If _Pages.GetUpperBound(0) > 0 Then SetPages(_Pages)
+                        ' SetPages also removes the page tools of the previous report.
+                        SetPages(_Pages)
 
                         splEdit.Panel2Collapsed = False
                         If sprAR.Visible Then
