@@ -117,10 +117,8 @@ Partial Public Class frmGlStateReportsMOSDAC
                 FormBusy(False)
                 StatusMessage("Error loading report.", True, results.ResultMessage)
             Else
-                ' Pages are applied only when the array grew beyond its initial single slot.
-                If _Pages.GetUpperBound(0) > 0 Then
-                    SetPages(_Pages)
-                End If
+                ' SetPages also removes the page tools of the previous report.
+                SetPages(_Pages)
                 Me.splEdit.Panel2Collapsed = False
                 If Me.sprAR.Visible Then Me.sprAR.Focus()
             End If
