@@ -261,11 +261,8 @@ Public Class frmGlStateReportsND
                 sprAR.Focus()
                 'Start display up top.
                 sprAR.SetViewportTopRow(0, 0)
-                ' An upper bound above zero means more than one page. For example, three pages
-                ' give an upper bound of 2 and turn on page navigation.
-                If _Pages.GetUpperBound(0) > 0 Then
-                    SetPages(_Pages)
-                End If
+                ' SetPages also removes the page tools of the previous report.
+                SetPages(_Pages)
             Else : FormBusy(False)
                 'Unable to load report
                 Me.StatusMessage("Error loading report.", True, lstrUpdateResults.ResultMessage)
