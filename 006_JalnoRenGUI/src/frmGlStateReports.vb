@@ -90,11 +90,13 @@ Public Class frmGlStateReports
                 If General.ErrorNumber = 0 Then
                     StatusMessage("Report is saved.")
                     dcMainDataControl.DataIsChanged = False
+                    Return DialogResult.OK
                 Else
                     SaveDone(General.ErrorNumber, "Error saving report.", General.ResultMessage)
+                    Return Cancel
                 End If
             Case tpBudgetBatches.Tab.Key
-                dcBudgetBatches.DataSaveAll()
+                Return dcBudgetBatches.DataSaveAll()
             Case Else
                 Return MyBase.DataSave(Clear)
         End Select
