@@ -280,8 +280,10 @@ Public Class frmGlStateReportsMO
                 If udrResults.ErrorNumber = 0 Then
                     MyBase.StatusMessage("Report is saved.")
                     dcMainDataControl.DataIsChanged = False
+                    Return DialogResult.OK
                 Else
                     SaveDone(udrResults.ErrorNumber, "Error saving report.", udrResults.ResultMessage)
+                    Return DialogResult.Cancel
                 End If
             ' Tabs other than Edit use the base form's save.
             Case Else
