@@ -77,9 +77,11 @@ Public Class frmGlStateReportsND
                 Me.StatusMessage("Report is saved.")
                 'Reset DataIsChanged flag.
                 Me.dcMainDataControl.DataIsChanged = False
+                Return DialogResult.OK
             Else
                 'Error detected. Display message and leave current category displayed.
                 SaveDone(lstrUpdateResults.ErrorNumber, "Error saving report.", lstrUpdateResults.ResultMessage)
+                Return DialogResult.Cancel
             End If
         Else
             Return MyBase.DataSave(Clear)
