@@ -105,8 +105,10 @@ Public Class frmGlStateReportsWY
                     EditReport()
                     Call StatusMessage("Report is saved.")
                     dcMainDataControl.DataIsChanged = False
+                    Return DialogResult.OK
                 Else
                     SaveDone(result.ErrorNumber, "Error saving report.", result.ResultMessage)
+                    Return DialogResult.Cancel
                 End If
             Case Else
                 Return MyBase.DataSave(Clear)
