@@ -68,6 +68,28 @@ Public Class GlDialogJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ReallocateLimitsThePercentEnteredNotAMonthsValue()
+        Using form As New frmGlReallocate
+            Try
+                form.Show()
+            Catch ex As Exception
+                ' The empty database has no screen settings for the form.
+            End Try
+            Dim percents As New DataTable("Percents")
+            percents.Columns.Add("RevenueStructureSegmentKey", GetType(Integer))
+            percents.Columns.Add("RevenueStructureSegmentCode")
+            percents.Columns.Add("LevelNumber", GetType(Integer))
+            percents.Columns.Add("Jan", GetType(Decimal))
+            percents.Columns.Add("Percent", GetType(Decimal))
+            percents.Rows.Add(3, "100", 0, 10D, -150D)
+            percents.Rows.Add(4, "200", 0, 10D, 150D)
+            form.grdPercents.DataView = percents.DefaultView
+            Dim shown = GlFixture.AnswerModals(Sub() GlFixture.Invoke(form, "Display"))
+            Assert.Equal({"Negative percent cannot be below -100."}, shown.ToArray())
+        End Using
+    End Sub
+
     ''' <summary>A cash receipts batch form with one entry, on the batch row that its batch screen hands it.</summary>
     Private Shared Function CashReceiptsBatch(month As Date, recurring As Boolean) As frmGLCashReceipts
         Dim form As New frmGLCashReceipts
