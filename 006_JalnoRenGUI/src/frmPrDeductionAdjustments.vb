@@ -565,6 +565,7 @@ Imports EVDEREL
             frmFileImport.EmptyDataSet = Me.FileImportEmptyDataset(e.Tool.Key)
             Me.SubFormPermission(frmFileImport)
             frmFileImport.ShowDialog(Me)
+            frmFileImport.Dispose()
             Me.FileImportComplete()
         Catch ex As System.Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
