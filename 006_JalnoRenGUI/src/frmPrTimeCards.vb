@@ -376,6 +376,7 @@ Public Class frmPrTimeCards
             ' Check and set permission
             SubFormPermission(frmFileImport)
             frmFileImport.ShowDialog(Me)
+            frmFileImport.Dispose()
 
             ' Runs whether or not the import dialog was cancelled, so the grids are always
             ' reloaded.
