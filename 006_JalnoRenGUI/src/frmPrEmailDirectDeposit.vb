@@ -342,6 +342,9 @@ Public Class frmPrEmailDirectDeposit
                         crrCreateCheckFileResults = CType(BusLayer, Business.Payroll).CreateEmployeeCheckFile(PdfFileName, CInt(dcMainDataControl.PrimaryKey), IntegerValue(txtCheckingAccountKey.PrimaryKeyValue), _
                         IntegerValue(drv.Row, SU.Fields.CheckNumber.ToString), IntegerValue(drv.Row, SU.Fields.CheckNumber.ToString), SU.LookUpValues.CheckTypes.Checks, iReportKey)
                 End Select
+                If crrCreateCheckFileResults.ErrorNumber <> 0 Then
+                    StatusMessage("Error writing file", True, crrCreateCheckFileResults.ResultMessage)
+                End If
             Else
                 PdfFileName &= ".pdf"
                 rwRunReport.ExportFile = PdfFileName
