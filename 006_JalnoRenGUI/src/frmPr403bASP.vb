@@ -235,7 +235,7 @@ Public Class frmPr403bASP
                 grdEmployees.ColumnFormat()
                 ResetGridColumns(grdEmployees, colEmployeeColumns, ResetGridColumnsOption.Display)
                 grdEmployees.DropDownList(0, "Status", "Code", "", "", "", "Status", EditTypes.None, 10, True, dtStatusList.DefaultView, False, "")
-                grdEmployees.DropDownList(0, "MaritalStatus", "Code", "", "", "", "Marital Status", EditTypes.None, 11, True, dtMaritalStatus.DefaultView, False, "")
+                grdEmployees.DropDownList(0, Fields.TPERN_MARITALSTATS_VC15.ToString, "Code", "", "", "", "Marital Status", EditTypes.None, 11, True, dtMaritalStatus.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "PayrollFrequency", "Code", "", "", "", "Payroll Frequency", EditTypes.None, 1, True, dtPayrollFrequency.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "PartTime", "Code", "", "", "", "Part Time", EditTypes.None, 1, False, dtYN.DefaultView, False, "")
                 grdEmployees.DropDownList(0, "NonResident", "Code", "", "", "", "Non Resident", EditTypes.None, 1, False, dtYN.DefaultView, False, "")
