@@ -312,7 +312,7 @@ Public Class frmPr403bForrestTJones
                 ' tables and relations were added. The lookup tables come from SetReferenceTables;
                 ' if they are Nothing here the call throws and the method returns False.
                 .DropDownList(0, SU.Fields.PREMP_WomanOnly.ToString, "Code", "", "", "", "Gender", 0, 1, True, dtGenderID.DefaultView, False, "")
-                .DropDownList(1, "PayType", "Code", "", "", "", "Pay Type", 0, 1, True, dtPayType.DefaultView, False, "")
+                .DropDownList(1, SU.Fields.PRBASICTIMEREC_TIMEPTYP.ToString, "Code", "", "", "", "Pay Type", 0, 1, True, dtPayType.DefaultView, False, "")
                 .DropDownList(2, "ProductType", "Code", "", "", "", "Product Type", 0, 1, True, dtProductType.DefaultView, False, "")
                 .DropDownList(2, "ProductFrequency", "Code", "", "", "", "Product Frequency", 0, 1, True, dtProductFrequency.DefaultView, False, "")
                 .DropDownList(2, "AmountType", "Code", "", "", "", "Amount Type", 0, 1, True, dtAmountType.DefaultView, False, "")
