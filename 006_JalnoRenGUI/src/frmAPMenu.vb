@@ -768,9 +768,9 @@ Partial Public Class frmAPMenu
                     ' together.
                     intCategoryKey = EVDERELNumbers.IntegerValue(busPayrollLayer.ExecuteScalar(SU.Procedures.LookUp.ReportCategoryGet.ToString, New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@Description", Tool.InstanceProps.Tag.ToString)}))
 
-                    ' If a report list is already open, it is only brought forward. It keeps its
-                    ' earlier ParameterValue and search parameters, although the saved setting
-                    ' above has already been updated to the new batch.
+                    ' A report list that is already open is closed first, so a new one is built
+                    ' with the batch just selected.
+                    CloseLoadedForm(SU.Forms.frmSuReportList.ToString)
                     If Not ShowLoadedForm(SU.Forms.frmSuReportList.ToString) Then
                         frmReportList = New frmSuReportList
 
