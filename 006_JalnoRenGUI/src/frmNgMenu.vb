@@ -75,9 +75,9 @@ Public Class frmNgMenu
                     setting.SaveSetting(dsSavedSettings.Fields.ReportKey, drSearch(SU.Fields.CheckCycleBatchKey.ToString))
                     setting.Dispose()
 
-                    ' When a report list is already loaded, no new one is made and its parameters
-                    ' are left as they were. The newly chosen batch then reaches the reports only
-                    ' through the saved setting above.
+                    ' A report list that is already loaded is closed first, so a new one is built
+                    ' with the batch just chosen.
+                    CloseLoadedForm(SU.Forms.frmSuReportList.ToString)
                     If ShowLoadedForm(SU.Forms.frmSuReportList.ToString) = False Then
                         Dim frmReport As New frmSuReportList
 
