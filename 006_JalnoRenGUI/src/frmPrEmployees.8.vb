@@ -59,6 +59,7 @@ Partial Public Class frmPrEmployees
         ' The dialog is modal, so FileImportComplete runs only after it closes, whatever the
         ' outcome of the import.
         frmImport.ShowDialog(Me)
+        frmImport.Dispose()
 
         'Reload information
         FileImportComplete()
@@ -448,6 +449,7 @@ Partial Public Class frmPrEmployees
             SubFormPermission(frmScreenPreferences)
             ' Preferences are reapplied to the tab control only after this modal dialog closes.
             frmScreenPreferences.ShowDialog(Me)
+            frmScreenPreferences.Dispose()
 
             'Reapply changes to screen
             ScreenPreferencesSetupScreen(tcEmployees)
