@@ -1003,6 +1003,7 @@ Imports Infragistics.Win
             sucTransfer.BatchKey = CInt(dcMainDataControl.PrimaryKey)
             SubFormPermission(sucTransfer)
             sucTransfer.ShowDialog(Me)
+            sucTransfer.Dispose()
         Catch ex As Exception
             LogError(ex, MethodBase.GetCurrentMethod().Name, "")
         Finally
