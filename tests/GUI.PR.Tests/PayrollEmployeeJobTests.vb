@@ -315,6 +315,20 @@ Public Class PayrollEmployeeJobTests
         End Using
     End Sub
 
+    ' Government Reporting > Nebraska Staff Reporting: Print Grid, offered on the Permitted Values tab,
+    ' prints that tab's grid.
+    <Fact>
+    Public Sub NebraskaStaffReportingPrintsThePermittedValuesGrid()
+        Using menu As New frmPrMenu
+            CallsDuring(Sub() Invoke(menu, "GovernmentReportingOpts", New ToolClickEventArgs(New ButtonTool("NebraskaStaffReporting"))))
+            Dim form = Application.OpenForms.OfType(Of frmPrNEStaffTemplate)().Single()
+            WaitLoaded(form)
+            form.tcMain.SelectedTab = form.tpPermittedValues.Tab
+            CallsDuring(Sub() PressTool(form, "PrintGrid"))
+            Assert.Contains("frmPrintGrid:", mShown)
+        End Using
+    End Sub
+
     ' The welcome screen's alert rows are filled from the host in the background; with no answer, the
     ' placeholder rows are removed.
     <Fact>
