@@ -228,10 +228,13 @@ Public Class frmApEmailDirectDeposit
                     strFile &= ".txt"
                     ' The low and high check numbers are the same, so the file holds only this
                     ' stub.
-                    CType(BusLayer, Business.AccountsPayable).CreateCheckFile( _
+                    Dim stuResults As NortaNix.UpdateResults = CType(BusLayer, Business.AccountsPayable).CreateCheckFile( _
                         strFile, CInt(Me.dcMainDataControl.PrimaryKey), _
                         EVDEREL.EVDERELNumbers.IntegerValue(txtCheckingAccountKey.PrimaryKeyValue), EVDEREL.EVDERELNumbers.IntegerValue(drcvCheck.Row, SU.Fields.CheckNumber.ToString), _
                         EVDEREL.EVDERELNumbers.IntegerValue(drcvCheck.Row, SU.Fields.CheckNumber.ToString), 782, CheckingAccounts)
+                    If stuResults.ErrorNumber <> 0 Then
+                        Me.StatusMessage("Error writing file", True, stuResults.ResultMessage)
+                    End If
                 Else
                     strFile &= ".pdf"
                     ' ReportDefaults is shared by every pass, so this value is overwritten for
