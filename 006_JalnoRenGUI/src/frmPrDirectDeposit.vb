@@ -144,8 +144,8 @@ Option Compare Text
             Dim dTotalDebits As Decimal
             Dim dHashTotal As Decimal
             ' The PPD batch is written before the CCD batch, and both add into the same running
-            ' totals that DDFooter reads. CreateBatch logs its own errors without rethrowing, so
-            ' the footer is written even if a batch stopped part way.
+            ' totals that DDFooter reads. CreateBatch rethrows its errors, so a batch that stopped
+            ' part way skips the footer and the function returns False.
             CreateBatch(twDirDep, dvEntities, "PPD", iNumberDeposits, iLinesInAFile, dTotalCredits, dTotalDebits, dHashTotal)
             CreateBatch(twDirDep, dvEntities, "CCD", iNumberDeposits, iLinesInAFile, dTotalCredits, dTotalDebits, dHashTotal)
             DDFooter(twDirDep, iNumberDeposits, iLinesInAFile, dTotalCredits, dTotalDebits, dHashTotal)
@@ -338,8 +338,8 @@ Option Compare Text
             End With
 
         Catch ex As Exception
-            ' Errors are logged and not rethrown, so the caller carries on.
-            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ' The caller logs the error and skips the footer.
+            Throw
         End Try
     End Sub
 #End Region
