@@ -469,10 +469,10 @@ Public Class frmGlStateReports
         Dim bolDataChanged As Boolean
         Dim exError As Exception
 
+        ' Guards against re-entry while MaintSave runs. The check stands before Try, so a
+        ' nested call does not reach Finally and clear the flag while the outer call runs.
+        If InProcess Then Exit Sub
         Try
-            If InProcess Then Exit Sub
-            ' Guards against re-entry while MaintSave runs. Exit Sub inside the Try still reaches
-            ' Finally, so the flag is always reset.
             InProcess = True
             If EditReportOptionsGotFocusSkip(CType(sender, SuControlParent)) Then Exit Sub
             bolDataChanged = DataChanged()
