@@ -165,8 +165,8 @@ Partial Public Class frmPrEmployees
 	''' </summary>
 	Private Sub LeaveIDGotFocus(ByVal suEntry1 As SuControlParent)
 		Static mbolInEnter As Boolean
+		If mbolInEnter Then Return
 		Try
-			If mbolInEnter Then Return
 			mbolInEnter = True
 			If Not DesignMode Then
 				If dcLeaves.InDataEditEvents Then Return
@@ -372,8 +372,8 @@ Partial Public Class frmPrEmployees
 
 	Private Sub txtTaxKey_TextBoxGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTaxKey.TextBoxGotFocus
 		Static mbolInEnter As Boolean
+		If mbolInEnter Then Return
 		Try
-			If mbolInEnter Then Return
 			mbolInEnter = True
 			If Not Me.DesignMode Then
 				If Me.dcTaxes.InDataEditEvents Then Return

@@ -115,10 +115,11 @@ Partial Public Class frmPrEmployees
     ''' </summary>
     Private Sub txtDeductionKey_TextBoxGotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDeductionKey.TextBoxGotFocus
         ' Static guard against re-entry, because MaintSave can move focus and raise this event
-        ' again. Exit Sub inside Try still runs Finally, so the flag clears on every path.
+        ' again. The check stands before Try, so a nested call does not reach Finally and clear
+        ' the flag while the outer call runs; Finally clears it on every other path.
         Static InAction As Boolean
+        If InAction Then Return
         Try
-            If InAction Then Return
             InAction = True
             If Not Me.DesignMode Then
                 If dcDeductions.InDataEditEvents Then Exit Sub
