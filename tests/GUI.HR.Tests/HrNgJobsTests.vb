@@ -79,6 +79,16 @@ Public Class HrNgJobsTests
         End Using
     End Sub
 
+    ' A record screen opened from the menu shows its Record toolbar's Save; only the ID-move and
+    ' process screens take the Process toolbar instead.
+    <Fact>
+    Public Sub RecordScreenShowsItsSaveTool()
+        Using menu As New frmHrMenu
+            Dim form = OpenFromMenu(menu, "MaintenanceOpts", "Sites", "frmHrSites")
+            Assert.NotNull(ShownTool(form, "Save"))
+        End Using
+    End Sub
+
     ' Import on a list screen: the import grid holds rows read by the form's import select, and the
     ' grid save finds the save routine under that select's name, so the imported rows reach the host.
     <Fact>
