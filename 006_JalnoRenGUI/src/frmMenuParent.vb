@@ -829,10 +829,10 @@ Public Class frmMenuParent
 #Region " Tools "
 #Region " Pin To "
     Private Sub PinTo(ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+        ' Toggling the StateButtonTool raises ToolClick again; this guard keeps the nested
+        ' click from pinning a second time.
+        If bolSkipCurrentEvent Then Exit Sub
         Try
-            ' Toggling the StateButtonTool raises ToolClick again; this guard keeps the nested
-            ' click from pinning a second time.
-            If bolSkipCurrentEvent Then Exit Sub
             bolSkipCurrentEvent = True
             CType(_BusLayer, SasBusiness).PinTo(CType(e.Tool, StateButtonTool), Me)
         Catch ex As Exception
