@@ -96,10 +96,6 @@ Partial Public Class frmApInvoices
     Private _CheckWritingSoftware As Boolean = False
     Private _CheckType As SU.LookUpValues.CheckTypes
     Private _CheckFormat As String = "check"
-    ''' <summary>
-    ''' Target rows of the percent split, taken before any row is rewritten or added.
-    ''' </summary>
-    Private mdrSplitTargets() As DataRow
 
 #End Region
 
@@ -555,9 +551,11 @@ Partial Public Class frmApInvoices
             ' The target count is fixed here, before any row is added, so rows created during the
             ' split do not extend the loop in SplitPercents.
             intRowCount = dvPercentLines.Count
-            ReDim mdrSplitTargets(intRowCount - 1)
+            ' The target rows are taken here too, because the rewritten and added rows can enter
+            ' the live view and shift its positions.
+            Dim rowsTarget(intRowCount - 1) As DataRow
             For intTarget As Integer = 0 To intRowCount - 1
-                mdrSplitTargets(intTarget) = dvPercentLines(intTarget).Row
+                rowsTarget(intTarget) = dvPercentLines(intTarget).Row
             Next
             If intRowCount > 0 Then
                 decLinesTotal = 0
@@ -570,7 +568,7 @@ Partial Public Class frmApInvoices
                 Next
 
                 For Each drvItem As DataRowView In dvMain
-                    SplitPercents(drvItem, dvPercentLines, intRowCount, decLinesTotal)
+                    SplitPercents(drvItem, rowsTarget, intRowCount, decLinesTotal)
                 Next
 
             End If
@@ -584,7 +582,7 @@ Partial Public Class frmApInvoices
     ''' to the original amount. Example: 100.00 spread over three targets of 10.00 each (decTotal
     ''' 30.00) gives 33.33, 33.33 and 33.34.
     ''' </summary>
-    Private Sub SplitPercents(ByVal drvSplitItem As DataRowView, ByVal dvGrid As DataView, ByVal intRowCount As Integer, ByVal decTotal As Decimal)
+    Private Sub SplitPercents(ByVal drvSplitItem As DataRowView, ByVal rowsTarget() As DataRow, ByVal intRowCount As Integer, ByVal decTotal As Decimal)
         Dim drNew As DataRow
         Dim decSplitTotal As Decimal
         Dim decSplitAmount As Decimal
@@ -605,7 +603,7 @@ Partial Public Class frmApInvoices
                     drNew = drvSplitItem.Row
                 Else
                     'For each additional perncentage detail lines create a new row.
-                    drNew = dvGrid.Table.NewRow
+                    drNew = drvSplitItem.Row.Table.NewRow
                     With drvSplitItem
                         drNew.Item(SU.Fields.FundKey.ToString) = .Item(SU.Fields.FundKey.ToString)
                         drNew.Item(SU.Fields.DistributeLineType.ToString) = .Item(SU.Fields.DistributeLineType.ToString)
@@ -622,12 +620,12 @@ Partial Public Class frmApInvoices
                     If decTotal = 0 Then
                         decSplitAmount = Math.Round(decSplitTotal / intRowCount, 2, MidpointRounding.AwayFromZero)
                     Else
-                        decSplitAmount = Math.Round(decSplitTotal * EVDERELNumbers.DecimalValue(mdrSplitTargets(x).Item(SU.Fields.Amount.ToString)) / decTotal, 2, MidpointRounding.AwayFromZero)
+                        decSplitAmount = Math.Round(decSplitTotal * EVDERELNumbers.DecimalValue(rowsTarget(x).Item(SU.Fields.Amount.ToString)) / decTotal, 2, MidpointRounding.AwayFromZero)
                     End If
                 End If
                 decTotalBalance -= decSplitAmount
 
-                With mdrSplitTargets(x)
+                With rowsTarget(x)
                     drNew.Item(SU.Fields.ChartOfAccountKey.ToString) = .Item(SU.Fields.ChartOfAccountKey.ToString)
                     drNew.Item(SU.Fields.SubCodeKey.ToString) = .Item(SU.Fields.SubCodeKey.ToString)
                     drNew.Item(SU.Fields.ChartOfAccountDescription.ToString) = .Item(SU.Fields.ChartOfAccountDescription.ToString)
@@ -640,7 +638,7 @@ Partial Public Class frmApInvoices
                 drNew.Item(SU.Fields.Amount.ToString) = decSplitAmount
                 ' add new row only if the detail line is a percentage.
                 If x <> 0 Then
-                    dvGrid.Table.Rows.Add(drNew)
+                    drvSplitItem.Row.Table.Rows.Add(drNew)
                 End If
             Next
 
