@@ -511,7 +511,6 @@ Partial Public Class frmNgSalarySchedules
 
                 ' Custom column headers are written, and the filtered state of each sheet is kept.
                 sprCopy.SaveExcel(FileName, FarPoint.Excel.ExcelSaveFlags.SaveCustomColumnHeaders Or FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered)
-                sprCopy.Dispose()
 
                 FormBusy(False)
                 StatusMessage("Export complete.")
