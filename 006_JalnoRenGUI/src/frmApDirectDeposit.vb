@@ -144,7 +144,7 @@ Imports System.IO
 
             'need to split out the entries, PPD's & CCD's
             CreateBatch(twDirDep, dvEntities, "PPD", BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
-            ' Exceptions inside CreateBatch are logged and rethrown, so a failed batch
+            ' Exceptions inside CreateBatch are rethrown and logged here, so a failed batch
             ' skips the footer and the function returns False.
             CreateBatch(twDirDep, dvEntities, "CCD", BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
             DDFooter(twDirDep, BatchNumber, TotalLines, HashTotal, TotalDebits, TotalCredits)
