@@ -88,7 +88,7 @@ Partial Public Class frmPrPayPeriodEntries
     End Sub
 
 	''' <summary>
-	''' The grid stays hidden while the cross-references are filled off the UI thread. It is shown
+	''' The grid stays hidden while the cross-references are loaded off the UI thread. It is shown
 	''' again only after sorting and filtering finish.
 	''' </summary>
 	Private Sub CrossReferenceGridSet()
@@ -104,11 +104,12 @@ Partial Public Class frmPrPayPeriodEntries
 
 	End Sub
 	''' <summary>
-	''' This runs on a thread-pool thread through BeginInvoke. It fills the DataView and then hands
-	''' the grid work to the method below.
+	''' This runs on a thread-pool thread through BeginInvoke. It loads the employee data, fills the
+	''' DataView on the owning thread and then hands the grid work to the method below.
 	''' </summary>
 	private sub CrossReferenceBackground(ByVal GridDataView As DataView) 
-        CType(BusLayer, JalnoRen.Business.Payroll).WagesXReferences(GridDataView, BusLayer.GetDataSet(SU.Procedures.Select.EmployeeKey.ToString, "@EmployeeKey", _EmployeeKey), False)
+        Dim dsEmployee As DataSet = BusLayer.GetDataSet(SU.Procedures.Select.EmployeeKey.ToString, "@EmployeeKey", _EmployeeKey)
+        Invoke(New MethodInvoker(Sub() CType(BusLayer, JalnoRen.Business.Payroll).WagesXReferences(GridDataView, dsEmployee, False)))
         CrossReferenceGridSortAndFilter()
 
     End Sub
