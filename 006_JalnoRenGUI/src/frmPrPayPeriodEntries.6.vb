@@ -128,7 +128,7 @@ Partial Public Class frmPrPayPeriodEntries
             ' separate view, so the combo's own view keeps its filter.
             If drPayCodes Is Nothing AndAlso txtPayCodeKey.TextBoxText <> "" AndAlso txtPayCodeKey.SearchDataView IsNot Nothing Then
                 dvPayCodes = New DataView(txtPayCodeKey.SearchDataView.Table)
-                dvPayCodes.RowFilter = SU.Fields.PayCodeID.ToString & "='" & txtPayCodeKey.TextBoxText & "'"
+                dvPayCodes.RowFilter = SU.Fields.PayCodeID.ToString & "='" & txtPayCodeKey.TextBoxText.Replace("'", "''") & "'"
                 If dvPayCodes.Count <> 0 Then
                     drPayCodes = dvPayCodes(0).Row
                     ' The match is cached on the combo, so later callers get the row directly.
@@ -362,10 +362,10 @@ Partial Public Class frmPrPayPeriodEntries
         Dim sb As System.Text.StringBuilder
 
         If tsbDisplayAllNoTotals.Checked OrElse tsbDisplayAllTotals.Checked Then Exit Sub
-        ' With no employee key loaded, the current view is left as it is.
-        If _EmployeeKey = 0 Then Exit Sub
+        ' With no employee key given, the current view is left as it is.
+        If EmployeeKey = 0 Then Exit Sub
         If tsbEmployeeOnly.Checked Then
-            grdDetail.DataView = New DataView(dcMainDataControl.EditDataSet.Tables(0), "EmployeeKey = " & _EmployeeKey.ToString, "", DataViewRowState.CurrentRows)
+            grdDetail.DataView = New DataView(dcMainDataControl.EditDataSet.Tables(0), "EmployeeKey = " & EmployeeKey.ToString, "", DataViewRowState.CurrentRows)
         ElseIf tsbEmployeeAndSubstitute.Checked Then
             ' The lookup uses the whole table, not the current view, so rows hidden by an
             ' earlier filter are still searched.
