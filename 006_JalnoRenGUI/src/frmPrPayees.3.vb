@@ -46,8 +46,8 @@ Protected Overrides Sub EditAdditional(ByVal e As DataEventArgs)
         ' The handler ignores sender and e, so this direct call only syncs the 1099 default with
         ' the loaded tax-exempt value.
         chkTaxExempt_CheckStateChanged(chkTaxExempt, Nothing)
-        'Verify that this is an Employee.
-        If Not EntityRoles(txtEntityRoles, SU.EntityRoles.Employee) Then
+        'Verify that this is a Payee.
+        If Not EntityRoles(txtEntityRoles, SU.EntityRoles.Payee) Then
             Select Case MessageBox.Show("This ID is not currently flagged as a ""Payee"".  Would you like to make it one?", SystemSettings.ApplicationTitle.ToString, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Case Windows.Forms.DialogResult.Yes
                     chkActive.Checked = True
