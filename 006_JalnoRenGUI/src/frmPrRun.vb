@@ -231,7 +231,7 @@ Public Class frmPrRun
     Private Sub txtPayrollTypeKey_TextBoxValidated(ByVal sender As Object, _
         ByVal e As JalnoRen.SasControls.DataValidationArgs) Handles txtPayrollTypeKey.TextBoxValidated
         Try
-            SetPrTypes(EVDEREL.EVDERELNumbers.IntegerValue(txtPayrollTypeKey.SearchDataRow, SU.Fields.Pr_PayrollType_nvarchar.ToString))
+            SetPrTypes(EVDEREL.EVDERELNumbers.IntegerValue(txtPayrollTypeKey.SearchDataRow, SU.Fields.Pr_PayrollTypeLkUpKey_int.ToString))
             DefaultBatchDescription()
 
         Catch ex As System.Exception
