@@ -542,6 +542,8 @@ Partial Public Class frmPrStateReports
                 Me.PrintGrid(GridToPrint)
             End If
         Catch ex As Exception
+            ' Log the error
+            LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
