@@ -66,7 +66,7 @@ Public Class frmPrStateReportsIAMTD
     Protected Overrides Sub CreateReportFile()
         Dim dlgFile As SaveFileDialog = dlgReportToDisk
         With dlgFile
-            .DefaultExt = "xls"
+            .DefaultExt = "txt"
             .Filter = "TXT (ASCII text)|*.txt|All Files|*.*"
             .FilterIndex = 1
             .FileName = "IPERS.TXT"
