@@ -113,7 +113,7 @@ Partial Public Class frmPrStateReportsKCRet
             FormBusy(True, "Creating report file...")
 
             Dim sheetView As FarPoint.Win.Spread.SheetView
-            Dim fss1 As New SasControls.SuSpread
+            Using fss1 As New SasControls.SuSpread
 
             Dim ctTextType As FarPoint.Win.Spread.CellType.TextCellType
 
@@ -176,6 +176,7 @@ Partial Public Class frmPrStateReportsKCRet
 
 
             FormBusy(False, FileName & " created.")
+            End Using
 
         Catch err As SecurityException
             MessageBox.Show("You don't have rights to create this file.", SystemSettings.ApplicationTitle)
