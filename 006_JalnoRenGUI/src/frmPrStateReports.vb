@@ -561,4 +561,12 @@ Partial Public Class frmPrStateReports
         End Try
         Return "0"
     End Function
+
+    Protected Function CsvField(ByVal value As String) As String
+        ' A value holding a comma or a quote is quoted, its quotes doubled, so the file keeps its fields.
+        If value.IndexOf(","c) >= 0 OrElse value.IndexOf(""""c) >= 0 Then
+            Return """" & value.Replace("""", """""") & """"
+        End If
+        Return value
+    End Function
 End Class

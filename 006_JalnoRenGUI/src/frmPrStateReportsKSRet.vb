@@ -126,9 +126,9 @@ Public Class frmPrStateReportsKSRet
                 sb.Append(EVDEREL.EVDERELStrings.PadRight(drv("SocialSecurityNumber").ToString, 9) & ",")
                 sb.Append(EVDEREL.EVDERELStrings.PadRight(drv("ContributionReportCode").ToString, 1) & ",")
                 sb.Append(EVDEREL.EVDERELStrings.PadRight(drv("AdditionContributionCode").ToString, 1) & ",")
-                sb.Append(drv("FirstName").ToString & ",")
-                sb.Append(drv("MiddleInitial").ToString & ",")
-                sb.Append(drv("LastName").ToString & ",")
+                sb.Append(CsvField(drv("FirstName").ToString) & ",")
+                sb.Append(CsvField(drv("MiddleInitial").ToString) & ",")
+                sb.Append(CsvField(drv("LastName").ToString) & ",")
                 ' No thousands separator, so the amount never adds a comma to the line: 1234.5 is
                 ' written as "1234.50" and 5 as "5.00".
                 sb.Append(EVDEREL.EVDERELNumbers.DecimalValue(drv.Row, "EmployeeContributionAmount").ToString("##0.00") & ",")
