@@ -433,6 +433,7 @@ Public Class frmPrStateReportsMORet2
                        datBaselineEndDate >= CDate(drGrid.Cells(SU.Fields.StartDate.ToString).Value) Then
                     'Invalid due to Start Date overlap within the same cycle
                     grdDates.ValidationChange(drGrid.Cells(SU.Fields.StartDate.ToString), ValidationCodes.EndDateLessThanStartDate)
+                    ValidateDates = False
                 Else
                     grdDates.ValidationChange(drGrid.Cells(SU.Fields.StartDate.ToString), ValidationCodes.Valid)
                     grdDates.ValidationChange(drGrid.Cells(SU.Fields.EndDate.ToString), ValidationCodes.Valid)
@@ -443,6 +444,7 @@ Public Class frmPrStateReportsMORet2
                 datBaselineEndDate = CDate(drGrid.Cells(SU.Fields.EndDate.ToString).Value)
             Next
         Catch ex As Exception
+            ValidateDates = False
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Function
