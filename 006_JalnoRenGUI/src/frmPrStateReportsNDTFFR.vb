@@ -217,6 +217,7 @@ Imports System.IO
                     grdHoursWorked.ColumnFilterAdd(SU.Fields.work_date.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.LessThan, EVDERELDates.Format(DateValue(txtEndingMonth.TextBoxText).AddMonths(1), "MM/dd/yyyy"), False)
                 End If
             Catch ex As Exception
+                LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
             End Try
         End Sub
 
