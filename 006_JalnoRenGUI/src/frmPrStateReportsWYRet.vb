@@ -49,6 +49,7 @@ Public Class frmPrStateReportsWYRet
 
     Private Sub ReportToDisk(ByVal FileName As String)
 
+        Dim ssReport As SasControls.SuSpread = Nothing
         Try
             ' Pending window messages are handled before the data query runs.
             System.Windows.Forms.Application.DoEvents()
@@ -58,7 +59,7 @@ Public Class frmPrStateReportsWYRet
                 Exit Sub
             End If
             Me.FormBusy(True, "Creating report file...")
-            Dim ssReport As New SasControls.SuSpread
+            ssReport = New SasControls.SuSpread
             ' The template is read from the application's startup folder and provides the layout
             ' the fixed column indexes below rely on.
             ssReport.OpenExcel(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "WyRet.ar"))
@@ -136,6 +137,7 @@ Public Class frmPrStateReportsWYRet
             ' This runs on every path, including the early exit for no data, so the form never
             ' stays busy.
             Me.FormBusy(False)
+            If ssReport IsNot Nothing Then ssReport.Dispose()
         End Try
     End Sub
 
@@ -159,7 +161,7 @@ Public Class frmPrStateReportsWYRet
                 ' code letter (MaxLength 1).
                 .KeyFieldName = .DataFieldName
                 .TextFieldName = .DataFieldName
-                .SearchDataView = New DataView(dt)
+                .SearchDataView = dt.DefaultView
             End With
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
