@@ -54,7 +54,7 @@ Public Class frmPrStateReportsWYWC
             ' These values are derived only when the options tab is saved. Both come from
             ' ReportDate, so a changed ending month changes them on the next save.
             e.SelectedDataRow(Fields.BeginDate.ToString()) = EVDERELDates.FirstOfCalendar(EVDERELDates.DateValue(e.SelectedDataRow, Fields.ReportDate.ToString(), True, False))
-            e.SelectedDataRow(Fields.AccountBalanceAmount.ToString()) = EVDERELDates.EndOfMonth(EVDERELDates.DateValue(e.SelectedDataRow, Fields.ReportDate.ToString(), True, False))
+            e.SelectedDataRow(Fields.EndDate.ToString()) = EVDERELDates.EndOfMonth(EVDERELDates.DateValue(e.SelectedDataRow, Fields.ReportDate.ToString(), True, False))
         End If
     End Sub
 
