@@ -11,7 +11,7 @@ Public Class frmPrSystem
         Me.txtTo.AmFrom = ""
         Me.txtTo.AmTo = ""
         Me.txtFrom.AmFrom = ""
-        Me.txtTo.AmTo = ""
+        Me.txtFrom.AmTo = ""
     End Sub
 
     Protected Overrides Sub EditAdditional(ByVal e As JalnoRen.SasControls.DataEventArgs)
