@@ -140,6 +140,8 @@ Private Function CopyTaxes() As Boolean
         Next
     Catch ex As Exception
         Return False
+    Finally
+        frmSelect.Dispose()
     End Try
     Return True
 End Function
