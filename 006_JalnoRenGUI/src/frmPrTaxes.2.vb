@@ -193,7 +193,8 @@ Partial Public Class frmPrTaxes
 					Me.dcTaxTable.DataNew()
 			End Select
 		Catch ex As Exception
-			' Swallow the error.
+			' Log the error.
+			Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 		End Try
 
 	End Sub
@@ -291,10 +292,10 @@ Partial Public Class frmPrTaxes
 	' Set while TaxTableKeysGotFocus runs.
 	Private mbolInSubroutine As Boolean
 	Private Sub TaxTableKeysGotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtTaxTableLkUpKey.TextBoxGotFocus, txtTaxYear.TextBoxGotFocus
+		If mbolInSubroutine OrElse Me.dcTaxTable.InDataEditEvents Then Return
 		Try
 			' Guard against re-entry, since the save prompt below can move focus and raise this
 			' event again. The Finally block always clears the flag.
-			If mbolInSubroutine OrElse Me.dcTaxTable.InDataEditEvents Then Return
 			mbolInSubroutine = True
 			Dim L_blnNotInNewRow As Boolean = Me.dcTaxTable.DataIsNew
 			' Returns only when the tax table row is new, the year is empty, and the lookup key is
