@@ -1048,7 +1048,8 @@ Public Class frmPrTimeCards
 
             ' Save entry if for a different ID
             If Not dcMainDataControl.DataIsNew Then
-                If IntegerValue(txtEmployeeKey.PrimaryKeyValue) <> dcMainDataControl.PrimaryKey Then
+                If IntegerValue(txtEmployeeKey.PrimaryKeyValue) <> _
+                        IntegerValue(dcMainDataControl.EditDataRow(NortaNix.SU.Fields.EmployeeKey.ToString(), DataRowVersion.Original)) Then
                     ' The typed ID is captured before RecordNew so it can be put back into the new
                     ' entry.
                     Dim strEmployeeKey As String = txtEmployeeKey.TextBoxText
@@ -1732,6 +1733,7 @@ Public Class frmPrTimeCards
 
                 Case Else
                     tgrd = grdGridEntry
+                    If tgrd.Rows.Count = 0 Then Exit Sub
                     If tgrd.ActiveRow Is Nothing Then tgrd.ActiveRow = tgrd.Rows(0)
 
                     ' This is to accommodate the bug with navigation using tabs
@@ -1821,8 +1823,11 @@ Public Class frmPrTimeCards
             End If
 
         Catch expError As Exception
+            Me.LogError(expError, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")     ' log the error
 
         Finally
+            ' Show the detail grid again if it was hidden for navigation
+            If dcMainDataControl.DataGroup = DataGroups.MainEntry.ToString() Then grdDetail.Visible = True
 
         End Try
 
