@@ -270,7 +270,7 @@ Public Partial Class frmPrW22011
                     End If
 
                     Dim dvEmployees As DataView = BusLayer.GetDataView(SU.Procedures.Select.spsuEntityContactsSelect.ToString, _
-                            New SqlParameter() {New SqlParameter("@EntityKey", drv.Item(SU.Fields.EmployerKey.ToString)), _
+                            New SqlParameter() {New SqlParameter("@EntityKey", drv.Item(SU.Fields.EmployeeKey.ToString)), _
                             New SqlParameter("@TaxForms", True)})
 
                     ' Adds one recipient row for each contact returned for this key, all
@@ -328,7 +328,7 @@ Public Partial Class frmPrW22011
 
             dv.RowFilter = SU.Fields.Selected.ToString & "= true and HasReportableValues = true"
             If dv.Count > 0 Then
-                If Me.txtSortField.TextBoxText = "" Then
+                If Me.txtSortField.TextBoxText = "" OrElse Me.txtSortField.TextBoxText.ToLower = "no sort group" Then
                     dv.Sort = SU.Fields.LastName.ToString & "," & SU.Fields.FirstName.ToString & "," & SU.Fields.EmployeeID.ToString
                 Else
                     dv.Sort = Regex.Replace(Me.txtSortField.TextBoxText, "[^A-Za-z0-9]", "") & "ID," & SU.Fields.LastName.ToString & "," & SU.Fields.FirstName.ToString & "," & SU.Fields.EmployeeID.ToString
@@ -366,7 +366,7 @@ Public Partial Class frmPrW22011
 
                 Return True
             End If
-            If intStart = 1 Then
+            If intStart = 0 Then
                 Me.StatusMessage("There are no employees selected.", True)
             End If
 
