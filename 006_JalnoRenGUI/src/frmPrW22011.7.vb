@@ -43,7 +43,7 @@ Partial Public Class frmPrW22011
                 EVDEREL.EVDERELStrings.StringBuilderAppend(sbRO, EVDEREL.EVDERELNumbers.ZeroFill(DecimalValue, Length), StartPos, Length)
             End If
         Catch ex As System.Exception
-
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 #End Region
@@ -67,9 +67,9 @@ Partial Public Class frmPrW22011
                 msg.FormText = SystemSettings.ApplicationTitle.ToString
                 msg.ShowDialog()
                 ' Cancel leaves before the import dataset is built.
-                If msg.OptionSelected = "Cancel" Then Return
                 strAddOverwrite = msg.OptionSelected
                 msg.Dispose()
+                If strAddOverwrite = "Cancel" Then Return
             End If
             Dim ds As New dsImport
             FileImportAdditionalValues(ds, Fields.CustomFieldKey.ToString)
@@ -94,6 +94,7 @@ Partial Public Class frmPrW22011
             'Bring back original data
             dcMainDataControl.DataNew()
         Catch ex As System.Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
