@@ -24,6 +24,7 @@ Public Class frmRwCategories
     ''' </summary>
     Protected Overrides Sub AddNewAdditional(ByVal e As JalnoRen.SasControls.DataEventArgs)
         ReadOnlyRights = False
+        grdCategoriesReports.Editable = GridEditOptions.Modifiable
         txtModuleLkUpKey.Editable = True
         txtCategoryDescription.DropDownStyle = Infragistics.Win.UltraWinGrid.UltraComboStyle.DropDown
     End Sub
