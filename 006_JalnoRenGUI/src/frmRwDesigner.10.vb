@@ -323,7 +323,7 @@ Partial Public Class frmRwDesigner
 				AddSplitterToCollection(splDesigner, dvSplitters)
 
 			End If
-			DataSet.Dispose()
+			If DataSet IsNot Nothing Then DataSet.Dispose()
 			Return True
 		Catch ex As Exception
 			LogError(ex, MethodInfo.GetCurrentMethod.Name, "")
