@@ -610,6 +610,8 @@ Partial Public Class frmRwDesigner
 				Return True
 			ElseIf CType(ardMain.Selection.Item(0), DD.Section).Type = vSectionType Then
 				Return True
+			Else
+				bResult = False
 			End If
 
 		Else
