@@ -68,6 +68,7 @@ Partial Public Class frmRwDesigner
                             ' A failed crosstab check clears the whole binding (field, source,
                             ' format, text and type) through the wrapper, not just the DataField
                             ' that was edited.
+                            bContainerAssignment = False
                             If Not CrosstabTextBoxCheck(oText, sError) Then
                                 Dim oControl As New clsRwARTextBox(oText, Nothing)
                                 oControl.DataField = ""
@@ -87,9 +88,8 @@ Partial Public Class frmRwDesigner
                                 End If
                             End If
 
-                            ' bContainerAssignment is declared outside the loop and never reset,
-                            ' so once one txtD fails the check, every later text box in the same
-                            ' selection also skips DataFieldChanged and WrapSelectedControls.
+                            ' bContainerAssignment is reset for each text box, so only a txtD
+                            ' that fails the check skips DataFieldChanged and WrapSelectedControls.
                             If Not bContainerAssignment Then
                                 If oText.DataField <> "" Then
                                     Call DataFieldChanged(oText, ardMain.Report, _Report.ReportName, _
