@@ -238,6 +238,7 @@ Partial Public Class frmRwDesigner
             Else
                 bDeleteControl = True
             End If
+            fSubreports.Dispose()
         Else
             MessageBox.Show("Cannot place subreports on a crosstab report.", "Invalid Subreport Placement", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             bDeleteControl = True
