@@ -502,7 +502,7 @@ Partial Public Class frmRwDesigner
         ' strQuestion: The question to display. Leave blank for the standard one.
         Try
             ' If this is read only then there's nothing to save.
-            If ReadOnlyRights Then
+            If ReadOnlyRights And Not (SystemSettings.GodMode Or _F5Key) Then
                 ' The message is shown only when the caller asked to save without a prompt.
                 If bolAsk = False Then
                     MessageBox.Show("You don't have rights to save changes.", "Changes not saved", MessageBoxButtons.OK, _
