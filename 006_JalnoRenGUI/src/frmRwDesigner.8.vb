@@ -88,6 +88,7 @@ Partial Public Class frmRwDesigner
       Case ToolsHelp.AboutSAS.ToString
         Dim frm As New frmSuAbout
         frm.ShowDialog(Me)
+        frm.Dispose()
 
       Case Else
         ' Any help key other than the about box goes to the base form's handling.
@@ -239,9 +240,9 @@ Partial Public Class frmRwDesigner
     If ardMain.Selection.Count = 0 Then Return
 
     For i = 0 To ardMain.Selection.Count - 1
-      ' Every selected item is cast to ARControl, and a non-ARControl item makes CType throw.
+      ' Only ARControl items are passed on, and other selected items are skipped.
       ' MenuFormat_SetFont then applies the font only to Label and TextBox.
-      MenuFormat_SetFont(CType(ardMain.Selection(i), ActiveReports.ARControl), oFont)
+      If TypeOf ardMain.Selection(i) Is ActiveReports.ARControl Then MenuFormat_SetFont(CType(ardMain.Selection(i), ActiveReports.ARControl), oFont)
     Next
   End Sub
 
