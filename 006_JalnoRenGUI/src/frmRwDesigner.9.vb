@@ -658,7 +658,7 @@ Partial Public Class frmRwDesigner
     End Sub
     Private Sub MenuInsert_GroupHeaderFooter()
 
-        Dim frmF As New frmRwFields
+        Using frmF As New frmRwFields
         frmF.ViewGroupDetailsClass = _ViewGroupDetails
         frmF.FormulasClass = _Formulas
         frmF.GroupSets = GroupSets
@@ -718,6 +718,7 @@ Partial Public Class frmRwDesigner
             ' its controls are shown.
             DesignerRefresh()
         End If
+        End Using
 
     End Sub
 #End Region
