@@ -336,7 +336,7 @@ Public Class frmRwExport
                 ' "My.Report" becomes "My.Report.rtf".
                 If strSelectedExtension.Length <= 4 Then
                     '** replace export extension when different than file name extension
-                    txtFileName.TextBoxText = txtFileName.TextBoxText.Replace("." & strSelectedExtension, "." & strExportExtension)
+                    txtFileName.TextBoxText = txtFileName.TextBoxText.Substring(0, txtFileName.TextBoxText.Length - strSelectedExtension.Length) & strExportExtension
                     TextExtensionCheck(strExportExtension)
                 Else
                     txtFileName.TextBoxText = txtFileName.TextBoxText & "." & strExportExtension
