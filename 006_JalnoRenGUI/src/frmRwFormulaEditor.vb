@@ -176,6 +176,9 @@ Public Class frmRwFormulaEditor
             End If
         Catch ex As Exception
             Me.LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ' Leave the existing formula views and universal flag untouched when the views
+            ' cannot be read.
+            Throw
         End Try
     End Sub
     Private Sub txtDefaultDataTypeKey_TextBoxValidated(ByVal sender As Object, ByVal e As JalnoRen.SasControls.DataValidationArgs) Handles txtDefaultDataTypeKey.TextBoxValidated
