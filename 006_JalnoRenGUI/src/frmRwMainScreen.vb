@@ -36,6 +36,7 @@ Public Class frmRwMainScreen
                 ' Import is modal, unlike export, categories and defaults, which are shown
                 ' modelessly.
                 fImport.ShowDialog(Me)
+                fImport.Dispose()
             End If
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
@@ -72,6 +73,7 @@ Public Class frmRwMainScreen
                     FieldForm.ViewGroupDetailsClass = ViewGroupDetailsClass
                     FieldForm.FormulasClass = FormulasClass
                     FieldForm.ShowDialog(Me)
+                    FieldForm.Dispose()
                 End If
             ElseIf ClickedTool = Tools.ReportCategories.ToString Then
                 Dim frmReportProperties As frmRwCategories = Nothing
