@@ -180,7 +180,7 @@ Partial Public Class frmRwReportParameters
             grdAdditionalFields.DataView = New DataView(dvExtra.Table)
             dvExtra.Dispose()
             splReportParameters.Panel2Collapsed = False
-            If grdAdditionalFields.Rows.Count > 1 Then grdAdditionalFields.ActiveRow = grdAdditionalFields.Rows(0)
+            If grdAdditionalFields.Rows.Count > 0 Then grdAdditionalFields.ActiveRow = grdAdditionalFields.Rows(0)
         Catch ex As Exception
             LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         Finally
