@@ -42,6 +42,7 @@ Imports NortaNix
         ' changes still overwrites the box. The box is read-only, so criteria change only
         ' here.
         Me.txtReportSelection.TextBoxText = mForm.RecordSelection
+        mForm.Dispose()
     End Sub
 
 #End Region
