@@ -245,7 +245,7 @@ Public Class frmRwRunReport
                 While ucrImageResults.ErrorNumber <> 0
                     NortaNix.SystemSettings.LoadingForm = Nothing
 
-                    Dim frmMessage As New suCustomDialog2
+                    Using frmMessage As New suCustomDialog2
                     frmMessage.FormMessage = ucrImageResults.ResultMessage
                     frmMessage.FormButtons = {"Retry", "Cancel", "Continue"}
                     frmMessage.FormText = NortaNix.SystemSettings.ApplicationTitle.ToString
@@ -260,6 +260,7 @@ Public Class frmRwRunReport
                         Case "Continue"
                             Exit While
                     End Select
+                    End Using
 
                     ucrImageResults = ValidateImageControl(_Report.ActiveReport)
                 End While
@@ -1209,6 +1210,7 @@ Public Class frmRwRunReport
             Me.SaveDone(ucrResults, "User favorites have been updated.", "Error updating user favorites.")
             blnReturn = ucrResults.ErrorNumber = 0
         Catch exc As Exception
+            LogError(exc, System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
 
         Return blnReturn
@@ -1379,6 +1381,7 @@ Public Class frmRwRunReport
                             frmExportReport.ActiveReport = _Report.ActiveReport
                             frmExportReport.ReportName = _Report.ReportName
                             frmExportReport.ShowDialog(Me)
+                            frmExportReport.Dispose()
                         Case Tools.Queue.ToString
                             If SaveReportToQueue(_Report) Then
                                 FormBusy(False, "Report has been saved to the Queue.", True)
@@ -1524,6 +1527,7 @@ Public Class frmRwRunReport
             End If
 
         Catch exc As Exception
+            LogError(exc, System.Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
     End Sub
     Private Sub RetrieveSettings()
@@ -1532,7 +1536,7 @@ Public Class frmRwRunReport
                                                                     New SqlClient.SqlParameter("@" & SU.Fields.ReportKey.ToString, Me.ParentKey), _
                                                                     New SqlClient.SqlParameter("@" & SU.Fields.CurrentUserKey.ToString, NortaNix.SystemSettings.CurrentUserKey))
 
-            If dtsSavedSettings Is Nothing Then
+            If EVDEREL.EVDERELStrings.StringValue(dtsSavedSettings, SU.Fields.UserValue.ToString) = "" Then
                 StatusMessage("There are no saved settings for this report.", True)
                 Exit Try
             End If
@@ -1650,6 +1654,7 @@ Public Class frmRwRunReport
             FormBusy(False, "Setting have been retrieved.")
 
         Catch exc As Exception
+            LogError(exc, System.Reflection.MethodBase.GetCurrentMethod.Name)
             Exit Sub
         Finally
             If FormIsBusy() Then FormBusy(False)
