@@ -161,10 +161,16 @@ Public Class frmRwSettings
             ' The change flag is cleared whether the save succeeded or not.
             dcMainDataControl.DataIsChanged = False
 
+            If eResults.ErrorNumber = 0 Then
+                Return System.Windows.Forms.DialogResult.Yes
+            End If
+            Return System.Windows.Forms.DialogResult.No
+
         Catch ex As System.Exception
             ' Errors are logged, not rethrown, so a failed save leaves PropertiesChanged
             ' unchanged.
             LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
+            Return System.Windows.Forms.DialogResult.No
         End Try
 
     End Function
