@@ -171,6 +171,8 @@ Public Class frmRwViewer
       AdjustReportWidth(_ActiveReport)
       RunReport(cmb)
     Catch ex1 As Exception
+      sb.Text = "Report Failed"
+      LogError(ex1, System.Reflection.MethodBase.GetCurrentMethod().Name, ex1.Message)
     End Try
   End Sub
 
@@ -555,11 +557,11 @@ Public Class frmRwViewer
       ' changes made by the user trigger a save.
       _FormMoved = False
       If Not Me.WindowState = FormWindowState.Maximized Then
-        If Me.Left < 0 Then
-          Me.Left = 0
+        If Me.Left < Screen.GetBounds(Me).Left Then
+          Me.Left = Screen.GetBounds(Me).Left
         End If
-        If Me.Top < 0 Then
-          Me.Top = 0
+        If Me.Top < Screen.GetBounds(Me).Top Then
+          Me.Top = Screen.GetBounds(Me).Top
         End If
         If Me.Width > Screen.GetBounds(Me).Width Then
           Me.Width = Screen.GetBounds(Me).Width
@@ -567,13 +569,13 @@ Public Class frmRwViewer
         If Me.Height > Screen.GetBounds(Me).Height Then
           Me.Height = Screen.GetBounds(Me).Height
         End If
-        ' If the window runs past the screen edge it is moved to 0. For example, Left 1500 plus
-        ' Width 800 on a 1920 wide screen gives Left = 0.
-        If Me.Width + Me.Left > Screen.GetBounds(Me).Width Then
-          Me.Left = 0
+        ' If the window runs past the screen edge it is moved to the screen's left or top edge.
+        ' For example, Left 1500 plus Width 800 on a 1920 wide screen at the origin gives Left = 0.
+        If Me.Width + Me.Left > Screen.GetBounds(Me).Right Then
+          Me.Left = Screen.GetBounds(Me).Left
         End If
-        If Me.Height + Me.Top > Screen.GetBounds(Me).Height Then
-          Me.Top = 0
+        If Me.Height + Me.Top > Screen.GetBounds(Me).Bottom Then
+          Me.Top = Screen.GetBounds(Me).Top
         End If
       End If
     Catch ex As Exception
