@@ -84,6 +84,8 @@ Public Class frmSuAuditInfo
             Dim ds As DataSet = BusLayer.GetDataSet("Select * from [" & _TableName.Replace("]", "]]") & "] Where 1=2")
             ds.Tables(0).Columns.Add(Fields.DeletedByUserKey.ToString, GetType(Integer))
             ds.Tables(0).Columns.Add(Fields.DeletedDate.ToString, GetType(Date))
+            ds.Tables(0).Columns.Add(Fields.DetailChangedByUserKey.ToString, GetType(Integer))
+            ds.Tables(0).Columns.Add(Fields.DetailChangedDate.ToString, GetType(Date))
             Dim dv As DataView
             dv = BusLayer.GetDataView(Procedures.Search.vuTable_003.ToString, New SqlClient.SqlParameter("@TableName", _TableName))
             For Each row As DataRowView In dv
@@ -120,6 +122,7 @@ Public Class frmSuAuditInfo
             grdTableChanges.ColumnHide(Fields.ChangedDetail.ToString, True)
             grdTableChanges.Visible = True
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 
         End Try
 
@@ -195,6 +198,7 @@ AddField:
             grdRecordChanges.DataView = New DataView(dt)
             grdRecordChanges.ColumnSort(New NortaNix.ColumnSort(Fields.ChangedDetail.ToString, Infragistics.Win.UltraWinGrid.SortIndicator.Descending))
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
 
         End Try
     End Sub
@@ -307,7 +311,7 @@ AddField:
                 ds.Relations.Add(ds.Tables(0).Columns(Fields.EmployeeContributionKey.ToString), ds.Tables(6).Columns(Fields.EmployeeContributionKey.ToString))
             End With
             grdMulti.SetDataSource(ds)
-            If grdTableChanges.Initialized = False Then
+            If grdMulti.Initialized = False Then
                 BusLayer.SetControlProperties(grdMulti)
             End If
             System.Windows.Forms.Application.DoEvents()
