@@ -107,6 +107,7 @@ Public Class frmSuDirectDepositBase
 
         Catch ex As Exception
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name)
+            Return DialogResult.Cancel
         End Try
 
     End Function
