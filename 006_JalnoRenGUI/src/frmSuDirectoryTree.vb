@@ -58,6 +58,7 @@ Public Class frmSuDirectoryTree
                 End If
             End If
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
 
         End Try
     End Sub
