@@ -297,7 +297,7 @@ Partial Public Class frmSuEmail
             Dim bolPause As Boolean
             Dim intPaused As Integer
             Dim intProcessed As Integer
-            Dim smtp As SmtpClient
+            Dim smtp As SmtpClient = Nothing
             Dim cnt As Integer
 
             If grdRecipients.Rows.Count = 0 Then
@@ -440,6 +440,7 @@ Partial Public Class frmSuEmail
                     Next
 
                     If bolPause And intPaused < grdRecipients.Rows.Count Then
+                        smtp.Dispose()
                         smtp = Nothing
                         StatusMessage(intPauseFor.ToString & " minute pause...")
                         Pause(intPauseFor)
@@ -458,6 +459,7 @@ Partial Public Class frmSuEmail
             Catch mex As Exception
                 MessageBox.Show(mex.Message, SystemSettings.ApplicationTitle, MessageBoxButtons.OK)
             Finally
+                If smtp IsNot Nothing Then smtp.Dispose()
             End Try
 
             mbolCompleted = True
