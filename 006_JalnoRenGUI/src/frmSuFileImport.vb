@@ -235,7 +235,7 @@ Public Class frmSuFileImport
                                 Infragistics.Win.UltraWinGrid.ColumnStyle.DropDownValidate
                                 strValue = CType(row.Cells(NortaNix.SU.Fields.DefaultValue.ToString), UltraGridCell).Text
                                 row.Cells(NortaNix.SU.Fields.DefaultValue.ToString).ValueList = col.ValueList
-                                Me.grdDisplay.ColumnAutoCompleteMode(0, NortaNix.SU.Fields.DefaultValue.ToString)
+                                Me.grdFields.ColumnAutoCompleteMode(0, NortaNix.SU.Fields.DefaultValue.ToString)
                                 If strValue <> "" Then
                                     ' A stored numeric default is kept as an integer data value.
                                     ' Text is translated through the value list to its data value.
@@ -556,6 +556,7 @@ Public Class frmSuFileImport
                 For Each thisCol In dtImportErrors.Columns
                     If dr.Item(thisCol.ColumnName) IsNot DBNull.Value Then
                         grdDisplay.ValidationChange(row.Cells(thisCol.ColumnName), dr.Item(thisCol.ColumnName).ToString, SasControls.ValidationCodes.ValueToHigh)
+                        Valid = False
                     End If
                 Next
             Next
@@ -696,7 +697,7 @@ Public Class frmSuFileImport
                 If NumLines <= 0 Then
                     NumLines = -1  'Read in all items in the line
                 End If
-                If strFileName = "" Or sFileType = "" Then
+                If strFileName = "" Or sFileType = "" Or (sFileType = NortaNix.SU.LookUpValues.FileTypes.Fixed.ToString And intLengthOf <= 0) Then
                     StatusMessage("There is not enough information to begin.", True)
                     Exit Try
                 Else
@@ -1055,7 +1056,7 @@ Public Class frmSuFileImport
             End If
         Next
         ' copy to an array of strings
-        Dim strArr(strs.Count) As String
+        Dim strArr(strs.Count - 1) As String
         strs.CopyTo(strArr)
         Return strArr
     End Function
