@@ -292,7 +292,7 @@ Public Class frmSuMaint
     ''' Applies stored font settings to one text field and can also tell it that its data changed.
     ''' </summary>
     Protected Sub LoadFont(ByVal TextBox As SuControlParent, ByVal FontStruc As NortaNix.FontSettings, ByVal ChangeData As Boolean)
-        ' Any exception here is caught and neither logged nor rethrown. If ChangeData fails, the
+        ' Any exception here is caught and logged but not rethrown. If ChangeData fails, the
         ' font may already have been set.
         Try
             Dim objFont As Font
@@ -307,7 +307,7 @@ Public Class frmSuMaint
                 TextBox.ChangeData(FontStruc.FontName, ValidationCodes.TextChanged)
             End If
         Catch expError As Exception
-
+            LogError(expError, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
