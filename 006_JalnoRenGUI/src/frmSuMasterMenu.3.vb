@@ -370,7 +370,7 @@ Partial Public Class frmSuMasterMenu
                 barMenu.Tools(Tools.ReportWriter.ToString).SharedProps.Visible = False
             End If
             ' If the new user's form information can't be loaded, the menu closes.
-            If FormInformation() = False Then Me.Close()
+            If FormInformation() = False Then Me.Close() : Exit Sub
 
             RefreshScreen()
             ' With no stored colour, the colours are reset to the defaults so the previous user's
