@@ -260,8 +260,19 @@ Partial Public Class frmSuMasterMenu
             Dim d As New LinksRemoveDelegate(AddressOf LinksRemove)
             Me.Invoke(d)
         Else
+            Dim oldControls(Me.flpFeed.Controls.Count - 1) As Control
+            Me.flpFeed.Controls.CopyTo(oldControls, 0)
             Me.flpFeed.Controls.Clear()
+            For Each ctl As Control In oldControls
+                DisposeFeedControl(ctl)
+            Next
         End If
+    End Sub
+
+    Private Sub DisposeFeedControl(ByVal ctl As Control)
+        Dim fnt As Font = ctl.Font
+        ctl.Dispose()
+        If fnt IsNot Nothing Then fnt.Dispose()
     End Sub
 
     Private Sub LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
@@ -343,7 +354,9 @@ Partial Public Class frmSuMasterMenu
                     If MessageBox.Show("Turn RSS feed off?", NortaNix.SystemSettings.ApplicationTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         _RSS = False
                         While flpFeed.Controls.Count > 0
+                            Dim ctl As Control = flpFeed.Controls(0)
                             flpFeed.Controls.RemoveAt(0)
+                            DisposeFeedControl(ctl)
                         End While
                     End If
                 Else
