@@ -100,6 +100,7 @@ Partial Public Class frmSuMasterMenu
             Dim rslt As NortaNix.UpdateResults
             _UpdateAvailable = False
             Updater = New CalleRix.Updater(_BusLayer, My.Application.Info.Version, _DbSize)
+            Try
             rslt = Updater.InitWS("Check for Updates")
             If rslt.ErrorNumber = 0 Then
                 If Updater.CheckForUpdates("SAS SQL") Then 'update avialable
@@ -131,7 +132,9 @@ Partial Public Class frmSuMasterMenu
                 _LinksSpreadSheet.ActiveSheet.Cells.Item(Row, Column).Tag = "UPDATE"
                 Row += 1
             End If
-            Updater.Dispose()
+            Finally
+                Updater.Dispose()
+            End Try
             _PasswordExpiration = PasswordExpiration(Row, Column)
             'end with alerts
             'set row and check for updates
@@ -158,6 +161,7 @@ Partial Public Class frmSuMasterMenu
 
         Catch ex As System.Exception
             If System.Security.Principal.WindowsIdentity.GetCurrent.Name.ToLower.StartsWith("vendor\") Then MessageBox.Show(ex.ToString)
+            LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         Finally
             FormBusy(True)
             SetRights()
@@ -216,11 +220,14 @@ Partial Public Class frmSuMasterMenu
         Try
             Dim Updater As CalleRix.Updater
             Updater = New CalleRix.Updater(_BusLayer, My.Application.Info.Version, _DbSize)
-            rslt = Updater.InitWS("Check for Updates")
-            If rslt.ErrorNumber = 0 AndAlso Updater.CheckForUpdates("SAS SQL") Then
-                rslt = New NortaNix.UpdateResults(0, "update available")
-            End If
-            Updater.Dispose()
+            Try
+                rslt = Updater.InitWS("Check for Updates")
+                If rslt.ErrorNumber = 0 AndAlso Updater.CheckForUpdates("SAS SQL") Then
+                    rslt = New NortaNix.UpdateResults(0, "update available")
+                End If
+            Finally
+                Updater.Dispose()
+            End Try
         Catch ex As System.Exception
             Return _BusLayer.SystemExceptionMessage(ex, False)
         End Try
@@ -244,6 +251,7 @@ Partial Public Class frmSuMasterMenu
                 End Try
                 Trans.ShowDialog(Me)
                 Dim UpdateFilePath As String = Trans.DownloadedFile
+                Trans.Dispose()
                 Updater.Dispose()
                 If UpdateFilePath <> "" Then
                     If MessageBox.Show("Download complete. Do you want to install now?", SystemSettings.ApplicationTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes AndAlso CloseAllFormsCancel() = False Then
@@ -278,10 +286,12 @@ Partial Public Class frmSuMasterMenu
                     If getFile.ShowDialog = Windows.Forms.DialogResult.OK Then
                         FileToUpload = getFile.FileName
                     End If
+                    getFile.Dispose()
                 End If
             ElseIf bu.BackupSucessfull Then
                 FileToUpload = bu.BackupFullName
             End If
+            bu.Dispose()
             If FileToUpload <> "" Then
                 Dim Updater As CalleRix.Updater
                 Dim rslt As NortaNix.UpdateResults
@@ -294,6 +304,7 @@ Partial Public Class frmSuMasterMenu
                     Upload.UploadFilePath = FileToUpload
                     Upload.Show(Me)
                 Else
+                    Updater.Dispose()
                     MessageBox.Show(rslt.ResultMessage, NortaNix.SystemSettings.ApplicationTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             Else
