@@ -108,7 +108,7 @@ Partial Class frmSuNewPassword
         Me.txtOldPassword.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtOldPassword.LabelText = "Old Password"
         Me.txtOldPassword.Location = New System.Drawing.Point(0, 22)
-        Me.txtOldPassword.MaxLength = 10
+        Me.txtOldPassword.MaxLength = 20
         Me.txtOldPassword.Name = "txtOldPassword"
         Me.txtOldPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtOldPassword.SasForm = Me
