@@ -257,6 +257,7 @@ Partial Public Class frmSuPurge
             Select Case e.Tab.Key
                 Case tpGL.Tab.Key, tpPR.Tab.Key, tpHR.Tab.Key
                     barMenu.Tools(Tools.PrintGrid.ToString).SharedProps.Visible = True
+                    barMenu.Tools(Tools.ExportGrid.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
                 ' Only the progress tab shows Export and Options alongside Print.
                 Case tpProgress.Tab.Key
@@ -265,6 +266,7 @@ Partial Public Class frmSuPurge
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = True
                 Case Else
                     barMenu.Tools(Tools.PrintGrid.ToString).SharedProps.Visible = False
+                    barMenu.Tools(Tools.ExportGrid.ToString).SharedProps.Visible = False
                     barMenu.Tools(Tools.Options.ToString).SharedProps.Visible = False
             End Select
         Catch ex As Exception
