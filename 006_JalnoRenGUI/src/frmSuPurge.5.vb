@@ -17,6 +17,7 @@ Partial Public Class frmSuPurge
     ''' the form is closing. A backup and a reindex run last.
     ''' </summary>
     Protected Overrides Sub Execute()
+        Dim bFundFYTriggersOff As Boolean = False
         Try
             Dim drPurge As DataRow
             ' A validation failure stops before the user count or any confirmation.
@@ -182,6 +183,7 @@ Partial Public Class frmSuPurge
                 BusLayer.ExecuteStoredProcedure(SU.Procedures.Update.TableTriggers.ToString,
                     New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@TableName", SU.Tables.FundFYs.ToString),
                         New SqlClient.SqlParameter("@Enabled", False)})
+                bFundFYTriggersOff = True
                 bDeletedBatches = True
                 bDeletedEntities = True
             End If
@@ -248,6 +250,7 @@ Partial Public Class frmSuPurge
                 BusLayer.ExecuteStoredProcedure(SU.Procedures.Update.TableTriggers.ToString,
                     New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@TableName", SU.Tables.FundFYs.ToString),
                         New SqlClient.SqlParameter("@Enabled", True)})
+                bFundFYTriggersOff = False
                 bDeletedBatches = True
             End If
 
@@ -478,6 +481,16 @@ Partial Public Class frmSuPurge
             ' is closing.
             FormBusy(False, "")
             LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
+            If bFundFYTriggersOff Then
+                Try
+                    CheckThread()
+                    BusLayer.ExecuteStoredProcedure(SU.Procedures.Update.TableTriggers.ToString,
+                        New SqlClient.SqlParameter() {New SqlClient.SqlParameter("@TableName", SU.Tables.FundFYs.ToString),
+                            New SqlClient.SqlParameter("@Enabled", True)})
+                Catch exTriggers As Exception
+                    LogError(exTriggers, Reflection.MethodBase.GetCurrentMethod.Name, "")
+                End Try
+            End If
         Finally
             ' When the form is closing its controls are left alone, and _Processing stays set.
             If Not FormIsClosing Then
