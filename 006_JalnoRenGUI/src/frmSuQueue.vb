@@ -169,8 +169,11 @@ Public Class frmSuQueue
         Next   'scan each row
 
       Catch ex As Exception
+        LogError(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
+        mErrorCount += 1
 
       Finally
+        mRwExport.Dispose()
         ' Any failure clears _RanReports, so the queue is kept on close and the form is not closed
         ' after the run.
         If mErrorCount > 0 And _RanReports Then
