@@ -120,6 +120,7 @@ Public Class frmSuReportList
                 End If
             Next row
         Catch ex As Exception
+            LogError(ex, MethodInfo.GetCurrentMethod().Name)
         Finally
             If _RanReports Then
                 Me.FormBusy(False, "Reports have been generated")
@@ -186,6 +187,7 @@ Public Class frmSuReportList
                 End If
             Next row
         Catch ex As Exception
+            LogError(ex, MethodInfo.GetCurrentMethod().Name)
         Finally
             If _RanReports Then
                 Me.FormBusy(False, "Reports have been generated")
