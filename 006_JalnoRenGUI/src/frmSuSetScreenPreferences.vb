@@ -283,7 +283,7 @@ Partial Public Class frmSuSetScreenPreferences
                 ' Commits any pending cell edit before its sequence is read.
                 ugc.Update()
                 Ordinal = ugc.Index
-                OldOrdinal = Ordinal
+                OldOrdinal = IntegerValue(ugc.Cells(iFieldSequence.ToString).Value)
                 strScreenPreferenceFieldName = ugc.Cells(iFieldName.ToString).Text
                 ' The first mintFixedRows rows are locked in place and cannot be moved.
                 If Ordinal < mintFixedRows Then Exit Sub
