@@ -506,6 +506,8 @@ Public Class frmSuSystem
                     Dim strResultsDate As String = resResults.ResultMessage.Substring(resResults.ResultMessage.Length - 21, 17)
                     Dim strDate As String = strResultsDate.Substring(5, 2) & "/" & strResultsDate.Substring(8, 2) & "/" & strResultsDate.Substring(0, 4) & " "
                     Select Case strResultsDate.Substring(11, 2)
+                        Case "00"
+                            strDate = strDate & "12:" & strResultsDate.Substring(13, 2) & ":" & strResultsDate.Substring(15, 2) & " AM"
                         Case Is < "12"
                             strDate = strDate & strResultsDate.Substring(11, 2) & ":" & strResultsDate.Substring(13, 2) & ":" & strResultsDate.Substring(15, 2) & " AM"
                         Case Is = "12"
