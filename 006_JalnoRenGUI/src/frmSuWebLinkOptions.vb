@@ -192,9 +192,11 @@ Public Class frmSuWebLinkOptions
                 End If
             End If
         Catch ex As Exception
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            StatusMessage("Error updating dates.", True, ex.Message)
         Finally
             ' Clears the busy state if the stored procedure call throws after FormBusy(True).
-            ' Exceptions here are swallowed without logging.
+            ' Exceptions here are logged and reported in the status message.
             If FormIsBusy Then
                 FormBusy(False)
             End If
