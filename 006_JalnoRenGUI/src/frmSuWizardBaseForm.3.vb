@@ -88,12 +88,14 @@ Partial Public Class frmSuWizardBaseForm
 
                     Dim srResults As NortaNix.UpdateResults = CType(BusLayer, SasBusiness).ReportWizardSave(dcMainDataControl, _
                             dcMainFields, mintViewGroupKey, mintReportKey, mintTextDataType)
-                    ' Only the message depends on ErrorNumber. The steps below, and the Yes
-                    ' result, follow either way.
+                    ' A nonzero ErrorNumber shows the error message and returns Cancel. The steps
+                    ' below, and the Yes result, follow only a successful save.
                     If srResults.ErrorNumber = 0 Then
                         SaveDone(srResults.ErrorNumber, "Report saved.", srResults.ResultMessage)
                     Else
                         SaveDone(srResults.ErrorNumber, "Error saving report.", srResults.ResultMessage)
+                        DataSave = DialogResult.Cancel
+                        Exit Function
                     End If
 
                     ' A row with no key yet takes mintReportKey and is marked existing and
