@@ -110,7 +110,7 @@ Partial Public Class frmSuWizardBaseForm : Inherits frmSuWizardBaseFunction
         ChckStb = CheckSections.GrpFtr2
         StbStbChck = CheckSections.Detail
         StbChckStb = CheckSections.GrpFtr1
-        ChckStbStb = CheckSections.GrpFtr2
+        ChckStbStb = CheckSections.GrpFtr1
     End Enum
 
     ''' <summary>
