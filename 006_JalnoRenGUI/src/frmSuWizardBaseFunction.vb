@@ -611,6 +611,8 @@ Partial Public Class frmSuWizardBaseFunction
                 Else 'DataEdit has not been called
                     e.Cancel = True
                 End If
+            Else
+                intPrevTab = intNewTabIndex
             End If
         Catch excError As Exception
             LogError(excError, MethodBase.GetCurrentMethod.Name)
@@ -649,7 +651,7 @@ Partial Public Class frmSuWizardBaseFunction
             Select Case UpdateOption
                 Case UpdateOptions.Copy, UpdateOptions.UpdateAll, UpdateOptions.SaveNew
                     ' Copy, UpdateAll and SaveNew save under the main data group. The current
-                    ' group is restored only after a successful save.
+                    ' group is restored afterwards, whether or not the save succeeds.
                     strOldDataGroup = dcMainDataControl.DataGroup
                     dcMainDataControl.DataGroup = dcMainDataControl.MainDataGroup
                     ' If SaveEvents fails, the function ends without a Return and yields the
@@ -666,6 +668,8 @@ Partial Public Class frmSuWizardBaseFunction
 
                         'Reset objMainDataControl back to the .ReportGeneral DataGroup
                         Return ChecksDataSaveExecute()
+                    Else
+                        dcMainDataControl.DataGroup = strOldDataGroup
                     End If
 
                 Case UpdateOptions.SaveNothing, UpdateOptions.UpdateTypical, UpdateOptions.UpdateRecommended
