@@ -210,6 +210,7 @@ Partial Public Class AccountsPayable
                                 args(3) = New SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
                                 upArgs = args
                                 results = ExecuteStoredProcedure(Procedures.Delete.APRequisitionApprovals_Delete.ToString, CType(upArgs, SqlClient.SqlParameter()))
+                                If results.ErrorNumber <> 0 Then Return results
                             Else
                                 Dim args(4) As SqlClient.SqlParameter
                                 args(0) = New SqlClient.SqlParameter("@" & Fields.APRequisitionApprovalKey.ToString, di.Item(Fields.APRequisitionApprovalKey.ToString))
