@@ -44,6 +44,7 @@ Partial Public Class AccountsPayable
         Dim paramList As SqlClient.SqlParameter()
         Dim macDs As DataSet
         Dim svr As New NortaNix.UpdateResults(0, "")
+        Dim savedRows As New System.Collections.Generic.List(Of DataRow)
 
         Try
             Dim poKey As Integer = 0
@@ -126,6 +127,8 @@ Partial Public Class AccountsPayable
 
                 ' The PoKey written here is what the post-commit pass uses to find the
                 ' generated number.
+                row.BeginEdit()
+                savedRows.Add(row)
                 row(SU.Fields.PoKey.ToString) = poKey
                 ' One entry is added per line, so the same key can repeat with the same
                 ' number. The lookup below takes the first match.
@@ -150,15 +153,17 @@ Partial Public Class AccountsPayable
                 New SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
                 macDs = SqlHelper.ExecuteDataset(tran, CommandType.StoredProcedure, SU.Procedures.Insert.ApPurchaseOrderImportLine.ToString, paramList)
                 row(SU.Fields.PoLineKey.ToString) = macDs.Tables(0).Rows(0)(SU.Fields.PoLineKey.ToString)
-                ' Accepts the written keys so the rows are not seen as pending changes.
-                row.AcceptChanges()
             Next
             ' Blank PO numbers are filled only after commit. That pass changes the in-memory
             ' rows only.
             tran.Commit()
+            ' Accepts the written keys so the rows are not seen as pending changes.
+            For Each savedRow As DataRow In savedRows
+                savedRow.AcceptChanges()
+            Next
 
             'update rows with po numbers
-            dv.RowFilter = SU.Fields.PoNumber.ToString & " =''"
+            dv.RowFilter = "ISNULL(" & SU.Fields.PoNumber.ToString & ",'') =''"
             dv.Sort = SU.Fields.PoKey.ToString
             For Each rv As DataRowView In dv
                 ' Every line added an entry, so a row's PoKey always has at least one match
@@ -171,6 +176,11 @@ Partial Public Class AccountsPayable
         Catch ex As Exception
             ' Handles any errors that occurred.
             svr = SystemExceptionMessage(ex)
+            For Each savedRow As DataRow In savedRows
+                If savedRow.HasVersion(DataRowVersion.Proposed) Then
+                    savedRow.CancelEdit()
+                End If
+            Next
             ' tran is Nothing if the failure came before BeginTransaction, for example when
             ' Open failed.
             If Not tran Is Nothing Then
