@@ -224,7 +224,14 @@ Partial Public Class AccountsPayable
             ur = Me.SystemExceptionMessage(ex)
             ' sqlTran is still Nothing when Open or BeginTransaction was the step that failed,
             ' and there is then nothing to roll back.
-            If Not sqlTran Is Nothing Then sqlTran.Rollback()
+            If Not sqlTran Is Nothing Then
+                Try
+                    sqlTran.Rollback()
+                Catch
+                    ' The server may already have ended the transaction. ur keeps the error
+                    ' that stopped the save.
+                End Try
+            End If
 
         Finally
             ' Close runs on success and on failure. The connection is released even when the
