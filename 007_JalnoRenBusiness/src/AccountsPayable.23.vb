@@ -84,7 +84,7 @@ Partial Public Class AccountsPayable
                             Case SU.Forms.frmAPSelectMatchLine.ToString
                                 ' Only rows with an available amount above zero get the edit
                                 ' button.
-                                If IntegerValue(GridRow.Cells(SU.Fields.AmountAvailable.ToString).Value) > 0 Then
+                                If DecimalValue(GridRow.Cells(SU.Fields.AmountAvailable.ToString).Value) > 0 Then
                                     GridRow.Cells(SU.Fields.AmountAvailable.ToString).Style = ColumnStyle.EditButton
                                 End If
                         End Select
