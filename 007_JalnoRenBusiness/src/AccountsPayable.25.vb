@@ -268,7 +268,7 @@ Partial Public Class AccountsPayable
                 Case Tables.PurchaseOrderView.ToString
                     Dim SelectedIndex As Integer = MainDataTable.Columns.IndexOf(Fields.Selected.ToString)
                     ' Adds the Selected column when IndexOf does not find it.
-                    If SelectedIndex <= 0 Then
+                    If SelectedIndex < 0 Then
                         MainDataTable.Columns.Add(New DataColumn("Selected", GetType(Boolean)))
                     End If
                     For Each TempRow In TableToAdd.Rows
