@@ -17,6 +17,9 @@ Partial Public Class WebLink
         Public Function GetBatchTotal(ByVal BatchKey As Integer) As Decimal
 
             Dim dr As DataRow = GetDataRow(Procedures.Select.WebPOBatchTotal.ToString, New SqlParameter("@" & Fields.pbh_pk.ToString, BatchKey))
+            If dr Is Nothing Then
+                Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Invalid Batch Key.")
+            End If
 
             Dim total As Decimal = EVDERELNumbers.DecimalValue(dr(Fields.bth_total.ToString))
 
