@@ -61,7 +61,14 @@ Partial Public Class AccountsPayable
             tran = cnt.BeginTransaction(IsolationLevel.Serializable)
             Dim DeleteParameters() As SqlClient.SqlParameter = {New SqlClient.SqlParameter("@" & Fields.rqh_requisition_key.ToString, RequisitionKey), _
                                                                 New SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
-            ExecuteStoredProcedure(Procedures.Delete.caprequisitionapprovaldelete.ToString, DeleteParameters, tran)
+            results = ExecuteStoredProcedure(Procedures.Delete.caprequisitionapprovaldelete.ToString, DeleteParameters, tran)
+            If results.ErrorNumber <> 0 Then
+                If results.InnerException IsNot Nothing Then
+                    results = SystemExceptionMessage(results.InnerException)
+                End If
+                tran.Rollback()
+                Return results
+            End If
 
             Dim SubmitParameters() As SqlClient.SqlParameter = {New SqlClient.SqlParameter("@" & Fields.rqh_requisition_key.ToString, RequisitionKey), _
                                                                 New SqlClient.SqlParameter("@ApprovalTreeKey", ApprovalTreeKey), _
