@@ -36,6 +36,7 @@ Partial Public Class AccountsPayable
         Dim Transaction As SqlTransaction = Nothing
 
         Dim tCopyTable As DataTable
+        Dim tCopySet As DataSet = Nothing
         Dim tRow As DataRow
 
         Dim pBatchkey As Integer
@@ -64,6 +65,8 @@ Partial Public Class AccountsPayable
 
             '' make a copy to look for changes in the keys
             tCopyTable = ds.Tables(0).Copy
+            '' keep the whole dataset as it was, so a failed save leaves the caller's changes pending
+            tCopySet = ds.Copy
             ' The connection is opened inside the Try, so a failure to connect is returned as a
             ' result instead of thrown.
             SqlConnection.Open()
@@ -292,6 +295,11 @@ Partial Public Class AccountsPayable
             '' rollback the transaction
             If Transaction IsNot Nothing Then
                 Transaction.Rollback()
+            End If
+            '' put back the rows and row states from before the save
+            If tCopySet IsNot Nothing Then
+                ds.Clear()
+                ds.Merge(tCopySet)
             End If
         Finally
             ' This runs on success and on failure, so the connection is never left open after the
