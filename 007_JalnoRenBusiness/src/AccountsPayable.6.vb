@@ -150,6 +150,9 @@ Partial Public Class AccountsPayable
       udResult.ResultMessage = ""
     Catch ex As Exception
       udResult = SystemExceptionMessage(ex)
+    Finally
+      If Not cn Is Nothing AndAlso cn.State <> ConnectionState.Closed Then cn.Close()
+      cn.Dispose()
     End Try
     Return udResult
   End Function
