@@ -92,6 +92,7 @@ Partial Public Class AccountsPayable
                             SqlHelper.ExecuteNonQuery(ApBatchTran, CommandType.StoredProcedure, Procedures.Validate.CheckPaidDate.ToString, selASMParms)
                         Catch ex As Exception
                             'Invoice Date not in period.
+                            Throw
                         End Try
                     End If
                     'Insert the new invoice into the database and get the primary key for detail inserting.
@@ -150,6 +151,7 @@ Partial Public Class AccountsPayable
                     SqlHelper.ExecuteNonQuery(ApBatchTran, CommandType.StoredProcedure, Procedures.Validate.CheckPaidDate.ToString, selASMParms)
                 Catch ex As Exception
                     'Invoice Date not in period.
+                    Throw
                 End Try
             End If
 
