@@ -81,7 +81,7 @@ Partial Public Class AccountsPayable
                 ' These two parameters read DataRowVersion.Original, so they hold the row as it
                 ' was loaded, not as edited.
                 .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.CreateDate.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.CreateDate.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.UpdateDate.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.UpdateDate.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.UpdateDate.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SU.Fields.UpdateDate.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add( _
                    New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, _
                                     ParameterDirection.Input, False, 0, 0, "", _
@@ -117,6 +117,10 @@ Partial Public Class AccountsPayable
             ' The connection is opened once, so every row in the table is written over the same
             ' connection.
             cn.Open()
+            tn = cn.BeginTransaction()
+            cmdInsert.Transaction = tn
+            cmdUpdate.Transaction = tn
+            cmdDelete.Transaction = tn
 
             ' Only the first table in the dataset is saved, so the tree table must be at index 0.
             JalnoRen.Data.SqlHelper.UpdateDataset(cmdInsert, cmdDelete, cmdUpdate, ds, ds.Tables(0).TableName)
