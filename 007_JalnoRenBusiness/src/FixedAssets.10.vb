@@ -268,6 +268,8 @@ Partial Public Class FixedAssets
                         suEntry1.ValidationChange("This Tag number is already in use.", ValidationCodes.Failed)
                         Return False
                     End If
+                    suEntry1.ValidationChange("", ValidationCodes.Success)
+                    Return True
                 Case SU.Fields.AccountKey, SU.Fields.ClearingOrganization, SU.Fields.ClearingOrganizationKey, SU.Fields.AccountRollupKey
                     Return ValidateAdditional(suEntry1, suEntry1.SearchDataRow)
                 Case SU.Fields.Amount
