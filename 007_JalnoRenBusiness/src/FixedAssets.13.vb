@@ -158,8 +158,9 @@ Partial Public Class FixedAssets
       Catch ex As Exception
          If Not suGrid1.SasForm Is Nothing Then
             If suGrid1.SasForm.FormIsClosing = False Then LogSystemException(ex, MethodBase.GetCurrentMethod.Name)
+         Else
+            LogSystemException(ex, MethodBase.GetCurrentMethod.Name)
          End If
-         LogSystemException(ex, MethodBase.GetCurrentMethod.Name)
       End Try
    End Sub
 
