@@ -117,7 +117,7 @@ Partial Public Class FixedAssets
                             ' number 1001 and NewProcessKey 5 is skipped when any row has asset
                             ' number 1001, Retired = True and a NewProcessKey other than 5.
                             Dim rv As New DataView(dvRoomInventory.Table, _
-                            SU.Fields.AssetNumber.ToString & "=" & rowView(SU.Fields.AssetNumber.ToString).ToString & " And " & SU.Fields.Retired.ToString & "= True And New" & SU.Fields.ProcessKey.ToString & "<>" & rowView("New" & SU.Fields.ProcessKey.ToString()).ToString, _
+                            SU.Fields.AssetNumber.ToString & "='" & rowView(SU.Fields.AssetNumber.ToString).ToString.Replace("'", "''") & "' And " & SU.Fields.Retired.ToString & "= True And New" & SU.Fields.ProcessKey.ToString & "<>" & rowView("New" & SU.Fields.ProcessKey.ToString()).ToString, _
                             "", DataViewRowState.CurrentRows)
                             If rv.Count > 0 Then
                                 bDupAssetNumber = True
