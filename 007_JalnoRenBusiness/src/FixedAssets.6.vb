@@ -88,7 +88,7 @@ Partial Public Class FixedAssets
                 .CommandText = Procedures.Delete.spfaAssetDisposalDelete.ToString
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & FA_AssetKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, AssetKey))
-                .Parameters.Add(New SqlParameter("@" & GL_BatchKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, FA_DisposalCode.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@" & GL_BatchKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, GL_BatchKey.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemRowID.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SystemRowID.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & SystemReCurTS.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, SystemReCurTS.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
