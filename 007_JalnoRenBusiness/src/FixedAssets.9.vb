@@ -48,6 +48,8 @@ Partial Public Class FixedAssets
                 .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.Description.ToString, SqlDbType.VarChar, 50, ParameterDirection.Input, False, 0, 0, SU.Fields.Description.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlClient.SqlParameter("@" & SU.Fields.ShortDescription.ToString, SqlDbType.VarChar, 50, ParameterDirection.Input, False, 0, 0, SU.Fields.ShortDescription.ToString, DataRowVersion.Current, Nothing))
             End With
+            ' Rows left in staging by an earlier import that stopped partway are cleared first.
+            ExecuteStoredProcedure(SU.Procedures.Truncate.FaImportStageTruncate.ToString, Nothing)
             ' One open connection serves the insert command of every table below.
             sqlConn.Open()
             ' Each table is written as soon as its command is built, on a plain connection
