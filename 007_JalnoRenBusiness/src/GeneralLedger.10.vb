@@ -305,7 +305,7 @@ Partial Public Class GeneralLedger
                                 If LineNumber <> CurLine Then
                                     LineNumber = CurLine
                                     ColumnKeys = New Dictionary(Of String, Integer)
-                                    Dim drvReportColumns As New DataView(StateReportsNames, NortaNix.SU.Fields.GLReference.ToString & "='" & CurLine & "'", "", DataViewRowState.ModifiedCurrent)
+                                    Dim drvReportColumns As New DataView(StateReportsNames, NortaNix.SU.Fields.GLReference.ToString & "='" & CurLine & "'", "", DataViewRowState.CurrentRows)
                                     Dim intCols(0) As Integer
                                     MO_AREdit(sprTempTemplate, fiscaloffice, CurLine, NetBalance, EVDERELNumbers.IntegerValue(drvReportColumns, NortaNix.SU.Fields.StateReportNameKey.ToString), FiscalYear, intCols)
                                     ' Column 0 is skipped, so it never becomes a column key.
