@@ -342,18 +342,22 @@ Partial Public Class GeneralLedger
 
                     Next
 
-                    ' The marker column and header row are removed only after every cell has been
-                    ' written by its template row and column number.
-                    .RemoveColumns(0, 1)
-                    .RemoveRows(0, 1)
-
                 End With
 
             Next
+
+            ' The marker column and header row are removed only after every cell has been
+            ' written by its template row and column number.
+            If dvReports.Count > 0 Then
+                gClient.Sheets(0).RemoveColumns(0, 1)
+                gClient.Sheets(0).RemoveRows(0, 1)
+            End If
             gClient.SaveExcel(ExportFileName)
 
         Catch ex As Exception
             Result = SystemExceptionMessage(ex)
+        Finally
+            If gClient IsNot Nothing Then gClient.Dispose()
         End Try
         Return Result
 
