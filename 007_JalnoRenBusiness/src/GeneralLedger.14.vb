@@ -310,14 +310,16 @@ Partial Public Class GeneralLedger
                             Next
                         End With
                     Next
-                    ' The sort from the expense pass carries over. Only the fund bounds filter
-                    ' type 7 rows, so the first fund range in that order takes all of them.
+                    ' The sort from the expense pass carries over. The fund and account bounds
+                    ' filter type 7 rows.
                     RowRangeView.RowFilter = "Account1 is not null"
                     For Each dRangeRow In RowRangeView
                         dRangeRow2 = CType(dRangeRow.Row, dsAnnualReports.ReportTemplateRow)
                         With dRangeRow2
                             dvTemp.RowFilter = "Fund >='" & .Fund1 &
                                                 "' And Fund <= '" & .Fund2 &
+                                                "' And AccountNumber >='" & .Account1 &
+                                                "' And AccountNumber <='" & .Account2 &
                                                 "'  And ReportRow is Null And AccountTypeID ='7'"
                             For Each dv As DataRowView In dvTemp
                                 dv(SU.Fields.ReportRow.ToString) = .ReportRow.ToString
