@@ -139,10 +139,9 @@ Partial Public Class GeneralLedger
 							entry.Key, "Column 3", dvARReportValues, Nothing, _
 							StateReportNameKey, StateReportYearKey, 0, False)
 					ElseIf Not .Cells(entry.Value, ColumnKeys("Column 1")).Locked AndAlso _
-						Not .Cells(entry.Value, ColumnKeys("Column 2")).Locked AndAlso _
-						Not .Cells(entry.Value, ColumnKeys("Column 3")).Locked Then
-						' Above the STOP row the lock pattern picks the mapping: all three
-						' unlocked saves Column 1 as Actual and the chosen budget column as
+						Not .Cells(entry.Value, column3Budget).Locked Then
+						' Above the STOP row the lock pattern picks the mapping: Column 1 and the
+						' chosen budget column unlocked saves Column 1 as Actual and the chosen budget column as
 						' Budget. ND_LevyFormat's load and lock steps use the same mapping, so the
 						' two must change together.
 						SpreadSheetCellSave(SpreadSheet.ActiveSheet, .Cells(entry.Value, ColumnKeys("Column 1")), _
