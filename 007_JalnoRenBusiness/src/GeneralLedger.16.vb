@@ -113,6 +113,10 @@ Partial Public Class GeneralLedger
             ' The connection must be open before the commands run. It is closed and disposed
             ' in Finally whether the save succeeds or not.
             sqlConn.Open()
+            SDARTransaction = sqlConn.BeginTransaction()
+            SqlInsertCmd.Transaction = SDARTransaction
+            SqlUpdateCmd.Transaction = SDARTransaction
+            SqlDeleteCmd.Transaction = SDARTransaction
 
             SqlHelper.UpdateDataset(SqlInsertCmd, SqlDeleteCmd, SqlUpdateCmd, ds, ds.Tables(0).TableName)
 
