@@ -26,8 +26,9 @@ Partial Public Class GeneralLedger
 		Dim rr As New NortaNix.UpdateResults(0, "")
 		Dim fi As New IO.FileInfo(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, StateReportFileName))
 
+		Dim ss As SasControls.SuSpread = Nothing
 		Try
-			Dim ss As New SasControls.SuSpread
+			ss = New SasControls.SuSpread
 			If fi.Exists Then
 				ss.OpenExcel(fi.FullName, FarPoint.Excel.ExcelOpenFlags.NoFlagsSet)
 			Else
@@ -234,6 +235,8 @@ Partial Public Class GeneralLedger
 
 		Catch ex As Exception
 			rr = SystemExceptionMessage(ex)
+		Finally
+			If ss IsNot Nothing Then ss.Dispose()
 		End Try
 		Return rr
 	End Function
