@@ -86,7 +86,7 @@ Partial Public Class GeneralLedger
                 'Start a local transaction
                 xtr = xcn.BeginTransaction()
                 For Each drv As DataRowView In dv
-                    WyomingParrascopeTransactionsInsert(drv)
+                    WyomingParrascopeTransactionsInsert(drv, xtr)
                 Next
             End If
             ' Rows that are no longer void but still carry a reported time and were never uploaded
@@ -110,7 +110,8 @@ Partial Public Class GeneralLedger
                         New SqlParameter("@Original_" & Fields.Changed_By.ToString(), drv(Fields.Changed_By.ToString())), _
                         New SqlParameter("@Original_" & Fields.Changed_Time.ToString(), drv(Fields.Changed_Time.ToString())), _
                     New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
-                    ExecuteStoredProcedure(Procedures.Delete.WyomingParrascopeTransactions.ToString(), sqlParameters)
+                    SqlHelper.ExecuteNonQuery(xtr, CommandType.StoredProcedure, _
+                        Procedures.Delete.WyomingParrascopeTransactions.ToString(), sqlParameters)
                     drv.Row(Fields.Parrascope_Reported_Time.ToString()) = DBNull.Value
                     drv(Fields.Changed_By.ToString()) = DBNull.Value
                     drv(Fields.Changed_Time.ToString()) = DBNull.Value
@@ -257,6 +258,10 @@ Partial Public Class GeneralLedger
     End Function
 
     Private Sub WyomingParrascopeTransactionsInsert(ByVal drv As DataRowView)
+        WyomingParrascopeTransactionsInsert(drv, Nothing)
+    End Sub
+
+    Private Sub WyomingParrascopeTransactionsInsert(ByVal drv As DataRowView, ByVal xtr As SqlTransaction)
         Dim sqlParameters() As SqlParameter = { _
             New SqlParameter("@" & Fields.Parrascope_Project_ID.ToString(), _
                 drv(Fields.Parrascope_Project_ID.ToString())), _
@@ -271,7 +276,13 @@ Partial Public Class GeneralLedger
             New SqlParameter("@" & Fields.Uploaded_To_Parrascope_Time.ToString(), _
                     drv(Fields.Uploaded_To_Parrascope_Time.ToString())), _
             New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
-        Dim DataSet As DataSet = GetDataSet(Procedures.Insert.WyomingParrascopeTransactions.ToString(), sqlParameters)
+        Dim DataSet As DataSet
+        If xtr Is Nothing Then
+            DataSet = GetDataSet(Procedures.Insert.WyomingParrascopeTransactions.ToString(), sqlParameters)
+        Else
+            DataSet = SqlHelper.ExecuteDataset(xtr, CommandType.StoredProcedure, _
+                Procedures.Insert.WyomingParrascopeTransactions.ToString(), sqlParameters)
+        End If
         ' The procedure must return at least one row; its Parrascope_Project_ID is copied back
         ' onto the grid row.
         drv(Fields.Parrascope_Project_ID.ToString()) = DataSet.Tables(0).Rows(0)(Fields.Parrascope_Project_ID.ToString())
