@@ -269,6 +269,7 @@ Partial public Class GeneralLedger
         Catch e As System.Exception
             If Not trans Is Nothing Then
                 trans.Rollback()
+                trans = Nothing
             End If
             Result = SystemExceptionMessage(e)
         End Try
