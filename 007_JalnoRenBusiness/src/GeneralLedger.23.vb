@@ -29,6 +29,7 @@ Partial Public Class GeneralLedger
             ' The connection is opened before the commands are built. Any failure after this point
             ' still reaches Finally, which closes it.
             myConnection.Open()
+            myTransaction = myConnection.BeginTransaction()
             With myInsertCommand
                 .Connection = myConnection
                 .Transaction = myTransaction
