@@ -522,7 +522,7 @@ Partial Public Class GeneralLedger
             ' Only selection orders 0, 1 and 2 are meant to survive; the rest are deleted.
             ReportSelectionDv.RowFilter = SU.Fields.ReportSelectionOrder.ToString & " Not in (0,1,2) "
             ' Walking down from the end because each deleted row leaves the filtered view.
-            For intSelectionIndex As Integer = ReportSelectionDv.Count - 1 To 1 Step -1
+            For intSelectionIndex As Integer = ReportSelectionDv.Count - 1 To 0 Step -1
                 ReportSelectionDv.Item(intSelectionIndex).Delete()
             Next
 
