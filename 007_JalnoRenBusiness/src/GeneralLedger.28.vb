@@ -98,8 +98,9 @@ Partial Public Class GeneralLedger
     ''' </summary>
     Private Function GlManualJournalSave(ByVal ds As DataSet) As UpdateResults
 
-        ' Unlike the chart-of-accounts commands, these commands are given no SqlTransaction here.
+        ' As with the chart-of-accounts commands, these commands share one SqlTransaction.
         Dim cnMain As New SqlConnection(ConnectionString)
+        Dim trans As SqlTransaction = Nothing
         Dim comInsert As New SqlCommand
         Dim comUpdate As New SqlCommand
         Dim comDelete As New SqlCommand
@@ -180,16 +181,22 @@ Partial Public Class GeneralLedger
             ' The connection is opened before the update so every command shares this one open
             ' connection.
             cnMain.Open()
+            trans = cnMain.BeginTransaction()
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            comDelete.Transaction = trans
 
             ' SqlHelper.UpdateDataset takes insert, delete, update in that order, which differs
             ' from the order the commands are built. Swapping them would run the wrong procedure
             ' for a row's state.
             Call SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
+            trans.Commit()
 
         Catch ex As Exception
             ' The exception is turned into the returned result, so callers must check the result
             ' instead of relying on a throw.
             result = SystemExceptionMessage(ex)
+            If trans IsNot Nothing Then trans.Rollback()
         Finally
             ' Close runs on both the success path and the error path, before the connection is
             ' disposed.
