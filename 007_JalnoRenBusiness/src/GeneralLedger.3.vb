@@ -76,7 +76,7 @@ Partial Public Class GeneralLedger
             lclResults = New NortaNix.UpdateResults(exc, -999, exc.Message, NortaNix.Results.SystemError, "")
         End Try
 
-        Return Nothing
+        Return lclResults
 
     End Function
     ''' <summary>
