@@ -85,6 +85,10 @@ Partial Public Class GeneralLedger
             ' The connection is opened once here, so every row's insert, update or delete runs on
             ' this one connection.
             objSqlConnection.Open()
+            objSqlTransaction = objSqlConnection.BeginTransaction()
+            objSqlCommandInsert.Transaction = objSqlTransaction
+            objSqlCommandUpdate.Transaction = objSqlTransaction
+            objSqlCommandDelete.Transaction = objSqlTransaction
 
             ' Only ds.Tables(0) is saved; any other table in the set is left as it is.
             SqlHelper.UpdateDataset(objSqlCommandInsert, objSqlCommandDelete, objSqlCommandUpdate, ds, ds.Tables(0).TableName)
@@ -202,6 +206,10 @@ Partial Public Class GeneralLedger
             End With
 
             objSqlConnection.Open()
+            objSqlTransaction = objSqlConnection.BeginTransaction()
+            objSqlCommandInsert.Transaction = objSqlTransaction
+            objSqlCommandUpdate.Transaction = objSqlTransaction
+            objSqlCommandDelete.Transaction = objSqlTransaction
 
             SqlHelper.UpdateDataset(objSqlCommandInsert, objSqlCommandDelete, objSqlCommandUpdate, ds, ds.Tables(0).TableName)
 
