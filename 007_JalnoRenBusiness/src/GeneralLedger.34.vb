@@ -74,13 +74,13 @@ Partial Public Class GeneralLedger
                             ' Check detail entry accepts only balance sheet accounts, while
                             ' concurrent check and journal entry detail reject them. Option
                             ' Compare Text makes the "Balance Sheet" comparison case-insensitive.
-                            If suEntry1.ParentForm.Name = SU.Forms.CheckDetailEntry.ToString Then
+                            If dr IsNot Nothing AndAlso suEntry1.ParentForm.Name = SU.Forms.CheckDetailEntry.ToString Then
                                 'Balance sheet accts only
                                 If dr(SU.Fields.AccountDescription.ToString).ToString <> "Balance Sheet" Then
                                     suEntry1.ValidationChange("Must use a balance sheet account.", "", SasControls.ValidationCodes.Fail)
                                     Return False
                                 End If
-                            ElseIf suEntry1.ParentForm.Name = SU.Forms.ConcurrentCheckDetailEntry.ToString Then
+                            ElseIf dr IsNot Nothing AndAlso suEntry1.ParentForm.Name = SU.Forms.ConcurrentCheckDetailEntry.ToString Then
                                 'No balance sheet accts
                                 If dr(SU.Fields.AccountDescription.ToString).ToString = "Balance Sheet" Then
                                     suEntry1.ValidationChange("Must use revenue or expenditure account.", "", SasControls.ValidationCodes.Fail)
@@ -169,10 +169,10 @@ Partial Public Class GeneralLedger
                                     ' text is compared with the fund key of the paired control.
                                     If ChartOfAccountNumberCheck = "" Then 'lets check the fund number if there is no check (first "column" only
                                         If CInt(dr2(SU.Fields.ChartOfAccountNumberKey.ToString)) <> EVDEREL.EVDERELNumbers.IntegerValue(AccountTypeKeyControl.SearchDataRowField(SU.Fields.FundKey, True)) Then
-                                            ' This assignment replaces any "Invalid ..." text
-                                            ' gathered from earlier segments instead of adding to
+                                            ' This assignment adds to any "Invalid ..." text
+                                            ' gathered from earlier segments instead of replacing
                                             ' it.
-                                            ErrorText = "Fund numbers don't match. "
+                                            ErrorText = ErrorText & "Fund numbers don't match. "
                                             Valid = False
                                         End If
                                     End If
