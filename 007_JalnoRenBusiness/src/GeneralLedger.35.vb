@@ -184,9 +184,9 @@ Partial Public Class GeneralLedger : Inherits SasBusiness
          Else
             Select Case ColumnKey
 
-               ' Under Option Compare Text this is a string range compared character by
-               ' character, not a numeric one: "15" and "100" both fall inside.
-               Case "1" To "30"
+               ' The keys are listed one by one, since a string range would compare them
+               ' character by character rather than as numbers.
+               Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30"
                   Return New NortaNix.ColumnFilter() {New NortaNix.ColumnFilter(SU.Fields.Visible.ToString, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.Equals, "True")}
 
                Case SU.Fields.EntityDesc.ToString, SU.Fields.EntityCode.ToString
