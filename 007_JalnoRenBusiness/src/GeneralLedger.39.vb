@@ -301,11 +301,9 @@ Partial Public Class GeneralLedger
                         Return True
                     End If
                     Return MyBase.ValidateAdditional(suGrid1, suGridCell, dr)
-                ' Exit Try jumps past the Return True at the end of the Try block, so this
-                ' case always returns False, whatever the two-argument overload found.
+                ' This case returns whatever the two-argument overload found.
                 Case SU.Fields.ExtendedPriceAmount.ToString, SU.Fields.SingleTotalAmount.ToString
-                    ValidateAdditional(suGrid1, suGridCell)
-                    Exit Try
+                    Return ValidateAdditional(suGrid1, suGridCell)
                 Case SU.Fields.DistributedAmount.ToString, SU.Fields.UndistributedAmount.ToString
                     ' With no vendor yet, vendor and receipt come from the source document and
                     ' the form keys are cleared. Otherwise the existing vendor must equal the
@@ -341,7 +339,7 @@ Partial Public Class GeneralLedger
                             If dr.Table.Columns.IndexOf(SU.Fields.VendorNumber.ToString) < 0 Then
                                 dr = GetDataRow(SU.Procedures.Select.Select211.ToString, "@Key", dr(SU.Fields.PayableVendorKey.ToString))
                             End If
-                            suGrid1.ColumnValue(suGridCell.Row, SU.Fields.VendorNumber.ToString) = dr(SU.Fields.VendorNumber.ToString)
+                            If dr IsNot Nothing Then suGrid1.ColumnValue(suGridCell.Row, SU.Fields.VendorNumber.ToString) = dr(SU.Fields.VendorNumber.ToString)
                             If dr IsNot Nothing AndAlso (Not BooleanValue(dr, SU.Fields.Active.ToString)) Then
                                 suGrid1.ValidationChange(suGridCell, "Inactive Received From.", ValidationCodes.ValidationError)
                                 Return False
