@@ -112,8 +112,8 @@ Partial Public Class GeneralLedger
                             SearchRow(NortaNix.SU.Fields.ActualAmount.ToString)
                             suGrid1.ValidationChange(suGridCell.Row.Cells(NortaNix.SU.Fields.ActualAmount.ToString), _
                             "", ValidationCodes.Hide)
-                        ElseIf CInt(suGridCell.Row.Cells(NortaNix.SU.Fields.ActualAmount.ToString).Value) <> _
-                        CInt(SearchRow(NortaNix.SU.Fields.ActualAmount.ToString)) Then
+                        ElseIf EVDEREL.EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(NortaNix.SU.Fields.ActualAmount.ToString).Value) <> _
+                        EVDEREL.EVDERELNumbers.DecimalValue(SearchRow(NortaNix.SU.Fields.ActualAmount.ToString)) Then
                             suGrid1.ValidationChange(suGridCell.Row.Cells(NortaNix.SU.Fields.ActualAmount.ToString), _
                             "", ValidationCodes.HideSave)
                             ValidateCheckImport = False
@@ -256,7 +256,7 @@ Partial Public Class GeneralLedger
                                         If Not DropDownRow1 Is Nothing Then
                                             If EVDEREL.EVDERELNumbers.IntegerValue(DropDownRow1, NortaNix.SU.Fields.ControlAccountControlNumber.ToString) = _
                                             EVDEREL.EVDERELNumbers.IntegerValue(DropDownRow, NortaNix.SU.Fields.ControlAccountControlNumber.ToString) Then
-                                                suGrid1.ValidationChange(suGridCell, ValidationCodes.Hide)
+                                                suGrid1.ValidationChange(suGridCell.Row.Cells(AccountField.ToString), ValidationCodes.Hide)
                                             Else
                                                 suGrid1.ValidationChange(suGridCell.Row.Cells(AccountField.ToString), _
                                                 "Vendor doesn't match", ValidationCodes.HideSave)
@@ -268,6 +268,7 @@ Partial Public Class GeneralLedger
                             End If
                     End Select
             End Select
+            Return True
         Catch ex As Exception
             ' Errors are logged. The function then ends with no Return, so it yields the Boolean
             ' default, False.
@@ -334,7 +335,7 @@ Partial Public Class GeneralLedger
             End If
 
         Catch ex As Exception
-
+            LogSystemException(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         End Try
 
     End Sub
