@@ -80,8 +80,8 @@ Partial Public Class GeneralLedger
     End Function
 
     ''' <summary>
-    ''' Unlike the grid overload, an exception here is only logged, and the base save still runs
-    ''' afterwards.
+    ''' An exception here is logged and returned as an exception result, and the base save does
+    ''' not run afterwards.
     ''' </summary>
     Public Overrides Function SaveDataset(ByRef ds As DataSet) As NortaNix.UpdateResults
         Try
@@ -98,6 +98,7 @@ Partial Public Class GeneralLedger
             End Select
         Catch ex As Exception
             LogSystemException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
+            Return SystemExceptionMessage(ex)
         End Try
         Return MyBase.SaveDataset(ds)
     End Function
