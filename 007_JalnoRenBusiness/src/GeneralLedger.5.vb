@@ -26,6 +26,7 @@ Partial Public Class GeneralLedger
         Dim Con As New SqlConnection(ConnectionString)
         Dim Trans As SqlTransaction = Nothing
         Dim UpdateResults As New NortaNix.UpdateResults(-999, "Nothing to generate.")
+        Dim wb As JalnoRen.SasControls.SuSpread = Nothing
 
         Try
             Dim BalSheetAcctLength As Integer
@@ -49,7 +50,6 @@ Partial Public Class GeneralLedger
             Dim ReferenceWFoundColumn As Integer
             Dim HideRefColumn As Integer
             Dim StateReportKey As Integer
-            Dim wb As JalnoRen.SasControls.SuSpread
             Dim AnnualReports As dsAnnualReports.ReportTemplateDataTable
             Dim AnnualReportssv As DataView
             Dim DataV As DataView
@@ -381,8 +381,10 @@ Partial Public Class GeneralLedger
                                                 BurpDR.ReportRow = .Cells(Row, HideRefColumn).Text
                                                 BurpDR.Fund1 = FundApp(Cnt, 0)
                                                 BurpDR.Fund2 = FundApp(Cnt, 1)
-                                                BurpDR.Program1 = String.Empty.PadRight(ExpProgramLength, "0"c)
-                                                BurpDR.Program2 = String.Empty.PadRight(ExpProgramLength, "9"c)
+                                                If ExpProgramLength <> 0 Then
+                                                    BurpDR.Program1 = String.Empty.PadRight(ExpProgramLength, "0"c)
+                                                    BurpDR.Program2 = String.Empty.PadRight(ExpProgramLength, "9"c)
+                                                End If
                                                 BurpDR.Expense1 = Burp4(0, 0)
                                                 BurpDR.Expense2 = Burp4(0, 1)
                                                 BurpDR.Object1 = Burp3(0, 0)
@@ -734,6 +736,9 @@ Partial Public Class GeneralLedger
                 End If
             End If
             Con.Dispose()
+            If wb IsNot Nothing Then
+                wb.Dispose()
+            End If
         End Try
 
         Return UpdateResults
