@@ -348,9 +348,12 @@ Partial Public Class GeneralLedger
                         parm2(7).Value = "Actual"
                     End If
 
-                    ' The insert's UpdateResults is not kept. Result stays the value from opening
-                    ' the spreadsheet unless an exception is raised.
-                    ExecuteStoredProcedure(SU.Procedures.Insert.GLStateReportsIABudgetSummary.ToString, parm2)
+                    ' The insert's UpdateResults is kept. A failed insert ends generation with
+                    ' that result.
+                    Result = ExecuteStoredProcedure(SU.Procedures.Insert.GLStateReportsIABudgetSummary.ToString, parm2)
+                    If Result.ErrorNumber <> 0 Then
+                        Return Result
+                    End If
                 Next
                 If trn IsNot Nothing Then
                     trn.Commit()
