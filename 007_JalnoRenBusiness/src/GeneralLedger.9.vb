@@ -234,6 +234,7 @@ Partial Public Class GeneralLedger
             sprReport.SaveExcel(ReportFileName)
         Catch ex As Exception
             LogSystemException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Results = SystemExceptionMessage(ex)
         End Try
         Return Results
     End Function
