@@ -104,9 +104,9 @@ Partial Public Class GeneralLedger
                                            "AccountNumber >=700 and AccountNumber <=799", "", DataViewRowState.CurrentRows)
 
                     For Each r As DataRowView In dv
-                        ' Only the first row of the reference table is read for the fund flag.
+                        ' The fund flag is read from the reference rows whose range covers the account.
                         ' For a coop the test short-circuits and the table is not consulted.
-                        If Coop OrElse EvderelMisc.BooleanValue(dtReference.Rows(0), "Fund" & r.Item("Fund").ToString) Then
+                        If Coop OrElse BeginningFundSelected(dtReference, r.Item("AccountNumber").ToString, "Fund" & r.Item("Fund").ToString) Then
                             r.Row(NortaNix.SU.Fields.Reference.ToString) = "700"
                         End If
                     Next
@@ -236,6 +236,15 @@ Partial Public Class GeneralLedger
         Return SDARUpdated
     End Function
 
+    Private Function BeginningFundSelected(dtReference As DataTable, AccountNumber As String, FundColumn As String) As Boolean
+        For Each refRow As DataRow In dtReference.Rows
+            If String.Compare(refRow.Item("From").ToString, AccountNumber) <= 0 AndAlso _
+               String.Compare(refRow.Item("To").ToString, AccountNumber) >= 0 AndAlso _
+               EvderelMisc.BooleanValue(refRow, FundColumn) Then Return True
+        Next
+        Return False
+    End Function
+
     ''' <summary>
     ''' Reads one sheet of the state workbook into rows holding Reference, Zeros, the From to To
     ''' code range and one Boolean FundXX column per fund. RefLen is the code width. Only rows
@@ -254,7 +263,7 @@ Partial Public Class GeneralLedger
             Dim sv As SheetView = suSpread1.Sheets(SheetName)
             Dim ColFirstFund As Integer = 0
             Dim ColLastFund As Integer = 0
-            Dim ColSearch As String = ""
+            Dim ColSearch As String = NortaNix.SU.Fields.Fund.ToString
 
             If COOP Then
                 dvARFunds.Sort = NortaNix.SU.Fields.Fund.ToString
