@@ -210,8 +210,12 @@ Partial Public Class GeneralLedger
                         commandParameters(4).Value = FiscalYearEndDate
                         commandParameters(5).Value = DecimalValue(Row.Cells(Fields.BudgetNumber.ToString).Value) / 100
                 End Select
-                ExecuteStoredProcedure(Procedures.Insert.GlAccountTransfer.ToString, _
-                                        commandParameters)
+                results = ExecuteStoredProcedure(Procedures.Insert.GlAccountTransfer.ToString, _
+                                        commandParameters, tx)
+                If results.ErrorNumber <> 0 Then
+                    tx.Rollback()
+                    Return results
+                End If
                 ' The key returned by this row's call becomes the input for the next row's call.
                 ' The first row passes Nothing.
                 minimumTransactionKey = IntegerValue(commandParameters(6).Value)
@@ -390,10 +394,12 @@ Partial Public Class GeneralLedger
                         ' at either prompt rolls back the whole transaction, including the moves
                         ' of the selected entries.
                         If userResponse = "Cancel" Then
+                            frmCustomDialog2.Dispose()
                             tx.Rollback()
                             Return New UpdateResults(-999, "Transfer Canceled.")
                         End If
                         Dim newAccount As String = frmCustomDialog2.EntryTextBoxText
+                        frmCustomDialog2.Dispose()
                         Dim dr As DataRow = GetDataRow(Procedures.LookUp.GlChartOfAccounts.ToString, _
                                                         New SqlParameter() _
                                                         {New SqlParameter("@ID", newAccount)}, _
@@ -438,7 +444,8 @@ Partial Public Class GeneralLedger
                 ExecuteStoredProcedure(Procedures.Process.GlJournalTransfer.ToString, commandParameters, tx)
 
             End If
-            If Not tx Is Nothing Then tx.Commit()
+            If tx Is Nothing Then Return results
+            tx.Commit()
             Return New UpdateResults(0, "Entries have been transferred.")
         Catch ex As Exception
             If Not tx Is Nothing Then tx.Rollback()
