@@ -94,7 +94,7 @@ Inherits SasBusiness
                 ' loaded or last accepted, not any edit made since. Switching these to Current
                 ' would send the edited values instead.
                 .Parameters.Add(New SqlParameter("@Original_" & NortaNix.SU.Fields.ConcurrencyKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.ConcurrencyKey.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@Original_" & NortaNix.SU.Fields.ConcurrencyTimestamp.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.ConcurrencyTimestamp.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & NortaNix.SU.Fields.ConcurrencyTimestamp.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.ConcurrencyTimestamp.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
 
@@ -117,6 +117,10 @@ Inherits SasBusiness
             ' All three commands share this one connection, so it must be open before any row is
             ' sent.
             sqlConn.Open()
+            sqlTran = sqlConn.BeginTransaction()
+            InsertCmd.Transaction = sqlTran
+            UpdateCmd.Transaction = sqlTran
+            DeleteCmd.Transaction = sqlTran
             ' Only ds.Tables(0) is saved and any other tables are ignored. An empty or Nothing
             ' dataset fails here inside the Try and comes back as an error result.
             JalnoRen.Data.SqlHelper.UpdateDataset(InsertCmd, DeleteCmd, UpdateCmd, ds, ds.Tables(0).TableName)
