@@ -183,6 +183,10 @@ Partial Public Class HumanResources
 
             'Open the connection
             cnMain.Open()
+            trans = cnMain.BeginTransaction()
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            comDelete.Transaction = trans
 
             'Save Evaluation Types
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
