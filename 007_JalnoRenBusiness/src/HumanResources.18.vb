@@ -218,12 +218,12 @@ Partial Public Class HumanResources
             DataClearNulls(ds, SU.Tables.NgLanesTo.ToString, CType(SU.NgLaneTo.nglDept, SU.Fields).ToString())
             SqlHelper.UpdateDataset(u, d, i, ds, SU.Tables.NgLanesTo.ToString, False)
 
-            ' Accepting changes marks every row unchanged, so saving the same dataset again
-            ' does not send the same inserts, updates or deletes again.
-            ds.AcceptChanges()
             ' Nothing is kept until this commit. A failure in any of the three passes leaves
             ' the database as it was.
             If Not tn Is Nothing Then tn.Commit()
+            ' Accepting changes marks every row unchanged, so saving the same dataset again
+            ' does not send the same inserts, updates or deletes again.
+            ds.AcceptChanges()
 
         Catch x As Exception
             ' The error is returned as the result instead of being rethrown. Callers must
