@@ -221,9 +221,9 @@ Partial Public Class HumanResources
 
             SqlHelper.UpdateDataset(sqlInsertCommand, sqlDeleteCommand, sqlUpdateCommand, ds, ds.Tables(0).TableName)
 
-            ' The nested checks make the child save run only when a first table exists and holds
-            ' rows.
-            If ds.Tables.Count > 0 Then
+            ' The nested checks make the child save run only when a second table exists and the
+            ' first table holds rows.
+            If ds.Tables.Count > 1 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     ' This runs before the employee procedures and the child save, so that table's
                     ' rows are prepared before they are sent.
