@@ -182,6 +182,8 @@ Partial Public Class HumanResources
             ' to it directly.
             cnMain.Open()
 
+            trans = cnMain.BeginTransaction()
+
             ' Passing 0 for the event key makes each inserted row supply its own TrainingEventKey
             ' column.
             HrTrainingEventsEmployeesProcs(comInsert, comUpdate, comDelete, cnMain, trans, 0)
