@@ -109,8 +109,10 @@ Partial Public Class HumanResources
         Dim UpdateResults As New NortaNix.UpdateResults(0, "")
         Dim myTransaction As SqlTransaction = Nothing
 
+        Dim dsOriginal As DataSet = Nothing
         Try
 
+            dsOriginal = ds.Copy()
             'NOTE REVERSE ORDER SO COLLECTION REMAINS INTACT
             DataClearNulls(ds, ds.Tables(0).TableName, NortaNix.SU.Fields.PaycodeKey.ToString)
 
@@ -236,8 +238,12 @@ Partial Public Class HumanResources
             UpdateResults = SystemExceptionMessage(ex)
             If myTransaction IsNot Nothing Then
                 ' The rollback also undoes the payment deletes and the benefit rows already sent.
-                ' Rows that had AcceptChanges called keep that state in ds.
+                ' The rows of ds are put back as they were when the save began.
                 myTransaction.Rollback()
+            End If
+            If dsOriginal IsNot Nothing Then
+                ds.Clear()
+                ds.Merge(dsOriginal)
             End If
         Finally
             If (Not (myConnection) Is Nothing) AndAlso (Not (myConnection.State) = ConnectionState.Closed) Then
