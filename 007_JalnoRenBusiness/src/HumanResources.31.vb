@@ -269,7 +269,7 @@ Partial Public Class HumanResources : Inherits JalnoRen.Business.SasBusiness
                             If EVDEREL.EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(SU.Fields.NodeJobPositionID.ToString).Value) <= 0 Then
                                 suGrid1.ColumnValue(suGridCell.Row, SU.Fields.NodeKey.ToString) = dr.Item(SU.Fields.NodeKey.ToString)
                                 suGrid1.ColumnValue(suGridCell.Row, SU.Fields.NodeCenterName.ToString) = dr.Item(SU.Fields.NodeDepartmentID.ToString)
-                                suGrid1.ColumnValue(suGridCell.Row, SU.Fields.CenterName.ToString) = dr.Item(SU.Fields.CenterID.ToString)
+                                suGrid1.ColumnValue(suGridCell.Row, SU.Fields.CenterName.ToString) = dr.Item(SU.Fields.CenterName.ToString)
                                 suGrid1.ColumnValue(suGridCell.Row, SU.Fields.DepartmentName.ToString) = dr.Item(SU.Fields.DepartmentName.ToString)
                                 suGrid1.ColumnValue(suGridCell.Row, SU.Fields.SectorName.ToString) = dr.Item(SU.Fields.SectorName.ToString)
                                 suGrid1.ColumnValue(suGridCell.Row, SU.Fields.FunctionName.ToString) = dr.Item(SU.Fields.FunctionName.ToString)
