@@ -63,7 +63,7 @@ Partial Public Class HumanResources
                         End If
                     Next
 
-                    Return MergeView
+                    Return MainView
 
                 Case SU.Tables.tlkpEarningDeduction
                     Dim EDTable As DataTable, EDView As DataView, EarningDeductionRow As DataRow
