@@ -194,14 +194,14 @@ Partial Public Class HumanResources
             ' These reads use the row's current values, so a row already marked Deleted in the
             ' DataSet throws here and ends up as a failure result. The key, datasource key and
             ' timestamp must still be present in the row.
-            Dim CertDelSqlParameter() As SqlParameter = {New SqlParameter("@" & NortaNix.SU.Fields.CertificateTypeKey.ToString, dsCert.Tables(0).Rows(0)(NortaNix.SU.Fields.CertificateTypeKey.ToString)),
+            Dim CertDelSqlParameter() As SqlParameter = {New SqlParameter("@" & NortaNix.SU.Fields.CertificateKey.ToString, dsCert.Tables(0).Rows(0)(NortaNix.SU.Fields.CertificateKey.ToString)),
                                                      New SqlParameter("@Original_" & NortaNix.SU.Fields.DatasourceKey.ToString, dsCert.Tables(0).Rows(0)(NortaNix.SU.Fields.DatasourceKey.ToString)),
                                                      New SqlParameter("@Original_" & NortaNix.SU.Fields.DatasourceTimestamp.ToString, dsCert.Tables(0).Rows(0)(NortaNix.SU.Fields.DatasourceTimestamp.ToString)),
                                                      New SqlParameter("@CurrentUserKey", NortaNix.SystemSettings.CurrentUserKey)}
 
             ' One stored procedure call does the whole delete inside the transaction, and the
             ' commit follows only if it does not throw.
-            SqlHelper.ExecuteNonQuery(tran, CommandType.StoredProcedure, NortaNix.SU.Procedures.Delete.HrCertificateTypes.ToString, CertDelSqlParameter)
+            SqlHelper.ExecuteNonQuery(tran, CommandType.StoredProcedure, NortaNix.SU.Procedures.Delete.HrCertificates.ToString, CertDelSqlParameter)
             tran.Commit()
 
         Catch ex As System.Exception
