@@ -184,9 +184,10 @@ Partial Public Class HumanResources
 
          cnSql.Open()
 
-         ' No transaction is begun in this method, so trans stays Nothing and the level
-         ' commands run without one. The Commit and Rollback checks below are then skipped. A
+         ' The transaction is begun before the level commands are built, so they run in it and
+         ' a failure in any row undoes every row written by this save. A
          ' zero key makes each inserted level take HrBenefitKey from its own row.
+         trans = cnSql.BeginTransaction()
          HrBenefitLevelProcs(comInsert, comUpdate, comDelete, cnSql, trans, 0)
 
          ' The level rows are saved from the first table in the dataset.
