@@ -259,6 +259,10 @@ Partial Public Class Negotiations
             ' The connection is opened only after every command is built. The commands already
             ' hold oConn, and adding parameters does not need an open connection.
             oConn.Open()
+            ioTx = oConn.BeginTransaction
+            oCmdIns.Transaction = ioTx
+            oCmdUpd.Transaction = ioTx
+            oCmdDel.Transaction = ioTx
 
             ' Update the collection
             JalnoRen.Data.SqlHelper.UpdateDataset(oCmdIns, oCmdDel, oCmdUpd, ds, ds.Tables(0).TableName)
