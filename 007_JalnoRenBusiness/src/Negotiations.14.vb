@@ -182,6 +182,10 @@ Partial Public Class Negotiations
 
             ' Opened only after all three commands are built. They share this one connection.
             cn.Open()
+            trans = cn.BeginTransaction()
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            comDelete.Transaction = trans
 
             ' The helper takes the delete command before the update command; keep these arguments
             ' in the order of its parameter list.
