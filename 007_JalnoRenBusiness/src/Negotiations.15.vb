@@ -41,6 +41,9 @@ Partial Public Class Negotiations
                 0,
                 0, "",
                 DataRowVersion.Current, Nothing))
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.EmployeeKey.ToString(), SqlDbType.Int, 10, ParameterDirection.Input,
+                False, 0,
+                0, SU.Fields.EmployeeKey.ToString(), DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.NegotiatorKey.ToString(), SqlDbType.Int, 10, ParameterDirection.Input,
                 False, 0, 0,
                 SU.Fields.NegotiatorKey.ToString(), DataRowVersion.Current, Nothing))
@@ -56,7 +59,7 @@ Partial Public Class Negotiations
             .Parameters.Add(New SqlParameter("@" & SU.Fields.SortOrder.ToString(), SqlDbType.SmallInt, 5, ParameterDirection.Input,
                 False,
                 0, 0, SU.Fields.SortOrder.ToString(), DataRowVersion.Current, Nothing))
-            .Parameters.Add(New SqlParameter("@" & SU.Fields.NegotiationNotes.ToString(), SqlDbType.Decimal, 18,
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.NegotiationNotes.ToString(), SqlDbType.NVarChar, 0,
                 ParameterDirection.Input, False, 0, 0, SU.Fields.NegotiationNotes.ToString(),
                 DataRowVersion.Current, Nothing))
             ' SourceColumn is empty, so this value never comes from the row. It is the user
@@ -93,7 +96,7 @@ Partial Public Class Negotiations
             .Parameters.Add(New SqlParameter("@" & SU.Fields.SortOrder.ToString(), SqlDbType.SmallInt, 5, ParameterDirection.Input,
                 False,
                 0, 0, SU.Fields.SortOrder.ToString(), DataRowVersion.Current, Nothing))
-            .Parameters.Add(New SqlParameter("@" & SU.Fields.NegotiationNotes.ToString(), SqlDbType.Decimal, 18,
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.NegotiationNotes.ToString(), SqlDbType.NVarChar, 0,
                 ParameterDirection.Input, False, 0, 0, SU.Fields.NegotiationNotes.ToString(),
                 DataRowVersion.Current, Nothing))
             ' The Original row version sends the key as it was loaded or last accepted, not
