@@ -141,7 +141,7 @@ Partial Public Class Negotiations
                                 If UseGeometricIncrements Then
                                     dvSchedul2.RowFilter = Fields.SalaryStep.ToString & " = " & clWindow.ToString & _
                                             " And " & Fields.SalaryYear.ToString & " = " & (EVDERELNumbers.IntegerValue(dvSchedule, Fields.SalaryYear.ToString) - 1).ToString
-                                    If dvSchedule.Count = 0 Then
+                                    If dvSchedul2.Count = 0 Then
                                         dvSchedule.Item(0).Item(Fields.Salary.ToString) = decimal.Round(decAmount, intRound)
                                     Else
                                         dvSchedule.Item(0).Item(Fields.Salary.ToString) = decimal.Add(EVDERELNumbers.DecimalValue(dvSchedul2, Fields.Salary.ToString), decimal.Round(decAmount, intRound))
@@ -165,7 +165,7 @@ Partial Public Class Negotiations
                                        " And " & Fields.SalaryStep.ToString & " <= " & drvHrly.Item(Fields.EndingYear.ToString).ToString & _
                                        " And " & Fields.SalaryYear.ToString & " >= " & drvHrly.Item(Fields.StartingStep.ToString).ToString & _
                                        " And " & Fields.SalaryYear.ToString & " <= " & drvHrly.Item(Fields.EndingStep.ToString).ToString & _
-                                       " And " & Fields.PartialStep.ToString & " = False And PartialStep = True And (" & _
+                                       " And " & Fields.PartialStep.ToString & " = True And (" & _
                                        Fields.Increment.ToString & " Is Not Null or " & Fields.StepAmount.ToString & " Is Not Null)"
 
                 ' Partial steps are filled only after every whole step for the rule is set,
@@ -194,8 +194,9 @@ Partial Public Class Negotiations
 
             Next
 
-            NgSalaryScheduleProcs(SqlScheduleDel, SqlScheduleIns, SqlScheduleSel, SqlConnection, SqlTrans)
             SqlConnection.Open()
+            SqlTrans = SqlConnection.BeginTransaction()
+            NgSalaryScheduleProcs(SqlScheduleDel, SqlScheduleIns, SqlScheduleSel, SqlConnection, SqlTrans)
             ' All changes to dsRecalculate are written in this one call, using the delete, insert
             ' and select commands prepared above.
             SqlHelper.UpdateDataset(SqlScheduleDel, SqlScheduleSel, SqlScheduleIns, dsRecalculate, dsRecalculate.Tables(0).TableName)
