@@ -103,7 +103,7 @@ Partial Public Class Negotiations
                     Dim drvNgPerSal As DataRowView
                     ' Salary rows must match on both the period key and the end date.
                     dvNgPerSal.RowFilter = SU.Fields.Negotiation_Periods_Key.ToString & " = " & drvPeriod.Item(SU.Fields.Negotiation_Periods_Key.ToString).ToString & _
-                                " And " & SU.Fields.Negotiation_Periods_End_Date.ToString & " = " & drvPeriod.Item(SU.Fields.Negotiation_Periods_End_Date.ToString).ToString
+                                " And " & SU.Fields.Negotiation_Periods_End_Date.ToString & " = " & String.Format(System.Globalization.CultureInfo.InvariantCulture, "#{0:yyyy-MM-dd'T'HH:mm:ss.fffffff}#", drvPeriod.Item(SU.Fields.Negotiation_Periods_End_Date.ToString))
                     For Each drvNgPerSal In dvNgPerSal
                         Dim drvNgEmpDetail As DataRow
                         dvNgEmpDetail.RowFilter = SU.Fields.Negotiation_Periods_Salaries_Key.ToString & "=" & drvNgPerSal.Item(SU.Fields.Negotiation_Periods_Salaries_Key.ToString).ToString
