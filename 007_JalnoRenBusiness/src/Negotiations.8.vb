@@ -229,9 +229,9 @@ Partial Public Class Negotiations
         End If
 
         Dim bDo As Boolean = True
-        ' BudgetNumber holding a value leaves bDo True, so DisplayOrder stays editable. The
-        ' checks below run only when BudgetNumber is DBNull.
-        If suGridCell.Row.Cells(SU.Fields.BudgetNumber.ToString).Value Is DBNull.Value Then
+        ' A null BudgetNumber leaves bDo True, so DisplayOrder stays editable. The checks
+        ' below run only when BudgetNumber holds a value.
+        If Not suGridCell.Row.Cells(SU.Fields.BudgetNumber.ToString).Value Is DBNull.Value Then
             If IntegerValue(suGridCell.Row.Cells(SU.Fields.BudgetNumber.ToString).Value) = IntegerValue(suGrid1.Tag) Then
                 If Not suGridCell.Row.Cells(SU.Fields.ObjectTypeKey.ToString).Value Is DBNull.Value Then
                     Select Case IntegerValue(suGridCell.Row.Cells(SU.Fields.ObjectTypeKey.ToString).Value)
