@@ -269,6 +269,11 @@ Partial Public Class Negotiations
 
             ' Open the database connection.
             Cn.Open()
+            ' Start a local transaction.
+            TrnSave = Cn.BeginTransaction
+            CmdInsert.Transaction = TrnSave
+            CmdUpdate.Transaction = TrnSave
+            CmdDelete.Transaction = TrnSave
             ' Apply the dataset changes to the database through the data adapter.
             SqlHelper.UpdateDataset(CmdInsert, CmdDelete, CmdUpdate, ds, ds.Tables(0).TableName)
             ' Commit the local transaction.
@@ -329,6 +334,11 @@ Partial Public Class Negotiations
 
             ' Open the database connection.
             Cn.Open()
+            ' Start a local transaction.
+            TrnSave = Cn.BeginTransaction
+            CmdInsert.Transaction = TrnSave
+            CmdUpdate.Transaction = TrnSave
+            CmdDelete.Transaction = TrnSave
             ' Apply the dataset changes to the database through the data adapter.
             SqlHelper.UpdateDataset(CmdInsert, CmdDelete, CmdUpdate, ds, ds.Tables(0).TableName)
             ' Commit the local transaction.
