@@ -100,9 +100,8 @@ Partial Public Class Negotiations
                             NortaNix.SU.Fields.PayrollPeriod.ToString & " >= " & drvSalaryAmount(NortaNix.SU.Fields.FirstPeriod.ToString).ToString & " And " & _
                             NortaNix.SU.Fields.PayrollPeriod.ToString & " <= " & drvSalaryAmount(NortaNix.SU.Fields.LastPeriod.ToString).ToString & " And " & _
                             NortaNix.SU.Fields.Inactive.ToString & " = False And PartialStep = False"
-                        ' Starting at 0 forces a seed lookup on the first row, unless that row's
-                        ' period is itself 0.
-                        intStep = 0
+                        ' Starting below any period forces a seed lookup on the first row.
+                        intStep = Integer.MinValue
                         dcmPreviousAmount = 0
                         ' Each period's years must come together in ascending order, because each
                         ' year builds on the one before.
