@@ -156,9 +156,10 @@ Partial Public Class Payroll
             Next
 
         Catch ex As Exception
-            ' The error is logged and not rethrown. Result then reflects only the rows checked
-            ' before the failure and can still be True.
+            ' The error is logged and not rethrown. Result is then False, since not every row
+            ' could be checked.
             LogSystemException(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
+            Result = False
         End Try
 
         Return Result
