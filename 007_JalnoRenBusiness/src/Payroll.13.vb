@@ -185,6 +185,8 @@ Partial Public Class Payroll
 					intSectionLine += 1
 					If intSectionLine < 27 AndAlso CheckTypeLkupKey = 782 _
 					AndAlso lkpWitholdingType <> SU.LookUpValues.WithholdingTypes.NaN Then
+						dvBanks.RowFilter = SU.Fields.CheckKey.ToString & "=" & _
+						  drvChecks.Item(SU.Fields.CheckKey.ToString).ToString
 						For Each drvBanks As DataRowView In dvBanks
 							Dim sbBankWire As New System.Text.StringBuilder("DEPOSIT TO: ")
 							sbBankWire.Append(EVDEREL.EVDERELStrings.PadRight(drvBanks.Row, "BankName", 31))
