@@ -108,7 +108,7 @@ Partial Public Class Payroll
                         sLine.Append(EVDEREL.EVDERELStrings.PadLeft(EVDEREL.EVDERELNumbers.DecimalValue(drRowView2.Row, "YTDWages").ToString("#,##0.00"), 12))
                         iLineCountMax += 1
                         astrStub(iLineCountMax) = sLine.ToString
-                        If iLineCountMax = 26 Then Exit For
+                        If iLineCountMax = 25 Then Exit For
                     Next drRowView2
                     ' Keep the earnings line count, because the deduction loop reuses
                     ' iLineCountMax. The TOTALS line must go under whichever of the two columns is
@@ -128,7 +128,7 @@ Partial Public Class Payroll
                         sLine.Append(EVDEREL.EVDERELStrings.PadLeft(EVDEREL.EVDERELNumbers.DecimalValue(drRowView2.Row, "YTDGross").ToString("#,##0.00"), 11) & " ")
                         sLine.Append(EVDEREL.EVDERELStrings.PadRight(drRowView2.Row, "W4RateTableDescription", 10))
                         astrStub(iLineCountMax) = sLine.ToString
-                        If iLineCountMax = 26 Then Exit For
+                        If iLineCountMax = 25 Then Exit For
                     Next drRowView2
                     If iLineCountTemp < iLineCountMax Then iLineCountTemp = iLineCountMax
                     '********************************************     Create Stub Column 4     ********************************************
