@@ -295,12 +295,19 @@ Partial Public Class Payroll
                                         NewRecord = True
                                         suEntry1.ValidCode = ValidationCodes.Changed
                                         suEntry1.SuDataControl.DataIsNew = True
+                                        suEntry1.SuDataControl.InDataEditEvents = False
                                         Return True
                                     End If
                                     Dim Result As UpdateResults = ExecuteStoredProcedure(Procedures.Process.PrTaxTablePercent.ToString, {New SqlClient.SqlParameter("@TaxKey", suEntry1.SuDataControl.BatchKey), New SqlClient.SqlParameter("@NewTaxYear", TaxYear), New SqlClient.SqlParameter("@TaxYearToCopy", TaxYearToCopy), New SqlClient.SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)})
                                     ' The lookup is rerun with the same parameters so that dr is
                                     ' the newly copied row for the requested year.
                                     dr = GetDataRow(Procedures.LookUp.PrTaxTablePercent.ToString, Parameters)
+                                    If dr Is Nothing OrElse EVDERELNumbers.IntegerValue(dr, Fields.TaxYear.ToString) <> TaxYear Then
+                                        suEntry1.SuDataControl.InDataEditEvents = False
+                                        dr = Nothing
+                                        suEntry1.ValidationChange("Unable to copy the tax table.", "", ValidationCodes.Danger)
+                                        Return False
+                                    End If
                                     ' The year search list is reloaded so the copied year appears
                                     ' in it.
                                     TaxInfo(Fields.TaxYear).SearchDataView = GetDataView(Procedures.Search.PrTaxTablePercent.ToString, "@TaxKey", suEntry1.SuDataControl.BatchKey)
