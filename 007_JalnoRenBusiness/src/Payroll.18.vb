@@ -270,7 +270,7 @@ Partial Public Class Payroll
                         Else
                             suEntry1.ValidationChange("", "", ValidationCodes.Valid)
                             suEntry2.ValidationChange("", "", ValidationCodes.Valid)
-                            Return False
+                            Return True
                         End If
                     End If
                     ' Suffix form: amount or rate must be filled unless the checkbox is checked.
