@@ -129,6 +129,7 @@ Partial Public Class Payroll
                         ' The grid stays hidden while cross-references are built and columns are
                         ' resized. It is shown again before returning.
                         GridControl.Visible = False
+                        Try
 
                         If GridControl.SasForm.Name = SU.Forms.frmPayCodes.ToString Then
                             TaxesXReferences(PayCodeTaxesView, GridControl.ExtraDataSet, False, "Pay Codes", SU.Tables.LookupsPayCodes.ToString, SU.Fields.PayCodesKey.ToString)
@@ -143,7 +144,9 @@ Partial Public Class Payroll
                         ElseIf GridControl.SasForm.Name = SU.Forms.frmPayrollTaxSuppressionPCodes.ToString Then
                         End If
 
-                        GridControl.Visible = True
+                        Finally
+                            GridControl.Visible = True
+                        End Try
                         Return GridControl.DataView
                     Case SU.Tables.UnionsMemberships, SU.Tables.UnionsMembershipsPickList
                         'Added date: 04/22/2014
