@@ -32,7 +32,7 @@ Partial Public Class Payroll
             Dim lngSequence As Integer, lngPeriodSequence As Integer, lngKey As Integer
             Dim sbDuplicateEmployees As StringBuilder
             Dim oLine As String
-            Dim oStreamTxt As StreamReader
+            Dim oStreamTxt As StreamReader = Nothing
             Dim fields As String()
             Dim currentRow As DataRow
             Dim demos As DataSet
@@ -229,6 +229,7 @@ Partial Public Class Payroll
                 End If
             Catch ex As Exception
                 UR = SystemExceptionMessage(ex)
+                If oStreamTxt IsNot Nothing Then oStreamTxt.Close()
                 ' A rollback happens only if the transaction was begun.
                 If BedsTransaction IsNot Nothing Then BedsTransaction.Rollback()
             End Try
@@ -249,7 +250,7 @@ Partial Public Class Payroll
         Dim ds As DataSet
         Dim dvLookUpListTypes As DataView
         Dim dvSearch As DataView
-        Dim excelSpreadSheet As SuSpread
+        Dim excelSpreadSheet As SuSpread = Nothing
 
         Dim vrStateReportPermittedValue As DataRowView
 
@@ -310,7 +311,7 @@ Partial Public Class Payroll
                             If .Cells(lngStartingRow, 0).Text.Trim.ToUpper = "CODE" Then
                                 Exit Do
                             End If
-                        Loop While True
+                        Loop While lngStartingRow < .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
                         ' Data starts on the row after the header.
                         lngStartingRow += 1
                         lngLastRow = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
@@ -359,6 +360,7 @@ Partial Public Class Payroll
         Catch ex As Exception
 
             UR = SystemExceptionMessage(ex)
+            If excelSpreadSheet IsNot Nothing Then excelSpreadSheet.Dispose()
         End Try
         Return UR
     End Function
@@ -444,7 +446,7 @@ Partial Public Class Payroll
                         If .Cells(lngStartingRow, 0).Text.Trim.ToUpper = "CODE" Then
                             Exit Do
                         End If
-                    Loop
+                    Loop While lngStartingRow < .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
                     strFieldID = StringValue(dvLookUpListTypes, SU.Fields.FieldID.ToString)
                     lngStartingRow += 1
                     lngLastRow = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
