@@ -1255,16 +1255,16 @@ Partial Public Class Payroll
                                     End If
                                     If .DisplayLayout.Bands(0).Summaries.Count = 0 Then
                                         .GroupBySummariesInitialize()
-                                        .SortedColumnsAdd("Totals", 0, False, True)
-                                        .SortedColumnsAdd(CType(SU.Fields.EmployeeID, SU.Fields).ToString, 0, False, True)
-                                        .SortedColumnsAdd(CType(SU.Fields.PayCodeID, SU.Fields).ToString, 0, False, False)
-                                        .SortedColumnsAdd(CType(SU.Fields.StartDate, SU.Fields).ToString, 0, False, False)
-                                        .SortedColumnsAdd(CType(SU.Fields.EntryDate, SU.Fields).ToString, 0, False, False)
-                                        .SortedColumnsAdd(CType(SU.Fields.PayPeriod, SU.Fields).ToString, 0, False, False)
                                         .GroupBySummaryAdd(CType(SU.Fields.Hours, SU.Fields).ToString)
                                         .GroupBySummaryAdd(CType(SU.Fields.Units, SU.Fields).ToString)
                                         .GroupBySummaryAdd(CType(SU.Fields.Earnings, SU.Fields).ToString)
                                     End If
+                                    .SortedColumnsAdd("Totals", 0, False, True)
+                                    .SortedColumnsAdd(CType(SU.Fields.EmployeeID, SU.Fields).ToString, 0, False, True)
+                                    .SortedColumnsAdd(CType(SU.Fields.PayCodeID, SU.Fields).ToString, 0, False, False)
+                                    .SortedColumnsAdd(CType(SU.Fields.StartDate, SU.Fields).ToString, 0, False, False)
+                                    .SortedColumnsAdd(CType(SU.Fields.EntryDate, SU.Fields).ToString, 0, False, False)
+                                    .SortedColumnsAdd(CType(SU.Fields.PayPeriod, SU.Fields).ToString, 0, False, False)
                             End Select
                             ' In the display layout, the band 0 dropdown cells are disabled.
                             .DropDownListActivation(0, Activation.Disabled)
