@@ -241,11 +241,11 @@ Partial Public Class Payroll
                             suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString), "Can't have both upper and lower limits.", SasControls.ValidationCodes.ShowError)
                             suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString), "Can't have both upper and lower limits.", SasControls.ValidationCodes.ShowError)
                             Return False
-                        ElseIf EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString).Value) <> 0 AndAlso suGridCell.Row.Cells(SU.Fields.DeductionLimitsLimitTypeLkupKey.ToString).Text <> "Gross" Then
-                            If EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString).Value) = 0 Then
-                                suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString), "", SasControls.ValidationCodes.WIPIgnoreError)
+                        ElseIf EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString).Value) <> 0 AndAlso suGridCell.Row.Cells(SU.Fields.DeductionLimitsLimitTypeLkupKey.ToString).Text <> "Gross" Then
+                            If EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString).Value) = 0 Then
+                                suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString), "", SasControls.ValidationCodes.WIPIgnoreError)
                             End If
-                            suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString), "", SasControls.ValidationCodes.WIPIgnoreError)
+                            suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString), "", SasControls.ValidationCodes.WIPIgnoreError)
                             suGrid1.ValidationChange(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLimitTypeLkupKey.ToString), "Lower limit requires ""Gross"" limit type.", SasControls.ValidationCodes.ShowError)
                             Return False
                         ElseIf EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString).Value) = 0 AndAlso EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(SU.Fields.DeductionLimitsLowerLimitAmount.ToString).Value) = 0 Then
@@ -443,6 +443,7 @@ Partial Public Class Payroll
                                         ' months or more only warns and still returns True.
                                         If EvderelDates.DateDiff(DateInterval.Month, prevLeaveEndDate, dtmLeaveStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) < 12 Then
                                             suGrid1.ValidationChange(suGridCell, "The previous leave end date is inconsistant with the new leave start date.", SasControls.ValidationCodes.ShowError)
+                                            Return False
                                         Else
                                             ' Warning
                                             suGrid1.ValidationChange(suGridCell, "The previous leave is more than a year older than the new leave.", SasControls.ValidationCodes.ShowWarning)
