@@ -154,6 +154,10 @@ Partial Public Class Payroll
                         If suGridCell.Band.Index = 0 And Not Imported Then
                             If suGridCell.Text.Trim <> "" Then
                                 EmployeeDataRow = GetDataRow(SU.Procedures.LookUp.Employees.ToString, "@ID", suGridCell.Text)
+                                If EmployeeDataRow Is Nothing Then
+                                    suGrid1.ValidationChange(suGridCell, "Invalid data.", ValidationCodes.Invalid)
+                                    Return False
+                                End If
                                 suGridCell.Row.Cells(SU.Fields.PlantCode.ToString).Value = EmployeeDataRow(SU.Fields.PlantCode.ToString)
                                 suGridCell.Row.Cells(SU.Fields.Ben_ID.ToString).Value = EmployeeDataRow(SU.Fields.Ben_ID.ToString)
                                 suGridCell.Row.Cells(SU.Fields.LocationID.ToString).Value = EmployeeDataRow(SU.Fields.LocationID.ToString)
