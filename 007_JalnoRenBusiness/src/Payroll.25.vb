@@ -164,6 +164,7 @@ Partial Public Class Payroll
                         ' when the pay code cell is empty or was itself defaulted, and Repeat is
                         ' not set for it, so a pay code the user typed is never replaced.
                         suGrid1.DoValidate = False
+                        Try
                         ' if there is a valid pay code
                         If EmployeeKey > 0 AndAlso (suGridCell.Row.Cells(Fields.PayCodeKey.ToString).Text = "" _
                               Or suGrid1.Defaulted(Fields.PayCodeKey.ToString)) AndAlso Not suGrid1.Repeat(Fields.PayCodeKey.ToString) Then
@@ -186,6 +187,9 @@ Partial Public Class Payroll
                               End With
                            End If
                         End If
+                        Finally
+                           suGrid1.DoValidate = True
+                        End Try
                      End If
                      ' An employee change always triggers the leave balance check.
                      ValidForPayPeriodEndDate = True
@@ -345,7 +349,7 @@ Partial Public Class Payroll
                   suGridCell.Row.Cells(Fields.AmountDollars.ToString).SetValue(AmountDollars, True)
                   If EVDEREL.EVDERELMisc.ToBoolean(suGridCell.Row.Cells(Fields.IsUnits.ToString).Value) AndAlso AmountDollars > 0 Then
                      suGrid1.ValidationChange(suGridCell.Row.Cells(Fields.AmountDollars.ToString), "Absences entries should have negative dollar amounts.", ValidationCodes.Warning)
-                  ElseIf AmountDollars = 0 And EVDEREL.EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(Fields.RetroactiveNewPayCodeKey.ToString)) <> 0 Then
+                  ElseIf AmountDollars = 0 And EVDEREL.EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(Fields.RetroactiveNewPayCodeKey.ToString).Value) = 0 Then
                      suGrid1.ValidationChange(suGridCell.Row.Cells(Fields.AmountDollars.ToString), "Dollar amount is zero.", ValidationCodes.Warning)
                   Else
                      suGrid1.ValidationChange(suGridCell.Row.Cells(Fields.AmountDollars.ToString), "", SasControls.ValidationCodes.Blank)
