@@ -38,8 +38,10 @@ Partial Public Class Payroll : Inherits SasBusiness
         ' Every return path passes through it. If validation was already off when this was
         ' called, it stays off.
         Dim blnDoValidation As Boolean
+        Dim blnDontInitialize As Boolean
 
         blnDoValidation = suGrid1.DoValidate
+        blnDontInitialize = suGrid1.DontInitialize
 
         Try
 
@@ -334,9 +336,8 @@ Partial Public Class Payroll : Inherits SasBusiness
             End Try
 
         Finally
-            If blnDoValidation Then
-                suGrid1.DoValidate = True
-            End If
+            suGrid1.DoValidate = blnDoValidation
+            suGrid1.DontInitialize = blnDontInitialize
         End Try
 
     End Function
