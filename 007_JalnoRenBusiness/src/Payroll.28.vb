@@ -222,7 +222,7 @@ Partial Public Class Payroll
             ' user has not chosen to keep it, and the cell value actually changed from its
             ' original.
             If suGrid1.ColumnExists(Fields.EmploymentLocationKey.ToString) AndAlso Not suGrid1.Repeat(Fields.EmploymentLocationKey.ToString) AndAlso suGrid1.ValidationCode(suGridCell.Row, Fields.EmploymentLocationKey.ToString) <> ValidationCodes.MustVarifyKeep AndAlso IntegerValue(suGridCell.OriginalValue) <> IntegerValue(suGridCell.Value) Then
-                suGridCell.Row.Cells(Fields.EmploymentLocationKey.ToString).SetValue(BooleanValue(drRates, Fields.EmploymentLocationKey.ToString), True)
+                suGridCell.Row.Cells(Fields.EmploymentLocationKey.ToString).SetValue(drRates.Item(Fields.EmploymentLocationKey.ToString), True)
             End If
 
             suGridCell.Row.Cells(Fields.SubjectLaborLaw.ToString).SetValue(drRates.Item(Fields.SubjectLaborLaw.ToString), True)
