@@ -53,7 +53,7 @@ Partial Public Class Payroll
                     If EmployeeID = "" Then EmployeeID = EVDEREL.EVDERELStrings.StringValue(GetDataRow(Procedures.LookUp.Employee.ToString, "@Key", EmployeeKey), Fields.EmployeeID.ToString)
                     If PayCodeID = "" Then
                         If PayCodeKey = 0 Then PayCodeKey = EVDEREL.EVDERELNumbers.IntegerValue(ds, Fields.PayCodeKey.ToString)
-                        PayCodeID = EVDEREL.EVDERELStrings.StringValue(GetDataRow(Procedures.LookUp.PayCode.ToString, "@Key", PayCodeKey), Fields.EmployeeID.ToString)
+                        PayCodeID = EVDEREL.EVDERELStrings.StringValue(GetDataRow(Procedures.LookUp.PayCode.ToString, "@Key", PayCodeKey), Fields.PayCodeID.ToString)
                     End If
                     Select Case Windows.Forms.MessageBox.Show("Employee " & EmployeeID & ", Pay Code " & PayCodeID & ", for Fiscal Year End " & FiscalYearEnd.ToString & ", was not found. Do you want to copy " & drWage.Item(Fields.Description.ToString).ToString & "?", SystemSettings.ApplicationTitle, buttons, Windows.Forms.MessageBoxIcon.Question)
                         Case Windows.Forms.DialogResult.Cancel
