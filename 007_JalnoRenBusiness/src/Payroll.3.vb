@@ -144,8 +144,9 @@ Partial Public Class Payroll
     'Note:  The Conversion Only Permitted Values Update forms return NortaNix.UpdateResults.  Since this form has nothing to do with Logic Element Values Update but rather ONLY saves values in referenced tables it does not fit into the update forms processing.
     Public Function ImportNEPermittedValues(ByVal ExcelFilePath As String) As NortaNix.UpdateResults
         Dim UpdateResults As NortaNix.UpdateResults = New NortaNix.UpdateResults(0, "")
+        Dim excelSpread As JalnoRen.SasControls.SuSpread = Nothing
         Try
-            Dim excelSpread As New JalnoRen.SasControls.SuSpread
+            excelSpread = New JalnoRen.SasControls.SuSpread
             Try
                 excelSpread.OpenExcel(ExcelFilePath)
             Catch ex As Exception
@@ -226,6 +227,7 @@ Partial Public Class Payroll
             ' save and is returned as the result instead.
             UpdateResults = tprStateReportReferencesSave(referenceSet, 0)
         Catch ex As Exception
+            If excelSpread IsNot Nothing Then excelSpread.Dispose()
             UpdateResults = SystemExceptionMessage(ex)
         End Try
         Return UpdateResults
