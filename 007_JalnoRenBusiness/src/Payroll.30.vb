@@ -434,6 +434,10 @@ Partial Public Class Payroll
             ' and deleted row goes over this single connection. It stays open until Finally closes
             ' it.
             Cn.Open()
+            Tn = Cn.BeginTransaction()
+            InsertCommand.Transaction = Tn
+            UpdateCommand.Transaction = Tn
+            DeleteCommand.Transaction = Tn
             ' The arguments follow SqlHelper.UpdateDataset's order: insert, delete, update. This
             ' is not the order in which the commands are declared above, and swapping two of them
             ' would send rows to the wrong procedure.
