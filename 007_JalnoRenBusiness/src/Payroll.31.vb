@@ -247,7 +247,7 @@ Partial Public Class Payroll
                                                     New SqlParameter("@" & SU.Fields.BatchKey.ToString, vBatchKey), _
                                                     New SqlParameter("@" & SU.Fields.ReferenceKey.ToString, 0), _
                                                     New SqlParameter("@" & SU.Fields.EmployeeKey.ToString, drvEntry(SU.Fields.EmployeeKey.ToString)), _
-                                                    New SqlParameter("@" & SU.Fields.EmployeeOID.ToString, drvEntry(SU.Fields.EmployeeKey.ToString)), _
+                                                    New SqlParameter("@" & SU.Fields.EmployeeOID.ToString, drvEntry(SU.Fields.EmployeeOID.ToString)), _
                                                     New SqlParameter("@" & SU.Fields.FiscalYearEndKey.ToString, drvEntry(SU.Fields.FiscalYearEndKey.ToString)), _
                                                     New SqlParameter("@" & SU.Fields.IsPositive.ToString, EVDERELNumbers.DecimalValue(drvEntry("Earned")) <> 0), _
                                                     New SqlParameter("@" & SU.Fields.TransactionCode.ToString, drvEntry(SU.Fields.TransactionCode.ToString)), _
