@@ -79,6 +79,7 @@ Partial Public Class Payroll
                 New SqlParameter("@" & SU.Fields.Imported.ToString, False), _
                 New SqlParameter("@" & SU.Fields.Active.ToString, True), _
                 New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)).Tables(0).Rows(0).Item(SU.Fields.EmployeeDeductionUpdatesKey.ToString)
+          intEmployeeDeductionUpdatesKey = EVDERELNumbers.IntegerValue(dr, SU.Fields.EmployeeDeductionUpdatesKey.ToString)
         ElseIf intEmployeeDeductionUpdatesKey > 0 Then
           Dim drOld As DataRow = dsCurrentRecord.Tables(SU.Tables.PrEmployeeDeductionUpdates.ToString).Rows(0)
           If bolUpdateRecord Then
