@@ -48,7 +48,7 @@ Partial Public Class Payroll
                 ' Stores the new key in the row so that the next save updates this record instead
                 ' of inserting another. The procedure must return at least one row, or this line
                 ' throws.
-                ds.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString()) = dsReturn.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString())
+                dr(SU.Fields.EmployeeDirectDepositKey.ToString()) = dsReturn.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString())
             ElseIf EmployeeDirectDepositKey > 0 And Not DirectDeposit Then
                 ' A value above zero in EmployerCheckingAccountKey marks the record as in use, so
                 ' it is kept and archived; otherwise it is deleted.
@@ -90,7 +90,7 @@ Partial Public Class Payroll
                 ds.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString()) = DBNull.Value
 
 
-            ElseIf EVDERELData.DataRowChanged(dr) Then
+            ElseIf EmployeeDirectDepositKey > 0 AndAlso EVDERELData.DataRowChanged(dr) Then
                 'direct deposit is on and changed.
                 params = New SqlParameter() _
                     {
