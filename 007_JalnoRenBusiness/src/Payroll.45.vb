@@ -199,10 +199,11 @@ Partial Public Class Payroll
             If CustomFieldDataView.Count = 0 OrElse CustomFieldDataView(0).Item(SU.Fields.CustomizedTableValueKey.ToString) Is DBNull.Value Then
                 ' Inserts when no stored row has this field, or when the matching row has no value
                 ' key, which counts as no value stored.
-                Dim prmEmployeeRace(2) As SqlParameter
+                Dim prmEmployeeRace(3) As SqlParameter
                 prmEmployeeRace(0) = New SqlParameter("@" + SU.Fields.EmployeeKey.ToString, drImport.Item(SU.Fields.EmployeeKey.ToString))
                 prmEmployeeRace(1) = New SqlParameter("@" + SU.Fields.CustomizedFieldsValue.ToString, drImport.Item(CustomFieldFieldName))
-                prmEmployeeRace(2) = New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
+                prmEmployeeRace(2) = New SqlParameter("@" + SU.Fields.CustomizedFieldsKey.ToString, CustomFieldKey)
+                prmEmployeeRace(3) = New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
                 SqlHelper.ExecuteNonQuery(trans, CommandType.StoredProcedure, SU.Procedures.Insert.PrCustomizedTableValues.ToString, prmEmployeeRace)
             Else
                 'If so then update the value
