@@ -191,7 +191,10 @@ Partial Public Class Payroll
 			' the database.
 			result = SystemExceptionMessage(ex2)
 			If Not trans Is Nothing Then
-				trans.Rollback()
+				Try
+					trans.Rollback()
+				Catch
+				End Try
 			End If
 		Finally
 			' Close only if still open. Dispose runs on every path.
