@@ -46,6 +46,10 @@ Partial Public Class Payroll
             ' the procedures.
             DataClearNulls(ds, SU.Tables.tpr_IXRATROPayPeriodEntries.ToString, SU.Fields.PayPeriodKey.ToString)
             conMain.Open()
+            traMain = conMain.BeginTransaction()
+            comInsert.Transaction = traMain
+            comUpdate.Transaction = traMain
+            comDelete.Transaction = traMain
             ' The connection must already be open here, because the adapter-style update runs
             ' every command on it.
             UpdateDataset(comInsert, comDelete, comUpdate, ds, SU.Tables.tpr_IXRATROPayPeriodEntries.ToString)
