@@ -71,6 +71,7 @@ Partial Public Class Payroll
                 ' Passing trans keeps each delete in the caller's transaction. If the caller rolls
                 ' back, these deletes are undone along with everything saved below.
                 SqlHelper.ExecuteNonQuery(trans, CommandType.StoredProcedure, Procedures.Delete.IaSecurityGroupsDelete.ToString, spDeleteIaSecurityGroups)
+                drDeleteIaSecurityGroups.Row.AcceptChanges()
             Next
 
             Dim spDeleteIaSecurityItems() As SqlParameter
@@ -84,6 +85,7 @@ Partial Public Class Payroll
                 spDeleteIaSecurityItems(2) = New SqlParameter("@Original_" & Fields.LastMaintDate.ToString, drDeleteIaSecurityItems(Fields.LastMaintDate.ToString))
                 spDeleteIaSecurityItems(3) = New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
                 SqlHelper.ExecuteNonQuery(trans, CommandType.StoredProcedure, Procedures.Delete.IaSecurityItemsDelete.ToString, spDeleteIaSecurityItems)
+                drDeleteIaSecurityItems.Row.AcceptChanges()
             Next
 
             ' Every command gets both Connection and Transaction. SqlClient will not execute a
