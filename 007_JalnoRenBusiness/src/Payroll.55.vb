@@ -40,7 +40,7 @@ Partial Public Class Payroll
                 Dim upcom As New SqlClient.SqlCommand
                 Dim delcom As New SqlClient.SqlCommand
 
-                mastercom.Connection = Connection
+                mastercom.Connection = trans.Connection
                 mastercom.Transaction = trans
                 mastercom.CommandType = CommandType.StoredProcedure
                 mastercom.CommandText = SU.Procedures.Insert.PrPayPeriodEntriesInsert.ToString
@@ -70,7 +70,7 @@ Partial Public Class Payroll
                 mastercom.Parameters.Add(New SqlClient.SqlParameter("@" & SU.PrPayPeriodEntries.Description.ToString, SqlDbType.VarChar, 1000, ParameterDirection.Input, False, 0, 0, SU.PrPayPeriodEntries.Description.ToString, DataRowVersion.Current, Nothing))
                 mastercom.Parameters.Add(New SqlClient.SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
 
-                upcom.Connection = Connection
+                upcom.Connection = trans.Connection
                 upcom.Transaction = trans
                 upcom.CommandType = CommandType.StoredProcedure
                 upcom.CommandText = SU.Procedures.Update.PrPayPeriodEntriesUpdate.ToString
@@ -101,7 +101,7 @@ Partial Public Class Payroll
                 upcom.Parameters.Add(New SqlClient.SqlParameter("@Original_" & SU.PrPayPeriodEntries.ChangedDate.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.PrPayPeriodEntries.ChangedDate.ToString, DataRowVersion.Original, Nothing))
                 upcom.Parameters.Add(New SqlClient.SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
 
-                delcom.Connection = Connection
+                delcom.Connection = trans.Connection
                 delcom.Transaction = trans
                 delcom.CommandType = CommandType.StoredProcedure
                 delcom.CommandText = SU.Procedures.Delete.PrPayPeriodEntriesDelete.ToString
@@ -262,11 +262,6 @@ Partial Public Class Payroll
                     End If
                 End If
 
-                ' Runs only after every row is written and the check has passed. The rows then
-                ' carry the saved keys and stamps as their Original values, and deleted rows leave
-                ' the table.
-                ds.AcceptChanges()
-
                 ' A value of 0 or less means there is no source time card batch to mark.
                 If TimeCardBatch > 0 Then
                     ' set the ParentBatchKey on the TimeCardBatch to this batch
@@ -285,6 +280,11 @@ Partial Public Class Payroll
                                                trans)
                     End With
                 End If
+
+                ' Runs only after every row is written, the check has passed and the time card
+                ' batch is marked. The rows then carry the saved keys and stamps as their Original
+                ' values, and deleted rows leave the table.
+                ds.AcceptChanges()
 
             End If
 
