@@ -104,13 +104,13 @@ Public Class frmPrStateReportsWYWC
                          "Total Wages,Type,Class Code,Hire Date,Total Hours,Corporate Officer,YTD")
 
             For Each dvr As DataRowView In dv
-                ' Fields are written unquoted, in header order. The SSN keeps digits only, e.g.
+                ' Fields are written in header order, a name holding a comma quoted. The SSN keeps digits only, e.g.
                 ' "123-45-6789" becomes "123456789". Wages use "###.00", so 1234.5 gives "1234.50"
                 ' and 0 gives ".00". Hours use "#0", so 37.5 rounds to "38". Tips, Type, Corporate
                 ' Officer and YTD are constants, and the class code is the same on every row.
                 sw.WriteLine(Regex.Replace(EVDERELStrings.StringValue(dvr.Row, Fields.SocialSecurNumber.ToString()), "[^0-9]", "") & "," & _
-                             EVDERELStrings.StringValue(dvr.Row, Fields.LastName.ToString()) & "," & _
-                             EVDERELStrings.StringValue(dvr.Row, Fields.FirstName.ToString()) & "," & _
+                             CsvField(EVDERELStrings.StringValue(dvr.Row, Fields.LastName.ToString())) & "," & _
+                             CsvField(EVDERELStrings.StringValue(dvr.Row, Fields.FirstName.ToString())) & "," & _
                              "0," & _
                              EVDERELNumbers.DecimalValue(dvr.Row, "MTDGross").ToString("###.00") & "," & _
                              "W," & _
