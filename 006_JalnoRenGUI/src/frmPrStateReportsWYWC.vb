@@ -151,7 +151,7 @@ Public Class frmPrStateReportsWYWC
             grdHoursWorked.ColumnFilterAdd(Fields.CheckDate.ToString, 0, Infragistics.Win.UltraWinGrid.FilterComparisionOperator.LessThan, _
                                            EVDERELDates.Format(EVDERELDates.DateValue(txtEndingMonth.TextBoxText).AddMonths(1), "MM/dd/yyyy"), False)
         Catch ex As Exception
-
+            LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
