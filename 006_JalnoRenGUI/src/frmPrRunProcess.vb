@@ -51,6 +51,7 @@ Public Class frmPrRunProcess
             ' cleared flag leads to cmd.Cancel below.
             While Not ar.IsCompleted And _PayrollInProgress
                 System.Threading.Thread.Sleep(100)
+                System.Windows.Forms.Application.DoEvents()
                 ' A failed poll is ignored so the loop keeps waiting for the command.
                 Try
                     dcMainDataControl.DataFind(BatchKey, bolRefreshGrid)
