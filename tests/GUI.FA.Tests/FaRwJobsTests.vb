@@ -205,6 +205,19 @@ Public Class FaRwJobsTests
         Assert.Contains(runCalls, Function(l) l.StartsWith("RPC SystemSelectSystemData @ModuleKey=615 @SystemFieldName='EmailServer'"))
     End Sub
 
+    ' The empty database gives the designer no form information: its error forms answered, the
+    ' designer opened as the main screen's Edit opens it stays open.
+    <Fact>
+    Public Sub ReportDesignerStaysOpenWithoutFormInformation()
+        SystemSettings.WebLogin = False
+        Using answerer As New Timer With {.Interval = 100}
+            AnswerModals(answerer, DialogResult.OK)
+            Dim design As New frmRwDesigner With {.ViewGroupKey = 3}
+            Calls(Sub() design.Show())
+            Assert.False(design.IsDisposed)
+        End Using
+    End Sub
+
     ' Forms started inside another form (the designer's menus, a batch's Post Entries, Rooms >
     ' Combine), which their callers show modally: shown here without the modal loop.
     <Theory>
