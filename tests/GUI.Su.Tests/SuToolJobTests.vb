@@ -98,6 +98,14 @@ Public Class SuToolJobTests
         fx.Expect("SelImportSpecificationDetails")
     End Sub
 
+    ' A comma-delimited line with a quoted field goes through SplitQuoted: its fields, and no more.
+    <Fact>
+    Public Sub ImportSplitsAQuotedCommaLineIntoItsFieldsAlone()
+        Using import As New frmSuFileImport
+            Assert.Equal(New String() {"1", "Smith, John", "3"}, import.SplitQuoted("1,""Smith, John"",3"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PostEntriesOfAnAssetBatchAsksForTheOptionsThenPostsThroughTheBusinessLayer()
         Dim batch As New frmFaBatchDisposal With {.BatchKey = 12}
