@@ -130,6 +130,19 @@ Public Class BusinessTests
         Dim insert = mServer.Requests().Last(Function(l) l.StartsWith("RPC GLBatchesInsert "))
         Assert.Contains(" @JournalCodeKey='GJ' ", insert)
     End Sub
+
+    ' A requisition is submitted only once its old approvals are deleted; a refused delete rolls the
+    ' submit back before it runs.
+    <Fact>
+    Public Sub ARequisitionWhoseOldApprovalsCannotBeDeletedIsNotSubmitted()
+        Using ap As New AccountsPayable
+            Assert.NotEqual(0, ap.SubmitRequisition(3, 40).ErrorNumber)
+        End Using
+        Dim log = mServer.Requests()
+        Dim calls = log.Skip(Array.LastIndexOf(log, "TM begin") + 1).Where(Function(l) l.StartsWith("RPC ") OrElse l.StartsWith("TM ")).ToArray()
+        Assert.StartsWith("RPC " & SU.Procedures.Delete.caprequisitionapprovaldelete.ToString & " @rqh_requisition_key=40 ", calls(0))
+        Assert.Equal("TM rollback", calls(1))
+    End Sub
 End Class
 
 ' Closes the error form the business layer shows after it logs a failure, and counts them.
