@@ -93,6 +93,15 @@ Public Class ModuleRuleTests
     End Sub
 
     <Fact>
+    Public Sub FixedAssetsAcceptsATagNumberThatNoAssetUses()
+        Dim tag = Entry(Of SuEntry)(SU.Fields.TagNumber, "T-100")
+        Using fa As New FixedAssets, closer As New ErrorFormCloser
+            Assert.True(fa.ValidateData(tag))
+        End Using
+        Assert.Contains(mServer.Requests(), Function(l) l.StartsWith("RPC " & SU.Procedures.LookUp.TagNumber.ToString & " @ID='T-100'"))
+    End Sub
+
+    <Fact>
     Public Sub ReportWriterKeepsTheFavoritesNameForUserCategories()
         Dim description = Entry(Of SuEntry)(SU.Fields.suDescription, "Payroll Favorites")
         description.IDColumn = True
