@@ -308,7 +308,6 @@ Partial Public Class AccountsPayable
             'Modified
             With updateCommand
                 .Connection = sqlConnection
-                ' t is still Nothing at this point, so the command runs without a transaction.
                 .Transaction = t
                 .CommandType = CommandType.StoredProcedure
                 .CommandText = Procedures.Update.APRequisitionApprovalDetails_Update.ToString
@@ -356,6 +355,8 @@ Partial Public Class AccountsPayable
 
             ' The connection is opened here and closed in Finally whatever the outcome.
             sqlConnection.Open()
+            t = sqlConnection.BeginTransaction()
+            updateCommand.Transaction = t
 
             'This will only update this table in the dataset
             UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, ds.Tables(0).TableName)
