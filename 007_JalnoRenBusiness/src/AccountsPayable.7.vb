@@ -17,6 +17,7 @@ Partial Public Class AccountsPayable
         Dim ApBatchTran As SqlTransaction = Nothing
         Dim updSpret As UpdateResults
         Dim insertCmd, updateCmd, deleteCmd As New SqlCommand
+        Dim savedRows As New System.Collections.Generic.List(Of DataRow)
 
         updSpret = New UpdateResults(0, "")
 
@@ -64,6 +65,8 @@ Partial Public Class AccountsPayable
                 Dim vendorDefKey As Integer
 
                 invoiceRow = dvInvoice.Item(i).Row
+                invoiceRow.BeginEdit()
+                savedRows.Add(invoiceRow)
                 vendorDefKey = IntegerValue(invoiceRow, Fields.VendDefKey.ToString)
                 If vendorDefKey < 1 Or vendorDefKey > 99 Then
                     vendorDefKey = 1
@@ -140,7 +143,6 @@ Partial Public Class AccountsPayable
                 selectParms = {New SqlParameter("@" & Fields.TmpVendInvKey.ToString, vendInvoiceKey), New SqlParameter("@" & Fields.TermsPct.ToString, invoiceRow.Item(Fields.TermsPct.ToString)), New SqlParameter("@" & Fields.CheckKey.ToString, checkKey), New SqlParameter("@" & Fields.ExpKey.ToString, invoiceRow.Item(Fields.ExpKey.ToString)), New SqlParameter("@" & Fields.UnitKey.ToString, invoiceRow.Item(Fields.UnitKey.ToString)), New SqlParameter("@" & Fields.VendDefKey.ToString, termsKey), New SqlParameter("@" & Fields.ProgKey.ToString, invoiceRow.Item(Fields.ProgKey.ToString)), New SqlParameter("@" & Fields.PlanYr.ToString, invoiceRow.Item(Fields.PlanYr.ToString)), New SqlParameter("@" & Fields.InvoiceAmt.ToString, invoiceRow.Item(Fields.InvoiceAmt.ToString)), New SqlParameter("@" & Fields.PermitNum.ToString, invoiceRow.Item(Fields.PermitNum.ToString)), New SqlParameter("@" & Fields.VendRefund.ToString, BooleanValue(invoiceRow, Fields.VendRefund.ToString)), New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
                 dsRet = SqlHelper.ExecuteDataset(ApBatchTran, CommandType.StoredProcedure, Procedures.Insert.VendTran.ToString, selectParms)
                 invoiceRow.Item(Fields.VendTranKey.ToString) = dsRet.Tables(0).Rows(0).Item(Fields.VendTranKey.ToString)
-                invoiceRow.AcceptChanges()
             Next
 
             If checkKey.HasValue Then
@@ -156,9 +158,12 @@ Partial Public Class AccountsPayable
             End If
 
             ApBatchTran.Commit()
+            For Each savedRow As DataRow In savedRows
+                savedRow.AcceptChanges()
+            Next
 
             'Finally, change the previously assigned number to the new number.
-            dvInvoice.RowFilter = Fields.VendInvKey.ToString & " =''"
+            dvInvoice.RowFilter = "ISNULL(" & Fields.VendInvKey.ToString & ",'') =''"
             dvInvoice.Sort = Fields.TmpVendInvKey.ToString
             For Each drv As DataRowView In dvInvoice
                 dt.DefaultView.RowFilter = Fields.TmpVendInvKey.ToString & "=" & drv.Item(Fields.TmpVendInvKey.ToString).ToString
@@ -167,6 +172,9 @@ Partial Public Class AccountsPayable
             Next
         Catch ex As Exception
             updSpret = SystemExceptionMessage(ex)
+            For Each savedRow As DataRow In savedRows
+                If savedRow.HasVersion(DataRowVersion.Proposed) Then savedRow.CancelEdit()
+            Next
             If Not ApBatchTran Is Nothing Then
                 ApBatchTran.Rollback()
             End If
