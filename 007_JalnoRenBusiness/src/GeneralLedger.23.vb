@@ -116,13 +116,12 @@ Partial Public Class GeneralLedger
         Dim myInsertCommand As New SqlClient.SqlCommand
         Dim myUpdateCommand As New SqlClient.SqlCommand
         Dim myDeleteCommand As New SqlClient.SqlCommand
+        Dim myTransaction As SqlClient.SqlTransaction = Nothing
         ' An unchanged result means every row was saved without an exception.
         Dim myReturn As New SuGb.UpdateResults(SuGb.SU.Errors.None, "")
         Try
             ' set up insert command
             DataClearNulls(ds, ds.Tables(0).TableName, SuGb.SU.Fields.GlTransactionKey.ToString)
-            ' None of these commands is given a transaction, so each procedure call stands on its
-            ' own.
             With myInsertCommand
                 .Connection = myConnection
                 .CommandType = CommandType.StoredProcedure
@@ -181,12 +180,17 @@ Partial Public Class GeneralLedger
             End With
             ' execute command
             myConnection.Open()
+            myTransaction = myConnection.BeginTransaction()
+            myInsertCommand.Transaction = myTransaction
+            myUpdateCommand.Transaction = myTransaction
+            myDeleteCommand.Transaction = myTransaction
             ' The helper takes the insert, delete and update commands in that order, which differs
             ' from the order they are built above, so swapping arguments would run the wrong
-            ' procedure for a row state. None of these commands has a transaction, so rows written
-            ' before a failing row are not undone here.
+            ' procedure for a row state.
             SqlHelper.UpdateDataset(myInsertCommand, myDeleteCommand, myUpdateCommand, ds, ds.Tables(0).TableName)
+            myTransaction.Commit()
         Catch e As Exception
+            If Not myTransaction Is Nothing Then myTransaction.Rollback()
             ' Any failure, including one part way through the rows, is returned as the result
             ' message instead of being raised.
             myReturn = SystemExceptionMessage(e)
