@@ -112,6 +112,23 @@ Public Class GlRuleTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BatchSaveThatTheHostRefusesRollsBackAndAnswersTheError()
+        Dim batch As New DataTable("GLBatches")
+        For Each c In {"BatchSubmittedBy", "BatchDate", "TransactionDate", "BatchApprovedDate", "BatchApproved", "BatchPosted", "BatchMultipleCurrencies",
+                       "BatchFullyPaid", "BatchComments", "AccountKey", "CheckHistoryKey", "JournalLineDebit", "JournalLineAmount", "JournalLineDate"}
+            batch.Columns.Add(c)
+        Next
+        batch.Rows.Add()
+        Dim ds As New DataSet
+        ds.Tables.Add(batch)
+        Using gl As New JalnoRen.Business.GeneralLedger
+            Dim result = gl.SaveDataset(NortaNix.SU.Procedures.Select.GLBatches.ToString, ds)
+            Assert.Equal(2812, result.ErrorNumber)
+        End Using
+        Assert.NotNull(fx.Called("GLBatchesInsert"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         fx.Dispose()
     End Sub
