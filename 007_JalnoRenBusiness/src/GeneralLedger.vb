@@ -346,7 +346,11 @@ Partial Public Class GeneralLedger
                            New SqlParameter("@" & Fields.TransactionDate.ToString, dvRow(Fields.TransactionDate.ToString)), _
                            New SqlParameter("@" & Fields.Journal.ToString, JournalCode), _
                            New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
-                    ExecuteStoredProcedure(Procedures.Update.GlJournalTransfer.ToString, commandParameters, tx)
+                    results = ExecuteStoredProcedure(Procedures.Update.GlJournalTransfer.ToString, commandParameters, tx)
+                    If results.ErrorNumber <> 0 Then
+                        tx.Rollback()
+                        Return results
+                    End If
 
                 Next
 
