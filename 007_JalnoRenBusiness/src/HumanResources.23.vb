@@ -104,13 +104,13 @@ Partial Public Class HumanResources
                 SqlHelper.UpdateDataset(sqlInsertCommand, sqlDeleteCommand, sqlUpdateCommand, ds, SU.Tables.TrainingTypesNotAllowedMap.ToString, False)
             End If
 
-            ' AcceptChanges runs only after both saves succeed. If either throws, the row states
-            ' stay pending, so the same dataset can be saved again.
-            ds.AcceptChanges()
-           
             If sqlTrans Is Nothing = False Then
                 sqlTrans.Commit()
             End If
+
+            ' AcceptChanges runs only after both saves and the commit succeed. If any throws, the
+            ' row states stay pending, so the same dataset can be saved again.
+            ds.AcceptChanges()
 
         Catch oEx As Exception
             ' On any failure the result becomes the exception message result, and whatever the
