@@ -233,6 +233,10 @@ Partial Public Class Negotiations
             ' Opened after the commands are given the connection. Nothing runs against it before
             ' this point.
             cn.Open()
+            trans = cn.BeginTransaction()
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            comDelete.Transaction = trans
 
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
             If Not trans Is Nothing Then trans.Commit()
