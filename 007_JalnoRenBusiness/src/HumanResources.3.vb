@@ -71,6 +71,10 @@ Partial Public Class HumanResources
             End With
 
             myConnection.Open()
+            myTransaction = myConnection.BeginTransaction()
+            myCommandInsert.Transaction = myTransaction
+            myCommandUpdate.Transaction = myTransaction
+            myCommandDelete.Transaction = myTransaction
 
             ' Only ds.Tables(0) is saved. Its rows must carry every source column named above.
             SqlHelper.UpdateDataset(myCommandInsert, myCommandDelete, myCommandUpdate, ds, ds.Tables(0).TableName)
