@@ -140,7 +140,7 @@ Partial Public Class Negotiations
                             NortaNix.SU.Fields.PayrollPeriod.ToString & " >= " & drvSalaryAmount(NortaNix.SU.Fields.FirstPeriod.ToString).ToString & " And " & _
                             NortaNix.SU.Fields.PayrollPeriod.ToString & " <= " & drvSalaryAmount(NortaNix.SU.Fields.LastPeriod.ToString).ToString & " And " & _
                             NortaNix.SU.Fields.Inactive.ToString & " = False And PartialStep = False"
-                        intStep = 0
+                        intStep = Integer.MinValue
                         dcmPreviousAmount = 0
                         dvPayrollYearPackage.Sort = NortaNix.SU.Fields.PayrollPeriod.ToString & "," & NortaNix.SU.Fields.PayrollYear.ToString
                         For Each drvSteps In dvPayrollYearPackage
