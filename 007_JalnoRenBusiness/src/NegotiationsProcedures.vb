@@ -189,15 +189,15 @@ Partial Public Class Negotiations
 
 
             ' Send the updates with transactions
-            Me.NgSalaryScheduleProcs(NgSalaryAmountInserter, NgSalaryAmountUpdater, NgSalaryAmountDeleter, cn, trnNg)
             cn.Open()
+            trnNg = cn.BeginTransaction()
+            Me.NgSalaryScheduleProcs(NgSalaryAmountInserter, NgSalaryAmountUpdater, NgSalaryAmountDeleter, cn, trnNg)
 
             ' Only dsPayrollYears is saved; changes made to dsDollarsCalc are not sent by this
             ' call.
             SqlHelper.UpdateDataset(NgSalaryAmountInserter, NgSalaryAmountDeleter, NgSalaryAmountUpdater, dsPayrollYears, dsPayrollYears.Tables(0).TableName)
 
-            ' trnNg stays Nothing unless NgSalaryScheduleProcs sets it; when it is set, the whole
-            ' update commits here as one unit.
+            ' The whole update commits here as one unit.
             If trnNg IsNot Nothing Then
                 trnNg.Commit()
             End If
