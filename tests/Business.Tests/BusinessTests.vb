@@ -143,6 +143,23 @@ Public Class BusinessTests
         Assert.StartsWith("RPC " & SU.Procedures.Delete.caprequisitionapprovaldelete.ToString & " @rqh_requisition_key=40 ", calls(0))
         Assert.Equal("TM rollback", calls(1))
     End Sub
+
+    ' Deleting an employee's certificate deletes that certificate, by its own key, not its type.
+    <Fact>
+    Public Sub CertificateDeleteSendsTheCertificatesKeyToItsDeleteProcedure()
+        Dim ds As New DataSet
+        With ds.Tables.Add("Certificates").Columns
+            .Add(SU.Fields.CertificateKey.ToString, GetType(Integer))
+            .Add(SU.Fields.CertificateTypeKey.ToString, GetType(Integer))
+            .Add(SU.Fields.DatasourceKey.ToString, GetType(Integer))
+            .Add(SU.Fields.DatasourceTimestamp.ToString, GetType(Date))
+        End With
+        ds.Tables(0).Rows.Add(41, 6, 1, #1/31/2024#)
+        Using hr As New HumanResources
+            Assert.Equal(2812, hr.HrCertificatesDelete(ds).ErrorNumber)
+        End Using
+        Assert.StartsWith("RPC " & SU.Procedures.Delete.HrCertificates.ToString & " @CertificateKey=41 ", LastRequest("RPC "))
+    End Sub
 End Class
 
 ' Closes the error form the business layer shows after it logs a failure, and counts them.
