@@ -160,6 +160,25 @@ Public Class BusinessTests
         End Using
         Assert.StartsWith("RPC " & SU.Procedures.Delete.HrCertificates.ToString & " @CertificateKey=41 ", LastRequest("RPC "))
     End Sub
+
+    ' A save of several rows runs in one transaction, so the host's refusal of a row rolls back the
+    ' rows written before it.
+    <Fact>
+    Public Sub EvaluationTypesSaveSendsItsRowsInOneTransaction()
+        Dim ds As New DataSet(SU.Procedures.Select.HrEvaluationTypeSave.ToString)
+        With ds.Tables.Add("EvaluationTypes").Columns
+            For Each field In {SU.Fields.EvaluationRatingType, SU.Fields.EvaluationRatingTypeDescription, SU.Fields.EvaluationTypeKey, SU.Fields.RecordKey, SU.Fields.LastMaintDate}
+                .Add(field.ToString)
+            Next
+        End With
+        ds.Tables(0).Rows.Add("ANN", "Annual", 0, 0, DBNull.Value)
+        Using hr As New HumanResources
+            Assert.Equal(2812, hr.SaveDataset(ds).ErrorNumber)
+        End Using
+        Dim log = mServer.Requests().Where(Function(l) l.StartsWith("RPC ") OrElse l.StartsWith("TM ")).ToArray()
+        Dim insert = Array.FindLastIndex(log, Function(l) l.StartsWith("RPC HrEvaluationTypeInsert "))
+        Assert.Equal({"TM begin", "TM rollback"}, {log(insert - 1), log(insert + 1)})
+    End Sub
 End Class
 
 ' Closes the error form the business layer shows after it logs a failure, and counts them.
