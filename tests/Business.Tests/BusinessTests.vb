@@ -149,9 +149,9 @@ Public Class BusinessTests
     Public Sub CertificateDeleteSendsTheCertificatesKeyToItsDeleteProcedure()
         Dim ds As New DataSet
         With ds.Tables.Add("Certificates").Columns
-            .Add(SU.Fields.CertificateKey.ToString, GetType(Integer))
-            .Add(SU.Fields.CertificateTypeKey.ToString, GetType(Integer))
-            .Add(SU.Fields.DatasourceKey.ToString, GetType(Integer))
+            For Each field In {SU.Fields.CertificateKey, SU.Fields.CertificateTypeKey, SU.Fields.DatasourceKey}
+                .Add(field.ToString, GetType(Integer))
+            Next
             .Add(SU.Fields.DatasourceTimestamp.ToString, GetType(Date))
         End With
         ds.Tables(0).Rows.Add(41, 6, 1, #1/31/2024#)
