@@ -376,7 +376,7 @@ Partial Public Class Payroll
         Dim ds As DataSet
         Dim dvSearch As DataView
         Dim dvLookUpListTypes As DataView
-        Dim excelSpreadSheet As SuSpread
+        Dim excelSpreadSheet As SuSpread = Nothing
 
         Dim sheetEach As FarPoint.Win.Spread.SheetView
         Dim lngCodeColumn As Integer
@@ -494,6 +494,7 @@ NextSheet:
         Catch ex As Exception
 
             UR = SystemExceptionMessage(ex)
+            If excelSpreadSheet IsNot Nothing Then excelSpreadSheet.Dispose()
         End Try
         Return UR
     End Function
