@@ -87,7 +87,7 @@ Partial Public Class Payroll
 
                 ' Clears the key so that a later save with direct deposit on takes the insert
                 ' path.
-                ds.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString()) = DBNull.Value
+                dr(SU.Fields.EmployeeDirectDepositKey.ToString()) = DBNull.Value
 
 
             ElseIf EmployeeDirectDepositKey > 0 AndAlso EVDERELData.DataRowChanged(dr) Then
@@ -111,7 +111,7 @@ Partial Public Class Payroll
                 ' The key is read back from the procedure's result, which must hold at least one
                 ' row.
                 dsReturn = SqlHelper.ExecuteDataset(trans, CommandType.StoredProcedure, SU.Procedures.Update.EmployeeDirectDeposit.ToString(), params)
-                ds.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString()) = dsReturn.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString())
+                dr(SU.Fields.EmployeeDirectDepositKey.ToString()) = dsReturn.Tables(0).Rows(0)(SU.Fields.EmployeeDirectDepositKey.ToString())
             End If
         Catch ex As Exception
             ' Rethrows with the original stack so that the caller can roll back the transaction.
