@@ -68,6 +68,24 @@ Public Class ModuleRuleTests
         Assert.Equal("End Date must be later than Start Date.", endDate.ValidationMessageError)
     End Sub
 
+    ' A deduction limit that is not Gross may have an upper amount but not a lower one.
+    <Fact>
+    Public Sub PayrollTakesAnUpperDeductionLimitWithoutGrossButNotALowerOne()
+        Dim valid = Function(upper As Decimal, lower As Decimal)
+                        Dim limits As New DataTable(SU.Tables.DeductionLimits.ToString)
+                        limits.Columns.Add(SU.Fields.DeductionLimitsLimitTypeLkupKey.ToString, GetType(Integer))
+                        limits.Columns.Add(SU.Fields.DeductionLimitsUpperLimitAmount.ToString, GetType(Decimal))
+                        limits.Columns.Add(SU.Fields.DeductionLimitsLowerLimitAmount.ToString, GetType(Decimal))
+                        limits.Rows.Add(2, upper, lower)
+                        Using grid As New SuGrid, pr As New Payroll
+                            grid.DataView = limits.DefaultView
+                            Return pr.ValidateData(grid, grid.Rows(0).Cells(SU.Fields.DeductionLimitsUpperLimitAmount.ToString))
+                        End Using
+                    End Function
+        Assert.True(valid(500D, 0D))
+        Assert.False(valid(0D, 100D))
+    End Sub
+
     <Fact>
     Public Sub HumanResourcesRejectsAnEmployeeReferenceThatTheSearchDidNotFind()
         Dim reference = Entry(Of SuEntry)(SU.Fields.EmployeeReference, "Smith")
