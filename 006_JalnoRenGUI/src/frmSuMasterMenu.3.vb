@@ -106,8 +106,10 @@ Partial Public Class frmSuMasterMenu
                     ' the backup check, so both values read alike.
                     Dim LastBackupTime As String = LastBackup.Substring(5, 2) & "/" & LastBackup.Substring(8, 2) & "/" & LastBackup.Substring(0, 4) & " "
                     ' Two-digit hours compare correctly as strings. Hour "14" becomes "02 ... PM",
-                    ' and "12" stays "12 ... PM".
+                    ' "12" stays "12 ... PM" and "00" becomes "12 ... AM".
                     Select Case LastBackup.Substring(11, 2)
+                        Case "00"
+                            LastBackupTime &= "12:" & LastBackup.Substring(13, 2) & ":" & LastBackup.Substring(15, 2) & " AM"
                         Case Is < "12"
                             LastBackupTime &= LastBackup.Substring(11, 2) & ":" & LastBackup.Substring(13, 2) & ":" & LastBackup.Substring(15, 2) & " AM"
                         Case "12"
