@@ -464,6 +464,7 @@ Public Class frmRwViewer
       exports.ReportDocument = arViewer.Document
       exports.ReportName = _ReportName
       exports.ShowDialog(Me)
+      exports.Dispose()
     Catch ex As ReportException
       LogError(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
     Catch ex As Exception
