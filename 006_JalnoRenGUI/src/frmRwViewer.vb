@@ -518,8 +518,8 @@ Public Class frmRwViewer
 
       'This code sets the forms position to the center of the screen
       '-------------------------------------------------------------
-      Me.Left = (Screen.GetBounds(Me).Width - Me.Width) / 2
-      Me.Top = (Screen.GetBounds(Me).Height - Me.Height) / 2
+      Me.Left = Screen.GetBounds(Me).Left + (Screen.GetBounds(Me).Width - Me.Width) / 2
+      Me.Top = Screen.GetBounds(Me).Top + (Screen.GetBounds(Me).Height - Me.Height) / 2
       '-------------------------------------------------------------
     Catch ex1 As SystemException
 
