@@ -1536,7 +1536,8 @@ Public Class frmRwRunReport
                                                                     New SqlClient.SqlParameter("@" & SU.Fields.ReportKey.ToString, Me.ParentKey), _
                                                                     New SqlClient.SqlParameter("@" & SU.Fields.CurrentUserKey.ToString, NortaNix.SystemSettings.CurrentUserKey))
 
-            If EVDEREL.EVDERELStrings.StringValue(dtsSavedSettings, SU.Fields.UserValue.ToString) = "" Then
+            Dim strSavedSettings As String = EVDEREL.EVDERELStrings.StringValue(dtsSavedSettings, SU.Fields.UserValue.ToString)
+            If strSavedSettings = "" Then
                 StatusMessage("There are no saved settings for this report.", True)
                 Exit Try
             End If
@@ -1545,7 +1546,7 @@ Public Class frmRwRunReport
             Dim intReportSelectionNumber As Integer
 
             FormBusy(True, "Retrieving Settings...")
-            Dim stringReader As New IO.StringReader(EVDEREL.EVDERELStrings.StringValue(dtsSavedSettings, SU.Fields.UserValue.ToString))
+            Dim stringReader As New IO.StringReader(strSavedSettings)
 
             dtsRetrievedSettings = New DataSet
             dtsRetrievedSettings.ReadXml(stringReader)
