@@ -140,6 +140,10 @@ Partial Public Class Payroll
             ' The connection is opened once here, before the batch, so all three commands run
             ' on the same open connection for every row.
             conn.Open()
+            tran = conn.BeginTransaction()
+            cmd.Transaction = tran
+            cmd_update.Transaction = tran
+            cmd_delete.Transaction = tran
 
             '' -- perform the batch update
             SqlHelper.UpdateDataset(cmd, cmd_delete, cmd_update, ds, ds.Tables(0).TableName)
