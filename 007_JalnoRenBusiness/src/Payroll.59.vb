@@ -143,11 +143,11 @@ Partial Public Class Payroll
             DataClearNulls(ds, ds.Tables(0).TableName, Fields.STF_EducationalOrgKey.ToString)
 
             'Initialize the connection, commands and transaction object for this batch of updates
+            cnMain.Open()
+            trans = cnMain.BeginTransaction
             MOSISSchoolCommands(cnMain, trans, comInsert, comUpdate, comDelete)
 
-            ' The connection is opened only after the commands are built, because the commands
-            ' just hold a reference to it.
-            cnMain.Open()
+            ' The commands hold a reference to the connection and transaction opened above.
             'Perform Updates
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
 
@@ -206,14 +206,14 @@ Partial Public Class Payroll
                 ' Merge path: each import row is matched against the current assignments on org
                 ' key, employee number, worksite PIN and worksite code.
                 For Each drv As DataRowView In dvImport
-                    ' The org key goes into the filter unquoted, so it must be numeric. The other
-                    ' three values are compared as quoted strings. Current rows without an
+                    ' The org key is compared as a quoted value, and an empty org key matches no
+                    ' row. The other three values are compared as quoted strings. Current rows without an
                     ' ActualEmploymentChangeDate never match, so an import row that would only
                     ' match such a row is added as new.
-                    dv.RowFilter = Fields.STF_EducationalOrgKey.ToString & "=" & drv.Item(Fields.STF_EducationalOrgKey.ToString).ToString & _
-                        " And " & Fields.EmployeeNumber.ToString & "= '" & drv.Item(Fields.EmployeeNumber.ToString).ToString & _
-                        "' And " & Fields.WorksitePIN.ToString & "= '" & drv.Item(Fields.WorksitePIN.ToString).ToString & _
-                        "' And " & Fields.WorkSiteCode.ToString & "= '" & drv.Item(Fields.WorkSiteCode.ToString).ToString & _
+                    dv.RowFilter = Fields.STF_EducationalOrgKey.ToString & "=" & OrgKeyFilterLiteral(drv.Item(Fields.STF_EducationalOrgKey.ToString).ToString) & _
+                        " And " & Fields.EmployeeNumber.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.EmployeeNumber.ToString).ToString) & _
+                        "' And " & Fields.WorksitePIN.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.WorksitePIN.ToString).ToString) & _
+                        "' And " & Fields.WorkSiteCode.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.WorkSiteCode.ToString).ToString) & _
                             "' And " & Fields.ActualEmploymentChangeDate.ToString & " Is Not Null"
 
                     ' If there is no match, a new row is added. If several rows match, only the
@@ -261,6 +261,15 @@ Partial Public Class Payroll
         End Try
         Return upd
 
+    End Function
+
+    Private Function EscapeFilterValue(ByVal value As String) As String
+        Return value.Replace("'", "''")
+    End Function
+
+    Private Function OrgKeyFilterLiteral(ByVal value As String) As String
+        If value.Length = 0 Then Return "Null"
+        Return "'" & EscapeFilterValue(value) & "'"
     End Function
 
     ''' <summary>
