@@ -71,7 +71,7 @@ Partial Public Class Payroll
                     newRow(SU.Fields.PayCodeKey.ToString) = dataRowView(SU.Fields.PayCodeKey.ToString)
                     newRow(SU.Fields.DetailGroup.ToString) = "Deductions"
                     dataView.Table.Rows.Add(newRow)
-                ElseIf ResetSelected Then
+                ElseIf ResetSelected AndAlso index >= 0 Then
                     ' An existing row's Selected is overwritten only when ResetSelected is True.
                     ' Otherwise the user's choice stands.
                     Dim row As DataRow = dataView.Item(index).Row
@@ -137,7 +137,7 @@ Partial Public Class Payroll
                         newRow(SU.Fields.PayCodeKey.ToString) = dataRowView(SU.Fields.PayCodeKey.ToString)
                         newRow(SU.Fields.DetailGroup.ToString) = "Deductions"
                         dataView.Table.Rows.Add(newRow)
-                    ElseIf ResetSelected Then
+                    ElseIf ResetSelected AndAlso index >= 0 Then
                         Dim row As DataRow = dataView.Item(index).Row
                         row(SU.Fields.Selected.ToString) = EVDEREL.EVDERELMisc.BooleanValue(dataRowView.Row, SU.Fields.Selected.ToString)
                         row = Nothing
