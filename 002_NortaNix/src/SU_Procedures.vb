@@ -1721,6 +1721,7 @@ Partial Public Structure SU
 		Public Const SearchPO As String = "SearchPO"
 		Public Const SystemFileUpdate As String = "SystemFileUpdate"
 		Public Const tprStateReportReferencesDelete As String = "tprStateReportReferencesDelete"
+		Public Const tprStateReportReferencesInsert As String = "tprStateReportReferencesInsert"
 		Public Const tprStateReportReferencesUpdate As String = "tprStateReportReferencesUpdate"
 		Public Const TrainingTypes_Delete As String = "TrainingTypes_Delete"
 		Public Const TrainingTypes_Insert As String = "TrainingTypes_Insert"

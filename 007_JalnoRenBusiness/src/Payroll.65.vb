@@ -172,7 +172,7 @@ Partial Public Class Payroll
                 ' sqlTrans is still Nothing, so these commands run without a transaction.
                 .Transaction = sqlTrans
                 .CommandType = CommandType.StoredProcedure
-                .CommandText = Procedures.prStateReportsHoursUpdate.ToString
+                .CommandText = Procedures.tprStateReportReferencesInsert.ToString
                 .Parameters.Add(New SqlClient.SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
                 ' A key above zero is sent unchanged for every inserted row. Zero or a
                 ' negative value falls back to each row's own StateReportReferenceLkUpKey
