@@ -97,8 +97,8 @@ Partial Public Class Payroll
 
                 ' These take the Original row version, which holds the values as first loaded,
                 ' not the edits made since.
-                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhenCreated.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.WhenCreated.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhoCreated.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.WhoCreated.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhenCreated.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.WhenCreated.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhoCreated.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.WhoCreated.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, String.Empty, DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
 
@@ -110,8 +110,8 @@ Partial Public Class Payroll
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, String.Empty, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.PrTaxesKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.PrTaxesKey.ToString, DataRowVersion.Current, Nothing))
 
-                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhenCreated.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.WhenCreated.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhoCreated.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.WhoCreated.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhenCreated.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.WhenCreated.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhoCreated.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.WhoCreated.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, String.Empty, DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
 
@@ -192,7 +192,7 @@ Partial Public Class Payroll
                     .Connection = cn
                     .Transaction = trans
                     .CommandType = CommandType.StoredProcedure
-                    .CommandText = SU.Procedures.Insert.CvApOfficeContactInsert.ToString
+                    .CommandText = SU.Procedures.Insert.PrTaxesTextCrossReferenceAdd.ToString
                     .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, String.Empty, DataRowVersion.Current, Nothing))
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.Nbr.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.Nbr.ToString, DataRowVersion.Current, Nothing))
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.Seq.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.Seq.ToString, DataRowVersion.Current, Nothing))
@@ -200,7 +200,7 @@ Partial Public Class Payroll
                     ' the copied table is saved against the same PrTaxesKey taken above.
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.PrTaxesKey.ToString, PrTaxesKey))
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.PrTaxesTextTypeKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.PrTaxesTextTypeKey.ToString, DataRowVersion.Current, Nothing))
-                    .Parameters.Add(New SqlParameter("@" & SU.Fields.Text.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, 0, 0, SU.Fields.Text.ToString, DataRowVersion.Current, Nothing))
+                    .Parameters.Add(New SqlParameter("@" & SU.Fields.Text.ToString, SqlDbType.VarChar, 0, ParameterDirection.Input, False, 0, 0, SU.Fields.Text.ToString, DataRowVersion.Current, Nothing))
 
                     .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, String.Empty, DataRowVersion.Current, SystemSettings.CurrentUserKey))
                 End With
@@ -218,7 +218,7 @@ Partial Public Class Payroll
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.Seq.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.Seq.ToString, DataRowVersion.Current, Nothing))
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.PrTaxesKey.ToString, PrTaxesKey))
                     .Parameters.Add(New SqlParameter("@" & SU.Fields.PrTaxesTextTypeKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.PrTaxesTextTypeKey.ToString, DataRowVersion.Current, Nothing))
-                    .Parameters.Add(New SqlParameter("@" & SU.Fields.Text.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, 0, 0, SU.Fields.Text.ToString, DataRowVersion.Current, Nothing))
+                    .Parameters.Add(New SqlParameter("@" & SU.Fields.Text.ToString, SqlDbType.VarChar, 0, ParameterDirection.Input, False, 0, 0, SU.Fields.Text.ToString, DataRowVersion.Current, Nothing))
 
                     .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhenCreated.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, SU.Fields.WhenCreated.ToString, DataRowVersion.Original, Nothing))
                     .Parameters.Add(New SqlParameter("@Original_" & SU.Fields.WhoCreated.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, SU.Fields.WhoCreated.ToString, DataRowVersion.Original, Nothing))
