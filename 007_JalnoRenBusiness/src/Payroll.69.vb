@@ -108,6 +108,10 @@ Partial Public Class Payroll
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
             cnUpdate.Open()
+            oTrans = cnUpdate.BeginTransaction()
+            InsertCommand.Transaction = oTrans
+            UpdateCommand.Transaction = oTrans
+            DeleteCommand.Transaction = oTrans
             ' Only ds.Tables(0) is saved. A DataSet with no tables, or a Nothing ds, throws here,
             ' and that comes back as an error result.
             UpdateDataset(InsertCommand, DeleteCommand, UpdateCommand, ds, ds.Tables(0).TableName)
@@ -202,6 +206,10 @@ Partial Public Class Payroll
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
             cnUpdate.Open()
+            oTrans = cnUpdate.BeginTransaction()
+            InsertCommand.Transaction = oTrans
+            UpdateCommand.Transaction = oTrans
+            DeleteCommand.Transaction = oTrans
             ' Uses the same single-table save as for time cards. Only the first table in ds is
             ' written.
             UpdateDataset(InsertCommand, DeleteCommand, UpdateCommand, ds, ds.Tables(0).TableName)
