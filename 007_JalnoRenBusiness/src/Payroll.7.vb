@@ -236,11 +236,13 @@ Partial Public Class Payroll
 				End If
 
 				Dim RegularHoursForThisDay As Decimal
+				Dim OTHoursToShare As Decimal = OTHoursRemaining
 				For Each TimeCardRow As DataRowView In HoursWorkedByDayDataView
-					' Each row's OT is its share of the excess over the threshold, rounded to 2
+					' Each row's OT is its share of the excess over the threshold not already
+					' covered by stored overtime, rounded to 2
 					' places. For example, with threshold 40 and three rows of 15 hours, each row
 					' gets 15/45*5 = 1.6667, so 1.67 each and 5.01 in all.
-					RegularHoursForThisDay = Math.Round(EVDERELNumbers.DecimalValue(TimeCardRow.Item(SU.PrTimeCards.HoursWorked.ToString())) / HoursNewTotal * (HoursNewTotal - OTThresholdCurrentDay), 2, MidpointRounding.AwayFromZero)
+					RegularHoursForThisDay = Math.Round(EVDERELNumbers.DecimalValue(TimeCardRow.Item(SU.PrTimeCards.HoursWorked.ToString())) / HoursNewTotal * OTHoursToShare, 2, MidpointRounding.AwayFromZero)
 					If EVDERELNumbers.DecimalValue(TimeCardRow.Item(SU.PrTimeCards.HoursOvertime.ToString())) <> RegularHoursForThisDay Then
 						TimeCardRow.Row.BeginEdit()
 						TimeCardRow(SU.PrTimeCards.HoursOvertime.ToString()) = RegularHoursForThisDay
@@ -251,8 +253,8 @@ Partial Public Class Payroll
 
 				' Whatever the rounded shares leave of OTHoursRemaining, positive or negative,
 				' goes onto the first row of the view. In the example above, -0.01 makes the first
-				' row 1.66. HoursBeforeChange was taken out of OTHoursRemaining, so that amount
-				' also lands here.
+				' row 1.66. The shares are taken from what remains after HoursBeforeChange, so that
+				' amount is not counted again here.
 				If OTHoursRemaining <> 0 Then ' Remaining hours from rounding
 					HoursWorkedByDayDataView.Item(0).Item(SU.PrTimeCards.HoursOvertime.ToString()) = EVDERELNumbers.DecimalValue(HoursWorkedByDayDataView.Item(0).Item(SU.PrTimeCards.HoursOvertime.ToString())) + OTHoursRemaining
 				End If
