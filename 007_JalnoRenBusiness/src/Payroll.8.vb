@@ -275,12 +275,13 @@ Partial Public Class Payroll
                             ' pay code ID and the fallback default rate.
                             dvEmployeePayCodes.RowFilter = SU.Fields.PayCodeKey.ToString & "=" & intPayCodeKey.ToString
                             dvPayCodes = CopyPayCodeFiscalYear(intEmployeeKey, "", intPayCodeKey, StringValue(dvEmployeePayCodes(0).Row, SU.Fields.PayCodeID.ToString), intFiscalYearEnd, True, MessageBoxButtons.YesNoCancel, False)
-                            If dvPayCodes IsNot Nothing Then
+                            If dvPayCodes IsNot Nothing AndAlso dvPayCodes.Count > 0 Then
                                 intEmployeeWageKey = IntegerValue(dvPayCodes, SU.Fields.EmployeeWageKey.ToString)
                                 ' The wage is fetched again by key, so row 0 carries the wage's
                                 ' PayRate and AccrualRate.
                                 dvPayCodes = GetDataView(SU.Procedures.Select.PrEmployeeWage.ToString, "@Key", intEmployeeWageKey)
                             Else
+                                dvPayCodes = Nothing
                                 intEmployeeWageKey = 0
                             End If
                         End If
