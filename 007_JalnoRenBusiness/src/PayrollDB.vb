@@ -433,7 +433,9 @@ Partial Public Class Payroll
 
 
             End If
-            trans.Commit()
+            If Results.ErrorNumber = 0 Then
+                trans.Commit()
+            End If
 
         Catch ex As Exception
             ' Any exception becomes an error result, and the whole transaction is rolled back.
