@@ -74,7 +74,7 @@ Partial Public Class Payroll
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & Fields.PayGroupKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, Fields.PayGroupKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@Original_" & Fields.LastUpdateUserKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, Fields.LastUpdateUserKey.ToString, DataRowVersion.Original, Nothing))
-                .Parameters.Add(New SqlParameter("@Original_" & Fields.RowVersion.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, 0, 0, Fields.RowVersion.ToString, DataRowVersion.Original, Nothing))
+                .Parameters.Add(New SqlParameter("@Original_" & Fields.RowVersion.ToString, SqlDbType.DateTime, 23, ParameterDirection.Input, False, 0, 0, Fields.RowVersion.ToString, DataRowVersion.Original, Nothing))
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
 
