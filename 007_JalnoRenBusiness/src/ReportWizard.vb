@@ -410,7 +410,7 @@ Imports SU = NortaNix.SU
             ' Each column gets an equal share of the print width. For example, with a
             ' PrintWidth of 7.5 and 3 columns, miPrintWidth is 2.5. A ColumnCount of 0 or less
             ' keeps the template's column count.
-            miPrintWidth = Me.Report.PrintWidth / Me.ColumnCount
+            miPrintWidth = Me.Report.PrintWidth / oSectionDetail.ColumnCount
         End If
 
         If Subreport Or Me.WizardType = WizardTypes.DirectDepositVoucher Or Me.WizardType = WizardTypes.Payroll_LaserCheck_Angl Or Me.WizardType = WizardTypes.Payroll_Unified_Angl Or Me.WizardType = WizardTypes.Additional_Direct_Deposit Or Me.WizardType = WizardTypes.Checking_Account_Withdrawal Then
