@@ -254,6 +254,13 @@ Partial Public Class ReportWriter
                 ' reports imported after this one read it back to rewrite their layout.
                 drReportChild.Item("NewChildReportKey") = nImportKey
             Next
+            For Each drReportChild As DataRow In _
+                       drImport.GetChildRows(SU.Tables.Reports.ToString _
+                                             & "SubReportParent")
+                If drReportChild.Item("NewParentReportKey") IsNot DBNull.Value Then
+                    drReportChild.Item("NewParentReportKey") = nImportKey
+                End If
+            Next
 
             'add new selections
             For Each drSelection As DataRow In drImport.GetChildRows _
@@ -325,7 +332,7 @@ Partial Public Class ReportWriter
                         If dvProperty.Count > 0 Then
                             drProperty = dvProperty(0).Row
                             ' A stored row without SectionType gets an insert. Otherwise the
-                            ' stored row is updated with its own ReportProperty value and the new
+                            ' stored row is updated with the imported ReportProperty value and the new
                             ' selection key.
                             If drProperty(SU.Fields.SectionType.ToString) Is DBNull.Value Then
                                 alParameters = _
@@ -343,7 +350,7 @@ Partial Public Class ReportWriter
                                      New SqlParameter("@" & SU.Fields.PropertyType.ToString, drProperty(SU.Fields.PropertyType.ToString)), _
                                      New SqlParameter("@" & SU.Fields.ReportKey.ToString, nImportKey), _
                                      New SqlParameter("@" & SU.Fields.ReportSelectionKey.ToString, drPropertySource("NewReportSelectionKey")), _
-                                     New SqlParameter("@" & SU.Fields.ReportProperty.ToString, drProperty(SU.Fields.ReportProperty.ToString)), _
+                                     New SqlParameter("@" & SU.Fields.ReportProperty.ToString, drPropertySource(SU.Fields.ReportProperty.ToString)), _
                                      New SqlParameter("@Original_" & SU.Fields.ReadTime.ToString, drProperty(SU.Fields.ReadTime.ToString)), _
                                      New SqlParameter("@Original_" & SU.Fields.ModifyTime.ToString, drProperty(SU.Fields.ModifyTime.ToString)), _
                                      New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
@@ -377,7 +384,7 @@ Partial Public Class ReportWriter
                         If dvSubTotal.Count > 0 Then
                             drSubTotal = dvSubTotal(0).Row
                             ' A stored row without TotalColumn gets an insert. Otherwise the
-                            ' stored row is updated with its own ReportProperty value and the new
+                            ' stored row is updated with the imported ReportProperty value and the new
                             ' selection key.
                             If drSubTotal(SU.Fields.TotalColumn.ToString) Is DBNull.Value Then
                                 alParameters = _
@@ -393,7 +400,7 @@ Partial Public Class ReportWriter
                                      New SqlParameter("@" & SU.Fields.SubTotalKey.ToString, drSubTotal(SU.Fields.SubTotalKey.ToString)), _
                                      New SqlParameter("@" & SU.Fields.ReportKey.ToString, nImportKey), _
                                      New SqlParameter("@" & SU.Fields.ReportSelectionKey.ToString, drSubTotalSource("NewReportSelectionKey")), _
-                                     New SqlParameter("@" & SU.Fields.ReportProperty.ToString, drSubTotal(SU.Fields.ReportProperty.ToString)), _
+                                     New SqlParameter("@" & SU.Fields.ReportProperty.ToString, drSubTotalSource(SU.Fields.ReportProperty.ToString)), _
                                      New SqlParameter("@Original_" & SU.Fields.ReadTime.ToString, drSubTotal(SU.Fields.ReadTime.ToString)), _
                                      New SqlParameter("@Original_" & SU.Fields.ModifyTime.ToString, drSubTotal(SU.Fields.ModifyTime.ToString)), _
                                      New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
