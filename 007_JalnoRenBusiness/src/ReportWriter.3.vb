@@ -242,11 +242,11 @@ Partial Public Class ReportWriter
       ' vprCheckCalculationWages_Amount gives CheckWage.Amount. A later view field that maps to
       ' the same key gets no column of its own.
       If Fields.ContainsKey(sFieldTable & "." & FieldParts(1)) = False Then
-        If Tables.Contains(sFieldTable) = False Then
+        If sFieldTable <> "" AndAlso DirectDataset.Tables.Contains(sFieldTable) AndAlso Tables.Contains(sFieldTable) = False Then
           Tables.Add(sFieldTable)
         End If
 
-        If sFieldTable <> "" AndAlso DirectDataset.Tables(sFieldTable).Columns.IndexOf(FieldParts(1)) >= 0 Then
+        If sFieldTable <> "" AndAlso DirectDataset.Tables.Contains(sFieldTable) AndAlso DirectDataset.Tables(sFieldTable).Columns.IndexOf(FieldParts(1)) >= 0 Then
           If Tables.Contains(sFieldTable) = False Then
             Tables.Add(sFieldTable)
           End If
