@@ -76,7 +76,7 @@ Partial Public Class ReportWriter
                                                                                                      InfragisticsBoolean(e.Cells(SU.Fields.Italic_Font.ToString).Value),
                                                                                                      CSng(e.Cells(SU.Fields.Font_Size.ToString).Value))
                     Try
-                        appWhere.ForeColor = System.Drawing.Color.FromArgb(CInt(e.Cells(SU.Fields.Back_Color.ToString).Value))
+                        appWhere.BackColor = System.Drawing.Color.FromArgb(CInt(e.Cells(SU.Fields.Back_Color.ToString).Value))
                     Catch ex As Exception
                         'do nothing
                     End Try
