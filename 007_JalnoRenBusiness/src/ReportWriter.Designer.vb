@@ -83,7 +83,7 @@ Partial Public Class ReportWriter
         Case SU.Fields.rwReportTypeID
           Return ValidateAdditional(suEntry1, suEntry1.SearchDataRow)
         Case Else
-          MyBase.ValidateAdditional(suEntry1)
+          Return MyBase.ValidateAdditional(suEntry1)
       End Select
     End With
     Return True
