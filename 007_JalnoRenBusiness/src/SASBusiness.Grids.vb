@@ -132,7 +132,7 @@ Partial Public Class SasBusiness
                             Case Forms.LocationTimeSheet.ToString, Forms.LocationFixedEntry.ToString
                                 ' Projects for this row's location, sorted by project number,
                                 ' counting current rows only, including unsaved edits.
-                                Dim dv As New DataView(suGrid1.SuDataControl.EditDataSet.Tables(Tables.ProjectSM.ToString), Fields.LocationNumber.ToString & "=" & .Cells(Fields.LocationNumber.ToString).Text, Fields.ProjectNumber.ToString, DataViewRowState.CurrentRows)
+                                Dim dv As New DataView(suGrid1.SuDataControl.EditDataSet.Tables(Tables.ProjectSM.ToString), If(.Cells(Fields.LocationNumber.ToString).Text.Trim = "", "1=0", Fields.LocationNumber.ToString & "=" & .Cells(Fields.LocationNumber.ToString).Text), Fields.ProjectNumber.ToString, DataViewRowState.CurrentRows)
                                 ' With no projects for the location, the project cell can be
                                 ' activated but not edited.
                                 If dv.Count = 0 Then
