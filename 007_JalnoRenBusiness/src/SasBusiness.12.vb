@@ -55,7 +55,7 @@ Partial Public Class SasBusiness
             ' This has no source column. Its value is taken from EntityRole once, here, so every
             ' row sent through this command carries the same role.
             .Parameters.Add(New SqlParameter("@" & SU.Fields.EntityRoleCode.ToString, CType(EntityRole.ToString, String)))
-            .Parameters.Add(New SqlParameter("@" & SU.Fields.FirstName.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, SU.Fields.FirstName.ToString, DataRowVersion.Current, Nothing))
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.FirstName.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, SU.Fields.FirstName.ToString, DataRowVersion.Current, Nothing))
             ' Values longer than the declared size (30 here) are cut when sent. The same applies
             ' to the other fixed VarChar sizes below.
             .Parameters.Add(New SqlParameter("@" & SU.Fields.LastName.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, SU.Fields.LastName.ToString, DataRowVersion.Current, Nothing))
@@ -87,7 +87,7 @@ Partial Public Class SasBusiness
             ' parameter.
             .Parameters.Add(New SqlParameter("@" & SU.Fields.EntityKey.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, SU.Fields.EntityKey.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.EntityType.ToString, SqlDbType.VarChar, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, SU.Fields.EntityType.ToString, DataRowVersion.Current, Nothing))
-            .Parameters.Add(New SqlParameter("@" & SU.Fields.FirstName.ToString, SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, 0, 0, SU.Fields.FirstName.ToString, DataRowVersion.Current, Nothing))
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.FirstName.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, SU.Fields.FirstName.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.LastName.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, SU.Fields.LastName.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.Company.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, SU.Fields.Company.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.Category1.ToString, SqlDbType.VarChar, 40, ParameterDirection.Input, False, 0, 0, SU.Fields.Category1.ToString, DataRowVersion.Current, Nothing))
