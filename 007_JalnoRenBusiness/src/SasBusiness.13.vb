@@ -193,7 +193,7 @@ Partial Public Class SasBusiness
             .Parameters.Add(New SqlParameter("@" & Fields.City.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, Fields.City.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & Fields.State.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, Fields.State.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & Fields.Zip.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, Fields.Zip.ToString, DataRowVersion.Current, Nothing))
-            .Parameters.Add(New SqlParameter("@" & Fields.Attn.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, Fields.Attn.ToString, DataRowVersion.Current, Nothing))
+            .Parameters.Add(New SqlParameter("@" & Fields.Attn.ToString, SqlDbType.VarChar, 50, ParameterDirection.Input, False, 0, 0, Fields.Attn.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & Fields.Careof.ToString, SqlDbType.VarChar, 50, ParameterDirection.Input, False, 0, 0, Fields.Careof.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & Fields.Country.ToString, SqlDbType.VarChar, 30, ParameterDirection.Input, False, 0, 0, Fields.Country.ToString, DataRowVersion.Current, Nothing))
             ' Sends the values as originally loaded, so the procedure can detect an address row
