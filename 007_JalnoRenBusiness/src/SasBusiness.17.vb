@@ -103,11 +103,12 @@ Partial Public Class SasBusiness
         SuFileImportSave = New NortaNix.UpdateResults(0, "")
 
         Try
+            ' The connection is opened and the transaction begun before the commands are built,
+            ' so every command shares that one transaction.
+            cnMain.Open()
+            trans = cnMain.BeginTransaction()
             'get inserts, updates, and deletes
             SuImportSpecificationProcs(comInsert, comUpdate, comDelete, cnMain, trans)
-            ' The commands only hold a reference to the connection, so it can be opened after
-            ' they are built.
-            cnMain.Open()
             ' The arguments go in insert, delete, update order, unlike the parameter order of
             ' SuImportSpecificationProcs.
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
