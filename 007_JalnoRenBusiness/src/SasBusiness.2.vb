@@ -319,7 +319,7 @@ Partial Public Class SasBusiness
                 Try
                     fsIn = New FileStream(BackupPath, FileMode.Open, FileAccess.Read, IO.FileShare.Read)
                     Dim CompressedPath As String = Path.Combine(SavePath, strFilename.Replace(".bak", ".gz"))
-                    fsOut = New FileStream(CompressedPath, FileMode.OpenOrCreate, FileAccess.Write)
+                    fsOut = New FileStream(CompressedPath, FileMode.Create, FileAccess.Write)
                     ' The gzip stream leaves fsOut open; it is closed before fsOut in Finally so
                     ' its trailing data reaches the file.
                     GZip = New GZipStream(fsOut, CompressionMode.Compress, True)
