@@ -110,8 +110,8 @@ Partial Public Class SasBusiness
             drSection(Fields.HeaderPropertyLkUpKey.ToString) = HeaderPropertyLkUpKey
             drSection(Fields.FooterPropertyLkUpKey.ToString) = FooterPropertyLkUpKey
             drSection(Fields.Summary.ToString) = Summary
-            drSection(Fields.NewPage.ToString) = False
-            drSection(Fields.Suppress.ToString) = NewPage
+            drSection(Fields.NewPage.ToString) = NewPage
+            drSection(Fields.Suppress.ToString) = False
             drSection(Fields.Sequence.ToString) = GroupSet
             drSection(Fields.Selection.ToString) = Selection
             drSection(Fields.WizardSectionKey.ToString) = WizardSectionKey
@@ -128,7 +128,7 @@ Partial Public Class SasBusiness
             drSection(Fields.SortOrderLkUpKey.ToString) = SortOrderLkUpKey
 
             ' If it is a formula get the ComputedFieldsKey
-            If GroupByFieldName.StartsWith("Formulas.") Then
+            If GroupByFieldName <> "" AndAlso GroupByFieldName.StartsWith("Formulas.") Then
                 ' Substring(9) drops the 9-character "Formulas." prefix, so "Formulas.Margin" is
                 ' looked up as "Margin". StartsWith is a method, not an operator, so Option
                 ' Compare Text does not make it ignore case.
