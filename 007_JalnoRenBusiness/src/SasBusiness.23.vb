@@ -50,6 +50,7 @@ Partial Public Class SasBusiness
             ' reads it.
             .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.RwReportKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.RwReportKey.ToString, DataRowVersion.Current, Nothing))
+            .Parameters.Add(New SqlParameter("@" & SU.Fields.ListText.ToString, SqlDbType.VarChar, 20, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ListText.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.ListValue.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ListValue.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.FieldName.ToString, SqlDbType.VarChar, 100, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.FieldName.ToString, DataRowVersion.Current, Nothing))
             .Parameters.Add(New SqlParameter("@" & SU.Fields.DefaultValue.ToString, SqlDbType.VarChar, 255, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.DefaultValue.ToString, DataRowVersion.Current, Nothing))
