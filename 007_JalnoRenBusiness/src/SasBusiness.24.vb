@@ -311,15 +311,14 @@ Partial Public Class SasBusiness
             par = New SqlClient.SqlParameter("@" & Fields.Notes.ToString, SqlDbType.Text, Integer.MaxValue, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.Notes.ToString, DataRowVersion.Current, Nothing)
             .Parameters.Add(par)
 
-            ' Update reads the keys from the row's Current version, so WagesKey and CheckDateKey
-            ' must stay unchanged in the row between load and update, or a different record is
-            ' targeted.
-            par = New SqlClient.SqlParameter("@Original_" & Fields.WagesKey.ToString, SqlDbType.Int, 4, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.WagesKey.ToString, DataRowVersion.Current, Nothing)
+            ' Update reads the keys from the row's Original version, so the record is identified
+            ' by the key values it had when loaded.
+            par = New SqlClient.SqlParameter("@Original_" & Fields.WagesKey.ToString, SqlDbType.Int, 4, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.WagesKey.ToString, DataRowVersion.Original, Nothing)
             .Parameters.Add(par)
 
             ' smalldatetime holds whole minutes only, so a key value with seconds is rounded
             ' before the procedure compares it.
-            par = New SqlClient.SqlParameter("@Original_" & Fields.CheckDateKey.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.CheckDateKey.ToString, DataRowVersion.Current, Nothing)
+            par = New SqlClient.SqlParameter("@Original_" & Fields.CheckDateKey.ToString, SqlDbType.SmallDateTime, 16, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), Fields.CheckDateKey.ToString, DataRowVersion.Original, Nothing)
             .Parameters.Add(par)
 
             ' No SqlDbType is given here, so the parameter type is inferred from the .NET type of
