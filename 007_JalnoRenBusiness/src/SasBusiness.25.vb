@@ -317,7 +317,11 @@ Partial Public Class SasBusiness
                 LabelWizardSetup = suWizardSectionsSave(FieldsDataSet, ReportKey, _
                     SqlTransaction, SqlConnection)
             End If
-            SqlTransaction.Commit()
+            If LabelWizardSetup.ErrorNumber = 0 Then
+                SqlTransaction.Commit()
+            Else
+                SqlTransaction.Rollback()
+            End If
 
         Catch ErrorObject As Exception
 
