@@ -53,9 +53,8 @@ Partial Public Class SasBusiness
     End Sub
 
     Protected Overridable Sub LogSystemException(ByVal ex As Exception)
-        ' GetCurrentMethod runs inside this overload, so the log records "LogSystemException"
-        ' as the routine rather than the caller.
-        ExceptionHandling.LogException(ex, MethodBase.GetCurrentMethod.Name, "")
+        ' The calling frame is read so the log records the caller's routine name.
+        ExceptionHandling.LogException(ex, New System.Diagnostics.StackFrame(1).GetMethod().Name, "")
 
     End Sub
 
