@@ -49,7 +49,7 @@ Partial Public Class SasBusiness
                 Select Case .DataFieldName
                     Case SU.Fields.Abbreviation
                         If .DataTableName = SU.Tables.IN055SalesTax Then
-                            Parameters = New SqlParameter() {New SqlParameter("@Key", DBNull.Value), New SqlParameter("@" & SU.Fields.BatchKey.ToString, .SuDataControl.BatchKey), New SqlParameter("@ID ", ControlText)}
+                            Parameters = New SqlParameter() {New SqlParameter("@Key", DBNull.Value), New SqlParameter("@" & SU.Fields.BatchKey.ToString, .SuDataControl.BatchKey), New SqlParameter("@ID", ControlText)}
                         Else
                             Parameters = New SqlParameter() {New SqlParameter("@ID", ControlText)}
                         End If
