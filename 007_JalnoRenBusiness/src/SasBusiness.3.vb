@@ -65,13 +65,17 @@ Partial Public Class SasBusiness
                     Do
                         view.RowFilter = ""
                         Dim frm As New frmSelect
+                        Dim bus As New SasBusiness
                         frm.SelectedColumnKey = NortaNix.SU.Fields.FormKey.ToString
                         frm.SelectDataview = view
-                        frm.BusLayer = New SasBusiness
+                        frm.BusLayer = bus
                         frm.FormText = Tool.SharedProps.Caption
                         frm.OverrideHelpTopic = "Editing_List_of_Common_Tasks.htm"
                         frm.ShowDialog(CallingForm)
-                        If frm.FormCanceled Then
+                        Dim canceled As Boolean = frm.FormCanceled
+                        frm.Dispose()
+                        DirectCast(bus, IDisposable).Dispose()
+                        If canceled Then
                             Tool.Checked = False
                             Exit Function
                         End If
@@ -437,9 +441,9 @@ Partial Public Class SasBusiness
 
                 Dim ds As DataSet = ExecuteDataset(trans, CommandType.StoredProcedure, NortaNix.SU.Procedures.Select.Batch.ToString, New SqlParameter("@Key", BatchKey))
 
-                ' Option Compare Text makes this comparison case-insensitive, so a message
-                ' that differs from the stored one only in letter case is not written.
-                If StringValue(ds, NortaNix.SU.Fields.printCheckMessage.ToString) <> CheckMessage Then
+                ' The comparison is ordinal, so a message that differs from the stored one
+                ' only in letter case is still written.
+                If Not String.Equals(StringValue(ds, NortaNix.SU.Fields.printCheckMessage.ToString), CheckMessage, StringComparison.Ordinal) Then
 
                     ' Declares five parameters, since Visual Basic array bounds are inclusive.
                     Dim parameters(4) As SqlParameter
