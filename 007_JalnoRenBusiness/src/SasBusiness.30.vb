@@ -333,12 +333,12 @@ Partial Public Class SasBusiness
     End Function
 
     ''' <summary>
-    ''' Opens the search dialog with maintenance buttons allowed.
+    ''' Opens the search dialog with maintenance buttons allowed, except for lookup-key fields.
     ''' </summary>
     Friend Overridable Function SearchScreen(ByVal suEntry1 As SasControls.SuControlParent, ByRef SearchDataView As DataView, ByRef ReturnedDataRow As DataRow) As NortaNix.SearchSelection
         Dim AllowMaintenance As Boolean = True
         If suEntry1.DataFieldName.ToString.EndsWith("LkUpKey") Then AllowMaintenance = False
-        Return SearchScreen(suEntry1, SearchDataView, ReturnedDataRow, True)
+        Return SearchScreen(suEntry1, SearchDataView, ReturnedDataRow, AllowMaintenance)
     End Function
 
     ''' <summary>
