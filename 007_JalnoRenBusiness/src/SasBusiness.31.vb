@@ -2359,9 +2359,10 @@ Partial Public Class SasBusiness
                         .SearchAddButton = False
                         .SearchEditButton = False
                         ' This is the same control as in the With block. TotalDescription is not
-                        ' listed in the second Select and does not raise refSearch, so Case Else
-                        ' calls SetSearchInformation() after this.
+                        ' listed in the second Select, so it raises refSearch to keep Case Else
+                        ' from calling SetSearchInformation() after this.
                         suEntry1.SetSearchInformation(SU.Fields.TotalID, SU.Fields.Total, SU.Fields.TotalDescription, True)
+                        refSearch = True
                     Case SU.Fields.TotalAmount
                         .ProcedureSelect = SU.Procedures.Select.NotTaNoBank
                     Case SU.Fields.TpPs
