@@ -53,7 +53,7 @@ Partial Public Class SasBusiness
                 If suEntry1.IDColumn And (suEntry1.TextBoxText <> "" Or Not suEntry1.Required) Then
                     'Verify and get exact record
                     If Not bolAllowAddNew _
-                        And (suEntry1.SuDataControl.DataIsNew _
+                        AndAlso (suEntry1.SuDataControl.DataIsNew _
                         Or Not suEntry1.SuDataControl.AllowSaveAs _
                         And Not suEntry1.SuDataControl.AllowChangeID) Then
                         suEntry1.ValidationChange("Invalid entry.", "", ValidationCodes.DataMisMatch)
@@ -473,7 +473,7 @@ Partial Public Class SasBusiness
                     If Not suEntry1.SuDataControl Is Nothing Then
                         ' When record changes are not allowed, a match on a different record's
                         ' primary key is reported as a duplicate.
-                        If Not suEntry1.SuDataControl.AllowRecordChange AndAlso suEntry1.SuDataControl.PrimaryKey <> CLng(dr(suEntry1.SuDataControl.PrimaryKeyName.ToString)) Then
+                        If Not dr Is Nothing AndAlso Not suEntry1.SuDataControl.AllowRecordChange AndAlso suEntry1.SuDataControl.PrimaryKey <> CLng(dr(suEntry1.SuDataControl.PrimaryKeyName.ToString)) Then
                             suEntry1.ValidationChange("This description is already in use.", "", ValidationCodes.DataMisMatch)
                             Return False
                         End If
