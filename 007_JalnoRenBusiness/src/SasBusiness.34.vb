@@ -87,7 +87,7 @@ Partial Public Class SasBusiness
                 Case SU.Fields.cdInventoryAssetAccountKey.ToString, SU.Fields.cdInventoryAssetAccount.ToString
                     GridKeyField = SU.Fields.cdInventoryAssetAccount
                     ReDim ValidationReferenceField(0)
-                    ValidationReferenceField(0) = SU.Fields.vmStateProvince
+                    ValidationReferenceField(0) = SU.Fields.cdChartofAccounts
                 ' Only the grid key is set here. The validation text and reference come from the
                 ' parse step, or stay at their defaults when that failed.
                 Case SU.Fields.CodeTransactionEntryKey.ToString, SU.Fields.CodeTransactionEntry.ToString
