@@ -68,7 +68,7 @@ Partial Public Class SasBusiness
 
             ' Runs after Parameters is built, so each Return here relies on the parameters set
             ' above unless it assigns its own.
-            Select Case suGridCell.Column.Key
+            Select Case ColumnKey
                 '=================================================================
                 Case Fields.BankCode.ToString, Fields.BankCode2.ToString
                     Return Procedures.LookUp.BANKCODE.ToString
@@ -80,9 +80,9 @@ Partial Public Class SasBusiness
                     Return Procedures.LookUp.CHECKINGDETAIL.ToString
 
                 Case Fields.CheckingDetailAccountCode.ToString, Fields.SavingDetailAccountCode.ToString
-                    ' Replaces the default @ID-only array. Both columns take @Key from the row's
-                    ' SavingDetailCode cell.
-                    Parameters = {New SqlParameter("@Key", suGridCell.Row.Cells(Fields.SavingDetailCode.ToString).Value), New SqlParameter("@ID", ID)}
+                    ' Replaces the default @ID-only array. Each column takes @Key from the row's
+                    ' matching detail code cell.
+                    Parameters = {New SqlParameter("@Key", suGridCell.Row.Cells(If(ColumnKey = Fields.CheckingDetailAccountCode.ToString, Fields.CheckingDetailCode.ToString, Fields.SavingDetailCode.ToString)).Value), New SqlParameter("@ID", ID)}
                     Return Procedures.LookUp.CHECKINGDETAILACCOUNTCODE.ToString
 
                 Case Fields.AmountType.ToString, Fields.AmountType2.ToString
