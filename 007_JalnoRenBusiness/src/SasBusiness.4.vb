@@ -476,9 +476,9 @@ Partial Public Class SasBusiness
                 Dim dr As DataRow
                 dr = dt.Rows(x)
 
-                ' A null in the selected column makes CBool throw. The exception is logged and the
-                ' remaining rows are left untouched.
-                If CBool(dr(SelectedColumnName)) = False Then
+                ' A null in the selected column counts as not selected, the same as the zero
+                ' that DataZeroNulls would store.
+                If dr(SelectedColumnName) Is DBNull.Value OrElse CBool(dr(SelectedColumnName)) = False Then
                     dr.Delete()
                 ElseIf dr(KeyColumnName) Is DBNull.Value OrElse CInt(dr(KeyColumnName)) <> KeyValue Then
                     dr(KeyColumnName) = KeyValue
