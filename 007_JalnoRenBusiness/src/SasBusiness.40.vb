@@ -679,10 +679,10 @@ Partial Public Class SasBusiness
                                                     "", _
                                                     SU.Fields.Table.ToString, _
                                                     EVDEREL.EVDERELStrings.FriendlyName( _
-                                                    column.Key.Replace("LkupKey", "")), 8, 12, True, dv, False, "")
+                                                    System.Text.RegularExpressions.Regex.Replace(column.Key, "LkUpKey$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)), 8, 12, True, dv, False, "")
                                                         column.Header.Caption = _
                                                         EVDEREL.EVDERELStrings.FriendlyName( _
-                                                        column.Key.Replace("LkUpKey", ""))
+                                                        System.Text.RegularExpressions.Regex.Replace(column.Key, "LkUpKey$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
                                                     ElseIf column.Hidden Then
                                                         column.Hidden = False
                                                         column.Header.Caption = _
