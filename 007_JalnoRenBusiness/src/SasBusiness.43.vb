@@ -762,7 +762,7 @@ Partial Public Class SasBusiness
 						  suGridCell.Row.Cells(SU.Fields.BranchNumber.ToString).ValueListResolved IsNot Nothing AndAlso _
 						  TypeOf (suGridCell.Row.Cells(SU.Fields.BranchNumber.ToString).ValueListResolved) Is suGridDropDown Then
 							suGridCell.Value = EVDERELStrings.StringValue(CType(suGridCell.Row.Cells(SU.Fields.BranchNumber.ToString).ValueListResolved, _
-							 suGridDropDown).SelectedDataRow(suGridCell.Row.Cells(SU.Fields.EditType.ToString).Value), SU.Fields.RegionCode.ToString)
+							 suGridDropDown).SelectedDataRow(suGridCell.Row.Cells(SU.Fields.BranchNumber.ToString).Value), SU.Fields.RegionCode.ToString)
 						ElseIf suGrid1.ColumnExists(SU.Fields.RegionCode.ToString) AndAlso _
 						  suGridCell.Row.Cells(SU.Fields.RegionCode.ToString).Value IsNot Nothing Then
 							suGridCell.Value = suGridCell.Row.Cells(SU.Fields.RegionCode.ToString).Value
