@@ -158,7 +158,7 @@ Partial Public Class SasBusiness
                     End If
                 Case Fields.ManagerKey
                     If dr.Table.Columns.IndexOf(Fields.ManagerName.ToString) >= 0 Then
-                        Return New SU.Fields() {Fields.Manager}
+                        Return New SU.Fields() {Fields.ManagerName}
                     ElseIf dr.Table.Columns.IndexOf(Fields.ManagerUserName.ToString) >= 0 Then
                         Return New SU.Fields() {Fields.ManagerUserName}
                     End If
