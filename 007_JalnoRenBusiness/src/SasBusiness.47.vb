@@ -236,7 +236,10 @@ Partial Public Class SasBusiness
                     SuDataControl1.EditDataSet = clsSearch.SearchDataView.Table.DataSet
                 Else
                     Dim dsDataSet As DataSet = GetDataSet(SuDataControl1.ProcedureSelect.ToString, MainSelectParameters(SuDataControl1, lngKey))
-                    If dsDataSet.Tables(0).Rows.Count > 1 Then
+                    If dsDataSet Is Nothing OrElse dsDataSet.Tables Is Nothing OrElse dsDataSet.Tables.Count = 0 OrElse dsDataSet.Tables(0).Rows.Count = 0 Then
+                        SearchSelection = NortaNix.SearchSelection.NoneSelected
+                        SuDataControl1.SearchDataView = Nothing
+                    ElseIf dsDataSet.Tables(0).Rows.Count > 1 Then
                         clsSearch.SearchDataView = dsDataSet.Tables(0).DefaultView
                         clsSearch.ProcedureName = MainSelectProcedure(SuDataControl1)
                         clsSearch.CommandParameters = MainSelectParameters(SuDataControl1, lngKey)
@@ -495,7 +498,7 @@ Partial Public Class SasBusiness
 
     ''' <summary>
     ''' Routing depends on the first table being named after its search or select procedure. Every
-    ''' failure, including an exception from a save routine, is swallowed and returns -100.
+    ''' failure returns -100; an exception, including one from a save routine, is logged first.
     ''' </summary>
     Public Overridable Overloads Function SaveDataset(ByRef ds As DataSet) As NortaNix.UpdateResults Implements IBusiness.SaveDataset
         Try
@@ -512,6 +515,7 @@ Partial Public Class SasBusiness
                 End Select
             End If
         Catch ex As Exception
+            LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
         Return New NortaNix.UpdateResults(-100, "Need to call SaveDataset!")
     End Function
