@@ -116,6 +116,8 @@ Partial Public Class SasBusiness
         Dim cmdUpdProfile As New SqlCommand
         Dim cmdDelCustomerOption As New SqlCommand
         Dim myResult As New UpdateResults(0, "")
+        Dim acceptARFile As Boolean = False
+        Dim priorBatchNum As Object = Nothing
         Try
             ' System file data is saved before the connection opens and outside the transaction
             ' below, so the rollback does not undo it. An error there returns at once, and the
@@ -179,6 +181,7 @@ Partial Public Class SasBusiness
                         myParams(5) = New SqlParameter("@" + SU.Fields.AccountKey.ToString, parentRow.Item(SU.Fields.AccountKey.ToString))
                         myParams(6) = New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)
                         ds1 = GetDataSet(SU.Procedures.Insert.spARFileBatchInsert.ToString, myParams, CommandType.StoredProcedure, tran)
+                        priorBatchNum = parentRow.Item(SU.Fields.BatchNum.ToString)
                         parentRow.Item(SU.Fields.DescrBatch.ToString) = ds1.Tables(0).Rows(0).Item(SU.Fields.DescrBatch.ToString)
                         ' For a new batch, the number and description returned by the insert are
                         ' kept on the row so the next change takes the update branch.
@@ -210,9 +213,10 @@ Partial Public Class SasBusiness
 
                     End If
 
-                    ' Accepting makes the current AccountKey the original one, so the comparison
-                    ' above is false until the account changes again.
-                    ds.Tables(SU.Tables.ARFile.ToString).AcceptChanges()
+                    ' Accepting, once the transaction commits, makes the current AccountKey the
+                    ' original one, so the comparison above is false until the account changes
+                    ' again.
+                    acceptARFile = True
                 End If
             End If
             Dim dv As New DataView(ds.Tables(SU.Tables.ARPhoneType.ToString))
@@ -247,10 +251,12 @@ Partial Public Class SasBusiness
             Next
 
             If Not tran Is Nothing Then tran.Commit()
+            If acceptARFile Then ds.Tables(SU.Tables.ARFile.ToString).AcceptChanges()
         Catch ex As Exception
             ' Failures are returned in the result instead of thrown, after everything done under
             ' tran is rolled back.
             myResult = SystemExceptionMessage(ex)
+            If Not priorBatchNum Is Nothing Then ds.Tables(SU.Tables.ARFile.ToString).Rows(0).Item(SU.Fields.BatchNum.ToString) = priorBatchNum
             If Not tran Is Nothing Then tran.Rollback()
         Finally
             ' Runs on every exit, including the early return after suSystemFileSave.
