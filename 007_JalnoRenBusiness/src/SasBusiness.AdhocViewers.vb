@@ -63,7 +63,7 @@ Partial Public Class SasBusiness
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.SystemRecord.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.SystemRecord.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.ReportFile.ToString, SqlDbType.Xml, 1073741823, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ReportFile.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.ShowSelectionCriteria.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ShowSelectionCriteria.ToString, DataRowVersion.Current, Nothing))
-                .Parameters.Add(New SqlParameter("@" & SU.Fields.ObjectSecurityKey.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ObjectSecurityKey.ToString, DataRowVersion.Current, Nothing))
+                .Parameters.Add(New SqlParameter("@" & SU.Fields.ObjectSecurityKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ObjectSecurityKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.SaveWithDocument.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.SaveWithDocument.ToString, DataRowVersion.Current, Nothing))
                 ' The insert takes the user from iUserKey. Update and delete take it from
                 ' SystemSettings.CurrentUserKey instead.
@@ -87,7 +87,7 @@ Partial Public Class SasBusiness
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.SystemRecord.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.SystemRecord.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.ReportFile.ToString, SqlDbType.Xml, 1073741823, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ReportFile.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.ShowSelectionCriteria.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ShowSelectionCriteria.ToString, DataRowVersion.Current, Nothing))
-                .Parameters.Add(New SqlParameter("@" & SU.Fields.ObjectSecurityKey.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ObjectSecurityKey.ToString, DataRowVersion.Current, Nothing))
+                .Parameters.Add(New SqlParameter("@" & SU.Fields.ObjectSecurityKey.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.ObjectSecurityKey.ToString, DataRowVersion.Current, Nothing))
                 .Parameters.Add(New SqlParameter("@" & SU.Fields.SaveWithDocument.ToString, SqlDbType.Bit, 1, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), SU.Fields.SaveWithDocument.ToString, DataRowVersion.Current, Nothing))
                 ' CheckSum and LastUpdate are sent as the Original row versions, the values read
                 ' when the row was loaded. This lets the procedure detect that the row was changed
