@@ -63,7 +63,7 @@ Partial Public Class SasBusiness
                     inFile = New FileStream(fi.FullName, FileMode.Open, FileAccess.Read, FileShare.Read)
 
                     bakUpName = Path.Combine(di.FullName, fi.Name.Replace(".gz", ".bak"))
-                    destFile = New FileStream(bakUpName, FileMode.OpenOrCreate, FileAccess.Write)
+                    destFile = New FileStream(bakUpName, FileMode.Create, FileAccess.Write)
                     gzFile = New GZipStream(inFile, CompressionMode.Decompress, False)
                     lenth = inFile.Length
                     bytesRead = 0
@@ -82,13 +82,14 @@ Partial Public Class SasBusiness
                     Do
                         bytesRead = gzFile.Read(fData, 0, 4096)
                         destFile.Write(fData, 0, bytesRead)
-                    Loop While bytesRead >= 4096
+                    Loop While bytesRead > 0
 
                     fi = New FileInfo(bakUpName)
 
                 Catch exp As Exception
                     ret = Me.SystemExceptionMessage(exp)
                     ret.ErrorNumber = -1
+                    Return ret
                 Finally
                     If inFile IsNot Nothing Then
                         inFile.Close()
@@ -315,7 +316,7 @@ Partial Public Class SasBusiness
             SqlHelper.ExecuteNonQuery(connectionString, CommandType.Text, sql2)
 
         Catch exp As Exception
-
+            Throw
         End Try
     End Sub
 
