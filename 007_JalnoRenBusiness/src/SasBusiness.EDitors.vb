@@ -91,7 +91,7 @@ Partial Public Class SasBusiness
         If suGridCell.Column.DataType.Name = "Decimal" And suGrid1.AssumeDecimal Then
           ' Text without a point is read as cents: "1250" becomes 12.50. Text that is not numeric
           ' makes CDec throw, and the catch below reports it.
-          If strUI.IndexOf(".") < 0 Then
+          If strUI <> "" AndAlso strUI.IndexOf(".") < 0 Then
             strUI = (CDec(strUI) / 100).ToString("N2")
             suGridCell.Value = strUI
           End If
@@ -141,6 +141,7 @@ Partial Public Class SasBusiness
       ' error; no match accepts the new ID.
       If suGridCell.Column.Key = suGrid1.IDColumnKeyFieldName.ToString Then
         If dr Is Nothing Then
+          suGrid1.ValidationChange(suGridCell, "", ValidationCodes.vcNone)
           suGrid1.Tag = ValidationCodes.vcNone
           Return True
         Else
