@@ -215,12 +215,12 @@ Partial Public Class SasBusiness
                 If DataGroup = "Reports" Or UpdateOption = UpdateOptions.All Then
                     UserReportsSave(ds, conn, trans)
                     Dim dv As New DataView(ds.Tables(SU.Tables.suUserReports.ToString))
-                    ' With UpdateOptions.All, only rows with Selected = true are visited. So in
-                    ' that mode the delete branch below is never reached, and every selected row
-                    ' is inserted or updated whether it changed or not. In Reports mode only
-                    ' modified rows are visited, in their current version.
+                    ' With UpdateOptions.All, rows with Selected = true or an existing report key
+                    ' are visited. So in that mode every selected row is inserted or updated
+                    ' whether it changed or not, and stored rows no longer selected are deleted.
+                    ' In Reports mode only modified rows are visited, in their current version.
                     If UpdateOption = UpdateOptions.All Then
-                        dv.RowFilter = "Selected = true"
+                        dv.RowFilter = "Selected = true Or " & SU.Fields.suUserReportsKey.ToString & " > 0"
                     Else
                         dv.RowStateFilter = DataViewRowState.ModifiedCurrent
                     End If
