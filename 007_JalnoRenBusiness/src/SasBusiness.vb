@@ -212,7 +212,7 @@ Public Function SendTestEmail(ByVal FromEmail As String, ByVal FromDisplayName A
         Dim disclaimerFooterString As String = EmailDisclaimerFooter(disclaimerFont)
         Dim smtpServer As String = SystemDataValue(dvSystem, SU.SystemFields.SU.sysSMTPServer.ToString)
 
-        Dim client As New SmtpClient(smtpServer)
+        Using client As New SmtpClient(smtpServer)
         Dim portNumber As Integer = EVDERELNumbers.IntegerValue(SystemDataValue(dvSystem, SU.SystemFields.SU.sysPort.ToString))
 
         Dim disclaimer As String = SystemDataValue(dvSystem, SU.SystemFields.SU.sysDisclaimer.ToString)
@@ -225,6 +225,7 @@ Public Function SendTestEmail(ByVal FromEmail As String, ByVal FromDisplayName A
 
         ' Newlines in the stored disclaimer become <BR> because the body is sent as HTML.
         Return SendEmail(client, FromEmail, FromDisplayName, FromEmail, FromDisplayName, "", "Test Email", headerString & TestMessage & footerString & disclaimer.Replace(Environment.NewLine, "<BR>") & disclaimerFooterString)
+        End Using
 
     Catch ex As Exception
         LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
@@ -336,7 +337,7 @@ Public Sub SendBackupEmail(ByVal results As UpdateResults, ByVal HDR As String) 
         Dim smtpServer As String = SystemDataValue(dvSystem, SU.SystemFields.SU.sysSMTPServer.ToString)
 
         If smtpServer <> "" Then
-            Dim client As New SmtpClient(smtpServer)
+            Using client As New SmtpClient(smtpServer)
             Dim portNumber As Integer = EVDERELNumbers.IntegerValue(SystemDataValue(dvSystem, SU.SystemFields.SU.sysPort.ToString))
 
             Dim disclaimer As String = SystemDataValue(dvSystem, SU.SystemFields.SU.sysDisclaimer.ToString)
@@ -355,6 +356,7 @@ Public Sub SendBackupEmail(ByVal results As UpdateResults, ByVal HDR As String) 
                 SendEmail(client, toAddress.Trim, toAddress.Trim, emailFrom, emailFromName, "", _
                           HDR, headerString & results.ResultMessage & footerString & disclaimer.Replace(Environment.NewLine, "<BR>") & disclaimerFooterString)
             Next toAddress
+            End Using
 
         End If
 
