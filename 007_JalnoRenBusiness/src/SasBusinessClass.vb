@@ -50,7 +50,7 @@ Partial Public Class SasBusiness
                             ' On the CheckPayment form the check must be posted and not yet
                             ' cleared.
                             If suEntry1.ParentForm.Name = SU.Forms.CheckPayment.ToString Then
-                                If Not CType(dr(SU.Fields.CheckPosted.ToString), Boolean) Then
+                                If dr Is Nothing OrElse Not CType(dr(SU.Fields.CheckPosted.ToString), Boolean) Then
                                     suEntry1.ValidationChange("Check is not posted.", "", ValidationCodes.Invalid)
                                     Return False
                                 End If
@@ -96,8 +96,8 @@ Partial Public Class SasBusiness
                     Return ValidateRelatedControl(suEntry1, suentrycountry, dr, SU.Fields.CountryRef, SU.Fields.CountryID, SU.Fields.CountryRefID)
             End Select
         Catch ex As Exception
-            ' Any exception above, such as indexing a Nothing row or a missing dictionary key, is
-            ' logged and the entry still ends as Validated with True.
+            ' Any exception above, such as a missing dictionary key, is logged and the entry
+            ' still ends as Validated with True.
             LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
         'if we get to this point time to leave
