@@ -103,7 +103,7 @@ Partial Public Class WebLink
                 Dim ds As DataSet = GetDataSet(Procedures.Validate.UserIDEmail.ToString, _prmts)
 
                 'if datatable is nothing or empty then return false
-                If ds Is Nothing Or ds.Tables(0) Is Nothing Or ds.Tables(0).Rows.Count = 0 Then
+                If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0) Is Nothing OrElse ds.Tables(0).Rows.Count = 0 Then
                     Return False
                 Else 'if valid then build and send email 
                     ' The user is reloaded by ID only, to obtain the key of the validated user.
@@ -154,8 +154,8 @@ Partial Public Class WebLink
                 Dim iPort As Integer
                 Dim strReplyTo As String, strMessageBody As String
 
-                ' With no mail server configured, nothing is sent and the function still returns
-                ' True.
+                ' With no mail server configured, nothing is sent and the function returns
+                ' False.
                 If strMailServer <> "" Then
                     Dim smtpServer As New SmtpClient(strMailServer)
                     iPort = EVDERELNumbers.IntegerValue(SystemDataValue(Settings, SystemFields.SU.ServerPort.ToString))
@@ -177,6 +177,8 @@ Partial Public Class WebLink
                     If SendEmail(smtpServer, strEmailAddress, "User " & strUserID, strFromAddress, strFromName, "", "Web Link Password Reset", strMessageHeader & strMessageBody & strMessageFooter & strReplyTo.Replace(Environment.NewLine, "<BR>") & strDiscFooter) = False Then
                         _emailFailed = True
                     End If
+                Else
+                    _emailFailed = True
                 End If
 
                 Return (_emailFailed = False)
