@@ -453,6 +453,7 @@ Partial Public Class WebLink : Inherits Business.SasBusiness
 
     Public Overloads Function SubmitRequisition(ByVal ApprovalTreeID As String, ByVal RequisitionKey As Integer) As Boolean
       Dim ap As AccountsPayable = Nothing
+      Dim BusinessAP As Business.AccountsPayable = Nothing
       Try
         ' This AccountsPayable instance is disposed in Finally whether or not the submit
         ' succeeds.
@@ -466,7 +467,7 @@ Partial Public Class WebLink : Inherits Business.SasBusiness
         Dim nApprovalTreeKey As Integer = dsApprovalTree.Tables(0).Rows(0)(nortaNix.SU.Fields.nApprovalTreeKey.ToString)
         ' This business-layer AccountsPayable takes the numeric tree key rather than the tree
         ' ID.
-        Dim BusinessAP As New Business.AccountsPayable
+        BusinessAP = New Business.AccountsPayable
         Dim results As nortaNix.UpdateResults = BusinessAP.SubmitRequisition(nApprovalTreeKey, RequisitionKey)
         If results.ErrorNumber = 0 Then
           Return True
@@ -479,6 +480,7 @@ Partial Public Class WebLink : Inherits Business.SasBusiness
         Me.CatchError(ex)
       Finally
         If ap IsNot Nothing Then ap.Dispose()
+        If BusinessAP IsNot Nothing Then BusinessAP.Dispose()
       End Try
     End Function
 
