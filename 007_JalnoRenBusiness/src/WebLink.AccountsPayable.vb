@@ -22,15 +22,17 @@ Partial Public Class WebLink
             Dim tnSave As SqlClient.SqlTransaction = Nothing
             ' This placeholder result is overwritten only by the delete calls.
             Results = New NortaNix.UpdateResults(-999, "Unknown Error")
+            Dim cSecurity As WebLink.Security = Nothing
+            Dim cGL As WebLink.GeneralLedger = Nothing
             Try
                 ' A dataset with no header row is rejected before any lookup of the first row.
                 If dsRQ.Tables(0).Rows.Count = 0 Then
                     Throw New Exception("Could not save.")
                 End If
                 Dim drRQ As DataRow = dsRQ.Tables(0).Rows(0)
-                Dim cSecurity As New WebLink.Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
+                cSecurity = New WebLink.Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
                 Dim bAllowEmployeeSelection As Boolean = cSecurity.UserAccess(WebLink.Security.AccessOptions.AllowAPDataEntryEmployeeSelection)
-                Dim cGL As New WebLink.GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
+                cGL = New WebLink.GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
 
                 ' A null expected date is rejected before the range check. Otherwise DateValue
                 ' would be handed DBNull.
@@ -56,7 +58,7 @@ Partial Public Class WebLink
                         End If
                     End If
                 Next
-                If DecimalValue(drRQ, SU.Fields.RQ_Amount.ToString) <> decTotal Then Throw New InvalidDataError(InvalidDataError.DataException.DuplicateID, "Detail amounts do not add up to header amount.")
+                If DecimalValue(drRQ, SU.Fields.RQ_Amount.ToString) <> decTotal Then Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Detail amounts do not add up to header amount.")
                 ' Percent lines are only accepted alongside at least one amount line.
                 If bHasPercent And Not bHasAmount Then Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Detail contains only percent lines.")
                 ' The split runs only after the total and percent checks, so those checks
@@ -77,7 +79,9 @@ Partial Public Class WebLink
                 ' These helpers are only needed for validation, so they are released before
                 ' the save connection opens.
                 cGL.Dispose()
+                cGL = Nothing
                 cSecurity.Dispose()
+                cSecurity = Nothing
 
                 If Not dsRQ.Relations.Contains("relRequisitionDetailKey") Then dsRQ.Relations.Add("relRequisitionDetailKey", dsRQ.Tables(SU.Tables.SAS_RequisitionDetail.ToString).Columns(SU.Fields.RequisitionDetail_Key.ToString), dsRQ.Tables(SU.Tables.SAS_RequisitionAccounts.ToString).Columns(SU.Fields.RequisitionDetail_Key.ToString))
 
@@ -311,11 +315,13 @@ Partial Public Class WebLink
                 ' The commit happens before the reload, so GetRQ reads committed data outside
                 ' the transaction.
                 tnSave.Commit()
+                tnSave = Nothing
 
                 dsRQ = GetRQ(ixRequisitionHeader)
             Catch ex As Exception
-                ' tnSave stays Nothing when the failure happens before the transaction starts,
-                ' for example in validation. In that case there is nothing to roll back.
+                ' tnSave is Nothing when the failure happens before the transaction starts,
+                ' for example in validation, or after it commits. In that case there is
+                ' nothing to roll back.
                 If tnSave IsNot Nothing Then tnSave.Rollback()
                 CatchError(ex)
             Finally
@@ -323,6 +329,8 @@ Partial Public Class WebLink
                 ' case.
                 If cnSave IsNot Nothing AndAlso cnSave.State <> ConnectionState.Closed Then cnSave.Close()
                 cnSave.Dispose()
+                If cGL IsNot Nothing Then cGL.Dispose()
+                If cSecurity IsNot Nothing Then cSecurity.Dispose()
             End Try
         End Sub
 
