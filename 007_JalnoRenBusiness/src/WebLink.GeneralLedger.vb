@@ -71,6 +71,7 @@ Partial Public Class WebLink
 		Public Sub UpdateReceivedFrom(ByRef ds As DataSet)
 			If Not LoggedIn() Then Throw New Exception("Could not save.")
 			Try
+				If Not ValidateReceivedFromRights() Then Exit Sub
 				If ds.Tables(0).Rows.Count = 0 Then
 					Throw New InvalidDataError(WebLink.InvalidDataError.DataException.DataNotFound, "Dataset is empty.")
 				End If
@@ -98,6 +99,7 @@ Partial Public Class WebLink
 		Private Function ValidateReceivedFromRights() As Boolean
 			Dim Security As New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
 			If Not Security.UserAccess(WebLink.Security.AccessOptions.EditReceivedFroms) Then
+				Security.Dispose()
 				Throw New InvalidCredentialError(InvalidCredentialError.InvalidCredentialErrors.AccessViolation, "User doesn't have EditReceivedFroms rights", _SourceIP, UserKey)
 			End If
 			Security.Dispose()
@@ -216,6 +218,7 @@ Partial Public Class WebLink
 				End If
 				Dim gl As New WebLink.GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
 				If EVDERELDates.DateValue(dr(Fields.ProcessingMonth.ToString)) < CDate(Date.Today.AddMonths(-2)) Or EVDERELDates.DateValue(dr(Fields.ProcessingMonth.ToString)) > gl.MaximumProcessingMonth Then
+					gl.Dispose()
 					Throw New InvalidDataError(WebLink.InvalidDataError.DataException.InvalidData, "Invalid Processing Month")
 
 				End If
@@ -363,8 +366,10 @@ Partial Public Class WebLink
 			End If
 			Dim Security As New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
 			If Not Security.UserAccess(WebLink.Security.AccessOptions.WebCR) Then
+				Security.Dispose()
 				Throw New InvalidCredentialError(InvalidCredentialError.InvalidCredentialErrors.AccessViolation, "User doesn't have WebCR rights", _SourceIP, UserKey)
 			End If
+			Security.Dispose()
 			Return True
 		End Function
 		''' <summary>
@@ -416,9 +421,12 @@ Partial Public Class WebLink
 				drCR(Fields.EntryFundKey.ToString) = iFundKey
 				drCR(Fields.EntryType.ToString) = SU.LookUpValues.EntryTypes.CashReceipt
 				Dim GeneralLedger As New Business.GeneralLedger
-				GeneralLedger.GLCashReceiptsSave(dsCR)
+				Results = GeneralLedger.GLCashReceiptsSave(dsCR)
+				If Results.ErrorNumber <> 0 Then
+					Throw New Exception("Could not save.")
+				End If
 
-				dsCR = GetCR(CRKey, iBatchKey)
+				dsCR = GetCR(EVDERELNumbers.IntegerValue(dsCR, Fields.EntryKey.ToString), iBatchKey)
 
 			Catch ex As Exception
 				CatchError(ex)
