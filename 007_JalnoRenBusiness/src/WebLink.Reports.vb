@@ -220,6 +220,7 @@ Partial Public Class WebLink
                 End If
             Catch ex As Exception
                 LogSystemException(ex, MethodBase.GetCurrentMethod.Name, "")
+                strWhere = "1=0"
             Finally
                 RowWhereClause = strWhere
             End Try
@@ -282,6 +283,7 @@ Partial Public Class WebLink
                             Next
                         Case SU.RwParameterTypes.rpUsers
                             Dim cls As New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
+                            Try
                             If Not cls.UserAccess(Security.AccessOptions.ApproveRequisitions) Then
                                 Dim dvUsers As New DataView(dtParameters)
                                 dvUsers.RowFilter = strFilter & " (" & SU.Fields.ParameterName.ToString & " = 'User ID')"
@@ -294,7 +296,9 @@ Partial Public Class WebLink
                                     rv.Row.AcceptChanges()
                                 Next
                             End If
-                            cls.Dispose()
+                            Finally
+                                cls.Dispose()
+                            End Try
                     End Select
                     drow = Nothing
                 Next drvReport
