@@ -75,7 +75,9 @@ Partial Public Class WebLink
     ''' </summary>
     Protected Function TestDisconnect() As Boolean
         Try
-            If WebLocked() = WebLocks.AdminLock Then Throw New SiteLockedError(MaintenanceMessage(), SiteLockedError.SiteLockedExceptions.SiteLocked)
+            Dim lockState As WebLocks = WebLocked()
+            If lockState = WebLocks.AdminLock Then Throw New SiteLockedError(MaintenanceMessage(), SiteLockedError.SiteLockedExceptions.SiteLocked)
+            If lockState = WebLocks.ResourceUnavailable Then Throw New SiteLockedError("Resources Unavailable", SiteLockedError.SiteLockedExceptions.ResourceUnavailable)
         Catch ex As SiteLockedError
             Throw
         Catch ex As Exception
@@ -191,6 +193,7 @@ Partial Public Class WebLink
             _SourceIP = ""
             UserActivityUpdate()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Protected Function TimeOut(ByVal LastActivity As DateTime) As Boolean
