@@ -21,6 +21,8 @@ Partial Public Class WebLink
             Dim oCn As New SqlConnection(ConnectionString)
             Dim oTransact As SqlClient.SqlTransaction = Nothing
             Dim UpdateResults As New NortaNix.UpdateResults(-999, "Unknown Error")
+            Dim clsSecurity As Security = Nothing
+            Dim clsGL As GeneralLedger = Nothing
 
             Try
                 Dim oPOBatch As System.Data.DataRow
@@ -40,7 +42,7 @@ Partial Public Class WebLink
                     End If
                     drPO = dsPO.Tables(0).Rows(0)
 
-                    Dim clsSecurity As New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
+                    clsSecurity = New Security(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
                     blnAPDataEntryEmployeeSelection = clsSecurity.UserAccess(Security.AccessOptions.AllowAPDataEntryEmployeeSelection)
                     intPOBatchKey = EVDEREL.EVDERELNumbers.IntegerValue(drPO, SU.Fields.POBatchKey.ToString)
                     oPOBatch = GetDataRow(SU.Procedures.Select.POBatch.ToString, "@Key", intPOBatchKey)
@@ -57,7 +59,7 @@ Partial Public Class WebLink
                     Catch ex As Exception
                         Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Invalid Processing Month.")
                     End Try
-                    Dim clsGL As New GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
+                    clsGL = New GeneralLedger(UserKey, _SourceIP, _DatabasePath, _AppUserPassword)
                     If drPO(SU.Fields.POExpectedDate.ToString) Is DBNull.Value Then
                         Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Invalid Expected Date.")
                     End If
@@ -102,7 +104,7 @@ Partial Public Class WebLink
                         End If
                     Next
                     If EVDEREL.EVDERELNumbers.DecimalValue(drPO, SU.Fields.POTotal.ToString) <> decLineTotal Then
-                        Throw New InvalidDataError(InvalidDataError.DataException.DuplicateID, "Detail amounts do not add up to header amount.")
+                        Throw New InvalidDataError(InvalidDataError.DataException.InvalidData, "Detail amounts do not add up to header amount.")
                     End If
 
                     ' Any percent line requires at least one non-percent purchasing-account line
@@ -125,7 +127,9 @@ Partial Public Class WebLink
                     ' Both helpers are disposed before the connection opens, since clsGL was
                     ' needed only for MaximumDate.
                     clsGL.Dispose()
+                    clsGL = Nothing
                     clsSecurity.Dispose()
+                    clsSecurity = Nothing
                     intPOKey = EVDEREL.EVDERELNumbers.IntegerValue(drPO, SU.Fields.POKey.ToString)
                     oCn.Open()
                     ' Serializable keeps the lines read at the next select locked until commit.
@@ -279,6 +283,8 @@ Partial Public Class WebLink
                     End If
                 End If
                 oCn.Dispose()
+                If clsGL IsNot Nothing Then clsGL.Dispose()
+                If clsSecurity IsNot Nothing Then clsSecurity.Dispose()
             End Try
         End Sub
 
