@@ -99,10 +99,15 @@ Partial Public Class WebLink
                         rptBase.ActiveReport.Document.Printer.PrinterName = ""
 
                         pdf = New DataDynamics.ActiveReports.Export.Pdf.PdfExport
+                        Try
 
-                        rptBase.ActiveReport.Run()
+                            rptBase.ActiveReport.Run()
 
-                        pdf.Export(rptBase.ActiveReport.Document, ReportPath & strTheFileName)
+                            pdf.Export(rptBase.ActiveReport.Document, ReportPath & strTheFileName)
+                        Finally
+                            pdf.Dispose()
+                            rptBase.ActiveReport.Document.Dispose()
+                        End Try
 
                         Return strTheFileName
 
