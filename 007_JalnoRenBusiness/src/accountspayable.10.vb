@@ -157,6 +157,12 @@ Partial Public Class AccountsPayable
             ' open the connection
             connection.Open()
 
+            ' begin the transaction and attach it to the commands
+            transaction = connection.BeginTransaction()
+            insertCommand.Transaction = transaction
+            updateCommand.Transaction = transaction
+            deleteCommand.Transaction = transaction
+
             ' update the dataset into the database
             UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, SU.Tables.APForm1099.ToString)
 
