@@ -292,8 +292,10 @@ Public Class clsRwSelections
     'Private methods
     Private Sub Load()
 
-        ' Errors are logged and not rethrown. After a failed first load, mdsSelections can
-        ' still be Nothing.
+        ' Errors are logged and not rethrown. After a failed load, mdsSelections is
+        ' Nothing.
+        mdsSelections = Nothing
+        mMainReportSelection = Nothing
         Try
             Dim obj As IBusiness = New ReportWriter
             mdsSelections = obj.GetDataSet(SU.Procedures.Search.spRWReportSelectionsSearch.ToString, "@Key", ReportKey)
@@ -304,9 +306,8 @@ Public Class clsRwSelections
             dv.Sort = SU.Fields.ReportSelectionNumber.ToString
             Dim intIndex As Integer = dv.Find(0) ' find the main report selection driver
 
-            ' When no row has selection number 0, mMainReportSelection is left unchanged. That
-            ' is Nothing on the first load, or the previous key's value after ReportKey is
-            ' changed.
+            ' When no row has selection number 0, mMainReportSelection stays Nothing, as
+            ' cleared at the start of Load.
             If intIndex > -1 Then
                 Dim objSelectionDriver As New clsRwSelection(dv(intIndex).Row)
                 mMainReportSelection = objSelectionDriver.ReportSelection
