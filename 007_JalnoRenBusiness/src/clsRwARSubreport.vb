@@ -152,7 +152,7 @@ Browsable(False)> _
       If lds_Report Is Nothing = False AndAlso lds_Report.Tables(0).Rows.Count > 0 Then
         ls_ReportName = lds_Report.Tables(0).Rows(0).Item(SU.Fields.trwReports_ReportName.ToString)
       End If
-      lds_Report.Dispose()
+      If lds_Report Is Nothing = False Then lds_Report.Dispose()
       lds_Report = Nothing
       lo_Data = Nothing
     End If
