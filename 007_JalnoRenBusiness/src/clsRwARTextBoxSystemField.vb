@@ -841,7 +841,7 @@ End Class
     Public Property Nickname() As String
         Get
             ' let me first try to find the nickname
-            Dim pos As Integer = EVDERELStrings.IndexOf(Me.Name, NICKNAME_PREFIX, True)
+            Dim pos As Integer = Me.Name.IndexOf(NICKNAME_PREFIX, Math.Min(_DATAFIELD_START, Me.Name.Length), StringComparison.Ordinal)
             If pos > -1 Then
                 Dim s As String = Substring(Me.Name, pos + NICKNAME_PREFIX.Length)
                 Return s
@@ -854,7 +854,7 @@ End Class
             ' Text after an existing prefix is replaced; otherwise the prefix and nickname are
             ' appended. Setting "" leaves a bare prefix, which still reads back as "".
             Dim sValue As String = Replace(Value, " ", "_")
-            Dim pos As Integer = EVDERELStrings.IndexOf(Me.Name, NICKNAME_PREFIX, True)
+            Dim pos As Integer = Me.Name.IndexOf(NICKNAME_PREFIX, Math.Min(_DATAFIELD_START, Me.Name.Length), StringComparison.Ordinal)
             If pos > -1 Then
                 Dim s As String = Substring(Me.Name, 0, pos)
                 Me.Name = s & NICKNAME_PREFIX & sValue
