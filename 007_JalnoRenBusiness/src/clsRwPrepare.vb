@@ -1835,7 +1835,7 @@ Imports EVDEREL
 
                             Case TypeOf ctl Is DataDynamics.ActiveReports.Label
                                 lblLabel = New DataDynamics.ActiveReports.Label
-                                AssignValidControlName(lblLabel, _ActiveReport, lblLabel.Name & "_" & CStr(iPages))
+                                AssignValidControlName(lblLabel, _ActiveReport, ctl.Name & "_" & CStr(iPages))
                                 lblLabel.Top = ctl.Top
                                 lblLabel.Left = ctl.Left + iFirstLeftOnCurrentPage
                                 CopyLabelProperties(ctl, lblLabel)
@@ -1972,8 +1972,8 @@ Imports EVDEREL
         strCalculate = "d_" & txtCalculate.Name
         strAsPercentOf = "d_" & txtAsPercentOf.Name
 
-        strSectionCode &= "double " & strCalculate & " = System.Convert.ToDouble(" & txtCalculate.Name & ".Value);" & Environment.NewLine
-        strSectionCode &= "double " & strAsPercentOf & " = System.Convert.ToDouble(" & txtAsPercentOf.Name & ".Value);" & Environment.NewLine
+        strSectionCode &= "double " & strCalculate & " = (" & txtCalculate.Name & ".Value == System.DBNull.Value) ? 0 : System.Convert.ToDouble(" & txtCalculate.Name & ".Value);" & Environment.NewLine
+        strSectionCode &= "double " & strAsPercentOf & " = (" & txtAsPercentOf.Name & ".Value == System.DBNull.Value) ? 0 : System.Convert.ToDouble(" & txtAsPercentOf.Name & ".Value);" & Environment.NewLine
         strSectionCode &= "if (" & strAsPercentOf & " == 0) {" & Environment.NewLine
         strSectionCode &= "    " & txt.Name & ".Value = 0;" & Environment.NewLine
         strSectionCode &= "}" & Environment.NewLine
