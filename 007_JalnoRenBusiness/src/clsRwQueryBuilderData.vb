@@ -217,8 +217,11 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
             'Remove any string constants from the where clause
             Dim reSQLString As New Regex("'([^']*)")
             Dim strConst As String = reSQLString.Match(strExtractedWhereClause).ToString()
+            Dim strPrev As String
             Do While Not strConst = ""
+                strPrev = strExtractedWhereClause
                 strExtractedWhereClause = strExtractedWhereClause.Replace(strConst & "'", "")
+                If strPrev = strExtractedWhereClause Then Exit Do
                 strConst = reSQLString.Match(strExtractedWhereClause).ToString()
             Loop
 
@@ -411,6 +414,7 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
                     strAlias = QueryBuildFormulasWhereHaving(dvFormulas(0)(SU.Fields.FieldBlob.ToString).ToString, oRunReportSelections,
                     dvFormulas, oVariables,
                     oVariableTable, oReportWriter, Views, iReportSelectionNumber)
+                    dvFormulas.RowFilter = SU.Fields.FieldCode.ToString & "='" & Field.Field & "'"
                     b = BooleanValue(dvFormulas(0).Row, SU.Fields.IsAggragation.ToString)
 
                     If oReport.ReportType = RWReportTypes.J AndAlso Not b Then
@@ -538,13 +542,14 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
                         dtReportFields.Rows.Add("Total")
                     End If
                 End If
-                ds.Dispose()
+                If ds IsNot Nothing Then ds.Dispose()
             End If
             If oReport.SuppressDuplicateDetailLines AndAlso (Not sbSelect.ToString.StartsWith("SELECT DISTINCT")) AndAlso sbSelect.ToString.StartsWith("SELECT ") Then
                 sbSelect.Insert(6, " DISTINCT")
             End If
         Catch ex As Exception
             ExceptionHandling.LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Throw
         End Try
         If FromWhere Then
             Return sbFrom.ToString & sbWhere.ToString & sbGroupBy.ToString & sbHaving.ToString
@@ -730,6 +735,7 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
             Next
         Catch ex As Exception
             ExceptionHandling.LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Throw
         End Try
         Return SQLClause
     End Function
@@ -803,6 +809,7 @@ Imports JalnoRen.Business.clsRwViewGroupDetails
             Return Replace(SQLString, strVariableField, strVariableValue, False)
         Catch ex As Exception
             ExceptionHandling.LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Throw
         End Try
         Return SQLString
     End Function
