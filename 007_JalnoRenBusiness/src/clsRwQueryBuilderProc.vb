@@ -18,9 +18,9 @@ Public Class clsRwQueryBuilderProc
     ''' Returns Nothing when the procedure returns no row, returns NULL, or any step fails.
     ''' </summary>
     Public Function SQL(ByVal iViewGroupKey As Integer, ByVal vReportType As SU.RWReportTypes, ByVal strQueryDetails As String, ByVal strQueryVariables As String, ByVal strQueryCriterion As String) As String
-        Dim com As SqlCommand
-        Dim myConnection As SqlConnection
-        Dim reader As SqlDataReader
+        Dim com As SqlCommand = Nothing
+        Dim myConnection As SqlConnection = Nothing
+        Dim reader As SqlDataReader = Nothing
         Dim msg As String
         '
         Try
@@ -95,6 +95,12 @@ Public Class clsRwQueryBuilderProc
             
         Catch ex As Exception
             LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Try
+                If reader IsNot Nothing Then reader.Close()
+                If com IsNot Nothing Then com.Dispose()
+                If myConnection IsNot Nothing Then myConnection.Dispose()
+            Catch exCleanup As Exception
+            End Try
             ' Any failure returns Nothing even if _SQL had been partly set.
             _SQL = Nothing
         End Try
