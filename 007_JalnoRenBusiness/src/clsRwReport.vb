@@ -71,6 +71,7 @@ Public Class clsRwReport
             ' Exceptions are logged, and the function then returns False.
             Dim StrProcedure As String = System.Reflection.MethodInfo.GetCurrentMethod.Name
             LogException(ex, StrProcedure, "")
+            ActiveReport = Nothing
         End Try
     End Function
 
@@ -196,6 +197,8 @@ Public Class clsRwReport
         Catch ex As Exception
             Dim business As New SasBusiness
             updateResults = business.SystemExceptionMessage(ex)
+        Finally
+            cn.Close()
         End Try
 
         Return updateResults
@@ -433,7 +436,7 @@ Public Class clsRwReport
                 If bIncludeSubReports AndAlso TypeOf oARControl Is ActiveReports.SubReport Then
                     Dim oSubreport As New clsRwARSubreport(CType(oARControl, ActiveReports.SubReport), -1, Nothing)
                     Dim oSubreportReport As New clsRwReport(oSubreport.SubreportKey)
-                    If oSubreportReport.ContainsDecimalFields(bIncludeSubReports) Then
+                    If oSubreportReport.ActiveReport IsNot Nothing AndAlso oSubreportReport.ContainsDecimalFields(bIncludeSubReports) Then
                         Return True
                     End If
                 End If
