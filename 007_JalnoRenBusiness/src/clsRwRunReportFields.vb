@@ -301,8 +301,10 @@ Public Class clsRwRunReportFields
             '
             For ViewLoop = 0 To oViewFields.Count - 1
                 oFormula = _Formulas.Item(oViewFields.Item(ViewLoop).Field)
-                ds.FormulaAddRow(oFormula.FormulaName, oFormula.FormulaCode, iSelection)
-                ProcessVariables(ds, oFormula.FormulaCode, iSelection)
+                If Not oFormula Is Nothing Then
+                    ds.FormulaAddRow(oFormula.FormulaName, oFormula.FormulaCode, iSelection)
+                    ProcessVariables(ds, oFormula.FormulaCode, iSelection)
+                End If
             Next ViewLoop
         Catch ex As Exception
             LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
@@ -330,7 +332,9 @@ Public Class clsRwRunReportFields
         '
         For ViewLoop = 0 To oViewFields.Count - 1
             oVariable = _Variables.Item(oViewFields.Item(ViewLoop).Field)
-            ds.VariableAddRow(oVariable.VariableKey, oVariable.VariableName, oVariable.VariableDataType, oVariable.ParameterTypeKey, iSelection, oVariable.ParameterTypeID)
+            If Not oVariable Is Nothing Then
+                ds.VariableAddRow(oVariable.VariableKey, oVariable.VariableName, oVariable.VariableDataType, oVariable.ParameterTypeKey, iSelection, oVariable.ParameterTypeID)
+            End If
         Next ViewLoop
         '
     End Sub
