@@ -640,9 +640,10 @@ Partial Public Class dsRunReportSelections
         Dim strRowFilter = Fields.VariableName.ToString & " = '" & Replace(strVariableName, "'", "''") & "' AND " _
                            & Fields.ReportSelectionNumber.ToString & " IN (0," & iSelection & ")"
         drv.RowFilter = strRowFilter
+        drv.Sort = Fields.ReportSelectionNumber.ToString & " DESC"
         If drv.Count = 0 Then Return ""
-        ' When both a selection-0 row and a row for iSelection match, the view has no sort. The
-        ' row taken here is therefore not chosen by selection number.
+        ' When both a selection-0 row and a row for iSelection match, the view is sorted by
+        ' selection number descending, so the row for iSelection is taken first.
         Dim dr As VariablesRow = drv(0).Row
         Return EVDERELStrings.ToString(dr.VariableValue)
     End Function
