@@ -77,13 +77,13 @@ Partial Public Class dsSavedSettings
                 SavedSettings.Rows.Add(dr)
             End If
 
-            ' The value must convert to the column type. If it fails, the exception is swallowed
+            ' The value must convert to the column type. If it fails, a message is shown
             ' and nothing is saved.
             SavedSettings.Rows(0)(FieldName.ToString()) = FieldValue
 
             WriteSettingsXml()
         Catch ex As Exception
-
+            MessageBox.Show("Cannot save application data: " & FieldName.ToString())
         Finally
 
         End Try
