@@ -206,7 +206,7 @@ Imports Infragistics.Win
     ''' </summary>
     Protected Overrides Sub RecordSave(ByVal Clear As Boolean)
 
-        If strUserFormat = strOriginalFormat Then
+        If String.Equals(strUserFormat, strOriginalFormat, StringComparison.Ordinal) Then
             bolCanceled = True
         Else
             bolSaved = True
@@ -292,7 +292,7 @@ Imports Infragistics.Win
 
         If grdFormats.Rows.Count > 0 Then
             For Each row As UltraWinGrid.UltraGridRow In grdFormats.Rows
-                If row.Cells(SU.Fields.Format.ToString).Text = strUserFormat Then
+                If String.Equals(row.Cells(SU.Fields.Format.ToString).Text, strUserFormat, StringComparison.Ordinal) Then
                     row.Activate()
                     Return
                 End If
