@@ -185,6 +185,7 @@ Public Class frmRwSubreports
         bolDataChanged = False
         bolCanceled = False
       End If
+      Return MsgRet
 
     Catch ex As Exception
       LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
