@@ -500,7 +500,7 @@ Partial Public Class frmSearch
 		'======================================================================================
 		' Procedure:	SaveDataView
 		'======================================================================================
-		SuComboEntry1.SetSearchDataView(grdSearch.DataView, Not mbolSortFilterChanged, False)
+		SuComboEntry1.SetSearchDataView(stSearchOptions.dvSearch, Not mbolSortFilterChanged, False)
 
 	End Sub
 
