@@ -50,7 +50,9 @@ Public Class frmSelect
       ' all read as canceled.
       FormCanceled = True
       grdSelect.Editable = _GridEditOption
-      If _dvSelect IsNot Nothing Then
+      If _dvSelect IsNot Nothing AndAlso _dvSelect.Count = 0 Then
+        Call EmptyView()
+      ElseIf _dvSelect IsNot Nothing Then
         grdSelect.DataView = _dvSelect
         Call GridSort()
         grdSelect.Rows(0).Activate()
@@ -86,6 +88,7 @@ Public Class frmSelect
       End If
       If _GridColumnFilters IsNot Nothing Then grdSelect.FilterGrid(_GridColumnFilters)
     Catch ex As Exception
+      Call LogError(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
     Finally
       ' Runs even when the load throws, because the Catch swallows the error.
       bolFormDataIsLoaded = FormDataIsLoaded
@@ -206,9 +209,10 @@ Public Class frmSelect
 
 #Region "Routines"
   Protected Overrides Sub PrintGrid()
-    Dim frmGrid As New frmPrintGrid
-    frmGrid.GridsToPrint = New SasControls.SuGrid() {grdSelect}
-    frmGrid.ShowDialog(Me)
+    Using frmGrid As New frmPrintGrid
+      frmGrid.GridsToPrint = New SasControls.SuGrid() {grdSelect}
+      frmGrid.ShowDialog(Me)
+    End Using
   End Sub
 #End Region
 
