@@ -77,8 +77,7 @@ Public Class frmSpreadSearch
                 ' The caller's WorksheetNumber is 1-based and is turned into a 0-based sheet index
                 ' here; 0 also selects the first sheet. An out-of-range index is ignored, which
                 ' leaves the sheet that opened active.
-                If _WorksheetNumber > 0 Then _WorksheetNumber -= 1
-                sprSearch.ActiveSheetIndex = _WorksheetNumber
+                sprSearch.ActiveSheetIndex = If(_WorksheetNumber > 0, _WorksheetNumber - 1, _WorksheetNumber)
             Catch ex As Exception
             End Try
 
