@@ -25,7 +25,7 @@ Public Module modReportControls
         ' Under Option Compare Text, and before the source/field split below.
         intPos = EVDEREL.EVDERELStrings.IndexOf(txt.DataField, "_", True)
         If intPos > -1 Then
-            txt.DataField = txt.DataField.Substring(0, intPos - 1)
+            txt.DataField = txt.DataField.Substring(0, intPos)
         End If
 
         ' The part before the dot becomes DataSource and the rest DataField, e.g.
@@ -157,7 +157,7 @@ Public Module modReportControls
                 For j = 0 To oActiveReport.Sections(i).Controls.Count - 1
                     ' Option Compare Text makes this comparison case-insensitive, so "txtAmount"
                     ' and "TXTAMOUNT" count as the same name.
-                    If oActiveReport.Sections(i).Controls(j).Name = strTry Then
+                    If Not oActiveReport.Sections(i).Controls(j) Is ctl AndAlso oActiveReport.Sections(i).Controls(j).Name = strTry Then
                         ' Built from strOriginal so suffixes do not pile up. If "txtAmount" and
                         ' "txtAmount_1" both exist, the next pass tries "txtAmount_2". After each
                         ' rename, every section is scanned again from the start.
