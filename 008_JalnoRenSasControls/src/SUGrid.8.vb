@@ -480,7 +480,7 @@ Partial Public Class SuGrid
                                         strFormattedValue = EVDEREL.EVDERELNumbers.DecimalValue(e.DataErrorInfo.InvalidValue).ToString(strFormat)
                                         If strFormattedValue.Length <= e.DataErrorInfo.Cell.Column.MaxLength Then
                                             objValue = strFormattedValue
-                                            bolTrimOnly = False
+                                            bolTrimOnly = True
                                         End If
                                     Catch ex As Exception
 
@@ -702,11 +702,10 @@ Partial Public Class SuGrid
         End If
 
         If Not [DontInitialize] And Not Me.[GridStyle] = GridStyles.Search And Not [Initializing] And Not bolInValidationEvents And Not ParentFormIsClosing() Then
+            Dim rowLast As UltraGridRow
+
+            rowLast = rowInitializing
             Try
-
-                Dim rowLast As UltraGridRow
-
-                rowLast = rowInitializing
 
                 ' rowInitializing stops the same row from being initialized again inside its
                 ' own initialization, for example through e.Row.Update below. It is set back
@@ -745,6 +744,8 @@ Partial Public Class SuGrid
                 LogSystemException(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
 
             Finally
+
+                rowInitializing = rowLast
 
             End Try
 
