@@ -335,10 +335,10 @@ Imports JalnoRen.SasGlobal
             ' Five characters or fewer means a one- or two-digit year that still needs a
             ' century. "01/2024" is seven characters and passes through unchanged.
             If strDate.Length <= 5 Then
-                ' Years above 20 go to the 1900s and the rest to the 2000s. For example,
-                ' "12/95" becomes "12/1995", "12/20" becomes "12/2020" and "12/21" becomes
-                ' "12/1921".
-                If CInt(strDate.Substring(intSlash)) > 20 Then
+                ' The culture's two-digit-year rule, the same one CDate uses, picks the 1900s
+                ' or the 2000s. For example, "12/95" becomes "12/1995", "12/20" becomes
+                ' "12/2020" and "12/21" becomes "12/2021".
+                If System.Globalization.CultureInfo.CurrentCulture.Calendar.ToFourDigitYear(CInt(strDate.Substring(intSlash))) < 2000 Then
                     strDate = strDate.Substring(0, intSlash) & "19" & strDate.Substring(intSlash, 2)
                 Else
                     ' A single digit after the slash gets "200", so "1/5" becomes "1/2005". A
