@@ -637,9 +637,9 @@ Imports NortaNix
         ' There is no DataFieldName check here, so boxes without a bound field are reset on AddNew
         ' as well.
         If e.DataGroup = strDataGroup Then
-            ' A new record starts checked when either DefaultChecked or Repeat is set; Repeat
-            ' forces True here and PreviousText is not consulted.
-            Me.NewData(bolDefaultChecked Or Me.Repeat, 0)
+            ' A new record starts from PreviousText when Repeat is set, otherwise from
+            ' DefaultChecked.
+            Me.NewData(If(Me.Repeat, bolPreviousChecked, bolDefaultChecked), 0)
         End If
     End Sub
     Private Sub dcSuDataControl_DataRowChanged(ByVal Sender As Object, ByVal e As DataEventArgs) _
@@ -693,6 +693,8 @@ Imports NortaNix
             ' Unlike FieldSaveEdit, DataSave writes the value even when it equals what the row
             ' already holds.
             Me.DataSave(dr)
+            ' The saved value is what Repeat gives the next new record.
+            bolPreviousChecked = Me.Checked
 
 
         Catch ex As Exception
@@ -739,9 +741,9 @@ Imports NortaNix
             ' data is invalid.
             If mBusLayer.ValidateData(Me) = False Then
                 If Not dcSuDataControl Is Nothing Then dcSuDataControl.DataValid(Me) = False
-                Return True
-            Else
                 Return False
+            Else
+                Return True
             End If
         End If
     End Function
