@@ -433,7 +433,7 @@ DefaultValue(True)>
         End Get
         Set(value As Object)
             txtEntryValue = value
-            If txtEntryValue Is Nothing And value IsNot Nothing And DefaultText <> "" Then
+            If (txtEntryValue Is Nothing OrElse txtEntryValue Is DBNull.Value) AndAlso value IsNot Nothing AndAlso value IsNot DBNull.Value AndAlso DefaultText <> "" Then
                 txtEntry.Text = DefaultText
             End If
             ' Every key assignment also resets the revert text to what is now shown.
@@ -859,7 +859,7 @@ DefaultValue(True)>
 
     ''' <summary>
     ''' Filter changes from the custom filter dialog are passed on only when the dialog closes with
-    ''' OK. The dialog reference is dropped only then.
+    ''' OK. The dialog reference is dropped then, or once the dialog has closed without OK.
     ''' </summary>
     Private Sub txtEntry_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles txtEntry.AfterRowFilterChanged
         Try
@@ -869,6 +869,9 @@ DefaultValue(True)>
                 If CustomRowFiltersDialog.DialogResult = Windows.Forms.DialogResult.OK Then
                     EntryBoxAfterRowFilterChangedEvent(sender, e)
                     CustomRowFiltersDialog = Nothing
+                ElseIf Not CustomRowFiltersDialog.Visible Then
+                    CustomRowFiltersDialog = Nothing
+                    EntryBoxAfterRowFilterChangedEvent(sender, e)
                 End If
             End If
         Catch ex As Exception
