@@ -452,13 +452,13 @@ Implements ICloneable
                     If UpdateReferences Then
                         If TextFieldName <> Nothing And TextFieldName <> DataFieldName Then
                             'only save into columns that exist in the table
-                            If dr.Table.Columns.IndexOf(TextFieldName.ToString) > 0 Then
+                            If dr.Table.Columns.IndexOf(TextFieldName.ToString) >= 0 Then
                                 dr.Item(TextFieldName.ToString) = TextBoxText
                             End If
                         End If
 
                         If Not RefFieldName = 0 Then
-                            If dr.Table.Columns.IndexOf(RefFieldName.ToString) > 0 Then
+                            If dr.Table.Columns.IndexOf(RefFieldName.ToString) >= 0 Then
                                 dr.Item(RefFieldName.ToString) = ValidationMessageReference
                             End If
                         End If
