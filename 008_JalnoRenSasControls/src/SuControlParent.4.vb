@@ -291,8 +291,12 @@ Public Overridable ReadOnly Property TextBoxValue() As Decimal
             If IsNumeric(strValue.Replace(",", "")) Then
                 ' After the commas are removed, CInt rounds half to even: "1,234" gives 1234,
                 ' "2.5" gives 2 and "3.5" gives 4. A number outside the Integer range passes
-                ' IsNumeric but throws OverflowException here, and this getter does not catch it.
-                Return CInt(strValue.Replace(",", ""))
+                ' IsNumeric but overflows here, and then gives DBNull.Value.
+                Try
+                    Return CInt(strValue.Replace(",", ""))
+                Catch ex As OverflowException
+                    Return System.DBNull.Value
+                End Try
             End If
             Return System.DBNull.Value
         End Get
