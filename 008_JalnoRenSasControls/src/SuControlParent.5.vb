@@ -29,6 +29,7 @@ Partial Public Class SuControlParent
         TextChangedProcess(e)
     End Sub
     Friend Sub TextChangedProcess(ByVal e As System.EventArgs)
+        Dim bolGuardSet As Boolean = False
         Try
             If TypeOf Me.cEntryBox Is UltraWinGrid.UltraCombo Then
                 ' While the combo list is open, every text change is passed to the host. The
@@ -39,10 +40,10 @@ Partial Public Class SuControlParent
                 End If
             End If
             ' Re-entrancy guard, because setting TextBoxText below (IncrementValue) raises
-            ' TextChanged again. The Exit Sub on the next check still passes through Finally,
-            ' so the flag is always cleared.
+            ' TextChanged again. Only the call that set the flag clears it in Finally.
             If bolTextChangedRunning Then Exit Sub
             bolTextChangedRunning = True
+            bolGuardSet = True
             ' fixes a win98 bug with textchanged event
             If BeforeEdit = "" And TextBoxText = "" Then Exit Sub
             ' Only the first change after a non-Changed code updates the validation state and
@@ -81,7 +82,7 @@ Partial Public Class SuControlParent
         Catch ex As Exception
             LogSystemException(Me, ex, Reflection.MethodBase.GetCurrentMethod().Name, "")
         Finally
-            bolTextChangedRunning = False
+            If bolGuardSet Then bolTextChangedRunning = False
         End Try
     End Sub
     Protected Sub RaiseTextBoxTextChanged(ByVal e As System.EventArgs)
@@ -387,10 +388,10 @@ Partial Public Class SuControlParent
                 If PreviousText <> "" Then  ' previous text repeated
                     If EditType = EditTypes.DateTimeType Then
                         Try
-                            ' The time is shown in 12-hour form, e.g. "02:30 PM". A value that
-                            ' formats as "12:00 PM" is not written.
+                            ' The time is shown in 12-hour form, e.g. "02:30 PM". A value with
+                            ' no time of day is not written.
                             Dim Tempstring As String = String.Format("{0:hh:mm tt}", CDate(PreviousText))
-                            If Tempstring <> "12:00 PM" Then
+                            If CDate(PreviousText).TimeOfDay <> TimeSpan.Zero Then
                                 cEntryBox2.Text = Tempstring
                             End If
                         Catch ex As Exception
@@ -429,8 +430,8 @@ Partial Public Class SuControlParent
             End If
             If e.KeyChar.ToString = "+" And EditType = EditTypes.NumericType And AllowDecimals = True Then
                 CalculatorShow("+")
-                ' Exit Try leaves e.Handled unchanged, then falls through to raise
-                ' TextBoxKeyPress.
+                e.Handled = True
+                ' Exit Try falls through to raise TextBoxKeyPress.
                 Exit Try
             End If
             ValidKey = True
