@@ -291,7 +291,7 @@ Partial Public Class SuControlParent
                         End Select
                         ' A formatted number longer than MaxLength leaves the text as typed,
                         ' and the entry still passes.
-                        If (strNumber.Length <= MaxLength) Then EntryCtrl.Text = strNumber
+                        If (strNumber.Length <= MaxLength Or MaxLength = 0) Then EntryCtrl.Text = strNumber
                     End If
                 Case EditTypes.EmployerIDType
                     Try
