@@ -172,9 +172,9 @@ ByVal cell As UltraGridCell, ByVal ReturnedDataRow As DataRow)
     Public Function LinqSearch(ByVal ColumnKey As String, ByVal SearchIndex As Long) As UltraGridRow
         Dim foundRow As UltraGridRow = Nothing
         Try
-            ' Any cell that does not parse as a number ends the whole search with Nothing, even
-            ' when a later row would match.
-            foundRow = Me.Rows.GetAllNonGroupByRows.OfType(Of UltraGridRow).ToList.Find(Function(row1) Long.Parse(row1.GetCellValue(ColumnKey)) = SearchIndex)
+            ' A cell that does not parse as a number is treated as not matching, and the search
+            ' goes on to later rows.
+            foundRow = Me.Rows.GetAllNonGroupByRows.OfType(Of UltraGridRow).ToList.Find(Function(row1) CellValueEquals(row1.GetCellValue(ColumnKey), SearchIndex))
         Catch ex As Exception
         End Try
         Return foundRow
@@ -183,10 +183,15 @@ ByVal cell As UltraGridCell, ByVal ReturnedDataRow As DataRow)
     Public Function LinqSearch(ByVal ColumnKey As String, ByVal SearchIndex As Integer) As UltraGridRow
         Dim foundRow As UltraGridRow = Nothing
         Try
-            foundRow = Me.Rows.GetAllNonGroupByRows.OfType(Of UltraGridRow).ToList.Find(Function(row1) Integer.Parse(row1.GetCellValue(ColumnKey)) = SearchIndex)
+            foundRow = Me.Rows.GetAllNonGroupByRows.OfType(Of UltraGridRow).ToList.Find(Function(row1) CellValueEquals(row1.GetCellValue(ColumnKey), SearchIndex))
         Catch ex As Exception
         End Try
         Return foundRow
+    End Function
+
+    Private Shared Function CellValueEquals(ByVal Value As Object, ByVal Search As Long) As Boolean
+        Dim lngValue As Long
+        Return Value IsNot Nothing AndAlso Long.TryParse(Value.ToString, lngValue) AndAlso lngValue = Search
     End Function
 
     Public Function LinqSearchPartial(ByVal ColumnIndex As Integer, ByVal SearchText As String) As UltraGridRow
@@ -539,6 +544,7 @@ DontGetVisibleActiveColumn:
             Next
         Catch ex As Exception
         End Try
+        Return -1
     End Function
 
     <System.ComponentModel.Browsable(False) _
