@@ -198,8 +198,9 @@ Partial Public Class SuGrid
         SelectAll = True
 
         Try
-            ' Only the collection in Rows is walked. Rows inside child bands are not visited.
-            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows
+            ' Data rows of the top band are walked, including those under group-by rows. Rows
+            ' inside child bands are not visited.
+            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows.GetAllNonGroupByRows()
                 Try
                     ' The active row is committed first so that a tick still being edited is
                     ' counted. A failure here is ignored so the list is still built.
@@ -516,7 +517,7 @@ Partial Public Class SuGrid
 
     ''' <summary>
     ''' Only the children of Row are changed, always in the Selected field, and they are
-    ''' committed with Row.Update instead of RowUpdate. Errors are swallowed.
+    ''' committed with Row.Update instead of RowUpdate. Errors are logged and swallowed.
     ''' </summary>
     Public Sub SelectUnselectAll(ByVal Row As UltraGridRow, ByVal Selected As Boolean)
         Try
@@ -536,6 +537,7 @@ Partial Public Class SuGrid
                 Next
             Next
         Catch ex As Exception
+            LogSystemException(ex, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
         Finally
             ActiveRowScrollRegion.Scroll(RowScrollAction.AllRowsIntoView)
         End Try
