@@ -38,7 +38,7 @@ Partial Public Class SuGrid
                 strTable = System.Text.RegularExpressions.Regex.Replace(strTable.Substring(0, strTable.Length - 4), "[^A-Za-z0-9]", "")
                 ' A Nothing encoding makes XmlTextWriter write UTF-8, and standalone="yes" is
                 ' declared.
-                Dim xWriter As New XmlTextWriter(FileName, Nothing)
+                Using xWriter As New XmlTextWriter(FileName, Nothing)
                 xWriter.WriteStartDocument(True)
                 xWriter.WriteStartElement(strTable & "Table")
                 For Each row As UltraGridRow In Rows
@@ -47,6 +47,7 @@ Partial Public Class SuGrid
                 xWriter.WriteEndElement()
                 xWriter.WriteEndDocument()
                 xWriter.Close()
+                End Using
             ElseIf FileName.ToLower.EndsWith(".txt") Then
                 ' This creates or empties the file and closes the handle before StreamWriter
                 ' reopens it. Leaving it open would make the second open fail.
