@@ -945,7 +945,7 @@ Partial Public Class SuGrid
     Public Sub FixPosition(RightBorder As Integer, BottomBorder As Integer)
 
         '   Position to not hit the margin
-        If RightBorder > 0 AndAlso Parent.Width - Left - 2 > 0 Then
+        If RightBorder > 0 AndAlso RightBorder - Left - 2 > 0 Then
             ' Anchoring is not checked in this branch. RightBorder 600 with Left 10 gives
             ' Width 588.
             Width = RightBorder - Left - 2
