@@ -451,11 +451,11 @@ Partial Public Class SuGrid
                             Return False
                         End If
                     Next
-                    Return True
                 Catch ex As Exception
 
                 End Try
             Next
+            Return Me.Rows.Count > 0
         Catch ex As Exception
             Return False
         End Try
