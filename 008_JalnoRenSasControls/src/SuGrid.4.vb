@@ -345,7 +345,7 @@ Partial Public Class SuGrid
                                 If Editable = GridEditOptions.NoEdit Then
                                     '14488
                                     If PrimaryKeyFieldName = Fields.Unknown Then
-                                        If CInt(r.Cells(DataFieldName.ToString).Value) = 0 Then
+                                        If EVDEREL.EVDERELNumbers.IntegerValue(r.Cells(DataFieldName.ToString).Value) = 0 Then
                                             r.Cells(DataFieldName.ToString).Value = intBatchKey
                                             RowUpdate(r)
                                         End If
@@ -353,7 +353,7 @@ Partial Public Class SuGrid
                                         ' OrElse means a row with a null primary key is
                                         ' stamped without reading the data field.
                                         If (r.Cells(PrimaryKeyFieldName.ToString).Value Is System.DBNull.Value) OrElse _
-                                        (CInt(r.Cells(DataFieldName.ToString).Value) = 0) Then
+                                        (EVDEREL.EVDERELNumbers.IntegerValue(r.Cells(DataFieldName.ToString).Value) = 0) Then
                                             r.Cells(DataFieldName.ToString).Value = intBatchKey
                                             RowUpdate(r)
                                         End If
