@@ -223,14 +223,17 @@ Partial Public Class SuGrid
         Do While gridEnum.MoveNext
           tmpRow = gridEnum.Current
           ' The enumerator may return rows of other bands; only rows of the given band are
-          ' cleared. An exception ends the whole loop, so later rows keep their values.
+          ' cleared. An exception on one row is passed over, and later rows are still cleared.
           If tmpRow.Band.Index = BandIndex Then
-            tmpRow.Cells(ColumnKey).Value = DBNull.Value
-            ValidationChange(tmpRow.Cells(ColumnKey), "", ValidationCode)
+            Try
+              tmpRow.Cells(ColumnKey).Value = DBNull.Value
+              ValidationChange(tmpRow.Cells(ColumnKey), "", ValidationCode)
+            Catch 'Invalid date could hit here
+            End Try
           End If
         Loop
       End If
-    Catch 'Invalid date could hit here
+    Catch
     End Try
   End Sub
 
@@ -260,6 +263,7 @@ Partial Public Class SuGrid
           Return tmpColumn.Index
         End If
       Next
+      Return -1
     Catch ex As Exception
       Return -1
     End Try
