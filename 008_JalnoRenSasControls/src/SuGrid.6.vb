@@ -442,15 +442,15 @@ Partial Public Class SuGrid
                 Return True
             End If
 
-            ' Option Compare Text makes this Select Case, and the String comparison below, ignore
-            ' case, so "abc" changed to "ABC" counts as unchanged.
+            ' Option Compare Text makes this Select Case ignore case. The String comparison below
+            ' is ordinal, so "abc" changed to "ABC" counts as changed.
             Select Case Cell.Column.DataType.Name
                 Case = "Boolean"
                     Return Not EVDEREL.EVDERELMisc.ToBoolean(objBefore) = EVDEREL.EVDERELMisc.ToBoolean(Cell.Value)
                 Case "DateTime", "Date"
                     Return EVDEREL.EVDERELDates.DateCompare(objBefore, Cell.Value) <> 0
                 Case = "String"
-                    Return EVDEREL.EVDERELStrings.ToString(objBefore) <> EVDEREL.EVDERELStrings.ToString(Cell.Value)
+                    Return String.CompareOrdinal(EVDEREL.EVDERELStrings.ToString(objBefore), EVDEREL.EVDERELStrings.ToString(Cell.Value)) <> 0
                 Case Else
                     Return EVDEREL.EVDERELNumbers.DecimalValue(objBefore) <> EVDEREL.EVDERELNumbers.DecimalValue(Cell.Value)
             End Select
