@@ -171,7 +171,7 @@ Partial Public Class SuGrid
       ' An active row whose active cell holds an uncommitted edit is marked Changed so it gets
       ' validated. Rows tagged NewData are left as they are.
       If Row.IsActiveRow AndAlso Not bolOptionalField AndAlso Not ActiveCell Is Nothing _
-      AndAlso ActiveCell.IsInEditMode And ActiveCell.DataChanged Then
+      AndAlso ActiveCell.IsInEditMode AndAlso ActiveCell.DataChanged Then
         Row.Tag = ValidationCodes.Changed
       End If
       ' Rows tagged with a CheckState are skipped entirely, and their child rows are skipped
@@ -251,6 +251,8 @@ Partial Public Class SuGrid
     Catch ex As ProcessCanceledError
       Throw
     Catch ex As Exception
+      bolValid = False
+      LogSystemException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
     End Try
   End Sub
 
@@ -560,11 +562,14 @@ Partial Public Class SuGrid
     If CustomRowFiltersDialog Is Nothing Then
       RaiseEvent RowFilterActuallyChanged(sender, e)
     Else
-      ' While a custom filter dialog exists, the change is reported only after OK, and the
-      ' dialog reference is then cleared.
+      ' While a custom filter dialog is open, changes are not reported. Once it has closed, the
+      ' change is reported and the dialog reference is then cleared.
       If CustomRowFiltersDialog.DialogResult = DialogResult.OK Then
         RaiseEvent RowFilterActuallyChanged(sender, e)
         CustomRowFiltersDialog = Nothing
+      ElseIf CustomRowFiltersDialog.DialogResult <> DialogResult.None Then
+        CustomRowFiltersDialog = Nothing
+        RaiseEvent RowFilterActuallyChanged(sender, e)
       End If
     End If
   End Sub
