@@ -288,7 +288,11 @@ Public Class SuGrid
             If Not (e.KeyValue = 38 OrElse e.KeyValue = 40) AndAlso Editable = GridEditOptions.SelectOnly Then
                 If Not ActiveCell Is Nothing Then
                     If ActiveCell.Column.Key <> NortaNix.SU.Fields.stdvalue.ToString Then
-                        If e.Alt Or e.Control Or e.KeyCode < Keys.Space Then
+                        If e.Alt Or e.Control Or e.KeyCode < Keys.Space _
+                                Or Not (e.KeyCode = Keys.Space _
+                                        Or (e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.D9) _
+                                        Or (e.KeyCode >= Keys.A And e.KeyCode <= Keys.Z) _
+                                        Or (e.KeyCode >= Keys.NumPad0 And e.KeyCode <= Keys.NumPad9)) Then
                             SearchGridPartial("")
                         Else
                             ' Letter keys give upper case here whatever the Shift state, since
