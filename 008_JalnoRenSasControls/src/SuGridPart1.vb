@@ -394,8 +394,9 @@ Partial Public Class SuGrid
             Else
                 ValidationChange(Cell, strController, ValidationCode)
             End If
-        Catch
-
+        Catch ex As Exception
+            LogSystemException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            ValidationChange(Cell, ValidationCode)
         End Try
     End Sub
     Private Function ReferenceFieldValue(ByVal dr As DataRow, ByVal FieldName As SU.Fields) As String
