@@ -42,6 +42,7 @@ Public Class suGridGroupByBoxCreationFilter
                     ' Example: box at X=10, start header at X=100, end header at X=250 with width
                     ' 80 gives a button at X=110, 230 wide, spanning both headers and the box's
                     ' full height.
+                    If bteYear IsNot Nothing AndAlso bteDayOfWeek IsNot Nothing Then
                     intX = parent.Rect.X + bteYear.Rect.X
                     intY = parent.Rect.Y
                     intWidth = bteDayOfWeek.Rect.X + bteDayOfWeek.Rect.Width - bteYear.Rect.X
@@ -51,6 +52,7 @@ Public Class suGridGroupByBoxCreationFilter
                     If intWidth > 0 And intHeight > 0 Then
                         objButtonUIElement.Rect = New System.Drawing.Rectangle(intX, intY, intWidth, intHeight)
                         parent.ChildElements.Add(objButtonUIElement)
+                    End If
                     End If
                 End If
             Next
