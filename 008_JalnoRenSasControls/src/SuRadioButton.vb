@@ -210,9 +210,10 @@ Public Class SuRadioButton
             Else
                 ' A DataFieldName of 0 means no column is bound, so the row is not read.
                 If Not DataFieldName = 0 Then
-                    ' The column is looked up by the enum member's name and must hold a value
-                    ' CBool accepts; the loaded value becomes OriginalChecked and is marked Pass.
-                    NewData(CBool(e.SelectedDataRow.Item(DataFieldName.ToString)), ValidationCodes.Pass)
+                    ' The column is looked up by the enum member's name and must hold a null or a
+                    ' value CBool accepts; a null loads as unchecked. The loaded value becomes
+                    ' OriginalChecked and is marked Pass.
+                    NewData(Not e.SelectedDataRow.IsNull(DataFieldName.ToString) AndAlso CBool(e.SelectedDataRow.Item(DataFieldName.ToString)), ValidationCodes.Pass)
                 End If
             End If
         End If
