@@ -869,6 +869,7 @@ Partial Public Class SuRadioGroup
 #Region " SuRadioButton Method RadioButtonAdd"
 
     Private intRadioButtonWidth As Integer       'Realized size
+    Private bolRadioButtonPositionSet As Boolean 'First button placed
     ''' <summary>
     ''' Adds one button at the next grid cell, filling each row left to right and wrapping to a
     ''' new row after RadioButtonColumns buttons. The column counter is a Static local, so it
@@ -880,11 +881,12 @@ Partial Public Class SuRadioGroup
         Dim NewRadioButton As SuRadioButton       'New button
         Dim IndexX As Integer            'Put button here.
         Static intRadioButtonCurrentColumn As Integer
-        ' An empty point (0,0) means no button has been placed yet. That first call starts at
+        ' Until the first button is placed, the position is not set. That first call starts at
         ' RadioButtonStartingPosition and works out the shared column width, and later calls
         ' step from the last position.
-        If ptRadioButtonPosition = Nothing Then
+        If Not bolRadioButtonPositionSet Then
             ptRadioButtonPosition = ptRadioButtonStartingPosition 'Initialize
+            bolRadioButtonPositionSet = True
             ' MinimumSize.Width is preferred so the layout does not depend on the current
             ' size. The current Width is used only when no minimum is set.
             IndexX = Me.MinimumSize.Width
