@@ -571,6 +571,7 @@ Public Property ValidCode() As ValidationCodes
             RaiseEvent CellValidated(Me, e)
             bolInChange = False
         Catch ex As Exception
+            bolInChange = False
             SharedFunctions.LogSystemException(Me, ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
         End Try
     End Sub
@@ -877,6 +878,7 @@ Public Property ValidCode() As ValidationCodes
             Return -1
         Catch ex As Exception
             LogSystemException(ex)
+            Return -1
         End Try
     End Function
 
@@ -888,10 +890,14 @@ Public Property ValidCode() As ValidationCodes
     Public Overloads Sub CellReplace(ByVal SheetIndex As Integer, ByVal searchString As String, ByVal ReplaceString As String, ByVal StartRowIndex As Integer, ByVal StartColumnIndex As Integer, ByVal EndRowIndex As Integer, ByVal EndColumnIndex As Integer, ByVal ExactMatch As Boolean)
         Dim intRowIndex As Integer
         Dim intColumnIndex As Integer
+        Dim intFirstColumnIndex As Integer = StartColumnIndex
+        Dim intLastRowIndex As Integer = EndRowIndex
         Try
             ' The loop runs only while the search finds a text match. An exact match replaces the
             ' whole cell text; otherwise every occurrence within the cell is replaced. Each new
-            ' search starts from the row of the last hit.
+            ' search starts from the cell after the last hit: the rest of its row, then the rows
+            ' below it from the first column.
+            Do
             While Search(SheetIndex, searchString, False, ExactMatch, False, False, True, False, False, True, _
                          StartRowIndex, StartColumnIndex, EndRowIndex, EndColumnIndex, intRowIndex, intColumnIndex) = _
                          SearchFoundFlags.CellText
@@ -901,8 +907,22 @@ Public Property ValidCode() As ValidationCodes
                 Else
                     Sheets(SheetIndex).Cells(intRowIndex, intColumnIndex).Text = ReplaceString
                 End If
-                StartRowIndex = intRowIndex
+                If intColumnIndex < EndColumnIndex Then
+                    StartRowIndex = intRowIndex
+                    StartColumnIndex = intColumnIndex + 1
+                    EndRowIndex = intRowIndex
+                Else
+                    StartRowIndex = intRowIndex + 1
+                    StartColumnIndex = intFirstColumnIndex
+                    EndRowIndex = intLastRowIndex
+                    If StartRowIndex > EndRowIndex Then Exit Do
+                End If
             End While
+            If EndRowIndex >= intLastRowIndex Then Exit Do
+            StartRowIndex = EndRowIndex + 1
+            StartColumnIndex = intFirstColumnIndex
+            EndRowIndex = intLastRowIndex
+            Loop
         Catch ex As Exception
             LogSystemException(ex)
         End Try
@@ -923,6 +943,7 @@ Public Property ValidCode() As ValidationCodes
             Return -1
         Catch ex As Exception
             LogSystemException(ex)
+            Return -1
         End Try
     End Function
     Public Function ColumnFind(ByVal SheetIndex As Integer, ByVal searchString As String, ByVal RowIndex As Integer) As Integer
@@ -941,6 +962,7 @@ Public Property ValidCode() As ValidationCodes
             Return -1
         Catch ex As Exception
             LogSystemException(ex)
+            Return -1
         End Try
     End Function
     ''' <summary>
