@@ -405,7 +405,7 @@ Public Class SuTreeView
                 If ParentNodeFieldName <> 0 Then
                     ' Option Compare Text makes this comparison case-insensitive, so parent values
                     ' differing only in case share one node.
-                    If strParentKey <> drv(ParentNodeFieldName.ToString).ToString Then
+                    If NodeParent Is Nothing OrElse strParentKey <> drv(ParentNodeFieldName.ToString).ToString Then
                         strParentKey = drv(ParentNodeFieldName.ToString).ToString
                         NodeParent = Nodes.Add(strParentKey)
                     End If
@@ -579,6 +579,7 @@ Public Class SuTreeView
                 RaiseEvent NodeDoubleClicked(Me, e2)
             End With
         Catch ex As Exception
+            LogSystemException(Me, ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
         End Try
     End Sub
 
