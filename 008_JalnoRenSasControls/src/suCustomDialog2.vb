@@ -19,8 +19,8 @@ Public Class suCustomDialog2
     Dim bolCheckBoxChecked As Boolean = False
 
     ''' <summary>
-    ''' Only ButtonClick sets this, so the close box, Alt+F4 and code calling Close are all
-    ''' cancelled until a button is pressed.
+    ''' Only ButtonClick and a failed SetButtons set this, so the close box, Alt+F4 and code calling
+    ''' Close are all cancelled until a button is pressed.
     ''' </summary>
     Dim bolFormIsClosing As Boolean = False
     Private Sub suCustomDialog2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -226,6 +226,8 @@ Public Class suCustomDialog2
                 End If
             End If
             If bolCheckBoxShow Then
+                ' Moved below the message or entry, to the panel's bottom as grown above.
+                suCheckBox1.Top = panMain.Height
                 Me.Height = Me.Height + suCheckBox1.Height
                 suCheckBox1.TabIndex = Entry_Next_Tab
             End If
@@ -284,6 +286,7 @@ Public Class suCustomDialog2
 
         Catch except As Exception
             LogSystemException(except, System.Reflection.MethodInfo.GetCurrentMethod.Name, "")
+            bolFormIsClosing = True
             Me.Close()
         End Try
     End Sub
