@@ -854,7 +854,7 @@ Public Class suDateTimeEntry
         ' The default date is applied only when it parses and the current text is not a date, so
         ' an entered date is never replaced.
         If EVDEREL.EVDERELDates.IsDate(DefaultText) Then
-            If EVDEREL.EVDERELDates.IsDate(TextBoxText) = False Then
+            If EVDEREL.EVDERELDates.IsDate(txtDateEntry.Text) = False Then
                 ' The dropdown opens at the default date, provided it lies within MinDate and
                 ' MaxDate.
                 SetDateValue(EVDEREL.EVDERELDates.DateValue(DefaultText))
