@@ -322,6 +322,7 @@ Public Class EVDERELData
                 End If
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -346,7 +347,7 @@ Public Class EVDERELData
                             Return True
                         End If
                     Next
-                    Return True
+                    Return False
 
                 Case DataRowState.Unchanged
                     Return False
