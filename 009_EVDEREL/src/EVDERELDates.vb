@@ -156,7 +156,7 @@ Public Class EVDERELDates
       Tokens = FiscalString.Split(New String() {"/", "-"}, StringSplitOptions.RemoveEmptyEntries)
 
       If Tokens.Length < 2 Or Tokens.Length > 3 Then Return ""
-      If Tokens.Length > 3 Then Tokens(1) = Tokens(2)
+      If Tokens.Length = 3 Then Tokens(1) = Tokens(2)
 
       Month = Tokens(0)
       Year = Tokens(1)
@@ -399,7 +399,7 @@ Public Class EVDERELDates
             ' time guessed from the AM window reaches the comparison below.
             CompareTime = ""
           ElseIf Hours > 12 Then
-            strAMPM = "PM"
+            strAMPM = If(Hours = 24, "AM", "PM")
             CompareTime = ""
             Hours -= 12
           ElseIf AMIndex > 0 Then
