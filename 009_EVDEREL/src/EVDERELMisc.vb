@@ -188,9 +188,8 @@ QuitFunction:
     Public Shared Function RegistrySetting(ByVal RegistryKeyName As String, ByVal RegistryValueName As String, ByVal DefaultValue As String) As String
         Try
             ' GetValue returns DefaultValue when the value name is missing. It returns Nothing
-            ' when the key itself is missing, and the ToString then throws, so that case yields ""
-            ' rather than DefaultValue.
-            Return My.Computer.Registry.GetValue(RegistryKeyName, RegistryValueName, DefaultValue).ToString
+            ' when the key itself is missing, and that case also falls back to DefaultValue.
+            Return If(My.Computer.Registry.GetValue(RegistryKeyName, RegistryValueName, DefaultValue), DefaultValue).ToString
         Catch ex As Exception
         End Try
         Return ""
@@ -259,6 +258,9 @@ QuitFunction:
             ' The buffer is tripled so each line keeps its full margin.
             Dim intEstWidth As Integer = CInt(MeasureString(HeaderCaption & "".PadRight(AdditionalBufferCharacters * 3, "o"c), controlFont).Width / 3)
             Dim aryWords As String() = HeaderCaption.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            If aryWords.Length = 1 Then
+                Return CInt(MeasureString(aryWords(0) & "".PadRight(AdditionalBufferCharacters, "o"c), controlFont).Width)
+            End If
             Dim i As Integer
             Dim sglLargestWordWidth As Single
             Dim intLargestWordElement As Integer = 0
@@ -274,8 +276,7 @@ QuitFunction:
             ' One extra "o" stands in for the space between the first two words.
             Dim sizeFirstTwoWords As SizeF = MeasureString(aryWords(0) & aryWords(1) & "".PadRight(AdditionalBufferCharacters + 1, "o"c), controlFont)
             ' The header is never narrower than its widest word. With exactly two words, that
-            ' word's width is used directly. Any exception, such as a caption whose only word has
-            ' trailing spaces, makes the function return 0.
+            ' word's width is used directly. Any exception makes the function return 0.
             If aryWords.GetUpperBound(0) = 1 OrElse sizeLargestWord.Width > intEstWidth Then
                 Return CInt(sizeLargestWord.Width)
             End If
