@@ -97,6 +97,10 @@ Friend Class DownloadThread
             DownloadCleanup(_TempDir)
         Catch ex As Exception
             LogException(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+            _CallingForm.UpdateMessage("Download failed")
+            _CallingForm.ResetUi()
+            'attempt cleanup
+            DownloadCleanup(_TempDir)
         Finally
         End Try
     End Sub
