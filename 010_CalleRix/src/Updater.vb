@@ -212,7 +212,8 @@ Public Class Updater
 
             Return theMemStream.ToArray()
         Catch ex As Exception
-            Return Nothing
+            LogException(ex, System.Reflection.MethodBase.GetCurrentMethod.Name, "")
+            Throw
         End Try
     End Function
 
