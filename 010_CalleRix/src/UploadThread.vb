@@ -55,7 +55,7 @@ Friend Class UploadThread
             ' First try to delete any existing directory
             Dim strTempDir As String = Windows.Forms.Application.LocalUserAppDataPath & "\" & IO.Path.GetFileName(_UploadFilePath)
             ' A leftover folder is removed first because UploadChunks sends every file in the
-            ' folder. If the delete fails, CreateDirectory still succeeds on the existing folder.
+            ' folder. If the delete fails, the upload stops here.
             Try
                 If Directory.Exists(strTempDir) Then
 
@@ -63,6 +63,7 @@ Friend Class UploadThread
 
                 End If
             Catch ex As Exception
+                Throw
             End Try
 
             dirInfo = Directory.CreateDirectory(Windows.Forms.Application.LocalUserAppDataPath & "\" & IO.Path.GetFileName(_UploadFilePath))
@@ -74,6 +75,7 @@ Friend Class UploadThread
 
         Catch ex As Exception
             LogException(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+            _CallingForm.ResetUi()
         End Try
     End Sub
     Private Sub sm_FileSplitCompleted(ByVal ErrorMessage As String) Handles sm.FileSplitCompleted
@@ -122,11 +124,14 @@ Friend Class UploadThread
                     ' Tells the host that aborting between attaching the chunk and sending it may
                     ' affect more than this thread.
                     Thread.BeginCriticalRegion()
-                    ' The attachment rides on the shared request context, so it must be added
-                    ' right before the UploadChunk call that sends it.
-                    _Updater.WS.RequestSoapContext.Attachments.Add(da)
-                    _Updater.WS.UploadChunk(_OriginalFileName, fi.Name, _Updater.Token, _Updater.CustomerID, CurrentUserID)
-                    Thread.EndCriticalRegion()
+                    Try
+                        ' The attachment rides on the shared request context, so it must be added
+                        ' right before the UploadChunk call that sends it.
+                        _Updater.WS.RequestSoapContext.Attachments.Add(da)
+                        _Updater.WS.UploadChunk(_OriginalFileName, fi.Name, _Updater.Token, _Updater.CustomerID, CurrentUserID)
+                    Finally
+                        Thread.EndCriticalRegion()
+                    End Try
                     intDownLoads = Threading.Interlocked.Increment(intDownLoads)
                     ' Floating division, then rounded to Integer. For example, 1 of 3 chunks gives
                     ' 33.33, which becomes 33.
@@ -134,6 +139,9 @@ Friend Class UploadThread
                 Next
             Catch ex As Exception
                 LogException(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+                _CallingForm.UpdateMessage("Could not upload file: " & ex.Message)
+                _CallingForm.ResetUi()
+                Exit Sub
             End Try
             Try
                 _CallingForm.UpdateMessage("Merging file on server...")
@@ -143,6 +151,9 @@ Friend Class UploadThread
                 _Updater.WS.mergeChunks(_OriginalFileName, _Updater.Token, _Updater.CustomerID, CurrentUserID)
             Catch ex As Exception
                 LogException(ex, System.Reflection.MethodBase.GetCurrentMethod().Name, "")
+                _CallingForm.UpdateMessage("Could not merge file on server: " & ex.Message)
+                _CallingForm.ResetUi()
+                Exit Sub
             End Try
             If Not callback Is Nothing Then callback()
         Catch ex As Threading.ThreadAbortException
