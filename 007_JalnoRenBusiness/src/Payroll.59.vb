@@ -233,10 +233,10 @@ Partial Public Class Payroll
                         dr.Item(Fields.SchoolOfRecordTypeKey.ToString) = ImportValue(drv.Row, dr, Fields.SchoolOfRecordTypeKey)
                     End If
                 Next
-                ' The commands are built before the connection is opened, and this path starts no
-                ' transaction itself.
-                PrNeStaffAssignmentProcs(cnMain, trans, comInsert, comUpdate, comDelete)
+                ' The added and changed rows are saved in one transaction, as in the Overwrite path.
                 cnMain.Open()
+                trans = cnMain.BeginTransaction
+                PrNeStaffAssignmentProcs(cnMain, trans, comInsert, comUpdate, comDelete)
                 ' Saves the searched table, which now holds the existing rows plus the added and
                 ' changed ones, not the import table.
                 SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, dv.Table.DataSet, dv.Table.TableName)
