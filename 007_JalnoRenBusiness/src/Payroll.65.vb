@@ -25,8 +25,6 @@ Partial Public Class Payroll
     ''' </summary>
     Private Function PrStateReportsHoursSave(ByVal ds As System.Data.DataSet) As NortaNix.UpdateResults
         Dim dbConn = New SqlConnection(ConnectionString)
-        ' sqlTrans is never begun in this method. The commands carry no transaction, and the
-        ' Commit and Rollback branches below are skipped.
         Dim sqlTrans As SqlTransaction = Nothing
         ' Only the update command is set up below. The insert and delete commands are passed
         ' on with no text, connection or parameters.
@@ -58,6 +56,8 @@ Partial Public Class Payroll
 
             ' Opened only after the commands are built, since all three share this connection.
             dbConn.Open()
+            sqlTrans = dbConn.BeginTransaction
+            sqlUpdate.Transaction = sqlTrans
             '`Update the data.
             SqlHelper.UpdateDataset(sqlInsert, sqlDelete, sqlUpdate, ds, ds.Tables(0).TableName)
 
@@ -169,7 +169,6 @@ Partial Public Class Payroll
         Try
             With sqlInsert
                 .Connection = dbConn
-                ' sqlTrans is still Nothing, so these commands run without a transaction.
                 .Transaction = sqlTrans
                 .CommandType = CommandType.StoredProcedure
                 .CommandText = Procedures.tprStateReportReferencesInsert.ToString
@@ -220,6 +219,10 @@ Partial Public Class Payroll
 
             ' Opened only after all three commands share this connection.
             dbConn.Open()
+            sqlTrans = dbConn.BeginTransaction
+            sqlInsert.Transaction = sqlTrans
+            sqlUpdate.Transaction = sqlTrans
+            sqlDelete.Transaction = sqlTrans
             '`Update the data.
             SqlHelper.UpdateDataset(sqlInsert, sqlDelete, sqlUpdate, ds, ds.Tables(0).TableName)
 
