@@ -247,6 +247,23 @@ Public Class FaRwJobsTests
         Assert.True(orphan.Canceled)
     End Sub
 
+    ' A subreport placed on a report opens as new, so it counts as changed: closing it asks to
+    ' save, and Cancel at that prompt keeps the dialog open.
+    <Fact>
+    Public Sub NewSubreportStaysOpenWhenTheSavePromptIsCancelled()
+        SystemSettings.WebLogin = False
+        Dim subreports As New JalnoRen.Business.frmRwSubreports With {.ParentKey = 5, .SubReportKey = 0, .AllowLinks = True}
+        Using answerer As New Timer With {.Interval = 100}
+            Dim shown = AnswerModals(answerer, DialogResult.Cancel)
+            Calls(Sub() subreports.Show())
+            WaitLoaded(subreports)
+            shown.Clear()
+            PressTool(subreports, "Close")
+            Assert.Contains("Save changes before continuing?", shown)
+            Assert.False(subreports.IsDisposed)
+        End Using
+    End Sub
+
     ' After a sub class is saved, the chosen options update every asset of that sub class.
     <Fact>
     Public Sub SubClassReplacementOptionsUpdateTheAssetsOfTheSavedSubClass()
