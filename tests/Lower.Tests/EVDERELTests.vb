@@ -50,6 +50,13 @@ Public Class EVDERELTests
     End Sub
 
     <Fact>
+    Public Sub TypedMonthsAndTimesKeepTheirYearAndMidnight()
+        ' A processing month typed as a full date keeps its year; a time card's 24 is midnight.
+        Assert.Equal("01/2024", EVDERELDates.DateAddFiscalSlashes("1/15/2024"))
+        Assert.Equal("12:00 AM", EVDERELDates.TimeFormat("24", False, "06:00", "11:59", "Standard"))
+    End Sub
+
+    <Fact>
     Public Sub DataTableTotalSkipsNullsAndAppliesTheFilter()
         Dim dt As New DataTable
         dt.Columns.Add("Fund", GetType(String))
