@@ -251,7 +251,7 @@ Partial Public Class SuGrid
         SelectAll = True
 
         Try
-            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows
+            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows.GetAllNonGroupByRows()
                 Try
                     If Row.IsActiveRow Then Row.Update()
                 Catch ex As Exception
@@ -319,7 +319,7 @@ Partial Public Class SuGrid
         SelectAll = True
 
         Try
-            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows
+            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows.GetAllNonGroupByRows()
                 ' Unlike SelectedList, the active row is not committed before reading.
                 If Row.IsFilteredOut And IgnoreFilteredOut Then
                     SelectAll = False
@@ -377,7 +377,7 @@ Partial Public Class SuGrid
         SelectAll = True
 
         Try
-            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows
+            For Each Row As Infragistics.Win.UltraWinGrid.UltraGridRow In Rows.GetAllNonGroupByRows()
                 If Row.IsFilteredOut And IgnoreFilteredOut Then
                     SelectAll = False
                     '' User selects all but one is filtered out, it is ok to be unselected
@@ -449,7 +449,7 @@ Partial Public Class SuGrid
             ' any row for which CancelEdit returns True is left untouched.
             If ValidateSelectUnselectAll Then
                 Dim bolOK As Boolean = True
-                For Each Row As UltraGridRow In Rows
+                For Each Row As UltraGridRow In Rows.GetAllNonGroupByRows()
                     If (Not Row.IsFilteredOut Or Not IgnoreFilteredOut) Then
                         If TestCanceled And mBusLayer IsNot Nothing Then
                             bolOK = Not mBusLayer.CancelEdit(Me, Row.Cells(SelectedColumnKey))
