@@ -707,12 +707,11 @@ Public Class suGridDropDown
         ' their intermediate states. Those callers save, or deliberately do not save, on their
         ' own.
         If bolInFilterEvents = True Then Exit Sub
-        ' If the custom filter dialog was opened, a change is saved only when that dialog
-        ' closed with OK. The captured dialog reference is cleared only after a save, so after
-        ' a non-OK result it stays set and is checked again on the next change.
+        ' If the custom filter dialog was opened, a change is saved only once that dialog has
+        ' closed, and the captured dialog reference is then cleared.
         If Me.CustomRowFiltersDialog Is Nothing Then
         Else
-            If Me.CustomRowFiltersDialog.DialogResult = DialogResult.OK Then
+            If Me.CustomRowFiltersDialog.DialogResult <> DialogResult.None Then
             Else
                 Exit Sub
             End If
