@@ -56,4 +56,23 @@ Public Class SasControlsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SelectedListReadsTheRowsUnderTheGroupsOfAGroupedGrid()
+        Dim dt As New DataTable("Employee")
+        dt.Columns.Add(SU.Fields.EmployeeKey.ToString, GetType(Integer))
+        dt.Columns.Add(SU.Fields.Department.ToString, GetType(String))
+        dt.Columns.Add(SU.Fields.Selected.ToString, GetType(Boolean))
+        dt.Rows.Add(1, "Roads", True)
+        dt.Rows.Add(2, "Parks", False)
+        dt.Rows.Add(3, "Roads", True)
+        Dim grd As New SuGrid
+        Using frm As Form = ShowOnForm(grd)
+            grd.DataView = dt.DefaultView
+            ' The form turns grouping on, and the user drags Department into the group-by box.
+            grd.GroupByInitialize("", False, False)
+            grd.DisplayLayout.Bands(0).SortedColumns.Add(SU.Fields.Department.ToString, False, True)
+            Assert.Equal("1,3", grd.SelectedList(SU.Fields.Selected.ToString, True, False, SU.Fields.EmployeeKey.ToString))
+        End Using
+    End Sub
+
 End Class
