@@ -75,4 +75,16 @@ Public Class SasControlsTests
         End Using
     End Sub
 
+    ' A fiscal month typed with a two-digit year of this century keeps it.
+    <Fact>
+    Public Sub FiscalEntryKeepsATwoDigitYearInThisCentury()
+        Dim txtFiscal As New SuEntry With {.EditType = EditTypes.FiscalType}
+        Using frm As Form = ShowOnForm(txtFiscal)
+            txtFiscal.TextBoxText = "1224"
+            txtFiscal.ValidCode = ValidationCodes.Changed
+            txtFiscal.ValidateControl()
+            Assert.Equal("12/2024", txtFiscal.TextBoxText)
+        End Using
+    End Sub
+
 End Class
