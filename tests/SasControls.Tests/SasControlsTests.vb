@@ -87,4 +87,20 @@ Public Class SasControlsTests
         End Using
     End Sub
 
+    ' The spread's text replace, which fills the financial statements' headings, ends and reaches
+    ' every match, also past a cell whose text matches only in case and so stays as it is.
+    <Fact>
+    Public Sub SpreadReplaceEndsAndReachesEveryMatch()
+        Dim spr As New SuSpread
+        Dim sheet As New FarPoint.Win.Spread.SheetView With {.RowCount = 2, .ColumnCount = 2}
+        spr.Sheets.Clear()
+        spr.Sheets.Add(sheet)
+        sheet.Cells(0, 0).Text = "{Prev} Actual"
+        sheet.Cells(0, 1).Text = "Total"
+        sheet.Cells(1, 0).Text = "{PREV} Budget"
+        Dim replace As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() spr.CellReplace(0, "{PREV}", "2023", False))
+        Assert.True(replace.Wait(10000))
+        Assert.Equal("2023 Budget", sheet.Cells(1, 0).Text)
+    End Sub
+
 End Class
