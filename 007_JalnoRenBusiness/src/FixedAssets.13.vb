@@ -338,7 +338,7 @@ Partial Public Class FixedAssets
             ReDim params(2)
             params(0) = New SqlClient.SqlParameter("@Key", lngPrimaryKey)
             params(1) = New SqlClient.SqlParameter("@BatchKey", SasBaseForm1.BatchKey)
-            params(2) = New SqlClient.SqlParameter("@ID ", DBNull.Value)
+            params(2) = New SqlClient.SqlParameter("@ID", DBNull.Value)
             Return params
       End Select
       ReDim params(0)
