@@ -326,11 +326,10 @@ Partial Public Class HumanResources
         Dim results As New UpdateResults(0, "")
         Dim transaction As SqlTransaction = Nothing
         Try
-            HrEndorsementProcs(insertCommand, updateCommand, deleteCommand, _
-                connection, Nothing, 0)
-            ' No transaction is begun here, so each row's command commits on its own and the
-            ' Commit and Rollback below are skipped.
             connection.Open()
+            transaction = connection.BeginTransaction
+            HrEndorsementProcs(insertCommand, updateCommand, deleteCommand, _
+                connection, transaction, 0)
             UpdateDataset(insertCommand, deleteCommand, updateCommand, ds, ds.Tables(0).TableName)
             If Not transaction Is Nothing Then
                 transaction.Commit()
