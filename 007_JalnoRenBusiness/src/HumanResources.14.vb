@@ -167,14 +167,12 @@ Partial Public Class HumanResources
         Dim objResult As New UpdateResults(0, "")
 
         Try
-            ' Commands can be built before the connection opens; only running them needs it open.
-            HrEvaluationRatingProcs(comInsert, comUpdate, comDelete, cnMain, Nothing, 0)
             cnMain.Open()
+            trans = cnMain.BeginTransaction
+            HrEvaluationRatingProcs(comInsert, comUpdate, comDelete, cnMain, trans, 0)
             ' UpdateDataset takes insert, delete, update in that order, while the Procs methods
             ' take insert, update, delete. Keep the two orders straight when editing calls.
             UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
-            ' trans is never begun in this method, so it stays Nothing and neither the commit nor
-            ' the rollback branch runs.
             If Not trans Is Nothing Then
                 trans.Commit()
             End If
