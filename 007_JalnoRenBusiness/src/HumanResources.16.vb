@@ -138,8 +138,8 @@ Partial Public Class HumanResources
 
 #Region "HrGradeLevelsSave"
   ''' <summary>
-  ''' No transaction is ever begun here, so tn stays Nothing and each grade-level row's procedure
-  ''' call stands on its own. Rows saved before a failing row are not undone.
+  ''' Saves the grade-level rows in one transaction, so a failing row undoes the rows saved
+  ''' before it.
   ''' </summary>
   Private Function HrGradeLevelsSave(ByVal ds As DataSet) As UpdateResults
     Dim cn As New SqlConnection(ConnectionString)
@@ -193,6 +193,10 @@ Partial Public Class HumanResources
       ' The connection is opened only after all commands are built. A failure while building them
       ' leaves it closed, and then Finally has nothing to close.
       cn.Open()
+      tn = cn.BeginTransaction
+      inscmd.Transaction = tn
+      updcmd.Transaction = tn
+      delcmd.Transaction = tn
 
       SqlHelper.UpdateDataset(inscmd, delcmd, updcmd, ds, ds.Tables(0).TableName)
 
