@@ -109,6 +109,10 @@ Partial Public Class HumanResources
             End With
 
             cnMain.Open()
+            trans = cnMain.BeginTransaction
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            comDelete.Transaction = trans
             ' Only the table named by ds.Tables(0) is saved. Rows in any other table of ds are
             ' ignored here.
             JalnoRen.Data.SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
