@@ -21,9 +21,6 @@ Partial Public Class HumanResources
         Dim updateCmd As SqlCommand = New SqlCommand()
         Dim deleteCmd As SqlCommand = New SqlCommand()
         Dim results As NortaNix.UpdateResults = New NortaNix.UpdateResults(0, "")
-        ' sqlT is never begun in this method, so each row's procedure runs with no transaction.
-        ' The Commit and Rollback lines below have nothing to act on, and rows saved before a
-        ' failure stay saved.
         Dim sqlT As SqlTransaction = Nothing
 
         Try
@@ -77,6 +74,10 @@ Partial Public Class HumanResources
             End With
 
             cn.Open()
+            sqlT = cn.BeginTransaction()
+            insertCmd.Transaction = sqlT
+            updateCmd.Transaction = sqlT
+            deleteCmd.Transaction = sqlT
 
             ' The argument order is insert, delete, update, not the order the commands are built
             ' above. Swapping two of them sends rows to the wrong procedure. Only the table named
