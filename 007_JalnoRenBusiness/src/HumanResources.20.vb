@@ -147,12 +147,10 @@ Partial Public Class HumanResources
         Dim oTrans As SqlTransaction = Nothing
 
         Try
-            ' The commands are built with no transaction and key 0 before the connection is
-            ' opened. oTrans stays Nothing throughout this method, so the Commit and Rollback
-            ' branches below are never taken.
-            Call HrPositionTitleProcs(oInsCommand, oUpdCommand, oDelCommand, oConnect, Nothing, 0)
-
             oConnect.Open()
+            oTrans = oConnect.BeginTransaction
+
+            Call HrPositionTitleProcs(oInsCommand, oUpdCommand, oDelCommand, oConnect, oTrans, 0)
 
             SqlHelper.UpdateDataset(oInsCommand, oDelCommand, oUpdCommand, ds, ds.Tables(0).TableName)
 
