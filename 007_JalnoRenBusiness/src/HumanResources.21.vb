@@ -92,8 +92,6 @@ Partial Public Class HumanResources
 		Dim comInsert As SqlClient.SqlCommand				 'SQL command to insert records.
 		Dim comUpdate As SqlClient.SqlCommand				 'SQL command to update records.
 		Dim comDelete As SqlClient.SqlCommand				 'SQL command to delete records.
-		' No transaction is begun in this method, so trans stays Nothing. Each row's procedure
-		' commits on its own, and rows saved before a failure remain saved.
 		Dim trans As SqlClient.SqlTransaction = Nothing
 		Dim ur As NortaNix.UpdateResults
 		comInsert = New SqlClient.SqlCommand
@@ -144,12 +142,15 @@ Partial Public Class HumanResources
 			' The commands were given the connection while it was still closed. They need it open
 			' only when they execute.
 			cnMain.Open()
+			trans = cnMain.BeginTransaction
+			comInsert.Transaction = trans
+			comUpdate.Transaction = trans
+			comDelete.Transaction = trans
 
 			' Only the first table is saved. A dataset with no tables throws here, and that error
 			' is reported through the returned result.
 			UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
 
-			' trans is always Nothing in this method, so neither Commit nor Rollback runs.
 			If Not trans Is Nothing Then trans.Commit()
 
 		Catch ex As Exception
@@ -166,8 +167,8 @@ Partial Public Class HumanResources
 	End Function
 
 	''' <summary>
-	''' Saves the school rows in the dataset's first table. The commands come from HrSchoolsProcs,
-	''' with no transaction.
+	''' Saves the school rows in the dataset's first table in one transaction. The commands come
+	''' from HrSchoolsProcs.
 	''' </summary>
 	Private Function HrSchoolsSave(ds As DataSet) As NortaNix.UpdateResults
 		Dim cnMain As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
@@ -181,11 +182,10 @@ Partial Public Class HumanResources
 		comDelete = New SqlClient.SqlCommand
 		ur = New NortaNix.UpdateResults(0, "")
 		Try
-			' Called with Nothing for the transaction and 0 for the key. The commands declared
-			' above are passed ByRef.
-			HrSchoolsProcs(comInsert, comUpdate, comDelete, cnMain, Nothing, 0)
-
 			cnMain.Open()
+			trans = cnMain.BeginTransaction
+			' Called with 0 for the key. The commands declared above are passed ByRef.
+			HrSchoolsProcs(comInsert, comUpdate, comDelete, cnMain, trans, 0)
 
 			UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
 
