@@ -141,8 +141,7 @@ Partial Public Class HumanResources
 
 #Region " Training Types "
     ''' <summary>
-    ''' Saves training types with commands that have no transaction. Each row's command runs on
-    ''' its own.
+    ''' Saves training types in one transaction, so a failing row leaves none of the batch saved.
     ''' </summary>
     Private Function HrTrainingSave(ByVal ds As DataSet) As NortaNix.UpdateResults
         Dim cnMain As New SqlConnection(ConnectionString)
@@ -151,10 +150,10 @@ Partial Public Class HumanResources
         Dim comDelete As New SqlClient.SqlCommand, Updates As New UpdateResults(0, "")
         Dim trans As SqlTransaction = Nothing
         Try
-            ' A key of 0 makes the insert read TrainingTypeKey from each row. The commands
-            ' only need the connection object here; it is opened on the next line.
-            HrTrainingProcs(comInsert, comUpdate, comDelete, cnMain, Nothing, 0)
             cnMain.Open()
+            trans = cnMain.BeginTransaction
+            ' A key of 0 makes the insert read TrainingTypeKey from each row.
+            HrTrainingProcs(comInsert, comUpdate, comDelete, cnMain, trans, 0)
             ' Only the first table in the dataset is saved, under its own table name.
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
             If trans IsNot Nothing Then
