@@ -75,9 +75,11 @@ Partial Public Class HumanResources
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, String.Empty, DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
 
-            ' No transaction is begun in this method, so trans stays Nothing and each row's
-            ' procedure call stands on its own. The Commit and Rollback lines never run here.
             cnMain.Open()
+            trans = cnMain.BeginTransaction
+            comInsert.Transaction = trans
+            comUpdate.Transaction = trans
+            com.Transaction = trans
             ' The commands go in the order insert, delete, update. com holds the delete
             ' procedure.
             SqlHelper.UpdateDataset(comInsert, com, comUpdate, ds, ds.Tables(0).TableName)
@@ -200,11 +202,10 @@ Partial Public Class HumanResources
         com = New SqlCommand
 
         Try
-            ' Passing Nothing and 0 means no transaction is used and each task row supplies
-            ' its own CheckListKey. The commands can be built before Open because they only
-            ' hold a reference to the connection.
-            Me.HrCheckListTasksProcs(comInsert, comUpdate, com, cnMain, Nothing, 0)
             cnMain.Open()
+            trans = cnMain.BeginTransaction
+            ' Passing 0 means each task row supplies its own CheckListKey.
+            Me.HrCheckListTasksProcs(comInsert, comUpdate, com, cnMain, trans, 0)
             SqlHelper.UpdateDataset(comInsert, com, comUpdate, ds, ds.Tables(0).TableName)
 
             If Not trans Is Nothing Then trans.Commit()
