@@ -122,8 +122,8 @@ Partial Public Class HumanResources
         Return ResultsInfo
     End Function
     ''' <summary>
-    ''' Saves task instances on their own, outside any transaction. Each row's procedure call
-    ''' stands alone, so a failure part way leaves earlier rows saved.
+    ''' Saves task instances in one transaction, so a failure part way leaves none of the rows
+    ''' saved.
     ''' </summary>
     Private Function HrCheckListTaskInstancesSave(ds As DataSet) As UpdateResults
 
@@ -136,15 +136,12 @@ Partial Public Class HumanResources
         Dim trans As SqlTransaction = Nothing
 
         Try
-            ' Passing Nothing and 0 makes the insert take each task row's own
-            ' CheckListInstanceKey. The commands only hold the connection, so building them
-            ' before Open is fine.
-            Call HrCheckListTaskInstancesProcs(insert, update, delete, cn, Nothing, 0)
             cn.Open()
+            trans = cn.BeginTransaction
+            ' Passing 0 makes the insert take each task row's own CheckListInstanceKey.
+            Call HrCheckListTaskInstancesProcs(insert, update, delete, cn, trans, 0)
             SqlHelper.UpdateDataset(insert, delete, update, ds, ds.Tables(0).TableName)
 
-            ' No transaction is begun in this method, so trans stays Nothing and this commit
-            ' and the rollback below never run.
             If Not trans Is Nothing Then trans.Commit()
 
         Catch ex As Exception
@@ -233,8 +230,8 @@ Partial Public Class HumanResources
 
     End Sub
     ''' <summary>
-    ''' Saves courses without a transaction, in the same way as HrCheckListTaskInstancesSave.
-    ''' Rows written before a failure stay saved, and the error is returned rather than thrown.
+    ''' Saves courses in one transaction, in the same way as HrCheckListTaskInstancesSave.
+    ''' A failure leaves none of the rows saved, and the error is returned rather than thrown.
     ''' </summary>
     Private Function HrCoursesSave(ds As DataSet) As UpdateResults
 
@@ -247,10 +244,10 @@ Partial Public Class HumanResources
         Dim trans As SqlTransaction = Nothing
 
         Try
-            ' Nothing and 0 are the same no-transaction, no-fixed-key arguments used for task
-            ' instances.
-            Call HrCoursesProcs(insert, update, delete, cn, Nothing, 0)
             cn.Open()
+            trans = cn.BeginTransaction
+            ' 0 is the same no-fixed-key argument used for task instances.
+            Call HrCoursesProcs(insert, update, delete, cn, trans, 0)
             SqlHelper.UpdateDataset(insert, delete, update, ds, ds.Tables(0).TableName)
 
             If Not trans Is Nothing Then trans.Commit()
