@@ -280,8 +280,6 @@ Partial Public Class HumanResources
         Dim ctrus As SqlCommand
         Dim ctrns As SqlCommand
         Dim ctrds As SqlCommand
-        ' local_trans is never begun in this method. It stays Nothing, so the Commit and
-        ' Rollback branches below never run and each row's command executes on its own.
         Dim local_trans As SqlTransaction = Nothing
         Dim UpdateResults As New UpdateResults(0, "")
 
@@ -349,9 +347,13 @@ Partial Public Class HumanResources
                 .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
             End With
 
-            ' The connection is opened only after all three commands are set up. Opening it
-            ' earlier would not change them, because their Transaction is Nothing.
+            ' The connection is opened only after all three commands are set up, and the
+            ' transaction begun on it is then given to each of them.
             cn.Open()
+            local_trans = cn.BeginTransaction
+            ctrns.Transaction = local_trans
+            ctrus.Transaction = local_trans
+            ctrds.Transaction = local_trans
             ' No AcceptChanges follows here. Row states are left for UpdateDataset and the
             ' caller to handle.
             SqlHelper.UpdateDataset(ctrns, ctrds, ctrus, ds, ds.Tables(0).TableName)
