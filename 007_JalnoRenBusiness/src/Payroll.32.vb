@@ -42,6 +42,8 @@ Partial Public Class Payroll
 
             'Open the connection
             cn.Open()
+            tran = cn.BeginTransaction()
+            cmdUpdate.Transaction = tran
 
             'Save the batch
             JalnoRen.Data.SqlHelper.UpdateDataset(cmdInsert, cmdDelete, cmdUpdate, ds, ds.Tables(0).TableName)
