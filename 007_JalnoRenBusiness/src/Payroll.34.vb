@@ -111,6 +111,10 @@ Partial Public Class Payroll
 
             ' Open a connection
             cn.Open()
+            ta = cn.BeginTransaction
+            cmIns.Transaction = ta
+            cmUpd.Transaction = ta
+            cmDel.Transaction = ta
 
             ' Get the DataTable and update the Database for changes.
             UpdateDataset(cmIns, cmDel, cmUpd, ds, ds.Tables(0).TableName)
@@ -206,6 +210,10 @@ Partial Public Class Payroll
 
             ' Open a connection
             cn.Open()
+            ta = cn.BeginTransaction
+            cmIns.Transaction = ta
+            cmUpd.Transaction = ta
+            cmDel.Transaction = ta
 
             ' Get the DataTable and update the Database for changes.
             UpdateDataset(cmIns, cmDel, cmUpd, ds, ds.Tables(0).TableName)
