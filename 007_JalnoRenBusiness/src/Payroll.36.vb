@@ -126,7 +126,6 @@ Partial Public Class Payroll
     ''' </summary>
     Private Function PrEmployeesSave(ByVal ds As DataSet, ByVal EmployeeKey As Integer) As UpdateResults
 
-        ' The connection is not opened here, and trans stays Nothing unless something assigns it.
         Dim cnMain As New SqlConnection(ConnectionString)
         Dim comUpdate As SqlCommand
         Dim comInsert As SqlCommand
@@ -143,6 +142,8 @@ Partial Public Class Payroll
         Try
             DataZeroNulls(ds.Tables(ds.Tables(0).TableName))
 
+            cnMain.Open()
+            trans = cnMain.BeginTransaction
             EmployeeeCommands(cnMain, trans, comInsert, comDelete, comUpdate, EmployeeKey)
             SqlHelper.UpdateDataset(comInsert, comUpdate, comDelete, ds, ds.Tables(0).TableName)
 
