@@ -104,6 +104,10 @@ Partial Public Class Payroll : Inherits SasBusiness
             End With
 #End Region
             cn.Open()
+            trn = cn.BeginTransaction()
+            UpdateInsert.Transaction = trn
+            UpdateUpdate.Transaction = trn
+            UpdateDelete.Transaction = trn
 
             ' Only ds.Tables(0) is written; other tables in the DataSet are ignored.
             SqlHelper.UpdateDataset(UpdateInsert, UpdateDelete, UpdateUpdate, ds, ds.Tables(0).TableName)
