@@ -345,9 +345,10 @@ Partial Public Class Payroll
         Try
 
             'Initialize the connection, commands and transaction object for this batch of updates
+            cnMain.Open()
+            trans = cnMain.BeginTransaction
             PrNeStaffAssignmentProcs(cnMain, trans, comInsert, comUpdate, comDelete)
 
-            cnMain.Open()
             'Perform Updates
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(Tables.NEStaffAssignment.ToString).TableName)
 
