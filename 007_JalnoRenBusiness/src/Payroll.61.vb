@@ -127,6 +127,10 @@ Partial Public Class Payroll
             ' The connection is opened once before the save, so the insert, update and delete
             ' commands all run on this same open connection for every row.
             cn.Open()
+            tran = cn.BeginTransaction()
+            icmd.Transaction = tran
+            ucmd.Transaction = tran
+            dcmd.Transaction = tran
             ' Only ds.Tables(0) is saved, and any other tables in the dataset are left
             ' untouched. A dataset with no tables throws here. That exception is caught below
             ' and returned as the result.
@@ -136,8 +140,7 @@ Partial Public Class Payroll
             End If
         Catch ex As Exception
             ' Any exception replaces the default result, including one raised partway through
-            ' the rows. Rows already sent before the failure are not undone by anything in
-            ' this method.
+            ' the rows. The rows already sent are then rolled back.
             result = SystemExceptionMessage(ex)
             If Not tran Is Nothing Then
                 tran.Rollback()
