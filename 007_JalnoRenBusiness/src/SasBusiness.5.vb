@@ -155,8 +155,6 @@ Partial Public Class SasBusiness
 #Region "CommonTasks"
     Private Function suCommonTasksUsersSave(ByVal ds As DataSet) As UpdateResults
         Dim cn As New SqlClient.SqlConnection(ConnectionString())
-        ' trans is never begun in this routine, so the Commit and Rollback below do not run. Each
-        ' row's procedure call stands alone.
         Dim trans As SqlClient.SqlTransaction = Nothing
         Dim updCom As New SqlClient.SqlCommand
         Dim insCom As New SqlClient.SqlCommand
@@ -199,6 +197,10 @@ Partial Public Class SasBusiness
                 param = .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, COMMON_TASK_LIMIT, ParameterDirection.Input, False, CByte(0), CByte(0), "", DataRowVersion.Current, NortaNix.SystemSettings.CurrentUserKey))
             End With
             cn.Open()
+            trans = cn.BeginTransaction()
+            insCom.Transaction = trans
+            updCom.Transaction = trans
+            delCom.Transaction = trans
             ' UpdateDataset applies the added, changed and deleted rows of the first table through
             ' the three commands above.
             SqlHelper.UpdateDataset(insCom, delCom, updCom, ds, ds.Tables(0).TableName)
@@ -226,9 +228,9 @@ Partial Public Class SasBusiness
         Dim comDelete As New SqlClient.SqlCommand
         Dim res As New UpdateResults(0, "")
         Try
-            ' The connection is opened before the commands are built. They are attached to it,
-            ' with no transaction since trans stays Nothing.
+            ' The connection is opened and the transaction begun before the commands are built.
             cn.Open()
+            trans = cn.BeginTransaction()
             CustomFieldsCommands(cn, trans, comInsert, comUpdate, comDelete, CustomFieldLkUpKey)
             SqlHelper.UpdateDataset(comInsert, comDelete, comUpdate, ds, ds.Tables(0).TableName)
             If Not trans Is Nothing Then trans.Commit()
