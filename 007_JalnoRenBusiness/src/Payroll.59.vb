@@ -211,10 +211,10 @@ Partial Public Class Payroll
                     ' ActualEmploymentChangeDate never match, so an import row that would only
                     ' match such a row is added as new.
                     dv.RowFilter = Fields.STF_EducationalOrgKey.ToString & "=" & OrgKeyFilterLiteral(drv.Item(Fields.STF_EducationalOrgKey.ToString).ToString) & _
-                        " And " & Fields.EmployeeNumber.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.EmployeeNumber.ToString).ToString) & _
-                        "' And " & Fields.WorksitePIN.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.WorksitePIN.ToString).ToString) & _
-                        "' And " & Fields.WorkSiteCode.ToString & "= '" & EscapeFilterValue(drv.Item(Fields.WorkSiteCode.ToString).ToString) & _
-                            "' And " & Fields.ActualEmploymentChangeDate.ToString & " Is Not Null"
+                        " And " & Fields.EmployeeNumber.ToString & "=" & EVDERELStrings.FormatSQL(drv.Item(Fields.EmployeeNumber.ToString).ToString) & _
+                        " And " & Fields.WorksitePIN.ToString & "=" & EVDERELStrings.FormatSQL(drv.Item(Fields.WorksitePIN.ToString).ToString) & _
+                        " And " & Fields.WorkSiteCode.ToString & "=" & EVDERELStrings.FormatSQL(drv.Item(Fields.WorkSiteCode.ToString).ToString) & _
+                            " And " & Fields.ActualEmploymentChangeDate.ToString & " Is Not Null"
 
                     ' If there is no match, a new row is added. If several rows match, only the
                     ' first row of the view is updated.
@@ -263,13 +263,9 @@ Partial Public Class Payroll
 
     End Function
 
-    Private Function EscapeFilterValue(ByVal value As String) As String
-        Return value.Replace("'", "''")
-    End Function
-
     Private Function OrgKeyFilterLiteral(ByVal value As String) As String
         If value.Length = 0 Then Return "Null"
-        Return "'" & EscapeFilterValue(value) & "'"
+        Return EVDERELStrings.FormatSQL(value)
     End Function
 
     ''' <summary>

@@ -672,17 +672,16 @@ Partial Public Class SasBusiness
                                                         dv = GetDataView(SU.Procedures.Search. _
                                                        spIGLookupsSearch.ToString, _
                                                        "@Description", DBNull.Value)
+                                                        Dim strCaption As String = EVDEREL.EVDERELStrings.FriendlyName( _
+                                                        System.Text.RegularExpressions.Regex.Replace(column.Key, "LkUpKey$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
                                                         .DropDownList(band, _
                                                     column.Key, _
                                                     SU.Fields.ScreenName.ToString, _
                                                     SU.Fields.Table.ToString, _
                                                     "", _
                                                     SU.Fields.Table.ToString, _
-                                                    EVDEREL.EVDERELStrings.FriendlyName( _
-                                                    System.Text.RegularExpressions.Regex.Replace(column.Key, "LkUpKey$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)), 8, 12, True, dv, False, "")
-                                                        column.Header.Caption = _
-                                                        EVDEREL.EVDERELStrings.FriendlyName( _
-                                                        System.Text.RegularExpressions.Regex.Replace(column.Key, "LkUpKey$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+                                                    strCaption, 8, 12, True, dv, False, "")
+                                                        column.Header.Caption = strCaption
                                                     ElseIf column.Hidden Then
                                                         column.Hidden = False
                                                         column.Header.Caption = _

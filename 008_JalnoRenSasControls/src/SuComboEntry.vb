@@ -858,20 +858,17 @@ DefaultValue(True)>
     End Function
 
     ''' <summary>
-    ''' Filter changes from the custom filter dialog are passed on only when the dialog closes with
-    ''' OK. The dialog reference is dropped then, or once the dialog has closed without OK.
+    ''' Filter changes from the custom filter dialog are passed on once the dialog has closed,
+    ''' with OK or without, and the dialog reference is then dropped.
     ''' </summary>
     Private Sub txtEntry_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles txtEntry.AfterRowFilterChanged
         Try
             If CustomRowFiltersDialog Is Nothing Then
                 EntryBoxAfterRowFilterChangedEvent(sender, e)
             Else
-                If CustomRowFiltersDialog.DialogResult = Windows.Forms.DialogResult.OK Then
+                If CustomRowFiltersDialog.DialogResult = Windows.Forms.DialogResult.OK OrElse Not CustomRowFiltersDialog.Visible Then
                     EntryBoxAfterRowFilterChangedEvent(sender, e)
                     CustomRowFiltersDialog = Nothing
-                ElseIf Not CustomRowFiltersDialog.Visible Then
-                    CustomRowFiltersDialog = Nothing
-                    EntryBoxAfterRowFilterChangedEvent(sender, e)
                 End If
             End If
         Catch ex As Exception

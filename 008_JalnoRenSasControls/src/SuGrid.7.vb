@@ -564,12 +564,9 @@ Partial Public Class SuGrid
     Else
       ' While a custom filter dialog is open, changes are not reported. Once it has closed, the
       ' change is reported and the dialog reference is then cleared.
-      If CustomRowFiltersDialog.DialogResult = DialogResult.OK Then
+      If CustomRowFiltersDialog.DialogResult <> DialogResult.None Then
         RaiseEvent RowFilterActuallyChanged(sender, e)
         CustomRowFiltersDialog = Nothing
-      ElseIf CustomRowFiltersDialog.DialogResult <> DialogResult.None Then
-        CustomRowFiltersDialog = Nothing
-        RaiseEvent RowFilterActuallyChanged(sender, e)
       End If
     End If
   End Sub
