@@ -94,7 +94,7 @@ run_program() {
 # Starts the Database Utilities program (built beside SAS.exe) against the SQL Server stand-in; extra
 # arguments are its switches.
 start_dbutilities() {
-    local exe="$ROOT/006_JalnoRenGUI/src/bin/Debug/DatabaseUtilities.exe" rc
+    local exe="$ROOT/src/JalnoRen.GUI/bin/Debug/DatabaseUtilities.exe" rc
     [ -f "$exe" ] || { install_deps; build || return 1; }
     start_sqlserver || return 1
     run_program "$exe" "/SVR:127.0.0.1,$SQL_PORT" "$@"
@@ -107,7 +107,7 @@ start_dbutilities() {
 # customer's server and database from the logins file in the user's application data (the
 # program's saved setting); customer 1 is pointed there at the SQL Server stand-in.
 start_main() {
-    local exe="$ROOT/006_JalnoRenGUI/src/bin/Debug/SAS.exe" run updpid rc
+    local exe="$ROOT/src/JalnoRen.GUI/bin/Debug/SAS.exe" run updpid rc
     [ -f "$exe" ] || { install_deps; build || return 1; }
     start_sqlserver || return 1
     run=$(mktemp -d)
