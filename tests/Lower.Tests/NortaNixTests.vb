@@ -116,7 +116,7 @@ Public Class SUNamesTests
 
     <Fact>
     Public Sub EnumValuesTurnIntoTheDatabaseNamesTheCallersUse()
-        ' HumanResources.18.vb converts a lane column to SU.Fields before naming the parameter.
+        ' HumanResources.NegotiationLanes.vb converts a lane column to SU.Fields before naming the parameter.
         Assert.Equal("bemCode", CType(SU.NgLaneDtl.bemCode, SU.Fields).ToString)
         Assert.Equal("Benefit_Types_SEL", SU.Procedures.Benefit_Types_SEL.ToString)
         Assert.Equal("PurgeCount", SU.Procedures.PurgeCount.ToString)
