@@ -22,7 +22,7 @@ Public Class frmApRequisitionBids
             grdRequisitionBids.DataView = _BidsDataView
             If Me.ReadOnlyRights = True Then
                 grdRequisitionBids.ColumnHide(SU.Fields.Name.ToString, False) 'this field must be visible
-                grdRequisitionBids.Editable = GridEditOptions.Allow
+                grdRequisitionBids.Editable = GridEditOptions.NoEdit
                 grdRequisitionBids.ColumnCellActivation(SU.Fields.VendorName.ToString, Activation.NoEdit, 0)
             End If
             ' Binding the view is not a user edit, so the change flag is cleared.
