@@ -43,13 +43,13 @@ Public Class frmAp1099Adjust
             ' left alone and the totals include rows the user has filtered out.
             Dim view As New DataView(Me.grd1099.DataView.Table)
             Dim yr As Integer = 0
-            view.Sort = SU.Fields.InvoiceID.ToString
+            view.Sort = SU.Fields.Vendor1099Year.ToString
             For Each drv As DataRowView In view
-                ' Rows arrive sorted by InvoiceID, so each distinct value opens exactly one totals
+                ' Rows arrive sorted by 1099 year, so each distinct year opens exactly one totals
                 ' row. The tsr check forces a row for the first record even when its value equals
                 ' the starting 0.
-                If yr <> EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, SU.Fields.InvoiceID.ToString) Or tsr Is Nothing Then
-                    yr = EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, SU.Fields.InvoiceID.ToString)
+                If yr <> EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, SU.Fields.Vendor1099Year.ToString) Or tsr Is Nothing Then
+                    yr = EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, SU.Fields.Vendor1099Year.ToString)
                     tsr = ds.TransactionTotalsAddRow(ds, yr.ToString, yr.ToString, 0, 0)
                 End If
                 tsr.Debits += EVDEREL.EVDERELNumbers.DecimalValue(drv.Row, SU.Fields.TrxAmt.ToString)
