@@ -50,9 +50,11 @@ Public Class frmApRequisitionBids
 
     Protected Overrides Sub RecordCancel()
         dcMainDataControl.DataIsChanged = False
-        ' Discards every pending edit in the bids table, including rows added or deleted in the
-        ' grid. BidsDataView must be set before cancel can run.
-        _BidsDataView.Table.RejectChanges()
+        ' Discards the pending edits of this line's bids, including rows added or deleted in the
+        ' grid; the other lines' bids keep theirs. BidsDataView must be set before cancel can run.
+        For Each dr As DataRow In _BidsDataView.Table.Select(_BidsDataView.RowFilter, "", DataViewRowState.CurrentRows Or DataViewRowState.Deleted)
+            dr.RejectChanges()
+        Next
         Me.FormClose(False)
     End Sub
 
