@@ -57,7 +57,7 @@ Partial Class frmPrEmployees
         Me.txtClaimCost.AdditionalSelectInfo = NortaNix.SU.AdditionalSelectInfo.LeftJoin
         Me.txtClaimCost.DataFieldName = NortaNix.SU.Fields.ClaimCost
         Me.txtClaimCost.DataTableName = NortaNix.SU.Tables.WorkCompClaims
-        Me.txtClaimCost.EditType = JalnoRen.SasControls.EditTypes.Percent
+        Me.txtClaimCost.EditType = JalnoRen.SasControls.EditTypes.CurrencyNillable
         Me.txtClaimCost.FieldSequence = CType(4, Short)
         Me.txtClaimCost.LabelLocation = New System.Drawing.Point(0, 0)
         Me.txtClaimCost.LabelText = "Claim Cost"
