@@ -200,7 +200,7 @@ Partial Public Class frmPrEmployees
             If dcDirectDeposits.InDataSaveEvents Then Exit Sub
             ' A stored check sequence key marks the deposit as tied to selected checks. A null key
             ' means it applies to all checks.
-            If Not e.SelectedDataRow(Fields.DirectDepositKey.ToString) Is DBNull.Value Then
+            If Not e.SelectedDataRow(Fields.CheckSequence.ToString) Is DBNull.Value Then
                 btnDirDepSelective.Checked = True
             Else
                 btnDirDepAll.Checked = True
