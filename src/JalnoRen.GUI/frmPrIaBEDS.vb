@@ -70,8 +70,7 @@ Imports Infragistics.Win
         ' Options record.
         Select Case dcMainDataControl.DataGroup
             Case tpEdit.Tab.Key
-                dcEdit.DataValidate()
-                Return True
+                Return dcEdit.DataValidate()
             Case tpPermittedValues.Tab.Key
                 Return dcPermittedValues.DataValidate()
             Case Else
