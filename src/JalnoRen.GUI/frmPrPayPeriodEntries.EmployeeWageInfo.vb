@@ -179,7 +179,7 @@ Partial Public Class frmPrPayPeriodEntries
                     lblUnitComments.Text = "Employee does not have this pay code."
                 Else
                     lblUnitComments.Text = "Comments: " & EVDEREL.EVDERELStrings.StringValue(drEmployeeWage, SU.Fields.EmployeeWageComments.ToString)
-                    decEmployeeRate = EVDEREL.EVDERELNumbers.DecimalValue(drPayCodes, SU.Fields.UnitPayment.ToString)
+                    decEmployeeRate = EVDEREL.EVDERELNumbers.DecimalValue(drEmployeeWage, SU.Fields.UnitPayment.ToString)
                     ' A zero employee rate keeps the default rate, and the label shows no
                     ' amount.
                     If decEmployeeRate <> 0 Then
