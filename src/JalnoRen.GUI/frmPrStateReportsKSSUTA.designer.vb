@@ -136,7 +136,7 @@ Partial Class frmPrStateReportsKSSUTA
         '
         'txtEndingQuarter
         '
-        Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.DepartmentDescription
+        Me.txtEndingQuarter.DataFieldName = NortaNix.SU.Fields.EndingQuarter
         Me.txtEndingQuarter.DataTableName = NortaNix.SU.Tables.Modules_609
         Me.txtEndingQuarter.EditType = JalnoRen.SasControls.EditTypes.Date
         Me.txtEndingQuarter.LabelLocation = New System.Drawing.Point(0, 0)
