@@ -147,7 +147,7 @@ Partial Public Class GeneralLedger
                         Return GLChecksSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.ChartOfAccountXwalk
                         Return GlCrosswalkSave(suDataControl1.EditDataSet, False)
-                    Case SU.Procedures.Select.Select_Distinct_GL_Bank
+                    Case SU.Procedures.Select.spglDirectDepositBanksSelect
                         Return GlDirectDepositBanksSave(suDataControl1.EditDataSet)
                     Case SU.Procedures.Select.spglDirectDepositDebitRecordsSelect
                         Return GLDirectDepositDebitRecordsSave(suDataControl1.EditDataSet)

@@ -148,8 +148,8 @@ Partial Class frmGlDirectDepositBanks
         Me.IdFieldName = NortaNix.SU.Fields.Direct_Deposit_Bank_ID
         Me.KeyFieldName = NortaNix.SU.Fields.Direct_Deposit_Bank_Key
         Me.Name = "frmGlDirectDepositBanks"
-        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.Search_GL_Bank
-        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].Select_Distinct_GL_Bank
+        Me.ProcedureSearch = NortaNix.SU.Procedures.Search.spglDirectDepositBanksSearch
+        Me.ProcedureSelect = NortaNix.SU.Procedures.[Select].spglDirectDepositBanksSelect
         Me.SearchCaption = "Direct Deposit Banks Search"
         Me.Text = "Direct Deposit Banks"
         Me.Controls.SetChildIndex(Me.lblSuToolTip, 0)

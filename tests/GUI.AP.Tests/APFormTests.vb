@@ -90,7 +90,7 @@ Public Class APFormTests
                 {GetType(frmApReprintCheck), "RPC CheckForReplacement @Key=1"},
                 {GetType(frmApVoidChecks), "RPC GLChecksVoid @Key=1"},
                 {GetType(frmApCheckingAccounts), "RPC SEL_Checks_Account_ById @Key=1"},
-                {GetType(frmApDirectDepositBanks), "RPC Select_Distinct_GL_Bank @Key=1"},
+                {GetType(frmApDirectDepositBanks), "RPC spglDirectDepositBanksSelect @Key=1"},
                 {GetType(frmApDirectDepositDebitRecords), "RPC spglDirectDepositDebitRecordsSelect @Key=1"},
                 {GetType(frmApDirectDepositPrenote), "RPC Select_DirectDepositFromParemeterKey @Key=1"},
                 {GetType(frmApPoClear), "RPC ApPoClearUpdate @Key=1"},

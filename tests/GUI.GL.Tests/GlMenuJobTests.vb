@@ -38,7 +38,7 @@ Public Class GlMenuJobTests
     <InlineData("MaintenanceOpts", "AccountGroups", "frmGLAccountGroups", "SELECT_ACCT_GROUP")>
     <InlineData("MaintenanceOpts", "CheckingAccounts", "frmGLCheckingAccounts", "SEL_Checks_Account_ById")>
     <InlineData("MaintenanceOpts", "ChartofAccounts", "frmGlChartOfAccounts", "SelectGlChartOfAccounts")>
-    <InlineData("MaintenanceOpts", "DirectDepositBanks", "frmGlDirectDepositBanks", "Select_Distinct_GL_Bank")>
+    <InlineData("MaintenanceOpts", "DirectDepositBanks", "frmGlDirectDepositBanks", "spglDirectDepositBanksSelect")>
     <InlineData("MaintenanceOpts", "DirectDepositDebitRecords", "frmGlDirectDepositDebitRecords", "spglDirectDepositDebitRecordsSelect")>
     <InlineData("MaintenanceOpts", "FlexibleFinancialsSetup", "frmGlFlexWizard", "vglReportDefinitions_MAINTENANCE")>
     <InlineData("MaintenanceOpts", "ReceivedFrom", "frmGlReceivedFrom", "ReceiptSelect")>
@@ -93,7 +93,7 @@ Public Class GlMenuJobTests
                                        WaitLoaded(form)
                                    End Sub)
             ' A bank as the form's select reads it from the host, then edited.
-            Dim ds As New DataSet(NortaNix.SU.Procedures.Select.Select_Distinct_GL_Bank.ToString)
+            Dim ds As New DataSet(NortaNix.SU.Procedures.Select.spglDirectDepositBanksSelect.ToString)
             With ds.Tables.Add("Bank").Columns
                 For Each name In {"BankKey", "BankAcctID", "BankAcctDescription", "BankName", "EmployerAccountNumber", "DBKey", "DateModified"}
                     .Add(name)

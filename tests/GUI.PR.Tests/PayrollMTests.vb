@@ -148,7 +148,7 @@ Public Class PayrollMTests
     <InlineData("MaintenanceOpts", "Taxes", "frmPrTaxes", "PrTaxesSelect")>
     <InlineData("MaintenanceOpts", "WorkersCompClasses", "frmPrWorkersComp", "PrWorkersCompensation_Select")>
     <InlineData("DirectDepositOptions", "CheckingAccounts", "frmPrCheckingAccounts", "SEL_Checks_Account_ById")>
-    <InlineData("DirectDepositOptions", "DirectDepositBanks", "frmPrDirectDepositBanks", "Select_Distinct_GL_Bank")>
+    <InlineData("DirectDepositOptions", "DirectDepositBanks", "frmPrDirectDepositBanks", "spglDirectDepositBanksSelect")>
     <InlineData("DirectDepositOptions", "DirectDepositDebitRecords", "frmPrDirectDepositDebitRecords", "spglDirectDepositDebitRecordsSelect")>
     <InlineData("DirectDepositOptions", "DirectDepositPrenotification", "frmPrDirectDepositPrenote", "Select_DirectDepositFromParemeterKey")>
     <InlineData("DirectDepositOptions", "RecreateDirectDeposit", "frmPrDirectDeposit", "PrDirectDepositSelect")>
