@@ -290,7 +290,6 @@ Partial Public Class frmGlChangeAccountStructure
                         drv.Item(SU.Fields.sSortPosition.ToString) = IntegerValue(drv.Row, SU.Fields.sSortPosition.ToString) + 1
                         drv.Row.EndEdit()
                     Next
-                    myView.Table.AcceptChanges()
                     'set the top position
                     myView.RowFilter = SU.Fields.sSortPosition.ToString & " =128"
                     Dim dr2 As DataRow = myView.Item(0).Row
