@@ -143,7 +143,7 @@ Public Class frmHrEmployerHistory
                                      Me.grdEmail.Name & "Business", EditTypes.Textbox, 101, 50, "", False)
 
         dsImportSpecs.ImportSpecificationFieldsAddRow(False, SU.Tables.EmailAddress.ToString, _
-                                     SU.Fields.Individual_NME.ToString, _
+                                     SU.Fields.OtherEmailAddress.ToString, _
                                      "", "Other Email Address", _
                                      Me.grdEmail.Name, EditTypes.Textbox, 102, 50, "", False)
     End Sub
