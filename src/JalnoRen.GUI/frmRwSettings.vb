@@ -158,8 +158,9 @@ Public Class frmRwSettings
                 SaveDone(eResults.ErrorNumber, "Error saving data.", eResults.ResultMessage)
             End If
 
-            ' The change flag is cleared whether the save succeeded or not.
-            dcMainDataControl.DataIsChanged = False
+            ' The change flag is cleared only when the save succeeded, so a failed save still asks
+            ' on close.
+            If eResults.ErrorNumber = 0 Then dcMainDataControl.DataIsChanged = False
 
             If eResults.ErrorNumber = 0 Then
                 Return System.Windows.Forms.DialogResult.Yes
