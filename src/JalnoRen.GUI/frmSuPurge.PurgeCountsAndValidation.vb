@@ -289,7 +289,7 @@ Partial Public Class frmSuPurge
 #Region " Form Events "
     ''' <summary>
     ''' Rejects a fund's fiscal year choices when a newer year is marked for purge option key 4 and
-    ''' the next older year of the same group is not. Years must be given key 4 from the oldest year
+    ''' the next older year of the same fund is not. Years must be given key 4 from the oldest year
     ''' forward. Any exception here is swallowed, so DataValid keeps whatever value it already had.
     ''' </summary>
     Protected Overrides Sub ValidateDone(ByVal e As DataEventArgs)
@@ -299,18 +299,18 @@ Partial Public Class frmSuPurge
                     ' A separate view over the grid's table, so this sort does not reorder the
                     ' rows the user sees.
                     Dim v As New DataView(grdFundFiscalYears.DataView.Table)
-                    v.Sort = SU.Fields.PurgeOption.ToString & "," & SU.Fields.FiscalYear.ToString & " desc"
+                    v.Sort = SU.Fields.FundKey.ToString & "," & SU.Fields.FiscalYear.ToString & " desc"
 
                     Dim FundKey As String = ""
                     Dim YearsPurged As Boolean = False
-                    ' Rows arrive grouped by the PurgeOption field, newest year first within each
-                    ' group. Example: 2021 key 4, 2020 key 4, 2019 key 1 fails at 2019. 2021 key
-                    ' 1, 2020 key 4, 2019 key 4 passes.
+                    ' Rows arrive grouped by fund, newest year first within each fund. Example:
+                    ' 2021 key 4, 2020 key 4, 2019 key 1 fails at 2019. 2021 key 1, 2020 key 4,
+                    ' 2019 key 4 passes.
                     For Each drv As DataRowView In v
-                        ' A new group starts the check over. The first, newest row only records
+                        ' A new fund starts the check over. The first, newest row only records
                         ' whether it has key 4.
-                        If FundKey <> drv(SU.Fields.PurgeOption.ToString).ToString Then
-                            FundKey = drv(SU.Fields.PurgeOption.ToString).ToString
+                        If FundKey <> drv(SU.Fields.FundKey.ToString).ToString Then
+                            FundKey = drv(SU.Fields.FundKey.ToString).ToString
                             YearsPurged = EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, "PurgeOptionKey") = 4
                         Else
                             If YearsPurged Then
@@ -325,7 +325,7 @@ Partial Public Class frmSuPurge
                             End If
 
                             ' Tracks the row just read, so each year is compared only with the
-                            ' next newer year of its group.
+                            ' next newer year of its fund.
                             YearsPurged = EVDEREL.EVDERELNumbers.IntegerValue(drv.Row, "PurgeOptionKey") = 4
                         End If
                     Next
