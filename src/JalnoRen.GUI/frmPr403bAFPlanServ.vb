@@ -194,7 +194,7 @@ Public Class frmPr403bAFPlanServ
 
             ' Only digits survive the regex, so the literal needs no quote escaping; the value is
             ' capped at 10 characters.
-            dtReport.Columns("EIN").Expression = "'" & TruncateField(System.Text.RegularExpressions.Regex.Replace(BusLayer.SystemDataRead(NortaNix.SU.SystemFields.SU.Organization.ToString, NortaNix.SU.LookUpValues.Modules.Payroll), "[^0-9]", ""), 10) & "'"
+            dtReport.Columns("EIN").Expression = "'" & TruncateField(System.Text.RegularExpressions.Regex.Replace(BusLayer.SystemDataRead(NortaNix.SU.SystemFields.SU.FederalID.ToString, NortaNix.SU.LookUpValues.Modules.Payroll), "[^0-9]", ""), 10) & "'"
 
             For Each dvRow As DataRowView In dvPayroll
                 ' Same PP/Weeks filter as the itemized report; an employee with no matching deduct
