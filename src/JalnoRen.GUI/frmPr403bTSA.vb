@@ -317,7 +317,7 @@ Public Class frmPr403bTSA
                         drNew("PensionPlanOrInvestmentPlan") = "P"
                     End If
                     'investment plan
-                    If drvDeduct(Fields.EmplDedRetirement.ToString) IsNot DBNull.Value Then
+                    If drvDeduct(Fields.EmplDed401a.ToString) IsNot DBNull.Value Then
                         drNew("PensionPlanOrInvestmentPlan") = "I"
                     End If
 
