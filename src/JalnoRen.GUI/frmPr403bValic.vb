@@ -229,7 +229,7 @@ Public Class frmPr403bValic
                 oRow("StatusChangeDate") = datStatusChange.Value
             Else
                 If ParticipantStatus = "A" Then
-                    If EVDEREL.EVDERELDates.DateCompare(drEmployee("HireDateEarliest"), drEmployee(SU.Fields.HireDateEarliest.ToString), True) = -1 Then
+                    If EVDEREL.EVDERELDates.DateCompare(drEmployee(SU.Fields.HistDate2.ToString), drEmployee(SU.Fields.HireDateEarliest.ToString), True) = -1 Then
                         oRow("StatusChangeDate") = drEmployee(SU.Fields.HireDateEarliest.ToString)
                     End If
                 ElseIf ParticipantStatus = "T" Or ParticipantStatus = "X" Then
