@@ -238,7 +238,7 @@ Partial Public Class frmPrW22011
 				' Box 14 DD
 				StringBuilderAppend(oRecordRW, ZeroFill(Box12Amount(oPayrollW2DataView, oEmployeeKey, "DD"), 11), 463, 11)
 				' Statutory Employee
-				If BooleanValue(oRowView.Row, SU.Fields.IsHIREEmployee.ToString) = True Then
+				If BooleanValue(oRowView.Row, SU.Fields.StatutoryCheck.ToString) = True Then
 					StringBuilderAppend(oRecordRW, "1", 486, 1)
 				Else
 					StringBuilderAppend(oRecordRW, "0", 486, 1)
