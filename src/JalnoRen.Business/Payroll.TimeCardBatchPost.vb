@@ -303,9 +303,10 @@ Partial Public Class Payroll
                             drEmployeeEntry(SU.Fields.PayRate.ToString) = decNewPayRate
                         End If
                     Next
-                    ' Its UpdateResults is not checked; only an exception from it prevents the
-                    ' commit.
-                    PrPayPeriodEntriesSave(dvEmployeeWages.Table.DataSet, intNewBatchKey, False, HelpNameSpace, 0, False, transaction)
+                    ' A failed save has already rolled the transaction back, so its result is
+                    ' returned in place of the success result and nothing is committed.
+                    Dim urSave As UpdateResults = PrPayPeriodEntriesSave(dvEmployeeWages.Table.DataSet, intNewBatchKey, False, HelpNameSpace, 0, False, transaction)
+                    If urSave.ErrorNumber <> 0 Then Return urSave
                 End If
                 If transaction IsNot Nothing Then transaction.Commit()
             Catch ex As Exception
