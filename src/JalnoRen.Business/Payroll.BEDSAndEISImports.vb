@@ -110,9 +110,7 @@ Partial Public Class Payroll
                                 ' If no employee row ends up chosen, lngKey is set to 0 so the P
                                 ' and A lines that follow are dropped.
                                 If currentRow Is Nothing = False Then
-                                    ' The key is read from StateAssignedIdentifier but is stored
-                                    ' and searched as EmployeeKey.
-                                    lngKey = IntegerValue(currentRow, SU.Fields.StateAssignedIdentifier.ToString)
+                                    lngKey = IntegerValue(currentRow, SU.Fields.EmployeeKey.ToString)
                                     ' A second D line for the same employee is reported as a
                                     ' duplicate. Setting lngKey to 0 makes its P and A lines drop
                                     ' as well.
