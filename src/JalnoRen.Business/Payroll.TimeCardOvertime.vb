@@ -16,7 +16,10 @@ Partial Public Class Payroll
 	Public Sub TimeCardChangeBatchDate(ByVal TimeCardDataTable As DataTable, ByVal BatchKey As Integer, ByVal ProRateOvertime As Boolean, ByVal OldDate As Date, ByVal NewDate As Date)
 
 		Try
-			Dim CurrentBatchKey As Integer = 0
+			' As in time card validation, the payroll setting "8 hours/day" calculates overtime by
+			' day; otherwise it is calculated by week.
+			Dim TimeCardOvertimeCalculation As Integer = SU.LookUpValues.TimeCardOvertimeCalculations.Week
+			If StrComp(SystemDataRead(SU.SystemFields.PR.HoursPerWorkDay.ToString, SU.LookUpValues.Modules.Payroll), "8 hours/day", CompareMethod.Text) = 0 Then TimeCardOvertimeCalculation = SU.LookUpValues.TimeCardOvertimeCalculations.Day
 			Dim CurrentEmployeeKey As Integer = 0
 			Dim PayPeriodDataView As DataView = New DataView(TimeCardDataTable)
 			Dim EmployeeDataView As DataView = New DataView(TimeCardDataTable)
@@ -39,7 +42,7 @@ Partial Public Class Payroll
 						' been moved, which happens when the next employee starts or after the
 						' loop.
 						If Recalculate Then
-							TimeCardRefigureOvertime(TimeCardDataTable, BatchKey, ProRateOvertime, CurrentBatchKey, CurrentEmployeeKey)
+							TimeCardRefigureOvertime(TimeCardDataTable, BatchKey, ProRateOvertime, TimeCardOvertimeCalculation, CurrentEmployeeKey)
 						End If
 						CurrentEmployeeKey = EVDERELNumbers.IntegerValue(TimeCardRow.Row, SU.PrTimeCards.Employee.ToString)
 						EmployeeDataView.RowFilter = SU.PrTimeCards.WeekEnding.ToString + "= '" + NewDate.ToString & "'  And " + _
@@ -53,7 +56,7 @@ Partial Public Class Payroll
 
 				Next
 				If Recalculate Then
-					TimeCardRefigureOvertime(TimeCardDataTable, BatchKey, ProRateOvertime, CurrentBatchKey, CurrentEmployeeKey)
+					TimeCardRefigureOvertime(TimeCardDataTable, BatchKey, ProRateOvertime, TimeCardOvertimeCalculation, CurrentEmployeeKey)
 				End If
 
 			End If
@@ -73,7 +76,8 @@ Partial Public Class Payroll
 			Dim CurrentEmployee As Integer = 0
 			Dim CurrentPayCodeNumber As Integer = 0
 			Dim CurrentWeek As Date = New DateTime(1900, 1, 1)
-			Dim CurrentPayCode As Integer = 0
+			Dim CurrentPayCode As Integer = SU.LookUpValues.TimeCardOvertimeCalculations.Week
+			If StrComp(SystemDataRead(SU.SystemFields.PR.HoursPerWorkDay.ToString, SU.LookUpValues.Modules.Payroll), "8 hours/day", CompareMethod.Text) = 0 Then CurrentPayCode = SU.LookUpValues.TimeCardOvertimeCalculations.Day
 			Dim EmployeeDataView As DataView = New DataView(TimeCardDataTable)
 			EmployeeDataView.RowFilter = SU.PrTimeCards.IsOvertimeCorrection.ToString + " = 1  And " + _
 																	 SU.PrTimeCards.PrBatchesKey.ToString + " = " + BatchKey.ToString
