@@ -947,9 +947,9 @@ Partial Public Class SuControlParent
             ' The business layer is queried only when a refresh is asked for and one is
             ' attached. Otherwise the cached view is returned, which may be Nothing.
             If Refresh And Not BusLayer Is Nothing Then
-                SearchDataView = BusLayer.SearchDataView(Me, TextFieldName.ToString(), FullSearch)
+                Me.SearchDataView = BusLayer.SearchDataView(Me, TextFieldName.ToString(), FullSearch)
             End If
-            Return SearchDataView
+            Return Me.SearchDataView
         End Get
         Set(ByVal Value As DataView)
             SearchDataView = Value
