@@ -253,9 +253,9 @@ Partial Public Class SuGrid
         ' BlankLine are ignored. ValueListUpdate refills instead.
         If DisplayLayout.ValueLists.Exists(ListName) Then Return DisplayLayout.ValueLists(ListName)
         ValueListAdd = DisplayLayout.ValueLists.Add(ListName)
-        ' BlankLine is kept in Tag here, and the items below are added without the blank entry.
+        ' BlankLine is kept in Tag here, and a blank entry leads the items when it is set.
         ValueListAdd.Tag = BlankLine
-        ValueListAddItems(ValueListAdd, dv, KeyColumnName, DescriptionColumnName, False)
+        ValueListAddItems(ValueListAdd, dv, KeyColumnName, DescriptionColumnName, BlankLine)
     End Function
     Public Function ValueListUpdate(ByVal ListName As String, ByVal dv As DataView, ByVal KeyColumnName As String, ByVal DescriptionColumnName As String, ByVal BlankLine As Boolean) As ValueList
         If DisplayLayout.ValueLists.Exists(ListName) Then

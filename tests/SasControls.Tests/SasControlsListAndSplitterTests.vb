@@ -27,4 +27,25 @@ Public Class SasControlsListAndSplitterTests
         End Using
     End Sub
 
+    ' A lookup list asked for with a blank line starts with an empty entry that clears the cell.
+    <Fact>
+    Public Sub ValueListWithBlankLineOffersAnEmptyEntry()
+        Dim dt As New DataTable("ReportSelections")
+        dt.Columns.Add(SU.Fields.ReportSelectionNumber.ToString, GetType(Integer))
+        dt.Rows.Add(7)
+        Dim reports As New DataTable("Reports")
+        reports.Columns.Add(SU.Fields.ReportSelectionNumber.ToString, GetType(Integer))
+        reports.Columns.Add(SU.Fields.ReportDescription.ToString, GetType(String))
+        reports.Rows.Add(7, "Vendor list")
+        Dim grd As New SuGrid
+        Using frm As Form = ShowOnForm(grd)
+            grd.DataView = dt.DefaultView
+            grd.ValueListAdd(SU.Fields.ReportSelectionNumber.ToString, 0, "Report Selection", SU.Fields.ReportSelectionNumber.ToString, reports.DefaultView, SU.Fields.ReportSelectionNumber.ToString, SU.Fields.ReportDescription.ToString, True)
+            Dim items = CType(grd.DisplayLayout.Bands(0).Columns(SU.Fields.ReportSelectionNumber.ToString).ValueList, Infragistics.Win.ValueList).ValueListItems
+            Assert.Equal(2, items.Count)
+            Assert.IsType(Of DBNull)(items(0).DataValue)
+            Assert.Equal("Vendor list", items(1).DisplayText)
+        End Using
+    End Sub
+
 End Class
