@@ -288,7 +288,7 @@ Public Class suGridDropDown
     <System.ComponentModel.Category("BehaviorExtended"), _
       System.ComponentModel.Browsable(True), _
       System.ComponentModel.Description("The filter will be enabled in the column headings."), _
-      System.ComponentModel.DefaultValue(False)> _
+      System.ComponentModel.DefaultValue(True)> _
     Public Property AllowFiltering() As Boolean
         Get
             Return bolAllowFiltering
