@@ -249,12 +249,12 @@ Imports JalnoRen.Interfaces
   ''' </summary>
   ''' <param name="SavedSplitterPosition"></param>
   Public Sub SetSavedSplitterPosition(ByVal SavedSplitterPosition As Integer)
-    ' The new position is applied before it is stored, and the flag is then cleared so this change
-    ' is not reported as the user's.
+    ' The new position is stored before it is applied, so SplitterMoved does not move the bar back
+    ' to the old one, and the flag is then cleared so this change is not reported as the user's.
+    _SavedSplitterPosition = SavedSplitterPosition
     If SavedSplitterPosition > 0 Then
       SetSplitterDistance(SavedSplitterPosition)
     End If
-    _SavedSplitterPosition = SavedSplitterPosition
     _SplitterMoved = False
   End Sub
 

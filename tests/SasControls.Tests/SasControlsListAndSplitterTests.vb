@@ -48,4 +48,16 @@ Public Class SasControlsListAndSplitterTests
         End Using
     End Sub
 
+    ' A second saved position, before the user drags the bar, moves the bar there.
+    <Fact>
+    Public Sub SecondSavedSplitterPositionIsKept()
+        Dim spl As New suSplitter With {.Width = 400, .Height = 300}
+        Using frm As Form = ShowOnForm(spl)
+            spl.SetSavedSplitterPosition(100)
+            spl.SetSavedSplitterPosition(200)
+            Application.DoEvents()
+            Assert.Equal(200, spl.GetSplitterDistance())
+        End Using
+    End Sub
+
 End Class
