@@ -212,9 +212,10 @@ Public Class clsVersionUpdate
 
                 Dim cmd As New SqlCommand
 
-                ' The statement has no WHERE, so it sets every row of the local tsuCustomers.
+                ' Only this customer's row is updated, the row compared above.
                 cmd.Connection = cnMain
-                cmd.CommandText = strFullSQLStatement.ToString
+                cmd.CommandText = strFullSQLStatement.ToString & " where CustomerKey=@CustomerKey"
+                cmd.Parameters.AddWithValue("@CustomerKey", SystemSettings.CustomerKey.ToString)
                 cmd.ExecuteNonQuery()
 
             End If
