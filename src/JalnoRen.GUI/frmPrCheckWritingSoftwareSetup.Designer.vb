@@ -85,7 +85,7 @@ Partial Class frmPrCheckWritingSoftwareSetup
         Me.SuCheckBox1.Size = New System.Drawing.Size(162, 20)
         Me.SuCheckBox1.SuDataControl = Me.dcMainDataControl
         Me.SuCheckBox1.TabIndex = 7
-        Me.SuCheckBox1.Text = "Print Zero Balance Checks"
+        Me.SuCheckBox1.Text = "Print Middle Initial"
         '
         'txtStubCustomFieldKey
         '
