@@ -14,7 +14,7 @@ Partial Public Class Negotiations
 
     ''' <summary>
     ''' Recalculates period and employee salary totals for one package from the recalculation rows
-    ''' in dsSalTotCalc and saves them in one transaction. Rows with all range fields null are
+    ''' in dsSalTotCalc and saves them in one transaction. Rows with any range field null are
     ''' deleted from the caller's DataSet.
     ''' </summary>
     Public Function RecalculateSalaryTotals(ByVal dsSalTotCalc As DataSet, _
@@ -235,13 +235,13 @@ Partial Public Class Negotiations
 
     End Function
     ''' <summary>
-    ''' Removes only rows whose four range fields are all null. A row with just some of them null is
-    ''' kept and still reaches the period filter.
+    ''' Removes rows with any of the four range fields null, so no row reaches the period filter with
+    ''' a missing bound.
     ''' </summary>
     Private Sub RecalcDeleteNulls(ByVal dvRecalc As DataView)
         ' Delete any rows where the key fields are null
-        dvRecalc.RowFilter = SU.Fields.Employee_Negotiation_Rates_Key.ToString & " is null  And  " & SU.Fields.Effective_Date.ToString & " is  null   " & _
-            "And  " & SU.Fields.Product_Category_Pool_Key.ToString & " is  null   And  " & SU.Fields.Employee_Type_Key.ToString & " is  null  "
+        dvRecalc.RowFilter = SU.Fields.Employee_Negotiation_Rates_Key.ToString & " is null  Or  " & SU.Fields.Effective_Date.ToString & " is  null   " & _
+            "Or  " & SU.Fields.Product_Category_Pool_Key.ToString & " is  null   Or  " & SU.Fields.Employee_Type_Key.ToString & " is  null  "
         ' Deleted rows drop out of a view with the default row state filter, so item 0 is always
         ' the next row to delete. This changes the caller's DataSet.
         Do Until dvRecalc.Count = 0
