@@ -76,8 +76,9 @@ Partial Public Class AccountsPayable
                             .Parameters.Add(New SqlParameter("@CurrentUserKey", SqlDbType.Int, 10, ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", DataRowVersion.Current, SystemSettings.CurrentUserKey))
                         End With
                         ' Users are written before the tree and relations, whose rows carry
-                        ' ApprovalUserKey.
-                        SqlHelper.UpdateDataset(cmdInsAprUsr, cmdDelAprUsr, cmdUpdAprUsr, ds, ds.Tables(0).TableName)
+                        ' ApprovalUserKey. Their changes are not accepted here, so the loop below
+                        ' still finds the Modified rows.
+                        SqlHelper.UpdateDataset(cmdInsAprUsr, cmdDelAprUsr, cmdUpdAprUsr, ds, ds.Tables(0).TableName, False)
                         Dim Parms() As SqlParameter
                         ' Only Modified rows get this extra data-item update. Added, Deleted and
                         ' Unchanged rows are passed over.
