@@ -257,10 +257,10 @@ Partial Public Class SasBusiness
             ' case-insensitive.
             For idrv As Integer = dv.Count - 1 To 0 Step -1
                 ' remove any parameters that are not in the fields and remove the record key.  We don't want to put that in the report
-                If dvFields.Find(dv(idrv)(NortaNix.SU.Fields.Text.ToString)) < 0 AndAlso _
-                    dv(idrv)(NortaNix.SU.Fields.Text.ToString).ToString <> NortaNix.SU.Fields.RecordKey.ToString Then
-                    ' A parameter is deleted only when no field has the same Expression and its
-                    ' Text is not RecordKey. A RecordKey parameter is therefore always kept.
+                If dvFields.Find(dv(idrv)(NortaNix.SU.Fields.Text.ToString)) < 0 OrElse _
+                    dv(idrv)(NortaNix.SU.Fields.Text.ToString).ToString = NortaNix.SU.Fields.RecordKey.ToString Then
+                    ' A parameter is deleted when no field has the same Expression, and a RecordKey
+                    ' parameter always is.
                     dv(idrv).Delete()
                 End If
             Next
