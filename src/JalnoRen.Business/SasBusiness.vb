@@ -16,8 +16,8 @@ Implements Interfaces.IBusiness, IDisposable
 Private disposedValue As Boolean
 
 ''' <summary>
-''' A supervisor always gets JobBoard. Every other outcome, including a logged exception,
-''' returns Nothing, which converts to the enum's zero value.
+''' A supervisor always gets JobBoard, and so does anyone whose checks below all pass. A denial or
+''' a logged exception returns Nothing, which converts to the enum's zero value.
 ''' </summary>
 Public Function EmployeeRights() As SU.LookUpValues.Modules
 
@@ -40,6 +40,7 @@ Public Function EmployeeRights() As SU.LookUpValues.Modules
         ' Only the module row named tpWages is tested.
         dvModules.RowFilter = SU.Fields.fsmoName.ToString & "='tpWages'"
         If EVDERELStrings.StringValue(dvModules, SU.Fields.fpmvPermission.ToString) = SU.LookUpValues.PermissionTypes.Denied.ToString Then Return CType(Nothing, SU.LookUpValues.Modules)
+        Return SU.LookUpValues.Modules.JobBoard
 
     Catch ex As Exception
         LogSystemException(ex, Reflection.MethodBase.GetCurrentMethod.Name, "")
