@@ -37,10 +37,10 @@ Partial Public Class ReportWriter
                     TableName = .DataTableName.ToString
                 End If
                 Select Case TableName
-                    ' With Option Compare Text this range compares case-insensitively. Because
-                    ' Select Case takes the first match, any table name between "Select " and
-                    ' "Selectzz" is handled here and never reaches a later case.
-                    Case "Select " To "Selectzz"
+                    ' A grid loaded from ad hoc SQL has a table named after its "Select ..." text
+                    ' (compared case-insensitively under Option Compare Text). The space keeps
+                    ' table names such as SelectionSearch out of this range.
+                    Case "Select " To "Select zz"
                         If suGrid1.SasForm.Name = "frmSelect" Then
                             Dim ultraGridColumn1 As UltraWinGrid.UltraGridColumn
                             For Each ultraGridColumn1 In .DisplayLayout.Bands(0).Columns
