@@ -194,6 +194,7 @@ Partial Public Class HumanResources
                 Case SU.Procedures.[Select].HrGradeLevelSave.ToString
                     Return HrGradeLevelsSave(ds)
                 Case SU.Procedures.[Select].NgLaneSave.ToString
+                    Return NgLanesSave(ds)
                 Case SU.Procedures.[Select].hr_position_titles_EmptySelect.ToString
                     Return HrPositionTitlesSave(ds)
                 Case SU.Procedures.[Select].hr_position_types_EmptySelect.ToString

@@ -179,6 +179,24 @@ Public Class BusinessTests
         Dim insert = Array.FindLastIndex(log, Function(l) l.StartsWith("RPC HrEvaluationTypeInsert "))
         Assert.Equal({"TM begin", "TM rollback"}, {log(insert - 1), log(insert + 1)})
     End Sub
+
+    ' A lane data set, named by the lane save procedure, is saved through the lane procedures.
+    <Fact>
+    Public Sub NegotiationLaneSaveSendsAnEditedLaneToItsUpdateProcedure()
+        Dim ds As New DataSet(SU.Procedures.Select.NgLaneSave.ToString)
+        With ds.Tables.Add("NgLanes").Columns
+            For Each field In {SU.Fields.beKey, SU.Fields.nglName, SU.Fields.ngldot, SU.Fields.ngldcDesc, SU.Fields.Version, SU.Fields.DateTimeStamp}
+                .Add(field.ToString)
+            Next
+        End With
+        ds.Tables(0).Rows.Add(7, DBNull.Value, DBNull.Value, "Bachelor", DBNull.Value, DBNull.Value)
+        ds.AcceptChanges()
+        ds.Tables(0).Rows(0)(SU.Fields.ngldcDesc.ToString) = "Bachelor + 15"
+        Using hr As New HumanResources
+            Assert.Equal(2812, hr.SaveDataset(ds).ErrorNumber)
+        End Using
+        Assert.StartsWith("RPC " & SU.Procedures.Update.NgLanes.ToString & " @beKey=7 ", LastRequest("RPC "))
+    End Sub
 End Class
 
 ' Closes the error form the business layer shows after it logs a failure, and counts them.
