@@ -34,6 +34,15 @@ Partial Public Class GeneralLedger
             DataClearNulls(ds, ds.Tables(0).TableName, NortaNix.SU.Fields.Checked.ToString)
             DataZeroNulls(ds.Tables(0))
 
+            ' A zero name key means no report was passed. Both keys are then read from the
+            ' dataset, so the year key passed in is replaced as well. This runs before the rows are
+            ' saved, so new lines and the processing step get the same report and year. The view
+            ' skips rows marked deleted, which the save removes.
+            If StateReportNameKey = 0 Then
+                StateReportNameKey = IntegerValue(New DataView(ds.Tables(0)), NortaNix.SU.Fields.StateReportNameKey.ToString)
+                StateReportYearKey = IntegerValue(New DataView(ds.Tables(0)), NortaNix.SU.Fields.StateReportYearKey.ToString)
+            End If
+
             sqlCn.Open()
             ' The insert, update and delete commands and the processing step all share this
             ' transaction. A failure in any of them rolls back every change made here.
@@ -47,7 +56,7 @@ Partial Public Class GeneralLedger
 
                 .Parameters.Add(New SqlParameter("@RETURN_VALUE", SqlDbType.Int, 10, ParameterDirection.ReturnValue, False, 0, 0, "", DataRowVersion.Current, Nothing))
                 ' Inserted rows get the report name and year keys from the method arguments, not
-                ' from the row, so every new line is attached to the report passed in.
+                ' from the row, so every new line is attached to the report passed in or read above.
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.StateReportNameKey.ToString, StateReportNameKey))
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.StateReportYearKey.ToString, StateReportYearKey))
                 .Parameters.Add(New SqlParameter("@" & NortaNix.SU.Fields.Checked.ToString, SqlDbType.Int, 10, ParameterDirection.Input, False, 0, 0, NortaNix.SU.Fields.Checked.ToString, DataRowVersion.Current, Nothing))
@@ -120,14 +129,6 @@ Partial Public Class GeneralLedger
             End With
 
             UpdateDataset(sqlInsertCmd, sqlDeleteCmd, sqlUpdateCmd, ds, ds.Tables(0).TableName)
-
-            ' A zero name key means no report was passed. Both keys are then read from the
-            ' dataset, so the year key passed in is replaced as well. This runs after the rows are
-            ' saved, so the processing step still gets a report and year.
-            If StateReportNameKey = 0 Then
-                StateReportNameKey = IntegerValue(ds, NortaNix.SU.Fields.StateReportNameKey.ToString)
-                StateReportYearKey = IntegerValue(ds, NortaNix.SU.Fields.StateReportYearKey.ToString)
-            End If
 
             ' Runs in the same transaction as the row changes, so it sees the uncommitted inserts,
             ' updates and deletes. Its results replace the initial value and are returned on
