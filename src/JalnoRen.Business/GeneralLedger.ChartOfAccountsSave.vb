@@ -31,6 +31,7 @@ Partial Public Class GeneralLedger
         ' ---------------------------------------------------------------------------
 
         Dim Cn As New SqlConnection(ConnectionString)
+        Dim Tx As SqlTransaction = Nothing
         Dim Cmd As New SqlCommand
         Dim Cmd1 As New SqlCommand
         Dim Cmd2 As New SqlCommand
@@ -116,11 +117,14 @@ Partial Public Class GeneralLedger
             ReDim prm(0)
             ' The same prm array is passed again to the defaults update below.
             prm(0) = New SqlParameter("@" & SU.Fields.StructureTypeKey.ToString, StructureTypeKey)
-            Results = AsyncExecuteStoredProcedure(SU.Procedures.Process.GlAccountStructureDelete.ToString, prm)
+            ' The delete, the segment writes and the defaults update share one transaction, so a
+            ' failure in any of them leaves the stored structure as it was.
+            Cn.Open()
+            Tx = Cn.BeginTransaction()
+            Results = ExecuteStoredProcedure(SU.Procedures.Process.GlAccountStructureDelete.ToString, prm, Tx)
             ' Segments are rewritten and defaults regenerated only when the delete reported no
             ' error. Otherwise its error result is returned.
             If Results.ErrorNumber = 0 Then
-                Cn.Open()
                 ' Commits the mask, position and sequence edits made above to the DataSet rows.
                 dv.Table.AcceptChanges()
                 ' Clear the filter so hidden segments are written too. The sort by Sequence stays.
@@ -149,17 +153,17 @@ Partial Public Class GeneralLedger
                         SegmentPrm(4) = New SqlParameter("@ChartOfAccountMask", drv(NortaNix.SU.Fields.ChartOfAccountMask.ToString))
                         SegmentPrm(5) = New SqlParameter("@StartingPosition", drv(NortaNix.SU.Fields.StartingPosition.ToString))
                     End If
-                    ' Each segment is written by its own call on Cn, with no transaction around
-                    ' the loop.
-                    SqlHelper.ExecuteNonQuery(Cn, CommandType.StoredProcedure, SU.Procedures.Update.GlAccountStructureUpdate.ToString, SegmentPrm)
+                    ' Each segment is written by its own call in the transaction.
+                    SqlHelper.ExecuteNonQuery(Tx, CommandType.StoredProcedure, SU.Procedures.Update.GlAccountStructureUpdate.ToString, SegmentPrm)
                 Next
-                Cn.Close()
                 ' Overwrites Results, so the method reports the defaults update, not the segment
                 ' writes.
-                Results = AsyncExecuteStoredProcedure(SU.Procedures.Update.GlAccountDefaultsUpdate.ToString, prm)
+                Results = ExecuteStoredProcedure(SU.Procedures.Update.GlAccountDefaultsUpdate.ToString, prm, Tx)
             End If
+            If Results.ErrorNumber = 0 Then Tx.Commit() Else Tx.Rollback()
         Catch ex As Exception
             Results = SystemExceptionMessage(ex)
+            If Tx IsNot Nothing Then Tx.Rollback()
         Finally
             ' ---------------------------------------------------------------------------
             ' Close connection if still open.
