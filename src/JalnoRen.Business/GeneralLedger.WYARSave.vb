@@ -39,8 +39,9 @@ Partial Public Class GeneralLedger
             ' saved, so new lines and the processing step get the same report and year. The view
             ' skips rows marked deleted, which the save removes.
             If StateReportNameKey = 0 Then
-                StateReportNameKey = IntegerValue(New DataView(ds.Tables(0)), NortaNix.SU.Fields.StateReportNameKey.ToString)
-                StateReportYearKey = IntegerValue(New DataView(ds.Tables(0)), NortaNix.SU.Fields.StateReportYearKey.ToString)
+                Dim dvRows As New DataView(ds.Tables(0))
+                StateReportNameKey = IntegerValue(dvRows, NortaNix.SU.Fields.StateReportNameKey.ToString)
+                StateReportYearKey = IntegerValue(dvRows, NortaNix.SU.Fields.StateReportYearKey.ToString)
             End If
 
             sqlCn.Open()
