@@ -146,12 +146,11 @@ Partial Public Class Negotiations
                                             Salary = EVDEREL.EVDERELNumbers.DecimalValue(drvPeriod.Row, SU.Fields.Employee_Negotiation_Rates_Rate.ToString)
                                     End Select
 
-                                    ' PeriodsPerYear is passed as the number of decimal places and
-                                    ' must be 0 to 28. Rounding is to even, so with 2 places
+                                    ' Amounts are rounded to 2 decimal places, to even, so
                                     ' 1234.5678 becomes 1234.57 and 2.345 becomes 2.34.
-                                    Salary = Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Periods_Percent_Increase.ToString), PeriodsPerYear)
-                                    Salary = Salary + (Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, PeriodsPerYear) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString))
-                                    Average = Math.Round(Salary / WorkPeriods, PeriodsPerYear)
+                                    Salary = Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Periods_Percent_Increase.ToString), 2)
+                                    Salary = Salary + (Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, 2) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString))
+                                    Average = Math.Round(Salary / WorkPeriods, 2)
 
                                 Case NortaNix.SU.LookUpValues.PackageTypes.Assignment
                                     ' If neither the service rate nor the raise is positive, the
@@ -169,9 +168,9 @@ Partial Public Class Negotiations
                                     ' Adds the rounded POH percentage, the flat OH rate, and
                                     ' OH_Rate times FringeRate. Salary is then this average times
                                     ' the fee rate.
-                                    Average = Average + ((Math.Round(Average * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, PeriodsPerYear) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString)) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.OH_Rate.ToString) * FringeRate)
-                                    Average = Math.Round(Average, PeriodsPerYear)
-                                    Salary = Math.Round(Average * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_Fee_Rate.ToString), PeriodsPerYear)
+                                    Average = Average + ((Math.Round(Average * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, 2) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString)) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.OH_Rate.ToString) * FringeRate)
+                                    Average = Math.Round(Average, 2)
+                                    Salary = Math.Round(Average * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_Fee_Rate.ToString), 2)
 
                                 Case NortaNix.SU.LookUpValues.PackageTypes.Project
                                     If OH <= 0 And Raise <= 0 Then
@@ -181,7 +180,7 @@ Partial Public Class Negotiations
                                         If Raise > 0 And Salary > 0 Then Salary = Salary + (Salary * Raise / 100)
                                         If OH > 0 And Salary > 0 Then Salary = Salary + OH
                                     End If
-                                    Salary = Salary + ((Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, PeriodsPerYear) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString)) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.OH_Rate.ToString) * FringeRate)
+                                    Salary = Salary + ((Math.Round(Salary * EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_POH_Rate.ToString) / 100, 2) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_OH_Rate.ToString)) + EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.OH_Rate.ToString) * FringeRate)
                                     ' Add the share
                                     Dim Share As Decimal = EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_Share_Percent.ToString)
                                     Dim Pct As Decimal = EVDEREL.EVDERELNumbers.DecimalValue(drvNgPerSal.Row, SU.Fields.Negotiation_Recalculation_Product_Category_Pool_Share_Pct.ToString)
@@ -196,8 +195,8 @@ Partial Public Class Negotiations
                                             Salary = Salary + (POH * Pct)
                                         End If
                                     End If
-                                    Salary = Math.Round(Salary, PeriodsPerYear)
-                                    Average = Math.Round(Salary / WorkPeriods, PeriodsPerYear)
+                                    Salary = Math.Round(Salary, 2)
+                                    Average = Math.Round(Salary / WorkPeriods, 2)
                             End Select
                             drvNgEmpDetail.Item(SU.Fields.Negotiation_Periods_Salaries_Salary.ToString) = Salary
                             drvNgEmpDetail.Item(SU.Fields.Negotiation_Periods_Average_Salary.ToString) = Average
