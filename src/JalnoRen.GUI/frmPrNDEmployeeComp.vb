@@ -292,6 +292,12 @@ Partial Public Class frmPrNDEmployeeComp : Inherits frmPrMaint
 
                 Me.FormBusy(True, "Transfer Data to Employees")
 
+                If updResult.ErrorNumber = 0 Then
+                    Me.StatusMessage("Data was transferred successfully.")
+                Else
+                    Me.StatusMessage("Transfer was unsuccessful", True, updResult.ResultMessage)
+                End If
+
             End If
 
         Catch ex As Exception
