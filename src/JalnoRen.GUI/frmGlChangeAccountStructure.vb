@@ -126,8 +126,8 @@ Partial Public Class frmGlChangeAccountStructure
                 iNr += 1
                 rv.Item(SU.Fields.sSortPosition.ToString) = iNr
             Next
-            ' Accept the renumbering so it is not sent as a user change on the next save.
-            tbl.AcceptChanges()
+            ' The renumbering stays a change, so the next save stores every row's new position
+            ' along with the moves, not the moved rows alone.
         Catch ex As Exception
 
         End Try
