@@ -305,6 +305,8 @@ Public Class frmPr403bValic
                     fSelected = EVDEREL.EVDERELDates.DateValue(drEmployee, SU.Fields.HistDate2.ToString, False, True) >= txtFromDate.DateValue AndAlso _
                             EVDEREL.EVDERELDates.DateValue(drEmployee, SU.Fields.HistDate2.ToString, False, True) <= txtToDate.DateValue
                 End If
+                ' The row carries the flag, so the participant status follows the dates above too.
+                drEmployee(SU.Fields.Selected.ToString) = fSelected
                 ' A selected employee with no history in the period gets one row dated with the
                 ' report-wide default date. Employees with history get rows whether or not they
                 ' are selected.
