@@ -210,7 +210,9 @@ Partial Public Class Payroll
                     ElseIf EVDERELNumbers.DecimalValue(suGridCell.Value) = 0 And Code = 0 Then
                         suGridCell.Row.Cells(ActionField.ToString).SetValue(LookUpValues.DeductionTaxAdjustmentActions.None, True)
                         suGrid1.ValidationChange(suGridCell.Row.Cells(ActionField.ToString), ValidationCodes.Valid)
-                    ElseIf Code = 0 Then
+                    ElseIf Code = 0 OrElse (Code = LookUpValues.DeductionTaxAdjustmentActions.None AndAlso EVDERELNumbers.DecimalValue(suGridCell.Value) <> 0) Then
+                        ' A nonzero amount needs an action code other than None, as the reverse
+                        ' check below also requires.
                         suGrid1.ValidationChange(suGridCell.Row.Cells(ActionField.ToString), ValidationCodes.Required)
                         ValidateDeductionTaxAdjustmentImport = False
                         Exit Function
@@ -228,7 +230,7 @@ Partial Public Class Payroll
                         Case AccWeeksDefltEmpr.ToString : AmountField = CalcMethodEmployer
                         Case PayWeeksCodeEmpr.ToString : AmountField = PayWeeksCodeEmp
                     End Select
-                    Dim PG As Decimal = EVDERELNumbers.IntegerValue(suGridCell.Row.Cells(AmountField.ToString).Value)
+                    Dim PG As Decimal = EVDERELNumbers.DecimalValue(suGridCell.Row.Cells(AmountField.ToString).Value)
                     Dim IG As Integer = EVDERELNumbers.IntegerValue(suGridCell.Value)
                     ' If both the action code and the amount are zero, the action code is set
                     ' to None. A None action code is valid only when the amount is zero.
