@@ -422,7 +422,11 @@ Partial Public Class GeneralLedger
                                    New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
                             ' Replaces the old number with the new one for the whole batch. The
                             ' new number comes from the lookup row, not from the typed text.
-                            ExecuteStoredProcedure(Procedures.Update.GlJournalTransfer.ToString, commandParameters, tx)
+                            results = ExecuteStoredProcedure(Procedures.Update.GlJournalTransfer.ToString, commandParameters, tx)
+                            If results.ErrorNumber <> 0 Then
+                                tx.Rollback()
+                                Return results
+                            End If
                             itemFound = True
                         End If
 
@@ -445,7 +449,11 @@ Partial Public Class GeneralLedger
                        New SqlParameter("@" & Fields.Journal.ToString, JournalCode), _
                        New SqlParameter("@CurrentUserKey", SystemSettings.CurrentUserKey)}
                 ' Runs only after every invalid account has been corrected.
-                ExecuteStoredProcedure(Procedures.Process.GlJournalTransfer.ToString, commandParameters, tx)
+                results = ExecuteStoredProcedure(Procedures.Process.GlJournalTransfer.ToString, commandParameters, tx)
+                If results.ErrorNumber <> 0 Then
+                    tx.Rollback()
+                    Return results
+                End If
 
             End If
             If tx Is Nothing Then Return results
