@@ -1,4 +1,5 @@
 Imports NortaNix
+Imports System.Reflection
 
 ''' <summary>
 ''' The entry controls' validation, the data control's change tracking, the search view cache of
@@ -114,6 +115,36 @@ Public Class SasControlsTests
         Using frm As Form = ShowOnForm(txtVendor)
             txtVendor.SearchDataView = dt.DefaultView
             Assert.Same(dt.DefaultView, txtVendor.SearchDataView(False, False))
+        End Using
+    End Sub
+
+    ' "(Custom)..." from a column's header filter menu opens the custom filter dialog with the
+    ' controls' icon; after the user cancels it, a value then picked from the menu is still reported.
+    <Fact>
+    Public Sub CustomHeaderFilterDialogOpensAndCancels()
+        Dim dt As New DataTable("Vendor")
+        dt.Columns.Add(SU.Fields.VendorName.ToString)
+        dt.Rows.Add("Acme")
+        Dim grd As New SuGrid With {.AllowFiltering = True, .DataView = dt.DefaultView}
+        Dim reported As Integer = 0
+        AddHandler grd.RowFilterActuallyChanged, Sub() reported += 1
+        Using frm As Form = ShowOnForm(grd), answer As New Timer With {.Interval = 100}
+            Dim view As DataGridView = grd.Controls.OfType(Of DataGridView).Single
+            Dim header As Drawing.Rectangle = view.GetCellDisplayRectangle(0, -1, False)
+            ' The user right-clicks the column header and picks an item of the filter menu that opens.
+            Dim pick = Sub(Text As String)
+                           For Each msg As Integer In {&H204, &H205}
+                               GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, {Message.Create(view.Handle, msg, New IntPtr(If(msg = &H204, 2, 0)), New IntPtr(((header.Y + 5) << 16) Or (header.X + 5)))})
+                           Next
+                           Dim menus = CType(GetType(ToolStripManager).GetField("toolstrips", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), List(Of WeakReference))
+                           menus.Select(Function(w) TryCast(w.Target, ContextMenuStrip)).Last(Function(m) m IsNot Nothing AndAlso m.Visible).Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = Text).PerformClick()
+                       End Sub
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList.ForEach(Sub(f) f.DialogResult = DialogResult.Cancel)
+            answer.Start()
+            pick("(Custom)...")
+            Assert.Equal(1, reported)
+            pick("Acme")
+            Assert.Equal(2, reported)
         End Using
     End Sub
 
