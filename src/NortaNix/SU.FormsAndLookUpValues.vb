@@ -1850,8 +1850,9 @@ Partial Public Structure SU
       N = 15801
       Q = 15805
       R = 15804
-      ' Some callers write None for _none; it is the same value.
-      None = _none
+      ' None is the N action code: the import validation sets it on an empty pair and tells it
+      ' apart from an unset code (0).
+      None = N
     End Enum
 
     Public Enum DeductionTypes
