@@ -150,17 +150,15 @@ Public Class frmRwSettings
             ' PropertiesChanged turns true only after a save with error number 0. A failed save
             ' leaves it as it was.
             If eResults.ErrorNumber = 0 Then
-                ' Success
+                ' Success. The change flag is cleared only here, so a failed save still asks on
+                ' close.
                 mbolPropertiesChanged = True
+                dcMainDataControl.DataIsChanged = False
 
             Else
                 ' Error
                 SaveDone(eResults.ErrorNumber, "Error saving data.", eResults.ResultMessage)
             End If
-
-            ' The change flag is cleared only when the save succeeded, so a failed save still asks
-            ' on close.
-            If eResults.ErrorNumber = 0 Then dcMainDataControl.DataIsChanged = False
 
             If eResults.ErrorNumber = 0 Then
                 Return System.Windows.Forms.DialogResult.Yes
